@@ -1,0 +1,63 @@
+Partial Class AgendaV2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBoxAGTTINT As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxNOMTRA As System.Windows.Forms.TextBox
+    Friend WithEvents Labelmaxat As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Labelfp As System.Windows.Forms.Label
+    Friend WithEvents DateTimePickerfp As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents PictureBoxag As System.Windows.Forms.PictureBox
+    Friend WithEvents Labelagimagen As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewAG2 As System.Windows.Forms.DataGridView
+    Friend WithEvents Buttonagact As System.Windows.Forms.Button
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents labelagcant As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelIMG2 As System.Windows.Forms.Label
+    Friend WithEvents ButtonIMG2 As System.Windows.Forms.Button
+    Friend WithEvents PictureBoxIMG2 As System.Windows.Forms.PictureBox
+    Friend WithEvents CheckBoxtodos As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents ListBoxcandi As System.Windows.Forms.ListBox
+    Friend WithEvents TextBoxcanditti As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxcandinombre As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBoxescaladas As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxhoteles As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxhotelesn As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxant As System.Windows.Forms.CheckBox
+    Friend WithEvents Buttoncita As System.Windows.Forms.Button
+    Friend WithEvents PictureBoxaanticipo As System.Windows.Forms.PictureBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Buttonreenvio As System.Windows.Forms.Button
+    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxgtprenda As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents PictureBoxufsolicita As System.Windows.Forms.PictureBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxUFTTI As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxUFNOMB As System.Windows.Forms.TextBox
+    Friend WithEvents ListBoxIFLIST As System.Windows.Forms.ListBox
+    Friend WithEvents TextBoxufobserva As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxufcant As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxuftalla As System.Windows.Forms.ComboBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxufsexo As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBoxsincosteuf As System.Windows.Forms.CheckBox
+    Friend WithEvents ListBoxempguvGCnt As System.Windows.Forms.ListBox
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class ControlInformatico
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class MDIMenu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripProgressBar1 As ToolStripProgressBar
+    Friend WithEvents ToolStripStatusLabel3 As ToolStripStatusLabel
+    Friend WithEvents Timer3 As Timer
+    Friend WithEvents Timer4 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripStatusLabel13 As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel14 As ToolStripStatusLabel
+    Friend WithEvents DataGridViewsc As DataGridView
+    Friend WithEvents ToolStripStatusLabel20 As ToolStripStatusLabel
+    Friend WithEvents Timer5 As Timer
+    Friend WithEvents FlowLayoutbotones As FlowLayoutPanel
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents PanelContenedor As Panel
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents TextBoxBusMenu As TextBox
+    Friend WithEvents PictureBox5 As PictureBox
+    Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents RestauraciónToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CrearMailParaElClienteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NormalToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DallarenToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents NORVIVIAToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CuadranteETTToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents GestionResponsablesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NuevaUbicacionToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NuevaSolicitudToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents PeticionesClienteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CrearPeticionesClienteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HistorialPeticionesClienteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PresenciasSinContratoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RecepciónPeticionesDelClienteToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents TrabajadoresToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BuscarLibresToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BuscarTrabajadoresConMensualesOFijosdiscontinuosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HorasTrabajadasToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents HorasRestantesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GestiónPeticionesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GestiónDiaponibilidadToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OutsourcingToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ConciliaciónToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CuadrantesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ControlPorTrabajadoresToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents CuadranteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GestiónCorreosToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents GestiónUsuarosToolStripMenuItem As ToolStripMenuItem
+End Class

@@ -1,0 +1,501 @@
+Imports System.Data.SqlClient
+
+Partial Public Class PonTrabajadorMensual2
+    Inherits Form
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+
+
+        Me.Cursor = Cursors.WaitCursor
+
+        Select Case ComboBox2NPIpt.Text
+            Case "Madrid"
+                valorCentro = "1"
+            Case "Guadalajara"
+                valorCentro = "19"
+            Case "Malaga"
+                valorCentro = "2"
+            Case "Sevilla"
+                valorCentro = "3"
+        End Select
+
+        Dim ComCategoria As String
+        If CheckBoxcatVPETT.Checked = False Then
+            Select Case ComboBoxcatVPETTpt.Text
+                Case "Sala"
+                    ComCategoria = " and iddpto = '1'"
+                Case "Cocina"
+                    ComCategoria = " and iddpto = '2'"
+                Case "Pisos"
+                    ComCategoria = " and iddpto = '3'"
+                Case "Otros"
+                    ComCategoria = " and iddpto > '3'"
+                Case Else
+                    ComCategoria = ""
+            End Select
+        Else
+            ComCategoria = ""
+
+        End If
+
+        dtLimpia = DataGridViewRPNPTM.DataSource
+        If dtLimpia IsNot Nothing Then
+            dtLimpia.Rows.Clear()
+        End If
+
+
+        Dim ComTrabajador, Fulanito, Menganito, Rechazo
+
+        If TextBox1ptm.Text = "" Then
+            ComTrabajador = ""
+        Else
+            ComTrabajador = " and (trabajador.trtrabajador = @trabajador)"
+        End If
+
+
+
+        If CheckBox2ptm.Checked = True Then
+            vermens = " and (trfijodiscontinuo = 'N' or trfijodiscontinuo is null)"
+        Else
+            vermens = ""
+        End If
+
+        If CheckBox3ptm.Checked = True Then
+            verfd = " and trfijodiscontinuo = 'S'"
+        Else
+            verfd = ""
+
+        End If
+
+        If CheckBox2ptm.Checked = True And CheckBox3ptm.Checked = True Then
+            vermens = ""
+            verfd = ""
+        End If
+
+        If CheckBox2vr.Checked = True Then
+            Fulanito = "AND CT.cttrabajador IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+left join  PRIVAVIA" & ModoSG2 & ".DBO.DOCUMENTOS on dsidtrabajador = idtrabajador and DSEMPRESA = EMPRESA 
+where(TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN')
+AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
+            Rechazo = ", 'R' as rechazo"
+
+        Else
+            Fulanito = "AND CT.cttrabajador not IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+left join  PRIVAVIA" & ModoSG2 & ".DBO.DOCUMENTOS on dsidtrabajador = idtrabajador and DSEMPRESA = EMPRESA 
+where(TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN')
+AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
+            Rechazo = ", '' as rechazo"
+        End If
+
+
+        Dim respues, respuestas
+        Dim ccc As Long
+        Dim respue As Long
+        Dim diaFechini As String
+        Dim Dia As Integer
+        Dim estedia As String
+        Dim esteotrodia As String
+
+        Dim Menganito3
+
+        respue = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
+        respues = finiTraMensual
+        diaFechini = ""
+        Dia = 0
+        estedia = ""
+        esteotrodia = ""
+        Menganito3 = " and cdidcliente = '" & CliTraMensual & "'"
+        Menganito = " and cdidcliente = '" & CliTraMensual & "'"
+
+        Select Case HoraNuevPet
+            Case 0
+                respuestas = respuestas & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+            Case 1
+                respuestas = respuestas & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+            Case 2
+                respuestas = respuestas & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+            Case 3
+                respuestas = respuestas & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+            Case 4
+                respuestas = respuestas & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+            Case 5
+                respuestas = respuestas & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+            Case 6
+                respuestas = respuestas & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+            Case 7
+                respuestas = respuestas & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+            Case 8
+                respuestas = respuestas & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+            Case 9
+                respuestas = respuestas & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+            Case 10
+                respuestas = respuestas & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+            Case 11
+                respuestas = respuestas & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+            Case 12
+                respuestas = respuestas & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+            Case 13
+                respuestas = respuestas & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+            Case 14
+                respuestas = respuestas & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+            Case 15
+                respuestas = respuestas & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+            Case 16
+                respuestas = respuestas & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+            Case 17
+                respuestas = respuestas & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+            Case 18
+                respuestas = respuestas & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+            Case 19
+                respuestas = respuestas & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+            Case 20
+                respuestas = respuestas & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+            Case 21
+                respuestas = respuestas & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+            Case 22
+                respuestas = respuestas & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+            Case 23
+                respuestas = respuestas & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+            Case 24
+                respuestas = respuestas & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+        End Select
+
+
+
+        For ccc = 1 To respue
+            Dia = Weekday(respues)
+
+            Select Case Dia
+                Case 1
+                    estedia = estedia & " or DADIASSEMANA = '1'"
+                Case 2
+                    estedia = estedia & " or DADIASSEMANA = '2'"
+                Case 3
+                    estedia = estedia & " or DADIASSEMANA = '3'"
+                Case 4
+                    estedia = estedia & " or DADIASSEMANA = '4'"
+                Case 5
+                    estedia = estedia & " or DADIASSEMANA = '5'"
+                Case 6
+                    estedia = estedia & " or DADIASSEMANA = '6'"
+                Case 7
+                    estedia = estedia & " or DADIASSEMANA = '7'"
+            End Select
+
+            respues = CDate(respues).AddDays(1).ToString("dd/MM/yyyy")
+
+        Next
+
+
+        esteotrodia = " and ( " & Mid(estedia, 4, 3000) & " )"
+
+
+        Dim SinDoc
+
+        If CheckBox1Libre.Checked = False Then
+            SinDoc = " and (SELECT SUM(HORAS2) AS HORAS2        
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
+        EMPRESA = '1' and CENTRO = '" & valorCentro & "'and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')   
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador    and EMPRESA = ct.ctempresa) is null"
+        Else
+            SinDoc = ""
+        End If
+
+
+        Dim cmd As New SqlCommand("SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum, trfijodiscontinuo,
+        TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+        and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA on CDIDTRABAJADOR = CT.cttrabajador 
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA on DAIDTRABAJADOR = CT.cttrabajador
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA on HAIDTRABAJADOR = CT.cttrabajador
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = '1'  and ct.ctcentro = '" & valorCentro & "'AND
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
+        and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
+		" & Menganito3 & " " & respuestas & "
+		" & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & ComCategoria & " " & Fulanito & "
+UNION ALL
+		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
+        trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+       and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
+		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
+		where CDIDTRABAJADOR = CT.cttrabajador )
+		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
+		where DAIDTRABAJADOR = CT.cttrabajador )
+		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+UNION ALL
+		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
+        trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+        and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "') 
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA on CDIDTRABAJADOR = CT.cttrabajador
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
+		" & Menganito3 & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
+		where DAIDTRABAJADOR = CT.cttrabajador )
+		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+UNION ALL
+		SELECT distinct  ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
+        trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+        and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA on DAIDTRABAJADOR = CT.cttrabajador
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
+        (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
+		" & esteotrodia & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
+		where CDIDTRABAJADOR = CT.cttrabajador )
+		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+UNION ALL
+		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
+        trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+        and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA on HAIDTRABAJADOR = CT.cttrabajador
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
+        (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
+		" & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
+		where CDIDTRABAJADOR = CT.cttrabajador )
+		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
+		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+
+UNION ALL
+		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
+        trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+        and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA on CDIDTRABAJADOR = CT.cttrabajador
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA on HAIDTRABAJADOR = CT.cttrabajador
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
+        and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = '" & CliTraMensual & "'
+		" & Menganito3 & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
+		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		
+UNION ALL
+		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
+        trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+        and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA on DAIDTRABAJADOR = CT.cttrabajador
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA on HAIDTRABAJADOR = CT.cttrabajador
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
+		" & esteotrodia & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & " 
+		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
+		where CDIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		
+UNION ALL
+		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
+        trtelefmovil  
+        ,(SELECT SUM(HORAS2) AS HORAS2
+        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' 
+        and CENTRO = '" & valorCentro & "'   
+        and EMPRESA = '1' 
+       and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')
+        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador
+        ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+        where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
+        and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
+        inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
+        inner join catego on ctcatepuesto = cacodigo
+        inner join PRIVAVIA" & ModoSG2 & ".DBO.EnlaceDptoCat on IDCATEGORIA = ctcatepuesto
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA on CDIDTRABAJADOR = CT.cttrabajador
+		inner join PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA on DAIDTRABAJADOR = CT.cttrabajador
+        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
+        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
+        and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
+		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & ComCategoria & "
+		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & " ORDER BY ctfechaini", ConexionSYDANIA)
+
+        cmd.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
+        cmd.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
+
+        Dim dt As New DataTable
+        Dim da As New SqlDataAdapter(cmd)
+
+        cmd.CommandTimeout = 10000
+        da.Fill(dt)
+
+
+        Label7cant.Text = dt.Rows.Count
+        If dt.Rows.Count = 0 And TextBox1ptm.Text = "" And TextBox2ptm.Text = "" Then
+            MsgBox("Se va a activar el 3º paso")
+            Button3.Enabled = True
+            CheckBoxcatVPETT.Enabled = True
+            CheckBox2P4.Enabled = True
+        End If
+
+
+        DataGridViewRPNPTM.DataSource = dt
+        DataGridViewRPNPTM.Columns(0).HeaderText = "Num"
+        DataGridViewRPNPTM.Columns(0).Width = 30
+        DataGridViewRPNPTM.Columns(1).HeaderText = "FD"
+        DataGridViewRPNPTM.Columns(1).Width = 30
+        DataGridViewRPNPTM.Columns(2).HeaderText = "SYDANIA"
+        DataGridViewRPNPTM.Columns(2).Width = 50
+        DataGridViewRPNPTM.Columns(3).HeaderText = "Trabajador"
+        DataGridViewRPNPTM.Columns(3).Width = 180
+        DataGridViewRPNPTM.Columns(4).HeaderText = "CLI"
+        DataGridViewRPNPTM.Columns(4).Width = 40
+        DataGridViewRPNPTM.Columns(5).HeaderText = "Cliente"
+        DataGridViewRPNPTM.Columns(5).Width = 180
+        DataGridViewRPNPTM.Columns(6).HeaderText = "Cat"
+        DataGridViewRPNPTM.Columns(6).Width = 40
+        DataGridViewRPNPTM.Columns(7).HeaderText = "Categoria"
+        DataGridViewRPNPTM.Columns(7).Width = 140
+        DataGridViewRPNPTM.Columns(8).Visible = False
+        DataGridViewRPNPTM.Columns(9).HeaderText = "Horas"
+        DataGridViewRPNPTM.Columns(9).Width = 50
+        DataGridViewRPNPTM.Columns(10).Visible = False
+        DataGridViewRPNPTM.Columns(11).HeaderText = "Antiguedad"
+        DataGridViewRPNPTM.Columns(11).Width = 80
+        DataGridViewRPNPTM.Columns(12).HeaderText = "Turnos"
+        DataGridViewRPNPTM.Columns(12).Width = 40
+        DataGridViewRPNPTM.Columns(13).Visible = False
+
+        Dim v As Integer
+        For v = 0 To 12
+            DataGridViewRPNPTM.Columns(v).HeaderCell.Style.BackColor = Color.Orange
+        Next
+        DataGridViewRPNPTM.Columns(12).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+
+
+        For Each Fila As DataGridViewRow In DataGridViewRPNPTM.Rows
+            If Trim(Fila.Cells("VECES").Value) = "0" Then
+                Fila.Cells("VECES").Style.ForeColor = Color.White
+            End If
+        Next
+
+        ConexionPrivavia.Close()
+        ConexionSYDANIA.Close()
+
+        Me.Cursor = Cursors.Default
+    End Sub
+
+End Class

@@ -1,0 +1,136 @@
+Imports System.Data.SqlClient
+Imports System.Net
+Imports System.Net.Http
+Imports System.Net.Http.Headers
+Imports System.Text
+Imports iTextSharp.text.pdf
+Imports iTextSharp.text
+Imports Newtonsoft.Json
+
+Public Class TrazasDocumento
+    Private ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
+    Private FechaCurso As String
+    Private Async Sub TrazasDocumento_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim contador As Integer = 0
+        Dim NifMoodle As String = ""
+        Dim Busqueda As String = ""
+        Busqueda = " and CFIDCURSO in (35)"
+        Dim Consultas As String
+        Consultas = "SELECT distinct EMPRESA,CENTRO,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,'' as CFFECHAENVIO,
+        trnif,cfidcurso,'Sin información' as Estado,CFPRESENCIAL,CFENVIADOCERTIFICADO
+        FROM PRIVAVIA.dbo.CURSOSPRL cr 
+		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO
+		inner join RESTAURACION on EMPRESA  = trempresa and IDTRABAJADOR = trtrabajador
+        where  (TIPOCONTRATO IN ('diario de contrato')) 
+        AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
+        and CFENVIADOCERTIFICADO = 0 
+        --AND CFFECHAENVIO >= '1/11/2024' and CFIDCURSO in (35)
+        AND IDTRABAJADOR = 28037
+		and CFIDCURSO in (34)
+        AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa)
+		group by EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,trnif,cfidcurso,CFPRESENCIAL,CENTRO,CFENVIADOCERTIFICADO
+        order by TRABAJADOR"
+
+        Dim consultasherco As New SqlCommand(Consultas, ConexionPrivavia)
+        Dim adaptador1 As New SqlDataAdapter(consultasherco)
+        Dim tablesherco1 As New DataTable
+
+        Try
+            adaptador1.Fill(tablesherco1)
+        Catch ex As Exception
+
+        End Try
+        contador = tablesherco1.Rows.Count
+        DataGridViewTZDoc.DataSource = tablesherco1
+        Dim datospasars1 As Object = CreateObject("System.Collections.ArrayList")
+        Dim nifassigns As New List(Of String)
+        Dim cfidcurstasig As New List(Of String)
+        For filall = 0 To tablesherco1.Rows.Count - 1
+            nifassigns.Add(Convert.ToString(tablesherco1.Rows(filall).Item("TRNIF")))
+            cfidcurstasig.Add(Convert.ToString(tablesherco1.Rows(filall).Item("CFIDCURSO")))
+        Next
+        Dim TZarguments As New Dictionary(Of String, Object)()
+        TZarguments.Add("NIF", nifassigns)
+        TZarguments.Add("IDCurso", cfidcurstasig)
+        Dim restelegr1 As String = Await Buscarcurso2BZ(TZarguments)
+        Cursor = Cursors.WaitCursor
+
+        Dim JsonTesteoTZ As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(restelegr1)
+        Dim niccursor As Integer = DataGridViewTZDoc.Rows.Count - 1
+        For i = 0 To JsonTesteoTZ.Length - 1
+            For Z = 0 To niccursor
+                Dim EstadoObtenido As Decimal = CDec(Replace(JsonTesteoTZ.ElementAt(i).ESTADO, ".", ","))
+                Dim NIfObtenido As String = JsonTesteoTZ.ElementAt(i).NIF
+                FechaCurso = JsonTesteoTZ.ElementAt(i).FECHA
+                If DataGridViewTZDoc.Rows.Item(Z).Cells("TRNIF").Value = JsonTesteoTZ.ElementAt(i).NIF And DataGridViewTZDoc.Rows.Item(Z).Cells("CFIDCURSO").Value = JsonTesteoTZ.ElementAt(i).IDCURSO Then
+                    If NIfObtenido = "51" Then
+                        Dim nic As Integer = 0 'nic=nif
+                    End If
+
+                    If EstadoObtenido = 0 Then
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Value = "Sin iniciar"
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.BackColor = Color.Red
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.ForeColor = Color.Black
+                    End If
+                    If EstadoObtenido > 0 And EstadoObtenido < 2 Or EstadoObtenido > 2 Then
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Value = "En progreso"
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.BackColor = Color.Orange
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.ForeColor = Color.Black
+                    End If
+                    If EstadoObtenido = 2 Or Me.DataGridViewTZDoc.Rows.Item(Z).Cells("CFPRESENCIAL").Value = "S" Then
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Value = "Finalizado"
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.BackColor = Color.Green
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.ForeColor = Color.White
+                        Me.DataGridViewTZDoc.Rows.Item(Z).Cells("CFFECHAENVIO").Value = FechaCurso.Trim
+                    End If
+                End If
+            Next
+        Next
+
+    End Sub
+    Public Async Function Buscarcurso2BZ(TraBuscar As Dictionary(Of String, Object)) As Task(Of String)
+        Dim valo As String = ""
+        Dim traboocz As New HttpRequestMessage(HttpMethod.Post, $"")
+        Dim cursoMBoc As New Dictionary(Of String, Object)
+        Dim encodingtraaBoccz As UTF8Encoding = New UTF8Encoding()
+        Dim Tokenemail As String = "YOUR_API_TOKEN"
+        Dim url As String = New String("http://203.0.113.10:8080/Moodle/consulta.php")
+        Try
+            Using Tembboco As HttpClient = New HttpClient()
+                Tembboco.BaseAddress = New Uri(url)
+                Tembboco.DefaultRequestHeaders.Accept.Clear()
+                Tembboco.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/json"))
+                cursoMBoc = TraBuscar
+                If cursoMBoc IsNot DBNull.Value Then
+                    If Not cursoMBoc.ContainsKey("Token") Then
+                        cursoMBoc.Add("Token", Tokenemail)
+                    End If
+                End If
+                Dim mochNoveltiesBoc = JsonConvert.SerializeObject(cursoMBoc, New JsonSerializerSettings() With {
+                    .PreserveReferencesHandling = PreserveReferencesHandling.Objects,
+                    .Formatting = Formatting.Indented
+                    })
+
+
+                traboocz.Content = New StringContent(mochNoveltiesBoc, encodingtraaBoccz, "application/json")
+
+                Dim respocCurso As HttpResponseMessage = Await Tembboco.SendAsync(traboocz).ConfigureAwait(False)
+
+                If respocCurso.StatusCode = HttpStatusCode.OK Then
+                    If respocCurso.Content IsNot Nothing Then
+                        Dim resultado As String = Await respocCurso.Content.ReadAsStringAsync
+                        Dim jmochoBoc = JsonConvert.DeserializeObject(resultado)
+                        valo = Convert.ToString(jmochoBoc)
+                    End If
+                Else
+                    MsgBox("error al recibir el status code" & vbLf & respocCurso.StatusCode)
+                End If
+            End Using
+            Return valo
+        Catch ex As Exception
+            Console.WriteLine(ex.Message)
+            Throw
+        End Try
+    End Function
+
+End Class

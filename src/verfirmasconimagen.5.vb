@@ -1,0 +1,31 @@
+Partial Public Class verfirmasconimagen
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Both branches set the two buttons opposite, so only the chosen mode's button is visible and
+    ''' clickable.
+    ''' </summary>
+    Private Sub CheckBoxreal_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxreal.CheckedChanged
+        If CheckBoxreal.Checked Then
+            ' Mostrar el botón cuando el CheckBox está marcado
+            ButtonREAL.Visible = True
+            Button5VFCI.Visible = False
+            ButtonREAL.Enabled = True
+            Button5VFCI.Enabled = False
+        Else
+            ' Ocultar el botón cuando el CheckBox está desmarcado
+            ButtonREAL.Visible = False
+            Button5VFCI.Visible = True
+            Button5VFCI.Enabled = True
+            ButtonREAL.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Having this handler, even empty, stops the grid's default error dialog, so data errors pass
+    ''' silently.
+    ''' </summary>
+    Private Sub DataGridView1VFCI_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles DataGridView1VFCI.DataError
+
+    End Sub
+End Class

@@ -1,0 +1,53 @@
+Partial Class verfirmavb
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents ListBox3VERF As System.Windows.Forms.ListBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Button4VERF As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1VERF As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox1VERF As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox11VERF As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox8VERF As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox5VERF As System.Windows.Forms.ComboBox
+    Friend WithEvents DateTimePicker1VERF As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePicker2VERF As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2VERF As System.Windows.Forms.TextBox
+    Friend WithEvents ListBox1VERF As System.Windows.Forms.ListBox
+    Friend WithEvents Button6VERF As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents CheckBox5VERF As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4VERF As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3VERF As System.Windows.Forms.CheckBox
+    Friend WithEvents Button3VERF As System.Windows.Forms.Button
+    Friend WithEvents Label11VERF As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox1VERF As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button5VERF As System.Windows.Forms.Button
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents CheckBox7VERF As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox8VERF As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents DataGridView1VERF As System.Windows.Forms.DataGridView
+    Friend WithEvents FolderBrowserDialog1lc As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents CheckBoxcatVPETTpf As System.Windows.Forms.CheckBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxcatVPETTpf As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBoxgestionados As System.Windows.Forms.CheckBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents CheckBoxreal As CheckBox
+    Friend WithEvents CheckBoxcontra As CheckBox
+    Friend WithEvents CheckBoxSoloGest As CheckBox
+End Class
