@@ -8,8 +8,6 @@ Partial Public Class MDIMenu
     Dim mailcliente
     Dim mailempresa
     Dim mailcentro
-    Private maspag As Integer
-    Dim pag As Integer
     Dim i As Integer
     Dim y As Integer
     Dim z As Integer
@@ -17,7 +15,6 @@ Partial Public Class MDIMenu
     Dim j As Integer
     Dim sal As String
     Dim sal2 As String
-    Dim posi1 As Integer
     Dim FechaSalida2 As String
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
