@@ -540,7 +540,7 @@ Partial Public Class MDIMenu
 #End Region
 
 #Region "PDF Recibo sueldos"
-    Class CClassPDFPageR
+    Partial Class CClassPDFPageR
         Inherits PdfPageEventHelper
     End Class
 

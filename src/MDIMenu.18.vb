@@ -15,7 +15,7 @@ Partial Public Class MDIMenu
     ''' <summary>
     ''' Draws the header and footer on each page from the shared report fields.
     ''' </summary>
-    Public Class CClassPDFPageR
+    Partial Public Class CClassPDFPageR
         Inherits PdfPageEventHelper
 
         Public Overrides Sub OnStartPage(ByVal writer As iTextSharp.text.pdf.PdfWriter, ByVal document As iTextSharp.text.Document)

@@ -2395,4 +2395,15 @@ Partial Class MDIMenu
 
     End Sub
 
+    Friend WithEvents AsignarCursosPorCategoríaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AsignarUniformeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConfigurarDescansosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ControlEntregasToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ControlRatiosToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopiarUnitariosDeOUTAETTToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopiarUnitariosDeOUTAETTToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoblarHorasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MelmeniaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PunteoETTDeOUTComidasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UniformesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class
