@@ -39,8 +39,8 @@ Public Class CambiarBBDD
 
         ' Must run after ModoSG and ModoSG2 are set above. Normal gives catalogs PRIVAVIA and
         ' no3001; Pruebas gives PRIVAVIAPRUEBAS and no3100.
-        AsignacionVariables.CadenaConexionPrivavia = "Data Source=203.0.113.10,50152;User ID=sa; password=<password>;initial catalog=PRIVAVIA" & AsignacionVariables.ModoSG2 & ";Integrated Security=false;Connection Timeout=100"
-        AsignacionVariables.CadenaConexionSYDANIA = "Data Source=203.0.113.10,50152;User ID=sa; password=<password>;initial catalog=no3" & AsignacionVariables.ModoSG & ";Integrated Security=false;Connection Timeout=100"
+        AsignacionVariables.CadenaConexionPrivavia = "Data Source=" & My.Settings.ServidorSQL & ";User ID=sa; password=<password>;initial catalog=PRIVAVIA" & AsignacionVariables.ModoSG2 & ";Integrated Security=false;Connection Timeout=100"
+        AsignacionVariables.CadenaConexionSYDANIA = "Data Source=" & My.Settings.ServidorSQL & ";User ID=sa; password=<password>;initial catalog=no3" & AsignacionVariables.ModoSG & ";Integrated Security=false;Connection Timeout=100"
 
     End Sub
 End Class

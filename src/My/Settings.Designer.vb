@@ -49,6 +49,18 @@ Namespace My
                 Return CType(Me("PRIVAVIAConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1,14330")>  _
+        Public Property ServidorSQL() As String
+            Get
+                Return CType(Me("ServidorSQL"),String)
+            End Get
+            Set
+                Me("ServidorSQL") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
