@@ -41,16 +41,16 @@ Partial Public Class Conciliacion
 
             Dim vfont As Font
             Dim colorCorporativo As New BaseColor(0, 74, 75)
-            vfont = FontFactory.GetFont("Helvetica", 8, Font.NORMAL, colorCorporativo)
+            vfont = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, colorCorporativo)
             Dim cb As PdfContentByte = writer.DirectContent
 
             With cb
                 .BeginText()
                 ' Only the face comes from GetFont; the size argument of SetFontAndSize (14 here,
                 ' 8 below) is the size actually drawn.
-                .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, Font.NORMAL).BaseFont, 14)
+                .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, iTextSharp.text.Font.NORMAL).BaseFont, 14)
                 .ShowTextAligned(PdfContentByte.ALIGN_LEFT, "CONTROL RATIOS", 340, 540, 0.0)
-                .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, Font.NORMAL).BaseFont, 8)
+                .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, iTextSharp.text.Font.NORMAL).BaseFont, 8)
                 .SetColorFill(BaseColor.BLACK)
                 .ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Gruposherco", 740, 570, 0.0)
                 .ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Tel 91 000 0000", 740, 560, 0.0)
@@ -69,12 +69,12 @@ Partial Public Class Conciliacion
             Dim cb1 As PdfContentByte = writer.DirectContent
             With cb1
                 .BeginText()
-                .SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.ITALIC, colorCorporativo).BaseFont, 6)
+                .SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.ITALIC, colorCorporativo).BaseFont, 6)
                 .ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Documento gestionado automáticamente por Privavia-Gestión(" & VERSIONsgt & ")", 65, 45, 0.0)
                 .ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Número de documento: " & PDFPorra & " / Huella: " & anyo & mes & dia & IDEmpleado & letraE, 65, 37, 0.0)
                 .ShowTextAligned(PdfContentByte.ALIGN_LEFT, PDFEmpresa & " / CIF: " & PDFCIF, 65, 29, 0.0)
 
-                .SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 10)
+                .SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
                 .SetColorFill(BaseColor.BLACK)
                 ' The total after the slash is always printed as 1.
                 .ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/1", 800, 18, 0.0)
@@ -87,27 +87,27 @@ Partial Public Class Conciliacion
 
             Select Case valorEmpresaVCOn
                 Case "1"
-                    image1 = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, Drawing.Imaging.ImageFormat.Png)
+                    image1 = ImagenPDF.GetInstance(My.Resources.logoETT, Drawing.Imaging.ImageFormat.Png)
                     image1.SetAbsolutePosition(28, 540)
                     image1.ScalePercent(4)
                     document.Add(image1)
                 Case "3"
-                    image1 = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, Drawing.Imaging.ImageFormat.Png)
+                    image1 = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, Drawing.Imaging.ImageFormat.Png)
                     image1.SetAbsolutePosition(28, 540)
                     image1.ScalePercent(4)
                     document.Add(image1)
                 Case "5"
-                    image1 = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, Drawing.Imaging.ImageFormat.Png)
+                    image1 = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, Drawing.Imaging.ImageFormat.Png)
                     image1.SetAbsolutePosition(28, 540)
                     image1.ScalePercent(4)
                     document.Add(image1)
                 Case "6"
-                    image1 = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, Drawing.Imaging.ImageFormat.Png)
+                    image1 = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, Drawing.Imaging.ImageFormat.Png)
                     image1.SetAbsolutePosition(25, 518)
                     image1.ScalePercent(4)
                     document.Add(image1)
                 Case "9"
-                    image1 = iTextSharp.text.Image.GetInstance(My.Resources.LOGO_HORECA, Drawing.Imaging.ImageFormat.Png)
+                    image1 = ImagenPDF.GetInstance(My.Resources.LOGO_HORECA, Drawing.Imaging.ImageFormat.Png)
                     image1.SetAbsolutePosition(25, 518)
                     image1.ScalePercent(15)
                     document.Add(image1)
@@ -117,17 +117,17 @@ Partial Public Class Conciliacion
             ' image anchored at the page origin before it.
             Select Case valorEmpresaVCOn
                 Case "3"
-                    image1 = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, Drawing.Imaging.ImageFormat.Png)
+                    image1 = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, Drawing.Imaging.ImageFormat.Png)
                     image1.SetAbsolutePosition(0, 0)
                     image1.ScalePercent(26)
                     document.Add(image1)
 
-                    image2 = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, Drawing.Imaging.ImageFormat.Png)
+                    image2 = ImagenPDF.GetInstance(My.Resources.logosgm, Drawing.Imaging.ImageFormat.Png)
                     image2.SetAbsolutePosition(28, 25)
                     image2.ScalePercent(6)
                     document.Add(image2)
                 Case Else
-                    image2 = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, Drawing.Imaging.ImageFormat.Png)
+                    image2 = ImagenPDF.GetInstance(My.Resources.logosgm, Drawing.Imaging.ImageFormat.Png)
                     image2.SetAbsolutePosition(28, 25)
                     image2.ScalePercent(6)
                     document.Add(image2)

@@ -816,14 +816,14 @@ Partial Public Class Conciliacion
                     ' Margins are in points: left, right, top, bottom.
                     doc.SetMargins(135, 28.5, 90, 35)
 
-                    Dim SECCION0 = FontFactory.GetFont("Helvetica", 6, Font.NORMAL, BaseColor.BLACK)
+                    Dim SECCION0 = FontFactory.GetFont("Helvetica", 6, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
                     ' Create a new font
-                    Dim SECCION1 = FontFactory.GetFont("Helvetica", 7, Font.NORMAL, rojosherco)
+                    Dim SECCION1 = FontFactory.GetFont("Helvetica", 7, iTextSharp.text.Font.NORMAL, rojosherco)
                     ' Create a new font
-                    Dim SECCION15 = FontFactory.GetFont("Helvetica", 7, Font.NORMAL, BluePrivavia)
+                    Dim SECCION15 = FontFactory.GetFont("Helvetica", 7, iTextSharp.text.Font.NORMAL, BluePrivavia)
                     ' Create a new font
 
-                    Dim SECCION2 = FontFactory.GetFont("Helvetica", 7, Font.NORMAL, BaseColor.BLACK)
+                    Dim SECCION2 = FontFactory.GetFont("Helvetica", 7, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
 
                     ' The page event is attached before Open so it also applies to the first page.
                     Dim ePagina As New CClassPDFPage
@@ -919,19 +919,19 @@ Partial Public Class Conciliacion
 
                         headerconcepto.HorizontalAlignment = Element.ALIGN_LEFT
                         headerconcepto.VerticalAlignment = Element.ALIGN_TOP
-                        headerconcepto.BackgroundColor = BaseColor.LIGHT_GRAY
+                        headerconcepto.BackgroundColor = BaseColor.LightGray
                         headerHabita.HorizontalAlignment = Element.ALIGN_CENTER
                         headerHabita.VerticalAlignment = Element.ALIGN_TOP
-                        headerHabita.BackgroundColor = BaseColor.LIGHT_GRAY
+                        headerHabita.BackgroundColor = BaseColor.LightGray
                         headerHoras.HorizontalAlignment = Element.ALIGN_CENTER
                         headerHoras.VerticalAlignment = Element.ALIGN_TOP
-                        headerHoras.BackgroundColor = BaseColor.LIGHT_GRAY
+                        headerHoras.BackgroundColor = BaseColor.LightGray
                         headerponer.HorizontalAlignment = Element.ALIGN_CENTER
                         headerponer.VerticalAlignment = Element.ALIGN_TOP
-                        headerponer.BackgroundColor = BaseColor.LIGHT_GRAY
+                        headerponer.BackgroundColor = BaseColor.LightGray
                         headerobserva.HorizontalAlignment = Element.ALIGN_LEFT
                         headerobserva.VerticalAlignment = Element.ALIGN_TOP
-                        headerobserva.BackgroundColor = BaseColor.LIGHT_GRAY
+                        headerobserva.BackgroundColor = BaseColor.LightGray
 
                         Table.AddCell(headerconcepto)
                         Table.AddCell(headerHabita)
@@ -1142,10 +1142,10 @@ Partial Public Class Conciliacion
 
                             headerconcept.HorizontalAlignment = Element.ALIGN_LEFT
                             headerconcept.VerticalAlignment = Element.ALIGN_TOP
-                            headerconcept.BackgroundColor = BaseColor.LIGHT_GRAY
+                            headerconcept.BackgroundColor = BaseColor.LightGray
                             headerobserva.HorizontalAlignment = Element.ALIGN_CENTER
                             headerobserva.VerticalAlignment = Element.ALIGN_TOP
-                            headerobserva.BackgroundColor = BaseColor.LIGHT_GRAY
+                            headerobserva.BackgroundColor = BaseColor.LightGray
 
                             TablaCruceser1.AddCell(headerconcept)
                             TablaCruceser1.AddCell(headerobserva)
@@ -1204,7 +1204,7 @@ Partial Public Class Conciliacion
                         Dim headerconcept As Object = New PdfPCell(New Phrase("OBSERVACIÓN", FontFactory.GetFont("Helvetica", 6, (BluePrivavia))))
                         headerconcept.HorizontalAlignment = Element.ALIGN_LEFT
                         headerconcept.VerticalAlignment = Element.ALIGN_TOP
-                        headerconcept.BackgroundColor = BaseColor.LIGHT_GRAY
+                        headerconcept.BackgroundColor = BaseColor.LightGray
                         TablaObsConciDet.AddCell(headerconcept)
 
                         Dim content22 As PdfContentByte = writer.DirectContent

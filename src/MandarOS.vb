@@ -284,11 +284,11 @@ Public Class MandarOS
                     doc.SetMargins(28.5, 30, 90, 35)
                     'Definimos las diferentes fuentes y estilos che izse
                     Dim Fuente, FuentesRESPONSA, FuentesNOMBRE, FuentesFECHA, FuentesLETRA As iTextSharp.text.Font
-                    Fuente = FontFactory.GetFont("Helvetica", 8.0, Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
-                    FuentesRESPONSA = FontFactory.GetFont("Helvetica", 8.0, Font.NORMAL, color_Cabecero)
-                    FuentesNOMBRE = FontFactory.GetFont("Helvetica", 8.0, Font.NORMAL, BTNcolore)
-                    FuentesFECHA = FontFactory.GetFont("Helvetica", 7.0, Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
-                    FuentesLETRA = FontFactory.GetFont("Helvetica", 12.0, Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
+                    Fuente = FontFactory.GetFont("Helvetica", 8.0, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
+                    FuentesRESPONSA = FontFactory.GetFont("Helvetica", 8.0, iTextSharp.text.Font.NORMAL, color_Cabecero)
+                    FuentesNOMBRE = FontFactory.GetFont("Helvetica", 8.0, iTextSharp.text.Font.NORMAL, BTNcolore)
+                    FuentesFECHA = FontFactory.GetFont("Helvetica", 7.0, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
+                    FuentesLETRA = FontFactory.GetFont("Helvetica", 12.0, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLACK)
 
                     Dim texto As String = "", alineadoTex As Int32 = PdfPCell.ALIGN_LEFT
 
@@ -907,7 +907,7 @@ Public Class MandarOS
 
 
             ' Scaled to 4 % and placed at the left margin, level with the header lines.
-            imagen = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+            imagen = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
             imagen.SetAbsolutePosition(29, 780)
             imagen.ScalePercent(4)
 
