@@ -8,7 +8,7 @@ Partial Public Class Conciliacion
 
     Partial Public Class CClassPDFPage
         Inherits PdfPageEventHelper
-
+        Dim HUELLA1 As String
 
         Public Overrides Sub OnStartPage(ByVal writer As PdfWriter, document As Document)
 
@@ -99,14 +99,14 @@ Partial Public Class Conciliacion
 
             Dim pdfImage As iTextSharp.text.Image
 
-            pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.lateralconciliacion2, System.Drawing.Imaging.ImageFormat.Png)
+            pdfImage = ImagenPDF.GetInstance(My.Resources.lateralconciliacion2, System.Drawing.Imaging.ImageFormat.Png)
             ' Full-page side artwork anchored at the origin and shrunk to 24%, drawn after the
             ' text on each page.
             pdfImage.SetAbsolutePosition(0, 0)
             pdfImage.ScalePercent(24.0F)
             document.Add(pdfImage)
 
-            pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.conciliacion6, System.Drawing.Imaging.ImageFormat.Png)
+            pdfImage = ImagenPDF.GetInstance(My.Resources.conciliacion6, System.Drawing.Imaging.ImageFormat.Png)
             pdfImage.SetAbsolutePosition(130, 750)
             pdfImage.ScalePercent(50.0F)
             document.Add(pdfImage)
@@ -114,37 +114,37 @@ Partial Public Class Conciliacion
 
                 Case "1"
 
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(480, 795)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "3"
 
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(480, 795)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "5"
 
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(480, 795)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "6"
 
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     ' This logo sits 20 points lower than the other company logos.
                     pdfImage.SetAbsolutePosition(480, 775)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "9"
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(25, 518)
                     pdfImage.ScalePercent(15.0F)
                     document.Add(pdfImage)
 
             End Select
-            pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+            pdfImage = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
             pdfImage.SetAbsolutePosition(135, 20)
             pdfImage.ScalePercent(6.0F)
             document.Add(pdfImage)
@@ -243,28 +243,28 @@ Partial Public Class Conciliacion
             Select Case valorEmpresaVCOn
 
                 Case "1"
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(28, 540)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "3"
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(28, 540)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "5"
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(28, 540)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "6"
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     ' Codes "6" and "9" place their logo at 25, 518 instead of 28, 540.
                     pdfImage.SetAbsolutePosition(25, 518)
                     pdfImage.ScalePercent(4.0F)
                     document.Add(pdfImage)
                 Case "9"
-                    pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
+                    pdfImage = ImagenPDF.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
                     pdfImage.SetAbsolutePosition(25, 518)
                     pdfImage.ScalePercent(15.0F)
                     document.Add(pdfImage)
@@ -273,18 +273,18 @@ Partial Public Class Conciliacion
             ' Only code "3" gets the full-page base image, anchored at the origin and scaled to
             ' 26%; both branches add the same footer logo at 28, 25.
             If valorEmpresaVCOn = "3" Then
-                pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                pdfImage = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                 pdfImage.SetAbsolutePosition(0, 0)
                 pdfImage.ScalePercent(26.0F)
                 document.Add(pdfImage)
 
-                pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                pdfImage = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 pdfImage.SetAbsolutePosition(28, 25)
                 pdfImage.ScalePercent(6.0F)
                 document.Add(pdfImage)
             Else
 
-                pdfImage = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                pdfImage = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 pdfImage.SetAbsolutePosition(28, 25)
                 pdfImage.ScalePercent(6.0F)
                 document.Add(pdfImage)

@@ -821,9 +821,9 @@ Public Class ControlMovilidad
                         '****************************************************
                         '****************************************************
                         If empresa <> "RIA" Then
-                            Jpg = iTextSharp.text.Image.GetInstance(My.Resources.logopegatina2, System.Drawing.Imaging.ImageFormat.Png)
+                            Jpg = ImagenPDF.GetInstance(My.Resources.logopegatina2, System.Drawing.Imaging.ImageFormat.Png)
                         Else
-                            Jpg = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Jpeg)
+                            Jpg = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Jpeg)
                         End If
                         ' ****************************************************
 
@@ -835,11 +835,11 @@ Public Class ControlMovilidad
                         ' ****************************************************
                         Jpg.ScalePercent(8.7)
                         If empresa <> "RIA" Then
-                            Jpg2 = iTextSharp.text.Image.GetInstance(My.Resources.firmaS, System.Drawing.Imaging.ImageFormat.Jpeg)
+                            Jpg2 = ImagenPDF.GetInstance(My.Resources.firmaS, System.Drawing.Imaging.ImageFormat.Jpeg)
                             Jpg2.ScalePercent(14.7)
                             gTexto1.AddElement(New iTextSharp.text.Chunk(Jpg, 0, -70))
                         Else
-                            Jpg2 = iTextSharp.text.Image.GetInstance(My.Resources.firmaR, System.Drawing.Imaging.ImageFormat.Jpeg)
+                            Jpg2 = ImagenPDF.GetInstance(My.Resources.firmaR, System.Drawing.Imaging.ImageFormat.Jpeg)
                             Jpg2.ScalePercent(30.7)
 
                             gTexto1.AddElement(New iTextSharp.text.Chunk(Jpg, 0, -130))
@@ -985,7 +985,7 @@ Public Class ControlMovilidad
 
                         adp5.Fill(dt5)
                     Else
-                        Dim diffDay = DateDiff(DateInterval.Day, fechainicio, fechafin)
+                        Dim diffDay = DateDiff(DateInterval.Day, CDate(fechainicio), CDate(fechafin))
 
 
                         If diffDay = 0 Then
