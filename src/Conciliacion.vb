@@ -177,6 +177,7 @@ Partial Public Class Conciliacion
 
     Dim elidVCOn As listavvr
     Dim primercentro = 0
+    Dim varidconciliacion As String
 
     Public Sub New()
         InitializeComponent()
