@@ -176,4 +176,78 @@ Partial Public Class Conciliacion
 
     End Sub
 
+    ''' <summary>
+    ''' Conciliar: marks the day's PISOS rows of the client (and of the subclient unless CheckBox4 joins
+    ''' them) as conciliated, the mark the punteo screens read, and logs it in MODIFPETICIONES.
+    ''' Button1conci undoes it.
+    ''' </summary>
+    Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
+        If TextBox11con.Text = "" Then
+            MsgBox("Falta el cliente")
+            Exit Sub
+        End If
+        If ComboBox1.Text = "" And CheckBox4.Checked = False Then
+            MsgBox("Falta el subcliente")
+            Exit Sub
+        End If
+        If valorEmpresaVCOn <> "3" And valorEmpresaVCOn <> "5" And valorEmpresaVCOn <> "6" Then
+            MsgBox("No hay cliente seleccionado", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+
+        VarIdcli = ""
+        If Len(TextBox11con.Text) = 2 Then VarIdcli = "0" & TextBox11con.Text
+        If Len(TextBox11con.Text) = 1 Then VarIdcli = "00" & TextBox11con.Text
+        If Len(TextBox11con.Text) = 3 Then VarIdcli = TextBox11con.Text
+
+        Dim filtro As String = " and ((restauracion.IDCLIENTE = @idcliente AND EMPRESA = @empresa and centro = @centro) OR (SUBSTRING(ZONA,2,3) = @varidcli AND SUBSTRING(ZONA,1,1) = @empresa and centro = @centro))"
+        If ComboBox1.SelectedIndex >= 0 And ComboBox1.Text <> "" And CheckBox4.Checked = False Then
+            CLI2 = ComboBox1.SelectedValue.ToString
+            filtro = " and ((restauracion.IDCLIENTE = @idcliente AND EMPRESA = @empresa and centro = @centro AND RESTAURACION.IDSUBCLIENTE = @idsubcliente) OR (SUBSTRING(ZONA,2,3) = @varidcli AND SUBSTRING(ZONA,1,1) = @empresa and centro = @centro))"
+        End If
+
+        Me.Cursor = Cursors.WaitCursor
+        Dim comando As New SqlCommand("update pisos set CONCILIADO = 'S'
+                        FROM PISOS left JOIN RESTAURACION ON RESTAURACION.ID = PISOS.IDPETICION INNER JOIN
+                        no3001.dbo.valuni ON PISOS.IDLABOR = no3001.dbo.valuni.vucodigo
+						where RESTAURACION.FECHAinicio = @fechainicio 
+						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO'  " & filtro & "", ConexionPrivavia)
+        comando.Parameters.AddWithValue("@fechainicio", If(USUARIOTXT, ""))
+        comando.Parameters.AddWithValue("@idcliente", TextBox11con.Text)
+        comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaVCOn))
+        comando.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
+        comando.Parameters.AddWithValue("@varidcli", Convert.ToString(VarIdcli))
+        comando.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+        Dim Adaptador As New SqlDataAdapter(comando)
+        Dim Tabla As New DataTable
+        Try
+            Adaptador.Fill(Tabla)
+        Catch ex As Exception
+            MsgBox("No se ha podido actualizar la conciliación", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+
+        Dim comandox As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+        Dim Adaptadorx As New SqlDataAdapter(comandox)
+        Dim Tablax As New DataTable
+        Adaptadorx.Fill(Tablax)
+        Dim varid As Integer = Val(Convert.ToString(Tablax.Rows(0).Item("IDMODIFICACION"))) + 1
+        Dim comandox1 As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,IDPADRE,MODIFICACION) 
+                    VALUES(@idmodificacion,@idpeticion,@usuario,@fechamod,
+                    @idpadre,@modificacion)", ConexionPrivavia)
+        comandox1.Parameters.AddWithValue("@idmodificacion", CStr(varid))
+        comandox1.Parameters.AddWithValue("@idpeticion", If(varidconciliacion, ""))
+        comandox1.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
+        comandox1.Parameters.AddWithValue("@fechamod", CStr(Date.Now))
+        comandox1.Parameters.AddWithValue("@idpadre", If(ResIDPadre, ""))
+        comandox1.Parameters.AddWithValue("@modificacion", "Conciliacion conciliada del cliente: " & Trim(TextBox11con.Text) & " del dia " & USUARIOTXT & " y de la empresa: " & valorEmpresaVCOn)
+        Dim Adaptadorx1 As New SqlDataAdapter(comandox1)
+        Dim Tablax1 As New DataTable
+        Adaptadorx1.Fill(Tablax1)
+
+        Me.Cursor = Cursors.Default
+        MsgBox("Conciliacion realizada", MsgBoxStyle.Information)
+    End Sub
+
 End Class

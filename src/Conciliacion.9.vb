@@ -20,7 +20,7 @@ Partial Public Class Conciliacion
     ''' reads the service lines and their rows, finds the contact addresses, then writes and opens
     ''' one PDF per address with a section per service line.
     ''' </summary>
-    Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
+    Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click, PictureBox2.Click
         ' At least one of the two documents has to be chosen.
         If CheckBox2.Checked = False And CheckBox3.Checked = False Then
             MsgBox("Falta seleccionar el documento a enviar (Conciliación y/o status)")
