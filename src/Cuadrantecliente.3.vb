@@ -299,5 +299,92 @@ Partial Public Class Cuadrantecliente
         Return valor.Replace("'", "''")
     End Function
 
+    ''' <summary>
+    ''' Builds the month grid of the chosen client: one row per department, category and hour type
+    ''' (and per worker and project when CheckBox2CCLI and CheckBox10CCLI are ticked), the hours of each
+    ''' day in Dia1 to Dia31, the row total in TOTAL and the verified flag in PARTEOK. Night hours
+    ''' (N1 + N2 + N3) come as their own rows when CheckBox1CCLI is ticked.
+    ''' </summary>
+    Private Sub PictureBox2CCLI_Click(sender As Object, e As EventArgs) Handles PictureBox2CCLI.Click
+        Label12.Text = ""
+        Label8.Text = 0
+        Label10.Text = 0
+        ANNO = ComboBox5CCLI.Text
+        MES = ComboBox7CCLI.Items.IndexOf(ComboBox7CCLI.Text) + 1
+        If MES = 0 Or Not IsNumeric(ANNO) Then
+            MsgBox("Falta el mes o el año")
+            Exit Sub
+        End If
+        If CheckBox3CCLI.Checked = False And CheckBox4CCLI.Checked = False Then
+            MsgBox("Marca verificadas y/o pendientes")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+
+        Dim columnas As String = "SUBCLIENTE as DEPARTAMENTO, CATEGORIA"
+        Dim grupo As String = ""
+        If CheckBox2CCLI.Checked Then grupo = grupo & ", TRABAJADOR"
+        If CheckBox10CCLI.Checked Then grupo = grupo & ", PROYECTO"
+        Dim filtro As String = " WHERE EMPRESA = '1' AND CENTRO = @centro AND IDCLIENTE = @cliente AND TIPOCONTRATO = 'DIARIO DE CONTRATO'
+            AND (ESTADO IS NULL OR (ESTADO <> 'C' and ESTADO <> 'F')) AND YEAR(FECHAINICIO) = @anno AND MONTH(FECHAINICIO) = @mes"
+        If CheckBox5CCLI.Checked = False Then filtro = filtro & " AND IDSUBCLIENTE = @subcliente"
+        If CheckBox6CCLI.Checked = False Then filtro = filtro & " AND IDCATEGORIA = @categoria"
+        If CheckBox3CCLI.Checked = False Then filtro = filtro & " AND (PARTEOK IS NULL OR PARTEOK <> 'S')"
+        If CheckBox4CCLI.Checked = False Then filtro = filtro & " AND PARTEOK = 'S'"
+
+        Dim origen As String = "SELECT " & columnas & ", 'NORMALES' as TIPOHORAS" & grupo & ", ISNULL(PARTEOK,'N') as PARTEOK, DATEPART(day, FECHAINICIO) as dia, HORAS2 as horas FROM RESTAURACION" & filtro
+        If CheckBox1CCLI.Checked Then
+            origen = origen & " UNION ALL SELECT " & columnas & ", 'NOCTURNAS' as TIPOHORAS" & grupo & ", ISNULL(PARTEOK,'N') as PARTEOK, DATEPART(day, FECHAINICIO) as dia,
+            ISNULL(N1,0) + ISNULL(N2,0) + ISNULL(N3,0) as horas FROM RESTAURACION" & filtro & " AND ISNULL(N1,0) + ISNULL(N2,0) + ISNULL(N3,0) > 0"
+        End If
+        Dim dias As String = ""
+        Dim diasPivot As String = ""
+        For d As Integer = 1 To 31
+            dias = dias & ", [" & d & "] as Dia" & d
+            diasPivot = diasPivot & If(d = 1, "", ", ") & "[" & d & "]"
+        Next
+        Dim consulta As String = "SELECT DEPARTAMENTO, CATEGORIA, TIPOHORAS" & grupo & ", CAST(0 AS DECIMAL(10,2)) as TOTAL" & dias & ", PARTEOK
+            FROM (" & origen & ") s PIVOT (SUM(horas) FOR dia IN (" & diasPivot & ")) as pvt
+            ORDER BY DEPARTAMENTO, CATEGORIA" & grupo & ", TIPOHORAS"
+
+        Dim comando As New SqlCommand(consulta, ConexionPrivavia)
+        comando.Parameters.AddWithValue("@centro", "" & CuadCentro)
+        comando.Parameters.AddWithValue("@cliente", "" & ComboBox1CCLI.SelectedValue)
+        comando.Parameters.AddWithValue("@subcliente", "" & ComboBox2CCLI.SelectedValue)
+        comando.Parameters.AddWithValue("@categoria", "" & ComboBox3CCLI.SelectedValue)
+        comando.Parameters.AddWithValue("@anno", "" & ANNO)
+        comando.Parameters.AddWithValue("@mes", "" & MES)
+        Dim adaptador As New SqlDataAdapter(comando)
+        Dim tabla As New DataTable
+        Try
+            adaptador.Fill(tabla)
+        Catch ex As Exception
+            MsgBox("ERROR AL EJECUTAR LA CONSULTA" & vbNewLine & ex.Message)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+
+        Dim verificadas As Decimal = 0
+        Dim pendientes As Decimal = 0
+        For Each fila As DataRow In tabla.Rows
+            Dim suma As Decimal = 0
+            For d As Integer = 1 To 31
+                If Not IsDBNull(fila("Dia" & d)) Then suma += fila("Dia" & d)
+            Next
+            fila("TOTAL") = suma
+            If Convert.ToString(fila("PARTEOK")) = "S" Then verificadas += suma Else pendientes += suma
+        Next
+
+        DataGridVPCUA.DataSource = Nothing
+        DataGridVPCUA.DataSource = tabla
+        For d As Integer = 1 To 31
+            DataGridVPCUA.Columns("Dia" & d).HeaderText = d
+            DataGridVPCUA.Columns("Dia" & d).Width = 45
+        Next
+        Label8.Text = verificadas
+        Label10.Text = pendientes
+        cuantoslineasexecl2 = CStr(tabla.Rows.Count)
+        Me.Cursor = Cursors.Default
+    End Sub
 
 End Class
