@@ -6,7 +6,7 @@ Partial Public Class PasarPunteoTTIETT
 
 
 
-    Private Sub PictureBox2_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
 
 
         Me.Cursor = Cursors.WaitCursor

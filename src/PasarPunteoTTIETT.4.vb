@@ -429,4 +429,185 @@ CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano)
 
 
     End Sub
+
+    ''' <summary>
+    ''' Buscar: lists, for the chosen branch, year and month, the clients with conciliated presences
+    ''' still open (DataGridView199) and those already closed (DataGridView1fac).
+    ''' </summary>
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
+        If Not FiltrosMes() Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        CargarClientes()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Pasar: closes the month for every ticked open client, the reverse of PictureBox4PREP: its service
+    ''' records go from CONTROLPARTE '2' to '3' and a CLIENTESCERRADOS row is written; both lists are
+    ''' then reloaded.
+    ''' </summary>
+    Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
+        PictureBox3.Select()
+        Dim contador As Integer = 0
+        For Each row As DataGridViewRow In DataGridView199.Rows
+            Dim dataIsChecked As Boolean = row.Cells("Sel").Value
+            If dataIsChecked = True Then contador = contador + 1
+        Next
+        If contador = 0 Then
+            MsgBox("Selecciona algun cliente")
+            Exit Sub
+        End If
+        If Not FiltrosMes() Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+
+        For Each row As DataGridViewRow In DataGridView199.Rows
+            Dim dataIsChecked As Boolean = row.Cells("Sel").Value
+            If dataIsChecked = True Then
+                Dim IDCLIENTE = row.Cells("IDCLIENTE").Value
+                Dim IDSUBCLIENTE = row.Cells("IDSUBCLIENTE").Value
+                Dim Comand30 As New SqlCommand("update restauracion
+                                    set controlparte ='3'
+                                    FROM restauracion 
+                                    where idcliente = @idcliente " & Cadena1 & " and empresa = @empresa and  idsubcliente = @idsubcliente and
+                                    CENTRO = @centro AND CONTROLPARTE = '2'", ConexionPrivavia)
+                Comand30.Parameters.AddWithValue("@idcliente", Convert.ToString(IDCLIENTE))
+                Comand30.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresptti))
+                Comand30.Parameters.AddWithValue("@idsubcliente", Convert.ToString(IDSUBCLIENTE))
+                Comand30.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrptt))
+                Dim Comand30Bloq As New SqlCommand("insert into CLIENTESCERRADOS ([CCEMPRESA],[CCCENTRO],[CCIDCLIENTE],[CCIDSUBCLIENTE],[CCMES],[CCYEAR])
+                                    values (@empresa,@centro,@idcliente,@idsubcliente,@mes,@ano)", ConexionPrivavia)
+                Comand30Bloq.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresptti))
+                Comand30Bloq.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrptt))
+                Comand30Bloq.Parameters.AddWithValue("@idcliente", Convert.ToString(IDCLIENTE))
+                Comand30Bloq.Parameters.AddWithValue("@idsubcliente", Convert.ToString(IDSUBCLIENTE))
+                Comand30Bloq.Parameters.AddWithValue("@mes", Convert.ToString(MES))
+                Comand30Bloq.Parameters.AddWithValue("@ano", ComboBox5ano.Text)
+                Try
+                    Dim dt30 As New DataTable
+                    Dim da30 As New SqlDataAdapter(Comand30)
+                    da30.Fill(dt30)
+                    Dim dt30Bloq As New DataTable
+                    Dim da30Bloq As New SqlDataAdapter(Comand30Bloq)
+                    da30Bloq.Fill(dt30Bloq)
+                Catch ex As Exception
+                    MsgBox("ERROR AL BLOQUEAR LOS CLIENTES PUNTEADOS" + vbNewLine + ex.Message)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End Try
+            End If
+        Next
+
+        CargarClientes()
+        Me.Cursor = Cursors.Default
+        MsgBox("¡¡Completado!!")
+    End Sub
+
+    ''' <summary>
+    ''' Year and month filters from ComboBox5ano and ComboBox7mes into Cadena1 (fechainicio), CadenaSP
+    ''' (prfecha) and CadenaSIN (r.fechainicio), and the month number into MES. False, with a message,
+    ''' when the year is not a number or the month is not in the list.
+    ''' </summary>
+    Private Function FiltrosMes() As Boolean
+        Dim anoSel As Integer
+        Dim mesSel As Integer = ComboBox7mes.Items.IndexOf(ComboBox7mes.Text) + 1
+        If Not Integer.TryParse(ComboBox5ano.Text, anoSel) Or mesSel = 0 Then
+            MsgBox("Selecciona un año y un mes")
+            Return False
+        End If
+        MES = CStr(mesSel)
+        Cadena1 = " AND YEAR(fechainicio) = '" & anoSel & "' AND MONTH(fechainicio) = '" & mesSel & "'"
+        CadenaSP = " AND YEAR([prfecha]) = '" & anoSel & "' AND MONTH(prfecha) = '" & mesSel & "'"
+        CadenaSIN = " AND YEAR(r.fechainicio) = '" & anoSel & "' AND MONTH(r.fechainicio) = '" & mesSel & "'"
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Reloads the open and the closed client lists with the queries PictureBox4PREP uses.
+    ''' </summary>
+    Private Sub CargarClientes()
+        Dim Comand40 As New SqlCommand("SELECT    distinct     can.IDCLIENTE, can.clnombre, can.IDsubCLIENTE, can.cclnombre,  
+can.presenciasSG        
+ FROM  (select           RESTAURACION.IDCLIENTE, clnombre, 
+ cclnombre, RESTAURACION.idsubCLIENTE,COUNT(*) AS PresenciasSG , RESTAURACION.empresa,RESTAURACION.CENTRO     
+ FROM  RESTAURACION INNER JOIN                           PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join no3" & ModoSG & ".dbo.clientes on IDCLIENTE = clcodigo and clcentro = centro and clempresa = EMPRESA     
+        inner join no3" & ModoSG & ".dbo.cencli on IDCLIENTE = cclcodigo and cclcentro = centro and cclempresa = EMPRESA  and cclcentrocliente = IDSUBCLIENTE            
+ WHERE   ((PISOS.IDLABOR >= '600' AND PISOS.IDLABOR < '800')) and PISOS.conciliado = 'S'        
+ and RESTAURACION.EMPRESA = '1' AND (RESTAURACION.CENTRO = @centro) " & Cadena1 & "  
+ and  not EXISTS (select * from CLIENTESCERRADOS where CCEMPRESA = '1' and CCCENTRO = @centro and IDCLIENTE = CCIDCLIENTE and
+CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano)
+ GROUP BY RESTAURACION.IDCLIENTE, clnombre,  cclnombre ,IDsubCLIENTE,
+ RESTAURACION.empresa,RESTAURACION.CENTRO) as can       
+ order by can.clnombre,can.cclnombre   ", ConexionPrivavia)
+        Comand40.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrptt))
+        Comand40.Parameters.AddWithValue("@mes", Convert.ToString(MES))
+        Comand40.Parameters.AddWithValue("@ano", ComboBox5ano.Text)
+        Dim da40 As New SqlDataAdapter(Comand40)
+        Dim dt40 As New DataTable
+        Try
+            da40.Fill(dt40)
+            DataGridView199.Columns.Clear()
+            DataGridView199.DataSource = dt40
+            DataGridView199.Columns.Insert(0, celda)
+            DataGridView199.Columns(1).HeaderText = "IDC"
+            DataGridView199.Columns(1).Width = 40
+            DataGridView199.Columns(2).HeaderText = "Cliente"
+            DataGridView199.Columns(2).Width = 180
+            DataGridView199.Columns(3).HeaderText = "ISDC"
+            DataGridView199.Columns(3).Width = 40
+            DataGridView199.Columns(4).HeaderText = "Subliente"
+            DataGridView199.Columns(4).Width = 230
+            DataGridView199.Columns(5).HeaderText = "PSG"
+            DataGridView199.Columns(5).Width = 60
+            For x As Integer = 0 To 5
+                DataGridView199.Columns(x).HeaderCell.Style.BackColor = Color.Orange
+            Next
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener los clientes disponibles", vbCritical)
+            Exit Sub
+        End Try
+
+        Dim Comand40f As New SqlCommand("SELECT    distinct     can.IDCLIENTE, can.clnombre, can.IDsubCLIENTE, can.cclnombre,  
+can.presenciasSG , ccid       
+ FROM  (select           RESTAURACION.IDCLIENTE, clnombre, 
+ cclnombre, RESTAURACION.idsubCLIENTE,COUNT(*) AS PresenciasSG , RESTAURACION.empresa,RESTAURACION.CENTRO , ccid    
+ FROM  RESTAURACION INNER JOIN                           PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join no3" & ModoSG & ".dbo.clientes on IDCLIENTE = clcodigo and clcentro = centro and clempresa = EMPRESA     
+        inner join no3" & ModoSG & ".dbo.cencli on IDCLIENTE = cclcodigo and cclcentro = centro and cclempresa = EMPRESA  and cclcentrocliente = IDSUBCLIENTE 
+inner join CLIENTESCERRADOS on CCEMPRESA = '1' and CCCENTRO = CENTRO and IDCLIENTE = CCIDCLIENTE and
+CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano
+ WHERE   ((PISOS.IDLABOR >= '600' AND PISOS.IDLABOR < '800')) and PISOS.conciliado = 'S'        
+ and RESTAURACION.EMPRESA = '1' AND (RESTAURACION.CENTRO = @centro) " & Cadena1 & "  
+ and  EXISTS (select * from CLIENTESCERRADOS where CCEMPRESA = '1' and CCCENTRO = @centro and IDCLIENTE = CCIDCLIENTE and
+CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano)
+ GROUP BY RESTAURACION.IDCLIENTE, clnombre,  cclnombre ,IDsubCLIENTE,
+ RESTAURACION.empresa,RESTAURACION.CENTRO, ccid) as can       
+ order by can.clnombre,can.cclnombre   ", ConexionPrivavia)
+        Comand40f.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrptt))
+        Comand40f.Parameters.AddWithValue("@mes", Convert.ToString(MES))
+        Comand40f.Parameters.AddWithValue("@ano", ComboBox5ano.Text)
+        Dim da40f As New SqlDataAdapter(Comand40f)
+        Dim dt40f As New DataTable
+        Try
+            da40f.Fill(dt40f)
+            DataGridView1fac.Columns.Clear()
+            DataGridView1fac.DataSource = dt40f
+            DataGridView1fac.Columns.Insert(0, celdaf)
+            DataGridView1fac.Columns(1).HeaderText = "IDC"
+            DataGridView1fac.Columns(1).Width = 40
+            DataGridView1fac.Columns(2).HeaderText = "Cliente"
+            DataGridView1fac.Columns(2).Width = 180
+            DataGridView1fac.Columns(3).HeaderText = "ISDC"
+            DataGridView1fac.Columns(3).Width = 40
+            DataGridView1fac.Columns(4).HeaderText = "Subliente"
+            DataGridView1fac.Columns(4).Width = 230
+            DataGridView1fac.Columns(5).HeaderText = "PSG"
+            DataGridView1fac.Columns(5).Width = 60
+            DataGridView1fac.Columns(6).Visible = False
+            For x As Integer = 0 To 5
+                DataGridView1fac.Columns(x).HeaderCell.Style.BackColor = Color.Orange
+            Next
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener los clientes facturados", vbCritical)
+        End Try
+    End Sub
+
 End Class

@@ -1,7 +1,7 @@
 Partial Public Class PasarPunteoTTIETT
     Inherits System.Windows.Forms.Form
 
-    Private Sub CheckBoxtodoelcliente_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxtodoelcliente_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxtodoelcliente.CheckedChanged
         PictureBox3.Select()
 
         If CheckBoxtodoelcliente.Checked Then
