@@ -335,4 +335,96 @@ Partial Public Class PuntearETT
         Me.Cursor = Cursors.Default
         MsgBox("Añadido con exito")
     End Sub
+
+    Private Sub ComboBox2PETT_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2PETT.SelectedIndexChanged
+        Select Case ComboBox2PETT.Text
+            Case "Madrid"
+                valorCentrpttE = "1"
+            Case "Guadalajara"
+                valorCentrpttE = "19"
+            Case "Malaga"
+                valorCentrpttE = "2"
+            Case "Sevilla"
+                valorCentrpttE = "3"
+            Case "Barcelona"
+                valorCentrpttE = "8"
+            Case "Valencia"
+                valorCentrpttE = "46"
+            Case "Bilbao"
+                valorCentrpttE = "48"
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Pasar: closes the month of the last search (MES and ComboBox5PETT) for every ticked open client
+    ''' with a CLIENTESCERRADOS row, then reloads the lists through the search.
+    ''' </summary>
+    Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
+        PictureBox1PETT.Select()
+        Dim contadorclientes As Integer = 0
+        For Each rows As DataGridViewRow In DataGridPETT1.Rows
+            If CBool(rows.Cells("Sel").Value) = True Then contadorclientes = contadorclientes + 1
+        Next
+        If contadorclientes = 0 Then
+            MsgBox("Selecciona algun cliente")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        For Each rows As DataGridViewRow In DataGridPETT1.Rows
+            If CBool(rows.Cells("Sel").Value) = True Then
+                Dim sqlcierre = New SqlCommand("insert into CLIENTESCERRADOS ([CCEMPRESA],[CCCENTRO],[CCIDCLIENTE],[CCIDSUBCLIENTE],[CCMES],[CCYEAR])
+                    values ('1',@centro,@cliente,@subcliente,@mes,@year)", ConexionPrivavia)
+                sqlcierre.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrpttE))
+                sqlcierre.Parameters.AddWithValue("@cliente", Convert.ToString(rows.Cells("IDCLIENTE").Value))
+                sqlcierre.Parameters.AddWithValue("@subcliente", Convert.ToString(rows.Cells("IDSUBCLIENTE").Value))
+                sqlcierre.Parameters.AddWithValue("@mes", Convert.ToString(MES))
+                sqlcierre.Parameters.AddWithValue("@year", ComboBox5PETT.Text)
+                Dim dbcierre As New SqlDataAdapter(sqlcierre)
+                Dim dtcierre As New DataTable
+                Try
+                    dbcierre.Fill(dtcierre)
+                Catch ex As Exception
+                    MsgBox("ERROR AL BLOQUEAR LOS CLIENTES PUNTEADOS" & vbCrLf & ex.Message)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End Try
+            End If
+        Next
+        PictureBox1_Click(sender, e)
+        MsgBox("¡¡Completado!!")
+    End Sub
+
+    ''' <summary>
+    ''' Reabrir (shown only to the users Load lets through): deletes the CLIENTESCERRADOS row of every
+    ''' ticked closed client, then reloads the lists through the search.
+    ''' </summary>
+    Private Sub PictureBox4PREP_Click(sender As Object, e As EventArgs) Handles PictureBox4PREP.Click
+        PictureBox1PETT.Select()
+        Dim contadorclientes As Integer = 0
+        For Each rows As DataGridViewRow In DataGridViewpisfac1.Rows
+            If CBool(rows.Cells("Selff").Value) = True Then contadorclientes = contadorclientes + 1
+        Next
+        If contadorclientes = 0 Then
+            MsgBox("Selecciona algun cliente")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        For Each rows As DataGridViewRow In DataGridViewpisfac1.Rows
+            If CBool(rows.Cells("Selff").Value) = True Then
+                Dim sqlabrir = New SqlCommand("delete from CLIENTESCERRADOS where ccid = @ccid", ConexionPrivavia)
+                sqlabrir.Parameters.AddWithValue("@ccid", Convert.ToString(rows.Cells("ccid").Value))
+                Dim dbabrir As New SqlDataAdapter(sqlabrir)
+                Dim dtabrir As New DataTable
+                Try
+                    dbabrir.Fill(dtabrir)
+                Catch ex As Exception
+                    MsgBox("ERROR AL DESBLOQUEAR EL CLIENTE" & vbCrLf & ex.Message)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End Try
+            End If
+        Next
+        PictureBox1_Click(sender, e)
+    End Sub
+
 End Class
