@@ -46,12 +46,12 @@ Partial Public Class ControlEnvioSEPE
     Dim ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
     Dim ConexionPrivavia As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
     Dim resultadosepe
-    Dim docuxml As Xml.XmlDocument
-    Dim nodelista As Xml.XmlNodeList
-    Dim nodelista2 As Xml.XmlNodeList
-    Dim nodo As Xml.XmlNode
-    Dim nodelista3 As Xml.XmlNodeList
-    Dim nodoh As Xml.XmlNode
+    Dim docuxml As System.Xml.XmlDocument
+    Dim nodelista As System.Xml.XmlNodeList
+    Dim nodelista2 As System.Xml.XmlNodeList
+    Dim nodo As System.Xml.XmlNode
+    Dim nodelista3 As System.Xml.XmlNodeList
+    Dim nodoh As System.Xml.XmlNode
     Dim nodoary
     Dim nodoary1
     Dim nodoary2
@@ -72,26 +72,26 @@ Partial Public Class ControlEnvioSEPE
     Dim nodohuella
     Dim nodomes
     Dim nodoanno
-    Dim nodelistat As Xml.XmlNodeList
-    Dim nodot As Xml.XmlNode
+    Dim nodelistat As System.Xml.XmlNodeList
+    Dim nodot As System.Xml.XmlNode
     Dim nodoTRAT
     Dim nodoTRAP
-    Dim nodelistatp As Xml.XmlNodeList
-    Dim nodotp As Xml.XmlNode
-    Dim nodelistatt As Xml.XmlNodeList
-    Dim nodott As Xml.XmlNode
-    Dim nodelistat2 As Xml.XmlNodeList
-    Dim nodot2 As Xml.XmlNode
-    Dim nodelistatp2 As Xml.XmlNodeList
-    Dim nodotp2 As Xml.XmlNode
-    Dim nodelistatt2 As Xml.XmlNodeList
-    Dim nodott2 As Xml.XmlNode
-    Dim nodelistaP As Xml.XmlNodeList
-    Dim nodoP As Xml.XmlNode
-    Dim nodelista2P As Xml.XmlNodeList
-    Dim nodo2P As Xml.XmlNode
-    Dim nodelista3P As Xml.XmlNodeList
-    Dim nodo3P As Xml.XmlNode
+    Dim nodelistatp As System.Xml.XmlNodeList
+    Dim nodotp As System.Xml.XmlNode
+    Dim nodelistatt As System.Xml.XmlNodeList
+    Dim nodott As System.Xml.XmlNode
+    Dim nodelistat2 As System.Xml.XmlNodeList
+    Dim nodot2 As System.Xml.XmlNode
+    Dim nodelistatp2 As System.Xml.XmlNodeList
+    Dim nodotp2 As System.Xml.XmlNode
+    Dim nodelistatt2 As System.Xml.XmlNodeList
+    Dim nodott2 As System.Xml.XmlNode
+    Dim nodelistaP As System.Xml.XmlNodeList
+    Dim nodoP As System.Xml.XmlNode
+    Dim nodelista2P As System.Xml.XmlNodeList
+    Dim nodo2P As System.Xml.XmlNode
+    Dim nodelista3P As System.Xml.XmlNodeList
+    Dim nodo3P As System.Xml.XmlNode
     ''' <summary>
     ''' Class-level fields get no type inference, so this is an Object holding a boxed 0, and
     ''' arithmetic on it is late-bound.
