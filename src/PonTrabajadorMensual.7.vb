@@ -492,7 +492,7 @@ UNION ALL
 
         ' This assumes the 15 columns the query returns, 0 to 14.
         For i = 0 To 14
-            DataGridViewRPNPTM.Columns(i).HeaderCell.Style.BackColor = Color.Orange
+            DataGridViewRPNPTM.Columns(CInt(i)).HeaderCell.Style.BackColor = Color.Orange
         Next
 
         DataGridViewRPNPTM.Columns(12).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
