@@ -284,7 +284,7 @@ Partial Public Class INFORMACION
         DNI = Convert.ToString(DataGridView1INF.CurrentRow.Cells(1).Value)
         CodigoSYDANIA = Convert.ToString(DataGridView1INF.CurrentRow.Cells(3).Value)
 
-        TELEFONO = Convert.ToString(DataGridView1INF.CurrentRow.Cells(2).Value)
+        AsignacionVariables.TELEFONO = Convert.ToString(DataGridView1INF.CurrentRow.Cells(2).Value)
         CodigoCandidato = Convert.ToString(DataGridView1INF.CurrentRow.Cells(6).Value)
         emp = Convert.ToString(DataGridView1INF.CurrentRow.Cells(7).Value)
         NomCandidato = ""
