@@ -222,7 +222,7 @@ Public Class BuscarTrabajadorV2
         Else
             ' The column lookup by name ignores case, so it matches the idtrabajador column from
             ' the query.
-            PonTrabadorNuevo.TextBox1ptm.Text = Trim(Convert.ToString(DataGridView1BTLIB.CurrentRow.Cells("idTRABAJADOR").Value))
+            PonTrabajadorMensual.TextBox1ptm.Text = Trim(Convert.ToString(DataGridView1BTLIB.CurrentRow.Cells("idTRABAJADOR").Value))
 
             Me.Close()
         End If
