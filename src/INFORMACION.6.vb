@@ -186,4 +186,51 @@ Partial Public Class INFORMACION
         DataGridView1INF.DataSource = Nothing
     End Sub
 
+    Private Sub ButtonOUTBCN_Click(sender As Object, e As EventArgs) Handles ButtonOUTBCN.Click
+        If TRABAJADOR = "" Then
+            MsgBox("Selecciona primero a un trabajador")
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Dim cn As New SqlConnection(CadenaConexionSYDANIA)
+        cn.Open()
+
+        Dim cmd1 As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @numss and trempresa = '3'", cn)
+        cmd1.Parameters.AddWithValue("@numss", If(NumSS, ""))
+        Dim da1 As New SqlDataAdapter(cmd1)
+        Dim dt1 As New DataTable
+        da1.Fill(dt1)
+        If dt1.Rows.Count = 0 Then
+            Dim respuesta As MsgBoxResult = MsgBox("SE VA A COPIAR A " & TRABAJADOR & " A LA BBDD DE OUTSOURCING BCN", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
+            If respuesta = MsgBoxResult.Yes Then
+                Dim cmd2 As New SqlCommand("SELECT MAX(trtrabajador) as trtrabajador3,max(trcodigo) as trcodigo3 FROM trabajador where trempresa = '3'", cn)
+                Dim da2 As New SqlDataAdapter(cmd2)
+                Dim dt2 As New DataTable
+                da2.Fill(dt2)
+                Dim Numero As Integer = Convert.ToString(dt2.Rows(0)("trtrabajador3"))
+                Numero = Numero + 1
+                Dim Numero2 As Integer = Convert.ToString(dt2.Rows(0)("trcodigo3"))
+                Numero2 = Numero2 + 1
+                MsgBox("Se va pasar el trabajar, este proceso va a tardar entre 10 y 15 minutos. Espera por favor.")
+                ' Copies the selected worker's row of the active company into company '3', centre 8
+                ' (Barcelona), with the new numbers.
+                Dim cmd3 As New SqlCommand("SELECT * INTO #trabajadorbcn FROM [no3001].[dbo].[trabajador] WHERE trnumss = @numss and trempresa = @origen
+                UPDATE #trabajadorbcn SET trempresa = '3', trtrabajador = @trabajador, trcodigo = @codigo, trcentro = '8', trfijodiscontinuo = 'N'
+                INSERT INTO [no3001].[dbo].[trabajador] SELECT * FROM #trabajadorbcn
+                DROP TABLE #trabajadorbcn", cn)
+                cmd3.Parameters.AddWithValue("@numss", If(NumSS, ""))
+                cmd3.Parameters.AddWithValue("@origen", If(Fichero, ""))
+                cmd3.Parameters.AddWithValue("@trabajador", Numero)
+                cmd3.Parameters.AddWithValue("@codigo", Numero2)
+                cmd3.CommandTimeout = 1000
+                cmd3.ExecuteNonQuery()
+                MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE OUTSOURCING: " & Numero)
+            End If
+        Else
+            MsgBox("Este trabajador ya esta en la base de datos y no puede estar 2 veces")
+        End If
+        cn.Close()
+        Me.Cursor = Cursors.Default
+    End Sub
+
 End Class
