@@ -1,0 +1,3 @@
+Public Class ControlFaltaSYDANIA
+
+End Class

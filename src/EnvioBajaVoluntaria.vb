@@ -1,0 +1,3 @@
+Public Class EnvioBajaVoluntaria
+
+End Class

@@ -1,0 +1,3 @@
+Public Class QuitarPrimas
+
+End Class
