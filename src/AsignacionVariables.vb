@@ -336,4 +336,30 @@ Public Module AsignacionVariables
     Public visor As String = ""
     Public IDParaImagenAg As String = ""
 
+    ''' <summary>
+    ''' Writes a trace row in TRAZAS (type, action, text, date, employee, worker, candidate or request,
+    ''' company and centre), as the screens that insert into TRAZAS themselves do.
+    ''' </summary>
+    Public Sub GuardaTraza(Tipo, TipoAccion, Observacion, Fecha, IdEmpleado, IdTrabajador, IdCandidato, Otro, Empresa, Centro)
+        Using conexion As New System.Data.SqlClient.SqlConnection(CadenaConexionPrivavia)
+            Dim comando As New System.Data.SqlClient.SqlCommand("INSERT INTO PRIVAVIA.dbo.TRAZAS (TRZTIPO,TRZTIPOACCION,TRZOBSERVACION,TRZFECHA,TRZIDEMPLEADO,TRZIDTRABAJADOR,TRZIDCANDIDATO,TRZEMPRESA,TRZCENTRO) 
+                VALUES(@tipo,@accion,@observacion,@fecha,@empleado,@trabajador,@candidato,@empresa,@centro)", conexion)
+            comando.Parameters.AddWithValue("@tipo", CStr(Tipo))
+            comando.Parameters.AddWithValue("@accion", CStr(TipoAccion))
+            comando.Parameters.AddWithValue("@observacion", CStr(Observacion))
+            comando.Parameters.AddWithValue("@fecha", CStr(Fecha))
+            comando.Parameters.AddWithValue("@empleado", CStr(IdEmpleado))
+            comando.Parameters.AddWithValue("@trabajador", CStr(IdTrabajador))
+            comando.Parameters.AddWithValue("@candidato", CStr(IdCandidato))
+            comando.Parameters.AddWithValue("@empresa", Convert.ToString(Empresa))
+            comando.Parameters.AddWithValue("@centro", Convert.ToString(Centro))
+            Try
+                conexion.Open()
+                comando.ExecuteNonQuery()
+            Catch ex As Exception
+                MsgBox("No se ha podido meter la traza" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            End Try
+        End Using
+    End Sub
+
 End Module
