@@ -389,19 +389,19 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
             lacelda3aa.HorizontalAlignment = Element.ALIGN_CENTER
             lacelda3aa.VerticalAlignment = Element.ALIGN_TOP
-            lacelda3aa.BackgroundColor = iTextSharp.text.BaseColor.LIGHT_GRAY
+            lacelda3aa.BackgroundColor = iTextSharp.text.BaseColor.LightGray
 
             lacelda3bbb.HorizontalAlignment = Element.ALIGN_CENTER
             lacelda3bbb.VerticalAlignment = Element.ALIGN_TOP
-            lacelda3bbb.BackgroundColor = iTextSharp.text.BaseColor.LIGHT_GRAY
+            lacelda3bbb.BackgroundColor = iTextSharp.text.BaseColor.LightGray
 
             lacelda3cc.HorizontalAlignment = Element.ALIGN_CENTER
             lacelda3cc.VerticalAlignment = Element.ALIGN_TOP
-            lacelda3cc.BackgroundColor = iTextSharp.text.BaseColor.LIGHT_GRAY
+            lacelda3cc.BackgroundColor = iTextSharp.text.BaseColor.LightGray
 
             lacelda3dd.HorizontalAlignment = Element.ALIGN_CENTER
             lacelda3dd.VerticalAlignment = Element.ALIGN_TOP
-            lacelda3dd.BackgroundColor = iTextSharp.text.BaseColor.LIGHT_GRAY
+            lacelda3dd.BackgroundColor = iTextSharp.text.BaseColor.LightGray
 
 
             table.AddCell(lacelda3aa)

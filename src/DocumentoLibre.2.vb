@@ -319,7 +319,7 @@ FREGRESO:
         Dim cl2 As New iTextSharp.text.pdf.ColumnText(cb)
         Dim fontNormal = iTextSharp.text.FontFactory.GetFont("Helvetica", 10, iTextSharp.text.Font.NORMAL)
         Dim fontWhite = iTextSharp.text.FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, BaseColor.WHITE)
-        Dim fontBlue = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.HELVETICA, 10, iTextSharp.text.Font.NORMAL, BaseColor.BLUE)
+        Dim fontBlue = New iTextSharp.text.Font(iTextSharp.text.Font.HELVETICA, 10, iTextSharp.text.Font.NORMAL, BaseColor.BLUE)
 
         Dim textoCuerpo As String = RichTextBoxcuerpo2.Text
         Dim pattern As String = "(http|https)://[^\s]+"

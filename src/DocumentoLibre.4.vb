@@ -399,7 +399,7 @@ Partial Public Class DocumentoLibre
 
             Dim body As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 10, 0)
             Dim _standardFont4 As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.WHITE)
-            Dim fnt1 As New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.HELVETICA, 10, 0, iTextSharp.text.BaseColor.BLUE)
+            Dim fnt1 As New iTextSharp.text.Font(iTextSharp.text.Font.HELVETICA, 10, 0, iTextSharp.text.BaseColor.BLUE)
             Dim input As String = RichTextBoxcuerpo2.Text
             Dim pattern As String = "(http|https)://[^\s]+"
 

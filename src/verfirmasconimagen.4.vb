@@ -174,44 +174,44 @@ Partial Public Class verfirmasconimagen
             ' Horizontal 1 centres and 0 left-aligns; vertical 5 is middle.
             filaFECHA.HorizontalAlignment = 1
             filaFECHA.VerticalAlignment = 5
-            filaFECHA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaFECHA.BackgroundColor = BaseColor.LightGray
 
             filaSYDANIA.HorizontalAlignment = 1
             filaSYDANIA.VerticalAlignment = 5
-            filaSYDANIA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaSYDANIA.BackgroundColor = BaseColor.LightGray
 
             filaTRABAJADOR.HorizontalAlignment = 0
             filaTRABAJADOR.VerticalAlignment = 5
-            filaTRABAJADOR.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaTRABAJADOR.BackgroundColor = BaseColor.LightGray
 
             filaCATEGORIA.HorizontalAlignment = 1
             filaCATEGORIA.VerticalAlignment = 5
-            filaCATEGORIA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaCATEGORIA.BackgroundColor = BaseColor.LightGray
 
             filaENTRADA.HorizontalAlignment = 1
             filaENTRADA.VerticalAlignment = 5
-            filaENTRADA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaENTRADA.BackgroundColor = BaseColor.LightGray
 
             filaFIRMAENTRADA.HorizontalAlignment = 1
             filaFIRMAENTRADA.VerticalAlignment = 5
-            filaFIRMAENTRADA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaFIRMAENTRADA.BackgroundColor = BaseColor.LightGray
 
             filaSALIDA.HorizontalAlignment = 1
             filaSALIDA.VerticalAlignment = 5
-            filaSALIDA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaSALIDA.BackgroundColor = BaseColor.LightGray
 
             filaFIRMASALIDA.HorizontalAlignment = 1
             filaFIRMASALIDA.VerticalAlignment = 5
-            filaFIRMASALIDA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaFIRMASALIDA.BackgroundColor = BaseColor.LightGray
 
             filaVERIFICAENT.HorizontalAlignment = 1
             filaVERIFICAENT.VerticalAlignment = 5
-            filaVERIFICAENT.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaVERIFICAENT.BackgroundColor = BaseColor.LightGray
 
             filaVERIFICASAL.HorizontalAlignment = 1
             ' Vertical 4 is top, and only this header cell uses it.
             filaVERIFICASAL.VerticalAlignment = 4
-            filaVERIFICASAL.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaVERIFICASAL.BackgroundColor = BaseColor.LightGray
 
             defaultRow.AddCell(filaFECHA)
             defaultRow.AddCell(filaSYDANIA)
@@ -480,43 +480,43 @@ WhileInicioPDF:
 
             filaFECHA.HorizontalAlignment = 1
             filaFECHA.VerticalAlignment = 5
-            filaFECHA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaFECHA.BackgroundColor = BaseColor.LightGray
 
             filaSYDANIA.HorizontalAlignment = 1
             filaSYDANIA.VerticalAlignment = 5
-            filaSYDANIA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaSYDANIA.BackgroundColor = BaseColor.LightGray
 
             filaTRABAJADOR.HorizontalAlignment = 0
             filaTRABAJADOR.VerticalAlignment = 5
-            filaTRABAJADOR.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaTRABAJADOR.BackgroundColor = BaseColor.LightGray
 
             filaCATEGORIA.HorizontalAlignment = 1
             filaCATEGORIA.VerticalAlignment = 5
-            filaCATEGORIA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaCATEGORIA.BackgroundColor = BaseColor.LightGray
 
             filaENTRADA.HorizontalAlignment = 1
             filaENTRADA.VerticalAlignment = 5
-            filaENTRADA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaENTRADA.BackgroundColor = BaseColor.LightGray
 
             filaFIRMAENTRADA.HorizontalAlignment = 1
             filaFIRMAENTRADA.VerticalAlignment = 5
-            filaFIRMAENTRADA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaFIRMAENTRADA.BackgroundColor = BaseColor.LightGray
 
             filaSALIDA.HorizontalAlignment = 1
             filaSALIDA.VerticalAlignment = 5
-            filaSALIDA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaSALIDA.BackgroundColor = BaseColor.LightGray
 
             filaFIRMASALIDA.HorizontalAlignment = 1
             filaFIRMASALIDA.VerticalAlignment = 5
-            filaFIRMASALIDA.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaFIRMASALIDA.BackgroundColor = BaseColor.LightGray
 
             filaVERIFICAENT.HorizontalAlignment = 1
             filaVERIFICAENT.VerticalAlignment = 5
-            filaVERIFICAENT.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaVERIFICAENT.BackgroundColor = BaseColor.LightGray
 
             filaVERIFICASAL.HorizontalAlignment = 1
             filaVERIFICASAL.VerticalAlignment = 4
-            filaVERIFICASAL.BackgroundColor = BaseColor.LIGHT_GRAY
+            filaVERIFICASAL.BackgroundColor = BaseColor.LightGray
 
             defaultRow.AddCell(filaFECHA)
             defaultRow.AddCell(filaSYDANIA)

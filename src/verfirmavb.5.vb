@@ -309,34 +309,34 @@ Partial Public Class verfirmavb
         ''Seteo elementos de las cabeceras
         cabFECHA.HorizontalAlignment = 1
         cabFECHA.VerticalAlignment = 4
-        cabFECHA.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabFECHA.BackgroundColor = BaseColor.LightGray
         cabSEMANA2.HorizontalAlignment = 2
         cabSEMANA2.VerticalAlignment = 4
-        cabSEMANA2.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabSEMANA2.BackgroundColor = BaseColor.LightGray
         cabTRABAJADOR.HorizontalAlignment = 0
         cabTRABAJADOR.VerticalAlignment = 4
-        cabTRABAJADOR.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabTRABAJADOR.BackgroundColor = BaseColor.LightGray
         cabCATEGORIA.HorizontalAlignment = 1
         cabCATEGORIA.VerticalAlignment = 4
-        cabCATEGORIA.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabCATEGORIA.BackgroundColor = BaseColor.LightGray
         cabENTRADA.HorizontalAlignment = 1
         cabENTRADA.VerticalAlignment = 4
-        cabENTRADA.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabENTRADA.BackgroundColor = BaseColor.LightGray
         cabFIRMAENT.HorizontalAlignment = 1
         cabFIRMAENT.VerticalAlignment = 4
-        cabFIRMAENT.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabFIRMAENT.BackgroundColor = BaseColor.LightGray
         cabSALIDA.HorizontalAlignment = 1
         cabSALIDA.VerticalAlignment = 4
-        cabSALIDA.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabSALIDA.BackgroundColor = BaseColor.LightGray
         cabFIRMASAL.HorizontalAlignment = 1
         cabFIRMASAL.VerticalAlignment = 4
-        cabFIRMASAL.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabFIRMASAL.BackgroundColor = BaseColor.LightGray
         cabHORAS.HorizontalAlignment = 1
         cabHORAS.VerticalAlignment = 4
-        cabHORAS.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabHORAS.BackgroundColor = BaseColor.LightGray
         cabSALON.HorizontalAlignment = 0
         cabSALON.VerticalAlignment = 4
-        cabSALON.BackgroundColor = BaseColor.LIGHT_GRAY
+        cabSALON.BackgroundColor = BaseColor.LightGray
 
         'Agrego cabeceras a tabla
         table.AddCell(cabFECHA)
