@@ -41,23 +41,23 @@ Public Class CClassPDFPage
         'para escritorio 
         Select Case ElValorEmpresa
             Case "1"
-                png = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
+                png = ImagenPDF.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
 
                 png.SetAbsolutePosition(22, 770)
                 png.ScalePercent(4)
                 document.Add(png)
             Case "3"
-                png = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
+                png = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
                 png.SetAbsolutePosition(22, 770)
                 png.ScalePercent(4)
                 document.Add(png)
             Case "5"
-                png = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
+                png = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
                 png.SetAbsolutePosition(22, 770)
                 png.ScalePercent(4)
                 document.Add(png)
             Case "6"
-                png = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
+                png = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
                 ' This logo sits at x 20, two points left of the others.
                 png.SetAbsolutePosition(20, 770)
                 png.ScalePercent(4)

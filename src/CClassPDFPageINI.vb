@@ -57,7 +57,7 @@ Public Class CClassPDFPageINI
         ' Values other than "1", "3", "5" and "6" add no top logo.
         Select Case valorEmpresa
             Case "1"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 790) ' http://api.itextpdf.com/itext/com/itextpdf/text/Rectangle.html
                 ' ScalePercent takes a percentage of the image's own size: 4.0 draws it at one
                 ' twenty-fifth of its width and height.
@@ -65,19 +65,19 @@ Public Class CClassPDFPageINI
                 document.Add(img)
 
             Case "3"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 790) ' http://api.itextpdf.com/itext/com/itextpdf/text/Rectangle.html
                 img.ScalePercent(4.0F)
                 document.Add(img)
 
             Case "5"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 790) ' http://api.itextpdf.com/itext/com/itextpdf/text/Rectangle.html
                 img.ScalePercent(4.0F)
                 document.Add(img)
 
             Case "6"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(25, 790) ' http://api.itextpdf.com/itext/com/itextpdf/text/Rectangle.html
                 img.ScalePercent(4.0F)
                 document.Add(img)
@@ -89,18 +89,18 @@ Public Class CClassPDFPageINI
 
                 ' Added before the footer logo so that the logo is painted over this page
                 ' background.
-                img = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(0, 0) ' http://api.itextpdf.com/itext/com/itextpdf/text/Rectangle.html
                 img.ScalePercent(26.0F)
                 document.Add(img)
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 25) ' http://api.itextpdf.com/itext/com/itextpdf/text/Rectangle.html
                 img.ScalePercent(6.0F)
                 document.Add(img)
 
             Case Else
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 25) ' http://api.itextpdf.com/itext/com/itextpdf/text/Rectangle.html
                 img.ScalePercent(6.0F)
                 document.Add(img)

@@ -60,24 +60,24 @@ Public Class CClassPDFPageINID
             '6 GALVONOR
 
             Case "1"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 790)
                 logo.ScalePercent(4)
                 ' With an absolute position, the image is placed at fixed page coordinates and
                 ' does not take a place in the text flow.
                 document.Add(logo)
             Case "3"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 790)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "5"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 790)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "6"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(25, 790)
                 logo.ScalePercent(4)
                 document.Add(logo)
@@ -86,20 +86,20 @@ Public Class CClassPDFPageINID
 
         Select Case AsignacionVariables.valorEmpresa
             Case "3"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(0, 0)
                 ' Scaled to 26% of the image's own size, at the lower-left corner.
                 logo.ScalePercent(26)
                 document.Add(logo)
 
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 25)
                 logo.ScalePercent(6)
                 document.Add(logo)
 
             Case Else
 
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 25)
                 logo.ScalePercent(6)
                 document.Add(logo)

@@ -86,7 +86,7 @@ Public Class CClassPDFPageN
 
 
         ' The side image is drawn first, anchored at the origin and scaled to 24 percent.
-        logo = iTextSharp.text.Image.GetInstance(My.Resources.lateralconciliacion2, System.Drawing.Imaging.ImageFormat.Png)
+        logo = ImagenPDF.GetInstance(My.Resources.lateralconciliacion2, System.Drawing.Imaging.ImageFormat.Png)
 
         logo.SetAbsolutePosition(0, 0)
         logo.ScalePercent(24)
@@ -96,29 +96,29 @@ Public Class CClassPDFPageN
         Select Case AsignacionVariables.valorEmpresa
 
             Case "1"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(480, 795)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "3"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(480, 795)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "5"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(480, 795)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "6"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                 ' This logo sits 20 points lower than the other company logos.
                 logo.SetAbsolutePosition(480, 775)
                 logo.ScalePercent(4)
                 document.Add(logo)
         End Select
 
-        logo = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+        logo = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
         logo.SetAbsolutePosition(135, 20)
         logo.ScalePercent(6)
         document.Add(logo)

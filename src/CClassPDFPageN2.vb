@@ -94,7 +94,7 @@ Public Class CClassPDFPageN2
 
 
         ' The side banner is anchored at the page origin, the bottom-left corner.
-        img = iTextSharp.text.Image.GetInstance(My.Resources.lateralconciliacion2, Imaging.ImageFormat.Png)
+        img = ImagenPDF.GetInstance(My.Resources.lateralconciliacion2, Imaging.ImageFormat.Png)
         img.SetAbsolutePosition(0, 0)
         img.ScalePercent(24)
 
@@ -103,29 +103,29 @@ Public Class CClassPDFPageN2
 
         Select Case AsignacionVariables.valorEmpresa
             Case "1"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(480, 795)
                 img.ScalePercent(4)
                 document.Add(img)
             Case "3"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(480, 795)
                 img.ScalePercent(4)
                 document.Add(img)
             Case "5"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(480, 795)
                 img.ScalePercent(4)
                 document.Add(img)
             Case "6"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
                 ' This logo sits lower (775) than the other companies' logos (795).
                 img.SetAbsolutePosition(480, 775)
                 img.ScalePercent(4)
                 document.Add(img)
         End Select
 
-        img = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, Imaging.ImageFormat.Png)
+        img = ImagenPDF.GetInstance(My.Resources.logosgm, Imaging.ImageFormat.Png)
         img.SetAbsolutePosition(135, 20)
         img.ScalePercent(6)
         document.Add(img)

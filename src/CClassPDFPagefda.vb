@@ -66,22 +66,22 @@ Public Class CClassPDFPagefda
         ' String compare: values other than "1", "3", "5" or "6" get no header logo.
         Select Case AsignacionVariables.valorEmpresa
             Case "1"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 790)
                 img.ScalePercent(4)
                 document.Add(img)
             Case "3"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 790)
                 img.ScalePercent(4)
                 document.Add(img)
             Case "5"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 790)
                 img.ScalePercent(4)
                 document.Add(img)
             Case "6"
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(25, 790)
                 img.ScalePercent(4)
                 document.Add(img)
@@ -94,18 +94,18 @@ Public Class CClassPDFPagefda
             Case "3"
 
                 'LOGOS CLIENTE
-                img = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(0, 0)
                 img.ScalePercent(26)
                 document.Add(img)
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 25)
                 img.ScalePercent(6)
                 document.Add(img)
 
             Case Else
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 img.SetAbsolutePosition(28, 25)
                 img.ScalePercent(6)
                 document.Add(img)

@@ -53,7 +53,7 @@ Public Class CClassPDFPagesatr
         textoInferior.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página 1 ", 550, 25, 0)
         textoInferior.EndText()
 
-        logo = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+        logo = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
         logo.SetAbsolutePosition(60, 770)
         ' The logo is drawn at 4% of its natural size, with its lower-left corner at (60, 770).
         logo.ScalePercent(4)

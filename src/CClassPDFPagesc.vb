@@ -54,22 +54,22 @@ Public Class CClassPDFPagesc
         Select Case AsignacionVariables.valorEmpresa
 
             Case "1"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 540)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "3"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 540)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "5"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 540)
                 logo.ScalePercent(4)
                 document.Add(logo)
             Case "6"
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                 ' The code 6 logo sits lower and further left than the others.
                 logo.SetAbsolutePosition(25, 518)
                 logo.ScalePercent(4)
@@ -82,17 +82,17 @@ Public Class CClassPDFPagesc
             ' mark at the same spot.
             Case "3"
 
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(0, 0)
                 logo.ScalePercent(26)
                 document.Add(logo)
 
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 25)
                 logo.ScalePercent(6)
                 document.Add(logo)
             Case Else
-                logo = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                logo = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                 logo.SetAbsolutePosition(28, 25)
                 logo.ScalePercent(6)
                 document.Add(logo)

@@ -210,7 +210,7 @@ Partial Public Class DocumentoLibre
             ' the image's natural size by ScalePercent(4).
             If AsignacionVariables.quelogousar = 1 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((28), 790)
 
@@ -219,7 +219,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 3 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((28), 790)
 
@@ -228,7 +228,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 5 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((28), 790)
 
@@ -237,7 +237,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 6 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((25), 770)
 
@@ -246,7 +246,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 9 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((25), 770)
 
@@ -255,7 +255,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 4 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGOEDU, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGOEDU, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((25), 770)
 
@@ -348,7 +348,7 @@ Partial Public Class DocumentoLibre
 
             If AsignacionVariables.quelogousar = 1 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((28), 790)
 
@@ -357,7 +357,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 3 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((28), 790)
 
@@ -366,7 +366,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 5 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((28), 790)
 
@@ -375,7 +375,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 6 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((25), 770)
 
@@ -384,7 +384,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 9 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGO_HORECA, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((25), 770)
 
@@ -393,7 +393,7 @@ Partial Public Class DocumentoLibre
             End If
             If AsignacionVariables.quelogousar = 4 Then
 
-                img = iTextSharp.text.Image.GetInstance(My.Resources.LOGOEDU, System.Drawing.Imaging.ImageFormat.Png)
+                img = ImagenPDF.GetInstance(My.Resources.LOGOEDU, System.Drawing.Imaging.ImageFormat.Png)
 
                 img.SetAbsolutePosition((25), 770)
 

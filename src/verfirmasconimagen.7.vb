@@ -96,27 +96,27 @@ Partial Public Class verfirmasconimagen
             'hoja, leyenda imagen
             Select Case valoremprVFPDF
                 Case "1"
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
                     LogoAux.SetAbsolutePosition(28, 540)
                     LogoAux.ScalePercent(4.0F)
                     document.Add(LogoAux)
                 Case "3"
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
                     LogoAux.SetAbsolutePosition(28, 540)
                     LogoAux.ScalePercent(4.0F)
                     document.Add(LogoAux)
                 Case "5"
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
                     LogoAux.SetAbsolutePosition(28, 540)
                     LogoAux.ScalePercent(4.0F)
                     document.Add(LogoAux)
                 Case "6"
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
                     LogoAux.SetAbsolutePosition(25, 518)
                     LogoAux.ScalePercent(4.0F)
                     document.Add(LogoAux)
                 Case "9"
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.LOGO_HORECA, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.LOGO_HORECA, Imaging.ImageFormat.Png)
                     LogoAux.SetAbsolutePosition(25, 518)
                     LogoAux.ScalePercent(15.0F)
                     document.Add(LogoAux)
@@ -126,17 +126,17 @@ Partial Public Class verfirmasconimagen
             Select Case valoremprVFPDF
                 Case "3"
                     'base superior de partes.
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, Imaging.ImageFormat.Png)
                     ' Drawn at the origin before the small logo so that the logo stays on top.
                     LogoAux.SetAbsolutePosition(0, 0)
                     LogoAux.ScalePercent(26.0F)
                     document.Add(LogoAux)
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.logosgm, Imaging.ImageFormat.Png)
                     LogoAux.SetAbsolutePosition(28, 25)
                     LogoAux.ScalePercent(6.0F)
                     document.Add(LogoAux)
                 Case Else
-                    LogoAux = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, Imaging.ImageFormat.Png)
+                    LogoAux = ImagenPDF.GetInstance(My.Resources.logosgm, Imaging.ImageFormat.Png)
                     LogoAux.SetAbsolutePosition(28, 25)
                     LogoAux.ScalePercent(6.0F)
                     document.Add(LogoAux)

@@ -153,7 +153,7 @@ Partial Public Class verfirmavb
             boxFillColor = New BaseColor(0, 74, 75)
 
             Dim boxFont1 As Font
-            boxFont1 = FontFactory.GetFont("Helvetica", 8, Font.NORMAL, boxFillColor)
+            boxFont1 = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, boxFillColor)
             Dim cbBBVAREC As PdfContentByte
             cbBBVAREC = writer.DirectContent
 
@@ -162,7 +162,7 @@ Partial Public Class verfirmavb
                 .BeginText()
                 ' Only the BaseFont is taken from GetFont. The size actually drawn is the 8 passed
                 ' here, not the 12.
-                .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, Font.NORMAL).BaseFont, 8)
+                .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, iTextSharp.text.Font.NORMAL).BaseFont, 8)
                 .SetColorFill(BaseColor.BLACK)
                 ' Coordinates are in points from the bottom-left corner. An x of 740 to 800 needs
                 ' a page wider than 800 points.
@@ -187,13 +187,13 @@ Partial Public Class verfirmavb
 
             Dim cb As PdfContentByte = writer.DirectContent
             cb.BeginText()
-            cb.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.ITALIC, boxFillColor).BaseFont, 6)
+            cb.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.ITALIC, boxFillColor).BaseFont, 6)
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Documento gestionado automáticamente por Privavia-Gestión(" & AsignacionVariables.VERSIONsgt & ")", 65, 45, 0)
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Número de documento: " & AsignacionVariables.PDFPorra & " / Huella: " & anio & mes & dia & AsignacionVariables.IDEmpleado & AsignacionVariables.letraE, 65, 37, 0)
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, AsignacionVariables.PDFEmpresa & " / CIF: " & AsignacionVariables.PDFCIF, 65, 29, 0)
 
             'numero pagina
-            cb.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 10)
+            cb.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
             cb.SetColorFill(BaseColor.BLACK)
             cb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/1", 800, 18, 0)
             cb.EndText()
@@ -206,25 +206,25 @@ Partial Public Class verfirmavb
             Select Case AsignacionVariables.valoremprVFPDF
                 Case "1"
                     Dim imagenETT As iTextSharp.text.Image
-                    imagenETT = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    imagenETT = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     imagenETT.SetAbsolutePosition(28, 540)
                     imagenETT.ScalePercent(4)
                     document.Add(imagenETT)
                 Case "3"
                     Dim imagenCONOUTSOURCING As iTextSharp.text.Image
-                    imagenCONOUTSOURCING = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    imagenCONOUTSOURCING = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     imagenCONOUTSOURCING.SetAbsolutePosition(28, 540)
                     imagenCONOUTSOURCING.ScalePercent(4)
                     document.Add(imagenCONOUTSOURCING)
                 Case "5"
                     Dim imagenALDETALLE As iTextSharp.text.Image
-                    imagenALDETALLE = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    imagenALDETALLE = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     imagenALDETALLE.SetAbsolutePosition(28, 540)
                     imagenALDETALLE.ScalePercent(4)
                     document.Add(imagenALDETALLE)
                 Case "6"
                     Dim imagenGALVONOR As iTextSharp.text.Image
-                    imagenGALVONOR = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    imagenGALVONOR = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     imagenGALVONOR.SetAbsolutePosition(25, 518)
                     imagenGALVONOR.ScalePercent(4)
                     document.Add(imagenGALVONOR)
@@ -234,19 +234,19 @@ Partial Public Class verfirmavb
             Select Case AsignacionVariables.valoremprVFPDF
                 Case "3"
                     Dim imagenCONOUTSOURCINGbase As iTextSharp.text.Image
-                    imagenCONOUTSOURCINGbase = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                    imagenCONOUTSOURCINGbase = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                     imagenCONOUTSOURCINGbase.SetAbsolutePosition(0, 0)
                     imagenCONOUTSOURCINGbase.ScalePercent(26)
                     document.Add(imagenCONOUTSOURCINGbase)
 
                     Dim imagenosgm1 As iTextSharp.text.Image
-                    imagenosgm1 = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    imagenosgm1 = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     imagenosgm1.SetAbsolutePosition(28, 25)
                     imagenosgm1.ScalePercent(6)
                     document.Add(imagenosgm1)
                 Case Else
                     Dim imagenosgm2 As iTextSharp.text.Image
-                    imagenosgm2 = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    imagenosgm2 = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     imagenosgm2.SetAbsolutePosition(28, 25)
                     imagenosgm2.ScalePercent(6)
                     document.Add(imagenosgm2)
