@@ -113,6 +113,258 @@ Partial Public Class DocumentoLibre
     End Sub
 
     ''' <summary>
+    ''' Fills the company list with the companies the user may send for, the centres of the first
+    ''' one, and the document types. Companies 2, 7, 8 and 0 are never listed.
+    ''' </summary>
+    Private Sub DocumentoLibre_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Cursor = Cursors.WaitCursor
+        Dim ConsultaEmpresa As String
+        If varAutorizado = "N" Then
+            If CheckBoxguardia.Checked = True Then
+                ConsultaEmpresa = "SELECT DETALLEEMPLEADOS.EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+        inner join no3001.dbo.empres on DETALLEEMPLEADOS.EMPRESA = epempresa
+        inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
+        where DETALLEEMPLEADOS.EMPRESA not in (2,7,8,0) and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
+         group by DETALLEEMPLEADOS.EMPRESA,epnombre order by DETALLEEMPLEADOS.EMPRESA desc"
+            Else
+                ConsultaEmpresa = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+        inner join no3001.dbo.empres on EMPRESA = epempresa
+        where EMPRESA not in (2,7,8,0) and IDEMPLEADO = @idempleado 
+         group by EMPRESA,epnombre order by EMPRESA desc"
+            End If
+        Else
+            ConsultaEmpresa = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
+        where epempresa not in (2,7,8,0) 
+        group by epempresa,epnombre order by epempresa desc"
+        End If
+        Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
+        Dim cn As New SqlCommand(ConsultaEmpresa, ConexionPrivavia)
+        cn.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
+        cn.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        Dim dt As New DataTable
+        Dim adap As New SqlDataAdapter(cn)
+        Try
+            adap.Fill(dt)
+        Catch ex As Exception
+            MsgBox("No se ha podido ver a que empresas tienes acceso" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+
+        ListBoxempguvpp.Items.Clear()
+        For jj = 0 To dt.Rows.Count - 1
+            Dim listavpp1 As New listavpp()
+            listavpp1.CampoVisible = Convert.ToString(dt.Rows(jj)("epnombre"))
+            listavpp1.CampoOculto = Convert.ToString(dt.Rows(jj)("EMPRESA"))
+            ListBoxempguvpp.Items.Add(listavpp1)
+        Next
+        ' DrawItem is raised only in owner-draw mode.
+        ListBoxempguvpp.DrawMode = DrawMode.OwnerDrawFixed
+        ' The first company (the highest number) is the one selected until the user clicks another.
+        If ListBoxempguvpp.Items.Count > 0 Then
+            ListBoxempguvpp.SelectedIndex = 0
+            elid = TryCast(ListBoxempguvpp.Items(0), listavpp)
+            empandt = elid.CampoOculto
+            CargaCentrosDL()
+        End If
+
+        Dim cmdtipos As New SqlCommand("SELECT TIID,TINOMBRE,TITEXTOFIJO      
+        FROM PRIVAVIA.dbo.TIPOSDOCUMENTOS
+        where TIACTIVO = 0 and TIINTERNO = 0
+        order by TINOMBRE", ConexionPrivavia)
+        Dim dttipos As New DataTable
+        Dim adaptipos As New SqlDataAdapter(cmdtipos)
+        Try
+            adaptipos.Fill(dttipos)
+        Catch ex As Exception
+            MsgBox("No se ha podido OBTENER LOS TIPOS DE DOCUMENTOS", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+        ' Binding raises SelectedValueChanged, which isInitializing tells to do nothing.
+        isInitializing = True
+        With ComboBoxTipoDoc
+            .DataSource = dttipos
+            .DisplayMember = "TINOMBRE"
+            .ValueMember = "TIID"
+            .SelectedIndex = -1
+        End With
+        isInitializing = False
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Fills ComboBox2 with the centres of company empandt that the user may use, and keeps the
+    ''' first one in valorCentroDL.
+    ''' </summary>
+    Private Sub CargaCentrosDL()
+        Dim ConsultaCentro As String
+        If varAutorizado = "N" Then
+            If CheckBoxguardia.Checked = True Then
+                ConsultaCentro = "Select DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+        inner join centro on ctrid = DETALLEEMPLEADOS.CENTRO
+        inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
+        where DETALLEEMPLEADOS.EMPRESA = @empresa and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
+        group by DETALLEEMPLEADOS.CENTRO, ctrcentro order by ctrcentro desc"
+            Else
+                ConsultaCentro = "SELECT CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+        inner join centro on ctrid = CENTRO
+        where EMPRESA = @empresa and IDEMPLEADO = @idempleado 
+        group by CENTRO,ctrcentro order by ctrcentro desc"
+            End If
+        Else
+            ConsultaCentro = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+        inner join DETALLECENTROS ON DETCCENTRO = ctrid
+        where DETCEMPRESA = @empresa 
+        group by ctrid,ctrcentro order by ctrcentro desc"
+        End If
+        Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
+        Dim cn2 As New SqlCommand(ConsultaCentro, ConexionPrivavia)
+        cn2.Parameters.AddWithValue("@empresa", CStr(empandt))
+        cn2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
+        cn2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        Dim ds As New DataTable
+        Dim data2 As New SqlDataAdapter(cn2)
+        Try
+            data2.Fill(ds)
+        Catch ex As Exception
+            MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
+        ' The members are set before the source, so SelectedValue is the centre from the start.
+        With ComboBox2
+            .DisplayMember = "ctrcentro"
+            .ValueMember = "CENTRO"
+            .DataSource = ds
+        End With
+        ComboBox2.DropDownStyle = Windows.Forms.ComboBoxStyle.DropDownList
+        valorCentroDL = ComboBox2.SelectedValue
+    End Sub
+
+    ''' <summary>
+    ''' The company clicked becomes empandt, and its centres replace those in ComboBox2.
+    ''' </summary>
+    Private Sub ListBoxempguvpp_Click(sender As Object, e As EventArgs) Handles ListBoxempguvpp.Click
+        elid = TryCast(ListBoxempguvpp.SelectedItem, listavpp)
+        If elid Is Nothing Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        empandt = elid.CampoOculto
+        CargaCentrosDL()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Paints each company on its own colour, the same colours as the company lists of the other
+    ''' screens; the text is always white.
+    ''' </summary>
+    Private Sub ListBoxempguvpp_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ListBoxempguvpp.DrawItem
+        If e.Index >= 0 AndAlso e.Index < ListBoxempguvpp.Items.Count Then
+            Dim empresa As listavpp = TryCast(ListBoxempguvpp.Items(e.Index), listavpp)
+            Dim colorfondo As Color = Color.White
+            Select Case empresa.CampoOculto
+                Case "1"
+                    colorfondo = Color.DarkGreen
+                Case "3"
+                    colorfondo = Color.DimGray
+                Case "4"
+                    colorfondo = Color.SaddleBrown
+                Case "5"
+                    colorfondo = Color.DarkBlue
+                Case "6"
+                    colorfondo = Color.Crimson
+                Case "9"
+                    colorfondo = Color.DarkViolet
+                Case "10"
+                    colorfondo = Color.DarkOrange
+                Case "11"
+                    colorfondo = Color.DarkTurquoise
+            End Select
+            e.DrawBackground()
+            e.Graphics.FillRectangle(New SolidBrush(colorfondo), e.Bounds)
+            e.Graphics.DrawString(empresa.ToString(), ListBoxempguvpp.Font, Brushes.White, e.Bounds)
+            If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
+                e.DrawFocusRectangle()
+            End If
+        End If
+    End Sub
+
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
+        valorCentroDL = ComboBox2.SelectedValue
+    End Sub
+
+    ''' <summary>
+    ''' From four characters on, lists the workers of company empandt and centre valorCentroDL
+    ''' (centre 99 with CheckBoxestruc) whose full name holds the text; ListBoxtradoc_Click takes
+    ''' the one picked.
+    ''' </summary>
+    Private Sub TextBoxdocnomtra_TextChanged(sender As Object, e As EventArgs) Handles TextBoxdocnomtra.TextChanged
+        If Len(TextBoxdocnomtra.Text) > 3 Then
+            Me.Cursor = Cursors.WaitCursor
+            Dim extracentro = " and trcentro = @centro"
+            If CheckBoxestruc.Checked = True Then extracentro = "and trcentro = 99 "
+            Dim sqlConnection As New SqlConnection(CadenaConexionPrivavia)
+            sqlConnection.Open()
+            Dim comando As New SqlCommand("SELECT TRTRABAJADOR,TRNOMBRECOMPLETO FROM no3001.dbo.Trabajador WHERE TRNOMBRECOMPLETO like N'%' + @nombre + N'%' and trEMPRESA = @empresa " & extracentro & " ORDER BY TRNOMBRECOMPLETO", sqlConnection)
+            comando.Parameters.AddWithValue("@nombre", TextBoxdocnomtra.Text)
+            comando.Parameters.AddWithValue("@empresa", CStr(If(empandt, "")))
+            comando.Parameters.AddWithValue("@centro", CStr(If(valorCentroDL, "")))
+            Dim adp As New SqlDataAdapter(comando)
+            Dim dt As New DataTable
+            Try
+                adp.Fill(dt)
+            Catch ex As Exception
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+                Me.Cursor = Cursors.Default
+                sqlConnection.Close()
+                Exit Sub
+            End Try
+            With ListBoxtradoc
+                ' The list shows full names and carries TRTRABAJADOR as each item's value.
+                .DataSource = dt
+                .DisplayMember = "TRNOMBRECOMPLETO"
+                .ValueMember = "TRTRABAJADOR"
+            End With
+            ListBoxtradoc.Visible = True
+            Me.Cursor = Cursors.Default
+            sqlConnection.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Each tag button puts its tag on the clipboard and pastes it at the caret of the body, as
+    ''' Buttondiasdes does; the send replaces the tags with each worker's data.
+    ''' </summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Clipboard.SetText("#Nombre")
+        RichTextBoxcuerpo.Paste()
+        RichTextBoxcuerpo.Select()
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Clipboard.SetText("#Completo")
+        RichTextBoxcuerpo.Paste()
+        RichTextBoxcuerpo.Select()
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Clipboard.SetText("#DNI")
+        RichTextBoxcuerpo.Paste()
+        RichTextBoxcuerpo.Select()
+    End Sub
+
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        Clipboard.SetText("#Fecha")
+        RichTextBoxcuerpo.Paste()
+        RichTextBoxcuerpo.Select()
+    End Sub
+
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        Clipboard.SetText("#Empresa")
+        RichTextBoxcuerpo.Paste()
+        RichTextBoxcuerpo.Select()
+    End Sub
+
+    ''' <summary>
     ''' Page event that draws header, footer, page number and logo at the start of every page. The
     ''' title and date appear only while the shared contapag is 0, so it must be reset to 0 before
     ''' each new document or the title never prints.
