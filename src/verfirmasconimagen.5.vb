@@ -22,6 +22,23 @@ Partial Public Class verfirmasconimagen
     End Sub
 
     ''' <summary>
+    ''' The PDF button shown in place of Button5VFCI while CheckBoxreal is ticked; it runs the same
+    ''' export.
+    ''' </summary>
+    Private Sub ButtonREAL_Click(sender As Object, e As EventArgs) Handles ButtonREAL.Click
+        Button5_Click_1(sender, e)
+    End Sub
+
+    Private Sub CheckBox7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox7VFCI.CheckedChanged
+        If CheckBox7VFCI.Checked = True Then
+            ' CheckBox8VFCI stays unusable while CheckBox7VFCI is checked.
+            CheckBox8VFCI.Enabled = False
+        Else
+            CheckBox8VFCI.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Having this handler, even empty, stops the grid's default error dialog, so data errors pass
     ''' silently.
     ''' </summary>
