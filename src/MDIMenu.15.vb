@@ -168,12 +168,11 @@ Partial Public Class MDIMenu
         End If
     End Sub
     ''' <summary>
-    ''' Same steps, for VerLLamamientos. The double capital L must match in the check string and the
-    ''' button Name.
+    ''' Same steps, for VerDocumentosNet4, the screen of sent documents.
     ''' </summary>
     Private Sub VerDocumentosEnviadosToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles VerDocumentosEnviadosToolStripMenuItem.Click
-        Dim formulario As New VerLLamamientos
-        If VerFormAbierto("VerLLamamientos") = True Then
+        Dim formulario As New VerDocumentosNet4
+        If VerFormAbierto("VerDocumentosNet4") = True Then
             MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
         Else
             Cursor = Cursors.WaitCursor
@@ -184,11 +183,11 @@ Partial Public Class MDIMenu
             PanelContenedor.Controls.Add(formulario)
             formulario.Show()
             formulario.BringToFront()
-            NomForm = VerLLamamientos.Text
+            NomForm = VerDocumentosNet4.Text
             BotonArriba = New Button
             BotonArriba.AutoSize = True
             BotonArriba.Text = NomForm
-            BotonArriba.Name = "VerLLamamientos"
+            BotonArriba.Name = "VerDocumentosNet4"
             BotonArriba.Parent = FlowLayoutbotones
             BotonArriba.Dock = DockStyle.Left
             menuboton = New ContextMenuStrip()
