@@ -4,12 +4,14 @@ Imports System.Net
 Imports System.Text
 Imports System.Text.Json
 Imports System.Text.Json.Nodes
+Imports System.Text.Encodings.Web
 Imports System.Web
 
 Public Class HttpStandIn
     Private ReadOnly _listener As New HttpListener
     Private ReadOnly _carpeta As String
     Private _mensaje As Integer
+    Private Shared ReadOnly Json As New JsonSerializerOptions With {.Encoder = JavaScriptEncoder.UnsafeRelaxedJsonEscaping}
 
     Public Sub New(puerto As Integer, carpeta As String)
         _carpeta = carpeta
@@ -95,7 +97,7 @@ Public Class HttpStandIn
                 tipo = "text/plain"
                 Return "OK " & Valor(datos, "Estado")
             Case "/sendsms"
-                Return New JsonObject From {{"status", "sent"}, {"phone", Valor(datos, "phone")}, {"message", Valor(datos, "message")}}.ToJsonString()
+                Return New JsonObject From {{"status", "sent"}, {"phone", Valor(datos, "phone")}, {"message", Valor(datos, "message")}}.ToJsonString(Json)
             Case "/ows/rest/roomstatus"
                 Return RoomStatus()
         End Select
@@ -165,7 +167,7 @@ Public Class HttpStandIn
         If datos.ContainsKey("text") Then mensaje("text") = Valor(datos, "text")
         If datos.ContainsKey("caption") Then mensaje("caption") = Valor(datos, "caption")
         If metodo.Equals("sendDocument", StringComparison.OrdinalIgnoreCase) Then mensaje("document") = New JsonObject From {{"file_id", "doc" & n}}
-        Return New JsonObject From {{"ok", True}, {"result", mensaje}}.ToJsonString()
+        Return New JsonObject From {{"ok", True}, {"result", mensaje}}.ToJsonString(Json)
     End Function
 
     ''' <summary>
@@ -198,7 +200,7 @@ Public Class HttpStandIn
                 {"PAGINA", If(pagina = "", "1", pagina)}
             })
         Next
-        Return filas.ToJsonString()
+        Return filas.ToJsonString(Json)
     End Function
 
     Private Shared Function Elemento(lista As List(Of String), i As Integer) As String
@@ -216,7 +218,7 @@ Public Class HttpStandIn
                 habitaciones.Add(New JsonObject From {{"RoomNumber", partes(0).Trim()}, {"Status", partes(1).Trim()}})
             Next
         End If
-        Return New JsonObject From {{"RoomStatuses", habitaciones}}.ToJsonString()
+        Return New JsonObject From {{"RoomStatuses", habitaciones}}.ToJsonString(Json)
     End Function
 
 End Class
