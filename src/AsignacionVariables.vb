@@ -326,6 +326,9 @@ Public Module AsignacionVariables
     Public pregemp As String = ""
 
     ' Other values handed from one screen to another
+    Public Fichero As String = ""
+    Public VarEmpresa As String = ""
+    Public VerBuscarPT As Integer = 0
     Public ElValorEmpresa As String = ""
     Public IDParaImagenAg2 As String = ""
     Public NombreTrabIncid As String = ""

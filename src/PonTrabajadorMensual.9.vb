@@ -63,22 +63,22 @@ Partial Public Class PonTrabajadorMensual
             Select Case AsignacionVariables.valorEmpresa
 
                 Case "1"
-                    imgOriginal = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    imgOriginal = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     imgOriginal.SetAbsolutePosition(28, 790)
                     imgOriginal.ScalePercent(4)
                     document.Add(imgOriginal)
                 Case "3"
-                    imgOriginal = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    imgOriginal = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     imgOriginal.SetAbsolutePosition(28, 790)
                     imgOriginal.ScalePercent(4)
                     document.Add(imgOriginal)
                 Case "5"
-                    imgOriginal = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    imgOriginal = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     imgOriginal.SetAbsolutePosition(28, 790)
                     imgOriginal.ScalePercent(4)
                     document.Add(imgOriginal)
                 Case "6"
-                    imgOriginal = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    imgOriginal = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     imgOriginal.SetAbsolutePosition(25, 790)
                     imgOriginal.ScalePercent(4)
                     document.Add(imgOriginal)
@@ -87,16 +87,16 @@ Partial Public Class PonTrabajadorMensual
 
             Select Case AsignacionVariables.valorEmpresa
                 Case "3"
-                    imgOriginal = iTextSharp.text.Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                    imgOriginal = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                     imgOriginal.SetAbsolutePosition(0, 0)
                     imgOriginal.ScalePercent(26)
                     document.Add(imgOriginal)
-                    imgOriginal = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    imgOriginal = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     imgOriginal.SetAbsolutePosition(28, 25)
                     imgOriginal.ScalePercent(6)
                     document.Add(imgOriginal)
                 Case Else
-                    imgOriginal = iTextSharp.text.Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    imgOriginal = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     imgOriginal.SetAbsolutePosition(28, 25)
                     imgOriginal.ScalePercent(6)
                     document.Add(imgOriginal)
