@@ -30,18 +30,7 @@ Partial Public Class NuevaPeticion
     Dim nuevaID As Integer
     Dim SUMA As Integer
     Dim SUMA2 As Integer
-    Dim PrimerPed
     Dim nuevaIDX As Integer
-    ''' <summary>
-    ''' These DataTable fields are Nothing until assigned. Reading Rows or Columns before that
-    ''' throws a NullReferenceException.
-    ''' </summary>
-    Dim dt2 As DataTable
-    Dim dt8 As DataTable
-    Dim dtX As DataTable
-    Dim dt4R As DataTable
-    Dim dt4Rp As DataTable
-    Dim valorDoble
     Dim HorasDiaCalculo
     Dim FECHASERVER As Date
     Dim VarHABITAOHORAS
@@ -49,8 +38,6 @@ Partial Public Class NuevaPeticion
     Dim nuevaIDXt
     Dim nuevaIDpt
 
-    Dim maxpet
-    Dim Validar
     Private elidNP As listavvr
 
 End Class

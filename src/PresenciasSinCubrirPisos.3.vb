@@ -5,9 +5,6 @@ Imports Microsoft.Office.Interop
 Partial Public Class PresenciasSinCubrirPisos
     Inherits System.Windows.Forms.Form
 
-    Dim SUMA As Integer
-    Dim SUMA2 As Integer
-    Dim contaCOM2 As Integer
 
     Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1VPETTSC.Click
 
