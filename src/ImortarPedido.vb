@@ -17,6 +17,7 @@ Public Class ImortarPedido
     Dim vuelta As Integer = 0
     Dim vueltaPro As Integer = 0
     Dim todo = ""
+    Dim NOVOFECHA
 
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click

@@ -62,6 +62,17 @@ Public Sub New(items As List(Of KeyValuePair(Of Integer, String)))
     AddHandler Me.FormClosing, AddressOf ConfirmListFormListView_FormClosing
 End Sub
 
+' La lista que queda en pantalla: KeyValuePair(Of IdTrabajador, Trabajador)
+Public ReadOnly Property ListadoCopiados As List(Of KeyValuePair(Of Integer, String))
+    Get
+        Dim lista As New List(Of KeyValuePair(Of Integer, String))
+        For Each it As ListViewItem In lv.Items
+            lista.Add(New KeyValuePair(Of Integer, String)(CInt(it.SubItems(1).Text), it.Text))
+        Next
+        Return lista
+    End Get
+End Property
+
 Private Sub ConfirmListFormListView_FormClosing(sender As Object, e As FormClosingEventArgs)
     ' Callers only ever see OK or Cancel as the dialog result.
     If Me.DialogResult <> DialogResult.OK AndAlso Me.DialogResult <> DialogResult.Cancel Then

@@ -61,7 +61,7 @@ Public Class ModificarPeticion
 
 
         ' SUSTITUCION contracts skip these limits; only the start-date rule above applies.
-        If ResTipoContrato2 <> "SUSTITUCION" Then
+        If ResTipoContratoVPE <> "SUSTITUCION" Then
 
 
             ' Access 8 and 10 work within the 2-day window below. Everyone else may only move the

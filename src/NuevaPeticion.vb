@@ -37,6 +37,9 @@ Partial Public Class NuevaPeticion
 
     Dim nuevaIDXt
     Dim nuevaIDpt
+    Dim ResTrabajadorNP As String
+    Dim ResTrabajadorTTINP As String
+    Dim ResTipoContratoNP As String
 
     Private elidNP As listavvr
 

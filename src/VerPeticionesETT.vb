@@ -58,6 +58,8 @@ Partial Public Class VerPeticionesETT
     Private contaCOM2C As Integer = 0
     Private cell As DataGridViewCheckBoxCell
     Private FECHAPETI As String
+    Private CATVPE As String
+    Private CLIEVPE As String
     Private FechaSalida2 As String
     ''' <summary>
     ''' The same single-grid rule applies to this column.

@@ -119,7 +119,7 @@ Partial Public Class VerPeticionesPisos
                 Dim listaOrdenada As List(Of KeyValuePair(Of Integer, String)) = filasSeleccionadas.OrderBy(Function(k) k.Value).ToList()
                 Dim listaFinal As List(Of KeyValuePair(Of Integer, String))
 
-                Using frm As New ConfirmListFormListView(listaOrdenada, AsignacionVariables.FechaCopContINI, AsignacionVariables.FechaCopContFIN)
+                Using frm As New ListadoCopiados(listaOrdenada)
 
 
                     Dim res As DialogResult = frm.ShowDialog(Me)
@@ -159,8 +159,8 @@ Partial Public Class VerPeticionesPisos
                         ' contract row; both are copied from below.
                         Dim idpeticioncopiar As Integer = Trim(lin.Cells("IDPETICIONN4").Value)
                         Dim IDcontrato As Integer = Trim(lin.Cells("ID").Value)
-                        Dim docHORAENTRADA = Trim(lin.Cells("HORAENTRADA").Value)
-                        Dim docHORASALIDA = Trim(lin.Cells("HORASALIDA").Value)
+                        Dim docHORAENTRADA As Object = Trim(lin.Cells("HORAENTRADA").Value)
+                        Dim docHORASALIDA As Object = Trim(lin.Cells("HORASALIDA").Value)
                         Dim docIDCATEGORIA = Trim(lin.Cells("IDCATEGORIA").Value)
                         Dim docCATEGORIA = Trim(lin.Cells("CATEGORIA").Value).Trim
                         Dim docIDSUBCLIENTE = Trim(lin.Cells("IDSUBCLIENTE").Value)

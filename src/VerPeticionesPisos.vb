@@ -30,6 +30,11 @@ Partial Public Class VerPeticionesPisos
     Private elid As listavpp
     Private empseleccionadaguvpp
     Private primercentro
+    Private cadenita = "", cadenita3 = "", cadenita4 = "", VarIdcli
+    Private dtLimpia As DataTable
+    Private contaCOM2 As Integer = 0, SUMA, SUMA2 As Integer
+    Private totalMarca As Double = 0, totalConf As Double = 0
+    Private CLI2VPP, ResIDPadrePP, ResTipoContratoVPP, ResTrabajadorTTIVPP, ResTrabajadorVPP, NEXOVPP As String
     Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs)
         Dim valor1dia As String
         Dim valor2dia As String

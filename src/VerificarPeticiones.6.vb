@@ -176,7 +176,7 @@ Partial Public Class VerificarPeticiones
         If oldColumn IsNot Nothing Then
             ' Sort the same column again, reversing the SortOrder.
             If ((oldColumn Is newColumn) _
-                        AndAlso (DataGridView1VPADM.SortOrder = SortOrder.None)) Then
+                        AndAlso (DataGridView1VPADM.SortOrder = Windows.Forms.SortOrder.None)) Then
 
                 newSortOrder = ListSortDirection.Descending
             Else
@@ -193,10 +193,10 @@ Partial Public Class VerificarPeticiones
             ' Set the column header SortGlyphDirection.
             If newSortOrder = ListSortDirection.Ascending Then
                 newColumn.HeaderCell.SortGlyphDirection = _
-                    SortOrder.None
+                    Windows.Forms.SortOrder.None
             Else
                 newColumn.HeaderCell.SortGlyphDirection = _
-                    SortOrder.Ascending
+                    Windows.Forms.SortOrder.Ascending
             End If
         Catch ex As Exception
 

@@ -32,6 +32,11 @@ Partial Public Class presenciassincontrato
     Dim mensajeContra
     Dim mensajeContrat
     Dim mensajeContrapt
+    Dim mensajeContratptx
+    Dim valorEmpresaPS As String
+    Dim valorCentroPS As String
+    Dim Activatra As Integer
+    Dim llfechainicio, llfechafin, llcliente, llsubcliente, llhoraentrada, llhorafin, llcategoria
     ''' <summary>
     ''' Each DataTable is created once per form instance, so its rows and columns carry over between
     ''' loads unless they are cleared.
