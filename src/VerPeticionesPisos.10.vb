@@ -5,7 +5,7 @@ Partial Public Class VerPeticionesPisos
     ''' Applies all five filter boxes to the grid's view and then reapplies row colours, TIPO labels
     ''' and action icons to every row in the grid.
     ''' </summary>
-    Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs) Handles TextBox6.TextChanged
         Dim fi As String = ""
         ' Conditions are joined with AND, so each non-empty box narrows the result further. Worker
         ' id is matched exactly; the other boxes match substrings.

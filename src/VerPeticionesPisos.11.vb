@@ -11,7 +11,7 @@ Partial Public Class VerPeticionesPisos
     ''' each removed day), adding an agenda task and MODIFPETICIONES rows. Each statement commits on
     ''' its own, so an exit after a failed step leaves the earlier changes in place.
     ''' </summary>
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Dim TotalFilas, Texto2 As String
 
         Texto2 = ""

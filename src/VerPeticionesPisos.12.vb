@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class VerPeticionesPisos
     Inherits System.Windows.Forms.Form
 
-    Private Sub Buttonturnos_Click(sender As Object, e As EventArgs)
+    Private Sub Buttonturnos_Click(sender As Object, e As EventArgs) Handles Buttonturnos.Click
         If TextBox11PP.Text = "" Then
             MsgBox("No hay nungun cliente seleccionado")
         Else
@@ -61,7 +61,7 @@ Partial Public Class VerPeticionesPisos
         End If
     End Sub
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim empresas As String = ""
         Dim centros As String = ""
         Dim contador As Integer = 0
@@ -103,7 +103,7 @@ Partial Public Class VerPeticionesPisos
         End If
     End Sub
 
-    Private Sub ListBoxempguvpp_Click(sender As Object, e As EventArgs)
+    Private Sub ListBoxempguvpp_Click(sender As Object, e As EventArgs) Handles ListBoxempguvpp.Click
         Me.Cursor = Cursors.WaitCursor
         ' Company "1" opens this dialog before the centres are loaded.
         If elid.CampoOculto = "1" Then

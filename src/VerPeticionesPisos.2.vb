@@ -7,7 +7,7 @@ Partial Public Class VerPeticionesPisos
     ''' Restyles every row on each call but never resets a style first, so a colour from an earlier
     ''' pass stays unless a later rule in this loop overwrites it.
     ''' </summary>
-    Private Sub DataGridView1_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewVerPetPis.ColumnHeaderMouseClick
         Dim value As Object
 
         For Each row As DataGridViewRow In DataGridViewVerPetPis.Rows

@@ -20,7 +20,7 @@ Partial Public Class VerPeticionesPisos
     ''' colours each row and counts the daily-contract rows. Access level "7" must name a client
     ''' before anything is queried.
     ''' </summary>
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
 
 
         ListBox1.Visible = False

@@ -3,7 +3,7 @@ Partial Public Class VerPeticionesPisos
 
     Friend WithEvents Button1 As System.Windows.Forms.Button
 
-    Private Sub DateTimePicker1_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub DateTimePicker1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker1VPPIS.KeyPress
         If e.KeyChar = ChrW(13) Then
             ' Marks the Enter key as handled before focus moves on.
             e.Handled = True
@@ -11,7 +11,7 @@ Partial Public Class VerPeticionesPisos
         End If
     End Sub
 
-    Private Sub DateTimePicker2_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub DateTimePicker2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker2VPPIS.KeyPress
         If e.KeyChar = ChrW(13) Then
             e.Handled = True
             ' Mid turns Value into text using the current culture, so these positions assume

@@ -18,19 +18,19 @@ Partial Public Class VerPeticionesPisos
     Friend WithEvents ComboBox3 As ComboBox
 
 
-    Private Sub PictureBox5_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
         LeyendaPeticiones.Show()
     End Sub
 
     ''' <summary>
     ''' Every handler re-reads the centre from ComboBox2, so this value is only a convenience copy.
     ''' </summary>
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         valorCentroVPP = ComboBox2.SelectedValue
     End Sub
 
     'buscas cliente
-    Private Sub TextBox11_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox11_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox11PP.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
             Cursor = Cursors.WaitCursor
             ' An empty code runs no query and only moves focus to the name box. The cursor is
@@ -201,7 +201,7 @@ Partial Public Class VerPeticionesPisos
 
 
     'clicka cliente para centro de cliente
-    Private Sub ListBox3_Click(sender As Object, e As EventArgs)
+    Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3.Click
         ' The code chosen in ListBox3 drives both the name lookup and the sub-centre query below.
         CLIVPP = ListBox3.SelectedValue
         Cursor = Cursors.WaitCursor
@@ -328,7 +328,7 @@ Partial Public Class VerPeticionesPisos
     End Sub
 
 
-    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
         TopMost = True
         ' The search starts only from the fourth character and then re-queries on each change. For
         ' example, "Gar" does not search and "Garc" does.
@@ -376,21 +376,21 @@ Partial Public Class VerPeticionesPisos
     ''' leaving all three unchecked is allowed. Unchecking a box raises its handler, which does
     ''' nothing when unchecked, so the handlers do not loop.
     ''' </summary>
-    Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked = True Then
             CheckBox1.Checked = False
             CheckBoxPendientes.Checked = False
         End If
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxPendientes.CheckedChanged
         If CheckBoxPendientes.Checked = True Then
             CheckBox1.Checked = False
             CheckBox3.Checked = False
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked = True Then
             CheckBox3.Checked = False
             CheckBoxPendientes.Checked = False

@@ -5,7 +5,7 @@ Partial Public Class VerPeticionesPisos
 
 #Region "eventos cuadro de texto buscar clientes 2"
 
-    Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs) Handles TextBox8PP.TextChanged
         ' The search only runs from three characters on, so very short text does not query the
         ' whole client table.
         If Len(TextBox8PP.Text) > 2 Then
@@ -214,7 +214,7 @@ Partial Public Class VerPeticionesPisos
     ''' <summary>
     ''' Closes the two connections that every query in this form runs on.
     ''' </summary>
-    Private Sub VerPeticionesPisos_Closed(sender As Object, e As System.EventArgs)
+    Private Sub VerPeticionesPisos_Closed(sender As Object, e As System.EventArgs) Handles Me.Closed
         ConexionPrivavia.Close()
         ConexionSYDANIA.Close()
     End Sub
@@ -226,7 +226,7 @@ Partial Public Class VerPeticionesPisos
     ''' Confirms the wider on duty access and logs its reason, then reloads companies and centres
     ''' for whichever mode is now in force.
     ''' </summary>
-    Private Sub CheckBox6_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox6_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxguardia.CheckedChanged
         Me.Cursor = Cursors.WaitCursor
         If CheckBoxguardia.Checked = True Then
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", vbYesNo, "ESTA SEGURO ?")

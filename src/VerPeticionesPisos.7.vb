@@ -1,14 +1,14 @@
 Partial Public Class VerPeticionesPisos
     Inherits System.Windows.Forms.Form
 
-    Dim dt8p4 As DataTable
+    Dim dt8p4 As New DataTable
     Friend WithEvents TextBox3 As TextBox
     Friend WithEvents TextBox4 As TextBox
     Friend WithEvents TextBox6 As TextBox
     Friend WithEvents TextBox5 As TextBox
     Friend WithEvents TextBox7 As TextBox
 
-    Private Sub TextBox3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox3.TextChanged
         ' Each non-empty box appends one " and ..." condition and an empty box adds nothing. The
         ' subcliente clause is always written first, so busq can start with "and".
         Dim busq As String = ""

@@ -5,7 +5,7 @@ Partial Public Class VerPeticionesPisos
     ''' Rebuilds the row filter from the five text boxes and then restyles the rows the filter left
     ''' in the grid.
     ''' </summary>
-    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4.TextChanged
 
         ' Each optional condition starts with " and " so it can follow the client clause directly.
         Dim cadenaext As String = ""

@@ -8,7 +8,7 @@ Partial Public Class VerPeticionesPisos
     ''' Rebuilds the filter on dt8p4 from the five search boxes, then reapplies colours and labels
     ''' to the rows that remain.
     ''' </summary>
-    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
         ''BUSQUEDA MULTIPLE, SI HAS RELLENADO UN CAMPO BUSCA POR ESE, SI TIENEN MAS DE UNO, HAY QUE CONCATENARLOS
         Dim buscarfiltro = ""
         ''SUBCLIENTE

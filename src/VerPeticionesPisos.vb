@@ -20,12 +20,12 @@ Partial Public Class VerPeticionesPisos
     Friend WithEvents Labelselecemp As System.Windows.Forms.Label
     Friend WithEvents ButRepCont As System.Windows.Forms.Button
     Private WithEvents txt1 As System.Windows.Forms.TextBox
-    Private BotConfirma As System.Windows.Forms.DataGridViewImageColumn
-    Private BotMODIFICAR As System.Windows.Forms.DataGridViewImageColumn
-    Private BotELIMINAR As System.Windows.Forms.DataGridViewImageColumn
-    Private BotDIARIO As System.Windows.Forms.DataGridViewImageColumn
-    Private ConexionSYDANIA As SqlConnection
-    Private ConexionPrivavia As SqlConnection
+    Private BotConfirma As New System.Windows.Forms.DataGridViewImageColumn
+    Private BotMODIFICAR As New System.Windows.Forms.DataGridViewImageColumn
+    Private BotELIMINAR As New System.Windows.Forms.DataGridViewImageColumn
+    Private BotDIARIO As New System.Windows.Forms.DataGridViewImageColumn
+    Private ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+    Private ConexionPrivavia As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
 
     Private elid As listavpp
     Private empseleccionadaguvpp
@@ -35,7 +35,12 @@ Partial Public Class VerPeticionesPisos
     Private contaCOM2 As Integer = 0, SUMA, SUMA2 As Integer
     Private totalMarca As Double = 0, totalConf As Double = 0
     Private CLI2VPP, ResIDPadrePP, ResTipoContratoVPP, ResTrabajadorTTIVPP, ResTrabajadorVPP, NEXOVPP As String
-    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs)
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1VPPIS.ValueChanged
         Dim valor1dia As String
         Dim valor2dia As String
         Dim valor1mes As String
@@ -72,7 +77,7 @@ Partial Public Class VerPeticionesPisos
         End If
         Return False
     End Function
-    Private Sub DateTimePicker2_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub DateTimePicker2_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker2VPPIS.ValueChanged
         Dim valor1dia As String
         Dim valor2dia As String
         Dim valor1mes As String
@@ -154,7 +159,7 @@ Partial Public Class VerPeticionesPisos
         End If
 
     End Sub
-    Private Sub VerPeticionesPisos_Load(sender As Object, e As EventArgs)
+    Private Sub VerPeticionesPisos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         If VarAcceso = "10" Or IDEmpleado = "528" Then
             Buttonexcluir.Visible = True
@@ -410,7 +415,7 @@ Partial Public Class VerPeticionesPisos
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ListBox1_Click(sender As Object, e As EventArgs)
+    Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1.Click
 
         ResTrabajadorTTIVPP = ListBox1.SelectedValue
         TextBox1.Text = ResTrabajadorTTIVPP
