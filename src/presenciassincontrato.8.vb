@@ -348,4 +348,819 @@ Partial Public Class presenciassincontrato
         End Try
     End Function
 
+    ''' <summary>
+    ''' Cover button, as in PresenciasSinCubrirPisos: the ticked presences become a contract
+    ''' request for the chosen worker. The list is then reloaded with this screen's own search.
+    ''' </summary>
+    Public Sub Button1PRESC_Click(sender As Object, e As EventArgs) Handles Button1PRESC.Click
+
+        TopMost = True
+
+        ' These are Object, so the trimmed cell values stay strings and the comparisons below are
+        ' textual.
+        Dim idcliente, subcliente, idcategoria, fechainicio, horaentrada, horasalida, nomtrabajador, IDseguro As Object
+        Dim horascontrato, horascontraton2, iddptosel, sumahoras As Decimal
+
+        Dim cuentamensj As Integer = 0
+
+        Dim idclienteseg, subclienteseg, idcategoriaseg, fechainicioseg, Fechafin, fechafinseg, horaentradaseg, horasalidaseg, nomtrabajadorseg As Object
+
+        Dim elementos As Integer = 0
+
+        ' The earliest start begins far in the future and the latest end far in the past, so the
+        ' first row read replaces both. Day and month are both 1, so the parse does not depend on
+        ' the culture's date order.
+        Dim fechainiciomenor As Date = CDate("1/1/2921")
+        Dim fechafinmayor As Date = CDate("1/1/2000")
+
+        Dim seguro As Object
+        Dim trabajador As String = ""
+        Dim trabajadorseg As String = ""
+        Dim empresa As String = ""
+        Dim centro As String = ""
+        Dim cliente2 As String = ""
+        Dim subcliente2 As String = ""
+        Dim categoria As String = ""
+        Dim horascontratoseg As Decimal
+
+        Dim contadorpresc As Integer = 0
+
+        DataGridView1VPETTSC.Select()
+        Dim contadortrabajador As Integer = 0
+        Dim restatrabajadosID As Integer = 0
+
+        For Each Fila As DataGridViewRow In DataGridView1VPETTSC.Rows
+            ' A tick box that was never touched holds Nothing, which reads as False.
+            If Fila.Cells("Selpc").Value Then
+                If Not Fila.Cells("IDTRABAJADOR").Value Is DBNull.Value Then
+                    contadortrabajador = contadortrabajador + 1
+                End If
+
+            End If
+        Next
+
+        For Each Fila As DataGridViewRow In DataGridView1VPETTSC.Rows
+            If Fila.Cells("Selpc").Value Then
+
+                fechainicioseg = Trim(Fila.Cells("fechainicio").Value)
+                horaentradaseg = Trim(Fila.Cells("horaentrada").Value)
+
+                ' The previous values are still unset on the first selected row, so both checks
+                ' only act from the second row on. Two rows with the same date and entry time
+                ' count as a duplicate request.
+                If fechainicio = fechainicioseg And horaentrada = horaentradaseg Then
+                    MsgBox("Ya has seleccionada una peticion igual", vbCritical)
+                    VarDeVuelta = 0
+                    Exit Sub
+                End If
+
+                If fechainicio = fechainicioseg Then
+                    ' Hours of consecutive selected rows on the same date are added together, and
+                    ' more than 8 stops the operation. Example: 5 h followed by 4 h on one day
+                    ' gives 9 and is rejected.
+                    sumahoras = sumahoras + Trim(Fila.Cells("horas").Value)
+
+                    If sumahoras > 8 Then
+                        MsgBox("Ya has seleccionada presencias que suman mas de 8 horas en el mismo dia", vbCritical)
+                        VarDeVuelta = 0
+                        Exit Sub
+
+                    End If
+
+                End If
+
+                horaentrada = horaentradaseg
+
+                fechainicio = fechainicioseg
+
+                ' The total restarts from this row's hours, so the 8-hour limit is applied to each
+                ' pair of neighbouring rows on one date.
+                sumahoras = Trim(Fila.Cells("horas").Value)
+            End If
+        Next
+
+        For Each Fila As DataGridViewRow In DataGridView1VPETTSC.Rows
+            If Fila.Cells("Selpc").Value Then
+                contadorpresc = contadorpresc + 1
+                IDseguro = Trim(Fila.Cells("ID").Value)
+
+                VatIDPC = Trim(Fila.Cells("ID").Value)
+
+                If Not Fila.Cells("IDTRABAJADOR").Value Is DBNull.Value Then
+                    trabajador = Trim(Fila.Cells("IDTRABAJADOR").Value)
+                    nomtrabajador = Trim(Fila.Cells("TRABAJADOR").Value)
+
+                    If restatrabajadosID > 0 Then
+                        contadortrabajador = contadortrabajador - 1
+
+                        For trawa As Integer = 0 To contadortrabajador
+                            If varnomtraID(trawa) <> Trim(Fila.Cells("IDTRABAJADOR").Value) And varnomtraID(trawa) IsNot Nothing Then
+                                varnomtraID(restatrabajadosID) = Trim(Fila.Cells("IDTRABAJADOR").Value)
+                                varnomtraNom(restatrabajadosID) = Trim(Fila.Cells("TRABAJADOR").Value)
+                                restatrabajadosID = restatrabajadosID + 1
+
+                            End If
+                        Next
+
+                    Else
+                        varnomtraID(restatrabajadosID) = Trim(Fila.Cells("IDTRABAJADOR").Value)
+                        varnomtraNom(restatrabajadosID) = Trim(Fila.Cells("TRABAJADOR").Value)
+
+                        restatrabajadosID = restatrabajadosID + 1
+
+                    End If
+
+                End If
+            End If
+        Next
+
+
+        ' With nothing ticked, the handler stops before any dialog or database work.
+        If contadorpresc = 0 Then
+            MsgBox("No has seleccionado ningún registro", vbCritical)
+            VarDeVuelta = 0
+            Exit Sub
+        End If
+
+        ' IDseguro holds the last selected row's ID from the loop above, so this pass looks for a
+        ' worker on any of the other selected rows.
+        For Each Fila As DataGridViewRow In DataGridView1VPETTSC.Rows
+            If Fila.Cells("Selpc").Value Then
+                seguro = Trim(Fila.Cells("ID").Value)
+                If IDseguro = seguro Then
+                    Continue For
+                Else
+                    If Not Fila.Cells("IDTRABAJADOR").Value Is DBNull.Value Then
+                        trabajadorseg = Trim(Fila.Cells("IDTRABAJADOR").Value)
+                        nomtrabajadorseg = Trim(Fila.Cells("TRABAJADOR").Value)
+
+
+                    End If
+
+                End If
+            End If
+        Next
+
+        ' No selected row has a worker, so one must be picked. An empty SYDANIATraPC after the dialog
+        ' ends the operation with nothing written.
+        If trabajador = "" And trabajadorseg = "" Then
+            PonTrabajadorPC.ShowDialog()
+
+            If SYDANIATraPC = "" Then
+                Exit Sub
+            End If
+
+
+
+        End If
+
+        For Each Fila As DataGridViewRow In DataGridView1VPETTSC.Rows
+            If Fila.Cells("Selpc").Value Then
+
+                empresa = Trim(Fila.Cells("EMPRESA").Value)
+                centro = Trim(Fila.Cells("CENTRO").Value)
+                cliente2 = Trim(Fila.Cells("CLIENTE2").Value)
+                subcliente2 = Trim(Fila.Cells("SUBCLIENTE2").Value)
+                categoria = Trim(Fila.Cells("CATEGORIA").Value)
+
+                IDseguro = Trim(Fila.Cells("ID").Value)
+
+                idcliente = Trim(Fila.Cells("IDCLIENTE").Value)
+                subcliente = Trim(Fila.Cells("IDSUBCLIENTE").Value)
+                idcategoria = Trim(Fila.Cells("IDCATEGORIA").Value)
+                fechainicio = Trim(Fila.Cells("FECHAINICIO").Value)
+                Fechafin = Trim(Fila.Cells("FECHAFIN").Value)
+                horaentrada = Trim(Fila.Cells("HORAENTRADA").Value)
+                horasalida = Trim(Fila.Cells("HORASALIDA").Value)
+                horascontrato = Trim(Fila.Cells("HORAS").Value)
+                horascontraton2 = Trim(Fila.Cells("HORAS").Value)
+                iddptosel = Trim(Fila.Cells("Iddpto").Value)
+
+
+                PedidoPor = Trim(Fila.Cells("PEDIDOPOR").Value)
+
+
+                If Not Fila.Cells("IDTRABAJADOR").Value Is DBNull.Value Then
+                    trabajador = Trim(Fila.Cells("IDTRABAJADOR").Value)
+                    nomtrabajador = Trim(Fila.Cells("TRABAJADOR").Value)
+
+                End If
+
+                cuentamensj = cuentamensj + 1
+
+
+                If fechainicio < fechainiciomenor Then fechainiciomenor = fechainicio
+                If Fechafin > fechafinmayor Then fechafinmayor = Fechafin
+
+
+                ' Only the first selected row is read here. Its ID stays in IDseguro so the next
+                ' loop skips it and compares every other row with it.
+                Exit For
+
+            End If
+        Next
+
+        For Each Fila As DataGridViewRow In DataGridView1VPETTSC.Rows
+            If Fila.Cells("Selpc").Value Then
+
+                seguro = Trim(Fila.Cells("ID").Value)
+                If IDseguro = seguro Then
+                    Continue For
+                Else
+
+                    idclienteseg = Trim(Fila.Cells("IDCLIENTE").Value)
+                    subclienteseg = Trim(Fila.Cells("IDSUBCLIENTE").Value)
+                    idcategoriaseg = Trim(Fila.Cells("IDCATEGORIA").Value)
+                    fechainicioseg = Trim(Fila.Cells("FECHAINICIO").Value)
+                    fechafinseg = Trim(Fila.Cells("FECHAFIN").Value)
+                    horaentradaseg = Trim(Fila.Cells("HORAENTRADA").Value)
+                    horasalidaseg = Trim(Fila.Cells("HORASALIDA").Value)
+                    horascontratoseg = Trim(Fila.Cells("HORAS").Value)
+                    iddptosel = Trim(Fila.Cells("Iddpto").Value)
+
+                    If Not Fila.Cells("IDTRABAJADOR").Value Is DBNull.Value Then
+                        trabajadorseg = Trim(Fila.Cells("IDTRABAJADOR").Value)
+                        nomtrabajadorseg = Trim(Fila.Cells("TRABAJADOR").Value)
+
+                    End If
+                    If fechainicioseg < fechainiciomenor Then fechainiciomenor = fechainicioseg
+                    If fechafinseg > fechafinmayor Then fechafinmayor = fechafinseg
+                    cuentamensj = cuentamensj + 1
+                    ' horascontrato becomes the total of all selected rows and is stored as
+                    ' HORASCONTRATO, while horascontraton2 keeps the first row's hours for the
+                    ' horas column. Example: rows of 4, 4 and 6 hours give 14 and 4.
+                    horascontrato = horascontrato + horascontratoseg
+                    ' Each row is compared with the one before it, so either all selected rows
+                    ' share client, subclient and category or nothing is created.
+                    If idclienteseg <> idcliente Or subclienteseg <> subcliente Or idcategoriaseg <> idcategoria Then
+                        MsgBox("Cliente, subcliente o categoría distintos. Estos campos deben ser iguales", vbCritical)
+                        VarDeVuelta = 0
+                        Exit Sub
+                    End If
+
+                    ' Two different assigned workers among the selected rows force an explicit
+                    ' choice. The dialog repeats until the user accepts the name, and an empty
+                    ' choice cancels the whole operation.
+                    If trabajadorseg <> trabajador And trabajadorseg <> "" And trabajador <> "" Then
+
+                        trabajadorseg = ""
+                        nomtrabajadorseg = ""
+
+                        SelecTrabajador.ShowDialog()
+                        trabajadorseg = IDSelecPSC
+
+                        nomtrabajadorseg = NomSelecPSC
+
+                        Do While MsgBox("Se va hacer el contrato a nombre de " & nomtrabajadorseg, vbYesNo, "¿Es correcto?") = vbNo
+
+                            trabajadorseg = ""
+                            nomtrabajadorseg = ""
+
+                            SelecTrabajador.ShowDialog()
+                            trabajadorseg = IDSelecPSC
+                            nomtrabajadorseg = NomSelecPSC
+
+                        Loop
+
+                        If trabajadorseg = "" Then
+                            MsgBox("No se ha seleccionado ningun trabajador. Operacion cancelada", vbCritical)
+                            Exit Sub
+
+                        End If
+
+                    End If
+
+                    ' A selected row on the same date as the row before it is taken off the day
+                    ' count when this time test holds, so two shifts on one day count as one
+                    ' contract day.
+                    If (horaentradaseg < horasalida Or horasalidaseg > horaentrada) And fechainicioseg = fechainicio Then
+
+                        cuentamensj = cuentamensj - 1
+
+
+                    End If
+                    ' Each row is checked only against the previous selected row, so overlap
+                    ' detection relies on rows being sorted by date and entry time, as the reload
+                    ' query below orders them. Times are compared as text, which orders correctly
+                    ' only for zero-padded values such as "09:00" and "10:00".
+                    If fechainicioseg = fechainicio And (horaentradaseg = horaentrada Or horasalidaseg = horasalida Or (horaentradaseg > horaentrada And horasalida > horaentradaseg)) Then
+                        MsgBox("Se solapan las fechas o las horas en las presencias, haz la selección correcta", vbCritical)
+                        VarDeVuelta = 0
+                        Exit Sub
+
+                    End If
+                    ' The current row becomes the reference for the next one. After the loop these
+                    ' hold the last selected row's times, which go into the new contract record.
+                    horaentrada = horaentradaseg
+                    horasalida = horasalidaseg
+                    fechainicio = fechainicioseg
+                    idcliente = idclienteseg
+                    subcliente = subclienteseg
+                    idcategoria = idcategoriaseg
+
+                End If
+            End If
+
+
+        Next
+
+
+' Editing a date jumps back here so the span and day-count checks run again on the new range. Text
+' that is not a date throws when assigned to a Date variable.
+Inicia_contrato_Cv:
+        Dim contrainicio As String = "1/1/2000"
+        Dim contrafin As String = "1/1/2000"
+
+        ' The day span is inclusive, so a contract from the 3rd to the 5th gives 2 + 1 = 3 days.
+        ' Spans below 1 or above 31 days are rejected before anything is written.
+        Dim cuenta As Long = DateDiff("d", fechainiciomenor, fechafinmayor, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
+
+        If cuenta <= 0 Or cuenta > 31 Then
+            MsgBox("Las fechas no son correctas", vbCritical)
+            VarDeVuelta = 0
+            Exit Sub
+        End If
+
+        ' cuentamensj holds one per selected row, less one for each extra shift on a date already
+        ' counted. A span that differs from it means there are gaps: selecting the 1st and the 3rd
+        ' gives a span of 3 against 2 days, so the user confirms or edits the range.
+        If cuenta <> cuentamensj Then
+            If MsgBox("No son dias seguidos, por lo tanto, ¿quieres hacer un contrato desde el dia " & fechainiciomenor & " hasta el dia " & fechafinmayor, vbYesNo, "¿Lo creamos?") = vbNo Then
+                If MsgBox("¿Quieres iniciar el contrato el dia " & fechainiciomenor & "?", vbYesNo, "¿Es correcto?") = vbNo Then
+                    contrainicio = InputBox("Pon la nueva fecha inicio de contrato en el formato dd/mm/yyyy", "Nueva fecha")
+
+                    ' An empty answer keeps the current start and goes on to ask for the end date.
+                    ' Typing the preset "1/1/2000" cancels.
+                    If contrainicio <> "1/1/2000" And contrainicio <> "" Then
+                        fechainiciomenor = contrainicio
+                        GoTo Inicia_contrato_Cv
+
+                    ElseIf contrainicio = "1/1/2000" Then
+                        Me.Cursor = Cursors.Default
+                        VarDeVuelta = 0
+                        Exit Sub
+
+                    End If
+
+                End If
+
+                contrafin = InputBox("Pon la fecha fin de contrato en el formato dd/mm/yyyy", "Nueva fecha")
+
+                If contrafin <> "1/1/2000" And contrafin <> "" Then
+                    fechafinmayor = contrafin
+                    GoTo Inicia_contrato_Cv
+                ElseIf contrafin = "1/1/2000" Then
+                    Me.Cursor = Cursors.Default
+                    VarDeVuelta = 0
+                    Exit Sub
+                End If
+
+            End If
+
+        End If
+
+        If MsgBox("¿Quieres iniciar el contrato el dia " & fechainiciomenor & "?", vbYesNo, "¿Es correcto?") = vbNo Then
+            contrainicio = InputBox("Pon la nueva fecha inicio de contrato en el formato dd/mm/yyyy", "Nueva fecha")
+            ' Here both an empty answer and "1/1/2000" cancel the operation.
+            If contrainicio <> "1/1/2000" And contrainicio <> "" Then
+                fechainiciomenor = contrainicio
+                GoTo Inicia_contrato_Cv
+            ElseIf contrainicio = "1/1/2000" Or contrainicio = "" Then
+                Me.Cursor = Cursors.Default
+                VarDeVuelta = 0
+                Exit Sub
+            End If
+
+        End If
+
+
+        If MsgBox("¿Quieres finalizar el contrato el dia " & fechafinmayor & "?", vbYesNo, "¿Es correcto?") = vbNo Then
+
+            contrafin = InputBox("Pon la nueva fecha fin de contrato en el formato dd/mm/yyyy", "Nueva fecha")
+
+            ' An empty answer keeps the proposed end date and continues.
+            If contrafin <> "1/1/2000" And contrafin <> "" Then
+                fechafinmayor = contrafin
+
+                GoTo Inicia_contrato_Cv
+            End If
+        End If
+
+        If CStr(fechainiciomenor) = "" Or CStr(fechafinmayor) = "" Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+
+Crea_nueva_peticionpc:
+
+        Dim cmd9 As SqlCommand
+        Dim adp9 As SqlDataAdapter
+        Dim dt9 As DataTable
+
+        cmd9 = New SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", ConexionPrivavia)
+        adp9 = New SqlDataAdapter(cmd9)
+        dt9 = New DataTable
+
+        Try
+
+            adp9.Fill(dt9)
+
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener el ID maximo", vbCritical)
+            Me.Cursor = Cursors.Default
+            VarDeVuelta = 0
+            Exit Sub
+
+        End Try
+
+        ' ID, IDPADRE and NEXO are each the current column maximum plus one. On an empty table MAX
+        ' returns NULL and the conversion throws.
+        nuevaIDpc = CStr(dt9.Rows(0)("ID"))
+
+        nuevaIDpc = nuevaIDpc + 1
+
+        Dim cmd9B As SqlCommand
+        Dim adp9B As SqlDataAdapter
+        Dim dt9B As DataTable
+
+        cmd9B = New SqlCommand(" SELECT MAX(IDPADRE) IDPADRE FROM Restauracion", ConexionPrivavia)
+        adp9B = New SqlDataAdapter(cmd9B)
+        dt9B = New DataTable
+
+        Try
+
+            adp9B.Fill(dt9B)
+
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener el IDPADRE maximo", vbCritical)
+            Me.Cursor = Cursors.Default
+            VarDeVuelta = 0
+            Exit Sub
+
+        End Try
+
+        ' The same IDPADRE and NEXO are written to the new record and to every selected shift
+        ' below. That shared pair is what links the shifts to the contract.
+        nuevaIDptpc = CStr(dt9B.Rows(0)("IDPADRE"))
+
+        nuevaIDptpc = nuevaIDptpc + 1
+        VarIDMULTIPLE = nuevaIDptpc
+
+
+        Dim cmd9C As SqlCommand
+        Dim adp9C As SqlDataAdapter
+        Dim dt9C As DataTable
+
+        cmd9C = New SqlCommand(" SELECT MAX(NEXO) NEXO FROM Restauracion", ConexionPrivavia)
+        adp9C = New SqlDataAdapter(cmd9C)
+        dt9C = New DataTable
+
+        Try
+
+            adp9C.Fill(dt9C)
+
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener el NEXO maximo", vbCritical)
+            Me.Cursor = Cursors.Default
+            VarDeVuelta = 0
+            Exit Sub
+
+        End Try
+
+        ' When VarDeVuelta is 1, the worker comes from SYDANIATraPC and NomTraPC. Any other value uses
+        ' the worker read from the selected rows.
+        If VarDeVuelta = 1 Then
+
+            trabajadorseg = SYDANIATraPC
+            nomtrabajadorseg = NomTraPC
+
+        Else
+            trabajadorseg = trabajador
+            nomtrabajadorseg = nomtrabajador
+
+
+        End If
+
+        ' VarDeVuelta goes back to 0 so the next run does not start with the dialog's result.
+        VarDeVuelta = 0
+
+        nuevaIDXtpc = CStr(dt9C.Rows(0)("NEXO"))
+
+        nuevaIDXtpc = nuevaIDXtpc + 1
+
+        Dim cmd4pc3 As SqlCommand
+        Dim adp4pc3 As SqlDataAdapter
+        Dim dt4pc3 As DataTable
+
+        ' One 'DIARIO' record covers the whole range from the earliest start to the latest end.
+        ' HORAENTRADA2, HORASALIDA2, HORAS2 and HORASCONTRATO2 reuse the parameters of their
+        ' first-set columns.
+        cmd4pc3 = New SqlCommand("INSERT INTO Restauracion (ID, FECHAINICIO, FECHAFIN, FECHARECEPCION, HORAENTRADA, HORASALIDA, RECIBIDOPOR, 
+         IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CLIENTE, SUBCLIENTE, CATEGORIA, pedidopor, CONFIRMADO,RESUELTA,
+         MODIFICADA, CONTABILIZADA, IDPADRE,TIPOCONTRATO, horas, EMPRESA, CENTRO, HORASCONTRATO,DEPARTAMENTO, NEXO,trabajador,idtrabajador,HORAENTRADA2, 
+         HORASALIDA2,HORAS2,LETRACONTRATO, FORMAPEDIDO , DNI , HORASCONTRATO2,IDDPTO,version) 
+         VALUES(@id,@fechainicio,@fechafin,@fecharecepcion,@horaentrada,
+         @horasalida,@recibidopor,
+         @idcliente,@idsubcliente,@idcategoria,@cliente,@subcliente,@categoria,
+         @pedidopor,'S' ,'N','N','N',@idpadre,'DIARIO',
+         @param1,@empresa,@centro,@param2,@departamento,@nexo,@trabajador,
+         @idtrabajador, @horaentrada,@horasalida, @param1, 'D','GSH VIPS', @dni ,@param2, @iddpto
+         ,@version)", ConexionPrivavia)
+        adp4pc3 = New SqlDataAdapter(cmd4pc3)
+        dt4pc3 = New DataTable
+
+
+        cmd4pc3.Parameters.AddWithValue("@param1", horascontraton2)
+        cmd4pc3.Parameters.AddWithValue("@param2", horascontrato)
+        cmd4pc3.Parameters.AddWithValue("@id", CStr(nuevaIDpc))
+        cmd4pc3.Parameters.AddWithValue("@fechainicio", CStr(fechainiciomenor))
+        cmd4pc3.Parameters.AddWithValue("@fechafin", CStr(fechafinmayor))
+        cmd4pc3.Parameters.AddWithValue("@fecharecepcion", CStr(Date.Now))
+        cmd4pc3.Parameters.AddWithValue("@horaentrada", CStr(horaentrada))
+        cmd4pc3.Parameters.AddWithValue("@horasalida", CStr(horasalida))
+        cmd4pc3.Parameters.AddWithValue("@recibidopor", Trim(NOMBREACCESO))
+        cmd4pc3.Parameters.AddWithValue("@idcliente", CStr(idcliente))
+        cmd4pc3.Parameters.AddWithValue("@idsubcliente", CStr(subcliente))
+        cmd4pc3.Parameters.AddWithValue("@idcategoria", CStr(idcategoria))
+        cmd4pc3.Parameters.AddWithValue("@cliente", cliente2)
+        cmd4pc3.Parameters.AddWithValue("@subcliente", subcliente2)
+        cmd4pc3.Parameters.AddWithValue("@categoria", categoria)
+        cmd4pc3.Parameters.AddWithValue("@pedidopor", If(PedidoPor, ""))
+        cmd4pc3.Parameters.AddWithValue("@idpadre", CStr(nuevaIDptpc))
+        cmd4pc3.Parameters.AddWithValue("@empresa", empresa)
+        cmd4pc3.Parameters.AddWithValue("@centro", centro)
+        cmd4pc3.Parameters.AddWithValue("@departamento", If(Dpto, ""))
+        cmd4pc3.Parameters.AddWithValue("@nexo", CStr(nuevaIDXtpc))
+        cmd4pc3.Parameters.AddWithValue("@trabajador", CStr(nomtrabajadorseg))
+        cmd4pc3.Parameters.AddWithValue("@idtrabajador", trabajadorseg)
+        cmd4pc3.Parameters.AddWithValue("@dni", If(DNI, ""))
+        cmd4pc3.Parameters.AddWithValue("@iddpto", CStr(iddptosel))
+        cmd4pc3.Parameters.AddWithValue("@version", If(VERSIONsgt, ""))
+        ' Fill runs the INSERT and no rows come back. This call is outside a Try, so a database
+        ' error here propagates out of the handler.
+        adp4pc3.Fill(dt4pc3)
+
+        mensajeContra = "Se ha creado un contrato de " & cuenta & " dias del trabajador " & vbLf & nomtrabajadorseg & " de " & categoria & " con los siguientes dias y horas: " & vbLf & vbLf & ""
+        mensajeContrat = "Hola, turnos para " & cliente2 & " : "
+
+        For Each Fila As DataGridViewRow In DataGridView1VPETTSC.Rows
+            If Fila.Cells("Selpc").Value Then
+                seguro = Trim(Fila.Cells("ID").Value)
+
+                Try
+
+                    Dim cmd4pc As SqlCommand
+                    Dim adp4pc As SqlDataAdapter
+                    Dim dt4pc As DataTable
+
+                    ' Every selected shift is marked confirmed and not resolved, and gets the
+                    ' chosen worker and the shared NEXO and IDPADRE. Rows updated before a failure
+                    ' stay updated, and the contract inserted above is kept.
+                    cmd4pc = New SqlCommand("update Restauracion
+                                                    set trabajador =@trabajador, idtrabajador =@idtrabajador, 
+                                                    resuelta='N', confirmado='S', nexo = @nexo, idpadre = @idpadre,
+                                                    cantidad = '1',  DNI = @dni,RECIBIDOPOR = @recibidopor,
+                                                    FECHARECEPCION = @fecharecepcion,pedidopor = @pedidopor,LETRACONTRATO = 'D',
+                                                    tipocontrato = 'DIARIO DE CONTRATO',DEPARTAMENTO = @departamento,FORMAPEDIDO = 'GSH VIPS'
+
+                                                    from Restauracion
+                                                    where id = @id ", ConexionPrivavia)
+                    cmd4pc.Parameters.AddWithValue("@trabajador", CStr(nomtrabajadorseg))
+                    cmd4pc.Parameters.AddWithValue("@idtrabajador", trabajadorseg)
+                    cmd4pc.Parameters.AddWithValue("@nexo", CStr(nuevaIDXtpc))
+                    cmd4pc.Parameters.AddWithValue("@idpadre", CStr(nuevaIDptpc))
+                    cmd4pc.Parameters.AddWithValue("@dni", If(DNI, ""))
+                    cmd4pc.Parameters.AddWithValue("@recibidopor", Trim(NOMBREACCESO))
+                    cmd4pc.Parameters.AddWithValue("@fecharecepcion", CStr(Date.Now))
+                    cmd4pc.Parameters.AddWithValue("@pedidopor", If(PedidoPor, ""))
+                    cmd4pc.Parameters.AddWithValue("@departamento", If(Dpto, ""))
+                    cmd4pc.Parameters.AddWithValue("@id", CStr(seguro))
+                    adp4pc = New SqlDataAdapter(cmd4pc)
+                    dt4pc = New DataTable
+
+                    adp4pc.Fill(dt4pc)
+
+
+                Catch ex As Exception
+                    MsgBox("Error al actualizar las presencias", vbCritical)
+                    Exit Sub
+                End Try
+
+                Dim cmd4pca As SqlCommand
+                Dim adp4pca As SqlDataAdapter
+                Dim dt4pca As DataTable
+
+                ' The shift is read back so the summary shows the stored values. Mid keeps the
+                ' first 10 characters, which is the date part of the text.
+                cmd4pca = New SqlCommand("select fechainicio,fechafin,horaentrada,horasalida,horas from Restauracion
+                                                    where id = @id ", ConexionPrivavia)
+                cmd4pca.Parameters.AddWithValue("@id", CStr(seguro))
+                adp4pca = New SqlDataAdapter(cmd4pca)
+                dt4pca = New DataTable
+
+                adp4pca.Fill(dt4pca)
+
+                Dim mensajecontraini As String = Mid(dt4pca.Rows(0)("fechainicio"), 1, 10)
+                Dim mensajecontrafin As String = Mid(dt4pca.Rows(0)("fechafin"), 1, 10)
+                Dim mensajeconhorai As String = Trim(dt4pca.Rows(0)("horaentrada"))
+                Dim mensajeconhoraf As String = Trim(dt4pca.Rows(0)("horasalida"))
+                Dim nhoras As String = Trim(dt4pca.Rows(0)("horas"))
+
+                mensajeContra = mensajeContra & mensajecontraini & " de " & mensajeconhorai & " hasta las " & mensajeconhoraf & " con " & nhoras & " horas" & vbLf & ""
+
+            End If
+        Next
+
+        mensajeContrat = mensajeContrat & ". ¿ok? Confirmame lo antes posible"
+
+        Dim cmd5pc As SqlCommand
+        Dim dt5pc As DataTable
+        Dim adp5pc As SqlDataAdapter
+
+        ' The start date is checked against the database server's clock, not the local one.
+        cmd5pc = New SqlCommand("SELECT TOP 1 GETDATE() AS FECHASERVER FROM RESTAURACION ", ConexionPrivavia)
+        dt5pc = New DataTable
+        adp5pc = New SqlDataAdapter(cmd5pc)
+
+        Try
+
+            adp5pc.Fill(dt5pc)
+
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener la fecha del servidor", vbCritical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+
+        Dim fechaserver As String = CStr(dt5pc.Rows(0)("FECHASERVER"))
+
+        ' Text positions 1-2, 4-5 and 7-10 are cut out of the date. With the dd/mm/yyyy format the
+        ' prompts ask for, 15/03/2024 gives 15, 03 and 2024.
+        Dim añopc As String = Mid(fechainiciomenor, 1, 2)
+        Dim mespc As String = Mid(fechainiciomenor, 4, 2)
+        Dim diapc As String = Mid(fechainiciomenor, 7, 4)
+        ' The pieces are joined in reverse into a number that sorts like a calendar, so 15/03/2024
+        ' becomes 20240315. fecha2pc rebuilds the dd/mm/yyyy text for the alerts.
+        Dim contra14pc As Integer = diapc & mespc & añopc
+        Dim fecha2pc As String = añopc & "/" & mespc & "/" & diapc
+
+
+        Dim hora1pc As Integer = 0
+        Dim min1pc As Integer = 0
+        Dim hora2pc As Integer = 0
+        Dim min2pc As Integer = 0
+
+
+        añopc = Mid(fechaserver, 1, 2)
+        mespc = Mid(fechaserver, 4, 2)
+        diapc = Mid(fechaserver, 7, 4)
+
+        hora2pc = Mid(horaentrada, 1, 2)
+        min2pc = Mid(horasalida, 4, 2)
+
+
+        Dim fechahoraactualvbPC As Date
+        Dim fechahoraactualvbstrPC As String
+
+
+        fechahoraactualvbPC = CDate(fechaserver)
+        ' TimeOfDay.ToString gives "hh:mm:ss", so positions 1-2 are the hour and 4-5 are the
+        ' minutes.
+        fechahoraactualvbstrPC = fechahoraactualvbPC.TimeOfDay.ToString   'Formato  "18:39:26"
+        min1pc = Mid(fechahoraactualvbstrPC, 4, 2)
+        hora1pc = Mid(fechahoraactualvbstrPC, 1, 2)
+
+
+        If min1pc = "0" And min2pc > "29" Then
+            min1pc = "60"
+        End If
+
+        If min2pc = "0" And min1pc > "29" Then
+            min2pc = "60"
+        End If
+
+        ' The server date becomes the same yyyymmdd number, so the two dates compare numerically.
+        Dim contra1pc As Integer = diapc & mespc & añopc
+
+
+        If VarAcceso <> "10" And VarAcceso <> "5" Then
+
+            ' Users whose VarAcceso is 10 or 5 may create contracts that start in the past.
+            ' Everyone else is stopped here.
+            If contra14pc < contra1pc Then
+                MsgBox("La fecha no puede ser inferior a la de hoy")
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+
+
+        End If
+        ' hoy, manana and fechacontra are the first 10 characters of date text, so they match only
+        ' when both sides use the same date format.
+        Dim hoy As String = Mid(Date.Now, 1, 10)
+        Dim manana As String = Mid(DateAdd("d", 1, hoy), 1, 10)
+        Dim fechacontra As String = Mid(fechainiciomenor, 1, 10)
+
+
+        If VarAcceso <> "10" And VarAcceso <> "5" Then
+
+            If hoy = fechacontra Then
+
+                Dim minutosmargen As Object
+                If min2pc = "60" Then
+                    minutosmargen = min1pc
+                Else
+                    minutosmargen = 0
+                End If
+
+                ' For a contract starting today, an entry less than 30 minutes ahead of the server
+                ' time is refused, except for VarAcceso 10 or 5.
+                If hora2pc = hora1pc And min1pc <= min2pc And min2pc - min1pc < 30 Or hora2pc = hora1pc + 1 And min1pc <= min2pc And min2pc - minutosmargen < 30 And fechacontra = hoy Then
+                    MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End If
+
+            End If
+        End If
+        ' With Sunday as the first day, Weekday returns 1 for Sunday and 7 for Saturday.
+        Dim fechaServDiaSem As Integer = Weekday(fechainiciomenor, FirstDayOfWeek.Sunday)
+        Dim fechaServ As Integer = Weekday(Date.Now, FirstDayOfWeek.Sunday)
+        Dim horaahora As String = Format(Date.Now, "HH:mm")
+
+
+        Dim cmd233 As SqlCommand
+        Dim dt233 As DataTable
+        Dim adp233 As SqlDataAdapter
+
+        ' The holiday table is read over ConexionSYDANIA, not the main connection. The database name
+        ' in the query is built from ModoSG2.
+        cmd233 = New SqlCommand("SELECT PRIVAVIA" & ModoSG2 & ".DBO.FESTIVOS.FECHA,PRIVAVIA" & ModoSG2 & ".DBO.FESTIVOS.TIPO FROM PRIVAVIA" & ModoSG2 & ".DBO.FESTIVOS
+                        WHERE  fecha = @fecha ", ConexionSYDANIA)
+        cmd233.Parameters.AddWithValue("@fecha", Mid(fechainiciomenor, 1, 10))
+
+        dt233 = New DataTable
+        adp233 = New SqlDataAdapter(cmd233)
+
+        Try
+            adp233.Fill(dt233)
+
+        Catch ex As Exception
+            MsgBox("ERROR AL BUSCAR LOS DIAS FESTIVOS DEL MES" & vbCrLf & ex.Message)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+
+
+        ' Administration and supervision are alerted in three cases: the start is today and a
+        ' holiday, the start is today and falls on a weekend, or today is a weekend and the start
+        ' is tomorrow. Departments 1 and 2 are never alerted. And binds tighter than Or in this
+        ' expression.
+        If (dt233.Rows.Count > 0 And fechacontra = hoy Or ((fechaServDiaSem = 1 Or fechaServDiaSem = 7) And (fechacontra = hoy Or ((fechaServ = 1 Or fechaServ = 7) And (fechacontra = manana))))) AndAlso (IDDPTO <> "1" And IDDPTO <> "2") Then
+
+            MandaMensajeAdminsc(Trim(cliente2), horaentrada, fecha2pc)
+            MandaMensajeSupervisionsc(Trim(cliente2), horaentrada, fecha2pc)
+
+
+        ElseIf (hora2pc = hora1pc + 1 Or hora2pc = hora1pc Or hora2pc = hora1pc + 2) And fechacontra = hoy Then
+            ' A start today whose entry hour is the current hour or up to two hours ahead is
+            ' accepted with a warning. The alert goes out except for departments 1 and 2.
+            MsgBox("PETICION ACEPTADA, YA SE HA AVISADO A ADMINISTRACION POR TELEGRAM PARA QUE HAGA EL CONTRATO RAPIDAMENTE", vbExclamation)
+
+            If IDDPTO <> "1" And IDDPTO <> "2" Then
+                MandaMensajeAdminsc(Trim(cliente2), horaentrada, fecha2pc)
+                MandaMensajeSupervisionsc(Trim(cliente2), horaentrada, fecha2pc)
+
+            Else
+
+            End If
+
+
+        ElseIf horaahora >= "18:00" And (fechacontra = hoy Or (fechacontra = manana And horaentrada < "11:00")) Then
+
+            ' After 18:00, a start today, or tomorrow with entry before 11:00, also raises the
+            ' alert. Both times are compared as text.
+            If IDDPTO <> "1" And IDDPTO <> "2" Then
+                MandaMensajeAdminsc(Trim(cliente2), horaentrada, fecha2pc)
+                MandaMensajeSupervisionsc(Trim(cliente2), horaentrada, fecha2pc)
+            End If
+
+        Else
+        End If
+
+        ListBox1VPETTSC.Visible = False
+
+        ' The list is reloaded with this screen's own search.
+        Button1_Click(Button1VPETTSC, EventArgs.Empty)
+
+        ' SYDANIATraPC and NomTraPC are cleared so a later run does not pick up this worker.
+        Me.Cursor = Cursors.Default
+        SYDANIATraPC = ""
+        NomTraPC = ""
+        CantiDataPC = 0
+
+        ' The summary is shown only after the list has been reloaded.
+        MsgBox(mensajeContra, vbInformation)
+    End Sub
+
 End Class
