@@ -6,7 +6,7 @@ Partial Public Class PresenciasSinCubrirPisos
     Inherits System.Windows.Forms.Form
 
     Private Sub PictureBox5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox5.Click
-        LeyendaPeticiones.Show()
+        LeyendaAdmin.Show()
     End Sub
 
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2VPETTSC.SelectedIndexChanged

@@ -380,7 +380,7 @@ Partial Public Class VerPeticionesETT
     End Sub
 
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
-        LeyendaPeticiones.Show()
+        LeyendaAdmin.Show()
     End Sub
 
     Private Sub VerPeticionesETT_Closed(sender As Object, e As System.EventArgs) Handles Me.Closed

@@ -19,7 +19,7 @@ Partial Public Class VerPeticionesPisos
 
 
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
-        LeyendaPeticiones.Show()
+        LeyendaAdmin.Show()
     End Sub
 
     ''' <summary>

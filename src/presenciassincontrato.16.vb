@@ -62,24 +62,24 @@ Partial Public Class presenciassincontrato
             ' empty one, leaves the top-left corner without a logo.
             Select Case AsignacionVariables.valorEmpresa
                 Case "1"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 790)
                     ' Scale is a percentage of the image's own size, so 4 draws the logo at one
                     ' twenty-fifth of it.
                     GIF.ScalePercent(4)
                     document.Add(GIF)
                 Case "3"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 790)
                     GIF.ScalePercent(4)
                     document.Add(GIF)
                 Case "5"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 790)
                     GIF.ScalePercent(4)
                     document.Add(GIF)
                 Case "6"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(25, 790)
                     GIF.ScalePercent(4)
                     document.Add(GIF)
@@ -88,16 +88,16 @@ Partial Public Class presenciassincontrato
             ' after it. Every other code gets only the footer logo.
             Select Case AsignacionVariables.valorEmpresa
                 Case "3"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(0, 0)
                     GIF.ScalePercent(26)
                     document.Add(GIF)
-                    GIF = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    GIF = ImagenPDF.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 25)
                     GIF.ScalePercent(6)
                     document.Add(GIF)
                 Case Else
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 25)
                     GIF.ScalePercent(6)
                     document.Add(GIF)
@@ -152,38 +152,38 @@ Partial Public Class presenciassincontrato
 
             Select Case AsignacionVariables.valorEmpresa
                 Case "1"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 540)
                     GIF.ScalePercent(4)
                     document.Add(GIF)
                 Case "3"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 540)
                     GIF.ScalePercent(4)
                     document.Add(GIF)
                 Case "5"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 540)
                     GIF.ScalePercent(4)
                     document.Add(GIF)
                 Case "6"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 518)
                     GIF.ScalePercent(4)
                     document.Add(GIF)
             End Select
             Select Case AsignacionVariables.valorEmpresa
                 Case "3"
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(0, 0)
                     GIF.ScalePercent(26)
                     document.Add(GIF)
-                    GIF = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    GIF = ImagenPDF.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 25)
                     GIF.ScalePercent(6)
                     document.Add(GIF)
                 Case Else
-                    Dim GIF As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    Dim GIF As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     GIF.SetAbsolutePosition(28, 25)
                     GIF.ScalePercent(6)
                     document.Add(GIF)

@@ -652,7 +652,7 @@ Partial Public Class presenciassincontrato
                     stidcliente = CliTraMensual
                     stidsubcliente = SubTraMensual
 
-                    PonTrabadorNuevo.ShowDialog()
+                    PonTrabajadorMensual.ShowDialog()
                     If ResIdTraPeticion = "" Then
                         GoTo tacahtml
                     End If
@@ -668,7 +668,7 @@ Partial Public Class presenciassincontrato
 
                 stidcliente = CliTraMensual
                 SubCliTraMensual = SubTraMensual
-                PonTrabadorNuevo.ShowDialog()
+                PonTrabajadorMensual.ShowDialog()
 
             End If
 

@@ -8,7 +8,7 @@ Partial Public Class presenciassincontrato
 
 
     Private Sub PictureBox5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox5.Click
-        LeyendaPeticiones.Show()
+        LeyendaAdmin.Show()
     End Sub
 
     Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
