@@ -30,27 +30,17 @@ Partial Public Class NuevaPeticion
     Dim nuevaID As Integer
     Dim SUMA As Integer
     Dim SUMA2 As Integer
-    Dim PrimerPed
     Dim nuevaIDX As Integer
-    ''' <summary>
-    ''' These DataTable fields are Nothing until assigned. Reading Rows or Columns before that
-    ''' throws a NullReferenceException.
-    ''' </summary>
-    Dim dt2 As DataTable
-    Dim dt8 As DataTable
-    Dim dtX As DataTable
-    Dim dt4R As DataTable
-    Dim dt4Rp As DataTable
-    Dim valorDoble
     Dim HorasDiaCalculo
     Dim FECHASERVER As Date
     Dim VarHABITAOHORAS
 
     Dim nuevaIDXt
     Dim nuevaIDpt
+    Dim ResTrabajadorNP As String
+    Dim ResTrabajadorTTINP As String
+    Dim ResTipoContratoNP As String
 
-    Dim maxpet
-    Dim Validar
     Private elidNP As listavvr
 
 End Class
