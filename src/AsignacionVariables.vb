@@ -329,6 +329,8 @@ Public Module AsignacionVariables
     Public Fichero As String = ""
     Public VarEmpresa As String = ""
     Public VerBuscarPT As Integer = 0
+    Public CheckPrev As Integer = 0
+    Public CantiDataPC As Integer = 0
     Public ElValorEmpresa As String = ""
     Public IDParaImagenAg2 As String = ""
     Public NombreTrabIncid As String = ""

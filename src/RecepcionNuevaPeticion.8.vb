@@ -132,7 +132,7 @@ Partial Public Class RecepcionNuevaPeticion
     End Sub
 
     Private Sub PictureBox3_Click(sender As System.Object, e As System.EventArgs)
-        BuscaTrabajadoresLibres.Show()
+        BuscarTrabajadorV2.Show()
         Label23.Text = ResTrabajador
     End Sub
 

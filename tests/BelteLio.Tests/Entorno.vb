@@ -1,0 +1,101 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+
+''' <summary>
+''' What every test runs behind: the SQL Server stand-in of stubs/SqlServer on a free loopback port
+''' with an empty data folder and the schema of src/Database, the ServidorSQL setting pointed at it,
+''' and a user signed in through the program's own Acceso form.
+''' </summary>
+Public Module Entorno
+    Private servidor As Process
+    Public Puerto As Integer
+    Public ReadOnly Raiz As String = BuscarRaiz()
+
+    Private Function BuscarRaiz() As String
+        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(d.FullName, "src", "BelteLio.vbproj"))
+            d = d.Parent
+        Loop
+        Return d.FullName
+    End Function
+
+    ''' <summary>Starts the stand-in once and signs in as an administrator (level 10).</summary>
+    Public Sub Preparar()
+        If servidor IsNot Nothing Then Exit Sub
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Puerto = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Dim datos = Path.Combine(Path.GetTempPath(), "beltelio-tests-" & Puerto)
+        Dim dll = Path.Combine(Raiz, "stubs", "SqlServer", "bin", "Release", "net10.0", "SqlServer.dll")
+        servidor = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Puerto} --data ""{datos}"" --schema ""{Path.Combine(Raiz, "src", "Database")}""") With {.UseShellExecute = False})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() servidor.Kill()
+        For i = 1 To 300
+            Try
+                Using c As New TcpClient("127.0.0.1", Puerto)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        BelteLio.My.MySettings.Default.ServidorSQL = "127.0.0.1," & Puerto
+        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO) VALUES (1, 'admin', 'clave', '10', 'INFORMATICA', 'S', 'S', '1')")
+        Using f As New BelteLio.Acceso
+            f.Show()
+            f.TextBoxUsuario.Text = "admin"
+            f.TextBoxPass.Text = "clave"
+            f.ButtonEntrar.PerformClick()
+        End Using
+    End Sub
+
+    Public Function Conexion(catalogo As String) As String
+        Return $"Data Source=127.0.0.1,{Puerto};User ID=sa;password=x;initial catalog={catalogo}"
+    End Function
+
+    ''' <summary>Runs SQL on the stand-in (parameters as name, value pairs) and returns the first result set.</summary>
+    Public Function Ejecutar(catalogo As String, sql As String, ParamArray parametros() As Object) As DataTable
+        Using cn As New SqlConnection(Conexion(catalogo))
+            Dim cmd As New SqlCommand(sql, cn)
+            For i = 0 To parametros.Length - 2 Step 2
+                cmd.Parameters.AddWithValue(CStr(parametros(i)), parametros(i + 1))
+            Next
+            Dim dt As New DataTable
+            Call New SqlDataAdapter(cmd).Fill(dt)
+            Return dt
+        End Using
+    End Function
+End Module
+
+''' <summary>
+''' Answers the message boxes a job shows (the program's MsgBox) and keeps their texts, so a test
+''' runs without a person. Respuesta is the button pressed; without it the box is closed.
+''' </summary>
+Public Class Mensajes
+    Implements IDisposable
+    Public ReadOnly Textos As New List(Of String)
+    Public Respuesta As DialogResult = DialogResult.None
+    Private WithEvents reloj As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        reloj.Start()
+    End Sub
+
+    Private Sub Mirar(sender As Object, e As EventArgs) Handles reloj.Tick
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name <> "MessageBoxForm" Then Continue For
+            Dim texto = f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))).
+                Where(Function(s) s <> "" AndAlso s <> f.Text).FirstOrDefault()
+            Textos.Add(If(texto, f.Text))
+            Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta)
+            If boton IsNot Nothing Then boton.PerformClick() Else f.Close()
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        reloj.Stop()
+    End Sub
+End Class
