@@ -334,8 +334,8 @@ Partial Public Class AgendaV2
                                 Dim SmtpServer As New SmtpClient
                                 Dim mail As New MailMessage()
                                 With SmtpServer
-                                    .Port = 587
-                                    .Host = "mail.empresa.example"
+                                    .Port = My.Settings.SmtpPort
+                                    .Host = My.Settings.MailEmpresa
                                     .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "SMTP_PASSWORD")
                                     .EnableSsl = False
                                 End With

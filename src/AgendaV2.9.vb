@@ -169,7 +169,7 @@ Partial Public Class AgendaV2
 
 		' The message is appended to the query string as typed. Telegram's sendMessage accepts
 		' chat_id and text as GET parameters.
-		Dim Uri As String = "https://api.telegram.org/bot" + desde + "/sendMessage?chat_id=" + grupo + " &text=" + mensaje
+		Dim Uri As String = My.Settings.TelegramApi & "/bot" + desde + "/sendMessage?chat_id=" + grupo + " &text=" + mensaje
 
 		Dim request As HttpWebRequest = CType(HttpWebRequest.Create(Uri), HttpWebRequest)
 
@@ -190,7 +190,7 @@ Partial Public Class AgendaV2
 		' MandaMensajeInformatica.
 		Dim mensaje As String = "Ha entrado una tarea nueva de " + Trim(ElCli)
 
-		Dim Uri As String = "https://api.telegram.org/bot" + desde + "/sendMessage?chat_id=" + grupo + " &text=" + mensaje
+		Dim Uri As String = My.Settings.TelegramApi & "/bot" + desde + "/sendMessage?chat_id=" + grupo + " &text=" + mensaje
 
 		Dim request As HttpWebRequest = CType(HttpWebRequest.Create(Uri), HttpWebRequest)
 
@@ -207,7 +207,7 @@ Partial Public Class AgendaV2
 		Dim grupo As String = "<TELEGRAM_CHAT_ID_SUPERVISION>"
 		Dim mensaje As String = "Ha entrado una tarea nueva de " + Trim(ElCli)
 
-		Dim Uri As String = "https://api.telegram.org/bot" + desde + "/sendMessage?chat_id=" + grupo + " &text=" + mensaje
+		Dim Uri As String = My.Settings.TelegramApi & "/bot" + desde + "/sendMessage?chat_id=" + grupo + " &text=" + mensaje
 
 		Dim request As HttpWebRequest = CType(HttpWebRequest.Create(Uri), HttpWebRequest)
 

@@ -345,8 +345,8 @@ Partial Public Class AsignarCursos
                         Dim smtpCl As New SmtpClient
                         Dim correo As New MailMessage
                         With smtpCl
-                            .Port = 587
-                            .Host = "mail.formacion.example"
+                            .Port = My.Settings.SmtpPort
+                            .Host = My.Settings.MailFormacion
                             .Credentials = New Net.NetworkCredential("comunicaciones@formacion.example", "<SMTP_PASSWORD>")
                             .EnableSsl = False
                         End With

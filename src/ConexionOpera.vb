@@ -9,7 +9,7 @@ Module ConexionOpera
     ''' </summary>
     Async Sub GetRoomStatus()
         Dim client As New HttpClient()
-        Dim url As String = "https://tu-servidor-opera/ows/rest/RoomStatus"
+        Dim url As String = My.Settings.OperaUrl & "/ows/rest/RoomStatus"
         ' Reemplaza con tu URL de Oracle OPERA Cloud
         Dim authValue As String = Convert.ToBase64String(Encoding.UTF8.GetBytes("tu_usuario:tu_contraseña"))
         ' Reemplaza con tus credenciales

@@ -780,8 +780,8 @@ Public Class ConfirmarAlta
                 fontsize = "1"
 
                 With client
-                    .Port = 587
-                    .Host = "mail.empresa.example"
+                    .Port = My.Settings.SmtpPort
+                    .Host = My.Settings.MailEmpresa
                     .Credentials = New System.Net.NetworkCredential("peticion@empresa.example", "<SMTP_PASSWORD>")
                     .EnableSsl = True
                 End With

@@ -857,8 +857,8 @@ Public Class ControlAnticipos
                         Dim mensaje As New MailMessage
 
                         With correo
-                            .Port = 587
-                            .Host = "mail.empresa.example"
+                            .Port = My.Settings.SmtpPort
+                            .Host = My.Settings.MailEmpresa
                             .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "<SMTP_PASSWORD>")
                             .EnableSsl = True
                         End With

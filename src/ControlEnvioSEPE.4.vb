@@ -285,8 +285,8 @@ Partial Public Class ControlEnvioSEPE
                         With OK
                             ' Port 587 with EnableSsl makes SmtpClient upgrade the connection with
                             ' STARTTLS.
-                            .Port = 587
-                            .Host = "mail.empresa.example"
+                            .Port = My.Settings.SmtpPort
+                            .Host = My.Settings.MailEmpresa
                             .Credentials = New Net.NetworkCredential("comunicaciones@empresa.example", "SMTP_PASSWORD")
                             .EnableSsl = True
                         End With

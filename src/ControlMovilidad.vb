@@ -936,8 +936,8 @@ Public Class ControlMovilidad
                     Dim adjunto As New System.Net.Mail.Attachment(gNombreDocumento)
 
                     With smtp
-                        .Port = 587
-                        .Host = "mail.empresa.example"
+                        .Port = My.Settings.SmtpPort
+                        .Host = My.Settings.MailEmpresa
                         .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "<SMTP_PASSWORD>")
                         .EnableSsl = False
                     End With

@@ -407,7 +407,7 @@ Partial Public Class DatosContrato
         Dim chat_id As String = "<TELEGRAM_CHAT_ID_SUPERVISION>"
         Dim mensaje = "Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")"
         Dim url As String
-        url = "https://api.telegram.org/bot" & token & "/sendMessage?chat_id=" & chat_id & " &text=" & mensaje
+        url = My.Settings.TelegramApi & "/bot" & token & "/sendMessage?chat_id=" & chat_id & " &text=" & mensaje
         Dim requestWebC As System.Net.HttpWebRequest
         requestWebC = DirectCast(System.Net.HttpWebRequest.Create(url), Net.HttpWebRequest)
         Dim responseC As System.Net.HttpWebResponse
@@ -429,7 +429,7 @@ Partial Public Class DatosContrato
         Dim chat_id As String = "<TELEGRAM_CHAT_ID_ADMIN>"
         Dim mensaje = "Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")"
         Dim url As String
-        url = "https://api.telegram.org/bot" & token & "/sendMessage?chat_id=" & chat_id & " &text=" & mensaje
+        url = My.Settings.TelegramApi & "/bot" & token & "/sendMessage?chat_id=" & chat_id & " &text=" & mensaje
         Dim requestWebC As System.Net.HttpWebRequest
         requestWebC = DirectCast(System.Net.HttpWebRequest.Create(url), Net.HttpWebRequest)
         Dim responseC As System.Net.HttpWebResponse

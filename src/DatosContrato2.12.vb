@@ -473,7 +473,7 @@ Partial Public Class DatosContrato2
 
         Dim textMensaje As String = ("Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")")
         Dim LinkMen As String
-        LinkMen = "https://api.telegram.org/bot" & TOKENTELEGRAM & "/sendMessage?chat_id=" & GRUPOTELEGRAM & " &text=" & textMensaje
+        LinkMen = My.Settings.TelegramApi & "/bot" & TOKENTELEGRAM & "/sendMessage?chat_id=" & GRUPOTELEGRAM & " &text=" & textMensaje
 
         Dim request As System.Net.HttpWebRequest
         request = HttpWebRequest.Create(LinkMen)
@@ -497,7 +497,7 @@ Partial Public Class DatosContrato2
 
         Dim textMensaje As String = ("Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")")
         Dim LinkMen As String
-        LinkMen = "https://api.telegram.org/bot" & TOKENTELEGRAM & "/sendMessage?chat_id=" & GRUPOTELEGRAM & " &text=" & textMensaje
+        LinkMen = My.Settings.TelegramApi & "/bot" & TOKENTELEGRAM & "/sendMessage?chat_id=" & GRUPOTELEGRAM & " &text=" & textMensaje
 
         Dim request As System.Net.HttpWebRequest
         request = HttpWebRequest.Create(LinkMen)

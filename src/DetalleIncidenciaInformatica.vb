@@ -121,8 +121,8 @@ Public Class DetalleIncidenciaInformatica
 
         With SmtpServer
             ' Port 587 with EnableSsl makes SmtpClient upgrade the session with STARTTLS.
-            .Port = 587
-            .Host = "mail.gruposherco.example"
+            .Port = My.Settings.SmtpPort
+            .Host = My.Settings.MailGrupo
             .Credentials = New System.Net.NetworkCredential("cuenta.envio@gruposherco.example", "<SMTP_PASSWORD>")
             .EnableSsl = True
         End With

@@ -688,8 +688,8 @@ Public Class Entrevista
                 Dim Smtp_Server As New System.Net.Mail.SmtpClient
                 Dim E_mail As New System.Net.Mail.MailMessage()
                 With Smtp_Server
-                    .Port = 587
-                    .Host = "mail.empresa.example" 'servidor de correo del que sale el envio
+                    .Port = My.Settings.SmtpPort
+                    .Host = My.Settings.MailEmpresa 'servidor de correo del que sale el envio
                     .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "YOUR_SMTP_PASSWORD")
                     'usuario y password de la cuenta administrador que envia los mails
                     .EnableSsl = True
@@ -804,7 +804,7 @@ Public Class Entrevista
         'necesitamos añadir un TOKEN de seguridad
         TOKEN2 = "YOUR_API_TOKEN"
 
-        Dim vardir2 As String = New String("https://api.empresa.example/Moodle/enrol.php")
+        Dim vardir2 As String = New String(My.Settings.ApiEmpresa & "/Moodle/enrol.php")
         Try
             Using clienteENROL2 = New HttpClient()
                 clienteENROL2.BaseAddress = New Uri(vardir2)

@@ -351,8 +351,8 @@ Public Class EntrevistaPro
                 Dim SmtpMail As New SmtpClient()
                 Dim MmeMail As New MailMessage
                 With SmtpMail
-                    .Port = 587
-                    .Host = "mail.empresa.example"
+                    .Port = My.Settings.SmtpPort
+                    .Host = My.Settings.MailEmpresa
                     .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "CONTRASENA_SMTP")
                     .EnableSsl = True
                 End With
@@ -465,7 +465,7 @@ Public Class EntrevistaPro
         Dim jsonRequest As Dictionary(Of String, Object) = New Dictionary(Of String, Object)
         Dim encoding As New System.Text.UTF8Encoding()
         Dim UnHashcode As String = "TOKEN_API"
-        Dim postUrl As String = New String(CType("https://api.empresa.example/Moodle/enrol.php", Char()))
+        Dim postUrl As String = New String(CType(My.Settings.ApiEmpresa & "/Moodle/enrol.php", Char()))
         Try
 
             Using httpClient = New HttpClient()

@@ -26,7 +26,7 @@ Public Class EnvioCursos
 
     Function Mandacurso1(usuarioDNI As String, passFECHANAC As String, nombrecu As String, apellidocu As String, emailcu As String, Localidadcu As String, Cursocu As String)
         Dim BoToken As String = "API_TOKEN_PLACEHOLDER"
-        Dim url As String = "http://203.0.113.10:8080/Moodle/enrol.php?" + BoToken + "&Usuario= " + usuarioDNI + "&Pass= " + passFECHANAC + "&Nombre= " + nombrecu + "&Apellido= " + apellidocu + "&Email= " + emailcu + "&Localidad= " + Localidadcu + "&Curso= " + Cursocu
+        Dim url As String = My.Settings.ServidorWeb & "/Moodle/enrol.php?" + BoToken + "&Usuario= " + usuarioDNI + "&Pass= " + passFECHANAC + "&Nombre= " + nombrecu + "&Apellido= " + apellidocu + "&Email= " + emailcu + "&Localidad= " + Localidadcu + "&Curso= " + Cursocu
 
         Dim request As HttpWebRequest = WebRequest.Create(url)
         Try

@@ -221,8 +221,8 @@ Public Class Imprimir_itextsherp
 
     With SMTP
       ' On port 587 with EnableSsl, SmtpClient upgrades the connection with STARTTLS.
-      .Port = 587
-      .Host = "mail.empresa.example"
+      .Port = My.Settings.SmtpPort
+      .Host = My.Settings.MailEmpresa
       .Credentials = New System.Net.NetworkCredential("peticion@empresa.example", "SMTP_PASSWORD")
       .EnableSsl = True
     End With

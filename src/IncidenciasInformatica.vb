@@ -237,7 +237,7 @@ Public Class IncidenciasInformatica
         Dim chatId As String = "<TELEGRAM_CHAT_ID>"
         ' Mid keeps only the first 10 characters of the date once it is converted to text.
         Dim mensaje As String = "Nota pendiente de revisar de " + ElUsu + " del dia " + Mid(Eldia, 1, 10) + ""
-        Dim urlString As String = "https://api.telegram.org/bot" + token + "/sendMessage?chat_id=" + chatId + " &text=" + mensaje
+        Dim urlString As String = My.Settings.TelegramApi & "/bot" + token + "/sendMessage?chat_id=" + chatId + " &text=" + mensaje
 
         Dim request As HttpWebRequest = WebRequest.Create(urlString)
         Try

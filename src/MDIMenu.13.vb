@@ -38,7 +38,7 @@ Partial Public Class MDIMenu
         Dim texto = ElCli & " - " & ElSub & ", ha solicitado una petición de " & Trim(ElPax) & " " & Trim(LaCat) & " desde el día " & Trim(Eldia) & " hasta del dia " & Trim(LaFin) & " de " & Trim(Lahora) & " a " & Trim(LahoraFin) & ", con la observación: " & Trim(LaObserva) & ". Confirmaselo a " & Trim(ElCli) & ". " & Trim(Pcversion)
         ' EscapeDataString keeps spaces, ampersands and accents in client names or observations
         ' from splitting the query string. For example, "Bar & Co" becomes "Bar%20%26%20Co".
-        mensaje = "https://api.telegram.org/bot" & bot & "/sendMessage?chat_id=" & id & " &text=" & Uri.EscapeDataString(texto)
+        mensaje = My.Settings.TelegramApi & "/bot" & bot & "/sendMessage?chat_id=" & id & " &text=" & Uri.EscapeDataString(texto)
         peticion = Net.WebRequest.Create(mensaje)
         Try
             ' GetResponse throws a WebException when Telegram answers with an error status, such
@@ -69,7 +69,7 @@ Partial Public Class MDIMenu
         Dim id As String
         id = "YOUR_TELEGRAM_CHAT_ID_PISOS_BCN"
         Dim texto = ElCli & " - " & ElSub & ", ha solicitado una petición de " & Trim(ElPax) & " " & Trim(LaCat) & " desde el día " & Trim(Eldia) & " hasta del dia " & Trim(LaFin) & " de " & Trim(Lahora) & " a " & Trim(LahoraFin) & ", con la observación: " & Trim(LaObserva) & ". Confirmaselo a " & Trim(ElCli) & ". " & Trim(Pcversion)
-        mensaje = "https://api.telegram.org/bot" & bot & "/sendMessage?chat_id=" & id & " &text=" & Uri.EscapeDataString(texto)
+        mensaje = My.Settings.TelegramApi & "/bot" & bot & "/sendMessage?chat_id=" & id & " &text=" & Uri.EscapeDataString(texto)
         peticion = Net.WebRequest.Create(mensaje)
         Try
             respuesta = peticion.GetResponse
@@ -93,7 +93,7 @@ Partial Public Class MDIMenu
         Dim id As String
         id = "YOUR_TELEGRAM_CHAT_ID_SUPERVISION"
         Dim texto = "Contrato pendiante confirmar de " & Trim(eltra) & "en " & Trim(ElCli) & " del dia " & Trim(Eldia) & " a las " & Trim(Lahora) & ". Confimalo lo antes posible."
-        mensaje = "https://api.telegram.org/bot" & bot & "/sendMessage?chat_id=" & id & " &text=" & Uri.EscapeDataString(texto)
+        mensaje = My.Settings.TelegramApi & "/bot" & bot & "/sendMessage?chat_id=" & id & " &text=" & Uri.EscapeDataString(texto)
         peticion = Net.WebRequest.Create(mensaje)
         Try
             respuesta = peticion.GetResponse

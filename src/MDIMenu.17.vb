@@ -369,7 +369,7 @@ Partial Public Class MDIMenu
         astrMensaje = "Falta responsable SGM del cliente " & Trim(Lahora) & ",código: " & ElCli & ""
 
         ' Only the message text is escaped, while token and chat id go into the URL as they are.
-        astrUrlLong = "https://api.telegram.org/bot" & astrToken & _
+        astrUrlLong = My.Settings.TelegramApi & "/bot" & astrToken & _
             "/sendMessage?chat_id=" & astrIDChat & " &text=" & Uri.EscapeDataString(astrMensaje)
 
 
@@ -402,7 +402,7 @@ Partial Public Class MDIMenu
         astrIDChat = "<TELEGRAM_CHAT_ID>"
         astrMensaje = "Contrato pendiante confirmar de " & Trim(eltra) & " en " & Trim(ElCli) & " del dia " & Trim(Eldia) & " a las " & Trim(Lahora) & ". Confimalo lo antes posible."
 
-        astrUrlLong = "https://api.telegram.org/bot" & astrToken & _
+        astrUrlLong = My.Settings.TelegramApi & "/bot" & astrToken & _
             "/sendMessage?chat_id=" & astrIDChat & " &text=" & Uri.EscapeDataString(astrMensaje)
 
 

@@ -314,7 +314,7 @@ Public Function MandaMensajeAdmin(ByVal ElCli As String, ByVal Lahora As String,
     Dim mensaje = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
     Dim url As String
 
-    url = "https://api.telegram.org/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
+    url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
 
     Dim Direccionurl As HttpWebRequest = _
         CType(WebRequest.Create(url), HttpWebRequest)
@@ -338,7 +338,7 @@ Public Function MandaMensajeSupervision(ByVal ElCli As String, ByVal Lahora As S
     Dim mensaje = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
     Dim url As String
 
-    url = "https://api.telegram.org/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
+    url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
 
     Dim Direccionurl As HttpWebRequest = _
         CType(WebRequest.Create(url), HttpWebRequest)
@@ -362,7 +362,7 @@ Public Function MandaMensajeRestauracion(ByVal ElCli As String, ByVal Lahora As 
     Dim mensaje = "Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
     Dim url As String
 
-    url = "https://api.telegram.org/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
+    url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
 
     Dim Direccionurl As HttpWebRequest = _
         CType(WebRequest.Create(url), HttpWebRequest)
@@ -386,7 +386,7 @@ Public Function MandaMensajePisos(ByVal ElCli As String, ByVal Lahora As String,
     Dim mensaje = "Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
     Dim url As String
 
-    url = "https://api.telegram.org/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
+    url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
 
     Dim Direccionurl As HttpWebRequest = _
         CType(WebRequest.Create(url), HttpWebRequest)
@@ -410,7 +410,7 @@ Public Function MandaMensajeRRHH(ByVal ElCli As String, ByVal Lahora As String, 
     Dim mensaje = "Contrato realizado en " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
     Dim url As String
 
-    url = "https://api.telegram.org/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
+    url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
 
     Dim Direccionurl As HttpWebRequest = _
         CType(WebRequest.Create(url), HttpWebRequest)

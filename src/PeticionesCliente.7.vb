@@ -427,7 +427,7 @@ Partial Public Class PeticionesCliente
         Dim bot As String = "YOUR_TELEGRAM_BOT_TOKEN_SUPERVISION"
         Dim Channel As String = "YOUR_TELEGRAM_CHAT_ID_SUPERVISION"
         Dim MENSAJE As String = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Eldia & ""
-        Dim URL As String = "https://api.telegram.org/bot" & bot & "/sendMessage?chat_id=" & Channel & " &text=" & MENSAJE
+        Dim URL As String = My.Settings.TelegramApi & "/bot" & bot & "/sendMessage?chat_id=" & Channel & " &text=" & MENSAJE
         Dim request As HttpWebRequest = CType(HttpWebRequest.Create(URL), HttpWebRequest)
         Dim respuesta As HttpWebResponse
         Try
@@ -449,7 +449,7 @@ Partial Public Class PeticionesCliente
         Dim bot As String = "YOUR_TELEGRAM_BOT_TOKEN_RESTAURACION"
         Dim Channel As String = "YOUR_TELEGRAM_CHAT_ID_RESTAURACION"
         Dim MENSAJE As String = "Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Eldia & ""
-        Dim URL As String = "https://api.telegram.org/bot" & bot & "/sendMessage?chat_id=" & Channel & " &text=" & MENSAJE
+        Dim URL As String = My.Settings.TelegramApi & "/bot" & bot & "/sendMessage?chat_id=" & Channel & " &text=" & MENSAJE
         Dim request As HttpWebRequest = CType(HttpWebRequest.Create(URL), HttpWebRequest)
         Dim respuesta As HttpWebResponse
         Try
@@ -469,7 +469,7 @@ Partial Public Class PeticionesCliente
         Dim bot As String = "YOUR_TELEGRAM_BOT_TOKEN_PISOS"
         Dim Channel As String = "YOUR_TELEGRAM_CHAT_ID_PISOS"
         Dim MENSAJE As String = "Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Eldia & ""
-        Dim URL As String = "https://api.telegram.org/bot" & bot & "/sendMessage?chat_id=" & Channel & " &text=" & MENSAJE
+        Dim URL As String = My.Settings.TelegramApi & "/bot" & bot & "/sendMessage?chat_id=" & Channel & " &text=" & MENSAJE
         Dim request As HttpWebRequest = CType(HttpWebRequest.Create(URL), HttpWebRequest)
         Dim respuesta As HttpWebResponse
         Try

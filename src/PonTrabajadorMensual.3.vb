@@ -15,7 +15,7 @@ Partial Public Class PonTrabajadorMensual
         Dim chat_id As String = "<TELEGRAM_CHAT_ID>"
 
         Dim Message As String = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Eldia & ""
-        WS = "https://api.telegram.org/bot" & Token & "/sendMessage?chat_id=" & chat_id & " &text=" & Message
+        WS = My.Settings.TelegramApi & "/bot" & Token & "/sendMessage?chat_id=" & chat_id & " &text=" & Message
         Dim myrequest As HttpWebRequest = HttpWebRequest.Create(WS)
         Try
 
@@ -39,7 +39,7 @@ Partial Public Class PonTrabajadorMensual
         Dim chat_id As String = "<TELEGRAM_CHAT_ID>"
 
         Dim Message As String = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Eldia & ""
-        WS = "https://api.telegram.org/bot" & Token & "/sendMessage?chat_id=" & chat_id & " &text=" & Message
+        WS = My.Settings.TelegramApi & "/bot" & Token & "/sendMessage?chat_id=" & chat_id & " &text=" & Message
         Dim myrequest As HttpWebRequest = HttpWebRequest.Create(WS)
         Try
 

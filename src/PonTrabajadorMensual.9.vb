@@ -155,7 +155,7 @@ Partial Public Class PonTrabajadorMensual
 
         Dim utf8 As UTF8Encoding = New System.Text.UTF8Encoding
         Dim TokenMoodle As String = "<MOODLE_TOKEN>"
-        Dim suUrl As String = New String("http://203.0.113.10:8080/Moodle/consulta.php")
+        Dim suUrl As String = New String(My.Settings.ServidorWeb & "/Moodle/consulta.php")
 
         Try
 

@@ -11,7 +11,7 @@ Partial Public Class PonTrabajadorMensual2
         Dim request As HttpWebRequest
         Dim response As HttpWebResponse
         ' The text is escaped so that spaces, accents and punctuation survive in the query string.
-        mensaje = "https://api.telegram.org/bot" & TOKEN & "/sendMessage?chat_id=" & chat_Id & " &text=" & Uri.EscapeDataString(textoEnviar)
+        mensaje = My.Settings.TelegramApi & "/bot" & TOKEN & "/sendMessage?chat_id=" & chat_Id & " &text=" & Uri.EscapeDataString(textoEnviar)
         request = CType(WebRequest.Create(mensaje), HttpWebRequest)
 
         ' A failed send only shows a message box. Nothing is raised to the caller, and the
@@ -31,7 +31,7 @@ Partial Public Class PonTrabajadorMensual2
         Dim textoEnviar As String = If("Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia, "")
         Dim request As HttpWebRequest
         Dim response As HttpWebResponse
-        mensaje = "https://api.telegram.org/bot" & TOKEN & "/sendMessage?chat_id=" & chat_Id & " &text=" & Uri.EscapeDataString(textoEnviar)
+        mensaje = My.Settings.TelegramApi & "/bot" & TOKEN & "/sendMessage?chat_id=" & chat_Id & " &text=" & Uri.EscapeDataString(textoEnviar)
         request = CType(WebRequest.Create(mensaje), HttpWebRequest)
 
         Try

@@ -152,7 +152,7 @@ Partial Public Class PresenciasSinCubrirPisos
         Dim ApiTokenId As String = "<TELEGRAM_ADMIN_BOT_TOKEN>"
         Dim ChatId As String = "<TELEGRAM_ADMIN_CHAT_ID>"
         Dim MiMensaje As String = "Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
-        Dim MyUrl As String = "https://api.telegram.org/bot" + ApiTokenId + "/sendMessage?chat_id=" + ChatId + " &text=" + MiMensaje
+        Dim MyUrl As String = My.Settings.TelegramApi & "/bot" + ApiTokenId + "/sendMessage?chat_id=" + ChatId + " &text=" + MiMensaje
         Dim Myrequest As HttpWebRequest = WebRequest.Create(MyUrl)
         Dim myresponse As HttpWebResponse
         Try
@@ -167,7 +167,7 @@ Partial Public Class PresenciasSinCubrirPisos
         Dim ApiTokenId As String = "<TELEGRAM_SUPERVISION_BOT_TOKEN>"
         Dim ChatId As String = "<TELEGRAM_SUPERVISION_CHAT_ID>"
         Dim MiMensaje As String = "Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
-        Dim MyUrl As String = "https://api.telegram.org/bot" + ApiTokenId + "/sendMessage?chat_id=" + ChatId + " &text=" + MiMensaje
+        Dim MyUrl As String = My.Settings.TelegramApi & "/bot" + ApiTokenId + "/sendMessage?chat_id=" + ChatId + " &text=" + MiMensaje
         Dim Myrequest As HttpWebRequest = WebRequest.Create(MyUrl)
         Dim myresponse As HttpWebResponse
         Try

@@ -215,7 +215,7 @@ Partial Public Class RecepcionNuevaPeticion
         apikey = "YOUR_BOT_TOKEN_ADMIN"
         chat_id = "YOUR_CHAT_ID_ADMIN"
         mensaje = "Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
-        url = "https://api.telegram.org/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
+        url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
             Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
@@ -235,7 +235,7 @@ Partial Public Class RecepcionNuevaPeticion
         apikey = "YOUR_BOT_TOKEN_SUPERVISION"
         chat_id = "YOUR_CHAT_ID_SUPERVISION"
         mensaje = "Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
-        url = "https://api.telegram.org/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
+        url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
             Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
@@ -255,7 +255,7 @@ Partial Public Class RecepcionNuevaPeticion
         apikey = "YOUR_BOT_TOKEN_RESTAURACION"
         chat_id = "YOUR_CHAT_ID_RESTAURACION"
         mensaje = "Petición pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
-        url = "https://api.telegram.org/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
+        url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
             Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
@@ -275,7 +275,7 @@ Partial Public Class RecepcionNuevaPeticion
         apikey = "YOUR_BOT_TOKEN_PISOS"
         chat_id = "YOUR_CHAT_ID_PISOS"
         mensaje = "Petición pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
-        url = "https://api.telegram.org/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
+        url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
             Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
@@ -296,7 +296,7 @@ Partial Public Class RecepcionNuevaPeticion
         apikey = "YOUR_BOT_TOKEN_RRHH"
         chat_id = "YOUR_CHAT_ID_RRHH"
         mensaje = "Contrato realizado en " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
-        url = "https://api.telegram.org/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
+        url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
             Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)

@@ -664,7 +664,7 @@ Public Class TareasInformaticas
         Dim idChat As String = "<TELEGRAM_CHAT_ID>"
         Dim texto As String = ElUsu & " ha cambiado las tareas informáticas, revísalas."
         ' texto is appended to the query string as is, without URL encoding.
-        url = "https://api.telegram.org/bot" & apiKey & "/sendMessage?chat_id=" & idChat & " &text=" & texto
+        url = My.Settings.TelegramApi & "/bot" & apiKey & "/sendMessage?chat_id=" & idChat & " &text=" & texto
         Dim request As HttpWebRequest = CType(WebRequest.Create(url), HttpWebRequest)
         Try
             ' GetResponse throws a WebException for a non-success HTTP status as well as for

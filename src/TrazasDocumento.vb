@@ -94,7 +94,7 @@ Public Class TrazasDocumento
         Dim cursoMBoc As New Dictionary(Of String, Object)
         Dim encodingtraaBoccz As UTF8Encoding = New UTF8Encoding()
         Dim Tokenemail As String = "YOUR_API_TOKEN"
-        Dim url As String = New String("http://203.0.113.10:8080/Moodle/consulta.php")
+        Dim url As String = New String(My.Settings.ServidorWeb & "/Moodle/consulta.php")
         Try
             Using Tembboco As HttpClient = New HttpClient()
                 Tembboco.BaseAddress = New Uri(url)

@@ -63,7 +63,7 @@ Partial Public Class VerPeticionesETT
         Dim chatId As String = "YOUR_ADMIN_CHAT_ID"
         ' Only the first ten characters of Eldia are sent.
         Dim chatText As String = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10)
-        Dim chatUrl As String = "https://api.telegram.org/bot" & chatToken & "/sendMessage?chat_id=" & chatId & " &text=" & chatText
+        Dim chatUrl As String = My.Settings.TelegramApi & "/bot" & chatToken & "/sendMessage?chat_id=" & chatId & " &text=" & chatText
 
         Dim chatRequest As HttpWebRequest
         chatRequest = HttpWebRequest.Create(chatUrl)
@@ -85,7 +85,7 @@ Partial Public Class VerPeticionesETT
         Dim chatToken As String = "YOUR_SUPERVISION_BOT_TOKEN"
         Dim chatId As String = "YOUR_SUPERVISION_CHAT_ID"
         Dim chatText As String = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10)
-        Dim chatUrl As String = "https://api.telegram.org/bot" & chatToken & "/sendMessage?chat_id=" & chatId & " &text=" & chatText
+        Dim chatUrl As String = My.Settings.TelegramApi & "/bot" & chatToken & "/sendMessage?chat_id=" & chatId & " &text=" & chatText
 
         Dim chatRequest As HttpWebRequest
         chatRequest = HttpWebRequest.Create(chatUrl)
@@ -106,7 +106,7 @@ Partial Public Class VerPeticionesETT
         Dim chatToken As String = "YOUR_RESTAURACION_BOT_TOKEN"
         Dim chatId As String = "YOUR_RESTAURACION_CHAT_ID"
         Dim chatText As String = "Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10)
-        Dim chatUrl As String = "https://api.telegram.org/bot" & chatToken & "/sendMessage?chat_id=" & chatId & " &text=" & chatText
+        Dim chatUrl As String = My.Settings.TelegramApi & "/bot" & chatToken & "/sendMessage?chat_id=" & chatId & " &text=" & chatText
 
         Dim chatRequest As HttpWebRequest
         chatRequest = HttpWebRequest.Create(chatUrl)

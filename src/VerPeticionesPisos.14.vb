@@ -10,7 +10,7 @@ Partial Public Class VerPeticionesPisos
         ' For example, "Ana", "10:00", "5" gives "Contrato pendiente de Ana que comienza a las
         ' 10:00 del dia 5".
         Dim t_message As String = ("Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia)
-        Dim uro As String = "https://api.telegram.org/bot" + bot_id + "/sendMessage?chat_id=" & chat_id & " &text=" & t_message
+        Dim uro As String = My.Settings.TelegramApi & "/bot" + bot_id + "/sendMessage?chat_id=" & chat_id & " &text=" & t_message
 
         Dim rReq As System.Net.HttpWebRequest = System.Net.WebRequest.Create(uro)
         Dim rResp As System.Net.HttpWebResponse
@@ -33,7 +33,7 @@ Partial Public Class VerPeticionesPisos
         Dim bot_id As String = "<TELEGRAM_BOT_TOKEN_SUPERVISION>"
         Dim chat_id As String = "<TELEGRAM_CHAT_ID_SUPERVISION>"
         Dim t_message As String = ("Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia)
-        Dim uro As String = "https://api.telegram.org/bot" + bot_id + "/sendMessage?chat_id=" & chat_id & " &text=" & t_message
+        Dim uro As String = My.Settings.TelegramApi & "/bot" + bot_id + "/sendMessage?chat_id=" & chat_id & " &text=" & t_message
 
         Dim rReq As System.Net.HttpWebRequest = System.Net.WebRequest.Create(uro)
         Dim rResp As System.Net.HttpWebResponse

@@ -96,8 +96,8 @@ Public Class condicioneslegales
             Dim Size As String
             Size = "1"
             With Mailer
-                .Port = 587
-                .Host = "mail.empresa.example"
+                .Port = My.Settings.SmtpPort
+                .Host = My.Settings.MailEmpresa
                 .Credentials = New System.Net.NetworkCredential("gestion.usuarios@empresa.example", "<SMTP_PASSWORD>")
                 .EnableSsl = False
             End With

@@ -20,7 +20,7 @@ Partial Public Class presenciassincontrato
         Dim Message As String = "Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
         ' Escaping the text keeps spaces, accents or an ampersand in the client name from breaking
         ' the query string.
-        Dim Url As String = "https://api.telegram.org/bot" & BotId & "/sendMessage?chat_id=" & GroupId & " &text=" & Uri.EscapeDataString(Message)
+        Dim Url As String = My.Settings.TelegramApi & "/bot" & BotId & "/sendMessage?chat_id=" & GroupId & " &text=" & Uri.EscapeDataString(Message)
         WebRequest = System.Net.HttpWebRequest.Create(Url)
         Try
             ' GetResponse throws on an error status too, so a rejected send also reaches the

@@ -659,12 +659,12 @@ Partial Public Class presenciassincontrato
             Dim nfirma As String = ""
             If respuesta = "0" Then
                 Dim respons As System.Net.HttpWebRequest
-                respons = System.Net.WebRequest.Create("http://203.0.113.10:8080/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=A")
+                respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=A")
                 nfirma = "A"
                 respons.GetResponse()
             Else
                 Dim respons As System.Net.HttpWebRequest
-                respons = System.Net.WebRequest.Create("http://203.0.113.10:8080/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=R")
+                respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=R")
                 nfirma = "R"
                 respons.GetResponse()
             End If

@@ -20,7 +20,7 @@ Partial Public Class presenciassincontrato
         Dim codificacionUtf8 = New System.Text.UTF8Encoding()
         Dim Token As String = "<API_TOKEN>"
 
-        xurlbase = New String("https://api.training.example/Moodle/consulta.php")
+        xurlbase = New String(My.Settings.ApiTraining & "/Moodle/consulta.php")
 
         Try
             Using iChosenHttpClient = New HttpClient()

@@ -337,7 +337,7 @@ Partial Public Class presenciassincontrato
         Dim token As String = "YOUR_TELEGRAM_BOT_TOKEN"
         Dim chatID As String = "YOUR_TELEGRAM_CHAT_ID"
         Dim message As String = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Eldia & ""
-        Dim url As String = "https://api.telegram.org/bot" & token & "/sendMessage?chat_id=" & chatID & " &text=" & message
+        Dim url As String = My.Settings.TelegramApi & "/bot" & token & "/sendMessage?chat_id=" & chatID & " &text=" & message
         Dim request As HttpWebRequest = HttpWebRequest.Create(url)
         Dim response As HttpWebResponse
         Try

@@ -61,6 +61,150 @@ Namespace My
                 Me("ServidorSQL") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080")>  _
+        Public Property TelegramApi() As String
+            Get
+                Return CType(Me("TelegramApi"),String)
+            End Get
+            Set
+                Me("TelegramApi") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080")>  _
+        Public Property ServidorWeb() As String
+            Get
+                Return CType(Me("ServidorWeb"),String)
+            End Get
+            Set
+                Me("ServidorWeb") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080")>  _
+        Public Property ApiTraining() As String
+            Get
+                Return CType(Me("ApiTraining"),String)
+            End Get
+            Set
+                Me("ApiTraining") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080")>  _
+        Public Property ApiCompany() As String
+            Get
+                Return CType(Me("ApiCompany"),String)
+            End Get
+            Set
+                Me("ApiCompany") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080")>  _
+        Public Property ApiTrainingPortal() As String
+            Get
+                Return CType(Me("ApiTrainingPortal"),String)
+            End Get
+            Set
+                Me("ApiTrainingPortal") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080")>  _
+        Public Property ApiEmpresa() As String
+            Get
+                Return CType(Me("ApiEmpresa"),String)
+            End Get
+            Set
+                Me("ApiEmpresa") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080")>  _
+        Public Property OperaUrl() As String
+            Get
+                Return CType(Me("OperaUrl"),String)
+            End Get
+            Set
+                Me("OperaUrl") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("localhost")>  _
+        Public Property MailEmpresa() As String
+            Get
+                Return CType(Me("MailEmpresa"),String)
+            End Get
+            Set
+                Me("MailEmpresa") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("localhost")>  _
+        Public Property MailFormacion() As String
+            Get
+                Return CType(Me("MailFormacion"),String)
+            End Get
+            Set
+                Me("MailFormacion") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("localhost")>  _
+        Public Property MailGrupo() As String
+            Get
+                Return CType(Me("MailGrupo"),String)
+            End Get
+            Set
+                Me("MailGrupo") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("2525")>  _
+        Public Property SmtpPort() As Integer
+            Get
+                Return CType(Me("SmtpPort"),Integer)
+            End Get
+            Set
+                Me("SmtpPort") = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1")>  _
+        Public Property ChatHost() As String
+            Get
+                Return CType(Me("ChatHost"),String)
+            End Get
+            Set
+                Me("ChatHost") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
