@@ -936,22 +936,22 @@ Public Class AsignarStock
             ' instead of in the text flow.
             Select Case skempresaTra
                 Case "1"
-                    App_imagen = iTextSharp.text.Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    App_imagen = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     App_imagen.SetAbsolutePosition(28, 790)
                     App_imagen.ScalePercent(4.0F)
                     document.Add(App_imagen)
                 Case "3"
-                    App_imagen = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    App_imagen = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     App_imagen.SetAbsolutePosition(28, 790)
                     App_imagen.ScalePercent(4.0F)
                     document.Add(App_imagen)
                 Case "5"
-                    App_imagen = iTextSharp.text.Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    App_imagen = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     App_imagen.SetAbsolutePosition(28, 790)
                     App_imagen.ScalePercent(4.0F)
                     document.Add(App_imagen)
                 Case "6"
-                    App_imagen = iTextSharp.text.Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    App_imagen = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     App_imagen.SetAbsolutePosition(25, 790)
                     App_imagen.ScalePercent(4.0F)
                     document.Add(App_imagen)

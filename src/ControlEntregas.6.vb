@@ -331,7 +331,7 @@ Partial Public Class ControlEntregas
             PDFCIF = "B00000000"
 
             Dim lightColor As New iTextSharp.text.BaseColor(0, 74, 75)
-            Dim lightFont As Font = iTextSharp.text.FontFactory.GetFont("Helvetica", 8.0F, Font.NORMAL, lightColor)
+            Dim lightFont As Font = iTextSharp.text.FontFactory.GetFont("Helvetica", 8.0F, iTextSharp.text.Font.NORMAL, lightColor)
 
             Dim cb As PdfContentByte
 
@@ -343,7 +343,7 @@ Partial Public Class ControlEntregas
                 .BeginText()
                 ' Only the BaseFont of the font from GetFont is used, so the size given here (8)
                 ' is the one that applies, not the 12.0F passed to GetFont.
-                .SetFontAndSize(iTextSharp.text.FontFactory.GetFont("Helvetica-Bold", 12.0F, Font.NORMAL).BaseFont, 8)
+                .SetFontAndSize(iTextSharp.text.FontFactory.GetFont("Helvetica-Bold", 12.0F, iTextSharp.text.Font.NORMAL).BaseFont, 8)
                 .SetColorFill(BaseColor.BLACK)
 
 
@@ -363,7 +363,7 @@ Partial Public Class ControlEntregas
             cb.BeginText()
             ' As above, only the BaseFont is taken: the text is drawn at size 6, and the fill is
             ' black rather than lightColor.
-            cb.SetFontAndSize(iTextSharp.text.FontFactory.GetFont("Helvetica", 12.0F, Font.ITALIC, lightColor).BaseFont, 6)
+            cb.SetFontAndSize(iTextSharp.text.FontFactory.GetFont("Helvetica", 12.0F, iTextSharp.text.Font.ITALIC, lightColor).BaseFont, 6)
             cb.SetColorFill(BaseColor.BLACK)
 
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Documento gestionado automáticamente por Privavia-Gestión(" & VERSIONsgt & ")", 65, 45, 0)
@@ -371,7 +371,7 @@ Partial Public Class ControlEntregas
 
             cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Trim(VERSIONsgt), 65, 29, 0)
 
-            cb.SetFontAndSize(FontFactory.GetFont("Helvetica", 12.0F, Font.NORMAL).BaseFont, 10)
+            cb.SetFontAndSize(FontFactory.GetFont("Helvetica", 12.0F, iTextSharp.text.Font.NORMAL).BaseFont, 10)
             cb.SetColorFill(BaseColor.BLACK)
 
             ' The page text is the fixed string "Página: 1/1" on every page, whatever the page
@@ -385,24 +385,24 @@ Partial Public Class ControlEntregas
                 ' adds no logo.
                 Select Case skempresa2
                     Case "1"
-                        logo1 = Image.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
+                        logo1 = ImagenPDF.GetInstance(My.Resources.logoETT, Imaging.ImageFormat.Png)
                         ' Positions are in points from the lower-left corner of the page.
                         ' ScalePercent(4) draws the image at 4 percent of its natural size.
                         logo1.SetAbsolutePosition(28, 790)
                         logo1.ScalePercent(4)
                         document.Add(logo1)
                     Case "3"
-                        logo1 = Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
+                        logo1 = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, Imaging.ImageFormat.Png)
                         logo1.SetAbsolutePosition(28, 790)
                         logo1.ScalePercent(4)
                         document.Add(logo1)
                     Case "5"
-                        logo1 = Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
+                        logo1 = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, Imaging.ImageFormat.Png)
                         logo1.SetAbsolutePosition(28, 790)
                         logo1.ScalePercent(4)
                         document.Add(logo1)
                     Case "6"
-                        logo1 = Image.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
+                        logo1 = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, Imaging.ImageFormat.Png)
                         logo1.SetAbsolutePosition(25, 790)
                         logo1.ScalePercent(4)
                         document.Add(logo1)
