@@ -59,6 +59,8 @@ Partial Public Class ControlEntregas
     Dim NUEVOX = 0
     Dim dtLimpia As New DataTable
     Dim escursou = 0
+    Shared escursouxx = 0
+    Shared skempresa2 As String = ""
 
     ''' <summary>
     ''' Every WithEvents control is Nothing until InitializeComponent runs, so nothing may use them
