@@ -6,7 +6,7 @@ Public Class Telefono
     Dim VarNombre
     Private Sub Telefono_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        TextBox1.Text = TELEFONO
+        TextBox1.Text = AsignacionVariables.TELEFONO
         Cursor = Cursors.Default
     End Sub
 
@@ -20,7 +20,7 @@ Public Class Telefono
 
         ' TELEFONO is inserted as it is, after the fixed 34 prefix, and the link opens with the
         ' default handler.
-        System.Diagnostics.Process.Start("https://api.whatsapp.com/send?phone=34" & TELEFONO & "")
+        System.Diagnostics.Process.Start("https://api.whatsapp.com/send?phone=34" & AsignacionVariables.TELEFONO & "")
 
     End Sub
 End Class
