@@ -27,7 +27,7 @@ Public Class Chat
         CLIENTE = New TcpClient
 
         Try
-            CLIENTE.Connect("203.0.113.10", "8051")
+            CLIENTE.Connect(My.Settings.ServidorChat, "8051")
 
 
         Catch ex As Exception
