@@ -1,0 +1,3 @@
+Public Class AsignarTelefono
+
+End Class
