@@ -1,0 +1,92 @@
+' A stand-in for Microsoft SQL Server, for running and testing BelteLio where SQL Server is not to be had:
+' it answers Mono's System.Data.SqlClient over TDS on 127.0.0.1 and runs each T-SQL batch, parsed with
+' Microsoft.SqlServer.TransactSql.ScriptDom, on SQLite files (one per catalog) through Microsoft.Data.Sqlite.
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports Microsoft.SqlServer.TransactSql.ScriptDom
+
+Module Program
+    ''' Catalogs of test mode get the schema of their normal-mode catalog.
+    ReadOnly SameSchema As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
+        {"PRIVAVIAPRUEBAS", "PRIVAVIA"}, {"no3100", "no3001"}}
+
+    Function Main(args As String()) As Integer
+        Text.Encoding.RegisterProvider(Text.CodePagesEncodingProvider.Instance)
+        Dim port = 1433, data = "data", schema As String = Nothing
+        For i = 0 To args.Length - 2
+            Select Case args(i)
+                Case "--port" : port = CInt(args(i + 1))
+                Case "--data" : data = args(i + 1)
+                Case "--schema" : schema = args(i + 1)
+            End Select
+        Next
+        Dim srv As New Server(data)
+        If srv.Files.Count = 0 AndAlso schema IsNot Nothing Then LoadSchema(srv, schema)
+        LoadViews(srv)
+        Dim l As New TcpListener(IPAddress.Loopback, port)
+        l.Start()
+        Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}, data in {Path.GetFullPath(data)}, catalogs: {String.Join(", ", srv.Files.Keys)}")
+        Do
+            Dim c = l.AcceptTcpClient()
+            Dim t As New Threading.Thread(Sub() Call New TdsConn(c, srv).Run()) With {.IsBackground = True}
+            t.Start()
+        Loop
+    End Function
+
+    ''' Creates one catalog per *.sql file of the schema folder (named after the file) and runs the script in it.
+    Sub LoadSchema(srv As Server, dir As String)
+        Dim scripts = Directory.GetFiles(dir, "*.sql").ToDictionary(Function(f) Path.GetFileNameWithoutExtension(f), Function(f) f, StringComparer.OrdinalIgnoreCase)
+        For Each kv In SameSchema
+            If Not scripts.ContainsKey(kv.Key) AndAlso scripts.ContainsKey(kv.Value) Then scripts(kv.Key) = scripts(kv.Value)
+        Next
+        For Each k In scripts.Keys
+            srv.AddCatalog(k)
+        Next
+        Dim ses As New Session(srv, Nothing)
+        For Each kv In scripts
+            ses.Raw($"PRAGMA {Tx.Q(kv.Key)}.journal_mode = WAL")
+            ses.Catalog = kv.Key
+            Dim text = File.ReadAllText(kv.Value)
+            Dim frag As TSqlFragment
+            Try
+                frag = Session.Parse(text)
+            Catch ex As SqlError
+                Console.Error.WriteLine($"schema {kv.Value}: {ex.Message}")
+                Continue For
+            End Try
+            Dim bad = 0
+            For Each b In CType(frag, TSqlScript).Batches
+                For Each st In b.Statements
+                    If TypeOf st Is UseStatement Then Continue For
+                    Try
+                        ses.ExecBatch(text.Substring(st.StartOffset, st.FragmentLength))
+                    Catch ex As Exception
+                        bad += 1
+                        If bad <= 20 Then Console.Error.WriteLine($"schema {kv.Key}: {ex.Message}")
+                    End Try
+                Next
+            Next
+            Console.WriteLine($"catalog {kv.Key}: loaded {Path.GetFileName(kv.Value)}" & If(bad > 0, $", {bad} statements skipped", ""))
+        Next
+        ses.Conn.Dispose()
+    End Sub
+
+    Sub LoadViews(srv As Server)
+        Dim ses As New Session(srv, Nothing)
+        For Each cat In srv.Files.Keys
+            Using c = ses.Conn.CreateCommand()
+                c.CommandText = $"SELECT name, body FROM {Tx.Q(cat)}.__views"
+                Try
+                    Using r = c.ExecuteReader()
+                        While r.Read()
+                            srv.Views(cat & "." & r.GetString(0)) = r.GetString(1)
+                        End While
+                    End Using
+                Catch ex As Microsoft.Data.Sqlite.SqliteException
+                End Try
+            End Using
+        Next
+        ses.Conn.Dispose()
+    End Sub
+End Module
