@@ -430,7 +430,7 @@ Public Class Session
         Select Case True
             Case TypeOf st Is SelectStatement
                 RunSelect(CType(st, SelectStatement), tx)
-            Case FmtOnly
+            Case FmtOnly AndAlso TypeOf st IsNot PredicateSetStatement AndAlso TypeOf st IsNot ExecuteStatement
                 Return Flow.Normal
             Case TypeOf st Is InsertStatement
                 Dim s = CType(st, InsertStatement)

@@ -51,7 +51,7 @@ Public Class Tx
     End Function
 
     Public Shared Function Q(name As String) As String
-        Return """" & name.Replace("""", """""") & """"
+        Return "[" & name.Replace("]", "") & "]"
     End Function
 
     ' ---------------------------------------------------------------- emission
@@ -79,7 +79,7 @@ Public Class Tx
                 Case TSqlTokenType.WhiteSpace, TSqlTokenType.SingleLineComment, TSqlTokenType.MultilineComment, TSqlTokenType.Semicolon
                     sb.Append(" ")
                 Case TSqlTokenType.QuotedIdentifier
-                    sb.Append(If(t.Text.StartsWith("["), Q(t.Text.Substring(1, t.Text.Length - 2).Replace("]]", "]")), t.Text))
+                    sb.Append(Q(t.Text.Substring(1, t.Text.Length - 2).Replace("]]", "]").Replace("""""", """")))
                 Case TSqlTokenType.UnicodeStringLiteral
                     sb.Append(t.Text.Substring(1))
                 Case TSqlTokenType.Variable
@@ -344,7 +344,7 @@ Public Class Tx
     End Function
 
     Function TypeText(d As DataTypeReference) As String
-        Return EmitRange(d.FirstTokenIndex, d.LastTokenIndex).Replace(" ", "").Replace("""", "").ToLowerInvariant()
+        Return EmitRange(d.FirstTokenIndex, d.LastTokenIndex).Replace(" ", "").Replace("""", "").Replace("[", "").Replace("]", "").ToLowerInvariant()
     End Function
 
     Function Lit(s As String) As String
