@@ -217,7 +217,7 @@ Public Class Session
     Shared ReadOnly NoDecl As New HashSet(Of String) From {"INTEGER", "REAL", "TEXT", "BLOB", ""}
 
     ''' Runs a query; each column gets its declared type, else the type its expression has, else one its values fit.
-    Public Function Query(sql As String, tx As Tx, Optional types As List(Of String) = Nothing) As ResultSet
+    Public Function Query(sql As String, tx As Tx, Optional types As List(Of String) = Nothing, Optional names As List(Of String) = Nothing) As ResultSet
         Dim rs As New ResultSet()
         Using c = Cmd(sql, tx), r = c.ExecuteReader()
             Dim n = r.FieldCount
@@ -254,7 +254,7 @@ Public Class Session
                     t = ValueType(rs.Rows, i)
                 End If
                 If BaseType(t) = "varchar" OrElse BaseType(t) = "char" AndAlso TypeArgs(t) Is Nothing Then t = "nvarchar"
-                rs.Cols.Add(New Col With {.Name = r.GetName(i), .Type = t, .Ident = d = "INTEGER"})
+                rs.Cols.Add(New Col With {.Name = If(names IsNot Nothing AndAlso i < names.Count, names(i), r.GetName(i)), .Type = t, .Ident = d = "INTEGER"})
             Next
         End Using
         For Each row In rs.Rows
@@ -611,7 +611,7 @@ Public Class Session
             RowCount = rs0.Rows.Count
             Return
         End If
-        Dim rs = Query(sql, tx, types)
+        Dim rs = Query(sql, tx, types, tx.ElementNames(s.QueryExpression))
         If s.Into IsNot Nothing Then
             Dim name = tx.TableName(s.Into)
             Dim k = 0

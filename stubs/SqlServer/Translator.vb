@@ -47,7 +47,8 @@ Public Class Tx
             TypeOf n Is LeftFunctionCall OrElse TypeOf n Is RightFunctionCall OrElse TypeOf n Is ConvertCall OrElse TypeOf n Is CastCall OrElse
             TypeOf n Is TryConvertCall OrElse TypeOf n Is TryCastCall OrElse TypeOf n Is IIfCall OrElse TypeOf n Is ParameterlessCall OrElse
             TypeOf n Is QuerySpecification OrElse TypeOf n Is BinaryQueryExpression OrElse TypeOf n Is SelectScalarExpression OrElse
-            TypeOf n Is PivotedTableReference OrElse TypeOf n Is BulkOpenRowset OrElse TypeOf n Is GlobalVariableExpression
+            TypeOf n Is PivotedTableReference OrElse TypeOf n Is QualifiedJoin OrElse TypeOf n Is InlineDerivedTable OrElse
+            (TypeOf n Is QueryDerivedTable AndAlso CType(n, QueryDerivedTable).Columns.Count > 0) OrElse TypeOf n Is BulkOpenRowset OrElse TypeOf n Is GlobalVariableExpression
     End Function
 
     Public Shared Function Q(name As String) As String
@@ -141,6 +142,21 @@ Public Class Tx
             Case TypeOf f Is BinaryExpression : Return Plus(CType(f, BinaryExpression))
             Case TypeOf f Is PivotedTableReference : Return Pivot(CType(f, PivotedTableReference))
             Case TypeOf f Is UnqualifiedJoin : Return Apply(CType(f, UnqualifiedJoin))
+            Case TypeOf f Is InlineDerivedTable
+                Dim t = CType(f, InlineDerivedTable)
+                Return "(" & String.Join(" UNION ALL ", t.RowValues.Select(Function(r) "SELECT " & String.Join(", ", r.ColumnValues.Select(
+                    Function(v, k) Emit(v) & If(k < t.Columns.Count, " AS " & Q(t.Columns(k).Value), ""))))) & ") AS " & Q(t.Alias.Value)
+            Case TypeOf f Is QueryDerivedTable
+                Dim t = CType(f, QueryDerivedTable)
+                Dim inner = Emit(t.QueryExpression)
+                Dim names = Ses.ProbeColumns(inner, Me)
+                Return "(SELECT " & String.Join(", ", names.Select(Function(n, k) Q(n) & " AS " & Q(t.Columns(k).Value))) & " FROM (" & inner & ")) AS " & Q(t.Alias.Value)
+            Case TypeOf f Is QualifiedJoin
+                Dim j = CType(f, QualifiedJoin)
+                Dim kw = If(j.QualifiedJoinType = QualifiedJoinType.LeftOuter, "LEFT JOIN", If(j.QualifiedJoinType = QualifiedJoinType.RightOuter, "RIGHT JOIN", If(j.QualifiedJoinType = QualifiedJoinType.FullOuter, "FULL JOIN", "INNER JOIN")))
+                Dim second = Emit(j.SecondTableReference)
+                If TypeOf j.SecondTableReference Is JoinTableReference Then second = "(" & second & ")"
+                Return Emit(j.FirstTableReference) & " " & kw & " " & second & " ON " & Emit(j.SearchCondition)
             Case TypeOf f Is BulkOpenRowset : Return OpenRowset(CType(f, BulkOpenRowset))
             Case TypeOf f Is GlobalVariableExpression : Return Var(CType(f, GlobalVariableExpression).Name)
             Case Else : Return Func(CType(f, ScalarExpression))
@@ -604,6 +620,15 @@ Public Class Tx
         If qs Is Nothing OrElse qs.SelectElements.Any(Function(e) TypeOf e Is SelectStarExpression) Then Return Nothing
         If TypeOf qs.ForClause Is XmlForClause Then Return New List(Of String) From {"nvarchar(max)"}
         Return qs.SelectElements.Select(Function(e) If(TypeOf e Is SelectScalarExpression, TypeOf_(CType(e, SelectScalarExpression).Expression), TypeOf_(CType(e, SelectSetVariable).Expression))).ToList()
+    End Function
+
+    ''' Column names as SQL Server gives them: alias, column name, or none for an expression.
+    Public Function ElementNames(q As QueryExpression) As List(Of String)
+        While TypeOf q Is BinaryQueryExpression : q = CType(q, BinaryQueryExpression).FirstQueryExpression : End While
+        While TypeOf q Is QueryParenthesisExpression : q = CType(q, QueryParenthesisExpression).QueryExpression : End While
+        Dim qs = TryCast(q, QuerySpecification)
+        If qs Is Nothing OrElse qs.ForClause IsNot Nothing OrElse Not qs.SelectElements.All(Function(e) TypeOf e Is SelectScalarExpression) Then Return Nothing
+        Return qs.SelectElements.Select(Function(e) ElementName(CType(e, SelectScalarExpression))).ToList()
     End Function
 
     ' ---------------------------------------------------------------- statements
