@@ -542,7 +542,7 @@ Public Module TsFunc
                            Dim r = If(Not n(t) AndAlso CLng(t) <> 0, Math.Truncate(x * m) / m, If(k >= 0, CDbl(Math.Round(CDec(x), Math.Min(k, 28), MidpointRounding.AwayFromZero)), Math.Round(x * m, MidpointRounding.AwayFromZero) / m))
                            Return If(TypeOf v Is Long, CObj(CLng(r)), CObj(r))
                        End Function)
-        c.CreateFunction(Of Object, Object)("ts_concat", Function(args As Object()) String.Concat(args.Select(Function(a) If(n(a), "", Str(a)))), False)
+        c.CreateFunction(Of Object)("ts_concat", New Func(Of Object(), Object)(Function(args) String.Concat(args.Select(Function(a) If(n(a), "", Str(a))))), False)
         f3("ts_like", Function(p, v, e) LikeMatch(p, v, e))
         f2("like", Function(p, v) LikeMatch(p, v, Nothing))
         f3("like", Function(p, v, e) LikeMatch(p, v, e))

@@ -502,10 +502,18 @@ Public Class Tx
                 If IsDateType(bb) Then Return tb
                 If IsStringType(ba) AndAlso IsStringType(bb) Then Return If(b.BinaryExpressionType = BinaryExpressionType.Add, "varchar", Nothing)
                 If ta Is Nothing OrElse tb Is Nothing Then Return If(IsNumType(ba), ta, If(IsNumType(bb), tb, Nothing))
-                For Each k In {"float", "real", "money", "decimal", "numeric", "bigint", "int"}
-                    If ba = k Then Return ta
-                    If bb = k Then Return tb
-                Next
+                If ba = "float" OrElse bb = "float" OrElse ba = "real" OrElse bb = "real" Then Return "float"
+                Dim dec = Function(x As String) x = "decimal" OrElse x = "numeric" OrElse x.Contains("money")
+                If dec(ba) OrElse dec(bb) Then
+                    Dim sc = Function(t As String, x As String) If(x.Contains("money"), 4, If(dec(x), If(TypeArgs(t), {0, 0})(1), 0))
+                    Dim sa = sc(ta, ba), sb = sc(tb, bb)
+                    Select Case b.BinaryExpressionType
+                        Case BinaryExpressionType.Multiply : Return $"decimal(38,{Math.Min(sa + sb, 18)})"
+                        Case BinaryExpressionType.Divide : Return $"decimal(38,{Math.Max(6, sa)})"
+                        Case Else : Return $"decimal(38,{Math.Max(sa, sb)})"
+                    End Select
+                End If
+                If ba = "bigint" OrElse bb = "bigint" Then Return "bigint"
                 Return If(IsStringType(ba), tb, ta)
             Case TypeOf e Is FunctionCall
                 Dim f = CType(e, FunctionCall)
