@@ -555,6 +555,13 @@ Public Module TsFunc
                          If TypeOf x Is Long AndAlso TypeOf y Is Long Then Return CLng(x) + CLng(y)
                          Return CDbl(x) + CDbl(y)
                      End Function)
+        f2("ts_div", Function(a, b)
+                         If n(a) OrElse n(b) Then Return DBNull.Value
+                         Dim x = ToNum(a, "int"), y = ToNum(b, "int")
+                         If CDbl(y) = 0 Then Throw New ConvertError("Divide by zero error encountered.", 8134)
+                         If TypeOf x Is Long AndAlso TypeOf y Is Long Then Return CLng(x) \ CLng(y)
+                         Return CDbl(x) / CDbl(y)
+                     End Function)
         f2("ts_dateplus", Function(d, k) If(n(d) OrElse n(k), DBNull.Value, CObj(DateText(ToDate(d, ses).AddDays(CDbl(ToNum(k, "float")))))))
         f2("ts_dateminus", Function(d, k) If(n(d) OrElse n(k), DBNull.Value, CObj(DateText(ToDate(d, ses).AddDays(-CDbl(ToNum(k, "float")))))))
         f1("ts_objectid", Function(v) If(n(v), v, ses.ObjectId(CStr(v))))

@@ -421,6 +421,7 @@ Public Class Session
         g = Regex.Match(msg, "^NOT NULL constraint failed: (\w+)\.(\w+)")
         If g.Success Then Return New SqlError(515, $"Cannot insert the value NULL into column '{g.Groups(2).Value}', table '{g.Groups(1).Value}'; column does not allow nulls. INSERT fails.")
         If msg.StartsWith("Conversion failed") Then Return New SqlError(If(msg.Contains("date"), 241, 245), msg)
+        If msg.StartsWith("Divide by zero") Then Return New SqlError(8134, msg)
         If msg.Contains("syntax error") Then Return New SqlError(102, "Incorrect syntax: " & msg, 15)
         Return New SqlError(50000, msg)
     End Function

@@ -40,7 +40,7 @@ Public Class Tx
     Shared Function Needs(n As TSqlFragment) As Boolean
         If TypeOf n Is BinaryExpression Then
             Dim k = CType(n, BinaryExpression).BinaryExpressionType
-            Return k = BinaryExpressionType.Add OrElse k = BinaryExpressionType.Subtract
+            Return k = BinaryExpressionType.Add OrElse k = BinaryExpressionType.Subtract OrElse k = BinaryExpressionType.Divide
         End If
         If TypeOf n Is UnqualifiedJoin Then Return CType(n, UnqualifiedJoin).UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin
         Return TypeOf n Is NamedTableReference OrElse TypeOf n Is ColumnReferenceExpression OrElse TypeOf n Is FunctionCall OrElse
@@ -347,6 +347,7 @@ Public Class Tx
     Function Plus(b As BinaryExpression) As String
         Dim x = Emit(b.FirstExpression), y = Emit(b.SecondExpression)
         Dim ta = BaseType(TypeOf_(b.FirstExpression)), tb = BaseType(TypeOf_(b.SecondExpression))
+        If b.BinaryExpressionType = BinaryExpressionType.Divide Then Return "ts_div(" & x & ", " & y & ")"
         If b.BinaryExpressionType = BinaryExpressionType.Subtract Then
             If IsDateType(ta) AndAlso Not IsDateType(tb) Then Return "ts_dateminus(" & x & ", " & y & ")"
             If IsDateType(ta) AndAlso IsDateType(tb) Then Return "(julianday(" & x & ") - julianday(" & y & "))"
@@ -649,7 +650,12 @@ Public Class Tx
         Dim w = WithClause(s.WithCtesAndXmlNamespaces)
         Dim t = CType(sp.Target, NamedTableReference)
         Dim sb As New StringBuilder(w & "INSERT INTO " & TableName(t.SchemaObject))
-        If sp.Columns.Count > 0 Then sb.Append(" (").Append(String.Join(", ", sp.Columns.Select(Function(c) Q(c.MultiPartIdentifier.Identifiers.Last().Value)))).Append(")")
+        If sp.Columns.Count > 0 Then
+            sb.Append(" (").Append(String.Join(", ", sp.Columns.Select(Function(c) Q(c.MultiPartIdentifier.Identifiers.Last().Value)))).Append(")")
+        Else
+            Dim cols = Ses.Columns(CatalogOf(t.SchemaObject), t.SchemaObject.BaseIdentifier.Value)
+            If cols.Any(Function(c) c.Ident) Then sb.Append(" (").Append(String.Join(", ", cols.Where(Function(c) Not c.Ident).Select(Function(c) Q(c.Name)))).Append(")")
+        End If
         Select Case True
             Case TypeOf sp.InsertSource Is ValuesInsertSource
                 Dim v = CType(sp.InsertSource, ValuesInsertSource)
