@@ -181,6 +181,14 @@ Public Class Tx
     Function TableRef(t As NamedTableReference) As String
         Dim s = t.SchemaObject
         Dim aliasName = If(t.Alias IsNot Nothing, t.Alias.Value, Nothing)
+        If s.SchemaIdentifier IsNot Nothing AndAlso s.SchemaIdentifier.Value.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase) Then
+            Dim c = Q(CatalogOf(s))
+            Dim tables = $"SELECT '{CatalogOf(s)}' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE TSQL AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE FROM {c}.sqlite_master m WHERE m.type = 'table' AND m.name NOT LIKE 'sqlite!_%' ESCAPE '!' AND m.name NOT LIKE '!_!_%' ESCAPE '!'"
+            Dim body = If(s.BaseIdentifier.Value.Equals("COLUMNS", StringComparison.OrdinalIgnoreCase),
+                $"SELECT t.TABLE_CATALOG, t.TABLE_SCHEMA, t.TABLE_NAME, p.name COLLATE TSQL AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, CASE WHEN p.type = 'INTEGER' THEN 'int' WHEN instr(p.type, '_') > 0 THEN substr(p.type, 1, instr(p.type, '_') - 1) ELSE lower(p.type) END AS DATA_TYPE, CASE WHEN p.[notnull] THEN 'NO' ELSE 'YES' END AS IS_NULLABLE FROM ({tables}) t JOIN pragma_table_info(t.TABLE_NAME, '{CatalogOf(s)}') p",
+                tables)
+            Return "(" & body & ") AS " & Q(If(aliasName, s.BaseIdentifier.Value))
+        End If
         If Not s.BaseIdentifier.Value.StartsWith("#") AndAlso Not (s.DatabaseIdentifier Is Nothing AndAlso ctes.Contains(s.BaseIdentifier.Value)) Then
             Dim cat = CatalogOf(s)
             Dim view = Ses.Srv.ViewText(cat, s.BaseIdentifier.Value)
@@ -218,7 +226,14 @@ Public Class Tx
             RegisterApplies(u.FirstTableReference)
             If u.UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin AndAlso TypeOf u.SecondTableReference Is QueryDerivedTable Then
                 Dim d = CType(u.SecondTableReference, QueryDerivedTable)
-                If TypeOf d.QueryExpression Is QuerySpecification Then applies(d.Alias.Value) = CType(d.QueryExpression, QuerySpecification)
+                Dim q = TryCast(d.QueryExpression, QuerySpecification)
+                Dim agg = New String() {"count", "sum", "max", "min", "avg"}
+                Dim oneRow = q IsNot Nothing AndAlso ((q.TopRowFilter IsNot Nothing AndAlso TypeOf q.TopRowFilter.Expression Is IntegerLiteral AndAlso
+                    CType(q.TopRowFilter.Expression, IntegerLiteral).Value = "1") OrElse (q.GroupByClause Is Nothing AndAlso q.SelectElements.All(
+                    Function(e) TypeOf e Is SelectScalarExpression AndAlso TypeOf CType(e, SelectScalarExpression).Expression Is FunctionCall AndAlso
+                        agg.Contains(CType(CType(e, SelectScalarExpression).Expression, FunctionCall).FunctionName.Value.ToLowerInvariant()))))
+                If Not oneRow Then Throw New SqlError(102, "The SQL Server stand-in runs CROSS/OUTER APPLY only over a subquery that gives one row (TOP 1 or aggregates).")
+                applies(d.Alias.Value) = q
             Else
                 RegisterApplies(u.SecondTableReference)
             End If
