@@ -294,7 +294,8 @@ Public Class TdsConn
                     B(&HA5) : U16(&HFFFF) : plp(i) = True
                 Case Else
                     Dim a = TypeArgs(c.Type)
-                    Dim longest = rs.Rows.Select(Function(r) If(TypeOf r(i) Is String, CStr(r(i)).Length, 0)).DefaultIfEmpty(0).Max()
+                    Dim k = i
+                    Dim longest = rs.Rows.Select(Function(r) If(TypeOf r(k) Is String, CStr(r(k)).Length, 0)).DefaultIfEmpty(0).Max()
                     plp(i) = (a IsNot Nothing AndAlso a(0) = -1) OrElse bt = "text" OrElse bt = "ntext" OrElse bt = "xml" OrElse longest > 4000
                     maxLen(i) = If(a IsNot Nothing AndAlso a(0) > 0 AndAlso a(0) <= 4000, Math.Max(a(0), longest), 4000)
                     B(&HE7) : U16(If(plp(i), &HFFFF, maxLen(i) * 2)) : Bytes(Coll)
