@@ -66,7 +66,7 @@ End Class
 ''' variables, options and transaction. Runs T-SQL statement by statement.
 Public Class Session
     Public Srv As Server, Conn As SqliteConnection, Out As IOut
-    Public Catalog As String, LoginCatalog As String
+    Public Catalog As String, LoginCatalog As String, LoginLanguage As String
     Public DateFormat As String = "dmy", DateFirst As Integer = 1, Spanish As Boolean = True, LanguageName As String = "Español"
     Public NoCount As Boolean, FmtOnly As Boolean
     Public Vars As New Dictionary(Of String, VarVal)(StringComparer.OrdinalIgnoreCase)
@@ -97,7 +97,8 @@ Public Class Session
         Next
         Me.Catalog = If(String.IsNullOrEmpty(catalog), srv.Names.Keys.FirstOrDefault(), srv.CatalogName(catalog))
         LoginCatalog = Me.Catalog
-        If language IsNot Nothing AndAlso language <> "" Then SetLanguage(language)
+        LoginLanguage = If(String.IsNullOrEmpty(language), LanguageName, language)
+        SetLanguage(LoginLanguage)
     End Sub
 
     Sub SetLanguage(l As String)
@@ -416,9 +417,9 @@ Public Class Session
         If g.Success Then Return New SqlError(207, $"Invalid column name '{g.Groups(1).Value.Split("."c).Last()}'.")
         g = Regex.Match(msg, "^ambiguous column name: (.+)$")
         If g.Success Then Return New SqlError(209, $"Ambiguous column name '{g.Groups(1).Value.Split("."c).Last()}'.")
-        g = Regex.Match(msg, "^UNIQUE constraint failed: (\w+)\.")
+        g = Regex.Match(msg, "^UNIQUE constraint failed: ([^.]+)\.")
         If g.Success Then Return New SqlError(2627, $"Violation of PRIMARY KEY constraint 'PK_{g.Groups(1).Value}'. Cannot insert duplicate key in object 'dbo.{g.Groups(1).Value}'.", 14)
-        g = Regex.Match(msg, "^NOT NULL constraint failed: (\w+)\.(\w+)")
+        g = Regex.Match(msg, "^NOT NULL constraint failed: ([^.]+)\.(\w+)")
         If g.Success Then Return New SqlError(515, $"Cannot insert the value NULL into column '{g.Groups(2).Value}', table '{g.Groups(1).Value}'; column does not allow nulls. INSERT fails.")
         If msg.StartsWith("Conversion failed") Then Return New SqlError(If(msg.Contains("date"), 241, 245), msg)
         If msg.StartsWith("Divide by zero") Then Return New SqlError(8134, msg)
@@ -790,5 +791,6 @@ Public Class Session
         Vars.Clear()
         NoCount = False : FmtOnly = False : LastIdentity = DBNull.Value : BulkTable = Nothing
         Catalog = LoginCatalog
+        SetLanguage(LoginLanguage)
     End Sub
 End Class
