@@ -56,6 +56,12 @@ Module Program
                 Continue For
             End Try
             Dim bad = 0
+            ses.Defaults.Clear()
+            For Each a In CType(frag, TSqlScript).Batches.SelectMany(Function(b) b.Statements).OfType(Of AlterTableAddTableElementStatement)()
+                For Each dc In a.Definition.TableConstraints.OfType(Of DefaultConstraintDefinition)()
+                    ses.Defaults(a.SchemaObjectName.BaseIdentifier.Value & "." & dc.Column.Value) = text.Substring(dc.Expression.StartOffset, dc.Expression.FragmentLength)
+                Next
+            Next
             For Each b In CType(frag, TSqlScript).Batches
                 For Each st In b.Statements
                     If TypeOf st Is UseStatement Then Continue For

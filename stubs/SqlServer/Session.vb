@@ -697,7 +697,10 @@ Public Class Session
     End Sub
 
     ' ---------------------------------------------------------------- tables
-    Function ColumnDef(cd As ColumnDefinition, tx As Tx, ident As Boolean, pk As List(Of String)) As String
+    ''' Defaults that a schema script adds with ALTER TABLE ... ADD DEFAULT ... FOR column, by "table.column".
+    Public Defaults As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+
+    Function ColumnDef(cd As ColumnDefinition, tx As Tx, ident As Boolean, pk As List(Of String), Optional tbl As String = "") As String
         Dim nm = cd.ColumnIdentifier.Value
         If cd.DataType Is Nothing Then Return Tx.Q(nm)
         Dim t = tx.TypeText(cd.DataType), b = BaseType(t)
@@ -709,7 +712,14 @@ Public Class Session
                 If CType(c, UniqueConstraintDefinition).IsPrimaryKey Then pk.Add(nm) Else sb.Append(" UNIQUE")
             End If
         Next
-        If cd.DefaultConstraint IsNot Nothing Then sb.Append(" DEFAULT (").Append(tx.Expr(cd.DefaultConstraint.Expression)).Append(")")
+        Dim dflt As String = Nothing
+        If cd.DefaultConstraint IsNot Nothing Then
+            dflt = tx.Expr(cd.DefaultConstraint.Expression)
+        ElseIf Defaults.TryGetValue(tbl & "." & nm, dflt) Then
+            Dim st = CType(CType(Parse("SELECT " & dflt), TSqlScript).Batches(0).Statements(0), SelectStatement)
+            dflt = New Tx(Me, st).Expr(CType(CType(st.QueryExpression, QuerySpecification).SelectElements(0), SelectScalarExpression).Expression)
+        End If
+        If dflt IsNot Nothing Then sb.Append(" DEFAULT (").Append(dflt).Append(")")
         If IsStringType(b) OrElse IsDateType(b) OrElse b = "time" OrElse b = "uniqueidentifier" Then sb.Append(" COLLATE TSQL")
         Return sb.ToString()
     End Function
@@ -724,7 +734,7 @@ Public Class Session
         Dim def = s.Definition
         Dim pk As New List(Of String)
         Dim identCol = def.ColumnDefinitions.FirstOrDefault(Function(c) c.IdentityOptions IsNot Nothing)
-        Dim parts = def.ColumnDefinitions.Select(Function(c) ColumnDef(c, tx, c Is identCol, pk)).ToList()
+        Dim parts = def.ColumnDefinitions.Select(Function(c) ColumnDef(c, tx, c Is identCol, pk, tbl)).ToList()
         For Each tc In def.TableConstraints.OfType(Of UniqueConstraintDefinition)()
             Dim cols = tc.Columns.Select(Function(c) c.Column.MultiPartIdentifier.Identifiers.Last().Value).ToList()
             If tc.IsPrimaryKey Then pk.AddRange(cols) Else parts.Add("UNIQUE (" & String.Join(", ", cols.Select(Function(c) Tx.Q(c))) & ")")
