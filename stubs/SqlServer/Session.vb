@@ -66,7 +66,7 @@ End Class
 ''' variables, options and transaction. Runs T-SQL statement by statement.
 Public Class Session
     Public Srv As Server, Conn As SqliteConnection, Out As IOut
-    Public Catalog As String, LoginCatalog As String
+    Public Catalog As String, LoginCatalog As String, LoginLanguage As String
     Public DateFormat As String = "dmy", DateFirst As Integer = 1, Spanish As Boolean = True, LanguageName As String = "Español"
     Public NoCount As Boolean, FmtOnly As Boolean
     Public Vars As New Dictionary(Of String, VarVal)(StringComparer.OrdinalIgnoreCase)
@@ -97,7 +97,8 @@ Public Class Session
         Next
         Me.Catalog = If(String.IsNullOrEmpty(catalog), srv.Names.Keys.FirstOrDefault(), srv.CatalogName(catalog))
         LoginCatalog = Me.Catalog
-        If language IsNot Nothing AndAlso language <> "" Then SetLanguage(language)
+        LoginLanguage = If(String.IsNullOrEmpty(language), LanguageName, language)
+        SetLanguage(LoginLanguage)
     End Sub
 
     Sub SetLanguage(l As String)
@@ -416,11 +417,12 @@ Public Class Session
         If g.Success Then Return New SqlError(207, $"Invalid column name '{g.Groups(1).Value.Split("."c).Last()}'.")
         g = Regex.Match(msg, "^ambiguous column name: (.+)$")
         If g.Success Then Return New SqlError(209, $"Ambiguous column name '{g.Groups(1).Value.Split("."c).Last()}'.")
-        g = Regex.Match(msg, "^UNIQUE constraint failed: (\w+)\.")
+        g = Regex.Match(msg, "^UNIQUE constraint failed: ([^.]+)\.")
         If g.Success Then Return New SqlError(2627, $"Violation of PRIMARY KEY constraint 'PK_{g.Groups(1).Value}'. Cannot insert duplicate key in object 'dbo.{g.Groups(1).Value}'.", 14)
-        g = Regex.Match(msg, "^NOT NULL constraint failed: (\w+)\.(\w+)")
+        g = Regex.Match(msg, "^NOT NULL constraint failed: ([^.]+)\.(\w+)")
         If g.Success Then Return New SqlError(515, $"Cannot insert the value NULL into column '{g.Groups(2).Value}', table '{g.Groups(1).Value}'; column does not allow nulls. INSERT fails.")
         If msg.StartsWith("Conversion failed") Then Return New SqlError(If(msg.Contains("date"), 241, 245), msg)
+        If msg.StartsWith("Divide by zero") Then Return New SqlError(8134, msg)
         If msg.Contains("syntax error") Then Return New SqlError(102, "Incorrect syntax: " & msg, 15)
         Return New SqlError(50000, msg)
     End Function
@@ -695,7 +697,10 @@ Public Class Session
     End Sub
 
     ' ---------------------------------------------------------------- tables
-    Function ColumnDef(cd As ColumnDefinition, tx As Tx, ident As Boolean, pk As List(Of String)) As String
+    ''' Defaults that a schema script adds with ALTER TABLE ... ADD DEFAULT ... FOR column, by "table.column".
+    Public Defaults As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+
+    Function ColumnDef(cd As ColumnDefinition, tx As Tx, ident As Boolean, pk As List(Of String), Optional tbl As String = "") As String
         Dim nm = cd.ColumnIdentifier.Value
         If cd.DataType Is Nothing Then Return Tx.Q(nm)
         Dim t = tx.TypeText(cd.DataType), b = BaseType(t)
@@ -707,7 +712,14 @@ Public Class Session
                 If CType(c, UniqueConstraintDefinition).IsPrimaryKey Then pk.Add(nm) Else sb.Append(" UNIQUE")
             End If
         Next
-        If cd.DefaultConstraint IsNot Nothing Then sb.Append(" DEFAULT (").Append(tx.Expr(cd.DefaultConstraint.Expression)).Append(")")
+        Dim dflt As String = Nothing
+        If cd.DefaultConstraint IsNot Nothing Then
+            dflt = tx.Expr(cd.DefaultConstraint.Expression)
+        ElseIf Defaults.TryGetValue(tbl & "." & nm, dflt) Then
+            Dim st = CType(CType(Parse("SELECT " & dflt), TSqlScript).Batches(0).Statements(0), SelectStatement)
+            dflt = New Tx(Me, st).Expr(CType(CType(st.QueryExpression, QuerySpecification).SelectElements(0), SelectScalarExpression).Expression)
+        End If
+        If dflt IsNot Nothing Then sb.Append(" DEFAULT (").Append(dflt).Append(")")
         If IsStringType(b) OrElse IsDateType(b) OrElse b = "time" OrElse b = "uniqueidentifier" Then sb.Append(" COLLATE TSQL")
         Return sb.ToString()
     End Function
@@ -722,7 +734,7 @@ Public Class Session
         Dim def = s.Definition
         Dim pk As New List(Of String)
         Dim identCol = def.ColumnDefinitions.FirstOrDefault(Function(c) c.IdentityOptions IsNot Nothing)
-        Dim parts = def.ColumnDefinitions.Select(Function(c) ColumnDef(c, tx, c Is identCol, pk)).ToList()
+        Dim parts = def.ColumnDefinitions.Select(Function(c) ColumnDef(c, tx, c Is identCol, pk, tbl)).ToList()
         For Each tc In def.TableConstraints.OfType(Of UniqueConstraintDefinition)()
             Dim cols = tc.Columns.Select(Function(c) c.Column.MultiPartIdentifier.Identifiers.Last().Value).ToList()
             If tc.IsPrimaryKey Then pk.AddRange(cols) Else parts.Add("UNIQUE (" & String.Join(", ", cols.Select(Function(c) Tx.Q(c))) & ")")
@@ -789,5 +801,6 @@ Public Class Session
         Vars.Clear()
         NoCount = False : FmtOnly = False : LastIdentity = DBNull.Value : BulkTable = Nothing
         Catalog = LoginCatalog
+        SetLanguage(LoginLanguage)
     End Sub
 End Class

@@ -40,7 +40,7 @@ Public Class Tx
     Shared Function Needs(n As TSqlFragment) As Boolean
         If TypeOf n Is BinaryExpression Then
             Dim k = CType(n, BinaryExpression).BinaryExpressionType
-            Return k = BinaryExpressionType.Add OrElse k = BinaryExpressionType.Subtract
+            Return k = BinaryExpressionType.Add OrElse k = BinaryExpressionType.Subtract OrElse k = BinaryExpressionType.Divide
         End If
         If TypeOf n Is UnqualifiedJoin Then Return CType(n, UnqualifiedJoin).UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin
         Return TypeOf n Is NamedTableReference OrElse TypeOf n Is ColumnReferenceExpression OrElse TypeOf n Is FunctionCall OrElse
@@ -181,6 +181,14 @@ Public Class Tx
     Function TableRef(t As NamedTableReference) As String
         Dim s = t.SchemaObject
         Dim aliasName = If(t.Alias IsNot Nothing, t.Alias.Value, Nothing)
+        If s.SchemaIdentifier IsNot Nothing AndAlso s.SchemaIdentifier.Value.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase) Then
+            Dim c = Q(CatalogOf(s))
+            Dim tables = $"SELECT '{CatalogOf(s)}' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, m.name COLLATE TSQL AS TABLE_NAME, 'BASE TABLE' AS TABLE_TYPE FROM {c}.sqlite_master m WHERE m.type = 'table' AND m.name NOT LIKE 'sqlite!_%' ESCAPE '!' AND m.name NOT LIKE '!_!_%' ESCAPE '!'"
+            Dim body = If(s.BaseIdentifier.Value.Equals("COLUMNS", StringComparison.OrdinalIgnoreCase),
+                $"SELECT t.TABLE_CATALOG, t.TABLE_SCHEMA, t.TABLE_NAME, p.name COLLATE TSQL AS COLUMN_NAME, p.cid + 1 AS ORDINAL_POSITION, CASE WHEN p.type = 'INTEGER' THEN 'int' WHEN instr(p.type, '_') > 0 THEN substr(p.type, 1, instr(p.type, '_') - 1) ELSE lower(p.type) END AS DATA_TYPE, CASE WHEN p.[notnull] THEN 'NO' ELSE 'YES' END AS IS_NULLABLE FROM ({tables}) t JOIN pragma_table_info(t.TABLE_NAME, '{CatalogOf(s)}') p",
+                tables)
+            Return "(" & body & ") AS " & Q(If(aliasName, s.BaseIdentifier.Value))
+        End If
         If Not s.BaseIdentifier.Value.StartsWith("#") AndAlso Not (s.DatabaseIdentifier Is Nothing AndAlso ctes.Contains(s.BaseIdentifier.Value)) Then
             Dim cat = CatalogOf(s)
             Dim view = Ses.Srv.ViewText(cat, s.BaseIdentifier.Value)
@@ -218,7 +226,14 @@ Public Class Tx
             RegisterApplies(u.FirstTableReference)
             If u.UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin AndAlso TypeOf u.SecondTableReference Is QueryDerivedTable Then
                 Dim d = CType(u.SecondTableReference, QueryDerivedTable)
-                If TypeOf d.QueryExpression Is QuerySpecification Then applies(d.Alias.Value) = CType(d.QueryExpression, QuerySpecification)
+                Dim q = TryCast(d.QueryExpression, QuerySpecification)
+                Dim agg = New String() {"count", "sum", "max", "min", "avg"}
+                Dim oneRow = q IsNot Nothing AndAlso ((q.TopRowFilter IsNot Nothing AndAlso TypeOf q.TopRowFilter.Expression Is IntegerLiteral AndAlso
+                    CType(q.TopRowFilter.Expression, IntegerLiteral).Value = "1") OrElse (q.GroupByClause Is Nothing AndAlso q.SelectElements.All(
+                    Function(e) TypeOf e Is SelectScalarExpression AndAlso TypeOf CType(e, SelectScalarExpression).Expression Is FunctionCall AndAlso
+                        agg.Contains(CType(CType(e, SelectScalarExpression).Expression, FunctionCall).FunctionName.Value.ToLowerInvariant()))))
+                If Not oneRow Then Throw New SqlError(102, "The SQL Server stand-in runs CROSS/OUTER APPLY only over a subquery that gives one row (TOP 1 or aggregates).")
+                applies(d.Alias.Value) = q
             Else
                 RegisterApplies(u.SecondTableReference)
             End If
@@ -347,6 +362,7 @@ Public Class Tx
     Function Plus(b As BinaryExpression) As String
         Dim x = Emit(b.FirstExpression), y = Emit(b.SecondExpression)
         Dim ta = BaseType(TypeOf_(b.FirstExpression)), tb = BaseType(TypeOf_(b.SecondExpression))
+        If b.BinaryExpressionType = BinaryExpressionType.Divide Then Return "ts_div(" & x & ", " & y & ")"
         If b.BinaryExpressionType = BinaryExpressionType.Subtract Then
             If IsDateType(ta) AndAlso Not IsDateType(tb) Then Return "ts_dateminus(" & x & ", " & y & ")"
             If IsDateType(ta) AndAlso IsDateType(tb) Then Return "(julianday(" & x & ") - julianday(" & y & "))"
@@ -502,10 +518,18 @@ Public Class Tx
                 If IsDateType(bb) Then Return tb
                 If IsStringType(ba) AndAlso IsStringType(bb) Then Return If(b.BinaryExpressionType = BinaryExpressionType.Add, "varchar", Nothing)
                 If ta Is Nothing OrElse tb Is Nothing Then Return If(IsNumType(ba), ta, If(IsNumType(bb), tb, Nothing))
-                For Each k In {"float", "real", "money", "decimal", "numeric", "bigint", "int"}
-                    If ba = k Then Return ta
-                    If bb = k Then Return tb
-                Next
+                If ba = "float" OrElse bb = "float" OrElse ba = "real" OrElse bb = "real" Then Return "float"
+                Dim dec = Function(x As String) x = "decimal" OrElse x = "numeric" OrElse x.Contains("money")
+                If dec(ba) OrElse dec(bb) Then
+                    Dim sc = Function(t As String, x As String) If(x.Contains("money"), 4, If(dec(x), If(TypeArgs(t), {0, 0})(1), 0))
+                    Dim sa = sc(ta, ba), sb = sc(tb, bb)
+                    Select Case b.BinaryExpressionType
+                        Case BinaryExpressionType.Multiply : Return $"decimal(38,{Math.Min(sa + sb, 18)})"
+                        Case BinaryExpressionType.Divide : Return $"decimal(38,{Math.Max(6, sa)})"
+                        Case Else : Return $"decimal(38,{Math.Max(sa, sb)})"
+                    End Select
+                End If
+                If ba = "bigint" OrElse bb = "bigint" Then Return "bigint"
                 Return If(IsStringType(ba), tb, ta)
             Case TypeOf e Is FunctionCall
                 Dim f = CType(e, FunctionCall)
@@ -641,7 +665,12 @@ Public Class Tx
         Dim w = WithClause(s.WithCtesAndXmlNamespaces)
         Dim t = CType(sp.Target, NamedTableReference)
         Dim sb As New StringBuilder(w & "INSERT INTO " & TableName(t.SchemaObject))
-        If sp.Columns.Count > 0 Then sb.Append(" (").Append(String.Join(", ", sp.Columns.Select(Function(c) Q(c.MultiPartIdentifier.Identifiers.Last().Value)))).Append(")")
+        If sp.Columns.Count > 0 Then
+            sb.Append(" (").Append(String.Join(", ", sp.Columns.Select(Function(c) Q(c.MultiPartIdentifier.Identifiers.Last().Value)))).Append(")")
+        Else
+            Dim cols = Ses.Columns(CatalogOf(t.SchemaObject), t.SchemaObject.BaseIdentifier.Value)
+            If cols.Any(Function(c) c.Ident) Then sb.Append(" (").Append(String.Join(", ", cols.Where(Function(c) Not c.Ident).Select(Function(c) Q(c.Name)))).Append(")")
+        End If
         Select Case True
             Case TypeOf sp.InsertSource Is ValuesInsertSource
                 Dim v = CType(sp.InsertSource, ValuesInsertSource)
