@@ -125,12 +125,12 @@ Public Class CClassPDFPagepcursocesa
 
         AsignacionVariables.PDFPorra = ""
 
-        logo = Image.GetInstance(My.Resources.LOGOCESA2, System.Drawing.Imaging.ImageFormat.Png)
+        logo = ImagenPDF.GetInstance(My.Resources.LOGOCESA2, System.Drawing.Imaging.ImageFormat.Png)
         logo.SetAbsolutePosition(365, 520)
         logo.ScalePercent(30)
         document.Add(logo)
 
-        logo = Image.GetInstance(My.Resources.logocesa3, System.Drawing.Imaging.ImageFormat.Png)
+        logo = ImagenPDF.GetInstance(My.Resources.logocesa3, System.Drawing.Imaging.ImageFormat.Png)
         logo.SetAbsolutePosition(395, 65)
         logo.ScalePercent(60)
         document.Add(logo)

@@ -189,21 +189,21 @@ Public Class CClassPDFPagepcurso
 
         ' Images with an absolute position are drawn at that spot and do not move the document's
         ' text flow.
-        Dim jpeg As iTextSharp.text.Image = iTextSharp.text.Image.GetInstance(My.Resources.Cabecera2, System.Drawing.Imaging.ImageFormat.Png)
+        Dim jpeg As iTextSharp.text.Image = ImagenPDF.GetInstance(My.Resources.Cabecera2, System.Drawing.Imaging.ImageFormat.Png)
 
         jpeg.SetAbsolutePosition(42, 680)
         jpeg.ScalePercent(95.0F)
 
         document.Add(jpeg)
 
-        jpeg = iTextSharp.text.Image.GetInstance(My.Resources.bajo, System.Drawing.Imaging.ImageFormat.Png)
+        jpeg = ImagenPDF.GetInstance(My.Resources.bajo, System.Drawing.Imaging.ImageFormat.Png)
 
         jpeg.SetAbsolutePosition(180, 5)
         jpeg.ScalePercent(60.0F)
 
         document.Add(jpeg)
 
-        jpeg = iTextSharp.text.Image.GetInstance(My.Resources.fignacio, System.Drawing.Imaging.ImageFormat.Png)
+        jpeg = ImagenPDF.GetInstance(My.Resources.fignacio, System.Drawing.Imaging.ImageFormat.Png)
         jpeg.SetAbsolutePosition(200, 40)
         jpeg.ScalePercent(95.0F)
 
@@ -213,30 +213,30 @@ Public Class CClassPDFPagepcurso
         ' Cases 1, 2 and 4 draw the same image at the same place.
         Select Case AsignacionVariables.idprof
             Case "1"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.fester, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.fester, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(430, 40)
                 jpeg.ScalePercent(95.0F)
 
                 document.Add(jpeg)
             Case "2"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.fester, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.fester, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(430, 40)
                 jpeg.ScalePercent(95.0F)
 
                 document.Add(jpeg)
             Case "3"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.Fdani, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.Fdani, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(385, 50)
                 jpeg.ScalePercent(95.0F)
                 document.Add(jpeg)
             Case "4"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.fester, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.fester, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(430, 40)
                 jpeg.ScalePercent(95.0F)
 
                 document.Add(jpeg)
             Case "5"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.FIsabel, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.FIsabel, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(385, 40)
                 jpeg.ScalePercent(95.0F)
 
@@ -247,31 +247,31 @@ Public Class CClassPDFPagepcurso
 
         Select Case AsignacionVariables.IDCurso
             Case "1"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.CursocamareroBien600, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.CursocamareroBien600, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(0, 185)
                 jpeg.ScalePercent(95.0F)
 
                 document.Add(jpeg)
             Case "2"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.PisosCorto, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.PisosCorto, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(10, 250)
                 jpeg.ScalePercent(98.0F)
 
                 document.Add(jpeg)
             Case "4"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.CursocamareroBien600, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.CursocamareroBien600, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(0, 185)
                 jpeg.ScalePercent(95.0F)
 
                 document.Add(jpeg)
             Case "5"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.CursoGober, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.CursoGober, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(0, 170)
                 jpeg.ScalePercent(100.0F)
 
                 document.Add(jpeg)
             Case "6"
-                jpeg = iTextSharp.text.Image.GetInstance(My.Resources.EMPLEADA_DOMESTICA, System.Drawing.Imaging.ImageFormat.Png)
+                jpeg = ImagenPDF.GetInstance(My.Resources.EMPLEADA_DOMESTICA, System.Drawing.Imaging.ImageFormat.Png)
                 jpeg.SetAbsolutePosition(0, 170)
                 jpeg.ScalePercent(100.0F)
 
