@@ -3,7 +3,6 @@ Imports System.Data.SqlClient
 Imports Newtonsoft.Json
 Imports System.Net.Mail
 Imports System.Text
-Imports System.Text.Encoding
 
 Partial Public Class AsignarCursos
     Inherits Form
