@@ -28,6 +28,7 @@ Public Class Cursos
     Dim celdacu As New DataGridViewCheckBoxColumn
     Dim celdadc As New DataGridViewCheckBoxColumn
     Dim celdatp2 As New DataGridViewCheckBoxColumn
+    Dim sknumss
 
     Private Sub Cursos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
