@@ -621,7 +621,7 @@ Public Class Entrevista
                 If dbDataSet13.Rows.Count = 0 Then
                     Dim comando12 = New SqlCommand("INSERT INTO CURSOSPRL (CFCANDIDATO,CFFECHAENVIO,CFEMPLEADO,CFCURSO,CFIDCURSO,CFEMPRESA,CFPRESENCIAL,cfcentro) 
                                                     VALUES (@codigo,'" & System.DateTime.Now & "'," & IDEmpleado & ",@curso,@idcurso,'" & emp & "'
-                                                    ,'" & estard & "','" & CentroEntCurso & "')", conexServer2)
+                                                    ,'" & estard & "','" & CentroEntv & "')", conexServer2)
                     comando12.Parameters.AddWithValue("@codigo", CodigoCandidato)
                     comando12.Parameters.AddWithValue("@curso", Cursosele)
                     comando12.Parameters.AddWithValue("@idcurso", TCPID)
