@@ -219,7 +219,7 @@ Public Class ControlCatPRL
 
     End Sub
 
-    Private Sub DataGridViewBase_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridViewBase_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewBase.CellContentClick
 
         If e.ColumnIndex = DataGridViewBase.Columns("Sel").Index Then
 
@@ -228,7 +228,7 @@ Public Class ControlCatPRL
         End If
 
     End Sub
-    Private Sub DataGridViewunit_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridViewunit_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewunit.CellContentClick
 
         If e.ColumnIndex = DataGridViewunit.Columns("Sel2").Index Then
 
