@@ -223,7 +223,7 @@ Partial Public Class AsignarCursos
                 valorEmpresaacu = "3"
             Case "ALDETALLE"
                 valorEmpresaacu = "5"
-            Case "GALVONOR"
+            Case "RIARYS"
                 valorEmpresaacu = "6"
             Case "HORECA"
                 valorEmpresaacu = "9"
