@@ -3,8 +3,15 @@ Imports System.Data.SqlClient
 Partial Public Class AsignarCursos
     Inherits System.Windows.Forms.Form
 
-    Dim ConexionPrivavia As SqlConnection
+    Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
     Dim valorEmpresaacu, valorCentroacu
+    Dim TipoAccion = "I"
+    Dim CANDITRA, TTIASGCUR As String
+    Dim contaCOM2ac As Integer = 0
+    Dim contaCOM2ac2 As Integer = 0
+    Dim celdapcu As New DataGridViewCheckBoxColumn
+    Dim celdapcu2 As New DataGridViewCheckBoxColumn
+    Dim celdapcu2c As New DataGridViewCheckBoxColumn
 
 
     Private Sub ListBox3VPETT_Click(sender As Object, e As EventArgs) Handles ListBox3VPETTac.Click
@@ -254,5 +261,581 @@ Partial Public Class AsignarCursos
         Else
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Columns, lists and the available courses. The courses get the tick column Selpcu2c that the
+    ''' search, the client pick and both PREP buttons read; the worker grids get Selpcu and Selpcu2
+    ''' when they are first filled.
+    ''' </summary>
+    Private Sub AsignarCursos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If AsignacionVariables.VarAcceso = "10" Then
+            CheckBoxestructura.Visible = True
+        End If
+        ComboBox4empcu_SelectedIndexChanged(sender, e)
+
+        celdapcu.Name = "Selpcu"
+        celdapcu.HeaderText = "S"
+        celdapcu.Width = 25
+        celdapcu2.Name = "Selpcu2"
+        celdapcu2.HeaderText = "S"
+        celdapcu2.Width = 25
+        celdapcu2c.Name = "Selpcu2c"
+        celdapcu2c.HeaderText = "S"
+        celdapcu2c.Width = 25
+
+        Me.Cursor = Cursors.WaitCursor
+        Dim comando = New SqlCommand("SELECT IDDPTO,DPTOACCESO FROM PRIVAVIA.dbo.DPTOACCESO order by DPTOACCESO", ConexionPrivavia)
+        Dim tabla = New DataTable()
+        Dim adaptador = New SqlDataAdapter(comando)
+        Try
+            adaptador.Fill(tabla)
+        Catch ex As Exception
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+        With ComboBoxcatcu
+            .DataSource = tabla
+            .DisplayMember = "DPTOACCESO"
+            .ValueMember = "IDDPTO"
+            .Text = ""
+        End With
+
+        Dim comandoprof As New SqlCommand("SELECT [PROFID],PROFNOMBRE + ' ' + PROAPELLIDOS as PROFNOMBRE FROM [PRIVAVIA].[dbo].[PROFESORES] order by profnombre", ConexionPrivavia)
+        Dim tablaprof As New DataTable
+        Dim adaptadorprof As New SqlDataAdapter(comandoprof)
+        adaptadorprof.Fill(tablaprof)
+        With ComboBoxprof
+            .DataSource = tablaprof
+            .DisplayMember = "PROFNOMBRE"
+            .ValueMember = "PROFID"
+            .Text = ""
+        End With
+
+        Dim comandocur As New SqlCommand("SELECT TCPNOMBRE,TCPIDCURSO FROM PRIVAVIA.dbo.TIPOSCURSOSSHERCO where TCPENUSO = 0 order by TCPNOMBRE", ConexionPrivavia)
+        Dim tablacur As New DataTable
+        Dim adaptadorcur As New SqlDataAdapter(comandocur)
+        adaptadorcur.Fill(tablacur)
+        DataGridViewaccursos.DataSource = tablacur
+        DataGridViewaccursos.Columns.Insert(0, celdapcu2c)
+        DataGridViewaccursos.Columns(1).HeaderText = "Curso"
+        DataGridViewaccursos.Columns(1).Width = 200
+        DataGridViewaccursos.Columns(2).Visible = False
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Fills the pending workers (middle) and the assigned courses (right) from the filters and the
+    ''' ticked courses, with the queries PictureBox3PREP runs after enrolling.
+    ''' </summary>
+    Private Sub BtnBuscarCursos_Click(sender As Object, e As EventArgs) Handles BtnBuscarCursos.Click
+        Me.Cursor = Cursors.WaitCursor
+        Dim ccuso As Integer = 0
+        Dim idcursoDIN, idcursoDI As String
+        idcursoDIN = ""
+        idcursoDI = ""
+        Dim parametrosFiltro As New Dictionary(Of String, Object)
+
+        'SACAMOS LAS ID DE LOS CURSOS SELECCIONADOS
+        For Each filatodascur As DataGridViewRow In DataGridViewaccursos.Rows
+            Dim sel2 As Boolean = filatodascur.Cells("Selpcu2c").Value
+            If sel2 = True Then
+                ccuso = ccuso + 1
+                If ccuso = 1 Then
+                    idcursoDIN = "@curso" & ccuso
+                    idcursoDI = ("CFIDCURSO = @curso" & ccuso)
+                Else
+                    idcursoDIN = idcursoDIN & ",@curso" & ccuso
+                    idcursoDI = idcursoDI & " or CFIDCURSO = @curso" & ccuso
+                End If
+                parametrosFiltro("@curso" & ccuso) = If(filatodascur.Cells("TCPIDCURSO").Value, "")
+                idcursoDI = "(" & idcursoDI & ")"
+
+            End If
+        Next
+
+        If ccuso = 0 Then
+            MsgBox("Falta seleccionar algun curso")
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+
+        'ASIGNAMOS CENTRO
+        Dim centro As String
+        centro = ComboBoxcentcu.Text
+        Select Case centro
+            Case "Madrid"
+                valorCentroacu = "1"
+            Case "Guadalajara"
+                valorCentroacu = "19"
+            Case "Malaga"
+                valorCentroacu = "2"
+            Case "Sevilla"
+                valorCentroacu = "3"
+            Case "Servicios internos"
+                valorCentroacu = "99"
+            Case "Barcelona"
+                valorCentroacu = "8"
+            Case "Bilbao"
+                valorCentroacu = "48"
+            Case "Valencia"
+                valorCentroacu = "46"
+        End Select
+
+        Dim empresacur As String
+        empresacur = ComboBox4empcu.Text
+        Select Case empresacur
+            Case "ETT"
+                valorEmpresaacu = "1"
+            Case "OUTSOURCING"
+                valorEmpresaacu = "3"
+            Case "ALDETALLE"
+                valorEmpresaacu = "5"
+            Case "RIARYS"
+                valorEmpresaacu = "6"
+            Case "HORECA"
+                valorEmpresaacu = "9"
+        End Select
+
+        Dim empre2 As String = ""
+        If Len(TextBox11VPETTac.Text) = 2 Then empre2 = "0" & TextBox11VPETTac.Text.Trim
+        If Len(TextBox11VPETTac.Text) = 1 Then empre2 = "00" & TextBox11VPETTac.Text.Trim
+        If Len(TextBox11VPETTac.Text) = 3 Then empre2 = TextBox11VPETTac.Text.Trim
+
+        Dim vaciovatraba As String = ""
+        Dim vaciovacand As String = ""
+        Dim vaciovatraba3 As String
+
+        If TextBox11VPETTac.Text > "0" And TextBox11VPETTac.Text <= "999999" Then
+            vaciovatraba = " and ((IDCLIENTE = @idcliente and EMPRESA = @empresa ) or (SUBSTRING(ZONA,1,1) = @empresa AND SUBSTRING(zona,2,3) = @empre2 and EMPRESA = 1) )"
+        Else
+            vaciovatraba = " and EMPRESA = @empresa"
+        End If
+
+        vaciovatraba3 = ""
+        If TextBox1VPETTac.Text > "0" And TextBox1VPETTac.Text <= "999999" Then
+            Dim comando417t As New SqlCommand("SELECT TRTRABAJADOR FROM TRABAJADOR WHERE TRCODIGO = @codigo and trempresa = @empresa and trcentro = @centro", ConexionSYDANIA)
+            comando417t.Parameters.AddWithValue("@codigo", TextBox1VPETTac.Text)
+            comando417t.Parameters.AddWithValue("@empresa", If(valorEmpresaacu, ""))
+            comando417t.Parameters.AddWithValue("@centro", If(valorCentroacu, ""))
+            Dim dasd1t As DataTable
+            dasd1t = New DataTable
+            Dim daptd1t As New SqlDataAdapter(comando417t)
+            Try
+                daptd1t.Fill(dasd1t)
+            Catch ex9 As Exception
+                MsgBox("No se ha podido buscar el codigo del trabajador", vbCritical)
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End Try
+            If dasd1t.Rows.Count > 0 Then
+                TTIASGCUR = Convert.ToString(dasd1t.Rows(0).Item("TRTRABAJADOR"))
+            End If
+            CANDITRA = TextBox1VPETTac.Text.Trim
+            vaciovatraba3 = " and (trcodigo = @trcodigo and trempresa = @empresa)"
+            vaciovacand = " AND CFCANDIDATO = @candidato and CFEMPRESA = @empresa"
+        End If
+        Dim vaciocentrarbac As Object = " and centro = @centro"
+
+        Dim fechas, fechas3 As String
+        fechas = ""
+        If CheckBoxsoloactv.Checked = True Then
+            fechas = " and (FECHAINICIO >= '" & Mid(Date.Now, 1, 10) & "') "
+        Else
+            fechas = " and (FECHAINICIO >= '" & Mid(DateTimePicker1cur.Value, 1, 10) & "'  and FECHAFIN <= '" & Mid(DateTimePicker2cur.Value, 1, 10) & "')"
+        End If
+
+        Dim vaciocatac As String = ""
+        If CheckBoxigcatcu.Checked = False Then
+            If ComboBoxcatcu.Text = "" Then
+                MsgBox("Falta seleccionar la categoria")
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+            If TextBox11VPETTac.Text > "0" And TextBox11VPETTac.Text <= "999999" Then
+                vaciocatac = " and idcategoria = @categoria"
+            Else
+                vaciocatac = " and IDDPTO = @categoria"
+            End If
+        End If
+
+        Dim camposdatos, camposdatos2 As String
+        camposdatos = ""
+        camposdatos2 = ""
+        If CheckBoxverclicur.Checked = True Then
+            camposdatos = ",IDCLIENTE,CLIENTE,IDSUBCLIENTE,SUBCLIENTE"
+            camposdatos2 = ",IDCLIENTE,CLIENTE,IDSUBCLIENTE,SUBCLIENTE"
+        Else
+            camposdatos = ",'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE"
+            camposdatos2 = ""
+        End If
+
+        parametrosFiltro("@idcliente") = TextBox11VPETTac.Text.Trim
+        parametrosFiltro("@empresa") = If(valorEmpresaacu, "")
+        parametrosFiltro("@empre2") = empre2
+        parametrosFiltro("@trcodigo") = TextBox1VPETTac.Text.Trim
+        parametrosFiltro("@candidato") = If(CANDITRA, "")
+        parametrosFiltro("@centro") = If(valorCentroacu, "")
+        parametrosFiltro("@categoria") = If(ComboBoxcatcu.SelectedValue, "")
+
+        Dim cadenasql4 As String = ""
+        If CheckBoxestructura.Checked = False Then
+            cadenasql4 = "SELECT DISTINCT EMPRESA, IDTRABAJADOR, TRCODIGO, TRABAJADOR" & camposdatos & ", 
+        IDCATEGORIA, CATEGORIA, MAX(FECHAINICIO) AS FECHAINICIO, MAX(FECHAFIN) AS FECHAFIN FROM PRIVAVIA.DBO.RESTAURACION
+        LEFT JOIN NO3001.DBO.TRABAJADOR ON EMPRESA = TREMPRESA AND TRTRABAJADOR = IDTRABAJADOR
+        LEFT JOIN PRIVAVIA.DBO.CURSOSPRL ON TRCODIGO = CFCANDIDATO AND CFEMPRESA = TREMPRESA
+        WHERE (TIPOCONTRATO IN ('diario de contrato')) 
+        " & vaciocatac & " " & vaciovatraba & " " & fechas & " " & vaciocentrarbac & " " & vaciovatraba3 & "
+        AND (ESTADO NOT IN ('F', 'C', 'P') OR ESTADO IS NULL)
+        AND TRCODIGO not in  (
+        SELECT  CFCANDIDATO FROM PRIVAVIA.DBO.CURSOSPRL 
+        WHERE    (CFIDCURSO IN (" & idcursoDIN & "))  and (CFEMPRESA = TREMPRESA) " & vaciovacand & ")
+            GROUP BY EMPRESA, IDTRABAJADOR, TRCODIGO, TRABAJADOR " & camposdatos2 & ", IDCATEGORIA, CATEGORIA, CFFECHAENVIO
+            ORDER BY TRABAJADOR"
+        Else
+            'Estructura
+            cadenasql4 = "select trempresa as EMPRESA,trtrabajador as IDTRABAJADOR,trcodigo,trnombrecompleto as TRABAJADOR,'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE,ctcatepuesto as IDCATEGORIA,'' as CATEGORIA
+    ,max(ctfechaini) as FECHAINICIO,max(ctfechafinreal) as fechafin,0 AS CAD,trcentro
+    from no3001.dbo.trabajador inner join no3001.dbo.contra on trtrabajador = cttrabajador and ctempresa = trempresa and ctcentro = trcentro
+    where ctcentro = 99 and ctfechafinreal is null
+    group by trempresa ,trtrabajador,trcodigo,trnombrecompleto ,ctcatepuesto
+    order by trnombrecompleto"
+        End If
+
+        If CheckBoxsincontra.Checked = True Then
+            cadenasql4 = "select  trempresa as EMPRESA,trtrabajador as IDTRABAJADOR,trcodigo,trnombrecompleto as TRABAJADOR,'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE,
+    '' as IDCATEGORIA,'' as CATEGORIA ,trentrevistafecha as FECHAINICIO,'' as fechafin,0 AS CAD,trcentro
+    from no3001.dbo.trabajador where  (trtrabajador not in ( select cttrabajador from no3001.dbo.contra where  trtrabajador = cttrabajador and trempresa = ctempresa and ctcentro = trcentro)
+		or trtrabajador not in ( select cttrabajador from no3001.dbo.contra where  trtrabajador = cttrabajador and trempresa = ctempresa and ctcliente = 999999 and ctcentro = trcentro
+		and ctfechafinreal is not null))
+    and trcodigo not in (SELECT  CFCANDIDATO FROM PRIVAVIA.DBO.CURSOSPRL 
+    WHERE    (CFIDCURSO IN (" & idcursoDIN & ")  and (CFEMPRESA = TREMPRESA) " & vaciovacand & "))
+		--and trentrevistafecha >= '" & Mid(DateTimePicker1cur.Value, 1, 10) & "'
+    " & vaciovatraba3 & "
+    order by trnombrecompleto"
+
+        End If
+
+        Dim datos3 As New SqlCommand(cadenasql4, ConexionPrivavia)
+        For Each parametro As KeyValuePair(Of String, Object) In parametrosFiltro
+            datos3.Parameters.AddWithValue(parametro.Key, parametro.Value)
+        Next
+        Dim dapt3 As New SqlDataAdapter(datos3)
+        Dim dtsd1t3 As New DataTable
+        dapt3.Fill(dtsd1t3)
+        DataGridViewtracur.RowsDefaultCellStyle.BackColor = Color.LightGray
+        DataGridViewtracur.AlternatingRowsDefaultCellStyle.BackColor = Color.White
+
+        Dim contadortrab As Integer = dtsd1t3.Rows.Count
+        DataGridViewtracur.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        DataGridViewtracur.DataSource = dtsd1t3
+        If contaCOM2ac = 0 Then
+            DataGridViewtracur.Columns.Insert(0, celdapcu)
+            contaCOM2ac = 1
+        End If
+
+        DataGridViewtracur.Columns(1).HeaderText = "EM"
+        DataGridViewtracur.Columns(1).Width = 30
+        DataGridViewtracur.Columns(2).HeaderText = "SYDANIA"
+        DataGridViewtracur.Columns(2).Width = 60
+        DataGridViewtracur.Columns(3).HeaderText = "Cand"
+        DataGridViewtracur.Columns(3).Width = 60
+        DataGridViewtracur.Columns(4).HeaderText = "Trabajador"
+        DataGridViewtracur.Columns(4).Width = 180
+        DataGridViewtracur.Columns(5).HeaderText = "Cli"
+        DataGridViewtracur.Columns(5).Width = 40
+        DataGridViewtracur.Columns(6).HeaderText = "Cliente"
+        DataGridViewtracur.Columns(6).Width = 180
+        DataGridViewtracur.Columns(7).HeaderText = "Sub"
+        DataGridViewtracur.Columns(7).Width = 40
+        DataGridViewtracur.Columns(8).HeaderText = "Subcliente"
+        DataGridViewtracur.Columns(8).Width = 180
+        DataGridViewtracur.Columns(9).HeaderText = "Cat"
+        DataGridViewtracur.Columns(9).Width = 40
+        DataGridViewtracur.Columns(10).HeaderText = "Categoría"
+        DataGridViewtracur.Columns(10).Width = 180
+        DataGridViewtracur.Columns(11).HeaderText = "Inicio"
+        DataGridViewtracur.Columns(11).Width = 80
+        DataGridViewtracur.Columns(12).HeaderText = "Fin"
+        DataGridViewtracur.Columns(12).Width = 80
+        Labelconttra.Text = contadortrab
+
+        '------------DATAGRID DE LA DERECHA-----------------
+
+        Dim cadenasql7 As Object
+        cadenasql7 = "SELECT distinct EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
+    FROM PRIVAVIA.dbo.CURSOSPRL cr 
+		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO and cFcentro = trcentro
+		inner join RESTAURACION on EMPRESA  = trempresa and IDTRABAJADOR = trtrabajador and trcentro = centro
+    where  (TIPOCONTRATO IN ('diario de contrato'))  " & vaciocatac & " " & vaciovatraba & " " & fechas & " " & vaciocentrarbac & " " & vaciovatraba3 & "
+    and  " & idcursoDI & "
+    AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
+    --and ((DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') > CFCADUCIDAD) OR (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') IS NULL))
+    AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa and cFcentro = trcentro)
+
+    group by EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,CFCADUCIDAD,CFIDCURSO
+    order by TRABAJADOR"
+
+        'Cambiamos tambien la busqueda de consulta de asignacion de cursos para mostrarlos cuando no tienen el primer contrato
+        If CheckBoxsincontra.Checked = True Then
+
+            cadenasql7 = "SELECT distinct CFEMPRESA as EMPRESA,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,
+    cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
+    FROM PRIVAVIA.dbo.CURSOSPRL cr 
+		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO and cFcentro = trcentro
+		where CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa and cFcentro = trcentro)
+    " & vaciovatraba3 & " and  " & idcursoDI & "
+    
+    --and ((DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') > CFCADUCIDAD) OR (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') IS NULL))
+   
+    group by CFEMPRESA,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,CFCADUCIDAD,CFIDCURSO
+    order by trnombrecompleto"
+
+        End If
+
+
+        Dim comando433 As New SqlCommand(cadenasql7, ConexionPrivavia)
+        For Each parametro As KeyValuePair(Of String, Object) In parametrosFiltro
+            comando433.Parameters.AddWithValue(parametro.Key, parametro.Value)
+        Next
+        Dim dasd1 As DataTable
+        Dim daptd1 As New SqlDataAdapter(comando433)
+        dasd1 = New DataTable
+        daptd1.Fill(dasd1)
+        DataGridViewcurasig.RowsDefaultCellStyle.BackColor = Color.LightGray
+        DataGridViewcurasig.AlternatingRowsDefaultCellStyle.BackColor = Color.White
+
+        Dim contadorcurasig As Integer = dasd1.Rows.Count
+        DataGridViewcurasig.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+
+        DataGridViewcurasig.DataSource = dasd1
+        If contaCOM2ac2 = 0 Then
+            DataGridViewcurasig.Columns.Insert(0, celdapcu2)
+            contaCOM2ac2 = 1
+        End If
+
+        DataGridViewcurasig.Columns(1).HeaderText = "EM"
+        DataGridViewcurasig.Columns(1).Width = 30
+        DataGridViewcurasig.Columns(2).HeaderText = "SYDANIA"
+        DataGridViewcurasig.Columns(2).Width = 60
+        DataGridViewcurasig.Columns(3).Visible = False
+        DataGridViewcurasig.Columns(4).HeaderText = "Trabajador"
+        DataGridViewcurasig.Columns(4).Width = 180
+        DataGridViewcurasig.Columns(5).HeaderText = "Curso"
+        DataGridViewcurasig.Columns(5).Width = 180
+        DataGridViewcurasig.Columns(6).HeaderText = "Envio"
+        DataGridViewcurasig.Columns(6).Width = 80
+        DataGridViewcurasig.Columns(7).HeaderText = "Caduc"
+        DataGridViewcurasig.Columns(7).Width = 40
+        DataGridViewcurasig.Columns(8).Visible = False
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub CheckBoxsoloactv_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxsoloactv.CheckedChanged
+        If CheckBoxsoloactv.Checked = True Then
+            CheckBoxvertodoscu.Checked = False
+            Labelhascu.Visible = False
+            Labelcudes.Visible = False
+            DateTimePicker1cur.Visible = False
+            DateTimePicker2cur.Visible = False
+            CheckBoxsincontra.Checked = False
+            Labelentre.Visible = False
+        End If
+    End Sub
+
+    Private Sub CheckBoxvertodoscu_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxvertodoscu.CheckedChanged
+        If CheckBoxvertodoscu.Checked = True Then
+            CheckBoxsoloactv.Checked = False
+            Labelhascu.Visible = True
+            Labelcudes.Visible = True
+            DateTimePicker1cur.Visible = True
+            DateTimePicker2cur.Visible = True
+            CheckBoxsincontra.Checked = False
+            Labelentre.Visible = False
+        End If
+    End Sub
+
+    Private Sub ComboBox4empcu_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4empcu.SelectedIndexChanged
+        TextBox8VPETTac.Text = ""
+        Select Case ComboBox4empcu.Text
+            Case "ETT"
+                ComboBoxcentcu.Items.Clear()
+                ComboBoxcentcu.Items.Add("Madrid")
+                ComboBoxcentcu.Items.Add("Malaga")
+                ComboBoxcentcu.Items.Add("Sevilla")
+                ComboBoxcentcu.Items.Add("Barcelona")
+                ComboBoxcentcu.Items.Add("Valencia")
+                ComboBoxcentcu.Items.Add("Bilbao")
+            Case "OUTSOURCING"
+                ComboBoxcentcu.Items.Clear()
+                ComboBoxcentcu.Items.Add("Madrid")
+            Case "RIARYS"
+                ComboBoxcentcu.Items.Clear()
+                ComboBoxcentcu.Items.Add("Madrid")
+            Case "HORECA"
+                ComboBoxcentcu.Items.Clear()
+                ComboBoxcentcu.Items.Add("Barcelona")
+                ComboBoxcentcu.Items.Add("Bilbao")
+            Case "ALDETALLE"
+                ComboBoxcentcu.Items.Clear()
+                ComboBoxcentcu.Items.Add("Malaga")
+                ComboBoxcentcu.Items.Add("Sevilla")
+                ComboBoxcentcu.Items.Add("Valencia")
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' A tick is committed at once, so the loops that read the tick columns see the click.
+    ''' </summary>
+    Private Sub DataGridViewaccursos_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewaccursos.CellContentClick
+        If e.ColumnIndex = DataGridViewaccursos.Columns("Selpcu2c").Index Then
+            DataGridViewaccursos.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        End If
+    End Sub
+
+    Private Sub DataGridViewtracur_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewtracur.CellContentClick
+        If e.ColumnIndex = DataGridViewtracur.Columns("Selpcu").Index Then
+            DataGridViewtracur.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' DataGridViewcurasig is read-only, so its tick is flipped here.
+    ''' </summary>
+    Private Sub DataGridViewcurasig_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewcurasig.CellContentClick
+        If e.RowIndex >= 0 And e.ColumnIndex = DataGridViewcurasig.Columns("Selpcu2").Index Then
+            DataGridViewcurasig.Rows(e.RowIndex).Cells("Selpcu2").Value = Not CBool(DataGridViewcurasig.Rows(e.RowIndex).Cells("Selpcu2").Value)
+        End If
+    End Sub
+
+    Private Sub TextBox2VPETTac_TextChanged(sender As Object, e As EventArgs) Handles TextBox2VPETTac.TextChanged
+        Me.TopMost = True
+        If Len(TextBox2VPETTac.Text) > 3 Then
+            Select Case ComboBox4empcu.Text
+                Case "ETT" : valorEmpresaacu = "1"
+                Case "OUTSOURCING" : valorEmpresaacu = "3"
+                Case "ALDETALLE" : valorEmpresaacu = "5"
+                Case "RIARYS" : valorEmpresaacu = "6"
+                Case "HORECA" : valorEmpresaacu = "9"
+            End Select
+            Select Case ComboBoxcentcu.Text
+                Case "Madrid" : valorCentroacu = "1"
+                Case "Guadalajara" : valorCentroacu = "19"
+                Case "Malaga" : valorCentroacu = "2"
+                Case "Sevilla" : valorCentroacu = "3"
+                Case "Servicios internos" : valorCentroacu = "99"
+                Case "Barcelona" : valorCentroacu = "8"
+                Case "Bilbao" : valorCentroacu = "48"
+                Case "Valencia" : valorCentroacu = "46"
+            End Select
+
+            ListBox1VPETTac.Visible = True
+            Me.Cursor = Cursors.WaitCursor
+            Dim comando As New SqlCommand("SELECT TRNOMBRECOMPLETO, TRTRABAJADOR,trcodigo,trnif FROM TRABAJADOR WHERE (trestructura <> 'S' or trestructura is null) AND 
+            (trbloqueado = 'N' or trbloqueado is null) and 
+            (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and trempresa = @empresa and TRcentro = @centro 
+            ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
+            comando.Parameters.AddWithValue("@nombre", TextBox2VPETTac.Text)
+            comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaacu))
+            comando.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroacu))
+            Dim tabla As New DataTable
+            Dim adaptador As New SqlDataAdapter(comando)
+            Try
+                adaptador.Fill(tabla)
+            Catch ex As Exception
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End Try
+            With ListBox1VPETTac
+                .DataSource = tabla
+                .DisplayMember = "TRNOMBRECOMPLETO"
+                .ValueMember = "trcodigo"
+                .Text = "Selecciona Trabajador"
+            End With
+            Me.Cursor = Cursors.Default
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The list holds trcodigo, the candidate code that the search and both PREP buttons filter on.
+    ''' </summary>
+    Private Sub ListBox1VPETTac_Click(sender As Object, e As EventArgs) Handles ListBox1VPETTac.Click
+        TextBox1VPETTac.Text = Convert.ToString(ListBox1VPETTac.SelectedValue)
+        Me.Cursor = Cursors.WaitCursor
+        Dim comando As New SqlCommand("SELECT TRNUMSS,trtrabajador,TRNOMBRECOMPLETO,TRCODIGO,trnif FROM dbo.Trabajador 
+        WHERE trcodigo = @codigo and trEMPRESA = @empresa and TRcentro = @centro", ConexionSYDANIA)
+        comando.Parameters.AddWithValue("@codigo", TextBox1VPETTac.Text)
+        comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaacu))
+        comando.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroacu))
+        Dim tabla As New DataTable
+        Dim adaptador As New SqlDataAdapter(comando)
+        Try
+            adaptador.Fill(tabla)
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener los datos del trabajador", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+        If tabla.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+        TextBox2VPETTac.Text = Convert.ToString(tabla.Rows(0).Item("TRNOMBRECOMPLETO"))
+        TextBox1VPETTac.Text = Convert.ToString(tabla.Rows(0).Item("trcodigo"))
+        TextBoxtrnif.Text = Convert.ToString(tabla.Rows(0).Item("trnif"))
+        ListBox1VPETTac.Visible = False
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Client search from the third character; the list holds CLCODIGO, which the click on
+    ''' ListBox3VPETTac looks up.
+    ''' </summary>
+    Private Sub TextBox8VPETTac_TextChanged(sender As Object, e As EventArgs) Handles TextBox8VPETTac.TextChanged
+        If Len(TextBox8VPETTac.Text) > 2 Then
+            Me.Cursor = Cursors.Default
+            ListBox3VPETTac.Visible = True
+            Me.TopMost = True
+            Select Case ComboBoxcentcu.Text
+                Case "Madrid" : valorCentroacu = "1"
+                Case "Guadalajara" : valorCentroacu = "19"
+                Case "Malaga" : valorCentroacu = "2"
+                Case "Sevilla" : valorCentroacu = "3"
+                Case "Servicios internos" : valorCentroacu = "99"
+                Case "Barcelona" : valorCentroacu = "8"
+                Case "Bilbao" : valorCentroacu = "48"
+                Case "Valencia" : valorCentroacu = "46"
+            End Select
+            Select Case ComboBox4empcu.Text
+                Case "ETT" : valorEmpresaacu = "1"
+                Case "OUTSOURCING" : valorEmpresaacu = "3"
+                Case "ALDETALLE" : valorEmpresaacu = "5"
+                Case "RIARYS" : valorEmpresaacu = "6"
+                Case "HORECA" : valorEmpresaacu = "9"
+            End Select
+
+            Dim comando As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
+                                    AND CLNOMBRE  LIKE '%' + @nombre + '%' ORDER BY CLNOMBRE", ConexionSYDANIA)
+            comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaacu))
+            comando.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroacu))
+            comando.Parameters.AddWithValue("@nombre", TextBox8VPETTac.Text)
+            Dim tabla As New DataTable
+            Dim adaptador As New SqlDataAdapter(comando)
+            Try
+                adaptador.Fill(tabla)
+            Catch ex As Exception
+                MsgBox("Error al buscar el cliente", MsgBoxStyle.Critical)
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End Try
+            With ListBox3VPETTac
+                .DataSource = tabla
+                .DisplayMember = "CLNOMBRE"
+                .ValueMember = "CLCODIGO"
+            End With
+        End If
+        Me.Cursor = Cursors.Default
     End Sub
 End Class
