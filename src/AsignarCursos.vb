@@ -4,6 +4,7 @@ Partial Public Class AsignarCursos
     Inherits System.Windows.Forms.Form
 
     Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
+    Dim ConexionSYDANIA As New SqlConnection(CadenaConexionSYDANIA)
     Dim valorEmpresaacu, valorCentroacu
     Dim TipoAccion = "I"
     Dim CANDITRA, TTIASGCUR As String
