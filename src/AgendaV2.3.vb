@@ -446,4 +446,13 @@ Partial Public Class AgendaV2
         End If
     End Sub
 
+    ''' <summary>
+    ''' The picture as PNG bytes for the image column of the insert.
+    ''' </summary>
+    Private Function imagenabite(ByVal Imagen As Image) As Byte()
+        Dim mstream As New System.IO.MemoryStream()
+        Imagen.Save(mstream, System.Drawing.Imaging.ImageFormat.Png)
+        Return mstream.ToArray()
+    End Function
+
 End Class
