@@ -123,7 +123,7 @@ Partial Public Class AgendaCitas
     ''' With several selected rows the labels show the last one. With none, dia and hora stay
     ''' Nothing.
     ''' </summary>
-    Private Sub DataGridViewcitas_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub DataGridViewcitas_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridViewcitas.RowHeaderMouseClick
         Dim dia
         Dim mes
         Dim ano
@@ -374,5 +374,14 @@ Partial Public Class AgendaCitas
                 CTCENTRO1 = "46"
         End Select
     End Sub
+
+    ''' <summary>
+    ''' The picture as PNG bytes for the image column of the insert.
+    ''' </summary>
+    Private Function imagenabite(ByVal Imagen As Image) As Byte()
+        Dim mstream As New System.IO.MemoryStream()
+        Imagen.Save(mstream, System.Drawing.Imaging.ImageFormat.Png)
+        Return mstream.ToArray()
+    End Function
 
 End Class

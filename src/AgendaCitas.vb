@@ -67,5 +67,8 @@ Partial Public Class AgendaCitas
     Dim NCvalorempresa
     Dim NCidtrabajador
     Dim valorEmpresaCT
+    ' The date the calendar marks on opening, and the day last clicked in it.
+    Dim PasarFechaCalendario
+    Dim FechaSelecionada
 
 End Class
