@@ -1606,6 +1606,10 @@ Partial Class AgendaV2
         Me.DateTimePicker1.Size = New System.Drawing.Size(95, 20)
         Me.DateTimePicker1.TabIndex = 134
         '
+        'Timer1
+        '
+        Me.Timer1.Interval = 600000
+        '
         'AgendaV2
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
