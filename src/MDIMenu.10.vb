@@ -355,7 +355,7 @@ Partial Public Class MDIMenu
     ''' <summary>
     ''' Opens RecepcionNuevaPeticion once, under the key "RecepcionNuevaPeticion".
     ''' </summary>
-    Private Sub PeticionesDeLosClientesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PeticionesDeLosClientesToolStripMenuItem.Click
+    Private Sub PeticionesDeLosClientesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PeticionesDeLosClientesToolStripMenuItem.Click, RecepciónPeticionesDelClienteToolStripMenuItem1.Click, ToolStripStatusLabel15.Click
         Dim FormNuevaPet As RecepcionNuevaPeticion
         FormNuevaPet = New RecepcionNuevaPeticion
         If VerFormAbierto("RecepcionNuevaPeticion") Then

@@ -81,7 +81,7 @@ Partial Public Class MDIMenu
     ''' Opens the monthly staff list module, using the same steps and name-matching rule as the
     ''' training course handler.
     ''' </summary>
-    Private Sub ListadoTrabajadoresPorMesesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ListadoTrabajadoresPorMesesToolStripMenuItem.Click
+    Private Sub ListadoTrabajadoresPorMesesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ListadoTrabajadoresPorMesesToolStripMenuItem.Click, ListadosToolStripMenuItem.Click
         Dim Formulario As TrabajadoresPorMeses = New TrabajadoresPorMeses
         If VerFormAbierto("TrabajadoresPorMeses") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
@@ -450,7 +450,7 @@ Partial Public Class MDIMenu
     ''' <summary>
     ''' Opens the ratios module, using the same steps as the training course handler.
     ''' </summary>
-    Private Sub ControlRatiosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControlRatiosToolStripMenuItem.Click
+    Private Sub ControlRatiosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControlRatiosToolStripMenuItem.Click, ToolStripStatusLabel3.Click
         Dim Formulario As ControlRatios = New ControlRatios
         If VerFormAbierto("ControlRatios") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)

@@ -692,10 +692,9 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same sequence for CfgDescansos. This method has no Handles clause, so it runs only when
-    ''' attached with AddHandler.
+    ''' Same sequence for CfgDescansos.
     ''' </summary>
-    Private Sub ConfigurarDescansosToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ConfigurarDescansosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConfigurarDescansosToolStripMenuItem.Click
         Dim nuevoform As New CfgDescansos
         Dim open = VerFormAbierto("CfgDescansos")
         If open Then
@@ -744,10 +743,9 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same sequence for ControlCatPRL. This method has no Handles clause, so it runs only when
-    ''' attached with AddHandler.
+    ''' Same sequence for ControlCatPRL.
     ''' </summary>
-    Private Sub AsignarCursosPorCategoríaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AsignarCursosPorCategoríaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsignarCursosPorCategoríaToolStripMenuItem.Click
         Dim nuevoform As New ControlCatPRL
         Dim open = VerFormAbierto("ControlCatPRL")
         If open Then

@@ -16,7 +16,7 @@ Partial Public Class MDIMenu
     ''' message and stops. Every open handler below follows the same steps; only screens with a
     ''' change flag ask about saving before closing.
     ''' </summary>
-    Private Sub BuscarTrabajadorEnSYDANIAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuscarTrabajadorEnSYDANIAToolStripMenuItem.Click
+    Private Sub BuscarTrabajadorEnSYDANIAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuscarTrabajadorEnSYDANIAToolStripMenuItem.Click, TrabajadoresToolStripMenuItem1.Click
         Dim infor As New INFORMACION
         ' In every handler, the name checked here, the button Name and the form type name are
         ' identical; a new screen should keep them the same.
@@ -233,10 +233,9 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same steps for VerIncidencias, closing without a save prompt. Like the sub above, it has no
-    ''' Handles clause.
+    ''' Same steps for VerIncidencias, closing without a save prompt.
     ''' </summary>
-    Private Sub IncidenciasToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub IncidenciasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncidenciasToolStripMenuItem.Click
         Dim inn As New VerIncidencias
         If VerFormAbierto("VerIncidencias") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
@@ -526,7 +525,7 @@ Partial Public Class MDIMenu
     ''' <summary>
     ''' Same steps for VerCandidatosSin, closing without a save prompt.
     ''' </summary>
-    Private Sub CandidatosToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CandidatosToolStripMenuItem1.Click
+    Private Sub CandidatosToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CandidatosToolStripMenuItem1.Click, CandidatosToolStripMenuItem.Click
         Dim ver As New VerCandidatosSin
         If VerFormAbierto("VerCandidatosSin") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)

@@ -217,7 +217,7 @@ Partial Public Class MDIMenu
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub HorasTrabajadasToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HorasTrabajadasToolStripMenuItem1.Click
+    Private Sub HorasTrabajadasToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HorasTrabajadasToolStripMenuItem1.Click, PorHorasToolStripMenuItem1.Click
         Dim ffrm As New TrabajadoresHoras
         If VerFormAbierto("TrabajadoresHoras") Then
             MsgBox("Ya esta abierto este formulario", vbInformation)

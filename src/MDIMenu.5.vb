@@ -501,10 +501,9 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same steps for VerPeticionesClientes. This method has no Handles clause, so it runs only
-    ''' when attached with AddHandler.
+    ''' Same steps for VerPeticionesClientes, from Control Operativo > Control Peticiones.
     ''' </summary>
-    Private Sub PARTETRABAJOToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PARTETRABAJOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VerPeticionesToolStripMenuItem1.Click
         Dim NuevoFrm As New VerPeticionesClientes
         If VerFormAbierto("VerPeticionesClientes") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
@@ -589,7 +588,7 @@ Partial Public Class MDIMenu
     ''' Same steps for ConfirmarAlta, although the menu item is named
     ''' ControlUsuariosToolStripMenuItem.
     ''' </summary>
-    Private Sub ControlUsuariosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControlUsuariosToolStripMenuItem.Click
+    Private Sub ControlUsuariosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControlUsuariosToolStripMenuItem.Click, ToolStripStatusLabel17.Click
         Dim NuevoFrm As New ConfirmarAlta
         If VerFormAbierto("ConfirmarAlta") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
@@ -629,10 +628,9 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same steps for NuevaPeticion. This method has no Handles clause, so it runs only when
-    ''' attached with AddHandler.
+    ''' Same steps for NuevaPeticion, from the ETT menu's Nueva Petición.
     ''' </summary>
-    Private Sub NuevaPeticionToolStripMenuItem1_Click_1(sender As Object, e As EventArgs)
+    Private Sub NuevaPeticionToolStripMenuItem1_Click_1(sender As Object, e As EventArgs) Handles NuevaSolicitudToolStripMenuItem.Click
         Dim NuevoFrm As New NuevaPeticion
         If VerFormAbierto("NuevaPeticion") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)

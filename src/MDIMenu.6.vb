@@ -85,7 +85,7 @@ Partial Public Class MDIMenu
     ''' Same steps for CuadrantePisos. ControlConciliacionesToolStripMenuItem opens this form under
     ''' the same name, so each item refuses while the screen opened by the other is still open.
     ''' </summary>
-    Private Sub CuadranteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CuadranteToolStripMenuItem.Click
+    Private Sub CuadranteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CuadranteToolStripMenuItem.Click, CuadranteToolStripMenuItem1.Click
         Dim Cuadrante As New CuadrantePisos
         If VerFormAbierto("CuadrantePisos") Then
             MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
@@ -133,7 +133,7 @@ Partial Public Class MDIMenu
     ''' <summary>
     ''' Same steps for ParteNaranja, named "ParteNaranja" for both the check and the button.
     ''' </summary>
-    Private Sub ControlPorTrabajadoresToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ControlPorTrabajadoresToolStripMenuItem1.Click
+    Private Sub ControlPorTrabajadoresToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ControlPorTrabajadoresToolStripMenuItem1.Click, ControlPorTrabajadoresToolStripMenuItem.Click
 
         Dim VerParteNaranja As New ParteNaranja
         If VerFormAbierto("ParteNaranja") Then

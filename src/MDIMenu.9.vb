@@ -6,7 +6,7 @@ Partial Public Class MDIMenu
     ''' Opens Cuadrantecliente. Every handler below repeats these steps with its own form class and
     ''' key string, so a change to one usually belongs in all of them.
     ''' </summary>
-    Private Sub ETTToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ETTToolStripMenuItem1.Click
+    Private Sub ETTToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ETTToolStripMenuItem1.Click, CuadranteETTToolStripMenuItem1.Click
         ' The instance is created before the open check, so its constructor runs even when the
         ' screen is already open, and the instance is then dropped unshown.
         Dim NuevoFormulario As New Cuadrantecliente
@@ -101,7 +101,7 @@ Partial Public Class MDIMenu
     ''' Same steps as the Cuadrantecliente handler, for GestionDisponibilidad. The check key and
     ''' button Name must both stay "GestionDisponibilidad".
     ''' </summary>
-    Private Sub GestiónDiaponibilidadToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestiónDiaponibilidadToolStripMenuItem.Click
+    Private Sub GestiónDiaponibilidadToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestiónDiaponibilidadToolStripMenuItem.Click, DisponibilidadToolStripMenuItem.Click
         Dim NuevoFormulario As New GestionDisponibilidad
         If VerFormAbierto("GestionDisponibilidad") Then
             MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
