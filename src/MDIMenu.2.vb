@@ -278,16 +278,84 @@ Partial Public Class MDIMenu
         Timer3.Start()
         Timer4.Start()
 
+        ' The four counts below share cn1, which stays open until the Close after them. Timer1 to
+        ' Timer4 run each count again on its own connection (MDIMenu.20.vb).
+        Dim cn1 = New SqlConnection(CadenaConexionPrivavia)
+        cn1.Open()
+        ContarPeticiones(cn1)
+        ContarComerciales(cn1)
+        ContarNotasYTareas(cn1)
+        ContarRatios(cn1)
+
+        cn1.Close()
+
+        ToolStripStatusLabel1.Text = VERSIONsgt
+
+
+        ' The agenda is embedded for everyone except level "20" and employee "18".
+        If VarAcceso <> "20" And IDEmpleado <> "18" Then
+            'CREAR BOTON ARRIBA FORM AGENDA
+
+            Dim FormAgenda As New AgendaV2
+            Dim verificaexistenciaAGENDA As Boolean = VerFormAbierto("AgendaV2")
+            If verificaexistenciaAGENDA Then
+                MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
+            Else
+                Me.Cursor = Cursors.WaitCursor
+
+                ' A Form must have TopLevel = False before it can be added to another control's
+                ' Controls collection; otherwise Add throws ArgumentException.
+                FormAgenda.TopLevel = False
+                FormAgenda.Dock = DockStyle.Fill
+                ' Without a border, the docked form fills the panel like an ordinary child
+                ' control.
+                FormAgenda.FormBorderStyle = FormBorderStyle.None
+                FormAgenda.TopMost = True
+                PanelContenedor.Controls.Add(FormAgenda)
+                FormAgenda.Show()
+                FormAgenda.BringToFront()
+
+                'CREAR BOTON
+                NomForm = AgendaV2.Text
+                ' The caption is read from the Visual Basic default instance of AgendaV2, not from
+                ' FormAgenda. Setting Parent already places the button inside FlowLayoutbotones.
+                BotonArriba = New Button With {
+                            .AutoSize = True,
+                            .Text = NomForm,
+                            .Name = "AgendaV2",
+                            .Parent = FlowLayoutbotones,
+                            .Dock = DockStyle.Left
+                            }
+
+                ' BotonArriba and menuboton are fields, so they always point to the most recent
+                ' button and menu. The lambdas below capture the local FormAgenda instead.
+                menuboton = New ContextMenuStrip
+                menuboton.Items.Add("Cerrar formulario")
+                BotonArriba.ContextMenuStrip = menuboton
+                ' Gives the menu the form's Name so cierrame can work out which form the menu
+                ' belongs to.
+                menuboton.Name = FormAgenda.Name
+                FlowLayoutbotones.Controls.Add(BotonArriba)
+                AddHandler menuboton.Click, Sub(s, ev) FormAgenda.Close()
+                AddHandler BotonArriba.Click, Sub(s, ev) FormAgenda.BringToFront()
+                ' Handlers run in the order they were attached, so cierrame runs after
+                ' FormAgenda.Close().
+                AddHandler menuboton.Click, AddressOf cierrame
+                Me.Cursor = Cursors.Default
+            End If
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Requests of the status bar: ET, OU, AL, RI, HO, Mod, Can and Ant.
+    ''' </summary>
+    Private Sub ContarPeticiones(cn1 As SqlConnection)
         Dim fecha1 As String
         ' Implicit Date-to-String conversion uses the current culture. With dd/MM/yyyy, 14:20 on 5
         ' March 2024 gives "05/03/2024 14:20:00", cut to "05/03/2024". The value is sent as text,
         ' so SQL Server parses it with its own date settings when comparing with FECHAINICIO.
         fecha1 = Mid(Date.Now, 1, 10)
-
-        ' Every query below shares cn1, which stays open until the Close near the end of this
-        ' method.
-        Dim cn1 = New SqlConnection(CadenaConexionPrivavia)
-        cn1.Open()
 
         ' Today only, empresa '1'. The explicit "OR ESTADO IS NULL" is needed because "<>" against
         ' NULL is not true in SQL. Rows with a NULL TIPOCONTRATO are excluded for the same reason.
@@ -386,6 +454,12 @@ Partial Public Class MDIMenu
 
         da12.Fill(dt12)
         ToolStripStatusLabel12.Text = Convert.ToString(dt12.Rows(0)("cantidad"))
+    End Sub
+
+    ''' <summary>
+    ''' Pending client requests (Pet. Cli) and hotel users waiting for acceptance (Usuario).
+    ''' </summary>
+    Private Sub ContarComerciales(cn1 As SqlConnection)
         '*********COMERCIALES    
 
         Dim cd10 = New SqlCommand("SELECT COUNT(*) as cantidad FROM PETICIONESCLIENTES WHERE  PCCOMPLETADA = 'N' and PCVALIDADO = 'S'", cn1)
@@ -402,7 +476,12 @@ Partial Public Class MDIMenu
         Dim dt11 As New DataTable
         da11.Fill(dt11)
         ToolStripStatusLabel18.Text = Convert.ToString(dt11.Rows(0)("cantidad"))
+    End Sub
 
+    ''' <summary>
+    ''' The department's open notes and the agenda's pending tasks.
+    ''' </summary>
+    Private Sub ContarNotasYTareas(cn1 As SqlConnection)
         ' The department value is trimmed before use here and in the agenda and warning queries.
         Dim cd12 = New SqlCommand("select  COUNT(*) as cantidad from NOTASDPTO where DESCARTADA = 'N' AND DEPARTAMENTO = @dpto", cn1)
         cd12.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
@@ -424,7 +503,12 @@ Partial Public Class MDIMenu
         Dim dt13 As New DataTable
         da13.Fill(dt13)
         ToolStripStatusLabel2.Text = Convert.ToString(dt13.Rows(0)("cantidad"))
+    End Sub
 
+    ''' <summary>
+    ''' EDUCA courses without contract, ratio warnings (Timer5 blinks while there are some) and unread chat messages.
+    ''' </summary>
+    Private Sub ContarRatios(cn1 As SqlConnection)
         ' Unlike the other counts, this one compares against GETDATE(), the server's current date
         ' and time, not fecha1. DISTINCT DCID keeps the joins to peticion and asignaciones from
         ' counting a course more than once.
@@ -496,65 +580,6 @@ Partial Public Class MDIMenu
 
         If cirateCount2 > 0 Then
         End If
-
-        cn1.Close()
-
-        ToolStripStatusLabel1.Text = VERSIONsgt
-
-
-        ' The agenda is embedded for everyone except level "20" and employee "18".
-        If VarAcceso <> "20" And IDEmpleado <> "18" Then
-            'CREAR BOTON ARRIBA FORM AGENDA
-
-            Dim FormAgenda As New AgendaV2
-            Dim verificaexistenciaAGENDA As Boolean = VerFormAbierto("AgendaV2")
-            If verificaexistenciaAGENDA Then
-                MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
-            Else
-                Me.Cursor = Cursors.WaitCursor
-
-                ' A Form must have TopLevel = False before it can be added to another control's
-                ' Controls collection; otherwise Add throws ArgumentException.
-                FormAgenda.TopLevel = False
-                FormAgenda.Dock = DockStyle.Fill
-                ' Without a border, the docked form fills the panel like an ordinary child
-                ' control.
-                FormAgenda.FormBorderStyle = FormBorderStyle.None
-                FormAgenda.TopMost = True
-                PanelContenedor.Controls.Add(FormAgenda)
-                FormAgenda.Show()
-                FormAgenda.BringToFront()
-
-                'CREAR BOTON
-                NomForm = AgendaV2.Text
-                ' The caption is read from the Visual Basic default instance of AgendaV2, not from
-                ' FormAgenda. Setting Parent already places the button inside FlowLayoutbotones.
-                BotonArriba = New Button With {
-                            .AutoSize = True,
-                            .Text = NomForm,
-                            .Name = "AgendaV2",
-                            .Parent = FlowLayoutbotones,
-                            .Dock = DockStyle.Left
-                            }
-
-                ' BotonArriba and menuboton are fields, so they always point to the most recent
-                ' button and menu. The lambdas below capture the local FormAgenda instead.
-                menuboton = New ContextMenuStrip
-                menuboton.Items.Add("Cerrar formulario")
-                BotonArriba.ContextMenuStrip = menuboton
-                ' Gives the menu the form's Name so cierrame can work out which form the menu
-                ' belongs to.
-                menuboton.Name = FormAgenda.Name
-                FlowLayoutbotones.Controls.Add(BotonArriba)
-                AddHandler menuboton.Click, Sub(s, ev) FormAgenda.Close()
-                AddHandler BotonArriba.Click, Sub(s, ev) FormAgenda.BringToFront()
-                ' Handlers run in the order they were attached, so cierrame runs after
-                ' FormAgenda.Close().
-                AddHandler menuboton.Click, AddressOf cierrame
-                Me.Cursor = Cursors.Default
-            End If
-        End If
-
     End Sub
 
 End Class
