@@ -331,6 +331,11 @@ Public Module AsignacionVariables
     Public VerBuscarPT As Integer = 0
     Public CheckPrev As Integer = 0
     Public CantiDataPC As Integer = 0
+    Public valorEmpresaR As String = ""
+    Public PDFClienteR As String = ""
+    Public PDFSUbclienteR As String = ""
+    Public PDFEmpresar As String = ""
+    Public PDFCIFr As String = ""
     Public ElValorEmpresa As String = ""
     Public IDParaImagenAg2 As String = ""
     Public NombreTrabIncid As String = ""

@@ -574,11 +574,11 @@ Partial Public Class INFORMACION
             MsgBox("Selecciona un trabajador")
             Exit Sub
         Else
-            If VerFormAbierto("ContratosTrabajador") Then
+            If VerFormAbierto("ContratosALD") Then
                 MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
 
             Else
-                ContratosTrabajador.ShowDialog()
+                ContratosALD.ShowDialog()
 
             End If
 

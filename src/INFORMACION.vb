@@ -7,6 +7,15 @@ Imports System.Deployment.Application
 Partial Public Class INFORMACION
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' MDIMenu asks before closing a screen that holds unsaved changes. This screen writes each
+    ''' change as it is made, so it never holds any and there is nothing left to save.
+    ''' </summary>
+    Public tengo_cambios As Boolean = False
+
+    Public Sub GUARDAR_DATOS(ByVal alCerrar As Boolean)
+    End Sub
+
     Dim dt2 As New DataTable
     ''' <summary>
     ''' Both connections are built when the form is constructed, from the connection strings in

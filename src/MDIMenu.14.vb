@@ -312,8 +312,8 @@ Partial Public Class MDIMenu
     ''' Opens the stock module, using the same steps as the training course handler.
     ''' </summary>
     Private Sub AñadirAlAlmacénToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AñadirAlAlmacénToolStripMenuItem.Click
-        Dim Formulario As ControlStock = New ControlStock
-        If VerFormAbierto("ControlStock") = True Then
+        Dim Formulario As ControlAlmacenvb = New ControlAlmacenvb
+        If VerFormAbierto("ControlAlmacenvb") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
 
         Else
@@ -326,14 +326,14 @@ Partial Public Class MDIMenu
             Formulario.Show()
             Formulario.BringToFront()
 
-            NomForm = ControlStock.Text
+            NomForm = ControlAlmacenvb.Text
 
 
             BotonArriba = New Button()
             BotonArriba.AutoSize = True
             BotonArriba.Text = NomForm
 
-            BotonArriba.Name = "ControlStock"
+            BotonArriba.Name = "ControlAlmacenvb"
 
             BotonArriba.Parent = FlowLayoutbotones
 
@@ -358,8 +358,8 @@ Partial Public Class MDIMenu
     ''' Opens the uniforms module, using the same steps as the training course handler.
     ''' </summary>
     Private Sub ControlUniformesEntregadosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControlUniformesEntregadosToolStripMenuItem.Click
-        Dim Formulario As ControlUniformesRRHH = New ControlUniformesRRHH
-        If VerFormAbierto("ControlUniformesRRHH") = True Then
+        Dim Formulario As Entregas = New Entregas
+        If VerFormAbierto("Entregas") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
         Else
             Me.Cursor = Cursors.WaitCursor
@@ -371,14 +371,14 @@ Partial Public Class MDIMenu
             Formulario.Show()
             Formulario.BringToFront()
 
-            NomForm = ControlUniformesRRHH.Text
+            NomForm = Entregas.Text
 
 
             BotonArriba = New Button()
             BotonArriba.AutoSize = True
             BotonArriba.Text = NomForm
 
-            BotonArriba.Name = "ControlUniformesRRHH"
+            BotonArriba.Name = "Entregas"
 
             BotonArriba.Parent = FlowLayoutbotones
 

@@ -124,9 +124,9 @@ Partial Public Class MDIMenu
 
     Private Sub ControlEntregasToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ControlEntregasToolStripMenuItem1.Click
 
-        Dim obj As New ControlUniformesRRHH
+        Dim obj As New Entregas
 
-        If VerFormAbierto("ControlUniformesRRHH") = True Then
+        If VerFormAbierto("Entregas") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
             Exit Sub
         End If
@@ -142,12 +142,12 @@ Partial Public Class MDIMenu
         obj.Show()
         obj.BringToFront()
 
-        NomForm = ControlUniformesRRHH.Text
+        NomForm = Entregas.Text
 
         BotonArriba = New Button()
         BotonArriba.AutoSize = True
         BotonArriba.Text = NomForm
-        BotonArriba.Name = "ControlUniformesRRHH"
+        BotonArriba.Name = "Entregas"
         BotonArriba.Parent = FlowLayoutbotones
         BotonArriba.Dock = DockStyle.Left
 
@@ -492,23 +492,23 @@ Partial Public Class MDIMenu
             ' the image at 4% of its size, so 1000 units wide becomes 40 points.
             Select Case valorEmpresa
                 Case "1"
-                    logo = Image.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
+                    logo = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     logo.SetAbsolutePosition(28, 540)
                     logo.ScalePercent(4)
                     document.Add(logo)
                 Case "3"
-                    logo = Image.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
+                    logo = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     logo.SetAbsolutePosition(28, 540)
                     logo.ScalePercent(4)
                     document.Add(logo)
                 Case "5"
-                    logo = Image.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
+                    logo = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     logo.SetAbsolutePosition(28, 540)
                     logo.ScalePercent(4)
                     document.Add(logo)
                 Case "6"
                     ' This logo sits lower and further left than the other header logos.
-                    logo = Image.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
+                    logo = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     logo.SetAbsolutePosition(25, 518)
                     logo.ScalePercent(4)
                     document.Add(logo)
@@ -518,16 +518,16 @@ Partial Public Class MDIMenu
             Select Case valorEmpresa
                 Case "3"
                     ' The background is added before logosgm so that mark is drawn over it.
-                    logo = Image.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
+                    logo = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                     logo.SetAbsolutePosition(0, 0)
                     logo.ScalePercent(26)
                     document.Add(logo)
-                    logo = Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    logo = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     logo.SetAbsolutePosition(28, 25)
                     logo.ScalePercent(6)
                     document.Add(logo)
                 Case Else
-                    logo = Image.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
+                    logo = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     logo.SetAbsolutePosition(28, 25)
                     logo.ScalePercent(6)
                     document.Add(logo)

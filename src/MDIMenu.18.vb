@@ -75,23 +75,23 @@ Partial Public Class MDIMenu
             ' Only issuers "1", "3", "5" and "6" get a top logo; "6" sits lower, at (25, 518).
             Select Case valorEmpresaR
                 Case "1"
-                    img = iTextSharp.text.Image.GetInstance((My.Resources.logoETT), System.Drawing.Imaging.ImageFormat.Png)
+                    img = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
                     img.SetAbsolutePosition(28, 540)
                     img.ScalePercent(4)
                     document.Add(img)
                 Case "3"
-                    img = iTextSharp.text.Image.GetInstance((My.Resources.logo_CON_OUTSOURCING), System.Drawing.Imaging.ImageFormat.Png)
+                    img = ImagenPDF.GetInstance(My.Resources.logo_CON_OUTSOURCING, System.Drawing.Imaging.ImageFormat.Png)
                     img.SetAbsolutePosition(28, 540)
                     img.ScalePercent(4)
                     document.Add(img)
                 Case "5"
-                    img = iTextSharp.text.Image.GetInstance((My.Resources.logo_CON_AL_DETALLE), System.Drawing.Imaging.ImageFormat.Png)
+                    img = ImagenPDF.GetInstance(My.Resources.logo_CON_AL_DETALLE, System.Drawing.Imaging.ImageFormat.Png)
                     img.SetAbsolutePosition(28, 540)
                     img.ScalePercent(4)
                     document.Add(img)
                 Case "6"
 
-                    img = iTextSharp.text.Image.GetInstance((My.Resources.LOGORIARYS), System.Drawing.Imaging.ImageFormat.Png)
+                    img = ImagenPDF.GetInstance(My.Resources.LOGORIARYS, System.Drawing.Imaging.ImageFormat.Png)
                     img.SetAbsolutePosition(25, 518)
                     img.ScalePercent(4)
                     document.Add(img)
@@ -101,17 +101,17 @@ Partial Public Class MDIMenu
             ' logo so the logo is drawn over it.
             Select Case valorEmpresaR
                 Case "3"
-                    img = iTextSharp.text.Image.GetInstance((My.Resources.baseparteclientespisos3), System.Drawing.Imaging.ImageFormat.Png)
+                    img = ImagenPDF.GetInstance(My.Resources.baseparteclientespisos3, System.Drawing.Imaging.ImageFormat.Png)
                     img.SetAbsolutePosition(0, 0)
                     img.ScalePercent(26)
                     document.Add(img)
 
-                    img = iTextSharp.text.Image.GetInstance((My.Resources.logosgm), System.Drawing.Imaging.ImageFormat.Png)
+                    img = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     img.SetAbsolutePosition(28, 25)
                     img.ScalePercent(6)
                     document.Add(img)
                 Case Else
-                    img = iTextSharp.text.Image.GetInstance((My.Resources.logosgm), System.Drawing.Imaging.ImageFormat.Png)
+                    img = ImagenPDF.GetInstance(My.Resources.logosgm, System.Drawing.Imaging.ImageFormat.Png)
                     img.SetAbsolutePosition(28, 25)
                     img.ScalePercent(6)
                     document.Add(img)

@@ -136,12 +136,12 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same steps for VerUniformesSinCobrar. Its close handler has no save prompt, so the screen
+    ''' Same steps for ControlDeUniformes. Its close handler has no save prompt, so the screen
     ''' closes at once.
     ''' </summary>
     Private Sub CobrarUniformesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CobrarUniformesToolStripMenuItem.Click
-        Dim cob As New VerUniformesSinCobrar
-        If VerFormAbierto("VerUniformesSinCobrar") = True Then
+        Dim cob As New ControlDeUniformes
+        If VerFormAbierto("ControlDeUniformes") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
             Exit Sub
         End If
@@ -155,12 +155,12 @@ Partial Public Class MDIMenu
         cob.Show()
 
         cob.BringToFront()
-        NomForm = VerUniformesSinCobrar.Text
+        NomForm = ControlDeUniformes.Text
 
         BotonArriba = New Button
         BotonArriba.AutoSize = True
         BotonArriba.Text = NomForm
-        BotonArriba.Name = "VerUniformesSinCobrar"
+        BotonArriba.Name = "ControlDeUniformes"
         BotonArriba.Parent = FlowLayoutbotones
         BotonArriba.Dock = DockStyle.Left
         menuboton = New ContextMenuStrip

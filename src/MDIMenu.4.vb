@@ -182,8 +182,8 @@ Partial Public Class MDIMenu
     End Sub
 
     Private Sub BuscarLibresToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuscarLibresToolStripMenuItem.Click
-        Dim ffrm As New BuscaTrabajadoresLibres
-        If VerFormAbierto("BuscaTrabajadoresLibres") Then
+        Dim ffrm As New BuscarTrabajadorV2
+        If VerFormAbierto("BuscarTrabajadorV2") Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
             Exit Sub
         End If
@@ -196,11 +196,11 @@ Partial Public Class MDIMenu
         PanelContenedor.Controls.Add(ffrm)
         ffrm.Show()
         ffrm.BringToFront()
-        NomForm = BuscaTrabajadoresLibres.Text
+        NomForm = BuscarTrabajadorV2.Text
         BotonArriba = New Button
         BotonArriba.AutoSize = True
         BotonArriba.Text = NomForm
-        BotonArriba.Name = "BuscaTrabajadoresLibres"
+        BotonArriba.Name = "BuscarTrabajadorV2"
         BotonArriba.Parent = FlowLayoutbotones
         BotonArriba.Dock = DockStyle.Left
         menuboton = New ContextMenuStrip
@@ -410,8 +410,8 @@ Partial Public Class MDIMenu
     End Sub
 
     Private Sub NuevaEntradaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuevaEntradaToolStripMenuItem.Click
-        Dim ffrm As New EntradaComercial
-        If VerFormAbierto("EntradaComercial") Then
+        Dim ffrm As New BaseContactos
+        If VerFormAbierto("BaseContactos") Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
             Exit Sub
         End If
@@ -424,11 +424,11 @@ Partial Public Class MDIMenu
         PanelContenedor.Controls.Add(ffrm)
         ffrm.Show()
         ffrm.BringToFront()
-        NomForm = EntradaComercial.Text
+        NomForm = BaseContactos.Text
         BotonArriba = New Button
         BotonArriba.AutoSize = True
         BotonArriba.Text = NomForm
-        BotonArriba.Name = "EntradaComercial"
+        BotonArriba.Name = "BaseContactos"
         BotonArriba.Parent = FlowLayoutbotones
         BotonArriba.Dock = DockStyle.Left
         menuboton = New ContextMenuStrip

@@ -119,12 +119,12 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same steps for GestionDeUsuarios. This handler belongs to ControlUsuariosToolStripMenuItem1,
+    ''' Same steps for GestionUsuariosCliente. This handler belongs to ControlUsuariosToolStripMenuItem1,
     ''' not to ControlUsuariosToolStripMenuItem, which opens ConfirmarAlta.
     ''' </summary>
     Private Sub ControlUsuariosToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ControlUsuariosToolStripMenuItem1.Click
-        Dim NuevoFrm As New GestionDeUsuarios
-        If VerFormAbierto("GestionDeUsuarios") = True Then
+        Dim NuevoFrm As New GestionUsuariosCliente
+        If VerFormAbierto("GestionUsuariosCliente") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
         Else
             Me.Cursor = Cursors.WaitCursor
@@ -137,12 +137,12 @@ Partial Public Class MDIMenu
             NuevoFrm.Show()
             NuevoFrm.BringToFront()
             '---Crear el boton
-            NomForm = GestionDeUsuarios.Text
+            NomForm = GestionUsuariosCliente.Text
             '--crea el boton
             BotonArriba = New Windows.Forms.Button
             BotonArriba.AutoSize = True
             BotonArriba.Text = NomForm
-            BotonArriba.Name = "GestionDeUsuarios"
+            BotonArriba.Name = "GestionUsuariosCliente"
             BotonArriba.Parent = FlowLayoutbotones
             BotonArriba.Dock = DockStyle.Left
             '--
@@ -501,11 +501,11 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same steps for VerPeticionesClientes, from Control Operativo > Control Peticiones.
+    ''' Same steps for PeticionesCliente, from Control Operativo > Control Peticiones.
     ''' </summary>
     Private Sub PARTETRABAJOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VerPeticionesToolStripMenuItem1.Click
-        Dim NuevoFrm As New VerPeticionesClientes
-        If VerFormAbierto("VerPeticionesClientes") = True Then
+        Dim NuevoFrm As New PeticionesCliente
+        If VerFormAbierto("PeticionesCliente") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
         Else
             Me.Cursor = Cursors.WaitCursor
@@ -518,12 +518,12 @@ Partial Public Class MDIMenu
             NuevoFrm.Show()
             NuevoFrm.BringToFront()
             '---Crear el boton
-            NomForm = VerPeticionesClientes.Text
+            NomForm = PeticionesCliente.Text
             '--crea el boton
             BotonArriba = New Windows.Forms.Button
             BotonArriba.AutoSize = True
             BotonArriba.Text = NomForm
-            BotonArriba.Name = "VerPeticionesClientes"
+            BotonArriba.Name = "PeticionesCliente"
             BotonArriba.Parent = FlowLayoutbotones
             BotonArriba.Dock = DockStyle.Left
             '--

@@ -281,12 +281,12 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Same steps for GestionDeUsuarios, named "GestionDeUsuarios".
+    ''' Same steps for GestionUsuariosCliente, named "GestionUsuariosCliente".
     ''' </summary>
     Private Sub GestiónUsuarosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestiónUsuarosToolStripMenuItem.Click
 
-        Dim GesUsuarios As New GestionDeUsuarios
-        If VerFormAbierto("GestionDeUsuarios") Then
+        Dim GesUsuarios As New GestionUsuariosCliente
+        If VerFormAbierto("GestionUsuariosCliente") Then
             MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
         Else
             Cursor = Cursors.WaitCursor
@@ -302,12 +302,12 @@ Partial Public Class MDIMenu
             GesUsuarios.BringToFront()
 
 
-            NomForm = My.Forms.GestionDeUsuarios.Text
+            NomForm = My.Forms.GestionUsuariosCliente.Text
 
             BotonArriba = New Button
             BotonArriba.AutoSize = True
             BotonArriba.Text = NomForm
-            BotonArriba.Name = "GestionDeUsuarios"
+            BotonArriba.Name = "GestionUsuariosCliente"
 
 
             BotonArriba.Parent = FlowLayoutbotones

@@ -6,6 +6,15 @@ Imports Newtonsoft.Json
 Partial Public Class RestAdmin
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' MDIMenu asks before closing a screen that holds unsaved changes. This screen writes each
+    ''' change as it is made, so it never holds any and there is nothing left to save.
+    ''' </summary>
+    Public tengocambios As Boolean = False
+
+    Public Sub GUARDAR_DATOS(ByVal alCerrar As Boolean)
+    End Sub
+
     'Requerido por el Diseñador de Windows Forms
     Private components As System.ComponentModel.IContainer
 
