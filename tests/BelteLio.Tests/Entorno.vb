@@ -30,7 +30,7 @@ Public Module Entorno
         l.Stop()
         Dim datos = Path.Combine(Path.GetTempPath(), "beltelio-tests-" & Puerto)
         Dim dll = Path.Combine(Raiz, "stubs", "SqlServer", "bin", "Release", "net10.0", "SqlServer.dll")
-        servidor = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Puerto} --data ""{datos}"" --schema ""{Path.Combine(Raiz, "src", "Database")}""") With {.UseShellExecute = False})
+        servidor = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Puerto} --data ""{datos}"" --schema ""{Path.Combine(Raiz, "src", "Database")}""") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() servidor.Kill()
         For i = 1 To 300
             Try
