@@ -289,6 +289,7 @@ Partial Class MDIMenu
         Me.CuadranteToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.NuevasPeticionesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NataliaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ListadosToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RRHHToolStripMenuIregistro = New System.Windows.Forms.ToolStripMenuItem()
         Me.PRLToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()

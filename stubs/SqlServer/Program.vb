@@ -13,17 +13,24 @@ Module Program
 
     Function Main(args As String()) As Integer
         Text.Encoding.RegisterProvider(Text.CodePagesEncodingProvider.Instance)
-        Dim port = 1433, data = "data", schema As String = Nothing
+        Dim port = 1433, data = "data", schema As String = Nothing, seed As String = Nothing
         For i = 0 To args.Length - 2
             Select Case args(i)
                 Case "--port" : port = CInt(args(i + 1))
                 Case "--data" : data = args(i + 1)
                 Case "--schema" : schema = args(i + 1)
+                Case "--sql" : seed = args(i + 1)
             End Select
         Next
         Dim srv As New Server(data)
         If srv.Files.Count = 0 AndAlso schema IsNot Nothing Then LoadSchema(srv, schema)
         LoadViews(srv)
+        ' --sql runs one batch in PRIVAVIA before serving (the start script adds the first user with it).
+        If seed IsNot Nothing Then
+            Dim ses As New Session(srv, Nothing) With {.Catalog = "PRIVAVIA"}
+            ses.ExecBatch(seed)
+            ses.Conn.Dispose()
+        End If
         Dim l As New TcpListener(IPAddress.Loopback, port)
         l.Start()
         Console.WriteLine($"SQL Server stand-in listening on 127.0.0.1:{port}, data in {Path.GetFullPath(data)}, catalogs: {String.Join(", ", srv.Files.Keys)}")
