@@ -30,3 +30,47 @@ Public Class InicioTests
         End Using
     End Sub
 End Class
+
+''' <summary>P0: MDIMenu after the sign-in: menus by access level, status-bar counts from the database.</summary>
+Public Class MenuPrincipalTests
+    Public Sub New()
+        Entorno.Preparar()
+    End Sub
+
+    Private Function Abrir() As MDIMenu
+        Dim m As New MDIMenu
+        m.Show()
+        Return m
+    End Function
+
+    <Fact>
+    Public Sub MenuMuestraLosMenusDelNivelYLosContadores()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, FECHAINICIO, CONFIRMADO, empresa, TIPOCONTRATO) VALUES (900001, @f, 'S', '1', 'CAMARERO'), (900002, @f, 'S', '3', 'CAMARERO'), (900003, @f, 'S', '1', 'PRESENCIA SIN')", "@f", Date.Today)
+        Using mensajes As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim m = Abrir()
+            Assert.True(m.AdministraciónToolStripMenuItem.Available)
+            Assert.True(m.EDUCAToolStripMenuItem.Available)
+            Assert.Equal("1", m.ToolStripStatusLabel5.Text)
+            Assert.Equal("1", m.nhTool1.Text)
+            Assert.Equal("admin", m.ToolStripUsuario.Text)
+            m.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MenuOcultaLoQueElNivelNoPermite()
+        Dim nivel = AsignacionVariables.VarAcceso
+        AsignacionVariables.VarAcceso = "8"
+        Try
+            Using mensajes As New Mensajes With {.Respuesta = DialogResult.Yes}
+                Dim m = Abrir()
+                Assert.False(m.OutsourcingToolStripMenuItem.Available)
+                Assert.False(m.AdministraciónToolStripMenuItem.Available)
+                Assert.True(m.SGMToolStripMenuItem1.Available)
+                m.Dispose()
+            End Using
+        Finally
+            AsignacionVariables.VarAcceso = nivel
+        End Try
+    End Sub
+End Class
