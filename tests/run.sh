@@ -4,6 +4,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build stubs/SqlServer/SqlServer.vbproj -c Release -v q -nologo
+dotnet build stubs/Services/Services.vbproj -c Release -v q -nologo
 dotnet build tests/BelteLio.Tests/BelteLio.Tests.vbproj -c Release -v q -nologo
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
 export MONO_IOMAP=all LANG=es_ES.UTF-8
