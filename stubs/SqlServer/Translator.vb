@@ -351,6 +351,8 @@ Public Class Tx
 
     Function OpenRowset(o As BulkOpenRowset) As String
         Dim path = CType(o.DataFiles(0), StringLiteral).Value
+        ' A Windows or share path (\\host\dir\file) is read as the program under Mono (MONO_IOMAP) wrote it.
+        If Not IO.File.Exists(path) AndAlso IO.Path.DirectorySeparatorChar = "/"c Then path = path.Replace("\"c, "/"c)
         If Not IO.File.Exists(path) Then Throw New SqlError(4860, $"Cannot bulk load. The file ""{path}"" does not exist or you don't have file access rights.")
         Dim key = "__file" & Extra.Count
         Extra(key) = IO.File.ReadAllBytes(path)
