@@ -90,7 +90,9 @@ Public Class Mensajes
                 Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))).
                 Where(Function(s) s <> "" AndAlso s <> f.Text).FirstOrDefault()
             Textos.Add(If(texto, f.Text))
-            Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta)
+            ' Mono's message box leaves DialogResult None on its Yes/OK buttons: its buttons are found by their text.
+            Dim boton = If(f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = Respuesta.ToString()),
+                           f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta))
             If boton IsNot Nothing Then boton.PerformClick() Else f.Close()
         Next
     End Sub
