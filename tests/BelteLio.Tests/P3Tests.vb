@@ -151,4 +151,23 @@ Public Class P3Tests
             End Using
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ControlClientesObligadosPasaElClienteElegidoAObligados()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '931', 1930, 'CLIENTE P3', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) SELECT 930000, 'P3' WHERE NOT EXISTS (SELECT * FROM MODIFPETICIONES)")
+        Using f As New ControlClientesObligados, m As New Mensajes
+            f.Show()
+            Clic(f.PictureBox3PREP)
+            Dim fila = f.DataGridViewCLSO.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "1930")
+            f.DataGridViewCLSO.ClearSelection()
+            fila.Selected = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal("Nada que autorizar", m.Textos(0))
+            Assert.DoesNotContain(f.DataGridViewCLSO.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("clcodigo").Value) = "1930")
+            Assert.Contains(f.DataGridViewCLOB.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) CStr(c.Value) = "CLIENTE P3"))
+        End Using
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM CLIENTESOBLIGADOS WHERE CLPIDCLIENTE = '1930' AND CLPCENTRO = '931' AND CLPIDEMPLEADO = '1'").Rows.Count)
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE MODIFICACION = 'Añadido el cliente 1930 a clientes obligados para la firma'").Rows.Count)
+    End Sub
 End Class
