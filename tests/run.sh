@@ -8,7 +8,4 @@ dotnet build stubs/Services/Services.vbproj -c Release -v q -nologo
 dotnet build tests/BelteLio.Tests/BelteLio.Tests.vbproj -c Release -v q -nologo
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
 export MONO_IOMAP=all LANG=es_ES.UTF-8
-status=0
-xvfb-run -a mono "$runner/xunit.console.exe" tests/BelteLio.Tests/bin/Release/net48/BelteLio.Tests.dll -parallel none "$@" || status=$?
-pkill -f "SqlServer.dll --port" || true
-exit $status
+xvfb-run -a mono "$runner/xunit.console.exe" tests/BelteLio.Tests/bin/Release/net48/BelteLio.Tests.dll -parallel none "$@"

@@ -20,6 +20,11 @@ Module Program
                 Case "--data" : data = args(i + 1)
                 Case "--schema" : schema = args(i + 1)
                 Case "--sql" : seed = args(i + 1)
+                ' --until-stdin-closes 1: ends with the process that started it (the tests), when its input closes.
+                Case "--until-stdin-closes" : Call New Threading.Thread(Sub()
+                                                                          Console.In.ReadToEnd()
+                                                                          Environment.Exit(0)
+                                                                      End Sub) With {.IsBackground = True}.Start()
             End Select
         Next
         Dim srv As New Server(data)

@@ -790,7 +790,7 @@ Public Class Session
         If TranCount > 0 Then TranCount = 0 : Raw("ROLLBACK")
         Dim temps As New List(Of String)
         Using c = Conn.CreateCommand()
-            c.CommandText = "SELECT name FROM temp.sqlite_master WHERE type = 'table'"
+            c.CommandText = "SELECT name FROM temp.sqlite_master WHERE type = 'table' AND name NOT LIKE 'sqlite_%'"
             Using r = c.ExecuteReader()
                 While r.Read() : temps.Add(r.GetString(0)) : End While
             End Using

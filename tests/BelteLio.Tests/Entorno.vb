@@ -30,8 +30,7 @@ Public Module Entorno
         l.Stop()
         Dim datos = Path.Combine(Path.GetTempPath(), "beltelio-tests-" & Puerto)
         Dim dll = Path.Combine(Raiz, "stubs", "SqlServer", "bin", "Release", "net10.0", "SqlServer.dll")
-        servidor = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Puerto} --data ""{datos}"" --schema ""{Path.Combine(Raiz, "src", "Database")}""") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() servidor.Kill()
+        servidor = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Puerto} --data ""{datos}"" --schema ""{Path.Combine(Raiz, "src", "Database")}"" --until-stdin-closes 1") With {.UseShellExecute = False, .RedirectStandardInput = True})
         For i = 1 To 300
             Try
                 Using c As New TcpClient("127.0.0.1", Puerto)
