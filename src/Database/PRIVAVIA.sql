@@ -465,7 +465,7 @@ CREATE TABLE [dbo].[CURSOS] (
     [CUHORASALIDA] nvarchar(255) NULL,
     [CUHORASCURSO] nvarchar(255) NULL,
     [CUHORASDIA] decimal(18,4) NULL,
-    [CUID] nvarchar(255) NULL,
+    [CUID] int NULL,
     [CUIDPROF] nvarchar(255) NULL,
     [CUIDPROMO] nvarchar(255) NULL,
     [CUIDTIPOCURSO] nvarchar(255) NULL,
@@ -1090,14 +1090,14 @@ CREATE TABLE [dbo].[PROFESORES] (
     [PROAPELLIDOS] nvarchar(255) NULL,
     [PROEMAIL] nvarchar(255) NULL,
     [PROEMPRESA] nvarchar(255) NULL,
-    [profid] nvarchar(255) NULL,
+    [profid] int NULL,
     [PROFNOMBRE] nvarchar(255) NULL,
     [PROTELEFONO] nvarchar(255) NULL
 )
 GO
 
 CREATE TABLE [dbo].[PROMOCIONES] (
-    [PROID] nvarchar(255) NULL,
+    [PROID] int NULL,
     [PRONOMBRE] nvarchar(255) NULL
 )
 GO
@@ -1364,7 +1364,7 @@ CREATE TABLE [dbo].[TAREASINFORMATICAS] (
 GO
 
 CREATE TABLE [dbo].[TIPOCURSO] (
-    [TCID] nvarchar(255) NULL,
+    [TCID] int NULL,
     [TCNOMBRE] nvarchar(255) NULL
 )
 GO
