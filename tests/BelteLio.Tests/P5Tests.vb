@@ -233,4 +233,27 @@ Public Class P5Tests
         Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT PREGUNTACABECERA, RESPUESTAVALIDA, PREGUNTAACTIVA FROM PREGUNTAS WHERE PREGUNTA = '¿Llegas puntual? P5'").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"Puntualidad", "1", "0"}, fila.ItemArray.Select(Function(v) CStr(v)).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub TabletEducaGuardaElAlumnoYElTemaDeLaTabletMarcada()
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM tablets) INSERT INTO tablets (Id, Nombre, tema) VALUES (1, 'a', 't'), (2, 'b', 't'), (3, 'c', 't'), (4, 'd', 't'), (5, 'e', 't')")
+        Dim f = Abrir(Of TabletEduca)("ControlTabletsToolStripMenuItem")
+        f.CheckBox3.Checked = True
+        f.TextBox1.Text = "Marta P5"
+        f.TextBox2.Text = "Protocolo de sala"
+        f.Button1.PerformClick()
+        Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT Id FROM tablets WHERE Nombre = 'Marta P5' AND tema = 'Protocolo de sala'")
+        Assert.Equal({3}, filas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub VerCandidatosSinListaLosCandidatosSinTrabajadorNiEntrevistaDelPeriodo()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcodigo, trnombrecompleto, trfecha, trentrevista) VALUES ('1', '78001', 'Candidato nuevo P5', @hoy, NULL), ('1', '78002', 'Candidato entrevistado P5', @hoy, 'S'), ('1', '78003', 'Candidato antiguo P5', @antes, NULL)", "@hoy", Date.Today, "@antes", Date.Today.AddDays(-40))
+        Dim f = Abrir(Of VerCandidatosSin)("CandidatosToolStripMenuItem1")
+        f.DateTimePicker1.Value = Date.Today.AddDays(-7)
+        f.DateTimePicker2.Value = Date.Today
+        Pulsar(f.PictureBox1)
+        Dim nombres = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).Where(Function(n) n.EndsWith(" P5")).ToArray()
+        Assert.Equal({"Candidato nuevo P5"}, nombres)
+    End Sub
 End Class
