@@ -8,9 +8,6 @@ Public Class P5Tests
 
     Public Sub New()
         Entorno.Preparar()
-        ' A pooled connection can come back on the catalog another class's USE left it on (it is
-        ' not reset to its login catalog here), so each test starts with fresh connections.
-        Data.SqlClient.SqlConnection.ClearAllPools()
         menu = New MDIMenu
         menu.Show()
     End Sub
