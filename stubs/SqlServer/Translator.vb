@@ -43,6 +43,10 @@ Public Class Tx
             Return k = BinaryExpressionType.Add OrElse k = BinaryExpressionType.Subtract OrElse k = BinaryExpressionType.Divide
         End If
         If TypeOf n Is UnqualifiedJoin Then Return CType(n, UnqualifiedJoin).UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin
+        If TypeOf n Is BooleanComparisonExpression Then
+            Dim c = CType(n, BooleanComparisonExpression)
+            Return TypeOf c.FirstExpression Is VariableReference OrElse TypeOf c.SecondExpression Is VariableReference
+        End If
         Return TypeOf n Is NamedTableReference OrElse TypeOf n Is ColumnReferenceExpression OrElse TypeOf n Is FunctionCall OrElse
             TypeOf n Is LeftFunctionCall OrElse TypeOf n Is RightFunctionCall OrElse TypeOf n Is ConvertCall OrElse TypeOf n Is CastCall OrElse
             TypeOf n Is TryConvertCall OrElse TypeOf n Is TryCastCall OrElse TypeOf n Is IIfCall OrElse TypeOf n Is ParameterlessCall OrElse
@@ -140,6 +144,7 @@ Public Class Tx
                 Dim s = CType(f, SelectScalarExpression)
                 Return Emit(s.Expression) & If(s.ColumnName IsNot Nothing, " AS " & Q(s.ColumnName.Value), "")
             Case TypeOf f Is BinaryExpression : Return Plus(CType(f, BinaryExpression))
+            Case TypeOf f Is BooleanComparisonExpression : Return Comparison(CType(f, BooleanComparisonExpression))
             Case TypeOf f Is PivotedTableReference : Return Pivot(CType(f, PivotedTableReference))
             Case TypeOf f Is UnqualifiedJoin : Return Apply(CType(f, UnqualifiedJoin))
             Case TypeOf f Is InlineDerivedTable
@@ -471,6 +476,19 @@ Public Class Tx
 
     ' ---------------------------------------------------------------- types
     ''' The T-SQL type of an expression where it can be told without running it (Nothing otherwise).
+    ''' <summary>
+    ''' A parameter compared with a computed number (YEAR(x) = @anno): SQL Server converts the parameter's text to
+    ''' the number, SQLite compares text and number as unequal, so the parameter is cast. A column needs no cast:
+    ''' its affinity converts the parameter.
+    ''' </summary>
+    Function Comparison(c As BooleanComparisonExpression) As String
+        Dim a = Emit(c.FirstExpression), b = Emit(c.SecondExpression)
+        Dim numero = Function(e As ScalarExpression) Not TypeOf e Is ColumnReferenceExpression AndAlso Not TypeOf e Is VariableReference AndAlso IsNumType(BaseType(If(TypeOf_(e), "")))
+        If TypeOf c.SecondExpression Is VariableReference AndAlso numero(c.FirstExpression) Then b = "CAST(" & b & " AS NUMERIC)"
+        If TypeOf c.FirstExpression Is VariableReference AndAlso numero(c.SecondExpression) Then a = "CAST(" & a & " AS NUMERIC)"
+        Return a & " " & EmitRange(c.FirstExpression.LastTokenIndex + 1, c.SecondExpression.FirstTokenIndex - 1) & " " & b
+    End Function
+
     Public Function TypeOf_(e As ScalarExpression) As String
         Select Case True
             Case e Is Nothing : Return Nothing

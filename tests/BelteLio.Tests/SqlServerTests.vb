@@ -203,4 +203,12 @@ Public Class SqlServerTests
             IO.File.Delete(fichero)
         End Using
     End Sub
+    <Fact>
+    Public Sub UnParametroDeTextoSeComparaConUnNumeroCalculado()
+        Using cn = Abrir()
+            Filas(cn, "CREATE TABLE #n (d datetime, c nvarchar(10)); INSERT INTO #n VALUES ('15/12/2026', '7')")
+            Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #n WHERE YEAR(d) = @a AND @m = MONTH(d) AND c = @c", "@a", "2026", "@m", "12", "@c", "7"))
+            Assert.Equal(0, Valor(cn, "SELECT COUNT(*) FROM #n WHERE YEAR(d) <> @a", "@a", "2026"))
+        End Using
+    End Sub
 End Class
