@@ -217,7 +217,7 @@ GO
 
 CREATE TABLE [dbo].[CLIENTESASOCIADOSTRA] (
     [CDID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    [cdaceptado] int NULL,
+    [cdaceptado] int NULL DEFAULT 0,
     [CDCENTRO] nvarchar(255) NULL,
     [CDCONTRATO] nvarchar(255) NULL,
     [CDFIRMADO] nvarchar(255) NULL,
@@ -545,7 +545,7 @@ CREATE TABLE [dbo].[DETALLEATRASOS] (
     [DATIDCLIENTE] nvarchar(255) NULL,
     [datiddocumento] nvarchar(255) NULL,
     [DATIDTRABAJADOR] int NULL,
-    [datpagado] int NULL,
+    [datpagado] int NULL DEFAULT 0,
     [FECHAENTREGA] datetime NULL
 )
 GO
@@ -663,7 +663,7 @@ GO
 CREATE TABLE [dbo].[DOCUMENTOS] (
     [DSID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [BulkColumn] nvarchar(255) NULL,
-    [DSCENTRO] int NULL,
+    [DSCENTRO] int NULL DEFAULT 1,
     [DSCONTADOR] nvarchar(255) NULL,
     [DSDOCUMENTO] varbinary(max) NULL,
     [DSEMPRESA] int NULL,
