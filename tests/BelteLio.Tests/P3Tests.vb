@@ -17,6 +17,38 @@ Public Class P3Tests
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>A key typed into a control (Enter: ChrW(13)).</summary>
+    Private Shared Sub Tecla(c As Control, tecla As Char)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {New KeyPressEventArgs(tecla)})
+    End Sub
+
+    ''' <summary>A private field of a form, as the handler that fills it from a file dialog leaves it.</summary>
+    Private Shared Sub Campo(f As Object, nombre As String, valor As Object)
+        f.GetType().GetField(nombre, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, valor)
+    End Sub
+
+    ''' <summary>Answers the folder dialogs a job opens (their SelectedPath set beforehand) by closing them.</summary>
+    Private Class Carpetas
+        Implements IDisposable
+        Private WithEvents reloj As New Timer With {.Interval = 50}
+        Public Sub New()
+            reloj.Start()
+        End Sub
+        Private Sub Mirar(sender As Object, e As EventArgs) Handles reloj.Tick
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                If f.GetType().Namespace = "System.Windows.Forms" AndAlso f.GetType().Name <> "MessageBoxForm" Then f.Close()
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            reloj.Stop()
+        End Sub
+    End Class
+
+    ''' <summary>A row of MODIFPETICIONES, whose MAX the jobs that log a change add one to.</summary>
+    Private Shared Sub HayModificaciones()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) SELECT 930000, 'P3' WHERE NOT EXISTS (SELECT * FROM MODIFPETICIONES)")
+    End Sub
+
     ''' <summary>Company 93 with centre 931 and worker 9301, seen by DocumentoLibre.</summary>
     Private Shared Sub EmpresaConTrabajador()
         If Entorno.Ejecutar("no3001", "SELECT * FROM empres WHERE epempresa = '93'").Rows.Count > 0 Then Exit Sub
@@ -169,5 +201,176 @@ Public Class P3Tests
         End Using
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM CLIENTESOBLIGADOS WHERE CLPIDCLIENTE = '1930' AND CLPCENTRO = '931' AND CLPIDEMPLEADO = '1'").Rows.Count)
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE MODIFICACION = 'Añadido el cliente 1930 a clientes obligados para la firma'").Rows.Count)
+    End Sub
+    <Fact>
+    Public Sub AnexoFDEnviaElAnexoConLosCentrosDelTrabajador()
+        EmpresaConTrabajador()
+        HayModificaciones()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombre, trnombrecompleto, trfijodiscontinuo, trtelefmovil) VALUES ('9311', '1', '1', '00009311A', 'ANA', 'ANA ANEXO P3', 'S', '600000000')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO, cldirec, clpoblac, clcodpostal) VALUES ('1', '1', 9311, 'HOTEL ANEXO P3', 'N', 'CALLE UNO', 'MADRID', '28001')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, ccldirec, cclpoblac, cclcodpostal) VALUES (1, '1', '9311', 1, 'SALA ANEXO P3', 'CALLE UNO', 'MADRID', '28001')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES ('93117', '1', '1', 9311, '9311', '2024-01-01')")
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        Using f As New AnexoFD, m As New Mensajes
+            f.Show()
+            f.ComboBox2del.Text = "Madrid"
+            Clic(f.PictureBox1bus)
+            f.TextBox16NPIfd.Text = "9311"
+            Tecla(f.TextBox16NPIfd, ChrW(13))
+            Assert.Equal("ANA ANEXO P3", f.TextBox7NPIfd.Text)
+            f.DataGridView199FD.ClearSelection()
+            f.DataGridView199FD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "9311").Selected = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal(1, f.DataGridView1facd.Rows.Count)
+            ' The job ends opening the WhatsApp link with Process.Start, which Mono without a desktop refuses.
+            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
+            Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSTIPODOC FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9311")
+        Assert.Equal(1, d.Rows.Count)
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
+        Assert.Equal(3, d.Rows(0)("DSTIPODOC"))
+        Dim id = CStr(d.Rows(0)("DSID"))
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id AND DDPTIPOESTADO = '1'", "@id", id).Rows.Count)
+        Assert.Equal("2", Entorno.Ejecutar("PRIVAVIA", "SELECT axnumero FROM anexos WHERE AXIDDOC = @id AND axidtrabajador = '9311'", "@id", id).Rows(0)(0))
+        Dim c = Entorno.Ejecutar("PRIVAVIA", "SELECT CDIDDOC, CDCONTRATO FROM CLIENTESASOCIADOSTRA WHERE CDIDTRABAJADOR = '9311'")
+        Assert.Equal(1, c.Rows.Count)
+        Assert.Equal(id, c.Rows(0)("CDIDDOC"))
+        Assert.Equal("93117", c.Rows(0)("CDCONTRATO"))
+    End Sub
+
+    <Fact>
+    Public Sub AtrasosPDFEnviaLosAtrasosYLosPaga()
+        EmpresaConTrabajador()
+        HayModificaciones()
+        Directory.CreateDirectory(Path.Combine(Compartida, "datos", "fotos", "Atrasos"))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSDOCUMENTOS (TIID, TINOMBRE, TIACTIVO, TIINTERNO) SELECT '7', 'ATRASOS', 0, 1 WHERE NOT EXISTS (SELECT * FROM TIPOSDOCUMENTOS WHERE TIID = '7')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnumss, trnombre, trnombrecompleto) VALUES ('9321', '1', '1', '00009321B', '280000009321', 'RAUL', 'RAUL ATRASOS P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9321, 'HOTEL ATRASOS P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9321, 'CAMARERO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinreal, ctcatepuesto) VALUES ('93217', '1', '1', 9321, '9321', '2022-06-01', '2022-11-30', '9321')")
+        For Each c In {90952, 90900, 90951}
+            Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hncontrato, hnempresa, hncentro, hntiponom, hnconcepto, hnimporte) VALUES ('93217', 1, '1', 'R', @c, 12.5)", "@c", c)
+        Next
+        Using f As New AtrasosPDF, m As New Mensajes
+            f.Show()
+            f.TextBoxNIFabuscar.Text = "00009321B"
+            f.Button1.PerformClick()
+            Assert.Equal(1, f.DataGridViewAtras.Rows.Count)
+            Assert.Equal(12.5, CDbl(f.Labelcheque.Text))
+            f.Button2.PerformClick()
+            Assert.Equal(1, f.DataGridViewformaAtrasos.Rows.Count)
+            Assert.Equal("NO", f.DataGridViewformaAtrasos.Rows(0).Cells("Pagado").Value)
+            m.Respuesta = DialogResult.Yes
+            f.ButtonPago.PerformClick()
+            Assert.Equal({"Documento enviado a Shercontrol", "Vas a pagar a RAUL ATRASOS P3. ¿Es correcto? ", "Pago Contabilizado con exito"}, m.Textos.ToArray())
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSNOMBREDOC FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9321 AND DSTIPODOC = 7")
+        Assert.Equal("Atrasos_9321_9321_2022.pdf", d.Rows(0)("DSNOMBREDOC"))
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
+        Dim a = Entorno.Ejecutar("PRIVAVIA", "SELECT datpagado, DATIDCLIENTE FROM DETALLEATRASOS WHERE datiddocumento = @id", "@id", CStr(d.Rows(0)("DSID")))
+        Assert.Equal(1, a.Rows(0)("datpagado"))
+        Assert.Equal("9321", a.Rows(0)("DATIDCLIENTE"))
+    End Sub
+
+    <Fact>
+    Public Sub CraepdfPartidoGuardaLasNominasElegidas()
+        Dim completo = Path.Combine(Compartida, "datos", "Documentos para enviar", "Documentos Privavia PDF", "Documentos completo")
+        ' btnFiltrar writes Doc_Extraidos_Nomina and btnGuardarPDF reads Doc_Extraidos_nomina: one folder on
+        ' Windows, two on Linux, so the split file is put where btnGuardarPDF reads it.
+        If Directory.Exists(completo) Then Directory.Delete(completo, True)
+        Directory.CreateDirectory(Path.Combine(completo, "Doc_Extraidos_nomina"))
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombrecompleto) VALUES ('9331', '5', '1', '00009331C', 'PILAR NOMINA P3')")
+        Dim nombre = "050001_00009331C_2024-05.pdf"
+        For Each archivo In {Path.Combine(completo, "Doc_Extraidos_nomina", nombre), Path.Combine(completo, "050001NominasP3.pdf")}
+            Dim doc As New iTextSharp.text.Document
+            Using fs As New FileStream(archivo, FileMode.Create)
+                iTextSharp.text.pdf.PdfWriter.GetInstance(doc, fs)
+                doc.Open()
+                doc.Add(New iTextSharp.text.Paragraph("NOMINA 00009331C"))
+                doc.Close()
+            End Using
+        Next
+        Using f As New craepdfPartido, m As New Mensajes
+            f.Show()
+            ' The combined PDF that btnAbrirPDF picks, and the split file btnCargar lists.
+            Campo(f, "rutaPDF", Path.Combine(completo, "050001NominasP3.pdf"))
+            Campo(f, "NombreCompleto", "050001NominasP3.pdf")
+            f.DataGridViewVerPDF.Columns.Add("Nombre", "Nombre")
+            f.DataGridViewVerPDF.Rows.Add(nombre)
+            f.DataGridViewVerPDF.Rows(0).Selected = True
+            f.btnGuardarPDF.PerformClick()
+            Assert.Equal("No se ha seleccionado que tipo de documento es en nombre archivo de salida.", m.Textos(0))
+            f.CheckBoxNomina.Checked = True
+            f.btnGuardarPDF.PerformClick()
+            Assert.Equal("1 Documentos enviado a la base de datos correctamente.", m.Textos.Last())
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSDOCUMENTO, DSTIPODOC, DSEMPRESA, DSCENTRO, dsIDTRABAJADOR FROM DOCUMENTOS WHERE DSNOMBREDOC = @n", "@n", nombre)
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
+        Assert.Equal({24, 5, 1, 9331}, {d.Rows(0)("DSTIPODOC"), d.Rows(0)("DSEMPRESA"), d.Rows(0)("DSCENTRO"), d.Rows(0)("dsIDTRABAJADOR")})
+        Assert.True(File.Exists(Path.Combine(completo, "Enviados_nomina", nombre)))
+        Assert.True(File.Exists(Path.Combine(completo, "Completos enviados", "050001NominasP3.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub EnviarDocumentoWordGuardaLaPlantillaRellenaEnPdf()
+        Directory.CreateDirectory(Path.Combine(Compartida, "datos", "Documentos para enviar"))
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombre, trapellido1, trapellido2, trnombrecompleto, trfechanac) VALUES ('9341', '1', '1', '00009341D', 'EVA', 'WORD', 'P3', 'EVA WORD P3', '1990-01-01')")
+        Dim plantilla = Path.Combine(Compartida, "PRL P3.docx")
+        File.WriteAllText(plantilla, "Yo, «M037», con DNI «M098», recibo la formación.")
+        Using f As New EnviarDocumentoWord, m As New Mensajes
+            f.Show()
+            f.ButtonEnviarBD.PerformClick()
+            Dim nodo As New TreeNode("PRL P3.docx") With {.Tag = plantilla}
+            f.TreeViewDW.Nodes.Add(nodo)
+            f.TreeViewDW.SelectedNode = nodo
+            f.TextBoxTTIDW.Text = "9341"
+            Tecla(f.TextBoxTTIDW, ChrW(13))
+            Assert.Equal("EVA WORD P3", f.TextBoxTraDW.Text)
+            f.ButtonEnviarBD.PerformClick()
+            Assert.Contains("No hay trabajador seleccionado.", m.Textos)
+            Assert.Equal("Documento enviado a la base de datos correctamente.", m.Textos.Last())
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSNOMBREDOC FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9341 AND DSTIPODOC = 22")
+        Assert.StartsWith("00009341D-1PRL9341", CStr(d.Rows(0)("DSNOMBREDOC")))
+        Dim lector As New iTextSharp.text.pdf.PdfReader(CType(d.Rows(0)("DSDOCUMENTO"), Byte()))
+        Assert.Contains("Yo, EVA WORD P3, con DNI 00009341D", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id", "@id", CStr(d.Rows(0)("DSID"))).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DatosContratoMuestraLosDiasDelContratoDeLaPeticion()
+        ' The contract (a request row) and one day of it this month, under one NEXO.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas) VALUES (93510, 9351, 93510, 'EVENTUAL', 'HOTEL CONTRATO P3', 'LUIS CONTRATO P3', 9351, '1', '1', @ini, @fin, '08:00', '16:00', 8)", "@ini", Date.Today.AddDays(1 - Date.Today.Day), "@fin", Date.Today.AddMonths(1))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas) VALUES (93511, 9351, 93510, 'DIARIO DE CONTRATO', 'HOTEL CONTRATO P3', 'LUIS CONTRATO P3', 9351, '1', '1', @dia, @dia, '08:00', '16:00', 8)", "@dia", Date.Today)
+        ' What VerPeticionesETT sets before it shows the contract form (column 3 of its grid).
+        AsignacionVariables.Resfechaini = CStr(Date.Today.AddDays(1 - Date.Today.Day))
+        AsignacionVariables.Resfechafin = CStr(Date.Today.AddMonths(1))
+        AsignacionVariables.HorasDia = 8
+        AsignacionVariables.NEXODC = "9351"
+        AsignacionVariables.valorEmpresaDC = "1"
+        AsignacionVariables.valorCentroDC = "1"
+        AsignacionVariables.ResTrabajadorTTIDC = "9351"
+        AsignacionVariables.ResTrabajadorDC = "LUIS CONTRATO P3"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        ' DatosContrato2 (which nothing opens) reads the same request under the names RestAdmin sets.
+        AsignacionVariables.NEXO = "9351"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9351"
+        For Each f As Form In {New DatosContrato, New DatosContrato2}
+            Using m As New Mensajes
+                f.Show()
+                ' DatosContrato lists this month's days; DatosContrato2 waits for a year picked in ComboBox5DC.
+                Dim g = CType(f.Controls.Find("DataGridView1DC", True)(0), DataGridView)
+                Assert.Equal(If(TypeOf f Is DatosContrato, 1, 0), g.Rows.Count)
+                If TypeOf f Is DatosContrato Then Assert.Equal(93511, g.Rows(0).Cells("id").Value)
+                Assert.Equal("LUIS CONTRATO P3", f.Controls.Find("Label10DC", True)(0).Text)
+                Assert.Equal("HOTEL CONTRATO P3", f.Controls.Find("Label7DC", True)(0).Text)
+                Assert.Equal(8, CDbl(f.Controls.Find("Label6", True)(0).Text))
+                Assert.Empty(m.Textos)
+                f.Dispose()
+            End Using
+        Next
     End Sub
 End Class
