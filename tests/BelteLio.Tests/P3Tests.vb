@@ -373,4 +373,24 @@ Public Class P3Tests
             End Using
         Next
     End Sub
+    <Fact>
+    Public Sub ContratosListaLosDelTrabajadorSoloEnSuEmpresa()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9361, 'COCINERO P3')")
+        For Each e In {"1", "3", "5", "6"}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnumss, trnombrecompleto) VALUES ('9361', @e, '1', '280000009361', 'JOSE CONTRATOS P3')", "@e", e)
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (@e, '1', 9361, 'HOTEL CONTRATOS P3', 'N')", "@e", e)
+            Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (@e, '1', '9361', 1, 'SALA CONTRATOS P3')", "@e", e)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini) VALUES (@c, @e, '1', 9361, '1', '9361', '9361', '2024-01-01')", "@c", "9361" & e, "@e", e)
+        Next
+        ' The worker INFORMACION has chosen.
+        AsignacionVariables.NumSS = "280000009361"
+        For Each caso In {Tuple.Create(Of Form, String)(New ContratosALD, "93611 93613 93615 93616"), Tuple.Create(Of Form, String)(New ContratosETT1, "93611"),
+                          Tuple.Create(Of Form, String)(New ContratosOUT1, "93613"), Tuple.Create(Of Form, String)(New ContratosRIA, "93616")}
+            Using f = caso.Item1
+                f.Show()
+                Dim g = CType(f.Controls.Find("DataGridView1", True)(0), DataGridView)
+                Assert.Equal(caso.Item2, String.Join(" ", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ctcontrato").Value)).OrderBy(Function(c) c)))
+            End Using
+        Next
+    End Sub
 End Class
