@@ -436,7 +436,8 @@ Public Class Tx
                 Dim second = Emit(ps(1)), t1 = TypeOf_(ps(0)), b1 = BaseType(t1)
                 If t1 IsNot Nothing AndAlso Not IsStringType(b1) AndAlso TypeOf ps(1) Is StringLiteral Then second = "ts_convert(" & Lit(t1) & ", " & second & ", NULL, NULL)"
                 s = "ifnull(" & Emit(ps(0)) & ", " & second & ")"
-            Case "year", "month", "day" : s = "ts_datepart('" & name & "', " & Emit(ps(0)) & ")"
+            ' CAST gives the int the INTEGER affinity, so YEAR(d) = '2023' compares as numbers, as in SQL Server.
+            Case "year", "month", "day" : s = "CAST(ts_datepart('" & name & "', " & Emit(ps(0)) & ") AS INTEGER)"
             Case "dateadd" : s = "ts_dateadd(" & part() & ", " & Emit(ps(1)) & ", " & Emit(ps(2)) & ")"
             Case "datediff", "datediff_big" : s = "ts_datediff(" & part() & ", " & Emit(ps(1)) & ", " & Emit(ps(2)) & ")"
             Case "datepart" : s = "ts_datepart(" & part() & ", " & Emit(ps(1)) & ")"

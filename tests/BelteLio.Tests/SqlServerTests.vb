@@ -64,6 +64,7 @@ Public Class SqlServerTests
             Assert.Equal(New DateTime(2019, 12, 3, 8, 30, 0), Valor(cn, "SELECT DATEADD(day, 20, d) FROM #f"))
             Assert.Equal("12|1|1|2019|11|13|8", Valor(cn, "SELECT CAST(DATEDIFF(day, '01/11/2019', d) AS varchar) + '|' + CAST(DATEDIFF(month, '31/10/2019', d) AS varchar) + '|' +
                 CAST(DATEDIFF(year, '31/12/2018', '01/01/2019') AS varchar) + '|' + CAST(YEAR(d) AS varchar) + '|' + CAST(MONTH(d) AS varchar) + '|' + CAST(DAY(d) AS varchar) + '|' + CAST(DATEPART(hour, d) AS varchar) FROM #f"))
+            Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #f WHERE YEAR(d) = '2019' AND MONTH(d) = '11' AND DAY(d) = '13'"))
             Assert.Equal(New DateTime(2020, 6, 5), Valor(cn, "SELECT CONVERT(datetime, '05/06/2020', 103)"))
             Assert.Equal(New DateTime(2020, 5, 6), Valor(cn, "SET DATEFORMAT mdy; SELECT CAST('05/06/2020' AS datetime)"))
             Dim ahora = CDate(Valor(cn, "SELECT GETDATE()"))
