@@ -90,8 +90,8 @@ Public Class Mensajes
                 Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))).
                 Where(Function(s) s <> "" AndAlso s <> f.Text).FirstOrDefault()
             Textos.Add(If(texto, f.Text))
-            Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta)
-            If boton IsNot Nothing Then boton.PerformClick() Else f.Close()
+            ' Mono's message box buttons set the form's DialogResult in their Click handlers.
+            If Respuesta <> DialogResult.None Then f.DialogResult = Respuesta Else f.Close()
         Next
     End Sub
 
