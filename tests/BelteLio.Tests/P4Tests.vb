@@ -137,4 +137,42 @@ Public Class P4Tests
         End Using
         Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT bloqueado FROM ENVIOSEPE WHERE IDSEPE = '94020'").Rows(0)(0))
     End Sub
+    <Fact>
+    Public Sub DiasTrabajadosCuentaFechasDistintasDeContratosDiarios()
+        Trabajador(940030, "BERASATEGI P4 DIAS")
+        For Each r In {({"2031-01-05", ""}), ({"2031-01-05", ""}), ({"2031-01-06", ""}), ({"2031-01-07", "F"})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, EMPRESA, FECHAINICIO, TIPOCONTRATO, ESTADO) VALUES (940030, 1, @f, 'DIARIO DE CONTRATO', NULLIF(@e, ''))", "@f", r(0), "@e", r(1))
+        Next
+        Using f As New DiasTrabajados
+            f.Show()
+            f.DateTimePicker2VPETTd.Value = New Date(2031, 1, 31)
+            f.DateTimePicker1VPETTd.Value = New Date(2031, 1, 1)
+            f.Buttonbusdias.PerformClick()
+            Dim fila = f.DataGridViewdiastra.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("idtrabajador").Value) = 940030)
+            Assert.Equal(2, CInt(fila.Cells("dias").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmbargosMuestranLoRetenidoYSoloLosActivos()
+        Trabajador(940040, "GOIKOETXEA P4 EMBARGO")
+        Entorno.Ejecutar("no3001", "INSERT INTO retjudtrab (rttempresa, rtttrabajador, rttnumret, rttimporte, rttfechaini, rttnombretitular, rttexpediente) VALUES ('1', '940040', '1', 1500, '2031-02-03', 'AEAT', 'EXP94A'), ('1', '940040', '2', 100, '2031-02-10', 'TGSS', 'EXP94B')")
+        Entorno.Ejecutar("no3001", "INSERT INTO remret (rrempresa, rrtrabajador, rrnumret, rrretjud, rrimporte) VALUES ('1', '940040', '1', 'T', 250), ('1', '940040', '1', 'T', 150), ('1', '940040', '1', 'F', 999), ('1', '940040', '2', 'T', 100)")
+        Using f As New ControlEmbargos
+            f.Show()
+            f.DateTimePicker2AG2.Value = New Date(2031, 2, 28)
+            f.DateTimePicker1AG2.Value = New Date(2031, 2, 1)
+            f.CheckBoxembf.Checked = False
+            f.Buttonagact.PerformClick()
+            Dim filas = Function() f.DataGridViewembargos.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("rtttrabajador").Value) = "940040").
+                Select(Function(r) r.Cells("rttexpediente").Value & ":" & CInt(r.Cells("retenido").Value) & ":" & CInt(r.Cells("pendiente").Value)).ToArray()
+            Assert.Equal({"EXP94A:400:1100"}, filas())
+            f.CheckBoxIGFechas.Checked = False
+            f.Buttonagact.PerformClick()
+            Assert.Equal({"EXP94A:400:1100", "EXP94B:100:0"}, filas())
+            f.DateTimePicker1AG2.Value = New Date(2031, 2, 5)
+            f.Buttonagact.PerformClick()
+            Assert.Equal({"EXP94B:100:0"}, filas())
+        End Using
+    End Sub
 End Class
