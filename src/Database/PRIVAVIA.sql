@@ -89,14 +89,14 @@ CREATE TABLE [dbo].[AGENDA2] (
     [AG2SINCOSTE] int NULL,
     [AG2TALLA] nvarchar(255) NULL,
     [AGANTICIPO] int NULL DEFAULT 0,
-    [AGANTICIPOX] int NULL,
+    [AGANTICIPOX] int NULL DEFAULT 0,
     [AGCONTRATO] nvarchar(255) NULL,
     [AGESCALADO] int NULL DEFAULT 0,
     [AGESTADOMSG] int NULL,
     [AGIDCANDIDATO] nvarchar(255) NULL,
     [agimagen] varbinary(max) NULL,
     [AGNET4] int NULL,
-    [AGRECALCULAR] int NULL,
+    [AGRECALCULAR] int NULL DEFAULT 0,
     [FECHACITA] nvarchar(255) NULL
 )
 GO
