@@ -175,4 +175,22 @@ Public Class P4Tests
             Assert.Equal({"EXP94B:100:0"}, filas())
         End Using
     End Sub
+    <Fact>
+    Public Sub AnticiposDelPeriodoConSuTotalOcultandoCanceladosYSoloPendientes()
+        Trabajador(940050, "ETXEBERRIA P4 ANTICIPO")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDTIPO, AG2EMPRESA, AG2IDTRABAJADOR, AG2CANTIDAD, AG2ESTADO, AGANTICIPO, AG2FECHA) VALUES (1, 1, '940050', 200, 0, 0, '2031-03-10'), (1, 1, '940050', 50, 9, 0, '2031-03-11'), (1, 1, '940050', 70, 0, 1, '2031-03-12')")
+        Using f As New ControlAnticipos
+            f.Show()
+            f.DateTimePicker2VPETTSCa.Value = New Date(2031, 3, 31)
+            f.DateTimePicker1VPETTSCa.Value = New Date(2031, 3, 1)
+            f.Button1.PerformClick()
+            Assert.Equal("2:270", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
+            f.CheckBoxantcancel.Checked = False
+            f.Button1.PerformClick()
+            Assert.Equal("3:320", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
+            f.CheckBoxantipend.Checked = True
+            f.Button1.PerformClick()
+            Assert.Equal("2:250", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
+        End Using
+    End Sub
 End Class
