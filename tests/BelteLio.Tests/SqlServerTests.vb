@@ -49,6 +49,8 @@ Public Class SqlServerTests
                 Assert.Equal(1, Valor(cn, "SELECT a FROM dbo.PruebaNombres"))
             Finally
                 Filas(cn, "DROP TABLE no3001.dbo.PruebaNombres; DROP TABLE PRIVAVIA.dbo.PruebaNombres")
+                ' The pooled connection must not hand "USE no3001" on to the next test.
+                SqlConnection.ClearPool(cn)
             End Try
         End Using
     End Sub
