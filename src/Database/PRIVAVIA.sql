@@ -70,7 +70,7 @@ CREATE TABLE [dbo].[AGENDA2] (
     [AG2EMPRESA] int NULL,
     [AG2ENTREGADO] int NULL DEFAULT 0,
     [AG2ESCURSO] nvarchar(255) NULL,
-    [AG2ESTADO] int NULL DEFAULT 0,
+    [AG2ESTADO] int NOT NULL DEFAULT 0,
     [AG2FECHA] datetime NULL,
     [AG2IDEMPLEADO] nvarchar(255) NULL,
     [ag2idmarca] nvarchar(255) NULL,
@@ -91,11 +91,11 @@ CREATE TABLE [dbo].[AGENDA2] (
     [AGANTICIPO] int NULL DEFAULT 0,
     [AGANTICIPOX] int NULL,
     [AGCONTRATO] nvarchar(255) NULL,
-    [AGESCALADO] int NULL DEFAULT 0,
+    [AGESCALADO] int NOT NULL DEFAULT 0,
     [AGESTADOMSG] int NULL,
     [AGIDCANDIDATO] nvarchar(255) NULL,
     [agimagen] varbinary(max) NULL,
-    [AGNET4] int NULL,
+    [AGNET4] int NOT NULL DEFAULT 0,
     [AGRECALCULAR] int NULL,
     [FECHACITA] nvarchar(255) NULL
 )
