@@ -423,7 +423,7 @@ Partial Public Class AgendaV2
         ISNULL( (SELECT trnombrecompleto FROM no3001.dbo.trabajador WHERE AGIDCANDIDATO = trcodigo AND trempresa = AG2EMPRESA AND trcentro = AG2centro),'' ) AS Candidato,
         AG2TNOMBRE,AG2FECHA,AG2CANTIDAD,AG2RNOMBRE,'' as estado,AG2ESTADO,
         ISNULL( (SELECT trtelefmovil FROM no3001.dbo.trabajador WHERE AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA AND trcentro = AG2centro),'' ) AS Movil,FECHACITA,agimagen,AGESCALADO
-        , ISNULL( (SELECT dpto FROM EMPLEADO WHERE Id = AG2IDEMPLEADO),'' ) AS DPTO,agnet4,AG2IDTRABAJADOR
+        , ISNULL( (SELECT dpto FROM EMPLEADO WHERE Id = AG2IDEMPLEADO),'' ) AS DPTO,agnet4,AG2IDTRABAJADOR,AG2centro
         FROM PRIVAVIA.dbo.AGENDA2 ag
         INNER JOIN AG2TIPOS ON AG2IDTIPO = AG2TID  
         INNER JOIN AG2TIPORECEPCION ON AG2IDRECEPCION = AG2RID
