@@ -119,6 +119,70 @@ Public Class P7Tests
             Assert.Equal(0, Ejecutar("PRIVAVIA", "SELECT * FROM DETALLEAGENDA2 WHERE DAG2IDAGENDA = @id", "@id", CStr(id)).Rows.Count)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ContactosGuardaUnContactoYLoLista()
+        Using f As New BaseContactos, m As New Mensajes
+            f.Show()
+            f.Button1VPETTSCbc.PerformClick()
+            f.TextBox1bc.Text = "Cliente P7"
+            f.Button1VPETTSCbc.PerformClick()
+            f.TextBox2bc.Text = "Ana P7"
+            f.Button1VPETTSCbc.PerformClick()
+            f.TextBox3bc.Text = "ana@p7.test"
+            f.Button1VPETTSCbc.PerformClick()
+            Assert.Equal({"Falta el nombre del cliente", "Falta el nombre de la persona de contacto", "Falta el correo electronico"}, m.Textos.ToArray())
+            Assert.Equal("Ana P7", Ejecutar("PRIVAVIA", "SELECT BCCONTACTO FROM BASECONTACTOS WHERE BCCLIENTE = 'Cliente P7' AND BCEMAIL = 'ana@p7.test'").Rows(0)(0))
+            Assert.Contains(CType(f.DataGridView1bc.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("BCCLIENTE").ToString() = "Cliente P7")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CumpleanosListaLosTrabajadoresConContratoQueCumplenHoy()
+        Dim hoy = Date.Today
+        Ejecutar("PRIVAVIA", "INSERT INTO no3001.dbo.empres (epempresa, epnombre) VALUES ('4', 'Empresa P7');
+            INSERT INTO no3001.dbo.trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trfechanac) VALUES (70701, '4', '1', 'Cumple P7', @n), (70702, '4', '1', 'Sin contrato P7', @n);
+            INSERT INTO no3001.dbo.contra (ctcontrato, cttrabajador, ctempresa, ctcentro, ctfechaini) VALUES ('7070', '70701', '4', '1', @i)",
+            "@n", hoy.AddYears(-30), "@i", hoy.AddMonths(-2))
+        Using f As New ControlCumple, m As New Mensajes
+            f.Show()
+            Elegir(f.ComboBox1, "4")
+            f.Button1.PerformClick()
+            Dim filas = CType(f.DataGridView1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("trnombrecompleto").ToString()).ToArray()
+            Assert.Contains("Cumple P7", filas)
+            Assert.DoesNotContain("Sin contrato P7", filas)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CambiarBBDDPasaAPruebasYVuelve()
+        Dim privavia = AsignacionVariables.CadenaConexionPrivavia, sydania = AsignacionVariables.CadenaConexionSYDANIA
+        Try
+            Using f As New CambiarBBDD
+                f.Show()
+                Assert.Equal("Normal", f.Label3bbdd.Text)
+                Lanzar(f.PictureBox1bbdd, "OnClick", EventArgs.Empty)
+                Assert.Equal("100", AsignacionVariables.ModoSG)
+                Assert.Contains("Data Source=127.0.0.1," & Entorno.Puerto & ";", AsignacionVariables.CadenaConexionPrivavia)
+                Assert.Contains("initial catalog=PRIVAVIAPRUEBAS;", AsignacionVariables.CadenaConexionPrivavia)
+                Assert.Contains("initial catalog=no3100;", AsignacionVariables.CadenaConexionSYDANIA)
+                Using cn As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+                    cn.Open()
+                End Using
+                Lanzar(f.PictureBox1bbdd, "OnClick", EventArgs.Empty)
+                Assert.Equal("001", AsignacionVariables.ModoSG)
+                Assert.Equal("", AsignacionVariables.ModoSG2)
+                Assert.Contains("initial catalog=PRIVAVIA;", AsignacionVariables.CadenaConexionPrivavia)
+                Assert.Contains("initial catalog=no3001;", AsignacionVariables.CadenaConexionSYDANIA)
+            End Using
+        Finally
+            AsignacionVariables.ModoSG = "001"
+            AsignacionVariables.ModoSG2 = ""
+            AsignacionVariables.CadenaConexionPrivavia = privavia
+            AsignacionVariables.CadenaConexionSYDANIA = sydania
+        End Try
+    End Sub
 End Class
 
 ''' <summary>Closes the program's own dialogs named when they open (as a user would) and keeps their names.</summary>
