@@ -183,6 +183,28 @@ Public Class P7Tests
             AsignacionVariables.CadenaConexionSYDANIA = sydania
         End Try
     End Sub
+
+    <Fact>
+    Public Sub UsuariosDeClienteDaDeAltaUnUsuarioDelCliente()
+        Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '4', 7077, '1', '1');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('4', 7077, '1', ' Cliente usuarios P7');
+            INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE) VALUES (4, '7077', 1, '1', 'Hotel P7')")
+        Using g As New GestionUsuariosCliente, m As New Mensajes
+            g.Show()
+            Lanzar(g.PictureBox1GCGSH, "OnClick", EventArgs.Empty)
+            Dim f = BelteLio.My.MyProject.Forms.NuevoUsuario
+            Assert.True(f.Visible)
+            f.TextBox1.Text = "Usuario Cliente P7"
+            f.Button1.PerformClick()
+            f.TextBox2.Text = "ucp7"
+            f.TextBox3.Text = "clave7"
+            f.TextBox4.Text = "ucp7@p7.test"
+            f.Button1.PerformClick()
+            Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, autorizado, idcliente, empresa, centro FROM EMPLEADO WHERE NOMBRE = 'ucp7'")
+            Assert.Equal({"20", "N", AsignacionVariables.Cli, AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro}, u.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"Falta el nombre de usuario", "Usuario añadido con exito"}, m.Textos.ToArray())
+        End Using
+    End Sub
 End Class
 
 ''' <summary>Closes the program's own dialogs named when they open (as a user would) and keeps their names.</summary>
