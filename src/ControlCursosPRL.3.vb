@@ -157,7 +157,7 @@ Partial Public Class ControlCursosPRL
         ProgressBar1.Visible = True
         Label1.Visible = True
 
-        Dim coordenadasTrabajador As Object = CreateObject("System.Collections.ArrayList")
+        Dim coordenadasTrabajador As Object = New Collections.ArrayList
 
         Dim arraytrabajadores1 As New List(Of String)
         Dim arraycurso1 As New List(Of String)
@@ -178,7 +178,7 @@ Partial Public Class ControlCursosPRL
 
         Dim conjuntoDatosLista As String = Await BuscarInscritos(Jsondatos)
         Dim cont24 As Integer = 0
-        Dim coordenadasTrabajador2 As Object = CreateObject("System.Collections.ArrayList")
+        Dim coordenadasTrabajador2 As Object = New Collections.ArrayList
 
         Dim arraytraba As New List(Of String)
         arraytraba.Add(iddel3)

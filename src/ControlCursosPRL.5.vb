@@ -122,7 +122,7 @@ Partial Public Class ControlCursosPRL
 
         Dim mainobjectbloque As Integer = 0
 
-        Dim serViciosWedCU As Object = CreateObject("System.Collections.ArrayList")
+        Dim serViciosWedCU As Object = New Collections.ArrayList
         Dim listaCursostodos As New List(Of String)
 
         listaCursostodos.Add(Criteriobd)

@@ -121,7 +121,7 @@ Partial Public Class ControlCursosPRL
 
 
             Dim x As Integer = 0
-            Dim Res As Object = CreateObject("System.Collections.ArrayList")
+            Dim Res As Object = New Collections.ArrayList
             Dim lista As New List(Of String)()
             lista.Add(CursoComa)
             Dim Coma As Integer = 0

@@ -91,7 +91,7 @@ Partial Public Class ControlCursosPRL
                 myParams.Add("Empresa", valorEmpresaacut)
             End If
             Dim contar As Integer = 0
-            Dim listaIntercalar = CreateObject("System.Collections.ArrayList")
+            Dim listaIntercalar = New Collections.ArrayList
             Dim listaCursosSeleccionados As New List(Of String)
             listaCursosSeleccionados.Add(CursosCheckValor)
             Dim contador As Integer = 0

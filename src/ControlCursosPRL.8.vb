@@ -109,7 +109,7 @@ Partial Public Class ControlCursosPRL
                 Criterios.Add("Empresa", valorEmpresaacut)
             End If
             Dim contador As Integer = 0
-            Dim TodosCrite = CreateObject("System.Collections.ArrayList")
+            Dim TodosCrite = New Collections.ArrayList
             Dim todos As New List(Of String)
             todos.Add(CriterioCursos)
             Dim contador1 As Integer = 0

@@ -128,7 +128,7 @@ Partial Public Class ControlCursosPRL
 
                         Dim contadorinsert As Integer = 0
 
-                        Dim CursosArray As Object = CreateObject("System.Collections.ArrayList")
+                        Dim CursosArray As Object = New Collections.ArrayList
                         Dim parametros As New List(Of String)
 
                         parametros.Add(subconstring2)

@@ -45,7 +45,7 @@ Partial Public Class EnviadoDiplomas
         End If
 
         Dim lenC As Integer = tabla.Rows.Count
-        Dim list = CreateObject("System.Collections.ArrayList")
+        Dim list = New Collections.ArrayList
         Dim MisListr As New List(Of String)()
         Dim MisListrCurso As New List(Of String)()
         ProgressBar1.Value = 0

@@ -67,7 +67,7 @@ Partial Public Class EnviadoDiplomas
         Dim Datos1 As Integer = DT.Rows.Count
         DataGridEnvDip.DataSource = DT
 
-        Dim Datos = CreateObject("System.Collections.ArrayList")
+        Dim Datos = New Collections.ArrayList
 
         ' The three lists are filled in parallel: index i in NIF, IDCurso and Centro all belong to
         ' row i of DT.

@@ -48,7 +48,7 @@ Partial Public Class EnviadoDiplomas
 
         Dim rows As Integer = dt.Rows.Count
         DataGridEnvDip.DataSource = dt
-        Dim ArrayNIFS = CreateObject("System.Collections.ArrayList")
+        Dim ArrayNIFS = New Collections.ArrayList
 
         ProgressBarevsip.Value = 0
         ProgressBarevsip.Visible = True
