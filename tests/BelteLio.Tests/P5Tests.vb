@@ -1,12 +1,74 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Reflection
 Imports BelteLio
 
-''' <summary>P5: training, courses and candidates (EDUCA, PRL).</summary>
-Public Class P5Tests
+''' <summary>
+''' The mail and web stand-in of stubs/Services on free loopback ports, with the course platform's
+''' settings (as the call sites read them) and the training mail pointed at it while P5's tests run.
+''' </summary>
+Public Class ServiciosP5
     Implements IDisposable
-    Private ReadOnly menu As MDIMenu
+    Private ReadOnly proceso As Process
+    Public ReadOnly Carpeta As String
+    Private ReadOnly antes As New Dictionary(Of String, Object)
+    Private Shared ReadOnly Ajustes As String() = {"ApiTrainingPortal", "ApiCompany", "ApiEmpresa", "ApiTraining", "ServidorWeb", "MailFormacion", "MailEmpresa", "SmtpPort"}
 
     Public Sub New()
+        Dim smtp = PuertoLibre(), http = PuertoLibre()
+        Carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p5-services-" & http)
+        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
+        proceso = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{Carpeta}"" --smtp-port {smtp} --http-port {http}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        proceso.BeginOutputReadLine()
+        For i = 1 To 300
+            Try
+                Using c As New TcpClient("127.0.0.1", http)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Dim valores = BelteLio.My.MySettings.Default
+        For Each a In Ajustes
+            antes(a) = valores(a)
+            valores(a) = If(a = "SmtpPort", CObj(smtp), If(a.StartsWith("Mail"), "127.0.0.1", "http://127.0.0.1:" & http))
+        Next
+    End Sub
+
+    Private Shared Function PuertoLibre() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ''' <summary>The texts of the calls received at a path (e.g. "Moodle_enrol.php"), or of the mails ("mail").</summary>
+    Public Function Recibidos(nombre As String) As String()
+        Dim dir = Path.Combine(Carpeta, If(nombre = "mail", "mail", "http"))
+        If Not Directory.Exists(dir) Then Return {}
+        Return Directory.GetFiles(dir, "*" & nombre & "*").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each a In antes
+            BelteLio.My.MySettings.Default(a.Key) = a.Value
+        Next
+        proceso.Kill()
+        proceso.WaitForExit(5000)
+    End Sub
+End Class
+
+
+''' <summary>P5: training, courses and candidates (EDUCA, PRL).</summary>
+Public Class P5Tests
+    Implements IDisposable, IClassFixture(Of ServiciosP5)
+    Private ReadOnly menu As MDIMenu
+    Private ReadOnly servicios As ServiciosP5
+
+    Public Sub New(servicios As ServiciosP5)
+        Me.servicios = servicios
         Entorno.Preparar()
         menu = New MDIMenu
         menu.Show()
@@ -26,6 +88,16 @@ Public Class P5Tests
     Private Shared Sub Pulsar(c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>Lets an Async handler run on (its awaits resume through the message loop) until hecho holds.</summary>
+    Private Shared Sub Esperar(hecho As Func(Of Boolean))
+        Dim limite = Date.Now.AddSeconds(30)
+        Do Until hecho() OrElse Date.Now > limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.True(hecho(), "the job did not finish")
     End Sub
 
     Private Shared Function Valor(catalogo As String, sql As String, ParamArray p() As Object) As Object
@@ -255,5 +327,70 @@ Public Class P5Tests
         Pulsar(f.PictureBox1)
         Dim nombres = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).Where(Function(n) n.EndsWith(" P5")).ToArray()
         Assert.Equal({"Candidato nuevo P5"}, nombres)
+    End Sub
+
+    <Fact>
+    Public Sub AsignarCursoOnlineLoMatriculaEnLaPlataformaYMandaElCorreo()
+        Dim f = AsignarPreparado("75103", "7513")
+        Entorno.Ejecutar("no3001", "UPDATE trabajador SET tremail = 'eva.p5@example.com', trpoblacion = 'Getafe' WHERE trcodigo = '75103'")
+        f.CheckBoxpresencial.Checked = False
+        Using m As New Mensajes
+            Pulsar(f.PictureBox3PREP)
+            Esperar(Function() f.PictureBox3PREP.Enabled AndAlso m.Textos.Count > 0)
+            Assert.StartsWith("1 Usuarios registrados", m.Textos.Single())
+        End Using
+        Dim c = Entorno.Ejecutar("PRIVAVIA", "SELECT CFPRESENCIAL, CFPROFESOR, CFIDCURSO FROM CURSOSPRL WHERE CFCANDIDATO = '75103'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"N", "0", "7513"}, c.ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
+        Dim alta = servicios.Recibidos("Moodle_enrol.php").Single(Function(t) t.Contains("""Candidato"": ""75103"""))
+        Assert.Contains("""Usuario"": ""00000000T""", alta)
+        Assert.Contains("""Pass"": ""31051990""", alta)
+        Assert.Contains("""Tipo"": ""I""", alta)
+        Assert.Contains("""Curso"": ""7513""", alta)
+        Assert.Single(servicios.Recibidos("mail"), Function(t) t.Contains("To: eva.p5@example.com"))
+    End Sub
+
+    <Fact>
+    Public Sub QuitarCursoLoDaDeBajaEnLaPlataformaBorraLaAsignacionYDejaLaTraza()
+        Dim f = AsignarPreparado("75104", "7514")
+        f.CheckBoxpresencial.Checked = True
+        Profesor(f)
+        f.TextBoxubipre.Text = "Aula 3"
+        Using m As New Mensajes
+            Pulsar(f.PictureBox3PREP)
+        End Using
+        f.DataGridViewcurasig.Rows(0).Cells("Selpcu2").Value = True
+        Using m As New Mensajes
+            Pulsar(f.PictureBox4PREP)
+            Esperar(Function() f.Cursor Is Cursors.Default)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Null(Valor("PRIVAVIA", "SELECT CFCANDIDATO FROM CURSOSPRL WHERE CFCANDIDATO = '75104'"))
+        Assert.Equal("PRL 7514", Valor("PRIVAVIA", "SELECT TRZOBSERVACION FROM TRAZAS WHERE TRZIDCANDIDATO = '75104' AND TRZTIPO = 1 AND TRZTIPOACCION = 2"))
+        Dim baja = servicios.Recibidos("Moodle_enrol.php").Single(Function(t) t.Contains("""Candidato"": ""75104"""))
+        Assert.Contains("""Tipo"": ""D""", baja)
+        Assert.Contains("""Curso"": ""7514""", baja)
+    End Sub
+
+    <Fact>
+    Public Sub ControlCursosPRLMuestraElEstadoQueDaLaPlataformaDeCadaInscrito()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7901, '79010', 'Soto P5, Luis', '79010000L')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSCURSOSSHERCO (TCPIDCURSO, TCPNOMBRE, TCPENUSO, TCPCADUCIDAD) VALUES ('7901', 'PRL hosteleria P5', 0, 365)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO) VALUES ('79010', @hoy, 'PRL hosteleria P5', '7901', '1', 'N', '1')", "@hoy", CStr(Date.Now))
+        Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
+        f.ComboBox4empcu.Text = "ETT"
+        f.ComboBoxcentcu.Text = "Madrid"
+        f.CheckBoxigcatcu.Checked = True
+        f.CheckBIgnorafecha.Checked = True
+        f.TextBox1VPETTact.Text = "79010"
+        f.DataGridViewcntcurc.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TCPIDCURSO").Value) = "7901").Cells("Selcucc").Value = True
+        Using m As New Mensajes
+            f.Button1VPETT.PerformClick()
+            Esperar(Function() f.Cursor Is Cursors.Default AndAlso Not f.ProgressBar1.Visible)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim fila = f.DataGridViewCONTCUR.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({"79010", "Soto P5, Luis", "PRL hosteleria P5", "Sin iniciar"}, {"trcodigo", "trnombrecompleto", "TCPNOMBRE", "CodEstado"}.Select(Function(c) Convert.ToString(fila.Cells(c).Value)).ToArray())
+        Dim consulta = servicios.Recibidos("Moodle_consulta.php").Single(Function(t) t.Contains("79010000L"))
+        Assert.Contains("7901", consulta)
     End Sub
 End Class
