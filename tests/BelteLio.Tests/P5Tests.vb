@@ -393,4 +393,89 @@ Public Class P5Tests
         Dim consulta = servicios.Recibidos("Moodle_consulta.php").Single(Function(t) t.Contains("79010000L"))
         Assert.Contains("7901", consulta)
     End Sub
+
+    <Fact>
+    Public Sub CursosApuntaAlTrabajadorElCursoConDescuentoYSuPago()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 7801, '78010', 'Mora P5, Irene')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (7801, 'Sala P5'); INSERT INTO PROMOCIONES (PROID, PRONOMBRE) VALUES (7801, 'Verano P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO, CUPRECIO, CUIDPROF, CUIDTIPOCURSO, CUIDPROMO) VALUES (7802, 'Cocteleria P5', 200, '3', 7801, '7801')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FORMASDEPAGO (TPID, TPNOMBRE) VALUES ('78', 'Tarjeta P5'); INSERT INTO DETALLECURSOS (DCID, DCCODTRA) VALUES (7800, 'otro'); INSERT INTO CURSOSPAGO (TCUID, TCUIDDC) VALUES (7800, 'otro')")
+        AsignacionVariables.CodigoCandidato = "78010" : AsignacionVariables.emp = "1" : AsignacionVariables.NomCandidato = "Mora P5, Irene"
+        Using f As New Cursos, m As New Mensajes
+            f.Show()
+            f.DataGridView1ASCU.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("CUID").Value) = "7802").Cells("Selcu").Selected = True
+            ' The discount dialog: 10 % with its reason, then save.
+            Dim reloj As New Timer With {.Interval = 50}
+            AddHandler reloj.Tick, Sub()
+                                       Dim d = Application.OpenForms.OfType(Of DescuentoCursos).FirstOrDefault()
+                                       If d Is Nothing Then Exit Sub
+                                       reloj.Stop()
+                                       d.TextBox1dtocur.Text = "10" : d.TextBox4dtocur.Text = "Familia numerosa"
+                                       Pulsar(d.PictureBox7dtocur)
+                                   End Sub
+            reloj.Start()
+            Pulsar(f.PictureBox2)
+            reloj.Dispose()
+            Dim alta = Entorno.Ejecutar("PRIVAVIA", "SELECT DCID, DCIDCURSO, DCDESCUENTO, DCPRECIO, DCOBSERVACION FROM DETALLECURSOS WHERE DCCODTRA = '78010'").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"7802", "10", "180", "Familia numerosa"}, {CStr(alta(1)), CDec(alta(2)).ToString("0"), CDec(alta(3)).ToString("0"), CStr(alta(4))})
+            Dim inscrito = f.DataGridView2ASCU.Rows.Cast(Of DataGridViewRow).Single()
+            f.DataGridView2ASCU.CurrentCell = inscrito.Cells("CUNOMBRECURSO")
+            ' A click on the enrolment picks it for the payment (and lists its payments: under Mono that
+            ' listing stops at Columns(8), as Mono's DataGridView makes no column for the varbinary TCUIMAGEN).
+            Try
+                GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView2ASCU, {New DataGridViewCellEventArgs(inscrito.Cells("CUNOMBRECURSO").ColumnIndex, 0)})
+            Catch ex As TargetInvocationException When TypeOf ex.InnerException Is ArgumentOutOfRangeException
+            End Try
+            inscrito.Cells("Seldc").Selected = True
+            Dim tarjeta = f.DataGridView3ASCU.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("tpid").Value) = "78")
+            tarjeta.Cells("cant").Value = "50" : tarjeta.Cells("fech").Value = "01/02/2025" : tarjeta.Cells("obs").Value = "Primer plazo"
+            m.Respuesta = DialogResult.No
+            Pulsar(f.PictureBox3PREP)
+            Dim pago = Entorno.Ejecutar("PRIVAVIA", "SELECT TCUTIPOPAGO, TCUPAGO, TCUOBSERVACION FROM CURSOSPAGO WHERE TCUIDDC = @dc", "@dc", CStr(alta(0))).Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"78", "50", "Primer plazo"}, {CStr(pago(0)), CDec(pago(1)).ToString("0"), CStr(pago(2))})
+            Assert.Equal(130D, CDec(f.DataGridView2ASCU.Rows.Cast(Of DataGridViewRow).Single().Cells("resto").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnviadoDiplomasCreaElDiplomaDelCursoPresencialYLoMarcaEnviado()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p5")
+        Directory.CreateDirectory(Path.Combine(carpeta, "datos", "DiplomasPRL"))
+        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7951, '79510', 'Vega P5, Rosa', '79510000R'), ('1', '1', 7952, '79520', 'Lara P5, Pablo', '79520000P')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM RESTAURACION) INSERT INTO RESTAURACION (IDTRABAJADOR, EMPRESA, CENTRO) VALUES (7951, 1, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO, CFENVIADOCERTIFICADO) VALUES ('79510', @hoy, 'Oficinas', '348', '1', 'S', '1', '0'), ('79520', @hoy, 'Oficinas', '348', '1', 'N', '1', '0')", "@hoy", Date.Now)
+        Using m As New Mensajes
+            Dim item = CType(menu.GetType().GetProperty("CrearDiplomasToolStripMenuItem", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(menu), ToolStripMenuItem)
+            item.PerformClick()
+            Esperar(Function() CStr(Valor("PRIVAVIA", "SELECT CFENVIADOCERTIFICADO FROM CURSOSPRL WHERE CFCANDIDATO = '79510'")) = "1")
+            Assert.Empty(m.Textos)
+        End Using
+        ' The worker not yet done online (the platform answers "not started") gets none.
+        Assert.Equal("0", CStr(Valor("PRIVAVIA", "SELECT CFENVIADOCERTIFICADO FROM CURSOSPRL WHERE CFCANDIDATO = '79520'")))
+        Dim doc = Entorno.Ejecutar("PRIVAVIA", "SELECT DSTIPODOC, DSDOCUMENTO FROM DOCUMENTOS WHERE DSIDTRABAJADOR = 7951").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("17", CStr(doc(0)))
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(doc(1), Byte()), 0, 4))
+        Assert.Contains(servicios.Recibidos("Moodle_consulta.php"), Function(t) t.Contains("79510000R"))
+    End Sub
+
+    <Fact>
+    Public Sub ControlCandiusuCreaLosUsuariosDeCandidatoLosBuscaYLosBorra()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trcodigo, trnombrecompleto, trnif, trfechanac) VALUES ('3', '1', '79610', 'Cano P5, Mar', '79610000M', '1985-03-07')")
+        Dim f = Abrir(Of ControlCandiusu)("ControlUsuariosToolStripMenuItem2")
+        Using m As New Mensajes
+            f.Button1.PerformClick()
+            Assert.Equal({"Usuarios creados con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("O07031985", Valor("no3001", "SELECT causpw FROM candiusu WHERE causcodigo = '79610' AND causempresa = 3"))
+        f.TextBox4.Text = "79610000"
+        Pulsar(f.PictureBox1)
+        Dim fila = f.DataGridCandi.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({"O79610000M", "Cano P5, Mar"}, {CStr(fila.Cells("caususuario").Value), CStr(fila.Cells("trnombrecompleto").Value)})
+        f.DataGridCandi.ClearSelection()
+        fila.Selected = True
+        Pulsar(f.PictureBox2)
+        Assert.Null(Valor("no3001", "SELECT causcodigo FROM candiusu WHERE causcodigo = '79610'"))
+    End Sub
 End Class
