@@ -579,7 +579,7 @@ CREATE TABLE [dbo].[DETALLECURSOS] (
     [DCEIDPETICION] int NULL,
     [DCEMPRESA] int NULL,
     [DCENVCONV] nvarchar(255) NULL,
-    [DCENVIADODIPLOMA] nvarchar(255) NULL,
+    [DCENVIADODIPLOMA] nvarchar(255) NULL DEFAULT 'N',
     [DCID] int NULL,
     [DCIDCURSO] nvarchar(255) NULL,
     [DCNOTAP] decimal(18,4) NULL,
