@@ -478,4 +478,94 @@ Public Class P5Tests
         Pulsar(f.PictureBox2)
         Assert.Null(Valor("no3001", "SELECT causcodigo FROM candiusu WHERE causcodigo = '79610'"))
     End Sub
+
+    <Fact>
+    Public Sub DatosCandidatoAbreLaEntrevistaQueGuardaLaValoracionDelCandidato()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', '79710', 'Rey P5, Noa', '79710000N')")
+        AsignacionVariables.CodigoCandidato = "79710"
+        Dim datos = BelteLio.My.MyProject.Forms.DatosCandidato
+        datos.Show()
+        Using m As New Mensajes
+            Dim reloj As New Timer With {.Interval = 50}
+            AddHandler reloj.Tick, Sub()
+                                       Dim en = Application.OpenForms.OfType(Of Entrevista).FirstOrDefault()
+                                       If en Is Nothing Then Exit Sub
+                                       reloj.Stop()
+                                       en.Button1.PerformClick()
+                                       en.TextBox2.Text = "Buena presencia P5"
+                                       Pulsar(en.CheckBox47)
+                                       en.CheckBox51.Checked = True
+                                       en.Button1.PerformClick()
+                                   End Sub
+            reloj.Start()
+            datos.Button1.PerformClick()
+            reloj.Dispose()
+            Assert.Equal({"FALTA LA VALORACION PERSONAL POR RELLENAR"}, m.Textos.ToArray())
+        End Using
+        Dim fila = Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, TRENTREVISTAPOR, TRENTREVISTAINFORME, PASADOTTI, ValoracionEstrellas FROM trabajador WHERE trcodigo = '79710'").Rows(0)
+        Assert.Equal({"S", "admin", "Buena presencia P5", "ETT", "3"}, fila.ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DiasPreguntasAñadeElDiaSinRepetirloYLoQuita()
+        Dim f = Abrir(Of DiasPreguntas)("DiasToolStripMenuItem")
+        f.DateTimePickerDpreg.Value = New Date(2031, 3, 14)
+        Using m As New Mensajes
+            Pulsar(f.PictureBoxadia)
+            Pulsar(f.PictureBoxadia)
+            Assert.Equal({"Esta fecha esta repetida"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM FECHASPREGUNTAS WHERE dpregfecha = @d", "@d", New Date(2031, 3, 14))))
+        Dim fila = f.DataGridViewDPreg.Rows.Cast(Of DataGridViewRow).Single(Function(r) CDate(r.Cells("dpregfecha").Value) = New Date(2031, 3, 14))
+        f.DataGridViewDPreg.ClearSelection()
+        fila.Selected = True
+        Pulsar(f.PictureBoxqdis)
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM FECHASPREGUNTAS WHERE dpregfecha = @d", "@d", New Date(2031, 3, 14))))
+    End Sub
+
+    <Fact>
+    Public Sub PreguntasGuardaLasCincoRespuestasYControlPreguntasLasCuenta()
+        For i = 1 To 5
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PREGUNTAS (PREGUNTA, PREGUNTACABECERA, RESPUESTAVALIDA, PREGUNTAACTIVA, PREGUNTACANCELADA) VALUES (@p, 'Motivo', '1', 0, 0)", "@p", $"Pregunta {i} P5b")
+        Next
+        Dim antes = CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM DETALLEPREGUNTAS"))
+        Dim f = Abrir(Of preguntas)("PreguntasToolStripMenuItem")
+        Using m As New Mensajes
+            For Each c In {f.CheckBoxpre12, f.CheckBoxpre22, f.CheckBoxpre32, f.CheckBoxpre42, f.CheckBoxpre52}
+                Pulsar(c)
+            Next
+            Assert.True(f.Buttonagact.Visible)
+            f.Buttonagact.PerformClick()
+            Assert.Equal({"GRACIAS POR COLABORAR CON PRIVAVIA Y HAREMOS LO POSIBLE PARA MEJORAR LO QUE NOS SOLICITA"}, m.Textos.ToArray())
+        End Using
+        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT DETPREVALORACION, DETPREIDUSUARIO, PREGUNTA FROM DETALLEPREGUNTAS d INNER JOIN PREGUNTAS p ON d.IDPREGUNTA = p.IDPREGUNTA").Rows.Cast(Of DataRow).Skip(antes).ToList()
+        Assert.Equal(5, nuevas.Count)
+        Assert.All(nuevas, Sub(r) Assert.Equal({"1", "1"}, {CStr(r(0)), CStr(r(1))}))
+        Dim respondidas = nuevas.Select(Function(r) CStr(r(2))).ToList()
+        Assert.Equal(5, respondidas.Distinct().Count())
+        Dim c2 = Abrir(Of controlpreguntas)("RespuestasToolStripMenuItem")
+        c2.CheckBoxvaloracionp.Checked = True
+        c2.Buttonagact.PerformClick()
+        Dim totales = c2.DataGridViewcpre.Rows.Cast(Of DataGridViewRow).Where(Function(r) respondidas.Contains(CStr(r.Cells("PREGUNTA").Value))).Sum(Function(r) CInt(r.Cells("cantidad").Value))
+        Assert.Equal(5, totales)
+    End Sub
+
+    <Fact>
+    Public Sub ListadoCursosBuscaLosInscritosDelCursoConLoPagadoYLoQueFalta()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 7851, '78510', 'Gil P5, Ada'), ('1', '1', 7852, '78520', 'Paz P5, Leo')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (7851, 'Vinos P5'); INSERT INTO PROMOCIONES (PROID, PRONOMBRE) VALUES (7851, 'Otoño P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO, CUPRECIO, CUIDPROF, CUIDTIPOCURSO, CUIDPROMO) VALUES (7851, 'Sumiller P5', 100, '3', 7851, '7851')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLECURSOS (DCID, DCIDCURSO, DCCODTRA, DCEMPRESA, DCPRECIO) VALUES (7851, '7851', '78510', 1, 100), (7852, '7851', '78520', 1, 100); INSERT INTO CURSOSPAGO (TCUID, TCUIDDC, TCUPAGO) VALUES (7851, '7851', 30)")
+        Dim f = Abrir(Of ListadoCursos)("GestionarCursoToolStripMenuItem")
+        f.CheckBox1ncul.Checked = True : f.CheckBox2ncul.Checked = True : f.CheckBox3ncul.Checked = True : f.CheckBox5ncul.Checked = True
+        f.TextBox1ncul.Text = "Sumiller P5"
+        Using m As New Mensajes
+            Pulsar(f.PictureBox1ncul)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim filas = f.DataGridView2ncul.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) CStr(r.Cells("trnombrecompleto").Value)).
+            Select(Function(r) $"{r.Cells("trnombrecompleto").Value} {CDec(r.Cells("Pagado").Value):0} {CDec(r.Cells("resto").Value):0}").ToArray()
+        Assert.Equal({"Gil P5, Ada 30 70", "Paz P5, Leo 0 100"}, filas)
+    End Sub
 End Class
