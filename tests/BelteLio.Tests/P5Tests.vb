@@ -1,12 +1,74 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Reflection
 Imports BelteLio
 
-''' <summary>P5: training, courses and candidates (EDUCA, PRL).</summary>
-Public Class P5Tests
+''' <summary>
+''' The mail and web stand-in of stubs/Services on free loopback ports, with the course platform's
+''' settings (as the call sites read them) and the training mail pointed at it while P5's tests run.
+''' </summary>
+Public Class ServiciosP5
     Implements IDisposable
-    Private ReadOnly menu As MDIMenu
+    Private ReadOnly proceso As Process
+    Public ReadOnly Carpeta As String
+    Private ReadOnly antes As New Dictionary(Of String, Object)
+    Private Shared ReadOnly Ajustes As String() = {"ApiTrainingPortal", "ApiCompany", "ApiEmpresa", "ApiTraining", "ServidorWeb", "MailFormacion", "MailEmpresa", "SmtpPort"}
 
     Public Sub New()
+        Dim smtp = PuertoLibre(), http = PuertoLibre()
+        Carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p5-services-" & http)
+        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
+        proceso = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{Carpeta}"" --smtp-port {smtp} --http-port {http}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        proceso.BeginOutputReadLine()
+        For i = 1 To 300
+            Try
+                Using c As New TcpClient("127.0.0.1", http)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Dim valores = BelteLio.My.MySettings.Default
+        For Each a In Ajustes
+            antes(a) = valores(a)
+            valores(a) = If(a = "SmtpPort", CObj(smtp), If(a.StartsWith("Mail"), "127.0.0.1", "http://127.0.0.1:" & http))
+        Next
+    End Sub
+
+    Private Shared Function PuertoLibre() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ''' <summary>The texts of the calls received at a path (e.g. "Moodle_enrol.php"), or of the mails ("mail").</summary>
+    Public Function Recibidos(nombre As String) As String()
+        Dim dir = Path.Combine(Carpeta, If(nombre = "mail", "mail", "http"))
+        If Not Directory.Exists(dir) Then Return {}
+        Return Directory.GetFiles(dir, "*" & nombre & "*").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each a In antes
+            BelteLio.My.MySettings.Default(a.Key) = a.Value
+        Next
+        proceso.Kill()
+        proceso.WaitForExit(5000)
+    End Sub
+End Class
+
+
+''' <summary>P5: training, courses and candidates (EDUCA, PRL).</summary>
+Public Class P5Tests
+    Implements IDisposable, IClassFixture(Of ServiciosP5)
+    Private ReadOnly menu As MDIMenu
+    Private ReadOnly servicios As ServiciosP5
+
+    Public Sub New(servicios As ServiciosP5)
+        Me.servicios = servicios
         Entorno.Preparar()
         menu = New MDIMenu
         menu.Show()
@@ -26,6 +88,16 @@ Public Class P5Tests
     Private Shared Sub Pulsar(c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>Lets an Async handler run on (its awaits resume through the message loop) until hecho holds.</summary>
+    Private Shared Sub Esperar(hecho As Func(Of Boolean))
+        Dim limite = Date.Now.AddSeconds(30)
+        Do Until hecho() OrElse Date.Now > limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.True(hecho(), "the job did not finish")
     End Sub
 
     Private Shared Function Valor(catalogo As String, sql As String, ParamArray p() As Object) As Object
@@ -255,5 +327,245 @@ Public Class P5Tests
         Pulsar(f.PictureBox1)
         Dim nombres = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).Where(Function(n) n.EndsWith(" P5")).ToArray()
         Assert.Equal({"Candidato nuevo P5"}, nombres)
+    End Sub
+
+    <Fact>
+    Public Sub AsignarCursoOnlineLoMatriculaEnLaPlataformaYMandaElCorreo()
+        Dim f = AsignarPreparado("75103", "7513")
+        Entorno.Ejecutar("no3001", "UPDATE trabajador SET tremail = 'eva.p5@example.com', trpoblacion = 'Getafe' WHERE trcodigo = '75103'")
+        f.CheckBoxpresencial.Checked = False
+        Using m As New Mensajes
+            Pulsar(f.PictureBox3PREP)
+            Esperar(Function() f.PictureBox3PREP.Enabled AndAlso m.Textos.Count > 0)
+            Assert.StartsWith("1 Usuarios registrados", m.Textos.Single())
+        End Using
+        Dim c = Entorno.Ejecutar("PRIVAVIA", "SELECT CFPRESENCIAL, CFPROFESOR, CFIDCURSO FROM CURSOSPRL WHERE CFCANDIDATO = '75103'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"N", "0", "7513"}, c.ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
+        Dim alta = servicios.Recibidos("Moodle_enrol.php").Single(Function(t) t.Contains("""Candidato"": ""75103"""))
+        Assert.Contains("""Usuario"": ""00000000T""", alta)
+        Assert.Contains("""Pass"": ""31051990""", alta)
+        Assert.Contains("""Tipo"": ""I""", alta)
+        Assert.Contains("""Curso"": ""7513""", alta)
+        Assert.Single(servicios.Recibidos("mail"), Function(t) t.Contains("To: eva.p5@example.com"))
+    End Sub
+
+    <Fact>
+    Public Sub QuitarCursoLoDaDeBajaEnLaPlataformaBorraLaAsignacionYDejaLaTraza()
+        Dim f = AsignarPreparado("75104", "7514")
+        f.CheckBoxpresencial.Checked = True
+        Profesor(f)
+        f.TextBoxubipre.Text = "Aula 3"
+        Using m As New Mensajes
+            Pulsar(f.PictureBox3PREP)
+        End Using
+        f.DataGridViewcurasig.Rows(0).Cells("Selpcu2").Value = True
+        Using m As New Mensajes
+            Pulsar(f.PictureBox4PREP)
+            Esperar(Function() f.Cursor Is Cursors.Default)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Null(Valor("PRIVAVIA", "SELECT CFCANDIDATO FROM CURSOSPRL WHERE CFCANDIDATO = '75104'"))
+        Assert.Equal("PRL 7514", Valor("PRIVAVIA", "SELECT TRZOBSERVACION FROM TRAZAS WHERE TRZIDCANDIDATO = '75104' AND TRZTIPO = 1 AND TRZTIPOACCION = 2"))
+        Dim baja = servicios.Recibidos("Moodle_enrol.php").Single(Function(t) t.Contains("""Candidato"": ""75104"""))
+        Assert.Contains("""Tipo"": ""D""", baja)
+        Assert.Contains("""Curso"": ""7514""", baja)
+    End Sub
+
+    <Fact>
+    Public Sub ControlCursosPRLMuestraElEstadoQueDaLaPlataformaDeCadaInscrito()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7901, '79010', 'Soto P5, Luis', '79010000L')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSCURSOSSHERCO (TCPIDCURSO, TCPNOMBRE, TCPENUSO, TCPCADUCIDAD) VALUES ('7901', 'PRL hosteleria P5', 0, 365)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO) VALUES ('79010', @hoy, 'PRL hosteleria P5', '7901', '1', 'N', '1')", "@hoy", CStr(Date.Now))
+        Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
+        f.ComboBox4empcu.Text = "ETT"
+        f.ComboBoxcentcu.Text = "Madrid"
+        f.CheckBoxigcatcu.Checked = True
+        f.CheckBIgnorafecha.Checked = True
+        f.TextBox1VPETTact.Text = "79010"
+        f.DataGridViewcntcurc.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TCPIDCURSO").Value) = "7901").Cells("Selcucc").Value = True
+        Using m As New Mensajes
+            f.Button1VPETT.PerformClick()
+            Esperar(Function() f.Cursor Is Cursors.Default AndAlso Not f.ProgressBar1.Visible)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim fila = f.DataGridViewCONTCUR.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({"79010", "Soto P5, Luis", "PRL hosteleria P5", "Sin iniciar"}, {"trcodigo", "trnombrecompleto", "TCPNOMBRE", "CodEstado"}.Select(Function(c) Convert.ToString(fila.Cells(c).Value)).ToArray())
+        Dim consulta = servicios.Recibidos("Moodle_consulta.php").Single(Function(t) t.Contains("79010000L"))
+        Assert.Contains("7901", consulta)
+    End Sub
+
+    <Fact>
+    Public Sub CursosApuntaAlTrabajadorElCursoConDescuentoYSuPago()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 7801, '78010', 'Mora P5, Irene')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (7801, 'Sala P5'); INSERT INTO PROMOCIONES (PROID, PRONOMBRE) VALUES (7801, 'Verano P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO, CUPRECIO, CUIDPROF, CUIDTIPOCURSO, CUIDPROMO) VALUES (7802, 'Cocteleria P5', 200, '3', 7801, '7801')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FORMASDEPAGO (TPID, TPNOMBRE) VALUES ('78', 'Tarjeta P5'); INSERT INTO DETALLECURSOS (DCID, DCCODTRA) VALUES (7800, 'otro'); INSERT INTO CURSOSPAGO (TCUID, TCUIDDC) VALUES (7800, 'otro')")
+        AsignacionVariables.CodigoCandidato = "78010" : AsignacionVariables.emp = "1" : AsignacionVariables.NomCandidato = "Mora P5, Irene"
+        Using f As New Cursos, m As New Mensajes
+            f.Show()
+            f.DataGridView1ASCU.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("CUID").Value) = "7802").Cells("Selcu").Selected = True
+            ' The discount dialog: 10 % with its reason, then save.
+            Dim reloj As New Timer With {.Interval = 50}
+            AddHandler reloj.Tick, Sub()
+                                       Dim d = Application.OpenForms.OfType(Of DescuentoCursos).FirstOrDefault()
+                                       If d Is Nothing Then Exit Sub
+                                       reloj.Stop()
+                                       d.TextBox1dtocur.Text = "10" : d.TextBox4dtocur.Text = "Familia numerosa"
+                                       Pulsar(d.PictureBox7dtocur)
+                                   End Sub
+            reloj.Start()
+            Pulsar(f.PictureBox2)
+            reloj.Dispose()
+            Dim alta = Entorno.Ejecutar("PRIVAVIA", "SELECT DCID, DCIDCURSO, DCDESCUENTO, DCPRECIO, DCOBSERVACION FROM DETALLECURSOS WHERE DCCODTRA = '78010'").Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"7802", "10", "180", "Familia numerosa"}, {CStr(alta(1)), CDec(alta(2)).ToString("0"), CDec(alta(3)).ToString("0"), CStr(alta(4))})
+            Dim inscrito = f.DataGridView2ASCU.Rows.Cast(Of DataGridViewRow).Single()
+            f.DataGridView2ASCU.CurrentCell = inscrito.Cells("CUNOMBRECURSO")
+            ' A click on the enrolment picks it for the payment (and lists its payments: under Mono that
+            ' listing stops at Columns(8), as Mono's DataGridView makes no column for the varbinary TCUIMAGEN).
+            Try
+                GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView2ASCU, {New DataGridViewCellEventArgs(inscrito.Cells("CUNOMBRECURSO").ColumnIndex, 0)})
+            Catch ex As TargetInvocationException When TypeOf ex.InnerException Is ArgumentOutOfRangeException
+            End Try
+            inscrito.Cells("Seldc").Selected = True
+            Dim tarjeta = f.DataGridView3ASCU.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("tpid").Value) = "78")
+            tarjeta.Cells("cant").Value = "50" : tarjeta.Cells("fech").Value = "01/02/2025" : tarjeta.Cells("obs").Value = "Primer plazo"
+            m.Respuesta = DialogResult.No
+            Pulsar(f.PictureBox3PREP)
+            Dim pago = Entorno.Ejecutar("PRIVAVIA", "SELECT TCUTIPOPAGO, TCUPAGO, TCUOBSERVACION FROM CURSOSPAGO WHERE TCUIDDC = @dc", "@dc", CStr(alta(0))).Rows.Cast(Of DataRow).Single()
+            Assert.Equal({"78", "50", "Primer plazo"}, {CStr(pago(0)), CDec(pago(1)).ToString("0"), CStr(pago(2))})
+            Assert.Equal(130D, CDec(f.DataGridView2ASCU.Rows.Cast(Of DataGridViewRow).Single().Cells("resto").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnviadoDiplomasCreaElDiplomaDelCursoPresencialYLoMarcaEnviado()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p5")
+        Directory.CreateDirectory(Path.Combine(carpeta, "datos", "DiplomasPRL"))
+        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7951, '79510', 'Vega P5, Rosa', '79510000R'), ('1', '1', 7952, '79520', 'Lara P5, Pablo', '79520000P')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM RESTAURACION) INSERT INTO RESTAURACION (IDTRABAJADOR, EMPRESA, CENTRO) VALUES (7951, 1, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO, CFENVIADOCERTIFICADO) VALUES ('79510', @hoy, 'Oficinas', '348', '1', 'S', '1', '0'), ('79520', @hoy, 'Oficinas', '348', '1', 'N', '1', '0')", "@hoy", Date.Now)
+        Using m As New Mensajes
+            Dim item = CType(menu.GetType().GetProperty("CrearDiplomasToolStripMenuItem", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(menu), ToolStripMenuItem)
+            item.PerformClick()
+            Esperar(Function() CStr(Valor("PRIVAVIA", "SELECT CFENVIADOCERTIFICADO FROM CURSOSPRL WHERE CFCANDIDATO = '79510'")) = "1")
+            Assert.Empty(m.Textos)
+        End Using
+        ' The worker not yet done online (the platform answers "not started") gets none.
+        Assert.Equal("0", CStr(Valor("PRIVAVIA", "SELECT CFENVIADOCERTIFICADO FROM CURSOSPRL WHERE CFCANDIDATO = '79520'")))
+        Dim doc = Entorno.Ejecutar("PRIVAVIA", "SELECT DSTIPODOC, DSDOCUMENTO FROM DOCUMENTOS WHERE DSIDTRABAJADOR = 7951").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("17", CStr(doc(0)))
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(doc(1), Byte()), 0, 4))
+        Assert.Contains(servicios.Recibidos("Moodle_consulta.php"), Function(t) t.Contains("79510000R"))
+    End Sub
+
+    <Fact>
+    Public Sub ControlCandiusuCreaLosUsuariosDeCandidatoLosBuscaYLosBorra()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trcodigo, trnombrecompleto, trnif, trfechanac) VALUES ('3', '1', '79610', 'Cano P5, Mar', '79610000M', '1985-03-07')")
+        Dim f = Abrir(Of ControlCandiusu)("ControlUsuariosToolStripMenuItem2")
+        Using m As New Mensajes
+            f.Button1.PerformClick()
+            Assert.Equal({"Usuarios creados con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("O07031985", Valor("no3001", "SELECT causpw FROM candiusu WHERE causcodigo = '79610' AND causempresa = 3"))
+        f.TextBox4.Text = "79610000"
+        Pulsar(f.PictureBox1)
+        Dim fila = f.DataGridCandi.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({"O79610000M", "Cano P5, Mar"}, {CStr(fila.Cells("caususuario").Value), CStr(fila.Cells("trnombrecompleto").Value)})
+        f.DataGridCandi.ClearSelection()
+        fila.Selected = True
+        Pulsar(f.PictureBox2)
+        Assert.Null(Valor("no3001", "SELECT causcodigo FROM candiusu WHERE causcodigo = '79610'"))
+    End Sub
+
+    <Fact>
+    Public Sub DatosCandidatoAbreLaEntrevistaQueGuardaLaValoracionDelCandidato()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', '79710', 'Rey P5, Noa', '79710000N')")
+        AsignacionVariables.CodigoCandidato = "79710"
+        Dim datos = BelteLio.My.MyProject.Forms.DatosCandidato
+        datos.Show()
+        Using m As New Mensajes
+            Dim reloj As New Timer With {.Interval = 50}
+            AddHandler reloj.Tick, Sub()
+                                       Dim en = Application.OpenForms.OfType(Of Entrevista).FirstOrDefault()
+                                       If en Is Nothing Then Exit Sub
+                                       reloj.Stop()
+                                       en.Button1.PerformClick()
+                                       en.TextBox2.Text = "Buena presencia P5"
+                                       Pulsar(en.CheckBox47)
+                                       en.CheckBox51.Checked = True
+                                       en.Button1.PerformClick()
+                                   End Sub
+            reloj.Start()
+            datos.Button1.PerformClick()
+            reloj.Dispose()
+            Assert.Equal({"FALTA LA VALORACION PERSONAL POR RELLENAR"}, m.Textos.ToArray())
+        End Using
+        Dim fila = Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, TRENTREVISTAPOR, TRENTREVISTAINFORME, PASADOTTI, ValoracionEstrellas FROM trabajador WHERE trcodigo = '79710'").Rows(0)
+        Assert.Equal({"S", "admin", "Buena presencia P5", "ETT", "3"}, fila.ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DiasPreguntasAñadeElDiaSinRepetirloYLoQuita()
+        Dim f = Abrir(Of DiasPreguntas)("DiasToolStripMenuItem")
+        f.DateTimePickerDpreg.Value = New Date(2031, 3, 14)
+        Using m As New Mensajes
+            Pulsar(f.PictureBoxadia)
+            Pulsar(f.PictureBoxadia)
+            Assert.Equal({"Esta fecha esta repetida"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM FECHASPREGUNTAS WHERE dpregfecha = @d", "@d", New Date(2031, 3, 14))))
+        Dim fila = f.DataGridViewDPreg.Rows.Cast(Of DataGridViewRow).Single(Function(r) CDate(r.Cells("dpregfecha").Value) = New Date(2031, 3, 14))
+        f.DataGridViewDPreg.ClearSelection()
+        fila.Selected = True
+        Pulsar(f.PictureBoxqdis)
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM FECHASPREGUNTAS WHERE dpregfecha = @d", "@d", New Date(2031, 3, 14))))
+    End Sub
+
+    <Fact>
+    Public Sub PreguntasGuardaLasCincoRespuestasYControlPreguntasLasCuenta()
+        For i = 1 To 5
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PREGUNTAS (PREGUNTA, PREGUNTACABECERA, RESPUESTAVALIDA, PREGUNTAACTIVA, PREGUNTACANCELADA) VALUES (@p, 'Motivo', '1', 0, 0)", "@p", $"Pregunta {i} P5b")
+        Next
+        Dim antes = CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM DETALLEPREGUNTAS"))
+        Dim f = Abrir(Of preguntas)("PreguntasToolStripMenuItem")
+        Using m As New Mensajes
+            For Each c In {f.CheckBoxpre12, f.CheckBoxpre22, f.CheckBoxpre32, f.CheckBoxpre42, f.CheckBoxpre52}
+                Pulsar(c)
+            Next
+            Assert.True(f.Buttonagact.Visible)
+            f.Buttonagact.PerformClick()
+            Assert.Equal({"GRACIAS POR COLABORAR CON PRIVAVIA Y HAREMOS LO POSIBLE PARA MEJORAR LO QUE NOS SOLICITA"}, m.Textos.ToArray())
+        End Using
+        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT DETPREVALORACION, DETPREIDUSUARIO, PREGUNTA FROM DETALLEPREGUNTAS d INNER JOIN PREGUNTAS p ON d.IDPREGUNTA = p.IDPREGUNTA").Rows.Cast(Of DataRow).Skip(antes).ToList()
+        Assert.Equal(5, nuevas.Count)
+        Assert.All(nuevas, Sub(r) Assert.Equal({"1", "1"}, {CStr(r(0)), CStr(r(1))}))
+        Dim respondidas = nuevas.Select(Function(r) CStr(r(2))).ToList()
+        Assert.Equal(5, respondidas.Distinct().Count())
+        Dim c2 = Abrir(Of controlpreguntas)("RespuestasToolStripMenuItem")
+        c2.CheckBoxvaloracionp.Checked = True
+        c2.Buttonagact.PerformClick()
+        Dim totales = c2.DataGridViewcpre.Rows.Cast(Of DataGridViewRow).Where(Function(r) respondidas.Contains(CStr(r.Cells("PREGUNTA").Value))).Sum(Function(r) CInt(r.Cells("cantidad").Value))
+        Assert.Equal(5, totales)
+    End Sub
+
+    <Fact>
+    Public Sub ListadoCursosBuscaLosInscritosDelCursoConLoPagadoYLoQueFalta()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 7851, '78510', 'Gil P5, Ada'), ('1', '1', 7852, '78520', 'Paz P5, Leo')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (7851, 'Vinos P5'); INSERT INTO PROMOCIONES (PROID, PRONOMBRE) VALUES (7851, 'Otoño P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO, CUPRECIO, CUIDPROF, CUIDTIPOCURSO, CUIDPROMO) VALUES (7851, 'Sumiller P5', 100, '3', 7851, '7851')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLECURSOS (DCID, DCIDCURSO, DCCODTRA, DCEMPRESA, DCPRECIO) VALUES (7851, '7851', '78510', 1, 100), (7852, '7851', '78520', 1, 100); INSERT INTO CURSOSPAGO (TCUID, TCUIDDC, TCUPAGO) VALUES (7851, '7851', 30)")
+        Dim f = Abrir(Of ListadoCursos)("GestionarCursoToolStripMenuItem")
+        f.CheckBox1ncul.Checked = True : f.CheckBox2ncul.Checked = True : f.CheckBox3ncul.Checked = True : f.CheckBox5ncul.Checked = True
+        f.TextBox1ncul.Text = "Sumiller P5"
+        Using m As New Mensajes
+            Pulsar(f.PictureBox1ncul)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim filas = f.DataGridView2ncul.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) CStr(r.Cells("trnombrecompleto").Value)).
+            Select(Function(r) $"{r.Cells("trnombrecompleto").Value} {CDec(r.Cells("Pagado").Value):0} {CDec(r.Cells("resto").Value):0}").ToArray()
+        Assert.Equal({"Gil P5, Ada 30 70", "Paz P5, Leo 0 100"}, filas)
     End Sub
 End Class
