@@ -109,7 +109,7 @@ Partial Public Class PonTrabajadorMensual
 
     Private Async Function comprebaCurso(nif As String, tipcurso As String) As Task
 
-        Dim st = CreateObject("System.Collections.ArrayList")
+        Dim st = New Collections.ArrayList
 
         Dim NIF1 As List(Of String) = New List(Of String)()
         Dim idcurso As List(Of String) = New List(Of String)()

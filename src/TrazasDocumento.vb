@@ -42,7 +42,7 @@ Public Class TrazasDocumento
         End Try
         contador = tablesherco1.Rows.Count
         DataGridViewTZDoc.DataSource = tablesherco1
-        Dim datospasars1 As Object = CreateObject("System.Collections.ArrayList")
+        Dim datospasars1 As Object = New Collections.ArrayList
         Dim nifassigns As New List(Of String)
         Dim cfidcurstasig As New List(Of String)
         For filall = 0 To tablesherco1.Rows.Count - 1
