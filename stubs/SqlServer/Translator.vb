@@ -42,6 +42,7 @@ Public Class Tx
             Dim k = CType(n, BinaryExpression).BinaryExpressionType
             Return k = BinaryExpressionType.Add OrElse k = BinaryExpressionType.Subtract OrElse k = BinaryExpressionType.Divide
         End If
+        If TypeOf n Is BooleanComparisonExpression Then Return TypeOf CType(n, BooleanComparisonExpression).FirstExpression Is StringLiteral Xor TypeOf CType(n, BooleanComparisonExpression).SecondExpression Is StringLiteral
         If TypeOf n Is UnqualifiedJoin Then Return CType(n, UnqualifiedJoin).UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin
         Return TypeOf n Is NamedTableReference OrElse TypeOf n Is ColumnReferenceExpression OrElse TypeOf n Is FunctionCall OrElse
             TypeOf n Is LeftFunctionCall OrElse TypeOf n Is RightFunctionCall OrElse TypeOf n Is ConvertCall OrElse TypeOf n Is CastCall OrElse
@@ -157,6 +158,7 @@ Public Class Tx
                 Dim second = Emit(j.SecondTableReference)
                 If TypeOf j.SecondTableReference Is JoinTableReference Then second = "(" & second & ")"
                 Return Emit(j.FirstTableReference) & " " & kw & " " & second & " ON " & Emit(j.SearchCondition)
+            Case TypeOf f Is BooleanComparisonExpression : Return Comparison(CType(f, BooleanComparisonExpression))
             Case TypeOf f Is BulkOpenRowset : Return OpenRowset(CType(f, BulkOpenRowset))
             Case TypeOf f Is GlobalVariableExpression : Return Var(CType(f, GlobalVariableExpression).Name)
             Case Else : Return Func(CType(f, ScalarExpression))
@@ -373,6 +375,16 @@ Public Class Tx
         If IsNumType(ta) AndAlso IsNumType(tb) Then Return "(" & x & " + " & y & ")"
         If IsStringType(ta) AndAlso IsStringType(tb) Then Return "(" & x & " || " & y & ")"
         Return "ts_add(" & x & ", " & y & ")"
+    End Function
+
+    ''' A string literal compared with a number that has no column affinity (YEAR(x) = '2030'): SQL Server
+    ''' turns the string into the number, as int outranks varchar.
+    Function Comparison(c As BooleanComparisonExpression) As String
+        Dim x = Emit(c.FirstExpression), op = EmitRange(c.FirstExpression.LastTokenIndex + 1, c.SecondExpression.FirstTokenIndex - 1), y = Emit(c.SecondExpression)
+        Dim other = If(TypeOf c.FirstExpression Is StringLiteral, c.SecondExpression, c.FirstExpression)
+        If TypeOf other Is ColumnReferenceExpression OrElse Not IsNumType(BaseType(TypeOf_(other))) Then Return x & " " & op & " " & y
+        If TypeOf c.FirstExpression Is StringLiteral Then x = "CAST(" & x & " AS NUMERIC)" Else y = "CAST(" & y & " AS NUMERIC)"
+        Return x & " " & op & " " & y
     End Function
 
     Function TypeText(d As DataTypeReference) As String

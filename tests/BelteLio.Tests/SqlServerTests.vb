@@ -203,4 +203,13 @@ Public Class SqlServerTests
             IO.File.Delete(fichero)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TextoComparadoConUnNumeroSinColumnaPasaANumero()
+        Using cn = Abrir()
+            Filas(cn, "CREATE TABLE #f (d datetime, t varchar(5)); INSERT INTO #f VALUES ('2030-03-05', '3')")
+            Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #f WHERE YEAR(d) = '2030' AND '3' = MONTH(d) AND DAY(d) < '10'"))
+            Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #f WHERE t = '3' AND t <> '03'"))
+        End Using
+    End Sub
 End Class
