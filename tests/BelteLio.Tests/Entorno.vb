@@ -90,7 +90,7 @@ Public Class Mensajes
                 Where(Function(c) c.FieldType Is GetType(String)).Select(Function(c) CStr(c.GetValue(f))).
                 Where(Function(s) s <> "" AndAlso s <> f.Text).FirstOrDefault()
             Textos.Add(If(texto, f.Text))
-            Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta)
+            Dim boton = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta OrElse b.Text = Respuesta.ToString())
             If boton IsNot Nothing Then boton.PerformClick() Else f.Close()
         Next
     End Sub
