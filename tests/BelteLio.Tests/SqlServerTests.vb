@@ -48,7 +48,7 @@ Public Class SqlServerTests
                 Assert.Equal("no3001", cn.Database)
                 Assert.Equal(1, Valor(cn, "SELECT a FROM dbo.PruebaNombres"))
             Finally
-                Filas(cn, "DROP TABLE no3001.dbo.PruebaNombres; DROP TABLE PRIVAVIA.dbo.PruebaNombres")
+                Filas(cn, "DROP TABLE no3001.dbo.PruebaNombres; DROP TABLE PRIVAVIA.dbo.PruebaNombres; USE PRIVAVIA")
             End Try
         End Using
     End Sub
