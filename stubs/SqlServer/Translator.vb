@@ -45,7 +45,8 @@ Public Class Tx
         If TypeOf n Is UnqualifiedJoin Then Return CType(n, UnqualifiedJoin).UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin
         If TypeOf n Is BooleanComparisonExpression Then
             Dim c = CType(n, BooleanComparisonExpression)
-            Return TypeOf c.FirstExpression Is VariableReference OrElse TypeOf c.SecondExpression Is VariableReference
+            Return TypeOf c.FirstExpression Is VariableReference OrElse TypeOf c.SecondExpression Is VariableReference OrElse
+                (TypeOf c.FirstExpression Is StringLiteral Xor TypeOf c.SecondExpression Is StringLiteral)
         End If
         Return TypeOf n Is NamedTableReference OrElse TypeOf n Is ColumnReferenceExpression OrElse TypeOf n Is FunctionCall OrElse
             TypeOf n Is LeftFunctionCall OrElse TypeOf n Is RightFunctionCall OrElse TypeOf n Is ConvertCall OrElse TypeOf n Is CastCall OrElse
@@ -478,15 +479,16 @@ Public Class Tx
     ' ---------------------------------------------------------------- types
     ''' The T-SQL type of an expression where it can be told without running it (Nothing otherwise).
     ''' <summary>
-    ''' A parameter compared with a computed number (YEAR(x) = @anno): SQL Server converts the parameter's text to
-    ''' the number, SQLite compares text and number as unequal, so the parameter is cast. A column needs no cast:
-    ''' its affinity converts the parameter.
+    ''' Text (a parameter or a literal) compared with a computed number (YEAR(x) = @anno, DAY(x) < '10'): SQL Server
+    ''' converts the text to the number, SQLite compares text and number as unequal, so the text is cast. A column
+    ''' needs no cast: its affinity converts the text.
     ''' </summary>
     Function Comparison(c As BooleanComparisonExpression) As String
         Dim a = Emit(c.FirstExpression), b = Emit(c.SecondExpression)
-        Dim numero = Function(e As ScalarExpression) Not TypeOf e Is ColumnReferenceExpression AndAlso Not TypeOf e Is VariableReference AndAlso IsNumType(BaseType(If(TypeOf_(e), "")))
-        If TypeOf c.SecondExpression Is VariableReference AndAlso numero(c.FirstExpression) Then b = "CAST(" & b & " AS NUMERIC)"
-        If TypeOf c.FirstExpression Is VariableReference AndAlso numero(c.SecondExpression) Then a = "CAST(" & a & " AS NUMERIC)"
+        Dim texto = Function(e As ScalarExpression) TypeOf e Is VariableReference OrElse TypeOf e Is StringLiteral
+        Dim numero = Function(e As ScalarExpression) Not TypeOf e Is ColumnReferenceExpression AndAlso Not texto(e) AndAlso IsNumType(BaseType(If(TypeOf_(e), "")))
+        If texto(c.SecondExpression) AndAlso numero(c.FirstExpression) Then b = "CAST(" & b & " AS NUMERIC)"
+        If texto(c.FirstExpression) AndAlso numero(c.SecondExpression) Then a = "CAST(" & a & " AS NUMERIC)"
         Return a & " " & EmitRange(c.FirstExpression.LastTokenIndex + 1, c.SecondExpression.FirstTokenIndex - 1) & " " & b
     End Function
 

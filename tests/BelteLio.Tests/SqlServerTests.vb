@@ -49,8 +49,6 @@ Public Class SqlServerTests
                 Assert.Equal(1, Valor(cn, "SELECT a FROM dbo.PruebaNombres"))
             Finally
                 Filas(cn, "DROP TABLE no3001.dbo.PruebaNombres; DROP TABLE PRIVAVIA.dbo.PruebaNombres")
-                ' The pooled connection must not hand "USE no3001" on to the next test.
-                SqlConnection.ClearPool(cn)
             End Try
         End Using
     End Sub
@@ -206,12 +204,14 @@ Public Class SqlServerTests
             IO.File.Delete(fichero)
         End Using
     End Sub
+
     <Fact>
     Public Sub UnParametroDeTextoSeComparaConUnNumeroCalculado()
         Using cn = Abrir()
             Filas(cn, "CREATE TABLE #n (d datetime, c nvarchar(10)); INSERT INTO #n VALUES ('15/12/2026', '7')")
             Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #n WHERE YEAR(d) = @a AND @m = MONTH(d) AND c = @c", "@a", "2026", "@m", "12", "@c", "7"))
             Assert.Equal(0, Valor(cn, "SELECT COUNT(*) FROM #n WHERE YEAR(d) <> @a", "@a", "2026"))
+            Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #n WHERE DAY(d) < '20' AND c <> '07'"))
         End Using
     End Sub
 End Class
