@@ -205,6 +205,310 @@ Public Class P7Tests
             Assert.Equal({"Falta el nombre de usuario", "Usuario añadido con exito"}, m.Textos.ToArray())
         End Using
     End Sub
+
+    ''' <summary>Sets a private field of a form, as the program's own list choice does.</summary>
+    Private Shared Sub Campo(f As Object, nombre As String, valor As Object)
+        f.GetType().GetField(nombre, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, valor)
+    End Sub
+
+    ''' <summary>Makes a grid cell current and raises a cell event on it, as a user's click does.</summary>
+    Private Shared Sub Celda(g As DataGridView, metodo As String, fila As DataGridViewRow, Optional columna As Integer = 0)
+        g.CurrentCell = fila.Cells(If(g.Columns(columna).Visible, columna, g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index))
+        Lanzar(g, metodo, New DataGridViewCellEventArgs(columna, fila.Index))
+    End Sub
+
+    ''' <summary>Clicks the MDIMenu item and returns the screen it opened in PanelContenedor.</summary>
+    Private Shared Function AbrirDelMenu(Of T As Form)(menu As MDIMenu, item As String) As T
+        CType(menu.GetType().GetProperty(item, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(menu), ToolStripMenuItem).PerformClick()
+        Application.DoEvents()
+        Return menu.PanelContenedor.Controls.OfType(Of T)().Single()
+    End Function
+
+    <Fact>
+    Public Sub AgendaSolicitudDeUniformeGuardaLaTarea()
+        Ejecutar("PRIVAVIA", "INSERT INTO PRENDAS (IDPRENDA, PRENDA, IDMARCA) VALUES (7070, 'Abrigo P7', '7071'), (7071, 'Chaqueta P7', '7071');
+            INSERT INTO TALLAS (IDTALLA, TALLA) VALUES ('7071', 'XP7');
+            INSERT INTO TIPOMARCA (MAID, MANOMBRE) VALUES ('7071', 'Marca P7');
+            INSERT INTO STOCKROPA (SKIDPRODUCTO, skcantidad, sksexo, SKTALLA, SKMARCA) VALUES ('7070', 10, '0', '7071', '7071'), ('7071', 10, '0', '7071', '7071');
+            INSERT INTO no3001.dbo.contra (ctcontrato, cttrabajador, ctempresa, ctcentro, ctfechaini, ctfechafinprev) VALUES ('70710', '70710', '3', '1', @i, @f)",
+            "@i", Date.Today.AddYears(-2), "@f", Date.Today.AddYears(1))
+        Using f As New AgendaV2, m As New Mensajes
+            f.Show()
+            Campo(f, "varagempresau", "3")
+            Campo(f, "primercentroAG", "1")
+            f.TextBoxUFTTI.Text = "70710"
+            Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
+            Elegir(f.ComboBoxgtprenda, 7071)
+            f.ComboBoxufsexo.SelectedItem = "FEMENINO"
+            Elegir(f.ComboBoxuftalla, "7071")
+            f.TextBoxufcant.Text = "0"
+            Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
+            f.TextBoxufcant.Text = "2"
+            Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
+            Assert.Equal({"Tienes que seleccionar una prenda", "Tienes que poner una cantidad valida"}, m.Textos.ToArray())
+            Dim t = Ejecutar("PRIVAVIA", "SELECT AG2PRENDA, AG2TALLA, AG2SEXO, AG2CANTPRENDA, AG2IDTIPO, AG2IDPARAQUIEN, AG2CODALMACEN, AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710'")
+            Assert.Equal({"Chaqueta P7", "XP7", "FEMENINO", "2", "14", "11", "Chaqueta P7FEMENINOXP7", "7071", "7071"}, t.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CitasNuevaCitaEnHoraDisponibleSeGuardaYNoSeRepite()
+        Dim dia = Date.Today.AddDays(30)
+        Ejecutar("PRIVAVIA", "INSERT INTO DISPONIBILIDADCITAS (DCTFECHAINICIO, DCTFECHAFIN, DCTHORAINICIO, DCTHORAFIN) VALUES (@a, @b, '09:00', '14:00')", "@a", dia.AddDays(-1), "@b", dia.AddDays(1))
+        Using f As New AgendaCitas, m As New Mensajes
+            f.Show()
+            f.ComboBoxempnc.SelectedItem = "OUTSOURCING"
+            f.DateTimePickerfcitanueva.Value = dia
+            f.TextBoxncasunt.Text = "Cita P7"
+            f.TextBoxnctra.Text = "70711"
+            f.MaskedTextBoxnchora.Text = "10:10"
+            f.MaskedTextBoxnchoraf.Text = "10:30"
+            f.Buttonncgua.PerformClick()
+            f.MaskedTextBoxnchora.Text = "10:00"
+            f.Buttonncgua.PerformClick()
+            Dim c = Ejecutar("PRIVAVIA", "SELECT CTFECHA, CTHORAINICIO, CTHORAFIN, ctempresa, ctcentro, CTPROCEDENCIA FROM CITASAGENDA WHERE CTIDTRABAJADOR = '70711'")
+            Assert.Equal(1, c.Rows.Count)
+            Assert.Equal(dia, CDate(c.Rows(0)("CTFECHA")))
+            Assert.Equal({"10:00", "10:30", "3", "1", "admin"}, c.Rows(0).ItemArray.Skip(1).Select(Function(v) v.ToString()).ToArray())
+            f.TextBoxncasunt.Text = "Otra cita P7"
+            f.TextBoxnctra.Text = "70712"
+            f.MaskedTextBoxnchora.Text = "10:15"
+            f.MaskedTextBoxnchoraf.Text = "10:45"
+            f.DateTimePickerfcitanueva.Value = dia
+            f.Buttonncgua.PerformClick()
+            f.MaskedTextBoxnchora.Text = "15:00"
+            f.MaskedTextBoxnchoraf.Text = "15:30"
+            f.Buttonncgua.PerformClick()
+            Assert.Equal({"La hora tiene que ir en franjas de 15 minutos", "Cita añadida con éxito", "La hora NO esta disponible", "La hora NO esta disponible"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DisponibilidadSeAñadeYNoSeSolapa()
+        Dim dia = Date.Today.AddDays(400)
+        Using f As New DisponibilidadCitas, m As New Mensajes
+            f.Show()
+            f.DateTimePickerDCTHASTA.Value = dia.AddDays(2)
+            f.DateTimePickerDCTDESDE.Value = dia
+            f.MaskedTextBoxdcthi.Text = "08:00"
+            f.MaskedTextBoxdcthf.Text = "12:00"
+            Lanzar(f.PictureBox3PREP, "OnClick", EventArgs.Empty)
+            f.DateTimePickerDCTHASTA.Value = dia.AddDays(1)
+            Lanzar(f.PictureBox3PREP, "OnClick", EventArgs.Empty)
+            Dim d = Ejecutar("PRIVAVIA", "SELECT DCTFECHAINICIO, DCTFECHAFIN FROM DISPONIBILIDADCITAS WHERE DCTHORAFIN = '12:00'")
+            Assert.Equal(1, d.Rows.Count)
+            Assert.Equal({dia, dia.AddDays(2)}, {CDate(d.Rows(0)(0)), CDate(d.Rows(0)(1))})
+            Assert.Contains(CType(f.DataGridViewDCT.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("DCTHORAFIN").ToString() = "12:00")
+            Assert.Equal({"Esta disponibilidad interfiere con otra ya puesta o esta repetida"}, m.Textos.ToArray())
+        End Using
+        Using g As New GestionDisponibilidad
+            g.Show()
+            g.MonthCalendar1.SetSelectionRange(#12/1/2025#, #12/4/2025#)
+            g.Button2.PerformClick()
+            Assert.Equal("04/12/2025", g.Label2.Text)
+            g.CheckBox1Disp.Checked = True : g.CheckBox2Disp.Checked = True : g.CheckBox3Disp.Checked = True
+            Lanzar(g.PictureBox1vp, "OnClick", EventArgs.Empty)
+            Assert.Equal({False, False, False, True}, {g.CheckBox1Disp.Checked, g.CheckBox2Disp.Checked, g.CheckBox3Disp.Checked, g.CheckBox4Disp.Checked})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AgendaAntiguaAceptaYRechazaAnticipos()
+        Ejecutar("PRIVAVIA", "INSERT INTO AGENDA (IDAGENDA, TRABAJADOR, PARAQUIEN, PAPELESPAROBSERVA, ANTICIPOCANTIDAD, ANTICIPOENTREGADO, citacerrada, ANTICIPOACEPTADO, ANTICIPORECHAZADO) VALUES
+            ('7071', 'Anticipo uno P7', 'Anticipo', 'Anticipo', '100', 'N', 'N', 'N', 'N'), ('7072', 'Anticipo dos P7', 'Anticipo', 'Anticipo', '50', 'N', 'N', 'N', 'N')")
+        Using f As New VerCitas, m As New Mensajes
+            f.Show()
+            Lanzar(f.CheckBox3, "OnClick", EventArgs.Empty)
+            For Each id In {"7071", "7072"}
+                Dim fila = f.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("IDAGENDA").Value.ToString() = id)
+                Celda(f.DataGridView1, "OnCellContentDoubleClick", fila, 2)
+                Dim d = BelteLio.My.MyProject.Forms.DatosCita
+                Assert.True(d.Visible)
+                Assert.Equal(id, d.LabelID.Text)
+                If id = "7071" Then d.Button1.PerformClick() Else d.Button2.PerformClick()
+            Next
+            Dim a = Ejecutar("PRIVAVIA", "SELECT IDAGENDA, ANTICIPOACEPTADO, ANTICIPORECHAZADO FROM AGENDA WHERE IDAGENDA IN ('7071', '7072') ORDER BY IDAGENDA")
+            Assert.Equal({"7071SN", "7072NS"}, a.Rows.Cast(Of DataRow).Select(Function(r) String.Concat(r.ItemArray)).ToArray())
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AltaClienteSGMDaDeAltaAlClienteYSuResponsable()
+        Ejecutar("PRIVAVIA", "INSERT INTO SGMCLIENTES (Id, idcliente, empresa, centro) VALUES (7000, 7000, '9', '9');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 7081, '1', 'Cliente SGM P7', 'N');
+            INSERT INTO no3001.dbo.contacencli (coclcempresa, coclccentro, coclcliente, coclcentrocliente, coclnumcont, coclnombre) VALUES ('1', '1', '7081', '1', '1', 'Jefe P7')")
+        Dim siguiente = CInt(Ejecutar("PRIVAVIA", "SELECT MAX(Id) FROM SGMCLIENTES").Rows(0)(0)) + 1
+        Using f As New AltaClienteSGM, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox11.Text = "7081"
+            Lanzar(f.PictureBox3, "OnClick", EventArgs.Empty)
+            f.TextBox1.Text = "sgm@p7.test"
+            f.TextBox5.Text = "Responsable P7"
+            Lanzar(f.PictureBox3, "OnClick", EventArgs.Empty)
+            Lanzar(f.PictureBox3, "OnClick", EventArgs.Empty)
+            Dim s = Ejecutar("PRIVAVIA", "SELECT Id, empresa, centro, USUARIO FROM SGMCLIENTES WHERE idcliente = 7081")
+            Assert.Equal({CStr(siguiente), "1", "1", "admin"}, s.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Dim c = Ejecutar("PRIVAVIA", "SELECT coclnombre, coclcargo, coclnumcont, coclcentrocliente FROM no3001.dbo.contacencli WHERE coclcliente = '7081' AND coclemail = 'sgm@p7.test'")
+            Assert.Equal({"Responsable P7", "RESPONSABLE SGM", "2", "1"}, c.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"Falta poner el correo del responsable SGM", "Se va a dar de alta al cliente ", "EL cliente  ya existe"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlDeUsuariosDaDeAltaUnUsuario()
+        Using f As New ControlDeUsuarios, m As New Mensajes
+            f.Show()
+            f.TextBox3CDEM.Text = "7090"
+            f.TextBox11CDEM.Text = "usuario p7b"
+            f.TextBox1CDEM.Text = "clave7"
+            f.TextBox2CDEM.Text = "u@p7.test"
+            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+            f.ComboBox1CDEM.SelectedItem = "Nivel 5 (Administracion)"
+            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+            Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, Pass, correo, autorizado, SYDANIA, grado FROM EMPLEADO WHERE NOMBRE = 'usuario p7b'")
+            Assert.Equal({"5", "clave7", "u@p7.test", "N", "7090", "3"}, u.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()).ToArray())
+            Assert.Contains(CType(f.DataGridView3CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("NOMBRE").ToString() = "usuario p7b")
+            Assert.Equal({"Nivel de acceso no seleccionado", "Usuario añadido con exito"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CoordinadoresAsignaUnClienteAlCoordinador()
+        Dim empresa = AsignacionVariables.valorEmpresa
+        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado) VALUES (7701, 'Coord P7', 'x', '2', 'PISOS', 'S');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7079, '1', 'Cliente coord P7', 'N');
+            INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '7079', 1, '1', 'Sub coord P7', 'N')")
+        Try
+            Using f As New ControlCoordinadores, m As New Mensajes
+                f.Show()
+                f.ComboBoxEmpCoo.SelectedItem = "OUTSOURCING"
+                Dim c = f.DataGridViewCoo.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Nombre").Value.ToString() = "Coord P7")
+                f.DataGridViewCoo.CurrentCell = c.Cells(1)
+                Lanzar(f.DataGridViewCoo, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, c.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+                f.DataGridViewcoocli.ClearSelection()
+                f.DataGridViewcoocli.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("CLCODIGO").Value.ToString() = "7079").Selected = True
+                Lanzar(f.PictureBox2, "OnClick", EventArgs.Empty)
+                Dim a = Ejecutar("PRIVAVIA", "SELECT CACIDCLIENTE, CACIDSUBCLIENTE, CACEMPRESA, CACCENTRO FROM CLIASIGCOORDINADOR WHERE CACIDEMPLEADO = '7701'")
+                Assert.Equal({"7079", "1", "3", "1"}, a.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+                Assert.DoesNotContain(CType(f.DataGridViewcoocli.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("CLCODIGO").ToString() = "7079")
+                Assert.Empty(m.Textos)
+            End Using
+        Finally
+            AsignacionVariables.valorEmpresa = empresa
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConfigClienteCargaLosSubclientesYGuardaUnCambio()
+        Ejecutar("PRIVAVIA", "INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7080, '1', 'Cliente config P7', 'N');
+            INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '7080', 1, '1', 'Sub config P7', 'N'), (3, '7080', 2, '1', 'Sub bloqueado P7', 'S')")
+        Using f As New ConfigCliente, m As New Mensajes
+            f.Show()
+            f.ComboBox4empcu.SelectedItem = "OUTSOURCING"
+            f.ComboBoxcentcu.Text = "Madrid"
+            f.ButBuscCF.PerformClick()
+            f.Button1.PerformClick()
+            f.TextBox11NPI.Text = "7080"
+            f.Button1.PerformClick()
+            f.ButBuscCF.PerformClick()
+            Assert.Equal({"No se ha puesto cliente", "Operación finalizada"}, m.Textos.Take(2).ToArray())
+            Dim r = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal("Sub config P7", r.Cells("cclnombre").Value)
+            r.Cells("CFCMAXHORSEMANA").Value = 40
+            Dim c = Ejecutar("PRIVAVIA", "SELECT CFCIDSUBCLIENTE, CFCEMPRESA, CFCCENTRO, CFCMAXHORSEMANA FROM CONFIGCLIENTEV2 WHERE CFCIDCLIENTE = '7080'")
+            Assert.Equal(1, c.Rows.Count)
+            Assert.Equal({"1", "3", "1", "40"}, c.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LeyendaAñadeUnaSiglaYRechazaRepetidasOMezcladas()
+        Using f As New LeyendaExcel, m As New Mensajes
+            f.Show()
+            f.PanelColor.BackColor = Drawing.Color.FromArgb(10, 20, 30)
+            f.TextBoxLSIG.Text = "P7X"
+            f.TextBoxLdes.Text = "Sigla P7"
+            f.CheckBoxLHo.Checked = True
+            f.CheckBoxLHA.Checked = True
+            Lanzar(f.PictureBox3PREP, "OnClick", EventArgs.Empty)
+            f.CheckBoxLHA.Checked = False
+            Lanzar(f.PictureBox3PREP, "OnClick", EventArgs.Empty)
+            Lanzar(f.PictureBox3PREP, "OnClick", EventArgs.Empty)
+            Dim l = Ejecutar("PRIVAVIA", "SELECT CULYDESCRIPCION, CULYRGB1, CULYRGB2, CULYRGB3, CULYCONTHOR, CULYCONTHABITA FROM CUADRANTELEYENDA WHERE CULYNOMBRE = 'P7X'")
+            Assert.Equal(1, l.Rows.Count)
+            Assert.Equal({"Sigla P7", "10", "20", "30", "1", "0"}, l.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"No puede ser horas y habitaciones a la vez", "No se puede repetir las siglas"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModificacionesDetectadasSeAbreDelMenuYMarcaLaNovacion()
+        Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION, MODIFICACION) VALUES (7000, 1, 'Inicial P7');
+            INSERT INTO RESTAURACION (Id, IDCLIENTE, DOBLA, CONTRATO, TIPOCONTRATO, LETRACONTRATO, empresa, centro, horas, HORAS2, OKNOVACION, fechainicio, TRABAJADOR) VALUES (70791, '7079', 'N', 70791, 'diario de contrato', 'D', '1', '1', 4, 6, 'N', @d, 'Novacion P7');
+            INSERT INTO no3001.dbo.contra (ctcontrato, cttrabajador, ctempresa, ctcentro, ctfechaini, ctfechafinprev, cthorassemana) VALUES ('70791', '70791', '1', '1', @d, @d, '20')", "@d", Date.Today)
+        Dim empresa = AsignacionVariables.valorEmpresa, centro = AsignacionVariables.valorCentro
+        Try
+            Using menu As New MDIMenu, m As New Mensajes
+                menu.Show()
+                Dim f = AbrirDelMenu(Of Modificacionesdetectadas)(menu, "DiferenciasToolStripMenuItem")
+                f.ComboBox5MODDT.SelectedItem = "Madrid"
+                f.DateTimePickerMD1.Value = Date.Today
+                f.DateTimePickerMD2.Value = Date.Today
+                f.CheckBox3MODDT.Checked = True
+                f.CheckBox4MODDT.Checked = False
+                f.Button6MODDT.PerformClick()
+                Dim fila = f.DataGridView1MODDT.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("id").Value.ToString() = "70791")
+                Assert.Equal(2D, CDec(fila.Cells("Diferencia").Value))
+                Dim siguiente = CInt(Ejecutar("PRIVAVIA", "SELECT MAX(IDMODIFICACION) FROM MODIFPETICIONES").Rows(0)(0)) + 1
+                Celda(f.DataGridView1MODDT, "OnCellClick", fila)
+                Assert.Equal("S", Ejecutar("PRIVAVIA", "SELECT OKNOVACION FROM RESTAURACION WHERE Id = 70791").Rows(0)(0))
+                Assert.Equal({CStr(siguiente), "HACER NOVACION", "admin"}, Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION, MODIFICACION, USUARIO FROM MODIFPETICIONES WHERE IDPETICION = 70791").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+                Assert.Empty(m.Textos)
+            End Using
+        Finally
+            AsignacionVariables.valorEmpresa = empresa : AsignacionVariables.valorCentro = centro
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ListasDeControlBuscanSinErrores()
+        Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION, MODIFICACION, USUARIO, FECHAMOD) VALUES (7090, 7090, 'Cambio de hora P7', 'admin', GETDATE())")
+        Using menu As New MDIMenu, m As New Mensajes
+            menu.Show()
+            AbrirDelMenu(Of ControlPedidosAño)(menu, "PresenciasPorAñosToolStripMenuItem").Button1.PerformClick()
+            Using c As New ControlModificaciones
+                c.Show()
+                c.Button1.PerformClick()
+                c.TextBoxPet.Text = "7090"
+                c.Button1.PerformClick()
+                Assert.Equal("Cambio de hora P7", CType(c.DataGridView1.DataSource, DataTable).Rows(0)("MODIFICACION"))
+            End Using
+            Using p As New ControlPedidos : p.Show() : p.Button1.PerformClick() : End Using
+            Using a As New Controlanual : a.Show() : a.Button1u.PerformClick() : End Using
+            Using a As New Auditoria : a.Show() : a.Button1.PerformClick() : End Using
+            Using c As New ControlPresenciasComparavb : c.Show() : End Using
+            Using c As New controlComparacion : c.Show() : Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty) : End Using
+            Assert.Equal({"Falta el nº de petición o el texto en la obervación"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PresupuestoSumaLosSalariosYLasVacaciones()
+        Using f As New Presupuestos, m As New Mensajes
+            f.Show()
+            f.TBSalario.Text = "1000"
+            f.TBpluses.Text = "100"
+            f.TBVSalario.Text = "50"
+            Assert.Equal(1150D.ToString("C"), f.LBLSumSalarios.Text)
+            f.CheckBoxVacaciones.Checked = True
+            Assert.Equal((1150D / 11).ToString("C"), f.LblVacaciones.Text)
+            Assert.Equal((1150D + 1150D / 11).ToString("C"), f.LblSalarioVacaciones.Text)
+            f.TBpluses.Text = "abc"
+            Assert.Equal({"Debe indicar un numero valido"}, m.Textos.ToArray())
+        End Using
+    End Sub
 End Class
 
 ''' <summary>Closes the program's own dialogs named when they open (as a user would) and keeps their names.</summary>
