@@ -216,14 +216,21 @@ Public Class Tx
     End Function
 
     ' ---------------------------------------------------------------- queries
+    ' The CTEs emitted so far, so that a PIVOT over a CTE can probe its columns.
+    Dim withSoFar As String = ""
+
     Public Function WithClause(w As WithCtesAndXmlNamespaces) As String
         If w Is Nothing Then Return ""
         For Each c In w.CommonTableExpressions
             ctes.Add(c.ExpressionName.Value)
         Next
-        Return "WITH RECURSIVE " & String.Join(", ", w.CommonTableExpressions.Select(
-            Function(c) Q(c.ExpressionName.Value) & If(c.Columns.Count > 0, "(" & String.Join(", ", c.Columns.Select(Function(x) Q(x.Value))) & ")", "") &
-                " AS (" & Emit(c.QueryExpression) & ")")) & " "
+        Dim parts As New List(Of String)
+        For Each c In w.CommonTableExpressions
+            parts.Add(Q(c.ExpressionName.Value) & If(c.Columns.Count > 0, "(" & String.Join(", ", c.Columns.Select(Function(x) Q(x.Value))) & ")", "") &
+                " AS (" & Emit(c.QueryExpression) & ")")
+            withSoFar = "WITH RECURSIVE " & String.Join(", ", parts) & " "
+        Next
+        Return withSoFar
     End Function
 
     Sub RegisterApplies(tr As TableReference)
@@ -332,7 +339,7 @@ Public Class Tx
         Dim agg = p.AggregateFunctionIdentifier.Identifiers.Last().Value
         Dim valCol = p.ValueColumns(0).MultiPartIdentifier.Identifiers.Last().Value
         Dim pivCol = p.PivotColumn.MultiPartIdentifier.Identifiers.Last().Value
-        Dim cols = Ses.ProbeColumns("SELECT * FROM " & src, Me)
+        Dim cols = Ses.ProbeColumns(withSoFar & "SELECT * FROM " & src, Me)
         Dim group = cols.Where(Function(c) Not c.Equals(valCol, StringComparison.OrdinalIgnoreCase) AndAlso Not c.Equals(pivCol, StringComparison.OrdinalIgnoreCase)).Select(Function(c) Q(c)).ToList()
         Dim items = p.InColumns.Select(Function(v)
                                            Dim lit = "'" & v.Value.Replace("'", "''") & "'"

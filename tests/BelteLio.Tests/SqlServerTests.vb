@@ -196,6 +196,7 @@ Public Class SqlServerTests
             Dim p = Tabla(cn, "SELECT t, [1] AS Mes1, [2] AS Mes2 FROM (SELECT t, m, n FROM #w) s PIVOT (SUM(n) FOR m IN ([1], [2])) pv ORDER BY t")
             Assert.Equal({CObj("a"), 5, 4}, p.Rows(0).ItemArray)
             Assert.Equal({CObj("b"), DBNull.Value, 5}, p.Rows(1).ItemArray)
+            Assert.Equal(5, Valor(cn, "WITH d AS (SELECT t, m, n FROM #w), pv AS (SELECT * FROM d PIVOT (SUM(n) FOR m IN ([1], [2])) x) SELECT [1] FROM pv WHERE t = 'a'"))
             Assert.Equal("a:4,b:5", String.Join(",", Tabla(cn, "SELECT DISTINCT x.t, u.mayor FROM #w x OUTER APPLY (SELECT TOP 1 y.n AS mayor FROM #w y WHERE y.t = x.t ORDER BY y.n DESC) u ORDER BY x.t").Rows.Cast(Of DataRow).Select(Function(r) r(0) & ":" & r(1))))
             Assert.Equal("2, 3, 4", Valor(cn, "SELECT STUFF((SELECT ', ' + CAST(n AS varchar) FROM #w WHERE t = 'a' ORDER BY n FOR XML PATH('')), 1, 2, '')"))
             Dim fichero = IO.Path.GetTempFileName()
