@@ -100,4 +100,28 @@ Public Class P1Tests
         Dim impresas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@'")
         Assert.Equal({9301}, impresas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub VerPeticionesETTListaLasPeticionesDelCentroYSoloConCanceladasLasCanceladas()
+        Dim dia = New Date(2031, 4, 9)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, IDCLIENTE, CLIENTE, ESTADO, IDDPTO, TRABAJADOR, TIPOCONTRATO, FECHAFIN, CONFIRMADO, RESUELTA, MODIFICADA, CONTABILIZADA) VALUES " &
+                         "(9401, 9401, 9401, '1', '1', @d, 9401, 'ABIERTA P1', NULL, '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), (9402, 9402, 9402, '1', '1', @d, 9401, 'CANCELADA P1', 'C', '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), " &
+                         "(9403, 9403, 9403, '1', '19', @d, 9401, 'OTRO CENTRO P1', NULL, '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N')", "@d", dia)
+        Using m As New Mensajes
+            Dim f = Abrir(Of VerPeticionesETT)("ToolStripMenuItem1")
+            Try
+                f.ComboBox2VPETT.Text = "Madrid"
+                f.DateTimePicker1VPETT.Value = dia : f.DateTimePicker2VPETT.Value = dia
+                f.Button1VPETT.PerformClick()
+                Dim ids = Function() f.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).ToArray()
+                Assert.Equal({9401}, ids())
+                f.CheckBoxcancel.Checked = True
+                f.Button1VPETT.PerformClick()
+                Assert.Equal({9401, 9402}, ids())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
 End Class
