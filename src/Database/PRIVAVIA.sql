@@ -819,8 +819,8 @@ CREATE TABLE [dbo].[FIRMAS] (
 GO
 
 CREATE TABLE [dbo].[FIRMASPARAACTUALIZAR] (
-    [centro] nvarchar(255) NULL,
-    [empresa] nvarchar(255) NULL,
+    [CENTRO] nvarchar(255) NULL,
+    [EMPRESA] nvarchar(255) NULL,
     [FECHA] datetime NULL,
     [HORANUEVAE] time NULL,
     [HORANUEVAS] time NULL,
