@@ -121,7 +121,7 @@ Public Class diascotizados
 
 
         End If
-        DataGridViewdiastra.DataSource = ""
+        DataGridViewdiastra.DataSource = Nothing
 
         Dim sql003 As Object
 
