@@ -193,4 +193,329 @@ Public Class P4Tests
             Assert.Equal("2:250", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
         End Using
     End Sub
+    Private Shared Sub Turno(id As Integer, inicio As Date, Optional cliente As Integer = 94100, Optional horas As Decimal = 0, Optional horas2 As Decimal = 0)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDDPTO, BBDD, PARTEOK, HORAS, HORAS2) VALUES (@id, 'T' + CONVERT(varchar, @id), '1', '1', @d, @d, 'DIARIO DE CONTRATO', @cli, 'CLI P4', 'SUB P4', 9410, 'CAMARERO', 1, 'no3001', 'S', @h, @h2)",
+                         "@id", id, "@d", inicio, "@cli", cliente, "@h", horas, "@h2", horas2)
+    End Sub
+
+    <Fact>
+    Public Sub BuscarTrabajadorV2ListaLosFijosDiscontinuosLibresYLoPasaALaPeticion()
+        Dim hoy = Date.Today
+        For Each id In {940100, 940101}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trnumss, trfijodiscontinuo, trcodigo) VALUES (@id, @n, '1', '1', @ss, 'S', @id)", "@id", id, "@n", "LIBRE P4 " & id, "@ss", "28" & id)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttrabajador, ctfechaini, ctfechafinprev) VALUES (@id, 1, 1, @id, @d, @d)", "@id", id, "@d", hoy.AddDays(-40))
+            For d = -30 To -28
+                Turno(id, hoy.AddDays(d))
+            Next
+        Next
+        Turno(940101, hoy.AddDays(10))
+        AsignacionVariables.CliTraMensual = "94100"
+        AsignacionVariables.CatTraMensual = "9410"
+        AsignacionVariables.finiTraMensual = hoy.AddDays(10)
+        AsignacionVariables.ffinTraMensual = hoy.AddDays(10)
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.v2iddpto = "1"
+        AsignacionVariables.Cadena1 = ""
+        Using f As New BuscarTrabajadorV2
+            f.Show()
+            f.TextBox1BTLIB.Text = "3"
+            Pulsar(f.PictureBox2BTLIB)
+            Assert.Equal("940100:3", String.Join(",", f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & ":" & r.Cells(6).Value)))
+            f.DataGridView1BTLIB.Rows(0).Selected = True
+            Pulsar(f.PictureBoxasignar)
+        End Using
+        Assert.Equal("940100", BelteLio.My.MyProject.Forms.PonTrabajadorMensual.TextBox1ptm.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorPCAsignaElTrabajadorALaPeticion()
+        Trabajador(940110, "PC P4 ASIGNABLE ZZQ", nif:="94011000P")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDTRABAJADOR, RESUELTA, CONFIRMADO) VALUES (94110, '1', '2031-04-02 09:00', '2031-04-02 15:00', 'DIARIO DE CONTRATO', 0, 'S', 'S')")
+        AsignacionVariables.VatIDPC = "94110"
+        AsignacionVariables.Resfechaini = "02/04/2031 9:00:00"
+        AsignacionVariables.Reshorafin = "02/04/2031 15:00:00"
+        AsignacionVariables.Resfechafin = "02/04/2031 15:00:00"
+        Using f As New PonTrabajadorPC, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox1.Text = "ASIGNABLE ZZQ"
+            Assert.Equal(1, f.ListBox1.Items.Count)
+            f.ListBox1.SelectedIndex = 0
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+            Assert.Equal({"SE VA A ASIGNAR A  PC P4 ASIGNABLE ZZQ A ESTA PETICION"}, m.Textos.ToArray())
+        End Using
+        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, LTRIM(TRABAJADOR), RESUELTA, CONFIRMADO, DNI FROM RESTAURACION WHERE Id = 94110").Rows(0)
+        Assert.Equal("940110|PC P4 ASIGNABLE ZZQ|N|N|94011000P", String.Join("|", r.ItemArray))
+        Assert.Equal("00940110", AsignacionVariables.SYDANIATraPC)
+    End Sub
+
+    <Fact>
+    Public Sub TrabajadoresHorasSumaPrevistasYRealesPorCliente()
+        Trabajador(940120, "HORAS P4 TRABAJADOR")
+        Turno(940120, New Date(2031, 5, 3), 94120, 6, 5.5D)
+        Turno(940120, New Date(2031, 5, 4), 94120, 4, 4)
+        Turno(940120, New Date(2031, 5, 4), 94121, 8, 7)
+        Turno(940120, New Date(2031, 6, 4), 94120, 8, 8)
+        Using f As New TrabajadoresHoras
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.DateTimePicker2.Value = New Date(2031, 5, 31)
+            f.DateTimePicker1.Value = New Date(2031, 5, 1)
+            f.TextBox2.Text = "940120"
+            f.TextBox11.Text = "94120"
+            f.Button2.PerformClick()
+            Assert.Equal("1", f.Label6.Text)
+            Assert.Equal({10D, 9.5D}, {CDec(f.DataGridViewPetMad1.Rows(0).Cells(6).Value), CDec(f.DataGridViewPetMad1.Rows(0).Cells(7).Value)})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrabajadoresBajaListaBajasAbiertasODesdeUnaFecha()
+        Trabajador(940140, "BAJA P4 TRABAJADOR")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94140, 'CLIENTE BAJA P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 94140, 1, 'SUB BAJA P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO tipoco (tocodigo, tonombre) VALUES (94140, 'ENFERMEDAD P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, cttrabajador, ctfechaini, ctfechafinreal) VALUES (940141, 1, 1, 94140, 1, 940140, '2031-01-01', NULL), (940142, 1, 1, 94140, 1, 940140, '2030-01-01', '2030-12-31')")
+        Entorno.Ejecutar("no3001", "INSERT INTO varilt (viempresa, vicentro, vicontrato, vitrabajador, vitipoco, vifinicio, viffinal) VALUES (1, 1, 940141, 940140, 94140, '2031-02-01', NULL), (1, 1, 940141, 940140, 94140, '2031-01-10', '2031-01-20'), (1, 1, 940142, 940140, 94140, '2030-06-01', NULL)")
+        Using f As New TrabajadoresBaja
+            f.Show()
+            f.ComboBox4empcub.SelectedItem = "ETT"
+            f.ComboBoxcentcub.Text = "Madrid"
+            f.TextBox1VPETTacb.Text = "940140"
+            f.Button1VPETT.PerformClick()
+            Dim inicios = Function() String.Join(",", f.DataGridViewtracurb.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDate(r.Cells("Inicio").Value).ToString("yyyy-MM-dd")))
+            Assert.Equal("2031-02-01", inicios())
+            f.CheckBoxbajasabiertas.Checked = False
+            f.DateTimePickerba.Value = New Date(2030, 5, 1)
+            f.Button1VPETT.PerformClick()
+            Assert.Equal("2030-06-01,2031-01-10,2031-02-01", inicios())
+            Assert.Equal("3", f.Labelconttrab.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ErteListaLosQueSalenYLosQueEntran()
+        Entorno.Ejecutar("no3001", "INSERT INTO suspension (suspempresa, suspcentro, susptrabajador, sustipoinactividad) VALUES ('1', '1', 940150, 'V'), ('1', '1', 940151, 'W'), ('1', '99', 940152, 'V')")
+        For Each id In {940150, 940151, 940152}
+            Turno(id, New Date(2031, 7, 2), horas:=4)
+            Turno(id, New Date(2031, 7, 9), horas:=4)
+        Next
+        Turno(940150, New Date(2031, 8, 9), horas:=4)
+        Using f As New ERTE
+            f.Show()
+            f.DateTimePicker2.Value = New Date(2031, 7, 31)
+            f.DateTimePicker1.Value = New Date(2031, 7, 1)
+            f.Button1.PerformClick()
+            Dim filas = Function(g As DataGridView) String.Join(",", g.Rows.Cast(Of DataGridViewRow).Where(Function(r) CInt(r.Cells(1).Value) >= 940150 AndAlso CInt(r.Cells(1).Value) <= 940152).
+                Select(Function(r) r.Cells(1).Value & ":" & CDate(r.Cells(3).Value).Day & "-" & CDate(r.Cells(4).Value).Day))
+            Assert.Equal("940150:2-9", filas(f.DataGridView1))
+            Assert.Equal("940151:2-9", filas(f.DataGridView2))
+        End Using
+    End Sub
+    Private Shared Sub Tecla(c As Control, k As Char)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {New KeyPressEventArgs(k)})
+    End Sub
+
+    <Fact>
+    Public Sub NocturnidadSeAnadeAlClienteYSeElimina()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94160, 'CLIENTE NOCHE P4', 'N')")
+        Using f As New Nocturnidades, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.ComboBox5.Text = "Madrid"
+            f.TextBox11.Text = "94160"
+            Tecla(f.TextBox11, ChrW(13))
+            Assert.Equal("CLIENTE NOCHE P4", f.TextBox8.Text)
+            f.ComboBox1.SelectedItem = "Todo caro (22:00 a 06:00) (2)"
+            f.Button1.PerformClick()
+            Assert.Equal("2", Entorno.Ejecutar("PRIVAVIA", "SELECT tipo FROM NOCTURNIDADES WHERE idcliente = 94160 AND empresa = '1' AND centro = '1'").Rows(0)(0))
+            Dim fila = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = 94160)
+            Assert.Equal("CLIENTE NOCHE P4|Todo caro (22:00 a 06:00) (2)", fila.Cells(1).Value & "|" & fila.Cells(5).Value)
+            f.DataGridView1.CurrentCell = fila.Cells(0)
+            f.Button3.PerformClick()
+            Assert.Equal({"Añadido con exito", "VA A ELIMINAR AL CLIENTE: 94160"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT tipo FROM NOCTURNIDADES WHERE idcliente = 94160").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub HorasDoblesCalculaLasHorasFestivasYGuardaSoloLasVerificadas()
+        For Each r In {({"94180", "24/12/2032", "17:30", "23:00", "8", "2"}), ({"94181", "25/12/2032", "10:30", "20:00", "9.5", "1"}), ({"94182", "26/12/2032", "10:00", "20:00", "10", "2"})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, HORAENTRADA2, HORASALIDA2, HORAS2, CONTROLPARTE, TIPOCONTRATO, IDDPTO, IDCLIENTE) VALUES (@id, @id, '1', '1', CONVERT(datetime, @f, 103), @e, @s, @h, @c, 'DIARIO DE CONTRATO', 1, 94180)",
+                             "@id", r(0), "@f", r(1), "@e", r(2), "@s", r(3), "@h", Decimal.Parse(r(4), Globalization.CultureInfo.InvariantCulture), "@c", r(5))
+        Next
+        Using f As New ControlHorasDobles, m As New Mensajes
+            f.Show()
+            f.ComboBoxañohd.Text = "2032"
+            f.TextBoxsolo.Text = "94180"
+            f.Button1.PerformClick()
+            Assert.Equal("94180:7.5:15.5,94181:7.5:17", String.Join(",", f.DataGridViewhd.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) CInt(r.Cells("ID").Value)).
+                Select(Function(r) r.Cells("ID").Value & ":" & CDec(r.Cells("HorasMas").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & ":" & CDec(r.Cells("total").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture))))
+            f.Button2.PerformClick()
+            Assert.Equal({"Acabado"}, m.Textos.ToArray())
+        End Using
+        Dim h = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAS2 FROM RESTAURACION WHERE IDCLIENTE = 94180 ORDER BY Id")
+        Assert.Equal({15.5D, 9.5D, 10D}, h.Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ModificarHorasCargaLaHojaYCorrigeLasFirmasDeSalida()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, EMPRESA, CENTRO, FECHAINICIO) VALUES (94190, 940190, '1', '1', '2031-10-05')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (IDPEDIDO, tipo, FECHA, HORAREAL) VALUES ('94190', 'Salida', '2031-10-05 18:00', '2031-10-05 18:03:27'), ('94190', 'Entrada', '2031-10-05 09:00', '2031-10-05 09:01:10')")
+        Using f As New ModificarHoras, m As New Mensajes
+            f.Show()
+            f.btnUpdate.PerformClick()
+            ' The sheet as btnLoadExcel leaves it (its OLE DB Excel driver does not run here).
+            Dim hoja = CType(GetType(ModificarHoras).GetField("dtExcel", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), DataTable)
+            For Each c In {"EMPRESA", "CENTRO", "IDTRABAJADOR", "HORANUEVAE", "HORANUEVAS"}
+                hoja.Columns.Add(c)
+            Next
+            hoja.Columns.Add("FECHA", GetType(Date))
+            hoja.Columns.Add("HORANUEVAE_TS", GetType(TimeSpan))
+            hoja.Columns.Add("HORANUEVAS_TS", GetType(TimeSpan))
+            hoja.Rows.Add("1", "1", "940190", Nothing, "17:55", New Date(2031, 10, 5), DBNull.Value, New TimeSpan(17, 55, 0))
+            f.btnUpdate.PerformClick()
+            Assert.Equal({"Primero debe cargar el archivo Excel.", "Actualización completada. Filas afectadas: 1"}, m.Textos.ToArray())
+        End Using
+        Dim h = Entorno.Ejecutar("PRIVAVIA", "SELECT tipo, HORAREAL FROM FIRMAS WHERE IDPEDIDO = '94190' ORDER BY tipo")
+        Assert.Equal(New TimeSpan(9, 1, 10), CDate(h.Rows(0)(1)).TimeOfDay)
+        Assert.Equal(New TimeSpan(17, 55, 27), CDate(h.Rows(1)(1)).TimeOfDay)
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR FROM FIRMASPARAACTUALIZAR WHERE IDTRABAJADOR = 940190").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AtrasosDelClienteConSusConceptosYDocumentosPagados()
+        Trabajador(940170, "ATRASOS P4 TRABAJADOR")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinreal) VALUES (940170, 1, 1, 94170, 940170, '2023-01-01', '2023-03-31')")
+        Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', '940170', 'R', 90900, 100), (1, '1', '940170', 'R', 90951, 50), (1, '1', '940170', 'N', 90952, 70)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSDOCUMENTOS (TIID, TINOMBRE) VALUES ('7', 'ATRASOS')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DOCUMENTOS (DSID, DSEMPRESA, DSCENTRO, DSESTADODOC, DSTIPODOC, DSDOCUMENTO, DSIDEMPLEADO, dsIDTRABAJADOR, DSNOMBREDOC) VALUES (94170, 1, 1, 'F', 7, 0x01, '1', 940170, 'ATRASOS P4.pdf')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEATRASOS (DATID, DATIDTRABAJADOR, DATIDCLIENTE, datiddocumento, datpagado, DATENTREGADOCLI, DATFECHAPAGO) VALUES (94170, 940170, '94170', '94170', 1, 0, '2031-09-10')")
+        Using f As New ControlAtrasos, m As New Mensajes
+            f.Show()
+            f.DateTimePickerath.Value = New Date(2031, 9, 30)
+            f.DateTimePickeratd.Value = New Date(2031, 9, 1)
+            f.Button1.PerformClick()
+            f.TextBoxNIFabuscar.Text = "94170"
+            f.Button1.PerformClick()
+            Assert.Equal({"No has puesto el DNI/NIE"}, m.Textos.ToArray())
+            Dim a = f.DataGridViewAtras.Rows(0)
+            Assert.Equal(1, f.DataGridViewAtras.Rows.Count)
+            Assert.Equal("940170|100|50|True", a.Cells("Trabajador").Value & "|" & CInt(a.Cells("Concepto90950").Value) & "|" & CInt(a.Cells("Concepto90943").Value) & "|" & IsDBNull(a.Cells("Concepto90952").Value))
+            Assert.Equal("ATRASOS P4.pdf|SI", f.DataGridViewformaAtrasos.Rows(0).Cells("Documento").Value & "|" & f.DataGridViewformaAtrasos.Rows(0).Cells("Pagado").Value)
+            f.CheckBoxatenviados.Checked = True
+            f.CheckBoxatsinenviar.Checked = False
+            f.Button1.PerformClick()
+            Assert.Equal("0", f.Labeltradocatra.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CfgDescansosAsignaYQuitaDescansosAlCliente()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (6, 1, 94230, 'CLI DESCANSO P4', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('6', '1', 94230, @d)", "@d", Date.Today)
+        Dim fila = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).SingleOrDefault(Function(r) CStr(r.Cells("clcodigo").Value) = "94230")
+        Using f As New CfgDescansos, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.ComboBoxPEmpD.SelectedItem = "RIARYS"
+            Pulsar(f.PictureBox2CCF)
+            f.DataGridViewCliDisp.ClearSelection()
+            Pulsar(f.PictureBox4)
+            fila(f.DataGridViewCliDisp).Selected = True
+            f.TextBoxNumDes.Text = "3"
+            Pulsar(f.PictureBox4)
+            Assert.Null(fila(f.DataGridViewCliDisp))
+            Assert.Equal("3", fila(f.DataGridDesAsig).Cells("DCNUMDESCANSOS").Value)
+            f.DataGridDesAsig.ClearSelection()
+            fila(f.DataGridDesAsig).Selected = True
+            Pulsar(f.PictureBox5)
+            Assert.NotNull(fila(f.DataGridViewCliDisp))
+            Assert.Equal({"No se ha seleccionado ningún cliente para asignar", "¿Seguro que quieres añadir los registros seleccionados con 3 descansos?", "Registros añadidos con exito",
+                          "¿Seguro que quieres eliminar los registros seleccionados?", "Registros eliminados con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT DCID FROM DESCANSOSCLIENTE WHERE DCIDCLIENTE = '94230'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ControlFestivosPasaElSubclienteAFestivosYLoDevuelve()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94240, 'CLI FESTIVO P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES (1, 1, 94240, 2, 'SALON P4', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CLIFESTIVOS (Id, empresa, centro, idcliente, idsubcliente, TIPOFESTIVO) VALUES (94240, '1', '19', 94241, '1', 'F')")
+        Dim fila = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).SingleOrDefault(Function(r) CStr(r.Cells("clcodigo").Value) = "94240")
+        Using f As New ControlFestivos
+            f.Show()
+            f.ComboBox6.SelectedItem = "ETT"
+            f.ComboBox5.SelectedItem = "Malaga"
+            fila(f.DataGridView1).Cells("Sel").Value = True
+            f.ComboBox1.Text = "D - Domingos"
+            f.CheckBoxmesvencido.Checked = True
+            Pulsar(f.PictureBox4)
+            Assert.Null(fila(f.DataGridView1))
+            Dim asignado = fila(f.DataGridView2)
+            Assert.Equal("2|D|1", asignado.Cells("cclcentrocliente").Value & "|" & asignado.Cells("TIPOFESTIVO").Value & "|" & asignado.Cells("MESANTERIOR").Value)
+            asignado.Cells("Del").Value = True
+            Pulsar(f.PictureBox5)
+            Assert.Null(fila(f.DataGridView2))
+            Assert.NotNull(fila(f.DataGridView1))
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT Id FROM CLIFESTIVOS WHERE idcliente = 94240").Rows.Count)
+    End Sub
+
+    ''' <summary>A fixed-discontinuous worker with a contract, as the inactivity and break screens search them.</summary>
+    Private Shared Sub FijoDiscontinuo(id As Integer, nombre As String)
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trnombre, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (@id, @n, 'ANE', '1', '1', 'S', @id)", "@id", id, "@n", nombre)
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (@id, 1, 1, 94250, @id, 9425, '2031-01-01')", "@id", id)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) SELECT 1, 1, 94250, 'CLI INACTIVIDAD P4' WHERE NOT EXISTS (SELECT 1 FROM clientes WHERE clcodigo = 94250)")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) SELECT 9425, 'CAMARERA P4' WHERE NOT EXISTS (SELECT 1 FROM catego WHERE cacodigo = 9425)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) SELECT 9425, 3 WHERE NOT EXISTS (SELECT 1 FROM EnlaceDptoCat WHERE IDCATEGORIA = 9425)")
+    End Sub
+
+    <Fact>
+    Public Sub InactividadGuardaElPeriodoConSuDocumento()
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "beltelio-p4")
+        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "fotos"))
+        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        AsignacionVariables.valorEmpresa = "1"
+        FijoDiscontinuo(940250, "INACTIVA P4 TRABAJADORA")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) VALUES (94250, 'P4')")
+        Using f As New Inactividad, m As New Mensajes
+            f.Show()
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox2ptm.Text = "INACTIVA P4"
+            Pulsar(f.PictureBox1vp)
+            Assert.Equal("1", f.Label1cantini.Text)
+            f.DataGridViewRPNPTM.CurrentCell = f.DataGridViewRPNPTM.Rows(0).Cells(0)
+            f.DataGridViewRPNPTM.Rows(0).Selected = True
+            f.TextBox1in.Text = "ESTUDIOS"
+            f.DateTimePicker2in.Value = New Date(2031, 11, 10)
+            f.DateTimePicker1in.Value = New Date(2031, 11, 3)
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"Inactividad enviada con exito"}, m.Textos.ToArray())
+        End Using
+        Dim nombre = "94025021INA0311203110112031"
+        Assert.Equal("03/11/2031|10/11/2031|ESTUDIOS", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT FIDESDE, FIHASTA, FICAUSA FROM FECHASASOCIADASTRA WHERE FIIDTRABAJADOR = '940250'").Rows(0).ItemArray))
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DATALENGTH(DSDOCUMENTO), DSTIPODOC FROM DOCUMENTOS WHERE DSNOMBREDOC = @n", "@n", nombre & ".pdf").Rows(0)
+        Assert.Equal(New IO.FileInfo(IO.Path.Combine(carpeta, "datos", "fotos", nombre & ".pdf")).Length, CLng(d(1)))
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT DDPTIPOESTADO FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id AND DDPIDTRABAJADOR = '940250'", "@id", d(0)).Rows.Count)
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT USUARIO FROM MODIFPETICIONES WHERE MODIFICACION = 'Añadida inactividad fechas de 940250'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DescansosMuestraLosPeriodosDelTrabajadorYPideLaCausa()
+        FijoDiscontinuo(940260, "DESCANSA P4 TRABAJADORA")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FECHASASOCIADASTRA (FIIDTRABAJADOR, FIEMPRESA, FIDESDE, FIHASTA, FICAUSA) VALUES ('940260', '1', '01/02/2031', '05/02/2031', 'VIAJE')")
+        Using f As New Descansos, m As New Mensajes
+            f.Show()
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox1ptm.Text = "940260"
+            Pulsar(f.PictureBox1vp)
+            Assert.Equal("DESCANSA P4 TRABAJADORA", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Single().Cells("elnombre").Value)
+            f.DataGridViewRPNPTM.CurrentCell = f.DataGridViewRPNPTM.Rows(0).Cells(0)
+            f.DataGridViewRPNPTM.Rows(0).Selected = True
+            GetType(DataGridView).GetMethod("OnRowHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridViewRPNPTM, {New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Assert.Equal("1", f.Label1cantini2.Text)
+            Assert.Equal("VIAJE", f.DataGridView1vpin.Rows(0).Cells(2).Value)
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"No has puesto la causa del descanso"}, m.Textos.ToArray())
+        End Using
+    End Sub
 End Class
