@@ -67,8 +67,8 @@ Public Class SubirPrecios
         inner join catego on ftcategoria = cacodigo 
         inner join concfact on ftconcfact = cfcodigo 
         left join privavia.dbo.RESTAURACION on ftempresa = empresa and  ftcliente = IDCLIENTE and ftcentro = centro
-        LEFT JOIN PRIVAVIA.DBO.CONTROLSUBIDAS ON utempresa = APEMPRESA and  utcliente = APCLIENTE and utcentro = APCENTRO
-		 and  utcencli = APSUBCLIENTE and utcategoria = APCATEGORIA AND utconcfact = APCONCEPFAC
+        LEFT JOIN PRIVAVIA.DBO.CONTROLSUBIDAS ON ftempresa = APEMPRESA and  ftcliente = APCLIENTE and ftcentro = APCENTRO
+		 and  ftcencli = APSUBCLIENTE and ftcategoria = APCATEGORIA AND ftconcfact = APCONCEPFAC
         where (clbloqueado is null or clbloqueado = 'N') and ( FECHAINICIO >= '" & Mid(DateTimePickercontfechaf.Value, 1, 10) & "')
         and clempresa = '" & Empresa & "' " & sqlcliobli & " " & sqlconve & " " & sqlconvelab & "
         order by clnombre,cclnombre,canombre,cfnombre"
