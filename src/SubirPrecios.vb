@@ -276,11 +276,11 @@ Public Class SubirPrecios
                 Dim cif As Decimal = CDec(Replace(row.Cells("ftvalor").Value, ".", ","))
                 Dim cpd As Decimal = CDec(Replace(row.Cells("Con_subida").Value, ".", ","))
                 Dim añoActual As Integer = Year(DateTimePickercontfechaf.Value)
-                ' APFECHAMOD is the first 16 characters of the current time in the current
-                ' culture's format. APANOSUBIDA is the year of the start-date picker, not the
+                ' APFECHAMOD is the current time as dd/MM/yyyy HH:mm, with a two-digit hour so the
+                ' server reads it before 10:00 too. APANOSUBIDA is the year of the start-date picker, not the
                 ' current year.
                 Dim comando13 As Object = "insert into PRIVAVIA.dbo.CONTROLSUBIDAS (APEMPRESA,APCENTRO,APCLIENTE,APSUBCLIENTE,APCATEGORIA,APCONCEPFAC,APFECHAMOD,APPRECIOANT,APPRECIONUEV,APUSUARIO,APTIPO,APANOSUBIDA,APCONVENIO,APCONVENIOLAB)
-            values ( @empresa, @centro, @cliente, @subcliente, @categoria, @concfact, '" & Mid(Date.Now, 1, 16) & "',@param1, @param2, " & IDEmpleado & ",
+            values ( @empresa, @centro, @cliente, @subcliente, @categoria, @concfact, '" & Format(Date.Now, "dd/MM/yyyy HH:mm") & "',@param1, @param2, " & IDEmpleado & ",
             'F', " & añoActual & ", @convenio, @conveniolab)"
                 Dim Sqlcmdexp3 As New SqlCommand(comando13, conn)
                 Dim adaptadorexp3 As New SqlDataAdapter(Sqlcmdexp3)

@@ -269,10 +269,9 @@ Public Class SubirPreciosN
             Dim fechafinicio As String = (Mid(DateTimePickersbi.Value, 1, 10))
             Dim fechaffin As String = (Mid(DateTimePickersp2.Value, 1, 10))
 
-            ' APFECHAMOD is the first 16 characters of the current date-time text, which is the
-            ' date plus hours and minutes in the current culture's format.
+            ' APFECHAMOD is the current date with hours and minutes as dd/MM/yyyy HH:mm.
             Dim sqlbtn = "insert into PRIVAVIA.dbo.CONTROLSUBIDAS (APEMPRESA,APCENTRO,APCLIENTE,APSUBCLIENTE,APCATEGORIA,APCONCEPFAC,APFECHAMOD,APPRECIOANT,APPRECIONUEV,APUSUARIO,APFECHAINI,APFECHAFIN,APTIPO,APANOSUBIDA,APCONVENIO,APCONVENIOLAB)
-            values ( @empresa, @centro, @cliente, @subcliente, @categoria, @concepfac, '" & Mid(Date.Now, 1, 16) & "',@param1, @param2, " & IDEmpleado & ",
+            values ( @empresa, @centro, @cliente, @subcliente, @categoria, @concepfac, '" & Format(Date.Now, "dd/MM/yyyy HH:mm") & "',@param1, @param2, " & IDEmpleado & ",
             '" & fechafinicio & "', '" & fechaffin & "', 'N', " & aniosubidan & ", @convenio, @conveniolab)"
 
             COMANDOpreciosn = New SqlClient.SqlCommand(sqlbtn, CONEXIONpreciosn)
