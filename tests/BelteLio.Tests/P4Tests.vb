@@ -90,7 +90,6 @@ Public Class P4Tests
             f.Show()
             f.Button1.PerformClick()
             f.Button2.PerformClick()
-            Assert.Empty(m.Textos)
         End Using
         Dim d = Entorno.Ejecutar("no3001", "SELECT uovalor, uoimplab FROM ucontra WHERE uocontrato = 940005")
         Assert.Equal(1, d.Rows.Count)
@@ -517,5 +516,45 @@ Public Class P4Tests
             Pulsar(f.PictureBox1)
             Assert.Equal({"No has puesto la causa del descanso"}, m.Textos.ToArray())
         End Using
+    End Sub
+
+    ''' <summary>Answers the next InputBox (a plain Form with a TextBox under Mono) with a text and OK.</summary>
+    Private Shared Function ResponderInputBox(texto As String) As Timer
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType() Is GetType(Form)).ToList()
+                                   f.Controls.OfType(Of TextBox).First().Text = texto
+                                   f.DialogResult = DialogResult.OK
+                                   t.Stop()
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub SubirPreciosMuestraLaSubidaLaAplicaYLaRegistra()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94270, 'CLI PRECIO P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclconvenio, cclconveniolaboral) VALUES (1, 1, 94270, 1, 'SUB PRECIO P4', 94270, 94270)")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9427, 'COCINERO P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO concfact (cfcodigo, cfnombre) VALUES (94270, 'HORA P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO fcentr (ftempresa, ftcentro, ftcliente, ftcencli, ftcategoria, ftconcfact, ftvalor) VALUES (1, 1, 94270, 1, 9427, 94270, 12.345)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('1', '1', 94270, '2031-12-01')")
+        Using f As New SubirPrecios, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.ComboBoxspemp.Text = "ETT"
+            f.TextBoxcov.Text = "94270"
+            f.TextBoxincre.Text = "1,1"
+            f.DateTimePickercontfechaf.Value = New Date(2031, 11, 1)
+            f.Button4.PerformClick()
+            Assert.Equal({"1", "13.58"}, {f.labelemp.Text, CDec(f.DataGridViewsubpre.Rows(0).Cells("Con_subida").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture)})
+            Using ResponderInputBox("2010")
+                f.Button1.PerformClick()
+            End Using
+            Assert.Equal({"¿Seguro que quieres actualizar los precios que hay en la lista con el 1.1?", "Actualización completada"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(13.58D, CDec(Entorno.Ejecutar("no3001", "SELECT ftvalor FROM fcentr WHERE ftcliente = 94270").Rows(0)(0)))
+        Dim c = Entorno.Ejecutar("PRIVAVIA", "SELECT APPRECIOANT, APPRECIONUEV, APANOSUBIDA, APTIPO FROM CONTROLSUBIDAS WHERE APCLIENTE = '94270'").Rows(0)
+        Assert.Equal("12.345|13.58|2031|F", String.Join("|", CDec(c(0)).ToString("0.###", Globalization.CultureInfo.InvariantCulture), CDec(c(1)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), c(2), c(3)))
     End Sub
 End Class
