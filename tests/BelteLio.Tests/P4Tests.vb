@@ -557,4 +557,27 @@ Public Class P4Tests
         Dim c = Entorno.Ejecutar("PRIVAVIA", "SELECT APPRECIOANT, APPRECIONUEV, APANOSUBIDA, APTIPO FROM CONTROLSUBIDAS WHERE APCLIENTE = '94270'").Rows(0)
         Assert.Equal("12.345|13.58|2031|F", String.Join("|", CDec(c(0)).ToString("0.###", Globalization.CultureInfo.InvariantCulture), CDec(c(1)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), c(2), c(3)))
     End Sub
+
+    <Fact>
+    Public Sub FicherosTC2EscribeLosNumerosDeSeguridadSocialDelCliente()
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "beltelio-p4")
+        IO.Directory.CreateDirectory(carpeta)
+        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94280, 'CLI TC2 P4'), (1, 1, 94281, 'CLI TC2 P4 B')")
+        For Each t In {({"940280", "281111111101", "94280"}), ({"940281", "282222222202", "94280"}), ({"940282", "283333333303", "94281"})}
+            Trabajador(CInt(t(0)), "TC2 P4 " & t(0), numss:=t(1))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, EMPRESA, CENTRO, IDCLIENTE, idsubcliente, TIPOCONTRATO, FECHAINICIO, FECHAFIN) VALUES (@id, '1', '1', @cli, '1', 'DIARIO DE CONTRATO', '2033-03-05', '2033-03-05')", "@id", t(0), "@cli", t(2))
+        Next
+        Using f As New FicherosTC2, m As New Mensajes
+            f.Show()
+            f.ComboBox1.SelectedItem = "1 ETT"
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.DateTimePicker2.Value = New Date(2033, 3, 31)
+            f.DateTimePicker1.Value = New Date(2033, 3, 1)
+            f.Button1.PerformClick()
+            Assert.Equal({"Ficheros generados con exito"}, m.Textos.ToArray())
+        End Using
+        Dim fichero = IO.Path.Combine(carpeta, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
+        Assert.Equal("28 1111111101" & Environment.NewLine & "28 2222222202" & Environment.NewLine, IO.File.ReadAllText(fichero))
+    End Sub
 End Class
