@@ -67,8 +67,8 @@ Public Class SubirPrecios
         inner join catego on ftcategoria = cacodigo 
         inner join concfact on ftconcfact = cfcodigo 
         left join privavia.dbo.RESTAURACION on ftempresa = empresa and  ftcliente = IDCLIENTE and ftcentro = centro
-        LEFT JOIN PRIVAVIA.DBO.CONTROLSUBIDAS ON utempresa = APEMPRESA and  utcliente = APCLIENTE and utcentro = APCENTRO
-		 and  utcencli = APSUBCLIENTE and utcategoria = APCATEGORIA AND utconcfact = APCONCEPFAC
+        LEFT JOIN PRIVAVIA.DBO.CONTROLSUBIDAS ON ftempresa = APEMPRESA and  ftcliente = APCLIENTE and ftcentro = APCENTRO
+		 and  ftcencli = APSUBCLIENTE and ftcategoria = APCATEGORIA AND ftconcfact = APCONCEPFAC
         where (clbloqueado is null or clbloqueado = 'N') and ( FECHAINICIO >= '" & Mid(DateTimePickercontfechaf.Value, 1, 10) & "')
         and clempresa = '" & Empresa & "' " & sqlcliobli & " " & sqlconve & " " & sqlconvelab & "
         order by clnombre,cclnombre,canombre,cfnombre"
@@ -276,11 +276,11 @@ Public Class SubirPrecios
                 Dim cif As Decimal = CDec(Replace(row.Cells("ftvalor").Value, ".", ","))
                 Dim cpd As Decimal = CDec(Replace(row.Cells("Con_subida").Value, ".", ","))
                 Dim añoActual As Integer = Year(DateTimePickercontfechaf.Value)
-                ' APFECHAMOD is the first 16 characters of the current time in the current
-                ' culture's format. APANOSUBIDA is the year of the start-date picker, not the
+                ' APFECHAMOD is the current time as dd/MM/yyyy HH:mm, with a two-digit hour so the
+                ' server reads it before 10:00 too. APANOSUBIDA is the year of the start-date picker, not the
                 ' current year.
                 Dim comando13 As Object = "insert into PRIVAVIA.dbo.CONTROLSUBIDAS (APEMPRESA,APCENTRO,APCLIENTE,APSUBCLIENTE,APCATEGORIA,APCONCEPFAC,APFECHAMOD,APPRECIOANT,APPRECIONUEV,APUSUARIO,APTIPO,APANOSUBIDA,APCONVENIO,APCONVENIOLAB)
-            values ( @empresa, @centro, @cliente, @subcliente, @categoria, @concfact, '" & Mid(Date.Now, 1, 16) & "',@param1, @param2, " & IDEmpleado & ",
+            values ( @empresa, @centro, @cliente, @subcliente, @categoria, @concfact, '" & Format(Date.Now, "dd/MM/yyyy HH:mm") & "',@param1, @param2, " & IDEmpleado & ",
             'F', " & añoActual & ", @convenio, @conveniolab)"
                 Dim Sqlcmdexp3 As New SqlCommand(comando13, conn)
                 Dim adaptadorexp3 As New SqlDataAdapter(Sqlcmdexp3)
