@@ -133,4 +133,15 @@ Public Class P6Tests
             Assert.Equal("llamar P6NOTA", f.DataGridView1.Rows(0).Cells("NOTA").Value)
         End Using
     End Sub
+    <Fact>
+    Public Sub VerImagenAGMuestraLaImagenDeLaTarea()
+        Dim png As New IO.MemoryStream
+        Call New Drawing.Bitmap(3, 2).Save(png, Drawing.Imaging.ImageFormat.Png)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDTIPO, agimagen) VALUES (99, @img)", "@img", png.ToArray())
+        IDParaImagenAg = CStr(Entorno.Ejecutar("PRIVAVIA", "SELECT MAX(AG2ID) FROM AGENDA2 WHERE AG2IDTIPO = 99").Rows(0)(0))
+        Using f As New VerImagenAG
+            f.Show()
+            Assert.Equal(3, f.PictureBoxverimgag.BackgroundImage.Width)
+        End Using
+    End Sub
 End Class
