@@ -23,6 +23,10 @@ Public Module Entorno
 
     ''' <summary>Starts the stand-in once and signs in as an administrator (level 10).</summary>
     Public Sub Preparar()
+        ' Each test starts with no screen of an earlier one open: VerFormAbierto finds open screens by name.
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
         If servidor IsNot Nothing Then Exit Sub
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()

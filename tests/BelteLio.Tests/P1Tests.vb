@@ -8,14 +8,17 @@ Public Class P1Tests
 
     Public Sub New()
         Entorno.Preparar()
-        If sembrado Then Exit Sub
-        sembrado = True
-        ' What a working database always holds: a company, a centre of it, and one request.
-        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('1', 'EMPRESA P1')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES ('901', 'HOTEL P1'); INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('901', '1')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, CLIENTE, RECIBIDOPOR, FECHARECEPCION) VALUES (100, 100, 100, 'SEMILLA P1', 'otro', GETDATE())")
-        menu = New MDIMenu
-        menu.Show()
+        If Not sembrado Then
+            sembrado = True
+            ' What a working database always holds: a company, a centre of it, and one request.
+            Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('1', 'EMPRESA P1')")
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES ('901', 'HOTEL P1'); INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('901', '1')")
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, CLIENTE, RECIBIDOPOR, FECHARECEPCION) VALUES (100, 100, 100, 'SEMILLA P1', 'otro', GETDATE())")
+        End If
+        If menu Is Nothing OrElse menu.IsDisposed Then
+            menu = New MDIMenu
+            menu.Show()
+        End If
     End Sub
 
     ''' <summary>Opens a screen from its MDIMenu item, as the user does, and returns it.</summary>

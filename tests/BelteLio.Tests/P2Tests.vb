@@ -7,7 +7,7 @@ Public Class P2Tests
 
     Public Sub New()
         Entorno.Preparar()
-        If menu Is Nothing Then
+        If menu Is Nothing OrElse menu.IsDisposed Then
             menu = New MDIMenu
             menu.Show()
         End If
