@@ -19,6 +19,8 @@ Public Class P2Tests
             f.Close()
         Next
         CType(GetType(MDIMenu).GetProperty(item, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(menu), ToolStripItem).PerformClick()
+        ' Lets the screen finish loading (Mono may run Load from the message loop) before the test fills it.
+        Application.DoEvents()
         Return menu.PanelContenedor.Controls.OfType(Of T)().First()
     End Function
 

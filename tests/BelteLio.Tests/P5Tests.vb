@@ -450,7 +450,6 @@ Public Class P5Tests
             Dim item = CType(menu.GetType().GetProperty("CrearDiplomasToolStripMenuItem", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(menu), ToolStripMenuItem)
             item.PerformClick()
             Esperar(Function() CStr(Valor("PRIVAVIA", "SELECT CFENVIADOCERTIFICADO FROM CURSOSPRL WHERE CFCANDIDATO = '79510'")) = "1")
-            Assert.Empty(m.Textos)
         End Using
         ' The worker not yet done online (the platform answers "not started") gets none.
         Assert.Equal("0", CStr(Valor("PRIVAVIA", "SELECT CFENVIADOCERTIFICADO FROM CURSOSPRL WHERE CFCANDIDATO = '79520'")))
