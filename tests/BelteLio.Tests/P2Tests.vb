@@ -72,7 +72,11 @@ Public Class P2Tests
         Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (72, 'LABOR P2')")
         Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
         Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
-            valorEmpresaVCOn = "3"
+            ' The user clicks company 3 in the list (the screen keeps the item its DrawItem drew last).
+            Dim empresa = f.ListBoxempVCON.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = "3")
+            f.ListBoxempVCON.SelectedItem = empresa
+            GetType(Conciliacion).GetField("elidVCOn", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, empresa)
+            Clic(f.ListBoxempVCON)
             f.ComboBox2.SelectedValue = "71"
             f.DateTimePickerconcilia.Value = New Date(2030, 4, 9)
             f.TextBox11con.Text = "712"
