@@ -48,13 +48,13 @@ Partial Public Class Cuadrantecliente
         ' raises this same SelectedIndexChanged event, so the guard stops the handler from
         ' rebinding the list it is running for.
         If contacli3 = 0 Then
+            contacli3 = 1
             With ComboBox1CCLI
                 .DataSource = Tab
                 .DisplayMember = "CLNOMBRE"
                 .ValueMember = "clcodigo"
                 .Select()
             End With
-            contacli3 = 1
         End If
         ' Read after the possible first binding, so it holds the client shown in the list.
         AsignacionVariables.Cli = ComboBox1CCLI.SelectedValue

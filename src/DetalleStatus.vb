@@ -351,7 +351,7 @@ Public Class DetalleStatus
 
                 ' With canti at 1 the outer loop runs for rows 0 and 1, so at most the first two
                 ' room numbers are placed.
-                Averias.DataGridView1.Rows.Add(canti)
+                Averias.DataGridView1.Rows.Add(canti + 1)
                 For cantiv = 0 To canti
                     Averias.DataGridView1.Rows(cantiv).Cells("Labor").Value = Trim(DataGridView1.Rows(i).Cells("VALORSTATUS").Value)
                     ' The loop scans up to 5 characters for a comma or the end of the text, so
