@@ -1,4 +1,7 @@
 Imports BelteLio
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Reflection
 
 ''' <summary>P2: time marking (punteo), conciliation, rosters, ratios, partes and the hotel system.</summary>
@@ -31,6 +34,44 @@ Public Class P2Tests
         Dim t = Entorno.Ejecutar(catalogo, sql, p)
         Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))
     End Function
+
+    ''' <summary>Runs an action on the first visible form of type T once it opens (a dialog shown with ShowDialog).</summary>
+    Private Class AlAbrir(Of T As Form)
+        Implements IDisposable
+        Private ReadOnly accion As Action(Of T)
+        Private WithEvents reloj As New Timer With {.Interval = 50}
+
+        Public Sub New(a As Action(Of T))
+            accion = a
+            reloj.Start()
+        End Sub
+
+        Private Sub Mirar(sender As Object, e As EventArgs) Handles reloj.Tick
+            Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+            If f Is Nothing Then Exit Sub
+            reloj.Stop()
+            accion(f)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            reloj.Stop()
+        End Sub
+    End Class
+
+    ''' <summary>Company 99 with its centre 73, a client 7302 (subclient 1) and a worker on floor labour 730 on two days of June 2030.</summary>
+    Private Shared sembrado99 As Boolean
+    Private Shared Sub Sembrar99()
+        If sembrado99 Then Exit Sub
+        sembrado99 = True
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('99', 'EMPRESA P2'); INSERT INTO valuni (vucodigo, vunombre) VALUES (730, 'LIMPIEZA P2')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, clbloqueado) VALUES (7302, '73', '99', 'CLIENTE P2 PISOS', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES ('7302', '73', 99, 1, 'SUB PISOS', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES ('73', 'CENTRO P2 PISOS'); INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('73', '99')")
+        For Each d In {2, 5}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, idcliente, idsubcliente, cliente, IDTRABAJADOR, TRABAJADOR, CATEGORIA, fechainicio, TIPOCONTRATO, HORAS, IDPADRE) VALUES (@id, '99', '73', 7302, '1', 'CLIENTE P2 PISOS', 7302, 'ANA P2', 'CAMARERA', @f, 'DIARIO DE CONTRATO', 8, 1)", "@id", 7300 + d, "@f", New Date(2030, 6, d))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, HORASPISOS, HORASTOTAL) VALUES (@id, 730, 12, 0, 8)", "@id", 7300 + d)
+        Next
+    End Sub
 
     <Fact>
     Public Sub PunteoETTBuscaCierraFacturaYReabreElMes()
@@ -96,4 +137,244 @@ Public Class P2Tests
             Assert.Equal({"Falta el cliente", "Falta el subcliente", "No hay cliente seleccionado"}, m.Textos.ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CuadranteClienteSumaLasHorasDelMesPorDiaYRehusaSinMesOSinEstado()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (centro, empresa, idcliente, IDEMPLEADO, idsubcliente) VALUES ('1', '1', 7301, '1', '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, clbloqueado) VALUES (7301, '1', '1', 'CLIENTE P2 CUAD', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES ('7301', '1', 1, 1, 'SUB CUAD', 'N')")
+        Dim sql = "INSERT INTO RESTAURACION (empresa, centro, idcliente, idsubcliente, SUBCLIENTE, CATEGORIA, TIPOCONTRATO, fechainicio, HORAS2, N1, PARTEOK) VALUES ('1', '1', 7301, '1', 'SUB CUAD', 'CAMARERA', 'DIARIO DE CONTRATO', @f, @h, @n, @ok)"
+        Entorno.Ejecutar("PRIVAVIA", sql, "@f", New Date(2030, 5, 3), "@h", 8, "@n", 0, "@ok", "S")
+        Entorno.Ejecutar("PRIVAVIA", sql, "@f", New Date(2030, 5, 4), "@h", 6, "@n", 2, "@ok", DBNull.Value)
+        Dim f = Abrir(Of Cuadrantecliente)("ETTToolStripMenuItem1")
+        Using m As New Mensajes
+            f.ComboBoxCuCentro.SelectedItem = "Madrid"
+            f.ComboBox1CCLI.Text = "CLIENTE P2 CUAD"
+            f.CheckBox5CCLI.Checked = True
+            f.CheckBox6CCLI.Checked = True
+            f.CheckBox1CCLI.Checked = True
+            f.CheckBox3CCLI.Checked = True
+            f.CheckBox4CCLI.Checked = True
+            f.ComboBox5CCLI.Text = "2030"
+            f.ComboBox7CCLI.Text = "MAYO"
+            Clic(f.PictureBox2CCLI)
+            Dim filas = f.DataGridVPCUA.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).
+                Select(Function(r) $"{r.Cells("TIPOHORAS").Value} {r.Cells("PARTEOK").Value} {r.Cells("TOTAL").Value:0.##} {r.Cells("Dia3").Value} {r.Cells("Dia4").Value}").ToArray()
+            Assert.Equal({"NOCTURNAS N 2  2", "NORMALES N 6  6", "NORMALES S 8 8 "}, filas.OrderBy(Function(x) x).ToArray())
+            Assert.Equal({"8", "8"}, {f.Label8.Text, f.Label10.Text})
+            Assert.Empty(m.Textos)
+            f.ComboBox7CCLI.Text = ""
+            Clic(f.PictureBox2CCLI)
+            f.ComboBox7CCLI.Text = "MAYO"
+            f.CheckBox3CCLI.Checked = False
+            f.CheckBox4CCLI.Checked = False
+            Clic(f.PictureBox2CCLI)
+            Assert.Equal({"Falta el mes o el año", "Marca verificadas y/o pendientes"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CuadrantePisosMarcaLosDiasDeCadaLabor()
+        Sembrar99()
+        Dim f = Abrir(Of CuadrantePisos)("CuadranteToolStripMenuItem")
+        Using m As New Mensajes
+            f.ComboBox1CUPIS.SelectedValue = "99"
+            f.ComboBox2CUPIS.SelectedValue = "73"
+            f.ComboBox5CUPIS.Text = "2030"
+            f.ComboBox7CUPIS.SelectedIndex = 5
+            Clic(f.PictureBox1CUPIS)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim r = Assert.Single(f.DataGridView1CUPIS.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
+        Assert.Equal("ANA P2 LIMPIEZA P2 2 1 1", $"{r.Cells("trabajador").Value} {r.Cells("vunombre").Value} {r.Cells("total").Value} {r.Cells("Dia2").Value} {r.Cells("Dia5").Value}")
+    End Sub
+
+    <Fact>
+    Public Sub CuadranteAnualCuentaLosDiasTrabajadosPorMes()
+        Sembrar99()
+        Dim f = Abrir(Of CuadranteAnual)("CuadranteAnualToolStripMenuItem")
+        Using m As New Mensajes
+            f.ComboBox2CUPISa.SelectedValue = "73"
+            f.ComboBox5CUPISa.Text = "2030"
+            Clic(f.PictureBox1CUPISa)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim r = Assert.Single(f.DataGridView1CUPISa.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
+        Assert.Equal("ANA P2 Dias trabajados 2 2", $"{r.Cells(1).Value} {r.Cells(3).Value} {r.Cells("total").Value} {r.Cells("Mes6").Value}")
+    End Sub
+
+    <Fact>
+    Public Sub CuadranteLibreSeCreaYSeAbreEnLaRejilla()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7303, '1', '3', 'CLIENTE P2 LIBRE')")
+        ' The values VerPeticionesPisos sets before it opens the roster screens.
+        ppturempc = "3" : ppturcentc = "1" : ppturclic = "7303" : ppturañoc = "2030" : ppturmesc = "07" : ppturnomclic = "CLIENTE P2 LIBRE"
+        Using m As New Mensajes, d As New AlAbrir(Of CrearCuadranteLibre)(
+                Sub(c)
+                    c.TextBoxgob.Text = "1" : c.TextBoxpisos.Text = "4" : c.TextBoxzonas.Text = "2" : c.TextBoxvalet.Text = "0"
+                    c.TextBoxpisett.Text = "0" : c.TextBoxcrist.Text = "0" : c.TextBoxconven.Text = "0" : c.TextBoxlence.Text = "1" : c.TextBoxvarios.Text = "0" : c.TextBoxbar.Text = "0"
+                    c.Button1.PerformClick()
+                End Sub)
+            BelteLio.My.MyProject.Forms.CrearCuadranteLibre.ShowDialog()
+            Assert.Equal({"Creado con exito", "Cuadrante creado con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("4 2 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT CUPISOS, CUZONAS, CULENCERIA FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7303' AND CUMES = '07' AND CUANO = '2030'").Rows(0).ItemArray))
+        ppturmesc = "7"
+        Entorno.Ejecutar("PRIVAVIA", "UPDATE CUADRANTESLIBRES SET CUMES = '7' WHERE CUIDCLIENTE = '7303'")
+        BelteLio.My.MyProject.Forms.gridlibre.Show()
+        Assert.Contains("3 CLIENTE P2 LIBRE", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))))
+        Assert.Equal("JULIO", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxmescu.Text)
+        BelteLio.My.MyProject.Forms.gridlibre.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ControlRatiosListaLasHorasYGuardaLaObservacion()
+        Sembrar99()
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM MODIFPETICIONES) INSERT INTO MODIFPETICIONES (IDMODIFICACION) VALUES (1)")
+        Dim f = Abrir(Of ControlRatios)("ControlRatiosToolStripMenuItem")
+        Using m As New Mensajes
+            f.ComboBoxcentrat.SelectedValue = "73"
+            f.TextBox11VPETTr.Text = ""
+            Clic(f.Button1u)
+            Assert.Equal({"Hay que seleccionar un cliente"}, m.Textos.ToArray())
+            m.Textos.Clear()
+            f.TextBox11VPETTr.Text = "7302"
+            f.DateTimePickerratios.Value = New Date(2030, 6, 1)
+            f.DateTimePickerratios2.Value = New Date(2030, 6, 30)
+            Clic(f.Button1u)
+            Assert.Empty(m.Textos)
+            Dim filas = f.DataGridViewratios.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).ToList()
+            Assert.Equal({"7302", "7305"}, filas.Select(Function(x) CStr(x.Cells("id").Value)).ToArray())
+            f.DataGridViewratios.CurrentCell = filas(0).Cells("id")
+            Using d As New AlAbrir(Of DetalleRatio)(
+                    Sub(r)
+                        r.TextBoxcomcoor.Text = "corta"
+                        Clic(r.PictureBox1)
+                        r.TextBoxcomcoor.Text = "La camarera hizo doce habitaciones en ocho horas porque la planta estaba cerrada"
+                        Clic(r.PictureBox1)
+                    End Sub)
+                GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridViewratios, {New DataGridViewCellEventArgs(0, 0)})
+            End Using
+            Assert.Equal({"La observación es insuficiente, Desarróllala mas."}, m.Textos.ToArray())
+        End Using
+        Assert.StartsWith("La camarera hizo doce", CStr(Valor("PRIVAVIA", "SELECT OBSERVARATIO2 FROM RESTAURACION WHERE Id = 7302")))
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM MODIFPETICIONES WHERE IDPETICION = '7302' AND MODIFICACION LIKE 'Observacion coordinadora actualizada de ratios a La camarera%'")))
+    End Sub
+
+    <Fact>
+    Public Sub ParteNaranjaListaLasLaboresDelPeriodo()
+        Sembrar99()
+        Dim f = Abrir(Of ParteNaranja)("ControlPorTrabajadoresToolStripMenuItem1")
+        Using m As New Mensajes
+            f.ComboBox2.SelectedValue = "73"
+            f.DateTimePicker1.Value = New Date(2030, 6, 1)
+            f.DateTimePicker2.Value = New Date(2030, 6, 12)
+            Clic(f.Button1)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal({"ANA P2 02/06/2030 LIMPIEZA P2 12", "ANA P2 05/06/2030 LIMPIEZA P2 12"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).
+            Select(Function(r) $"{r.Cells(4).Value} {r.Cells(5).Value:dd/MM/yyyy} {r.Cells(8).Value} {r.Cells(9).Value:0}").ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DetalleStatusAbreElStatusDelDiaYGuardaSusTrabajos()
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM STATUS) INSERT INTO STATUS (IDSTATUS) VALUES (1)")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM DETALLESTATUS) INSERT INTO DETALLESTATUS (IDDETSTATUS) VALUES (1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO VALORSTATUS (VALORSTATUS, IDVALORSTATUS) VALUES ('AVERIAS P2', '5')")
+        Using m As New Mensajes
+            Dim c = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
+            m.Textos.Clear()
+            ' The values the conciliation screen holds for the client of the day.
+            varidstatus = "" : Cli = "7304" : CLI2 = "1" : USUARIOTXT = "10/08/2030" : valorEmpresa = "3" : valorCentro = "71"
+            Clic(c.PictureBox3)
+            Dim id = varidstatus
+            Assert.Equal("7304", CStr(Valor("PRIVAVIA", "SELECT IDCLIENTE FROM STATUS WHERE IDSTATUS = @i", "@i", id)))
+            Dim s = Application.OpenForms.OfType(Of DetalleStatus)().Single()
+            Dim fila = s.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells("IDVALORSTATUS").Value) = "5")
+            fila.Cells("Observacion").Value = "101,210"
+            s.DataGridView1.CurrentCell = fila.Cells("Observacion")
+            GetType(DataGridView).GetMethod("OnCurrentCellDirtyStateChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.DataGridView1, {EventArgs.Empty})
+            Assert.Equal({"101", "210"}, BelteLio.My.MyProject.Forms.Averias.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Habit").Value)).Where(Function(x) x <> "").ToArray())
+            BelteLio.My.MyProject.Forms.Averias.Close()
+            Clic(s.PictureBox3)
+            Assert.Equal("101,210", CStr(Valor("PRIVAVIA", "SELECT OBSERVACION FROM DETALLESTATUS WHERE IDSTATUS = @i AND IDVALSTATUS = '5'", "@i", id)))
+            s.TextBox2.Text = "Todo revisado"
+            Clic(s.PictureBox2)
+            Assert.Equal("Todo revisado", CStr(Valor("PRIVAVIA", "SELECT status FROM STATUS WHERE IDSTATUS = @i", "@i", id)))
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LaboresAnadeLaLaborDelCliente()
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM LABORES) INSERT INTO LABORES (IDLABOR, LABOR) VALUES (1, 'PRIMERA')")
+        Dim f As New Labores
+        f.Show()
+        ' The client and subclient the client search of the screen leaves chosen.
+        Cli = "7305" : CliE = "CLIENTE P2 LABOR" : CLI2 = "2" : CLIE2 = "SUB LABOR"
+        f.ComboBox5.SelectedItem = "Sevilla"
+        f.ComboBox1.SelectedIndex = 0
+        f.TextBox1.Text = "1,5" : f.TextBox2.Text = "12" : f.TextBox3.Text = "8"
+        f.Button1.PerformClick()
+        Dim t = Entorno.Ejecutar("PRIVAVIA", "SELECT IDSUBCLIENTE, LABOR, VALOR, RATIO, HORASRATIO, EMPRESA, CENTRO FROM LABORES WHERE IDCLIENTE = 7305")
+        Assert.Equal($"2 {f.ComboBox1.SelectedItem} 1.5 12 8 1 3", String.Join(" ", t.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(v)))))
+        Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("CLIENTE").Value) = "CLIENTE P2 LABOR")
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AccionesEspecialesCopiaElDniDeLosTrabajadores()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnif) VALUES (7306, '07306000X')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR) VALUES (7306, 7306)")
+        Using f As New AccionesEspeciales, m As New Mensajes
+            f.Show()
+            f.Button1.PerformClick()
+            Assert.Equal({"DNIs Actualizados"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("07306000X", CStr(Valor("PRIVAVIA", "SELECT DNI FROM RESTAURACION WHERE Id = 7306")))
+    End Sub
+
+    <Fact>
+    Public Sub EstadoDeHabitacionesDelSistemaDelHotel()
+        Dim smtp = PuertoLibre(), http = PuertoLibre()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-opera-" & http)
+        Directory.CreateDirectory(carpeta)
+        File.WriteAllLines(Path.Combine(carpeta, "rooms.txt"), {"101;Limpia", "102;Sucia"})
+        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
+        Dim p = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{carpeta}"" --smtp-port {smtp} --http-port {http}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim antes = BelteLio.My.MySettings.Default.OperaUrl
+        Dim salida = Console.Out
+        Dim texto As New StringWriter
+        Try
+            For i = 1 To 300
+                Try
+                    Using c As New TcpClient("127.0.0.1", http)
+                    End Using
+                    Exit For
+                Catch ex As SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+            BelteLio.My.MySettings.Default.OperaUrl = "http://127.0.0.1:" & http
+            Console.SetOut(texto)
+            ConexionOpera.GetRoomStatus()
+            Dim fin = Date.Now.AddSeconds(20)
+            Do Until texto.ToString().Contains("102") OrElse Date.Now > fin
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+        Finally
+            Console.SetOut(salida)
+            BelteLio.My.MySettings.Default.OperaUrl = antes
+            p.Kill()
+            p.WaitForExit(5000)
+        End Try
+        Assert.Equal({"Habitación: 101, Estado: Limpia", "Habitación: 102, Estado: Sucia"}, texto.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries))
+    End Sub
+
+    Private Shared Function PuertoLibre() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
 End Class
