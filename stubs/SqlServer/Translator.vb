@@ -421,13 +421,13 @@ Public Class Tx
                 Return "ts_right(" & Args(CType(e, RightFunctionCall).Parameters) & ")"
             Case TypeOf e Is ConvertCall
                 Dim c = CType(e, ConvertCall)
-                Return "ts_convert(" & Lit(TypeText(c.DataType)) & ", " & Emit(c.Parameter) & ", " & If(c.Style Is Nothing, "NULL", Emit(c.Style)) & ", " & SrcType(c.Parameter) & ")"
+                Return FechaTSQL(c.DataType, "ts_convert(" & Lit(TypeText(c.DataType)) & ", " & Emit(c.Parameter) & ", " & If(c.Style Is Nothing, "NULL", Emit(c.Style)) & ", " & SrcType(c.Parameter) & ")")
             Case TypeOf e Is TryConvertCall
                 Dim c = CType(e, TryConvertCall)
                 Return "ts_tryconvert(" & Lit(TypeText(c.DataType)) & ", " & Emit(c.Parameter) & ", " & If(c.Style Is Nothing, "NULL", Emit(c.Style)) & ", " & SrcType(c.Parameter) & ")"
             Case TypeOf e Is CastCall
                 Dim c = CType(e, CastCall)
-                Return "ts_convert(" & Lit(TypeText(c.DataType)) & ", " & Emit(c.Parameter) & ", NULL, " & SrcType(c.Parameter) & ")"
+                Return FechaTSQL(c.DataType, "ts_convert(" & Lit(TypeText(c.DataType)) & ", " & Emit(c.Parameter) & ", NULL, " & SrcType(c.Parameter) & ")")
             Case TypeOf e Is TryCastCall
                 Dim c = CType(e, TryCastCall)
                 Return "ts_tryconvert(" & Lit(TypeText(c.DataType)) & ", " & Emit(c.Parameter) & ", NULL, " & SrcType(c.Parameter) & ")"
@@ -490,6 +490,11 @@ Public Class Tx
     ''' converts the text to the number, SQLite compares text and number as unequal, so the text is cast. A column
     ''' needs no cast: its affinity converts the text.
     ''' </summary>
+    ''' A CONVERT or CAST to a date type compares as a date with text (CONVERT(DATE, x) <= @hasta), as a date column does.
+    Function FechaTSQL(t As DataTypeReference, s As String) As String
+        Return If(IsDateType(BaseType(TypeText(t))), "(" & s & " COLLATE TSQL)", s)
+    End Function
+
     Function Comparison(c As BooleanComparisonExpression) As String
         Dim a = Emit(c.FirstExpression), b = Emit(c.SecondExpression)
         Dim texto = Function(e As ScalarExpression) TypeOf e Is VariableReference OrElse TypeOf e Is StringLiteral

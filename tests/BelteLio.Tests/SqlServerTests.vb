@@ -215,4 +215,13 @@ Public Class SqlServerTests
             Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #n WHERE DAY(d) < '20' AND c <> '07'"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UnaConversionAFechaSeComparaConTextoComoFecha()
+        Using cn = Abrir()
+            Filas(cn, "CREATE TABLE #f (d datetime); INSERT INTO #f VALUES ('15/12/2026 13:45')")
+            Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #f WHERE CONVERT(DATE, d) >= @desde AND CAST(d AS DATE) <= @hasta", "@desde", "15/12/2026", "@hasta", "15/12/2026"))
+            Assert.Equal(0, Valor(cn, "SELECT COUNT(*) FROM #f WHERE CONVERT(DATE, d) < '15/12/2026'"))
+        End Using
+    End Sub
 End Class
