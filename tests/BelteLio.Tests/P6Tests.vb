@@ -1,9 +1,78 @@
 Imports BelteLio
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Reflection
+
+''' <summary>
+''' The mail and web stand-in of stubs/Services on free loopback ports, with the group mail server
+''' (MailGrupo, SmtpPort) pointed at it and its STARTTLS certificate trusted while P6's tests run.
+''' </summary>
+Public Class ServiciosP6
+    Implements IDisposable
+    Private ReadOnly proceso As Process
+    Public ReadOnly Carpeta As String
+    Public ReadOnly PuertoHttp As Integer
+    Private ReadOnly antes As New Dictionary(Of String, Object)
+    Private ReadOnly validacion As Security.RemoteCertificateValidationCallback = ServicePointManager.ServerCertificateValidationCallback
+
+    Public Sub New()
+        Dim smtp = PuertoLibre()
+        PuertoHttp = PuertoLibre()
+        Carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p6-services-" & PuertoHttp)
+        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
+        Dim inicio As New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{Carpeta}"" --smtp-port {smtp} --http-port {PuertoHttp}") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        ' As run.sh starts it: the TLS versions and ciphers Mono's mail client offers.
+        inicio.EnvironmentVariables("OPENSSL_CONF") = Path.Combine(Entorno.Raiz, "stubs", "Services", "openssl-tls1.cnf")
+        proceso = Process.Start(inicio)
+        proceso.BeginOutputReadLine()
+        For i = 1 To 300
+            Try
+                Using c As New TcpClient("127.0.0.1", PuertoHttp)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Dim valores = BelteLio.My.MySettings.Default
+        antes("MailGrupo") = valores("MailGrupo") : antes("SmtpPort") = valores("SmtpPort")
+        valores("MailGrupo") = "127.0.0.1"
+        valores("SmtpPort") = smtp
+        ServicePointManager.ServerCertificateValidationCallback = Function(o, c, ch, e) True
+    End Sub
+
+    Private Shared Function PuertoLibre() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ''' <summary>The texts of the calls received at a path (e.g. "sendSMS"), or of the mails ("mail").</summary>
+    Public Function Recibidos(nombre As String) As String()
+        Dim dir = Path.Combine(Carpeta, If(nombre = "mail", "mail", "http"))
+        If Not Directory.Exists(dir) Then Return {}
+        Return Directory.GetFiles(dir, "*" & nombre & "*").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each a In antes
+            BelteLio.My.MySettings.Default(a.Key) = a.Value
+        Next
+        ServicePointManager.ServerCertificateValidationCallback = validacion
+        proceso.Kill()
+        proceso.WaitForExit(5000)
+    End Sub
+End Class
 
 ''' <summary>P6: uniforms, stock, incidents, notes and messages.</summary>
 Public Class P6Tests
-    Public Sub New()
+    Implements IClassFixture(Of ServiciosP6)
+    Private ReadOnly servicios As ServiciosP6
+
+    Public Sub New(servicios As ServiciosP6)
+        Me.servicios = servicios
         Entorno.Preparar()
     End Sub
 
@@ -142,6 +211,399 @@ Public Class P6Tests
         Using f As New VerImagenAG
             f.Show()
             Assert.Equal(3, f.PictureBoxverimgag.BackgroundImage.Width)
+        End Using
+    End Sub
+    ''' <summary>A row of MODIFPETICIONES, whose MAX the jobs that log a change add one to.</summary>
+    Private Shared Sub SembrarModificacion()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) SELECT 960000, 'P6' WHERE NOT EXISTS (SELECT * FROM MODIFPETICIONES)")
+    End Sub
+
+    ''' <summary>Lets an Async handler run on (its awaits resume through the message loop) until hecho holds.</summary>
+    Private Shared Sub Esperar(hecho As Func(Of Boolean))
+        Dim limite = Date.Now.AddSeconds(30)
+        Do Until hecho() OrElse Date.Now > limite
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Assert.True(hecho(), "the job did not finish")
+    End Sub
+
+    Private Shared Sub PulsarCelda(grid As DataGridView, metodo As String, columna As Integer, fila As Integer)
+        grid.CurrentCell = grid.Rows(fila).Cells(columna)
+        GetType(DataGridView).GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellEventArgs(columna, fila)})
+    End Sub
+
+    Private Shared Function Fila(grid As DataGridView, columna As String, valor As String) As Integer
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Convert.ToString(r.Cells(columna).Value) = valor).Select(Function(r) r.Index).DefaultIfEmpty(-1).First()
+    End Function
+
+    <Fact>
+    Public Sub ControlEntregasQuitaLaSalidaDeHoyYSuStockEntregado()
+        SembrarModificacion()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONTROLUNIFORMES (ceid, CEEMPRESA, CETTI, CETRABAJADOR, CEFECHA, CEPRENDA, CESEXO, CETALLA, CEESTADO) VALUES ('6101', '1', '60101', 'PEREZ CE', GETDATE(), 'POLO', 'H', 'M', 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKENTREGAS (SKCEID, SKENUMSS) VALUES ('6101', 'SS60101')")
+        NOMBREACCESO = "admin"
+        Using f As New ControlEntregas, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            Dim i = Fila(f.DataGridViewentu, "ceid", "6101")
+            Assert.True(i >= 0)
+            f.DataGridViewentu.ClearSelection()
+            f.DataGridViewentu.Rows(i).Selected = True
+            f.Button3.PerformClick()
+            Assert.Equal({"¿Quieres eliminar los registros seleccionados ( 1 )?"}, m.Textos.ToArray())
+            Assert.Equal(3, CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT CEESTADO FROM CONTROLUNIFORMES WHERE ceid = '6101'").Rows(0)(0)))
+            Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM STOCKENTREGAS WHERE SKCEID = '6101'").Rows.Count)
+            Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE MODIFICACION LIKE 'Salida de almacen eliminada de POLOHM del dia %' AND USUARIO = 'admin'").Rows.Count)
+            Assert.Equal(-1, Fila(f.DataGridViewentu, "ceid", "6101"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlEntregasNoQuitaNadaSinConfirmarNiSinSeleccion()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONTROLUNIFORMES (ceid, CEEMPRESA, CEFECHA, CEPRENDA, CEESTADO) VALUES ('6102', '1', GETDATE(), 'GORRO', 1)")
+        Using f As New ControlEntregas, m As New Mensajes With {.Respuesta = DialogResult.No}
+            f.Show()
+            f.DataGridViewentu.ClearSelection()
+            f.DataGridViewentu.Rows(Fila(f.DataGridViewentu, "ceid", "6102")).Selected = True
+            f.Button3.PerformClick()
+            f.DataGridViewentu.ClearSelection()
+            m.Respuesta = DialogResult.Yes
+            f.Button3.PerformClick()
+            Assert.Equal({"¿Quieres eliminar los registros seleccionados ( 1 )?", "Operacion cancelada",
+                          "¿Quieres eliminar los registros seleccionados ( 0 )?", "No se ha seleccionado nungun registro para eliminar"}, m.Textos.ToArray())
+            Assert.Equal(1, CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT CEESTADO FROM CONTROLUNIFORMES WHERE ceid = '6102'").Rows(0)(0)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlDeUniformesCargaElUniformeEnLaNominaYSumaElSiguienteDelMes()
+        SembrarModificacion()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto, trcentro) VALUES ('3', 60110, 'P6 UNIFORMADO', '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, cttrabajador, ctcentro, ctcliente, ctfechaini) VALUES ('C6110', '3', '60110', '7', 1, @f)", "@f", Today.AddMonths(-3))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PRENDAS (IDPRENDA, PRENDA, PRECIO) VALUES (60110, 'PANTALON P6', 15)")
+        Dim entrega = "INSERT INTO STOCKENTREGAS (SKEIDPRODUCTO, SKEIDTRABAJADOR, SKEEMPRESA, SKEFECHAENTREGA, skecantidad, SKePRECIO, SKEUSUARIOENTREGA, SKEESTADO) VALUES ('60110', '60110', '3', GETDATE(), 1, @p, '1', '0')"
+        Entorno.Ejecutar("PRIVAVIA", entrega, "@p", 15D)
+        NOMBREACCESO = "admin"
+        Using f As New ControlDeUniformes, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.DateTimePicker1VPETTSCau.Value = Today : f.DateTimePicker2VPETTSCau.Value = Today
+            Dim cargar = Sub()
+                             f.Button1u.PerformClick()
+                             f.DataGridViewanticiposu.ClearSelection()
+                             f.DataGridViewanticiposu.Rows(Fila(f.DataGridViewanticiposu, "SKEIDTRABAJADOR", "60110")).Selected = True
+                             Pulsar(f.PictureBoxaanticipou)
+                         End Sub
+            f.Button1u.PerformClick()
+            f.DataGridViewanticiposu.ClearSelection()
+            Pulsar(f.PictureBoxaanticipou)
+            cargar()
+            Dim vv = Entorno.Ejecutar("no3001", "SELECT vvcodigo, vvvalor, vvcontrato, vvcentro, vvfecha FROM varvar WHERE vvtrabajador = '60110' ORDER BY vvcodigo")
+            Assert.Equal({112, 113}, vv.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+            Assert.All(vv.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"15", "C6110", "7"}, {CDec(r(1)).ToString("0"), CStr(r(2)), CStr(r(3))}))
+            Assert.Equal(New Date(Today.Year, Today.Month, 1), CDate(vv.Rows(0)(4)))
+            Assert.Equal("C6110", Entorno.Ejecutar("PRIVAVIA", "SELECT SKECONTRATO FROM STOCKENTREGAS WHERE SKEIDTRABAJADOR = '60110'").Rows(0)(0))
+
+            Entorno.Ejecutar("PRIVAVIA", entrega, "@p", 10D)
+            cargar()
+            Assert.Equal({"No has seleccionado ningun registro", "¿Estas seguro que quieres meter los uniformes en Net4 de los registros seleccionados?", "Uniformes añadidos con exito",
+                          "¿Estas seguro que quieres meter los uniformes en Net4 de los registros seleccionados?", "Ya tiene uniformes el trabajador 60110 de 15", "¿Quieres sumarle este de 10,0000?", "Uniformes añadidos con exito"}, m.Textos.ToArray())
+            Assert.Equal({25D, 25D}, Entorno.Ejecutar("no3001", "SELECT vvvalor FROM varvar WHERE vvtrabajador = '60110' ORDER BY vvcodigo").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IngInventarioPideLosDatosPorOrdenYMuestraLosEquipos()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO INVDETALLES (INVDETNUMSERIE, INVDETIMEI1, INVDETCORREO) VALUES ('SN-P6-1', '3561', 'movil@example.com')")
+        Using f As New IngInventario, m As New Mensajes
+            f.Show()
+            f.ButAñadir.PerformClick()
+            f.TBEMAI1.Text = "3561" : f.TBEMAI2.Text = "no posee"
+            f.ButAñadir.PerformClick()
+            f.TBAnydesk.Text = "123 456" : f.TBCorreo.Text = "movil@example.com"
+            f.ButAñadir.PerformClick()
+            Assert.Equal({"Debe indicar el Emai1", "Debe indicar el Anydesk", "Ingresado con exitos"}, m.Textos.ToArray())
+            Assert.Equal("", f.TBEMAI1.Text & f.TBCorreo.Text)
+            Assert.True(f.DGVerIngresarInventario.Visible)
+            Assert.True(Fila(f.DGVerIngresarInventario, "INVDETNUMSERIE", "SN-P6-1") >= 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InventarioListaLosEquipos()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO INVDETALLES (INVDETNUMSERIE, INVDETNUMTLF) VALUES ('SN-P6-2', '600000062')")
+        Using f As New Inventario
+            f.Show()
+            Dim i = Fila(f.DataGridView1, "INVDETNUMSERIE", "SN-P6-2")
+            Assert.Equal("600000062", f.DataGridView1.Rows(i).Cells("INVDETNUMTLF").Value)
+            Assert.Equal("Teléfono", f.DataGridView1.Columns(7).HeaderText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IngresarChecklistPideCadaCampoYLaCantidadDesdeUno()
+        Using f As New IngresarChecklist, m As New Mensajes
+            f.Show()
+            f.Button1.PerformClick()
+            f.CBIEmpresa.SelectedItem = "OUTSOURCING"
+            f.CBICentro.SelectedItem = "Servicios internos"
+            f.Button1.PerformClick()
+            f.TextBox11PP.Text = "6120"
+            f.CBSeleccionar.SelectedItem = "Accesorio"
+            f.CBIAccesorio.Text = "Aspiradoras"
+            f.TBICantidad.Text = "0"
+            f.Button1.PerformClick()
+            f.TBICantidad.Text = "dos"
+            f.Button1.PerformClick()
+            f.TBICantidad.Text = "2"
+            f.Button1.PerformClick()
+            Assert.Equal({"Debe ingresar la empresa", "Debe Ingresar el Cliente", "La cantidad debe ser mayor ó igual a 1",
+                          "Por favor, introduzca un valor numérico.", "Accesorio Ingresado con éxito", "Datos Ingresados correctamente"}, m.Textos.ToArray())
+            Assert.Equal("", f.TextBox11PP.Text & f.TBICantidad.Text)
+            Assert.False(f.CBIAccesorio.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerChecklistBuscaLasVisitasDelCliente()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clempresa, clcentro, CLNOMBRE) VALUES (6120, '1', '1', 'HOTEL P6')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CKVISITAS (CKID, CKCLIENTE, ckempresa, ckcentro, CKCOORDINADORA, CKFECHAVISTA, CKMOTIVOR, CKCONCLUSIONES) VALUES ('V6120', '6120', '1', '1', '1', GETDATE(), 'revision', 'todo bien')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CKHABITACIONES (CKUNUMHABITACCION) VALUES ('H6120')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CKDETALLEVISITAS (CKDHABITACION, CKDIDVISITA) VALUES ('H6120', 'V6120')")
+        Using f As New verchecklist, m As New Mensajes
+            f.Show()
+            f.CBCEmpresa.SelectedItem = "ETT"
+            f.CBCCentro.SelectedItem = "Madrid"
+            f.TextBox11PP.Text = "6120"
+            f.Butbuschk.PerformClick()
+            Assert.Empty(m.Textos)
+            Assert.Equal(1, f.DGChecklist.Rows.Count)
+            Assert.Equal({"HOTEL P6", "admin", "todo bien"}, {f.DGChecklist.Rows(0).Cells("Cliente").Value, f.DGChecklist.Rows(0).Cells("Nombre").Value, f.DGChecklist.Rows(0).Cells("CKCONCLUSIONES").Value})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AlertaIncidenciaMuestraLasDelTrabajadorPorFecha()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO IncidenciasTrabajador (SSTRABAJADOR, FECHA, TIPOINCIDENCIA, OBSERVACIONES) VALUES ('SS60130', GETDATE(), 'NTS', 'segunda'), ('SS60130', DATEADD(day, -3, GETDATE()), 'RETRASO', 'primera'), ('SS60131', GETDATE(), 'NTS', 'ajena')")
+        NumSS = "SS60130"
+        Using f As New AlertaIncidencia
+            f.Show()
+            Assert.Equal({"primera", "segunda"}, f.DataGridView1ALIN.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("OBSERVACIONES").Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerIncidenciasListaTodasLaMasRecientePrimero()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO IncidenciasTrabajador (SSTRABAJADOR, FECHA, TIPOINCIDENCIA, empresa, centro) VALUES ('SS60132', DATEADD(year, 5, GETDATE()), 'NTS', '3', '7')")
+        Using f As New VerIncidencias
+            f.Show()
+            Assert.Equal({"SS60132", "3", "7"}, {f.DataGridView1.Rows(0).Cells("SSTRABAJADOR").Value, f.DataGridView1.Rows(0).Cells("empresa").Value, f.DataGridView1.Rows(0).Cells("centro").Value})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DetalleIncidenciaInformaticaGuardaLaResolucionYAvisaAlUsuario()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Correo) VALUES (6140, 'pedro', 'pedro.p6@example.com')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, IDUSUARIO, NOTA, asunto, departamento) VALUES (6140, '6140', 'no imprime', 'Impresora P6', 'Informatica')")
+        tEXcOP = "6140" : tEXcOPTexto = ""
+        Using f As New DetalleIncidenciaInformatica, m As New Mensajes
+            f.Show()
+            Pulsar(f.PictureBox4NUGSH)
+            f.TextBox1.Text = " cambiado el toner "
+            Pulsar(f.PictureBox4NUGSH)
+            Assert.Equal({"Falta poner la resolución de la incidencia", "Su mensaje de correo ha sido enviado."}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("cambiado el toner", Entorno.Ejecutar("PRIVAVIA", "SELECT resolucion FROM NOTASDPTO WHERE Id = 6140").Rows(0)(0))
+        Dim correo = servicios.Recibidos("mail").Single(Function(t) t.Contains("pedro.p6@example.com"))
+        Assert.Contains("Subject: Cerrada incidencia informatica", correo)
+    End Sub
+
+    <Fact>
+    Public Sub TareasInformaticasAñadeLaTareaAlFinalDeLaCola()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TAREASINFORMATICAS (TPPRIORIDAD, TPTAREA, tpusuario) VALUES ('6', 'P6 previa', '1')")
+        Using f As New TareasInformaticas, m As New Mensajes
+            f.Show()
+            f.TextBox1DCtp.Text = "  "
+            Pulsar(f.PictureBox3DC)
+            f.TextBox1DCtp.Text = " P6 cambiar raton "
+            Pulsar(f.PictureBox3DC)
+            Assert.Equal({"FALTA ESCRIBIR LA TAREA"}, m.Textos.ToArray())
+            Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT TPPRIORIDAD, tpusuario, TPOK, TPESTADO FROM TAREASINFORMATICAS WHERE TPTAREA = 'P6 cambiar raton'").Rows(0)
+            Dim maximo = Entorno.Ejecutar("PRIVAVIA", "SELECT TPPRIORIDAD FROM TAREASINFORMATICAS WHERE TPTAREA <> 'P6 cambiar raton'").Rows.Cast(Of DataRow).Max(Function(x) CInt(x(0)))
+            Assert.Equal({CStr(maximo + 1), "1", "N", "B"}, r.ItemArray.Select(Function(v) CStr(v)).ToArray())
+            Assert.True(Fila(f.DataGridView1DCtp, "TPTAREA", "P6 cambiar raton") >= 0)
+            Assert.Equal("", f.TextBox1DCtp.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TareasInformaticasCierraLaTareaConSuResolucion()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TAREASINFORMATICAS (TPPRIORIDAD, TPTAREA, tpusuario) VALUES ('1', 'P6 resolver', '1')")
+        Using f As New TareasInformaticas, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            Dim resolver As New Timer With {.Interval = 20}
+            AddHandler resolver.Tick, Sub()
+                                          Dim r = Application.OpenForms.OfType(Of ResoluciontareaInf).FirstOrDefault(Function(x) x.Visible)
+                                          If r Is Nothing Then Exit Sub
+                                          resolver.Stop()
+                                          r.TextBox1RTI.Text = "P6 raton nuevo"
+                                          Pulsar(r.PictureBox4NUGSH)
+                                      End Sub
+            resolver.Start()
+            PulsarCelda(f.DataGridView1DCtp, "OnCellClick", 0, Fila(f.DataGridView1DCtp, "TPTAREA", "P6 resolver"))
+            resolver.Stop()
+            Assert.Equal({"Se va a descartar esta tarea"}, m.Textos.ToArray())
+            Dim t = Entorno.Ejecutar("PRIVAVIA", "SELECT TPRESPUESTA, TPUSUARIOTAREA, TPOK, TPESTADO FROM TAREASINFORMATICAS WHERE TPTAREA = 'P6 resolver'").Rows(0)
+            Assert.Equal({"P6 raton nuevo", "1", "S", "C"}, t.ItemArray.Select(Function(v) CStr(v)).ToArray())
+            Assert.Equal(-1, Fila(f.DataGridView1DCtp, "TPTAREA", "P6 resolver"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NotasMantGuardaLaNotaDeGuardiaDelDepartamento()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento) VALUES (6150, 'otra', 'Cocina')")
+        Using f As New NotasMant, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox1.Text = "P6 caldera"
+            f.TextBox3.Text = "Guardia P6"
+            f.Button3.PerformClick()
+            Assert.Equal({"¿ES UNA NOTA DE GUARDIA?"}, m.Textos.ToArray())
+            Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT GUARDIA, departamento, USUARIO, IDUSUARIO, asunto, Id FROM NOTASDPTO WHERE NOTA = 'P6 caldera'").Rows(0)
+            Assert.Equal({"S", "INFORMATICA", "admin", "1", "Guardia P6"}, r.ItemArray.Take(5).Select(Function(v) CStr(v)).ToArray())
+            Assert.Equal(CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT MAX(Id) FROM NOTASDPTO WHERE NOTA <> 'P6 caldera'").Rows(0)(0)) + 1, CInt(r("Id")))
+            Assert.True(Fila(f.DataGridView1, "NOTA", "P6 caldera") >= 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NotasMantDescartaLaNotaMarcada()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (6151, 'P6 descartar', 'INFORMATICA', 'N', GETDATE())")
+        Using f As New NotasMant, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            PulsarCelda(f.DataGridView1, "OnCellClick", 0, Fila(f.DataGridView1, "NOTA", "P6 descartar"))
+            Assert.Equal({"Se va a descartar esta nota"}, m.Textos.ToArray())
+            Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT descartada FROM NOTASDPTO WHERE Id = 6151").Rows(0)(0))
+            Assert.Equal(-1, Fila(f.DataGridView1, "NOTA", "P6 descartar"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlNotasDPTOFiltraPorDepartamentoYTexto()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (6160, 'P6 fuga de agua', 'Cocina', 'N', GETDATE()), (6161, 'P6 fuga de gas', 'RRHH', 'N', GETDATE()), (6162, 'sin fuga P6', 'Cocina', 'S', GETDATE())")
+        Using f As New ControlNotasDPTO
+            f.Show()
+            For Each c In {f.CheckBox1, f.CheckBox3, f.CheckBox7, f.CheckBox8, f.CheckBox9, f.CheckBox10, f.CheckBox11, f.CheckBox12, f.CheckBox13, f.CheckBox14, f.CheckBox15, f.CheckBox18}
+                c.Checked = False
+            Next
+            f.CheckBox2.Checked = True
+            f.CheckBox16.Checked = True
+            f.TextBox2.Text = "P6 fuga"
+            f.Button1.PerformClick()
+            Assert.Equal({"6160"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("id").Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnviarSMSMandaElMensajeAlServidorQueEscribeElUsuario()
+        Using f As New EnviarSMS, m As New Mensajes
+            f.Show()
+            f.TextBoxdATsms.Text = " 127.0.0.1:" & servicios.PuertoHttp & " "
+            f.Button2.PerformClick()
+            f.TextBoxsmstel.Text = "600111222"
+            f.TextBoxsmsTxt.Text = "Hola P6"
+            f.Button1.PerformClick()
+            Esperar(Function() m.Textos.Count > 0)
+            Assert.StartsWith("Mensaje enviado correctamente: ", m.Textos.Single())
+            Assert.Contains("+34600111222", m.Textos.Single())
+        End Using
+        Dim peticion = servicios.Recibidos("sendSMS").Single(Function(t) t.Contains("Hola+P6") OrElse t.Contains("Hola%20P6"))
+        Assert.Contains("Authorization: Basic ", peticion)
+    End Sub
+
+    <Fact>
+    Public Sub CartelesGuardaUnTrabajoPorHabitacionYPideLasCompensaciones()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (702, 'xCARTEL')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (idpisos, IDPETICION) VALUES (6180, 0)")
+        ResID = "6180" : VarLinea = "3" : VarRatioCartel = "0,5" : VarRatioCartel2 = "4" : NOMBREACCESO = "admin"
+        Using f As New Carteles, m As New Mensajes
+            f.Show()
+            For Each nombre In {"Labor", "Cant", "Habit", "Compensación"}
+                f.DataGridView1.Columns.Add(New DataGridViewTextBoxColumn With {.Name = nombre})
+            Next
+            f.DataGridView1.Rows.Add(2)
+            f.DataGridView1.Rows(0).Cells("Habit").Value = "101" : f.DataGridView1.Rows(1).Cells("Habit").Value = "210"
+            f.DataGridView1.Rows(0).Cells("Compensación").Value = "cartel roto"
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"Faltan por poner compensaciones"}, m.Textos.ToArray())
+            Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM PISOS WHERE IDPETICION = 6180").Rows.Count)
+            f.DataGridView1.Rows(1).Cells("Compensación").Value = "sin cartel"
+            Pulsar(f.PictureBox1)
+        End Using
+        Dim p = Entorno.Ejecutar("PRIVAVIA", "SELECT habitacion, observaciones, IDLABOR, PESOTOTAL, HORASTOTAL, PLINEA FROM PISOS WHERE IDPETICION = 6180 ORDER BY habitacion")
+        Assert.Equal({"101", "cartel roto", "702", "1", "1", "3"}, p.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))).ToArray())
+        Assert.Equal({"210", "sin cartel"}, {CStr(p.Rows(1)(0)), CStr(p.Rows(1)(1))})
+        Assert.Equal("2", BelteLio.My.MyProject.Forms.PresenciasPisos.Label8PREP.Text)
+    End Sub
+
+    <Fact>
+    Public Sub VentaProductosSumaElTicketYCalculaLaVuelta()
+        Using f As New VentaProductos
+            f.Show()
+            f.Buttoncocacola.PerformClick()
+            f.Button1COMA.PerformClick() : f.Button1COMA.PerformClick()
+            f.Buttontonica.PerformClick()
+            f.Button1COMA.PerformClick()
+            Assert.Equal(6.5, CDbl(f.TextBoxtotal.Text))
+            f.Buttoncocacola.PerformClick()
+            f.Button2COME.PerformClick()
+            Assert.Equal(4.5, CDbl(f.TextBoxtotal.Text))
+            f.Button16.PerformClick()
+            f.Buttonb5.PerformClick()
+            Assert.Equal(0.5, CDbl(f.TextBoxdev.Text))
+            f.Buttonlimp.PerformClick()
+            Assert.Equal(0, f.DataGridViewventa.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlPedalesBuscaLosPedalesSinContratoDelPeriodo()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, cpd, tipocontrato, fechainicio, TRABAJADOR, PARTEOK) VALUES (6190, '9999999999', 'diario de contrato', @f, 'P6 PEDAL', 'N'), (6191, '9999999999', 'diario de contrato', @f, 'P6 CERRADO', 'N')", "@f", Today)
+        Entorno.Ejecutar("PRIVAVIA", "UPDATE RESTAURACION SET ESTADO = 'C' WHERE Id = 6191")
+        Using f As New ControlPedales
+            f.Show()
+            f.DateTimePicker1ncul.Value = Today : f.DateTimePicker2VPETT.Value = Today
+            Pulsar(f.PictureBox1ncul)
+            Dim i = Fila(f.DataGridView2ncul, "TRABAJADOR", "P6 PEDAL")
+            Assert.Equal(Drawing.Color.IndianRed, f.DataGridView2ncul.Rows(i).Cells("PARTEOK").Style.BackColor)
+            Assert.Equal(-1, Fila(f.DataGridView2ncul, "TRABAJADOR", "P6 CERRADO"))
+            Assert.Equal(CStr(f.DataGridView2ncul.Rows.Count), f.Label2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPedalesGuardaLaNominaEditadaYEliminaElPedalConLaClave()
+        SembrarModificacion()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, ESTADO, fechainicio, TRABAJADOR, empresa) VALUES (6195, 'L', @f, 'P6 NOMINA', '1')", "@f", Today)
+        NOMBREACCESO = "admin"
+        Using f As New VerPedales, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.DateTimePicker1.Value = Today : f.DateTimePicker2.Value = Today
+            f.Button2.PerformClick()
+            f.Button5.PerformClick()
+            Dim i = Fila(f.DataGridView1, "ID", "6195")
+            f.DataGridView1.Rows(i).Cells(13).Value = "ENERO P6"
+            PulsarCelda(f.DataGridView1, "OnCellContentClick", 14, i)
+            Assert.Equal("ENERO P6", Entorno.Ejecutar("PRIVAVIA", "SELECT NOMINA FROM RESTAURACION WHERE Id = 6195").Rows(0)(0))
+            Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE IDPETICION = 6195 AND MODIFICACION = 'NOMINA PEDAL'").Rows.Count)
+
+            f.Button5.PerformClick()
+            Dim c = Application.OpenForms.OfType(Of ConfirmaClave).Single()
+            c.TextBox1.Text = "CLAVE"
+            c.Button1.PerformClick()
+            c.TextBox1.Text = "clave"
+            c.Button1.PerformClick()
+            Assert.Equal({"Selecciona primero un pedal", "Contraseña incorrecta", "Estas seguro de eliminar totalmente el pedal nº " & IDPEDAL & " de P6 NOMINA", "Pedal eliminado correctamente"}, m.Textos.ToArray())
+            Assert.Equal(DBNull.Value, Entorno.Ejecutar("PRIVAVIA", "SELECT ESTADO FROM RESTAURACION WHERE Id = 6195").Rows(0)(0))
+            Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE IDPETICION = 6195 AND MODIFICACION = 'ELIMINAR PEDAL' AND USUARIO = 'admin'").Rows.Count)
         End Using
     End Sub
 End Class
