@@ -11,8 +11,24 @@ Partial Public Class PresenciasSinCubrirPisos
 
 
     Public Sub Button1PRESC_Click(sender As Object, e As EventArgs) Handles Button1PRESC.Click
+        CubrirPresencias(Me, DataGridView1VPETTSC, ListBox1VPETTSC, ConexionPrivavia, ConexionSYDANIA,
+            AddressOf MandaMensajeAdminsc, AddressOf MandaMensajeSupervisionsc, nuevaIDpc, nuevaIDptpc, nuevaIDXtpc,
+            mensajeContra, mensajeContrat, AddressOf RecargaPresencias)
+    End Sub
 
-        TopMost = True
+    ''' <summary>
+    ''' The cover button (Button1PRESC) of this screen and of presenciassincontrato, whose controls
+    ''' bear the same names: the ticked presences become a contract request for the chosen worker.
+    ''' Each screen hands over its own grid, list, connections, Telegram alerts and the fields this
+    ''' fills, and how it reloads its list once the contract is made.
+    ''' </summary>
+    Friend Shared Sub CubrirPresencias(pantalla As Form, DataGridView1VPETTSC As DataGridView, ListBox1VPETTSC As ListBox,
+            ConexionPrivavia As SqlConnection, ConexionSYDANIA As SqlConnection,
+            MandaMensajeAdminsc As Func(Of String, String, String, Object), MandaMensajeSupervisionsc As Func(Of String, String, String, Object),
+            ByRef nuevaIDpc As Object, ByRef nuevaIDptpc As Object, ByRef nuevaIDXtpc As Object,
+            ByRef mensajeContra As Object, ByRef mensajeContrat As Object, recarga As Action)
+
+        pantalla.TopMost = True
 
         ' These are Object, so the trimmed cell values stay strings and the comparisons below are
         ' textual.
@@ -354,7 +370,7 @@ Inicia_contrato_Cv:
                         GoTo Inicia_contrato_Cv
 
                     ElseIf contrainicio = "1/1/2000" Then
-                        Me.Cursor = Cursors.Default
+                        pantalla.Cursor = Cursors.Default
                         VarDeVuelta = 0
                         Exit Sub
 
@@ -368,7 +384,7 @@ Inicia_contrato_Cv:
                     fechafinmayor = contrafin
                     GoTo Inicia_contrato_Cv
                 ElseIf contrafin = "1/1/2000" Then
-                    Me.Cursor = Cursors.Default
+                    pantalla.Cursor = Cursors.Default
                     VarDeVuelta = 0
                     Exit Sub
                 End If
@@ -384,7 +400,7 @@ Inicia_contrato_Cv:
                 fechainiciomenor = contrainicio
                 GoTo Inicia_contrato_Cv
             ElseIf contrainicio = "1/1/2000" Or contrainicio = "" Then
-                Me.Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 VarDeVuelta = 0
                 Exit Sub
             End If
@@ -405,7 +421,7 @@ Inicia_contrato_Cv:
         End If
 
         If CStr(fechainiciomenor) = "" Or CStr(fechafinmayor) = "" Then
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -425,7 +441,7 @@ Crea_nueva_peticionpc:
 
         Catch ex As Exception
             MsgBox("No se ha podido obtener el ID maximo", vbCritical)
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             VarDeVuelta = 0
             Exit Sub
 
@@ -451,7 +467,7 @@ Crea_nueva_peticionpc:
 
         Catch ex As Exception
             MsgBox("No se ha podido obtener el IDPADRE maximo", vbCritical)
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             VarDeVuelta = 0
             Exit Sub
 
@@ -479,7 +495,7 @@ Crea_nueva_peticionpc:
 
         Catch ex As Exception
             MsgBox("No se ha podido obtener el NEXO maximo", vbCritical)
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             VarDeVuelta = 0
             Exit Sub
 
@@ -646,7 +662,7 @@ Crea_nueva_peticionpc:
 
         Catch ex As Exception
             MsgBox("No se ha podido obtener la fecha del servidor", vbCritical)
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             Exit Sub
         End Try
 
@@ -707,7 +723,7 @@ Crea_nueva_peticionpc:
             ' Everyone else is stopped here.
             If contra14pc < contra1pc Then
                 MsgBox("La fecha no puede ser inferior a la de hoy")
-                Me.Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -735,7 +751,7 @@ Crea_nueva_peticionpc:
                 ' time is refused, except for VarAcceso 10 or 5.
                 If hora2pc = hora1pc And min1pc <= min2pc And min2pc - min1pc < 30 Or hora2pc = hora1pc + 1 And min1pc <= min2pc And min2pc - minutosmargen < 30 And fechacontra = hoy Then
                     MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
-                    Me.Cursor = Cursors.Default
+                    pantalla.Cursor = Cursors.Default
                     Exit Sub
                 End If
 
@@ -765,7 +781,7 @@ Crea_nueva_peticionpc:
 
         Catch ex As Exception
             MsgBox("ERROR AL BUSCAR LOS DIAS FESTIVOS DEL MES" & vbCrLf & ex.Message)
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             Exit Sub
         End Try
 
@@ -807,6 +823,26 @@ Crea_nueva_peticionpc:
         End If
 
         ListBox1VPETTSC.Visible = False
+
+        recarga()
+
+        ' SYDANIATraPC and NomTraPC are cleared so a later run does not pick up this worker.
+        trabajadorseg = ""
+        nomtrabajadorseg = ""
+        pantalla.Cursor = Cursors.Default
+
+        SYDANIATraPC = ""
+        NomTraPC = ""
+        CantiDataPC = 0
+
+        ' The summary is shown only after the list has been reloaded.
+        MsgBox(mensajeContra, vbInformation)
+    End Sub
+
+    ''' <summary>
+    ''' This screen's reload after a cover: the 'PRESENCIA SIN' requests of the chosen centre and dates.
+    ''' </summary>
+    Private Sub RecargaPresencias()
 
         valorEmpresa = "1"
 
@@ -1102,19 +1138,6 @@ Crea_nueva_peticionpc:
         Label13VPETTSC.Text = CStr(nuestrosSYDANIA)
         Label15VPETTSC.Text = CStr(actuales)
         Label11VPETTSC.Text = CStr(nuestrosSYDANIA)
-
-
-        ' SYDANIATraPC and NomTraPC are cleared so a later run does not pick up this worker.
-        trabajadorseg = ""
-        nomtrabajadorseg = ""
-        Me.Cursor = Cursors.Default
-
-        SYDANIATraPC = ""
-        NomTraPC = ""
-        CantiDataPC = 0
-
-        ' The summary is shown only after the list has been reloaded.
-        MsgBox(mensajeContra, vbInformation)
 
 
     End Sub
