@@ -16,7 +16,19 @@ Partial Public Class RecepcionNuevaPeticion
     End Class
 
     Private Sub ListBoxempguvGC_Click(sender As Object, e As EventArgs) Handles ListBoxempguvGC.Click
-        Cursor = Cursors.WaitCursor
+        ElegirEmpresa(Me, elidNPC, valorEmpresacpcl, ComboBox2RNPEx, Panel2, Panel3, Panel5, TextBox8RNPE,
+            TextBox11RNPE)
+    End Sub
+
+    ''' <summary>
+    ''' The company picked in ListBoxempguvGC, here and in NuevaPeticion (each screen hands over its own
+    ''' list item, company value and controls): colours the panels and lists the centres of the company
+    ''' that the user may see. TEmpresa is the type of the screen's company value, written in place.
+    ''' </summary>
+    Friend Shared Sub ElegirEmpresa(Of TEmpresa)(pantalla As Form, elidNPC As Object,
+            ByRef valorEmpresacpcl As TEmpresa, ComboBox2RNPEx As ComboBox, Panel2 As Panel, Panel3 As Panel,
+            Panel5 As Panel, TextBox8RNPE As TextBox, TextBox11RNPE As TextBox)
+        pantalla.Cursor = Cursors.WaitCursor
         ' Company "1" opens PasandoTrabajadores modally. The rest of this handler runs only after
         ' that dialog closes.
         If elidNPC.CampoOculto = "1" Then
@@ -102,7 +114,7 @@ Partial Public Class RecepcionNuevaPeticion
             adapter2.Fill(result2)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
-            Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             Exit Sub
         End Try
         Dim consultatrazazona(10, 10)
@@ -147,7 +159,7 @@ Partial Public Class RecepcionNuevaPeticion
         TextBox8RNPE.Text = ""
         TextBox11RNPE.Text = ""
         cn1.Close()
-        Cursor = Cursors.Default
+        pantalla.Cursor = Cursors.Default
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxGuardiaNPC.CheckedChanged

@@ -228,6 +228,21 @@ Partial Public Class RecepcionNuevaPeticion
     ''' ListBox5RNPE, through the active contract line for companies other than "1".
     ''' </summary>
     Private Sub ListBox4_Click(sender As Object, e As EventArgs) Handles ListBox4RNPE.Click
+        ElegirSubcliente(Me, ListBox4RNPE, TextBox3RNPE, TextBox9RNPE, ListBox5RNPE, ComboBox5RNPE,
+            ComboBox4RNPE, DateTimePicker1RNPE, ConexionPrivavia, ConexionSYDANIA, Cli, valorEmpresacpcl,
+            valorCentroCPcl)
+    End Sub
+
+    ''' <summary>
+    ''' The sub-client picked in ListBox4, here and in NuevaPeticion (each screen hands over its own
+    ''' controls, connections, client and company and centre values). TCentro is the type of the
+    ''' screen's centre value, read in place: TextBox9's search, run from here, may change it.
+    ''' </summary>
+    Friend Shared Sub ElegirSubcliente(Of TCentro)(pantalla As Form, ListBox4RNPE As ListBox,
+            TextBox3RNPE As TextBox, TextBox9RNPE As TextBox, ListBox5RNPE As ListBox,
+            ComboBox5RNPE As ComboBox, ComboBox4RNPE As ComboBox, DateTimePicker1RNPE As DateTimePicker,
+            ConexionPrivavia As SqlClient.SqlConnection, ConexionSYDANIA As SqlClient.SqlConnection, ByRef Cli As String,
+            valorEmpresacpcl As Object, ByRef valorCentroCPcl As TCentro)
         ' Read first: the TextChanged re-query triggered further down replaces ListBox4RNPE's
         ' DataSource, which can change SelectedValue.
         CLI2 = ListBox4RNPE.SelectedValue
@@ -253,7 +268,7 @@ Partial Public Class RecepcionNuevaPeticion
             dadDatosF.Fill(dtDatosF)
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
-            Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             Exit Sub
         End Try
         '****************************************   Rellenamos Zona Y Zona Fax Automaticamente  *******************************************************
@@ -265,7 +280,7 @@ Partial Public Class RecepcionNuevaPeticion
             VarZona = Convert.ToString(dtDatosF.Rows(0).Item("cclzona"))
             Varzonafax = Convert.ToString(dtDatosF.Rows(0).Item("cclfax"))
         Catch ex As Exception
-            Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             Exit Sub
         End Try
         ListBox4RNPE.Visible = False
@@ -289,7 +304,7 @@ Partial Public Class RecepcionNuevaPeticion
                 dadDatoscP.Fill(dtDatoscP)
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
-                Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 Exit Sub
             End Try
             ListBox5RNPE.Visible = True
@@ -344,7 +359,7 @@ Partial Public Class RecepcionNuevaPeticion
                 End If
             Catch ex As Exception
                 MsgBox("Error al buscar lineas de contratación activas", MsgBoxStyle.Critical)
-                Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 Exit Sub
             End Try
 
@@ -373,7 +388,7 @@ Partial Public Class RecepcionNuevaPeticion
                 dadDatoscP.Fill(dtDatoscP)
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
-                Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 Exit Sub
             End Try
             With ListBox5RNPE
@@ -382,9 +397,9 @@ Partial Public Class RecepcionNuevaPeticion
                 .ValueMember = "cacodigo"
             End With
         End If
-        Cursor = Cursors.Default
+        pantalla.Cursor = Cursors.Default
         ' Focus passes to the next input once the lists are filled.
-        Me.ComboBox4RNPE.Select()
+        ComboBox4RNPE.Select()
     End Sub
 
 End Class

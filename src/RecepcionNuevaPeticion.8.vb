@@ -8,12 +8,23 @@ Partial Public Class RecepcionNuevaPeticion
     ''' ListBox3RNPE with its previous rows.
     ''' </summary>
     Private Sub TextBox8_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox8RNPE.TextChanged
+        BuscarClientes(Me, ListBox3RNPE, TextBox8RNPE, ConexionPrivavia, ConexionSYDANIA, cadenitaA,
+            valorEmpresacpcl, valorCentroCPcl)
+    End Sub
+
+    ''' <summary>
+    ''' The client search of TextBox8, here and in NuevaPeticion (each screen hands over its own
+    ''' controls, connections and company and centre values).
+    ''' </summary>
+    Friend Shared Sub BuscarClientes(pantalla As Form, ListBox3RNPE As ListBox, TextBox8RNPE As TextBox,
+            ConexionPrivavia As SqlConnection, ConexionSYDANIA As SqlConnection, ByRef cadenitaA As Object,
+            valorEmpresacpcl As Object, valorCentroCPcl As Object)
         If Len(TextBox8RNPE.Text) > 2 Then
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             ListBox3RNPE.Visible = True
 
 
-            Me.TopMost = True
+            pantalla.TopMost = True
             Dim moe As Integer
             moe = 0
             cadenitaA = ""
@@ -35,11 +46,11 @@ Partial Public Class RecepcionNuevaPeticion
                     da4.Fill(dt4)
                 Catch ex As Exception
                     MsgBox("Error al buscar el cliente", MsgBoxStyle.Critical)
-                    Me.Cursor = Cursors.Default
+                    pantalla.Cursor = Cursors.Default
                     Exit Sub
                 End Try
 
-                With Me.ListBox3RNPE
+                With ListBox3RNPE
                     .DataSource = dt4
                     .DisplayMember = "CLNOMBRE"
                     .ValueMember = "CLCODIGO"
@@ -65,14 +76,14 @@ Partial Public Class RecepcionNuevaPeticion
                     da.Fill(dt)
                 Catch ex As Exception
                     MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
-                    Me.Cursor = Cursors.Default
+                    pantalla.Cursor = Cursors.Default
 
                     Exit Sub
                 End Try
 
                 If dt.Rows.Count = 0 Then
                     MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
-                    Me.Cursor = Cursors.Default
+                    pantalla.Cursor = Cursors.Default
                     Exit Sub
                 Else
 
@@ -91,11 +102,11 @@ Partial Public Class RecepcionNuevaPeticion
                         da2.Fill(dt2)
                     Catch ex As Exception
                         MsgBox("No tienes autorizacion para gestionar a este cliente", MsgBoxStyle.Critical)
-                        Me.Cursor = Cursors.Default
+                        pantalla.Cursor = Cursors.Default
                         Exit Sub
                     End Try
 
-                    With Me.ListBox3RNPE
+                    With ListBox3RNPE
                         .DataSource = dt2
                         .DisplayMember = "CLNOMBRE"
                         .ValueMember = "CLCODIGO"
@@ -112,7 +123,7 @@ Partial Public Class RecepcionNuevaPeticion
 
             End If
 
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
         End If
     End Sub
 
@@ -137,6 +148,17 @@ Partial Public Class RecepcionNuevaPeticion
     End Sub
 
     Private Sub TextBox16_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox16RNPE.KeyPress
+        BuscarTrabajador(Me, e, ListBox1RNPE, TextBox16RNPE, TextBox7RNPE, PictureBox2RNPE, valorEmpresacpcl,
+            ResTrabajadorSYDANIA, ResTrabajador)
+    End Sub
+
+    ''' <summary>
+    ''' The worker lookup of TextBox16 on Enter, here and in NuevaPeticion (each screen hands over its
+    ''' own controls, company value and the fields that keep the worker found).
+    ''' </summary>
+    Friend Shared Sub BuscarTrabajador(pantalla As Form, e As KeyPressEventArgs, ListBox1RNPE As ListBox,
+            TextBox16RNPE As TextBox, TextBox7RNPE As TextBox, PictureBox2RNPE As PictureBox,
+            valorEmpresacpcl As Object, ByRef ResTrabajadorSYDANIA As String, ByRef ResTrabajador As String)
         ' Chr(13) is Enter, so the worker lookup runs only then and not on every keystroke.
         If e.KeyChar = Chr(13) Then
 
@@ -146,7 +168,7 @@ Partial Public Class RecepcionNuevaPeticion
             ConexionSYDANIA.Open()
 
             If ConexionSYDANIA.State = ConnectionState.Open Then
-                Me.Cursor = Cursors.WaitCursor
+                pantalla.Cursor = Cursors.WaitCursor
             Else
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
@@ -164,7 +186,7 @@ Partial Public Class RecepcionNuevaPeticion
             If nResultados5 = 0 Then
                 'No se encontraron resultados
                 MsgBox("No hay un trabajador con ese número")
-                Me.Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 Exit Sub
             Else
                 'Se encontraron resultados
@@ -174,12 +196,12 @@ Partial Public Class RecepcionNuevaPeticion
                 ResTrabajador = Convert.ToString(tabl5.Rows(0)("TRNOMBRECOMPLETO"))
             End If
             ConexionSYDANIA.Close()
-            Me.Cursor = Cursors.Default
+            pantalla.Cursor = Cursors.Default
             ' Marking the key handled stops the Enter from reaching the TextBox, which would
             ' otherwise beep.
             e.Handled = True
 
-            Me.ActiveControl = PictureBox2RNPE
+            pantalla.ActiveControl = PictureBox2RNPE
             PictureBox2RNPE.Select()
 
 
@@ -221,6 +243,17 @@ Partial Public Class RecepcionNuevaPeticion
     ''' subclient.
     ''' </summary>
     Private Sub ComboBox5_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox5RNPE.SelectedIndexChanged
+        ListarCategoriasDeLinea(Me, ComboBox5RNPE, ListBox5RNPE, ConexionSYDANIA, Cli, valorEmpresacpcl,
+            valorCentroCPcl)
+    End Sub
+
+    ''' <summary>
+    ''' The categories of the picked service line, here and in NuevaPeticion (each screen hands over
+    ''' its own controls, connection, client and company and centre values).
+    ''' </summary>
+    Friend Shared Sub ListarCategoriasDeLinea(pantalla As Form, ComboBox5RNPE As ComboBox,
+            ListBox5RNPE As ListBox, ConexionSYDANIA As SqlConnection, ByRef Cli As String,
+            valorEmpresacpcl As Object, valorCentroCPcl As Object)
         ' SelectedIndexChanged also fires while DataSource is being bound, before ValueMember is
         ' set. At that point SelectedValue holds the row itself, not a line code.
         If ComboBox5RNPE.ValueMember <> "" Then
@@ -250,11 +283,11 @@ Partial Public Class RecepcionNuevaPeticion
                 da1.Fill(dt1)
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
-                Me.Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 Exit Sub
             End Try
             ListBox5RNPE.Visible = True
-            With Me.ListBox5RNPE
+            With ListBox5RNPE
                 .DataSource = dt1
                 .DisplayMember = "canombre"
                 .ValueMember = "cacodigo"

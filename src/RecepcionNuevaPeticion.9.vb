@@ -285,6 +285,19 @@ Partial Public Class RecepcionNuevaPeticion
     ''' TextBox17 holds the number of parts in a split shift.
     ''' </summary>
     Private Sub TextBox17_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox17.KeyPress
+        PartesDeJornada(Me, e, TextBox17, MaskedTextBox1RNPE, MaskedTextBox3, MaskedTextBox4, MaskedTextBox5, MaskedTextBox6,
+            MaskedTextBox7, MaskedTextBox8, MaskedTextBox9, MaskedTextBox10, TextBox18, TextBox19, TextBox20, TextBox21)
+    End Sub
+
+    ''' <summary>
+    ''' The split-shift count of TextBox17 on Enter, here and in NuevaPeticion (each screen hands over
+    ''' its own controls).
+    ''' </summary>
+    Friend Shared Sub PartesDeJornada(pantalla As Form, e As KeyPressEventArgs, TextBox17 As TextBox,
+            MaskedTextBox1RNPE As MaskedTextBox, MaskedTextBox3 As MaskedTextBox, MaskedTextBox4 As MaskedTextBox,
+            MaskedTextBox5 As MaskedTextBox, MaskedTextBox6 As MaskedTextBox, MaskedTextBox7 As MaskedTextBox,
+            MaskedTextBox8 As MaskedTextBox, MaskedTextBox9 As MaskedTextBox, MaskedTextBox10 As MaskedTextBox,
+            TextBox18 As TextBox, TextBox19 As TextBox, TextBox20 As TextBox, TextBox21 As TextBox)
         If e.KeyChar = ChrW(Keys.Enter) Then
 
             e.Handled = True
@@ -294,7 +307,7 @@ Partial Public Class RecepcionNuevaPeticion
             If TextBox17.Text <> "" Then
                 If TextBox17.Text < "2" Or TextBox17.Text > "5" Then
                     MsgBox("Las jornadas partidas solo pueden ser de 2 a 5", vbCritical)
-                    Cursor = Cursors.Default
+                    pantalla.Cursor = Cursors.Default
                     Exit Sub
                 End If
             End If
@@ -356,7 +369,7 @@ Partial Public Class RecepcionNuevaPeticion
                     TextBox21.Visible = True
             End Select
             ' Focus returns to MaskedTextBox1RNPE after any entry, whatever the count.
-            Me.ActiveControl = MaskedTextBox1RNPE
+            pantalla.ActiveControl = MaskedTextBox1RNPE
             MaskedTextBox1RNPE.Select()
 
         End If
@@ -461,6 +474,18 @@ Partial Public Class RecepcionNuevaPeticion
     ''' to the running total in Label33.
     ''' </summary>
     Private Sub MaskedTextBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox4.KeyPress
+        HorasPrimerTramo(Me, e, MaskedTextBox3, MaskedTextBox4, MaskedTextBox5, Label33, TextBox18,
+            TextBox16RNPE, Cli)
+    End Sub
+
+    ''' <summary>
+    ''' The first slot's hours on Enter, here and in NuevaPeticion (each screen hands over its own
+    ''' controls and client).
+    ''' </summary>
+    Friend Shared Sub HorasPrimerTramo(pantalla As Form, e As KeyPressEventArgs,
+            MaskedTextBox3 As MaskedTextBox, MaskedTextBox4 As MaskedTextBox,
+            MaskedTextBox5 As MaskedTextBox, Label33 As Label, TextBox18 As TextBox,
+            TextBox16RNPE As TextBox, ByRef Cli As String)
         If e.KeyChar = ChrW(Keys.Enter) Then
 
             e.Handled = True
@@ -470,7 +495,7 @@ Partial Public Class RecepcionNuevaPeticion
             long2 = horanormal.Length
             If long2 < "5" Or long2 = "1" Then
                 MsgBox("LA HORA DEBE TENER 4 CIFRAS")
-                Me.ActiveControl = MaskedTextBox4
+                pantalla.ActiveControl = MaskedTextBox4
                 MaskedTextBox4.Select()
 
 
@@ -549,7 +574,7 @@ Partial Public Class RecepcionNuevaPeticion
                 TextBox18.BackColor = Color.Coral
                 MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
                 MaskedTextBox3.Select()
-                Cursor = Cursors.Default
+                pantalla.Cursor = Cursors.Default
                 Exit Sub
             End If
             ' Each slot keeps its hours in its own variable, so pressing Enter again replaces this
@@ -561,10 +586,10 @@ Partial Public Class RecepcionNuevaPeticion
             ' Go on to the next slot if it is shown, otherwise leave the slot area for
             ' TextBox16RNPE.
             If MaskedTextBox5.Visible = True Then
-                Me.ActiveControl = MaskedTextBox5
+                pantalla.ActiveControl = MaskedTextBox5
                 MaskedTextBox5.Select()
             Else
-                Me.ActiveControl = TextBox16RNPE
+                pantalla.ActiveControl = TextBox16RNPE
                 TextBox16RNPE.Select()
             End If
         End If
