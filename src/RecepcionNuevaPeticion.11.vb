@@ -513,8 +513,9 @@ Partial Public Class RecepcionNuevaPeticion
         and PCVALIDADO = 'S' and PCTIPOCONTRATO = 'C'  " & C2Electores & "  
         ORDER BY PCFECHAINICIO ", ConexionPrivavia)
                 Dim dt24 As New SqlDataAdapter(dt14)
+                dt4Rp.Rows.Clear()
                 Try
-                    dt24.Fill(dt4Rpw)
+                    dt24.Fill(dt4Rp)
                 Catch ex As Exception
                     MsgBox("No se ha podido conectar al servidor", vbCritical)
                     Me.Cursor = Cursors.Default
@@ -522,7 +523,7 @@ Partial Public Class RecepcionNuevaPeticion
                 End Try
 
                 Dim total123 As Integer
-                total123 = dt4Rpw.Rows.Count
+                total123 = dt4Rp.Rows.Count
                 DataGridViewPetCli.DataSource = dt4Rp
 
                 ' These indexes follow the order of the SELECT list above, where PCCANTIDAD and
