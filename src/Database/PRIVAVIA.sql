@@ -1010,7 +1010,7 @@ CREATE TABLE [dbo].[PEDALES] (
 GO
 
 CREATE TABLE [dbo].[PETICIONESCLIENTES] (
-    [IDPETCLI] nvarchar(255) NULL,
+    [IDPETCLI] int NULL,
     [PCCANTIDAD] int NULL,
     [PCCATEGORIA] nvarchar(255) NULL,
     [PCCENTRO] nvarchar(255) NULL,
