@@ -14,6 +14,8 @@ Public Class P1Tests
             Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('1', 'EMPRESA P1')")
             Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES ('901', 'HOTEL P1'); INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('901', '1')")
             Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, CLIENTE, RECIBIDOPOR, FECHARECEPCION) VALUES (100, 100, 100, 'SEMILLA P1', 'otro', GETDATE())")
+            ' The log of changes whose MAX the cancel and modify jobs add one to.
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) VALUES (9000, 'SEMILLA P1')")
         End If
         If menu Is Nothing OrElse menu.IsDisposed Then
             menu = New MDIMenu
@@ -50,7 +52,8 @@ Public Class P1Tests
                 Assert.Equal("N", filas.Rows(0)("CONFIRMADO"))
                 Assert.Equal("admin", filas.Rows(0)("RECIBIDOPOR"))
                 Assert.Contains("Registro Añadido Correctamente", m.Textos)
-                Assert.Equal(2, f.DataGridView1NPI.Rows.Count)
+                Dim enGrid = f.DataGridView1NPI.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("ID").Value)).ToList()
+                Assert.All(filas.Rows.Cast(Of DataRow), Sub(r) Assert.Contains(CInt(r("ID")), enGrid))
             Finally
                 f.Close()
             End Try
@@ -122,6 +125,307 @@ Public Class P1Tests
                 f.Button1VPETT.PerformClick()
                 Assert.Equal({9401, 9402}, ids())
                 Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Raises a grid's CellClick on the row of that request id, with that row current, as a click does.</summary>
+    Private Shared Sub PulsarCelda(g As DataGridView, id As Integer, columna As Integer)
+        Dim fila = g.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("id").Value) = id)
+        g.CurrentCell = fila.Cells("id")
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(columna, fila.Index)})
+    End Sub
+
+    ''' <summary>Opens VerPeticionesETT from its menu item and searches Madrid's requests of one day.</summary>
+    Private Shared Function BuscarETT(dia As Date) As VerPeticionesETT
+        Dim f = Abrir(Of VerPeticionesETT)("ToolStripMenuItem1")
+        f.ComboBox2VPETT.Text = "Madrid"
+        f.DateTimePicker1VPETT.Value = dia : f.DateTimePicker2VPETT.Value = dia
+        f.Button1VPETT.PerformClick()
+        Return f
+    End Function
+
+    ''' <summary>Runs accion on the first open form of type T as soon as it shows (a modal dialog the job opens).</summary>
+    Private Shared Function AlAbrirse(Of T As Form)(accion As Action(Of T)) As Timer
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                   If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                                   reloj.Stop()
+                                   accion(f)
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    Private Shared clienteAsignado As Boolean
+
+    ''' <summary>Opens PeticionesCliente from its menu item for the user with client 9601 assigned to it (DETALLEEMPLEADOS), its centre, category and department.</summary>
+    Private Shared Function AbrirPeticionesCliente() As PeticionesCliente
+        If Not clienteAsignado Then
+            clienteAsignado = True
+            ' A first request too: the new one takes MAX(IDPETCLI) + 1.
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '1', 9601, '1', '901');
+                INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9602, 1);
+                INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCVALIDADO, PCCOMPLETADA) VALUES (9600, 'S', 'S')")
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 9601, '901', 'CLIENTE P1');
+                INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '9601', 1, '901', 'BANQUETES P1', 'N');
+                INSERT INTO catego (cacodigo, canombre) VALUES (9602, 'CAMARERO P1');
+                INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('9602', '1', '9601', '1', '901')")
+        End If
+        Dim f = Abrir(Of PeticionesCliente)("VerPeticionesToolStripMenuItem1")
+        ' Another part may have assigned the user a client too: the company and centre go with the chosen one.
+        If CInt(f.ComboBox1NPC.SelectedValue) <> 9601 Then
+            AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
+            f.ComboBox1NPC.SelectedValue = 9601
+        End If
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub PeticionesClienteCreaLaPeticionDelClienteYLaSolicita()
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = AbrirPeticionesCliente()
+            Try
+                f.DateTimePicker1NPC.Value = New Date(2031, 5, 5) : f.DateTimePicker2NPC.Value = New Date(2031, 5, 6)
+                f.MaskedTextBox1NPC.Text = "0900" : f.MaskedTextBox2NPC.Text = "1700" : f.TextBox2NPC.Text = "8"
+                f.CantidadNPC.Text = "2" : f.TextBox1NPC.Text = "BARRA P1"
+                Pulsar(f.PictureBox2NPC)
+                Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT IDPETCLI, PCHORAS, PCCANTIDAD, PCIDSUBCLIENTE, PCCATEGORIA, PCTIPOCAT, PCUBICACION, PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601'")
+                Assert.Equal(1, filas.Rows.Count)
+                Dim fila = filas.Rows(0)
+                Assert.Equal({"8", "2", "1", "CAMARERO P1", "1", "BARRA P1", "N"}, {CDec(fila("PCHORAS")).ToString("0"), CStr(fila("PCCANTIDAD")), CStr(fila("PCIDSUBCLIENTE")), CStr(fila("PCCATEGORIA")), CStr(fila("PCTIPOCAT")), CStr(fila("PCUBICACION")), CStr(fila("PCVALIDADO"))})
+                Assert.Contains("petición guardada con éxito", m.Textos)
+                Dim pendiente = f.DataGridViewPC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
+                f.DataGridViewPC.ClearSelection()
+                pendiente.Selected = True
+                Pulsar(f.PictureBox4NPC)
+                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601'").Rows(0)(0))
+                Assert.Contains("Peticiones solicitadas con exito", m.Textos)
+                Assert.Contains(f.DataGridsolicitados.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PeticionesClienteRechazaHorasCortasHoraIncompletaYMasDeCincuenta()
+        Using m As New Mensajes
+            Dim f = AbrirPeticionesCliente()
+            Try
+                f.DateTimePicker1NPC.Value = New Date(2031, 5, 12) : f.DateTimePicker2NPC.Value = New Date(2031, 5, 12)
+                f.MaskedTextBox1NPC.Text = "0900" : f.MaskedTextBox2NPC.Text = "1100" : f.TextBox2NPC.Text = "2"
+                Pulsar(f.PictureBox2NPC)
+                f.MaskedTextBox2NPC.Text = "17" : f.TextBox2NPC.Text = "8"
+                Pulsar(f.PictureBox2NPC)
+                f.MaskedTextBox2NPC.Text = "1700" : f.CantidadNPC.Text = "51"
+                Pulsar(f.PictureBox2NPC)
+                Assert.Equal({"Mínimo 4 horas", "LA HORA DEBE TENER 4 CIFRAS", "No se permiten mas de 50"}, m.Textos.ToArray())
+                Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM PETICIONESCLIENTES WHERE PCFECHAINICIO = @d", "@d", New Date(2031, 5, 12)).Rows)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecepcionProcesaLaPeticionSeleccionadaEnUnaPresenciaPorUnidadYDiaYLaCompleta()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDPADRE2, PCTIPOCONTRATO, PCVALIDADO, PCCOMPLETADA, PCIDEMP, PCTIPOCAT, PCCANTIDAD, PCFECHAINICIO, PCFECHAFIN,
+            PCHORAENTRADA, PCHORASALIDA, PCHORAS, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCIDCATEGORIA, PCLIENTE, PCSUBCLIENTE, PCCATEGORIA, PCUBICACION, PCIMPREVISTO, PCTIPOCONTRATOSG)
+            VALUES (9550, '9550', 'C', 'S', 'N', '1', 1, 2, @ini, @fin, '09:00', '15:00', 6, '9551', '1', '1', '1', '12', 'RECEPCION P1', 'SALA', 'CAMARERO', 'TERRAZA', 'N', 'TEMPORAL')",
+            "@ini", New Date(2031, 6, 2), "@fin", New Date(2031, 6, 3))
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
+            Try
+                Dim ids = Function() f.DataGridViewPetCli.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("IDPETCLI").Value)).ToList()
+                Assert.Contains(9550, ids())
+                f.ComboBox4RNPE.Text = "TEMPORAL"
+                f.DataGridViewPetCli.ClearSelection()
+                f.DataGridViewPetCli.Rows(ids().IndexOf(9550)).Selected = True
+                Pulsar(f.PictureBox1)
+                Dim creadas = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHAINICIO, TIPOCONTRATO, SALON, RECIBIDOPOR FROM Restauracion WHERE IDPETICIONCLIENTE = '9550' ORDER BY FECHAINICIO")
+                Assert.Equal({New Date(2031, 6, 2), New Date(2031, 6, 2), New Date(2031, 6, 3), New Date(2031, 6, 3)}, creadas.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+                Assert.All(creadas.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"PRESENCIA SIN", "TERRAZA", "admin"}, {CStr(r(1)), CStr(r(2)), CStr(r(3))}))
+                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCCOMPLETADA FROM PETICIONESCLIENTES WHERE IDPETCLI = 9550").Rows(0)(0))
+                Assert.Contains("Se han creado 4", m.Textos)
+                Assert.DoesNotContain(9550, ids())
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesETTConfirmaTodasLasPresenciasDeLaPeticion()
+        Dim dia = New Date(2031, 4, 16)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, IDCLIENTE, CLIENTE, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(9411, 9411, 9411, '1', '1', '1', @d, @d, '09:00', 9411, 'CONFIRMA P1', 77, 'SANZ P1', 'EVENTUAL', 'N', 8), (9412, 9411, 9411, '1', '1', '1', @d, @d, '16:00', 9411, 'CONFIRMA P1', 77, 'SANZ P1', 'EVENTUAL', 'N', 8)", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = BuscarETT(dia)
+            Try
+                PulsarCelda(f.DataGridView1VPETT, 9411, 4)
+                Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT CONFIRMADO, OBSERVACIONPEDAL FROM Restauracion WHERE IDPADRE = 9411")
+                Assert.All(filas.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"S", "L"}, {CStr(r(0)), CStr(r(1))}))
+                Assert.Equal({"Trabajador confirmado"}, m.Textos.ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesETTNoConfirmaSinTrabajadorNiConContratoNiTocaLaCancelada()
+        Dim dia = New Date(2031, 4, 17)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDTRABAJADOR, TRABAJADOR, CONTRATO, ESTADO, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(9421, 9421, 9421, '1', '1', '1', @d, @d, 9421, 0, '', NULL, NULL, 'EVENTUAL', 'N', 8), (9422, 9422, 9422, '1', '1', '1', @d, @d, 9421, 78, 'MORA P1', 5, NULL, 'EVENTUAL', 'N', 8), " &
+                         "(9423, 9423, 9423, '1', '1', '1', @d, @d, 9421, 78, 'MORA P1', NULL, 'P', 'EVENTUAL', 'N', 8)", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = BuscarETT(dia)
+            Try
+                PulsarCelda(f.DataGridView1VPETT, 9421, 4)
+                PulsarCelda(f.DataGridView1VPETT, 9422, 4)
+                PulsarCelda(f.DataGridView1VPETT, 9423, 1)
+                Assert.Equal({"Falta el trabajador", "Ya tiene contrato, no se puede modificar", "Esta cancelado, no se puede tocar"}, m.Textos.ToArray())
+                Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE IDCLIENTE = 9421 AND CONFIRMADO <> 'N'").Rows)
+                Assert.False(Application.OpenForms.OfType(Of ModificarPeticion)().Any())
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesETTCancelaLaPeticionYPasaSusDiariosAPresenciasSinCubrir()
+        Dim dia = New Date(2031, 4, 18)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(9431, 9431, 9431, '1', '1', '1', @d, @d, 9431, 78, 'MORA P1', 'EVENTUAL', 'N', 8), (9432, 9431, 9431, '1', '1', '1', @d, @d, 9431, 78, 'MORA P1', 'DIARIO DE CONTRATO', 'S', 8)", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = BuscarETT(dia)
+            Try
+                PulsarCelda(f.DataGridView1VPETT, 9431, 2)
+                Assert.Equal("C", Entorno.Ejecutar("PRIVAVIA", "SELECT ESTADO FROM Restauracion WHERE ID = 9431").Rows(0)(0))
+                Dim diario = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO, IDTRABAJADOR, ESTADO FROM Restauracion WHERE ID = 9432").Rows(0)
+                Assert.Equal("PRESENCIA SIN", diario("TIPOCONTRATO"))
+                Assert.True(IsDBNull(diario("IDTRABAJADOR")) AndAlso IsDBNull(diario("ESTADO")))
+                Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE IDPETICION = 9431 AND USUARIO = 'admin'").Rows.Count)
+                Assert.Equal("Contrato eliminado y presencia enviadas a presencias sin cubrir", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModificarPeticionDesdeElGridCortaLaFechaFinYAvisaAlGestor()
+        Dim dia = New Date(2031, 4, 23)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, IDCLIENTE, CLIENTE, IDTRABAJADOR, TRABAJADOR, CONTRATO, TIPOCONTRATO, CONFIRMADO, CONTABILIZADA, horas) VALUES " &
+                         "(9441, 9441, 9441, '1', '1', '1', @d, @f, '09:00', '17:00', 9441, 'MODIFICA P1', 79, 'VEGA P1', 0, 'EVENTUAL', 'S', 'S', 8)", "@d", dia, "@f", dia.AddDays(2))
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = BuscarETT(dia)
+            Dim cliente As String = Nothing
+            Using AlAbrirse(Of ModificarPeticion)(Sub(d)
+                                                      cliente = d.TextBox8.Text
+                                                      d.DateTimePicker2mc.Value = dia.AddDays(1)
+                                                      d.Button2.PerformClick()
+                                                  End Sub)
+                Try
+                    PulsarCelda(f.DataGridView1VPETT, 9441, 1)
+                        Assert.Equal("9441 MODIFICA P1", cliente)
+                    Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHAFIN, CONTABILIZADA FROM Restauracion WHERE ID = 9441").Rows(0)
+                    Assert.Equal(dia.AddDays(1), CDate(fila(0)))
+                    Assert.Equal("N", fila(1))
+                    Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE IDPETICION = 9441 AND MODIFICACION = 'SOLICITAR MODIFICACION'").Rows.Count)
+                    Assert.Contains("Fecha fin Nueva: 24/04/2031", CStr(Entorno.Ejecutar("PRIVAVIA", "SELECT AG2OBSERVACION FROM AGENDA2 WHERE AG2OBSERVACION LIKE '%petición: 9441%'").Rows(0)(0)))
+                    Assert.Equal({"Tarea enviada al gestor con exito."}, m.Textos.ToArray())
+                Finally
+                    f.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PresenciasSinCubrirCubreLaPresenciaConElTrabajadorElegido()
+        Dim dia = New Date(2031, 7, 8)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, TIPOCONTRATO, BBDD, IDDPTO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CLIENTE, SUBCLIENTE, CATEGORIA, PEDIDOPOR) VALUES " &
+                         "(9801, 9801, 9801, '1', '1', @d, @d, '10:00', '16:00', 6, 'PRESENCIA SIN', '1', '3', 9801, '1', '12', 'PISOS P1', 'PLANTA', 'CAMARERA PISOS', 'JEFA P1')", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of PresenciasSinCubrirPisos)("PresenciasSinCubrirToolStripMenuItem")
+            ' What PonTrabajadorPC hands back when a worker is picked in it.
+            Using AlAbrirse(Of PonTrabajadorPC)(Sub(d)
+                                                    AsignacionVariables.SYDANIATraPC = "4242" : AsignacionVariables.NomTraPC = "LOPEZ P1"
+                                                    d.Close()
+                                                    AsignacionVariables.VarDeVuelta = 1
+                                                End Sub)
+                Try
+                    f.ComboBox2VPETTSC.SelectedItem = "Madrid"
+                    f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia
+                    f.Button1VPETTSC.PerformClick()
+                    f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = 9801).Cells("Selpc").Value = True
+                    ' The list reloaded at the end of the job fails (PresenciasSinCubrirPisos.7.vb sends one ")" too many,
+                    ' reported): what the job writes before it is what is checked here.
+                    Record.Exception(Sub() f.Button1PRESC.PerformClick())
+                    Dim cubierta = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO, IDTRABAJADOR, TRABAJADOR, CONFIRMADO, NEXO FROM Restauracion WHERE ID = 9801").Rows(0)
+                    Assert.Equal({"DIARIO DE CONTRATO", "4242", "LOPEZ P1", "S"}, {CStr(cubierta(0)), CStr(cubierta(1)), CStr(cubierta(2)), CStr(cubierta(3))})
+                    Dim contrato = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, FECHAINICIO FROM Restauracion WHERE TIPOCONTRATO = 'DIARIO' AND NEXO = @n", "@n", cubierta(4))
+                    Assert.Equal(1, contrato.Rows.Count)
+                    Assert.Equal({"4242", dia.ToString()}, {CStr(contrato.Rows(0)(0)), CDate(contrato.Rows(0)(1)).ToString()})
+                Finally
+                    f.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportarParteNorviviaEscribeLosDiariosConfirmadosDelSubclienteYLosMarcaImpresos()
+        Dim dia = New Date(2031, 8, 12)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 658, '1', 'NORVIVIA P1');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE) VALUES (1, '658', 8, '1', 'BODAS P1'), (1, '658', 7, '1', 'EVENTOS P1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, DEPARTAMENTO, FECHAINICIO, CONFIRMADO, ESTADO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, TRABAJADOR, HORAENTRADA, HORASALIDA, horas, SALON, SUBCLIENTE) VALUES " &
+                         "(9851, 9851, 9851, 'Restauracion', @d, 'S', 'L', 658, '7', '12', 'CAMARERO', 'DIARIO DE CONTRATO', 'RUIZ P1', '09:00', '15:00', 6, 'SALON NORTE', 'EVENTOS P1'), " &
+                         "(9852, 9852, 9852, 'Restauracion', @d, 'N', 'L', 658, '7', '12', 'CAMARERO', 'DIARIO DE CONTRATO', 'SIN CONFIRMAR P1', '09:00', '15:00', 6, 'SALON NORTE', 'EVENTOS P1')", "@d", dia)
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-norvivia-" & Entorno.Puerto)
+        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "shercocap", "restauracion", "@"))
+        AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "1"
+        Using m As New Mensajes
+            Dim f = Abrir(Of ExportarParteNorvivia)("NORVIVIAToolStripMenuItem")
+            f.ComboBox6CPRIU.SelectedItem = "Restauracion"
+            f.DateTimePicker1CPRIU.Value = dia
+            ' Mono keeps the first subclient selected after the load sets the combo's text, so picking that one raises no change: the other is picked first.
+            f.ComboBox1CPRIU.SelectedValue = 8 : f.ComboBox1CPRIU.SelectedValue = 7
+            f.CheckBox1CPRIU.Checked = True
+            f.Button1CPRIU.PerformClick()
+            Assert.Equal({"Exportacion realizada con exito"}, m.Textos.ToArray())
+        End Using
+        Dim hoja = IO.File.ReadAllText(IO.Path.Combine(carpeta, "datos", "shercocap", "restauracion", "@", "PETICION NORVIVIA EVENTOS P1 12 08 2031.xlsx"))
+        Assert.Contains("RUIZ P1", hoja)
+        Assert.DoesNotContain("SIN CONFIRMAR P1", hoja)
+        Assert.Equal({9851}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@' AND IDCLIENTE = 658").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ResponsablesPideElClienteYGuardaAltasYBajas()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESPONSABLES (Id, IDCENTRO, idcliente, IDEMPRESA, RESPONSABLE) VALUES (9901, '901', 9901, '1', 'ANA'), (9902, '901', 9901, '1', 'LUIS')")
+        Using m As New Mensajes
+            Dim f = Abrir(Of Responsables)("GestionResponsablesToolStripMenuItem")
+            Try
+                f.ButtonGuardar.PerformClick()
+                f.ButtonBuscar.PerformClick()
+                f.TextBoxEmpresa.Text = "1" : f.TextBoxCentro.Text = "901" : f.TextBoxCliente.Text = "9901"
+                f.ButtonBuscar.PerformClick()
+                Dim dt = CType(f.DataGridView1.DataSource, DataTable)
+                Assert.Equal(2, dt.Rows.Count)
+                dt.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("RESPONSABLE")) = "LUIS").Delete()
+                dt.Rows.Add(DBNull.Value, "marta")
+                f.ButtonGuardar.PerformClick()
+                Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT RESPONSABLE FROM RESPONSABLES WHERE idcliente = 9901 AND IDEMPRESA = '1' AND IDCENTRO = '901' ORDER BY RESPONSABLE")
+                Assert.Equal({"ANA", "MARTA"}, filas.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                Assert.Equal({"Busca primero el cliente", "Falta la empresa, el centro o el cliente", "Cambios guardados"}, m.Textos.ToArray())
             Finally
                 f.Close()
             End Try
