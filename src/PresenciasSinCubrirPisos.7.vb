@@ -976,7 +976,7 @@ Crea_nueva_peticionpc:
 		 SALON, GRUPO,PROYECTO, PEDIDOPOR , OBSERVACIONES, GUARDIA, departamento, empresa,centro,
          idcliente,idsubcliente, RECIBIDOPOR,IDCATEGORIA,IDMULTIPLE,IDDPTO,OBSERVACIONPEDAL,CLIENTE as cliente2,SUBCLIENTE as SUBcliente2,tipocontrato,IDPETICIONCLIENTE,USUARIORESERVA,BBDD
 		 FROM Restauracion 
-         WHERE  (fechainicio >= @usuariotxt and  (bbdd = '1' or (bbdd = '2' and USUARIORESERVA = @nombreacceso)))  and IDDPTO > '2' and
+         WHERE  (fechainicio >= @usuariotxt and  (bbdd = '1' or (bbdd = '2' and USUARIORESERVA = @nombreacceso))  and IDDPTO > '2' and
          fechainicio <= @usuariotxt2) AND (EMPRESA = '" & valorEmpresa & "' AND CENTRO = '" & valorCentro & "') " & Cadena1 & " 
          AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) ) a " & cadenafinal & "
           

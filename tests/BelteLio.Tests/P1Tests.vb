@@ -365,9 +365,7 @@ Public Class P1Tests
                     f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia
                     f.Button1VPETTSC.PerformClick()
                     f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = 9801).Cells("Selpc").Value = True
-                    ' The list reloaded at the end of the job fails (PresenciasSinCubrirPisos.7.vb sends one ")" too many,
-                    ' reported): what the job writes before it is what is checked here.
-                    Record.Exception(Sub() f.Button1PRESC.PerformClick())
+                    f.Button1PRESC.PerformClick()
                     Dim cubierta = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO, IDTRABAJADOR, TRABAJADOR, CONFIRMADO, NEXO FROM Restauracion WHERE ID = 9801").Rows(0)
                     Assert.Equal({"DIARIO DE CONTRATO", "4242", "LOPEZ P1", "S"}, {CStr(cubierta(0)), CStr(cubierta(1)), CStr(cubierta(2)), CStr(cubierta(3))})
                     Dim contrato = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, FECHAINICIO FROM Restauracion WHERE TIPOCONTRATO = 'DIARIO' AND NEXO = @n", "@n", cubierta(4))
