@@ -33,6 +33,7 @@ Public Module Entorno
         Puerto = CType(l.LocalEndpoint, IPEndPoint).Port
         l.Stop()
         Dim datos = Path.Combine(Path.GetTempPath(), "beltelio-tests-" & Puerto)
+        If Directory.Exists(datos) Then Directory.Delete(datos, True)
         Dim dll = Path.Combine(Raiz, "stubs", "SqlServer", "bin", "Release", "net10.0", "SqlServer.dll")
         servidor = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Puerto} --data ""{datos}"" --schema ""{Path.Combine(Raiz, "src", "Database")}"" --until-stdin-closes 1") With {.UseShellExecute = False, .RedirectStandardInput = True})
         For i = 1 To 300
