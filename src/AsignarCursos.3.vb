@@ -405,343 +405,7 @@ Partial Public Class AsignarCursos
                 End If
             Next
 
-            Dim ccuso As Integer = 0
-            Dim idcursoDIN, idcursoDI As String
-            idcursoDIN = ""
-            idcursoDI = ""
-            Dim parametrosFiltro As New Dictionary(Of String, Object)
-
-            'SACAMOS LAS ID DE LOS CURSOS SELECCIONADOS
-            For Each filatodascur As DataGridViewRow In DataGridViewaccursos.Rows
-                Dim sel2 As Boolean = filatodascur.Cells("Selpcu2c").Value
-                If sel2 = True Then
-                    ccuso = ccuso + 1
-                    If ccuso = 1 Then
-                        idcursoDIN = "@curso" & ccuso
-                        idcursoDI = ("CFIDCURSO = @curso" & ccuso)
-                    Else
-                        idcursoDIN = idcursoDIN & ",@curso" & ccuso
-                        idcursoDI = idcursoDI & " or CFIDCURSO = @curso" & ccuso
-                    End If
-                    parametrosFiltro("@curso" & ccuso) = If(filatodascur.Cells("TCPIDCURSO").Value, "")
-                    ' idcursoDI is wrapped again on every ticked course, so two courses give
-                    ' "((CFIDCURSO = @curso1) or CFIDCURSO = @curso2)" while idcursoDIN gives
-                    ' "@curso1,@curso2"; each placeholder gets its value in parametrosFiltro.
-                    idcursoDI = "(" & idcursoDI & ")"
-
-                End If
-            Next
-
-            ' With no ticked course the enrolment loop above wrote nothing, since it acts only on
-            ' ticked rows; the refresh is skipped.
-            If ccuso = 0 Then
-                MsgBox("Falta seleccionar algun curso")
-                Me.Cursor = Cursors.Default
-                Exit Sub
-            End If
-
-            'ASIGNAMOS CENTRO
-            Dim centro As String
-            centro = ComboBoxcentcu.Text
-            ' Same mapping as at the top, recomputed for the refresh queries; keep both lists
-            ' identical.
-            Select Case centro
-                Case "Madrid"
-                    valorCentroacu = "1"
-                Case "Guadalajara"
-                    valorCentroacu = "19"
-                Case "Malaga"
-                    valorCentroacu = "2"
-                Case "Sevilla"
-                    valorCentroacu = "3"
-                Case "Servicios internos"
-                    valorCentroacu = "99"
-                Case "Barcelona"
-                    valorCentroacu = "8"
-                Case "Bilbao"
-                    valorCentroacu = "48"
-                Case "Valencia"
-                    valorCentroacu = "46"
-            End Select
-
-            Dim empresacur As String
-            empresacur = ComboBox4empcu.Text
-            Select Case empresacur
-                Case "ETT"
-                    valorEmpresaacu = "1"
-                Case "OUTSOURCING"
-                    valorEmpresaacu = "3"
-                Case "ALDETALLE"
-                    valorEmpresaacu = "5"
-                Case "RIARYS"
-                    valorEmpresaacu = "6"
-                Case "HORECA"
-                    valorEmpresaacu = "9"
-            End Select
-
-            Dim empre2 As String = ""
-            ' Pads the client code to three characters for the zone match, e.g. "7" becomes "007"
-            ' and "42" becomes "042"; any other length leaves empre2 empty.
-            If Len(TextBox11VPETTac.Text) = 2 Then empre2 = "0" & TextBox11VPETTac.Text.Trim
-            If Len(TextBox11VPETTac.Text) = 1 Then empre2 = "00" & TextBox11VPETTac.Text.Trim
-            If Len(TextBox11VPETTac.Text) = 3 Then empre2 = TextBox11VPETTac.Text.Trim
-
-            Dim vaciovatraba As String = ""
-            Dim vaciovacand As String = ""
-            Dim vaciovatraba3 As String
-
-            ' These are string comparisons, so the bounds follow character order, not numeric
-            ' value; for example "1000000" passes because it sorts before "999999".
-            If TextBox11VPETTac.Text > "0" And TextBox11VPETTac.Text <= "999999" Then
-                ' With a client code, a worker matches either that client in the selected company,
-                ' or a company-1 row whose zone starts with the company code followed by the
-                ' padded client.
-                vaciovatraba = " and ((IDCLIENTE = @idcliente and EMPRESA = @empresa ) or (SUBSTRING(ZONA,1,1) = @empresa AND SUBSTRING(zona,2,3) = @empre2 and EMPRESA = 1) )"
-            Else
-                vaciovatraba = " and EMPRESA = @empresa"
-            End If
-
-            vaciovatraba3 = ""
-            ' A worker code narrows both grids to that worker. Its TRTRABAJADOR is stored in
-            ' TTIASGCUR only when found; otherwise the earlier value remains.
-            If TextBox1VPETTac.Text > "0" And TextBox1VPETTac.Text <= "999999" Then
-                Dim comando417t As New SqlCommand("SELECT TRTRABAJADOR FROM TRABAJADOR WHERE TRCODIGO = @codigo and trempresa = @empresa and trcentro = @centro", ConexionSYDANIA)
-                comando417t.Parameters.AddWithValue("@codigo", TextBox1VPETTac.Text)
-                comando417t.Parameters.AddWithValue("@empresa", If(valorEmpresaacu, ""))
-                comando417t.Parameters.AddWithValue("@centro", If(valorCentroacu, ""))
-                Dim dasd1t As DataTable
-                dasd1t = New DataTable
-                Dim daptd1t As New SqlDataAdapter(comando417t)
-                Try
-                    daptd1t.Fill(dasd1t)
-                Catch ex9 As Exception
-                    MsgBox("No se ha podido buscar el codigo del trabajador", vbCritical)
-                    Me.Cursor = Cursors.Default
-                    Exit Sub
-                End Try
-                If dasd1t.Rows.Count > 0 Then
-                    TTIASGCUR = Convert.ToString(dasd1t.Rows(0).Item("TRTRABAJADOR"))
-                End If
-                CANDITRA = TextBox1VPETTac.Text.Trim
-                vaciovatraba3 = " and (trcodigo = @trcodigo and trempresa = @empresa)"
-                vaciovacand = " AND CFCANDIDATO = @candidato and CFEMPRESA = @empresa"
-            End If
-            Dim vaciocentrarbac As Object = " and centro = @centro"
-
-            Dim fechas, fechas3 As String
-            fechas = ""
-            ' "Only active" shows records starting today or later; otherwise the picked range
-            ' bounds both start and end.
-            If CheckBoxsoloactv.Checked = True Then
-                fechas = " and (FECHAINICIO >= '" & Mid(Date.Now, 1, 10) & "') "
-            Else
-                fechas = " and (FECHAINICIO >= '" & Mid(DateTimePicker1cur.Value, 1, 10) & "'  and FECHAFIN <= '" & Mid(DateTimePicker2cur.Value, 1, 10) & "')"
-            End If
-
-            Dim vaciocatac As String = ""
-            ' Unless the category is ignored, one must be chosen. With a client code it filters by
-            ' category, otherwise by department.
-            If CheckBoxigcatcu.Checked = False Then
-                If ComboBoxcatcu.Text = "" Then
-                    MsgBox("Falta seleccionar la categoria")
-                    Me.Cursor = Cursors.Default
-                    Exit Sub
-                End If
-                If TextBox11VPETTac.Text > "0" And TextBox11VPETTac.Text <= "999999" Then
-                    vaciocatac = " and idcategoria = @categoria"
-                Else
-                    vaciocatac = " and IDDPTO = @categoria"
-                End If
-            End If
-
-            Dim camposdatos, camposdatos2 As String
-            camposdatos = ""
-            camposdatos2 = ""
-            ' Without client detail the four columns come back as blank aliases, so the grid keeps
-            ' the same column positions; camposdatos2 adds them to GROUP BY only when they are
-            ' real columns.
-            If CheckBoxverclicur.Checked = True Then
-                camposdatos = ",IDCLIENTE,CLIENTE,IDSUBCLIENTE,SUBCLIENTE"
-                camposdatos2 = ",IDCLIENTE,CLIENTE,IDSUBCLIENTE,SUBCLIENTE"
-            Else
-                camposdatos = ",'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE"
-                camposdatos2 = ""
-            End If
-
-            ' Every filter parameter is always added; the chosen SQL text uses only some of them
-            ' and the rest stay unused.
-            parametrosFiltro("@idcliente") = TextBox11VPETTac.Text.Trim
-            parametrosFiltro("@empresa") = If(valorEmpresaacu, "")
-            parametrosFiltro("@empre2") = empre2
-            parametrosFiltro("@trcodigo") = TextBox1VPETTac.Text.Trim
-            parametrosFiltro("@candidato") = If(CANDITRA, "")
-            parametrosFiltro("@centro") = If(valorCentroacu, "")
-            parametrosFiltro("@categoria") = If(ComboBoxcatcu.SelectedValue, "")
-
-            Dim cadenasql4 As String = ""
-            ' Pending list: daily-contract workers who have none of the ticked courses. The
-            ' structure option instead lists open contracts of centre 99 and ignores the other
-            ' filters.
-            If CheckBoxestructura.Checked = False Then
-                cadenasql4 = "SELECT DISTINCT EMPRESA, IDTRABAJADOR, TRCODIGO, TRABAJADOR" & camposdatos & ", 
-            IDCATEGORIA, CATEGORIA, MAX(FECHAINICIO) AS FECHAINICIO, MAX(FECHAFIN) AS FECHAFIN FROM PRIVAVIA.DBO.RESTAURACION
-            LEFT JOIN NO3001.DBO.TRABAJADOR ON EMPRESA = TREMPRESA AND TRTRABAJADOR = IDTRABAJADOR
-            LEFT JOIN PRIVAVIA.DBO.CURSOSPRL ON TRCODIGO = CFCANDIDATO AND CFEMPRESA = TREMPRESA
-            WHERE (TIPOCONTRATO IN ('diario de contrato')) 
-            " & vaciocatac & " " & vaciovatraba & " " & fechas & " " & vaciocentrarbac & " " & vaciovatraba3 & "
-            AND (ESTADO NOT IN ('F', 'C', 'P') OR ESTADO IS NULL)
-            AND TRCODIGO not in  (
-            SELECT  CFCANDIDATO FROM PRIVAVIA.DBO.CURSOSPRL 
-            WHERE    (CFIDCURSO IN (" & idcursoDIN & "))  and (CFEMPRESA = TREMPRESA) " & vaciovacand & ")
-                GROUP BY EMPRESA, IDTRABAJADOR, TRCODIGO, TRABAJADOR " & camposdatos2 & ", IDCATEGORIA, CATEGORIA, CFFECHAENVIO
-                ORDER BY TRABAJADOR"
-            Else
-                'Estructura
-                cadenasql4 = "select trempresa as EMPRESA,trtrabajador as IDTRABAJADOR,trcodigo,trnombrecompleto as TRABAJADOR,'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE,ctcatepuesto as IDCATEGORIA,'' as CATEGORIA
-        ,max(ctfechaini) as FECHAINICIO,max(ctfechafinreal) as fechafin,0 AS CAD,trcentro
-        from no3001.dbo.trabajador inner join no3001.dbo.contra on trtrabajador = cttrabajador and ctempresa = trempresa and ctcentro = trcentro
-        where ctcentro = 99 and ctfechafinreal is null
-        group by trempresa ,trtrabajador,trcodigo,trnombrecompleto ,ctcatepuesto
-        order by trnombrecompleto"
-            End If
-
-            ' This option replaces whichever query was built above.
-            If CheckBoxsincontra.Checked = True Then
-                cadenasql4 = "select  trempresa as EMPRESA,trtrabajador as IDTRABAJADOR,trcodigo,trnombrecompleto as TRABAJADOR,'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE,
-        '' as IDCATEGORIA,'' as CATEGORIA ,trentrevistafecha as FECHAINICIO,'' as fechafin,0 AS CAD,trcentro
-        from no3001.dbo.trabajador where  (trtrabajador not in ( select cttrabajador from no3001.dbo.contra where  trtrabajador = cttrabajador and trempresa = ctempresa and ctcentro = trcentro)
-		or trtrabajador not in ( select cttrabajador from no3001.dbo.contra where  trtrabajador = cttrabajador and trempresa = ctempresa and ctcliente = 999999 and ctcentro = trcentro
-		and ctfechafinreal is not null))
-        and trcodigo not in (SELECT  CFCANDIDATO FROM PRIVAVIA.DBO.CURSOSPRL 
-        WHERE    (CFIDCURSO IN (" & idcursoDIN & ")  and (CFEMPRESA = TREMPRESA) " & vaciovacand & "))
-		--and trentrevistafecha >= '" & Mid(DateTimePicker1cur.Value, 1, 10) & "'
-        " & vaciovatraba3 & "
-        order by trnombrecompleto"
-
-            End If
-
-            Dim datos3 As New SqlCommand(cadenasql4, ConexionPrivavia)
-            For Each parametro As KeyValuePair(Of String, Object) In parametrosFiltro
-                datos3.Parameters.AddWithValue(parametro.Key, parametro.Value)
-            Next
-            Dim dapt3 As New SqlDataAdapter(datos3)
-            Dim dtsd1t3 As New DataTable
-            dapt3.Fill(dtsd1t3)
-            DataGridViewtracur.RowsDefaultCellStyle.BackColor = Color.LightGray
-            DataGridViewtracur.AlternatingRowsDefaultCellStyle.BackColor = Color.White
-
-            Dim contadortrab As Integer = dtsd1t3.Rows.Count
-            DataGridViewtracur.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-            DataGridViewtracur.DataSource = dtsd1t3
-            ' The checkbox column survives DataSource rebinding, so it is inserted only on the
-            ' first refresh; inserting it again would duplicate it and shift every index below.
-            If contaCOM2ac = 0 Then
-                DataGridViewtracur.Columns.Insert(0, celdapcu)
-                contaCOM2ac = 1
-            End If
-
-            ' Indexes assume the checkbox at 0, followed by the SELECT order EMPRESA,
-            ' IDTRABAJADOR, TRCODIGO, TRABAJADOR, the four client columns, IDCATEGORIA, CATEGORIA,
-            ' FECHAINICIO, FECHAFIN.
-            DataGridViewtracur.Columns(1).HeaderText = "EM"
-            DataGridViewtracur.Columns(1).Width = 30
-            DataGridViewtracur.Columns(2).HeaderText = "SYDANIA"
-            DataGridViewtracur.Columns(2).Width = 60
-            DataGridViewtracur.Columns(3).HeaderText = "Cand"
-            DataGridViewtracur.Columns(3).Width = 60
-            DataGridViewtracur.Columns(4).HeaderText = "Trabajador"
-            DataGridViewtracur.Columns(4).Width = 180
-            DataGridViewtracur.Columns(5).HeaderText = "Cli"
-            DataGridViewtracur.Columns(5).Width = 40
-            DataGridViewtracur.Columns(6).HeaderText = "Cliente"
-            DataGridViewtracur.Columns(6).Width = 180
-            DataGridViewtracur.Columns(7).HeaderText = "Sub"
-            DataGridViewtracur.Columns(7).Width = 40
-            DataGridViewtracur.Columns(8).HeaderText = "Subcliente"
-            DataGridViewtracur.Columns(8).Width = 180
-            DataGridViewtracur.Columns(9).HeaderText = "Cat"
-            DataGridViewtracur.Columns(9).Width = 40
-            DataGridViewtracur.Columns(10).HeaderText = "Categoría"
-            DataGridViewtracur.Columns(10).Width = 180
-            DataGridViewtracur.Columns(11).HeaderText = "Inicio"
-            DataGridViewtracur.Columns(11).Width = 80
-            DataGridViewtracur.Columns(12).HeaderText = "Fin"
-            DataGridViewtracur.Columns(12).Width = 80
-            Labelconttra.Text = contadortrab
-
-            '------------DATAGRID DE LA DERECHA-----------------
-
-            Dim cadenasql7 As Object
-            ' CAD is the days left before the enrolment expires, the same formula as the duplicate
-            ' check.
-            cadenasql7 = "SELECT distinct EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
-        FROM PRIVAVIA.dbo.CURSOSPRL cr 
-		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO and cFcentro = trcentro
-		inner join RESTAURACION on EMPRESA  = trempresa and IDTRABAJADOR = trtrabajador and trcentro = centro
-        where  (TIPOCONTRATO IN ('diario de contrato'))  " & vaciocatac & " " & vaciovatraba & " " & fechas & " " & vaciocentrarbac & " " & vaciovatraba3 & "
-        and  " & idcursoDI & "
-        AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
-        --and ((DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') > CFCADUCIDAD) OR (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') IS NULL))
-        AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa and cFcentro = trcentro)
-
-        group by EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,CFCADUCIDAD,CFIDCURSO
-        order by TRABAJADOR"
-
-            'Cambiamos tambien la busqueda de consulta de asignacion de cursos para mostrarlos cuando no tienen el primer contrato
-            If CheckBoxsincontra.Checked = True Then
-
-                cadenasql7 = "SELECT distinct CFEMPRESA as EMPRESA,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,
-        cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
-        FROM PRIVAVIA.dbo.CURSOSPRL cr 
-		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO and cFcentro = trcentro
-		where CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa and cFcentro = trcentro)
-        " & vaciovatraba3 & " and  " & idcursoDI & "
-        
-        --and ((DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') > CFCADUCIDAD) OR (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') IS NULL))
-       
-        group by CFEMPRESA,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,CFCADUCIDAD,CFIDCURSO
-        order by trnombrecompleto"
-
-            End If
-
-
-            Dim comando433 As New SqlCommand(cadenasql7, ConexionPrivavia)
-            For Each parametro As KeyValuePair(Of String, Object) In parametrosFiltro
-                comando433.Parameters.AddWithValue(parametro.Key, parametro.Value)
-            Next
-            Dim dasd1 As DataTable
-            Dim daptd1 As New SqlDataAdapter(comando433)
-            dasd1 = New DataTable
-            daptd1.Fill(dasd1)
-            DataGridViewcurasig.RowsDefaultCellStyle.BackColor = Color.LightGray
-            DataGridViewcurasig.AlternatingRowsDefaultCellStyle.BackColor = Color.White
-
-            Dim contadorcurasig As Integer = dasd1.Rows.Count
-            DataGridViewcurasig.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-
-            DataGridViewcurasig.DataSource = dasd1
-            If contaCOM2ac2 = 0 Then
-                DataGridViewcurasig.Columns.Insert(0, celdapcu2)
-                contaCOM2ac2 = 1
-            End If
-
-            DataGridViewcurasig.Columns(1).HeaderText = "EM"
-            DataGridViewcurasig.Columns(1).Width = 30
-            DataGridViewcurasig.Columns(2).HeaderText = "SYDANIA"
-            DataGridViewcurasig.Columns(2).Width = 60
-            ' The candidate code (3) and the course id (8) stay bound but are hidden.
-            DataGridViewcurasig.Columns(3).Visible = False
-            DataGridViewcurasig.Columns(4).HeaderText = "Trabajador"
-            DataGridViewcurasig.Columns(4).Width = 180
-            DataGridViewcurasig.Columns(5).HeaderText = "Curso"
-            DataGridViewcurasig.Columns(5).Width = 180
-            DataGridViewcurasig.Columns(6).HeaderText = "Envio"
-            DataGridViewcurasig.Columns(6).Width = 80
-            DataGridViewcurasig.Columns(7).HeaderText = "Caduc"
-            DataGridViewcurasig.Columns(7).Width = 40
-            DataGridViewcurasig.Columns(8).Visible = False
-
-            Me.Cursor = Cursors.Default
+            If Not BuscaCursos() Then Exit Sub
             ConexionSYDANIA2.Close()
 
             DataGridViewaccursos.ClearSelection()
@@ -757,4 +421,350 @@ Partial Public Class AsignarCursos
             PictureBox3PREP.Enabled = True
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Searches and lists, for the ticked courses, the workers still to enrol (left grid) and those
+    ''' enrolled (right grid). Returns False where a filter is missing and the search stops there.
+    ''' Enrolling (PictureBox3PREP) and the search button both end with it.
+    ''' </summary>
+    Private Function BuscaCursos() As Boolean
+        Dim ccuso As Integer = 0
+        Dim idcursoDIN, idcursoDI As String
+        idcursoDIN = ""
+        idcursoDI = ""
+        Dim parametrosFiltro As New Dictionary(Of String, Object)
+
+        'SACAMOS LAS ID DE LOS CURSOS SELECCIONADOS
+        For Each filatodascur As DataGridViewRow In DataGridViewaccursos.Rows
+            Dim sel2 As Boolean = filatodascur.Cells("Selpcu2c").Value
+            If sel2 = True Then
+                ccuso = ccuso + 1
+                If ccuso = 1 Then
+                    idcursoDIN = "@curso" & ccuso
+                    idcursoDI = ("CFIDCURSO = @curso" & ccuso)
+                Else
+                    idcursoDIN = idcursoDIN & ",@curso" & ccuso
+                    idcursoDI = idcursoDI & " or CFIDCURSO = @curso" & ccuso
+                End If
+                parametrosFiltro("@curso" & ccuso) = If(filatodascur.Cells("TCPIDCURSO").Value, "")
+                ' idcursoDI is wrapped again on every ticked course, so two courses give
+                ' "((CFIDCURSO = @curso1) or CFIDCURSO = @curso2)" while idcursoDIN gives
+                ' "@curso1,@curso2"; each placeholder gets its value in parametrosFiltro.
+                idcursoDI = "(" & idcursoDI & ")"
+
+            End If
+        Next
+
+        ' With no ticked course the enrolment loop above wrote nothing, since it acts only on
+        ' ticked rows; the refresh is skipped.
+        If ccuso = 0 Then
+            MsgBox("Falta seleccionar algun curso")
+            Me.Cursor = Cursors.Default
+            Return False
+        End If
+
+        'ASIGNAMOS CENTRO
+        Dim centro As String
+        centro = ComboBoxcentcu.Text
+        ' Same mapping as at the top, recomputed for the refresh queries; keep both lists
+        ' identical.
+        Select Case centro
+            Case "Madrid"
+                valorCentroacu = "1"
+            Case "Guadalajara"
+                valorCentroacu = "19"
+            Case "Malaga"
+                valorCentroacu = "2"
+            Case "Sevilla"
+                valorCentroacu = "3"
+            Case "Servicios internos"
+                valorCentroacu = "99"
+            Case "Barcelona"
+                valorCentroacu = "8"
+            Case "Bilbao"
+                valorCentroacu = "48"
+            Case "Valencia"
+                valorCentroacu = "46"
+        End Select
+
+        Dim empresacur As String
+        empresacur = ComboBox4empcu.Text
+        Select Case empresacur
+            Case "ETT"
+                valorEmpresaacu = "1"
+            Case "OUTSOURCING"
+                valorEmpresaacu = "3"
+            Case "ALDETALLE"
+                valorEmpresaacu = "5"
+            Case "RIARYS"
+                valorEmpresaacu = "6"
+            Case "HORECA"
+                valorEmpresaacu = "9"
+        End Select
+
+        Dim empre2 As String = ""
+        ' Pads the client code to three characters for the zone match, e.g. "7" becomes "007"
+        ' and "42" becomes "042"; any other length leaves empre2 empty.
+        If Len(TextBox11VPETTac.Text) = 2 Then empre2 = "0" & TextBox11VPETTac.Text.Trim
+        If Len(TextBox11VPETTac.Text) = 1 Then empre2 = "00" & TextBox11VPETTac.Text.Trim
+        If Len(TextBox11VPETTac.Text) = 3 Then empre2 = TextBox11VPETTac.Text.Trim
+
+        Dim vaciovatraba As String = ""
+        Dim vaciovacand As String = ""
+        Dim vaciovatraba3 As String
+
+        ' These are string comparisons, so the bounds follow character order, not numeric
+        ' value; for example "1000000" passes because it sorts before "999999".
+        If TextBox11VPETTac.Text > "0" And TextBox11VPETTac.Text <= "999999" Then
+            ' With a client code, a worker matches either that client in the selected company,
+            ' or a company-1 row whose zone starts with the company code followed by the
+            ' padded client.
+            vaciovatraba = " and ((IDCLIENTE = @idcliente and EMPRESA = @empresa ) or (SUBSTRING(ZONA,1,1) = @empresa AND SUBSTRING(zona,2,3) = @empre2 and EMPRESA = 1) )"
+        Else
+            vaciovatraba = " and EMPRESA = @empresa"
+        End If
+
+        vaciovatraba3 = ""
+        ' A worker code narrows both grids to that worker. Its TRTRABAJADOR is stored in
+        ' TTIASGCUR only when found; otherwise the earlier value remains.
+        If TextBox1VPETTac.Text > "0" And TextBox1VPETTac.Text <= "999999" Then
+            Dim comando417t As New SqlCommand("SELECT TRTRABAJADOR FROM TRABAJADOR WHERE TRCODIGO = @codigo and trempresa = @empresa and trcentro = @centro", ConexionSYDANIA)
+            comando417t.Parameters.AddWithValue("@codigo", TextBox1VPETTac.Text)
+            comando417t.Parameters.AddWithValue("@empresa", If(valorEmpresaacu, ""))
+            comando417t.Parameters.AddWithValue("@centro", If(valorCentroacu, ""))
+            Dim dasd1t As DataTable
+            dasd1t = New DataTable
+            Dim daptd1t As New SqlDataAdapter(comando417t)
+            Try
+                daptd1t.Fill(dasd1t)
+            Catch ex9 As Exception
+                MsgBox("No se ha podido buscar el codigo del trabajador", vbCritical)
+                Me.Cursor = Cursors.Default
+                Return False
+            End Try
+            If dasd1t.Rows.Count > 0 Then
+                TTIASGCUR = Convert.ToString(dasd1t.Rows(0).Item("TRTRABAJADOR"))
+            End If
+            CANDITRA = TextBox1VPETTac.Text.Trim
+            vaciovatraba3 = " and (trcodigo = @trcodigo and trempresa = @empresa)"
+            vaciovacand = " AND CFCANDIDATO = @candidato and CFEMPRESA = @empresa"
+        End If
+        Dim vaciocentrarbac As Object = " and centro = @centro"
+
+        Dim fechas, fechas3 As String
+        fechas = ""
+        ' "Only active" shows records starting today or later; otherwise the picked range
+        ' bounds both start and end.
+        If CheckBoxsoloactv.Checked = True Then
+            fechas = " and (FECHAINICIO >= '" & Mid(Date.Now, 1, 10) & "') "
+        Else
+            fechas = " and (FECHAINICIO >= '" & Mid(DateTimePicker1cur.Value, 1, 10) & "'  and FECHAFIN <= '" & Mid(DateTimePicker2cur.Value, 1, 10) & "')"
+        End If
+
+        Dim vaciocatac As String = ""
+        ' Unless the category is ignored, one must be chosen. With a client code it filters by
+        ' category, otherwise by department.
+        If CheckBoxigcatcu.Checked = False Then
+            If ComboBoxcatcu.Text = "" Then
+                MsgBox("Falta seleccionar la categoria")
+                Me.Cursor = Cursors.Default
+                Return False
+            End If
+            If TextBox11VPETTac.Text > "0" And TextBox11VPETTac.Text <= "999999" Then
+                vaciocatac = " and idcategoria = @categoria"
+            Else
+                vaciocatac = " and IDDPTO = @categoria"
+            End If
+        End If
+
+        Dim camposdatos, camposdatos2 As String
+        camposdatos = ""
+        camposdatos2 = ""
+        ' Without client detail the four columns come back as blank aliases, so the grid keeps
+        ' the same column positions; camposdatos2 adds them to GROUP BY only when they are
+        ' real columns.
+        If CheckBoxverclicur.Checked = True Then
+            camposdatos = ",IDCLIENTE,CLIENTE,IDSUBCLIENTE,SUBCLIENTE"
+            camposdatos2 = ",IDCLIENTE,CLIENTE,IDSUBCLIENTE,SUBCLIENTE"
+        Else
+            camposdatos = ",'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE"
+            camposdatos2 = ""
+        End If
+
+        ' Every filter parameter is always added; the chosen SQL text uses only some of them
+        ' and the rest stay unused.
+        parametrosFiltro("@idcliente") = TextBox11VPETTac.Text.Trim
+        parametrosFiltro("@empresa") = If(valorEmpresaacu, "")
+        parametrosFiltro("@empre2") = empre2
+        parametrosFiltro("@trcodigo") = TextBox1VPETTac.Text.Trim
+        parametrosFiltro("@candidato") = If(CANDITRA, "")
+        parametrosFiltro("@centro") = If(valorCentroacu, "")
+        parametrosFiltro("@categoria") = If(ComboBoxcatcu.SelectedValue, "")
+
+        Dim cadenasql4 As String = ""
+        ' Pending list: daily-contract workers who have none of the ticked courses. The
+        ' structure option instead lists open contracts of centre 99 and ignores the other
+        ' filters.
+        If CheckBoxestructura.Checked = False Then
+            cadenasql4 = "SELECT DISTINCT EMPRESA, IDTRABAJADOR, TRCODIGO, TRABAJADOR" & camposdatos & ", 
+        IDCATEGORIA, CATEGORIA, MAX(FECHAINICIO) AS FECHAINICIO, MAX(FECHAFIN) AS FECHAFIN FROM PRIVAVIA.DBO.RESTAURACION
+        LEFT JOIN NO3001.DBO.TRABAJADOR ON EMPRESA = TREMPRESA AND TRTRABAJADOR = IDTRABAJADOR
+        LEFT JOIN PRIVAVIA.DBO.CURSOSPRL ON TRCODIGO = CFCANDIDATO AND CFEMPRESA = TREMPRESA
+        WHERE (TIPOCONTRATO IN ('diario de contrato')) 
+        " & vaciocatac & " " & vaciovatraba & " " & fechas & " " & vaciocentrarbac & " " & vaciovatraba3 & "
+        AND (ESTADO NOT IN ('F', 'C', 'P') OR ESTADO IS NULL)
+        AND TRCODIGO not in  (
+        SELECT  CFCANDIDATO FROM PRIVAVIA.DBO.CURSOSPRL 
+        WHERE    (CFIDCURSO IN (" & idcursoDIN & "))  and (CFEMPRESA = TREMPRESA) " & vaciovacand & ")
+            GROUP BY EMPRESA, IDTRABAJADOR, TRCODIGO, TRABAJADOR " & camposdatos2 & ", IDCATEGORIA, CATEGORIA, CFFECHAENVIO
+            ORDER BY TRABAJADOR"
+        Else
+            'Estructura
+            cadenasql4 = "select trempresa as EMPRESA,trtrabajador as IDTRABAJADOR,trcodigo,trnombrecompleto as TRABAJADOR,'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE,ctcatepuesto as IDCATEGORIA,'' as CATEGORIA
+    ,max(ctfechaini) as FECHAINICIO,max(ctfechafinreal) as fechafin,0 AS CAD,trcentro
+    from no3001.dbo.trabajador inner join no3001.dbo.contra on trtrabajador = cttrabajador and ctempresa = trempresa and ctcentro = trcentro
+    where ctcentro = 99 and ctfechafinreal is null
+    group by trempresa ,trtrabajador,trcodigo,trnombrecompleto ,ctcatepuesto
+    order by trnombrecompleto"
+        End If
+
+        ' This option replaces whichever query was built above.
+        If CheckBoxsincontra.Checked = True Then
+            cadenasql4 = "select  trempresa as EMPRESA,trtrabajador as IDTRABAJADOR,trcodigo,trnombrecompleto as TRABAJADOR,'' as IDCLIENTE,'' as CLIENTE,'' as IDSUBCLIENTE,'' as SUBCLIENTE,
+    '' as IDCATEGORIA,'' as CATEGORIA ,trentrevistafecha as FECHAINICIO,'' as fechafin,0 AS CAD,trcentro
+    from no3001.dbo.trabajador where  (trtrabajador not in ( select cttrabajador from no3001.dbo.contra where  trtrabajador = cttrabajador and trempresa = ctempresa and ctcentro = trcentro)
+		or trtrabajador not in ( select cttrabajador from no3001.dbo.contra where  trtrabajador = cttrabajador and trempresa = ctempresa and ctcliente = 999999 and ctcentro = trcentro
+		and ctfechafinreal is not null))
+    and trcodigo not in (SELECT  CFCANDIDATO FROM PRIVAVIA.DBO.CURSOSPRL 
+    WHERE    (CFIDCURSO IN (" & idcursoDIN & ")  and (CFEMPRESA = TREMPRESA) " & vaciovacand & "))
+		--and trentrevistafecha >= '" & Mid(DateTimePicker1cur.Value, 1, 10) & "'
+    " & vaciovatraba3 & "
+    order by trnombrecompleto"
+
+        End If
+
+        Dim datos3 As New SqlCommand(cadenasql4, ConexionPrivavia)
+        For Each parametro As KeyValuePair(Of String, Object) In parametrosFiltro
+            datos3.Parameters.AddWithValue(parametro.Key, parametro.Value)
+        Next
+        Dim dapt3 As New SqlDataAdapter(datos3)
+        Dim dtsd1t3 As New DataTable
+        dapt3.Fill(dtsd1t3)
+        DataGridViewtracur.RowsDefaultCellStyle.BackColor = Color.LightGray
+        DataGridViewtracur.AlternatingRowsDefaultCellStyle.BackColor = Color.White
+
+        Dim contadortrab As Integer = dtsd1t3.Rows.Count
+        DataGridViewtracur.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        DataGridViewtracur.DataSource = dtsd1t3
+        ' The checkbox column survives DataSource rebinding, so it is inserted only on the
+        ' first refresh; inserting it again would duplicate it and shift every index below.
+        If contaCOM2ac = 0 Then
+            DataGridViewtracur.Columns.Insert(0, celdapcu)
+            contaCOM2ac = 1
+        End If
+
+        ' Indexes assume the checkbox at 0, followed by the SELECT order EMPRESA,
+        ' IDTRABAJADOR, TRCODIGO, TRABAJADOR, the four client columns, IDCATEGORIA, CATEGORIA,
+        ' FECHAINICIO, FECHAFIN.
+        DataGridViewtracur.Columns(1).HeaderText = "EM"
+        DataGridViewtracur.Columns(1).Width = 30
+        DataGridViewtracur.Columns(2).HeaderText = "SYDANIA"
+        DataGridViewtracur.Columns(2).Width = 60
+        DataGridViewtracur.Columns(3).HeaderText = "Cand"
+        DataGridViewtracur.Columns(3).Width = 60
+        DataGridViewtracur.Columns(4).HeaderText = "Trabajador"
+        DataGridViewtracur.Columns(4).Width = 180
+        DataGridViewtracur.Columns(5).HeaderText = "Cli"
+        DataGridViewtracur.Columns(5).Width = 40
+        DataGridViewtracur.Columns(6).HeaderText = "Cliente"
+        DataGridViewtracur.Columns(6).Width = 180
+        DataGridViewtracur.Columns(7).HeaderText = "Sub"
+        DataGridViewtracur.Columns(7).Width = 40
+        DataGridViewtracur.Columns(8).HeaderText = "Subcliente"
+        DataGridViewtracur.Columns(8).Width = 180
+        DataGridViewtracur.Columns(9).HeaderText = "Cat"
+        DataGridViewtracur.Columns(9).Width = 40
+        DataGridViewtracur.Columns(10).HeaderText = "Categoría"
+        DataGridViewtracur.Columns(10).Width = 180
+        DataGridViewtracur.Columns(11).HeaderText = "Inicio"
+        DataGridViewtracur.Columns(11).Width = 80
+        DataGridViewtracur.Columns(12).HeaderText = "Fin"
+        DataGridViewtracur.Columns(12).Width = 80
+        Labelconttra.Text = contadortrab
+
+        '------------DATAGRID DE LA DERECHA-----------------
+
+        Dim cadenasql7 As Object
+        ' CAD is the days left before the enrolment expires, the same formula as the duplicate
+        ' check.
+        cadenasql7 = "SELECT distinct EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
+    FROM PRIVAVIA.dbo.CURSOSPRL cr 
+		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO and cFcentro = trcentro
+		inner join RESTAURACION on EMPRESA  = trempresa and IDTRABAJADOR = trtrabajador and trcentro = centro
+    where  (TIPOCONTRATO IN ('diario de contrato'))  " & vaciocatac & " " & vaciovatraba & " " & fechas & " " & vaciocentrarbac & " " & vaciovatraba3 & "
+    and  " & idcursoDI & "
+    AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
+    --and ((DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') > CFCADUCIDAD) OR (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') IS NULL))
+    AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa and cFcentro = trcentro)
+
+    group by EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,CFCADUCIDAD,CFIDCURSO
+    order by TRABAJADOR"
+
+        'Cambiamos tambien la busqueda de consulta de asignacion de cursos para mostrarlos cuando no tienen el primer contrato
+        If CheckBoxsincontra.Checked = True Then
+
+            cadenasql7 = "SELECT distinct CFEMPRESA as EMPRESA,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,
+    cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
+    FROM PRIVAVIA.dbo.CURSOSPRL cr 
+		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO and cFcentro = trcentro
+		where CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa and cFcentro = trcentro)
+    " & vaciovatraba3 & " and  " & idcursoDI & "
+    
+    --and ((DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') > CFCADUCIDAD) OR (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "') IS NULL))
+   
+    group by CFEMPRESA,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,CFCADUCIDAD,CFIDCURSO
+    order by trnombrecompleto"
+
+        End If
+
+
+        Dim comando433 As New SqlCommand(cadenasql7, ConexionPrivavia)
+        For Each parametro As KeyValuePair(Of String, Object) In parametrosFiltro
+            comando433.Parameters.AddWithValue(parametro.Key, parametro.Value)
+        Next
+        Dim dasd1 As DataTable
+        Dim daptd1 As New SqlDataAdapter(comando433)
+        dasd1 = New DataTable
+        daptd1.Fill(dasd1)
+        DataGridViewcurasig.RowsDefaultCellStyle.BackColor = Color.LightGray
+        DataGridViewcurasig.AlternatingRowsDefaultCellStyle.BackColor = Color.White
+
+        Dim contadorcurasig As Integer = dasd1.Rows.Count
+        DataGridViewcurasig.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+
+        DataGridViewcurasig.DataSource = dasd1
+        If contaCOM2ac2 = 0 Then
+            DataGridViewcurasig.Columns.Insert(0, celdapcu2)
+            contaCOM2ac2 = 1
+        End If
+
+        DataGridViewcurasig.Columns(1).HeaderText = "EM"
+        DataGridViewcurasig.Columns(1).Width = 30
+        DataGridViewcurasig.Columns(2).HeaderText = "SYDANIA"
+        DataGridViewcurasig.Columns(2).Width = 60
+        ' The candidate code (3) and the course id (8) stay bound but are hidden.
+        DataGridViewcurasig.Columns(3).Visible = False
+        DataGridViewcurasig.Columns(4).HeaderText = "Trabajador"
+        DataGridViewcurasig.Columns(4).Width = 180
+        DataGridViewcurasig.Columns(5).HeaderText = "Curso"
+        DataGridViewcurasig.Columns(5).Width = 180
+        DataGridViewcurasig.Columns(6).HeaderText = "Envio"
+        DataGridViewcurasig.Columns(6).Width = 80
+        DataGridViewcurasig.Columns(7).HeaderText = "Caduc"
+        DataGridViewcurasig.Columns(7).Width = 40
+        DataGridViewcurasig.Columns(8).Visible = False
+
+        Me.Cursor = Cursors.Default
+        Return True
+    End Function
 End Class
