@@ -792,7 +792,8 @@ Public Class ControlMovilidad
                     Try
                         ' Instanciar objeto PdfWriter
                         '******************************************************************
-                        gWriter = PdfWriter.GetInstance(Doc, New FileStream(gNombreDocumento, FileMode.Create, FileAccess.Write, FileShare.None))
+                        Dim gFichero As New FileStream(gNombreDocumento, FileMode.Create, FileAccess.Write, FileShare.None)
+                        gWriter = PdfWriter.GetInstance(Doc, gFichero)
                         '******************************************************************
 
                         If Doc.IsOpen Then Doc.Close()
@@ -899,6 +900,8 @@ Public Class ControlMovilidad
                                                 Doc.PageSize.Height, 20, Element.ALIGN_JUSTIFIED)
                         Contador = gTexto1.Go()
                         Doc.Close()
+                        ' iTextSharp.LGPLv2.Core leaves the stream open on Close; the mail below attaches the file.
+                        gFichero.Close()
 
                     Catch ex As Exception
                         If File.Exists(gNombreDocumento) Then

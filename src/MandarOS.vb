@@ -274,7 +274,8 @@ Public Class MandarOS
                     color_Cabecero As BaseColor = New BaseColor(139, 18, 2),
                     doc As iTextSharp.text.Document = New iTextSharp.text.Document(PageSize.A4),
                     structColumna(1) As stColumna, indice As Int32 = 0, nColumnas As Int32 = 0,
-                    dni As iTextSharp.text.pdf.PdfWriter = PdfWriter.GetInstance(doc, New FileStream(NOMBREF, FileMode.Create, FileAccess.Write, FileShare.None))
+                    fichero As New FileStream(NOMBREF, FileMode.Create, FileAccess.Write, FileShare.None),
+                    dni As iTextSharp.text.pdf.PdfWriter = PdfWriter.GetInstance(doc, fichero)
 
                     doc.AddTitle("Orden de servicio")
                     doc.AddAuthor("GrupoPrivavia")
@@ -732,6 +733,8 @@ Public Class MandarOS
                     ' Closing the document writes the PDF and finishes the file before the order
                     ' is recorded.
                     doc.Close()
+                    ' iTextSharp.LGPLv2.Core leaves the stream open on Close, which would keep the file locked.
+                    fichero.Close()
 
                     cb = Nothing
                     dni = Nothing
