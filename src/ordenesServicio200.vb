@@ -109,7 +109,7 @@ FORMAT( FECHAFIN, 'dd/MM/yyyy','es-ES') AS FECHAFIN, SALON,GRUPO,PROYECTO
             IDCATEGORIA = Trim(Convert.ToString(mitabla.Rows(i).Item("IDCATEGORIA")))
             nombreCategoria = Trim(Convert.ToString(mitabla.Rows(i).Item("CATEGORIA")))
 
-            If cont = 0 Then
+            If cadena2 = "" Then
                 fechainicio = Mid(Trim(Convert.ToString(mitabla.Rows(i).Item("fechainicio"))), 1, 10)
             End If
 
