@@ -377,6 +377,191 @@ Public Class P2Tests
         Assert.Equal({"Habitación: 101, Estado: Limpia", "Habitación: 102, Estado: Sucia"}, texto.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
 
+    ''' <summary>
+    ''' Prints a PrintDocument page by page into a bitmap, as Print does through a printer: under Mono
+    ''' Print needs an installed (CUPS) printer and throws InvalidPrinterException without one.
+    ''' Returns the number of pages the PrintPage handler asked for.
+    ''' </summary>
+    Private Shared Function Imprimir(doc As Drawing.Printing.PrintDocument) As Integer
+        Dim pagina = GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Do
+            Imprimir += 1
+            Using b As New Drawing.Bitmap(1169, 827), g = Drawing.Graphics.FromImage(b)
+                Dim e As New Drawing.Printing.PrintPageEventArgs(g, New Drawing.Rectangle(50, 50, 1069, 727), New Drawing.Rectangle(0, 0, 1169, 827), Nothing)
+                pagina.Invoke(doc, {e})
+                If Not e.HasMorePages Then Exit Do
+            End Using
+        Loop
+    End Function
+
+    <Fact>
+    Public Sub Partes52ImprimeLasHojasDeFirmaDelPeriodoYLasMarcaImpresas()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7401, '1', '1', 'CLIENTE P2 PARTES', 'N')")
+        Dim sql = "INSERT INTO RESTAURACION (empresa, centro, idcliente, DEPARTAMENTO, CONFIRMADO, TIPOCONTRATO, fechainicio, TRABAJADOR, CATEGORIA, SALON, GRUPO, HORAENTRADA, HORASALIDA, IDTRABAJADOR) VALUES ('1', '1', 7401, 'Restauracion', 'S', 'DIARIO DE CONTRATO', @f, 'TRABAJADOR P2', 'CAMARERO', 'SALON A', '', '08:00', '16:00', 7401)"
+        For d = 1 To 13
+            Entorno.Ejecutar("PRIVAVIA", sql, "@f", New Date(2030, 8, d))
+        Next
+        Entorno.Ejecutar("PRIVAVIA", sql, "@f", New Date(2030, 9, 20))
+        ' The filters other screens leave in the shared values, and the day they leave in USUARIOTXT.
+        CadenaSublientes = "" : cadenaUbicaciones = "" : USUARIOTXT = "01/08/2030"
+        Using f As New Partes52
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.ComboBox4.SelectedValue = 7401
+            f.CheckBox5.Checked = True
+            f.DateTimePicker1.Value = New Date(2030, 8, 1)
+            f.DateTimePicker2.Value = New Date(2030, 8, 31)
+            Assert.Equal(2, Imprimir(f.PrintDocument2))
+        End Using
+        Assert.Equal("13 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT COUNT(*) FROM RESTAURACION WHERE IDCLIENTE = 7401 GROUP BY IMPRESO ORDER BY IMPRESO DESC").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))))
+    End Sub
+
+    <Fact>
+    Public Sub CrearPartes200ImprimeDoceTrabajadoresPorHoja()
+        For d = 1 To 13
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (NEXO, TIPOCONTRATO, fechainicio, fechafin, TRABAJADOR, SALON, GRUPO, HORAENTRADA, HORASALIDA, IDTRABAJADOR) VALUES (100010196, 'DIARIO DE CONTRATO', @f, @f, @t, 'SALON 200', '', '09:00', '17:00', 7402)", "@f", New Date(2030, 8, 1), "@t", "TRABAJADOR 200 " & d)
+        Next
+        NEXO = ""
+        Using f As New CrearPartes200
+            f.Show()
+            Assert.Equal(2, Imprimir(f.PrintDocument1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OrdenesServicio200AgrupaLosDiasDeCadaContratoYLosExporta()
+        Dim sql = "INSERT INTO RESTAURACION (IDCLIENTE, EMPRESA, TIPOCONTRATO, CONTRATO, IDTRABAJADOR, TRABAJADOR, IDCATEGORIA, CATEGORIA, FECHAINICIO, FECHAFIN, SALON, GRUPO, PROYECTO, HORAENTRADA2, HORASALIDA2) VALUES (200, 1, 'DIARIO DE CONTRATO', @c, 7403, 'TRABAJADOR OS', 12, 'AYUDANTE', @f, @f, @s, '', '', '08:00', '16:00')"
+        Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74031, "@f", New Date(2030, 10, 1), "@s", "SALA A")
+        Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74031, "@f", New Date(2030, 10, 2), "@s", "SALA B")
+        Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74032, "@f", New Date(2030, 10, 5), "@s", "SALA C")
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-os200-" & Entorno.Puerto)
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", carpeta)
+        Dim f = Abrir(Of ordenesServicio200)("ToolStripMenuItem5")
+        f.Button1.PerformClick()
+        Dim filas = f.DataGridView2.Rows.Cast(Of DataGridViewRow).Where(Function(r) {"74031", "74032"}.Contains(CStr(r.Cells(0).Value))).
+            Select(Function(r) $"{r.Cells(0).Value}|{r.Cells(5).Value}|{r.Cells(6).Value}|{r.Cells(7).Value}").ToArray()
+        Assert.Equal("74031|01/10/2030 al 01/10/2030 de 08:00 a 16:00-02/10/2030 al 02/10/2030 de 08:00 a 16:00|01/10/2030|SALA A//SALA B" & vbLf &
+                     "74032|05/10/2030 al 05/10/2030 de 08:00 a 16:00|05/10/2030|SALA C", String.Join(vbLf, filas))
+        Try
+            Clic(f.PictureBox2CUPIS)
+        Finally
+            Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", Nothing)
+        End Try
+        Dim hoja = File.ReadAllText(Directory.GetFiles(carpeta).Single())
+        Assert.Contains(" a 16:00;05/10/2030;SALA C;C.PROPIETARIOS EDIFICIO SOLMAR;", hoja)
+        Assert.Contains(" a 16:00;01/10/2030;SALA A//SALA B;C.PROPIETARIOS EDIFICIO SOLMAR;", hoja)
+        Assert.Contains("lISTADO SOLMAR", hoja)
+    End Sub
+
+    <Fact>
+    Public Sub MandarOSEscribeLaOrdenDeServicioYLaDaPorEnviada()
+        Dim compartida = Path.Combine(Path.GetTempPath(), "beltelio-p2-os-" & Entorno.Puerto)
+        Dim carpeta = Path.Combine(compartida, "datos", "shercocap", "Plantillas_SYDANIA", "ETT", "Madrid", "200", "Os")
+        Directory.CreateDirectory(carpeta)
+        AsignacionVariables.rutacapIP = compartida.TrimStart("/"c)
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctempresa, ctcentro, ctcontrato, cttrabajador, ctcliente, ctcencli, ctfechaini, ctfechafinprev, ctcatepuesto, ctfuncion, ctobra) VALUES ('1', '1', '75010', '7501', 200, '1', @f, @f, '14', 'LIMPIEZA DE HABITACIONES', 'OBRA P2')", "@f", New Date(2030, 11, 3))
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto) VALUES ('1', 7501, 'LUISA OS P2')")
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM catego WHERE cacodigo = 14) INSERT INTO catego (cacodigo, canombre) VALUES (14, 'CAMARERA PISOS')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucontra (uocontrato, uocentro, uoempresa, uounitario, uovalor) VALUES ('75010', 1, 1, 44, 3.5); INSERT INTO ucontra (uocontrato, uocentro, uoempresa, uounitario, uovalor) VALUES ('75010', 1, 1, 1, 1200)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (CONTRATO, fechainicio, TIPOCONTRATO, SALON, GRUPO, iddpto) VALUES (75010, @f, 'EVENTUAL', 'SALON OS', '', 2)", "@f", New Date(2030, 11, 3))
+        Dim f = Abrir(Of MandarOS)("OSLorleniaCastillaToolStripMenuItem")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.ComboBoxOSCat.Text = "Camarera de Pisos"
+            f.DateTimePicker2OS.Value = New Date(2030, 11, 30)
+            f.DateTimePicker1OS.Value = New Date(2030, 11, 1)
+            f.Button4.PerformClick()
+            Dim fila = Assert.Single(f.DataGridViewOS.Rows.Cast(Of DataGridViewRow))
+            Assert.Equal("SALON OS", fila.Cells("ctobra").Value)
+            f.DataGridViewOS.ClearSelection()
+            fila.Selected = True
+            Clic(f.PictureBox2)
+            Assert.Equal({"Se van a enviar 1 OS", "Proceso completado"}, m.Textos.ToArray())
+        End Using
+        Assert.Empty(f.DataGridViewOS.Rows)
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM OSENVIADAS WHERE OSCONTRATO = '75010' AND OSCLIENTE = 200")))
+        Dim lector As New iTextSharp.text.pdf.PdfReader(Path.Combine(carpeta, "OS_03_11_2030_75010_200_CAMARERA PISOS.pdf"))
+        Dim texto = iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1)
+        Assert.Contains("LUISA OS P2", texto)
+        Assert.Contains("LIMPIEZA DE HABITACIONES", texto)
+    End Sub
+
+    <Fact>
+    Public Sub ControlMovilidadBuscaYEnviaElCertificadoDeDesplazamiento()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto, trnombre, trnif, tremail) VALUES ('1', 7601, 'PEDRO MOVIL P2', 'PEDRO', '07601000M', 'pedro@p2.example')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7601, '1', '1', 'CLIENTE P2 MOVIL', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, ccldirec) VALUES ('7601', '1', 1, 1, 'SUB MOVIL', 'CALLE MAYOR 1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcontrato, cxtrabajador, cxfechaini, cxfechafinprev) VALUES (1, '76010', '7601', @i, @f)", "@i", New Date(2021, 5, 1), "@f", New Date(2021, 5, 31))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDTRABAJADOR, CONTRATO, TIPOCONTRATO, FECHAINICIO, NEXO, LETRACONTRATO, ENVIADOCERTI) VALUES (7601, '1', '1', 7601, '1', 'CLIENTE P2 MOVIL', 'SUB MOVIL', 7601, 76010, 'DIARIO DE CONTRATO', @f, 7601, 'D', 'N')", "@f", New Date(2021, 5, 10))
+        Dim f = Abrir(Of ControlMovilidad)("PartesMovilidadToolStripMenuItem")
+        Using m As New Mensajes
+            f.ComboBox4.SelectedItem = "ETT"
+            f.ComboBox2.SelectedItem = "Madrid"
+            f.DateTimePicker2.Value = New Date(2021, 5, 31)
+            f.DateTimePicker1.Value = New Date(2021, 5, 1)
+            f.TextBox1.Text = "7601"
+            Clic(f.PictureBox8)
+            Dim fila = Assert.Single(f.DataGridViewmov.Rows.Cast(Of DataGridViewRow))
+            Assert.Equal("PEDRO MOVIL P2", fila.Cells("trnombrecompleto").Value)
+            f.DateTimePicker3.Value = New Date(2021, 5, 10)
+            f.DateTimePicker4.Value = New Date(2021, 5, 10)
+            f.DataGridViewmov.ClearSelection()
+            fila.Selected = True
+            Clic(f.PictureBox2)
+            Assert.Equal({"Partes enviados con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("S", Valor("PRIVAVIA", "SELECT ENVIADOCERTI FROM RESTAURACION WHERE Id = 7601"))
+        Dim lector As New iTextSharp.text.pdf.PdfReader(Path.Combine(BelteLio.My.MyProject.Application.Info.DirectoryPath, "Certificado desplazamiento 7601.pdf"))
+        Assert.Contains("PEDRO MOVIL P2, con DNI, 07601000M", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1).Replace(vbLf, " "))
+    End Sub
+
+    <Fact>
+    Public Sub DetalleRatio2GuardaLaObservacionDelResponsable()
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM MODIFPETICIONES) INSERT INTO MODIFPETICIONES (IDMODIFICACION) VALUES (1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, OBSERVARATIO1) VALUES (7701, 'NOTA PREVIA')")
+        ' The request PresenciasPisos sets before it asks for the note of a ratio over the hours.
+        IDRatio = "7701"
+        Dim previa = ""
+        Using m As New Mensajes, d As New AlAbrir(Of DetalleRatio2)(
+                Sub(r)
+                    previa = r.TextBoxcomcoor.Text
+                    r.TextBoxcomcoor.Text = "El responsable explica que el hotel cerro dos plantas y el ratio subio"
+                    Clic(r.PictureBox1)
+                End Sub)
+            BelteLio.My.MyProject.Forms.DetalleRatio2.ShowDialog()
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal("NOTA PREVIA", previa)
+        Assert.StartsWith("El responsable explica", CStr(Valor("PRIVAVIA", "SELECT OBSERVARATIO1 FROM RESTAURACION WHERE Id = 7701")))
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM MODIFPETICIONES WHERE IDPETICION = '7701' AND MODIFICACION LIKE 'Observacion responsable actualizada de ratios a El responsable%'")))
+    End Sub
+
+    <Fact>
+    Public Sub RestAdminBuscaLaPeticionYDatosResAdminLePoneCpdYContrato()
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM MODIFPETICIONES) INSERT INTO MODIFPETICIONES (IDMODIFICACION) VALUES (1)")
+        Dim sql = "INSERT INTO RESTAURACION (Id, NEXO, TIPOCONTRATO, EMPRESA, IDCLIENTE, CLIENTE, IDTRABAJADOR, TRABAJADOR, IDCATEGORIA, CATEGORIA, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, HORAS, SALON, GRUPO) VALUES (@id, 7702, @t, '1', 7702, 'CLIENTE P2 ADMIN', 7702, 'MARIA ADMIN P2', 12, 'AYUDANTE', @f, @f, '08:00', '16:00', 8, 'SALON ADM', '')"
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 7702, "@t", "EVENTUAL", "@f", New Date(2030, 6, 10))
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 7703, "@t", "DIARIO DE CONTRATO", "@f", New Date(2030, 6, 10))
+        Dim f = Abrir(Of RestAdmin)("CerrarSolicitudesToolStripMenuItem")
+        Using m As New Mensajes
+            f.TextBox2RESADM.Text = "7702"
+            Clic(f.PictureBox3RESADM)
+            Assert.Equal("MARIA ADMIN P2", Assert.Single(f.DataGridView1RESADM.Rows.Cast(Of DataGridViewRow)).Cells("TRABAJADOR").Value)
+            f.DataGridView1RESADM.CurrentCell = f.DataGridView1RESADM.Rows(0).Cells("CPD")
+            GetType(DataGridView).GetMethod("OnCellContentDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1RESADM, {New DataGridViewCellEventArgs(f.DataGridView1RESADM.CurrentCell.ColumnIndex, 0)})
+            Dim d = BelteLio.My.MyProject.Forms.DatosResAdmin
+            Assert.Equal("MARIA ADMIN P2", d.TextBox4.Text)
+            Assert.Equal({"7703"}, d.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("id").Value)).ToArray())
+            d.TextBox2.Text = "CPD7702"
+            d.TextBox3.Text = "77020"
+            d.TextBox9.Text = "1"
+            d.Button3.PerformClick()
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal({"CPD7702 77020", "CPD7702 77020"}, Entorno.Ejecutar("PRIVAVIA", "SELECT CPD, CONTRATO FROM RESTAURACION WHERE NEXO = 7702 ORDER BY Id").Rows.Cast(Of DataRow).Select(Function(r) $"{r(0)} {r(1)}").ToArray())
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM MODIFPETICIONES WHERE IDPETICION = '7702' AND MODIFICACION = 'CPD Y CONTRATO PETICION'")))
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
