@@ -741,9 +741,9 @@ Partial Public Class Conciliacion
                 PDFCliente = TextBox8con.Text
 
 
-                ' The issuer name and tax number come from valorEmpresa, not valorEmpresaVCOn. Any
+                ' The issuer name and tax number come from the company chosen on this screen. Any
                 ' other value keeps the ones set by an earlier call.
-                Select Case valorEmpresa
+                Select Case valorEmpresaVCOn
 
                     Case "1"
                         PDFEmpresa = "PRIVAVIA STAFF HOTEL (TRABAJO TEMPORAL)"
@@ -770,9 +770,9 @@ Partial Public Class Conciliacion
 
                     ' One PDF per address row. Company and centre must be numeric text, or
                     ' Convert.ToInt32 throws.
-                    Dim ValorEmpresapdf As Integer = Convert.ToInt32(valorEmpresa)
+                    Dim ValorEmpresapdf As Integer = Convert.ToInt32(valorEmpresaVCOn)
 
-                    Dim ValorCentropdf As Integer = Convert.ToInt32(valorCentro)
+                    Dim ValorCentropdf As Integer = Convert.ToInt32(valorcentrovcon)
 
                     Dim bf As BaseFont
 
@@ -806,7 +806,8 @@ Partial Public Class Conciliacion
                     ' FileMode.Create with FileShare.None fails with an IOException when the file
                     ' is still held open by another process, such as a viewer opened on an earlier
                     ' run.
-                    Dim writer = PdfWriter.GetInstance(doc, New FileStream(path, FileMode.Create, FileAccess.Write, FileShare.None))
+                    Dim fichero As New FileStream(path, FileMode.Create, FileAccess.Write, FileShare.None)
+                    Dim writer = PdfWriter.GetInstance(doc, fichero)
 
                     doc.AddTitle("XXXXX")
                     doc.AddAuthor("XXXXX")
@@ -1237,7 +1238,9 @@ Partial Public Class Conciliacion
 
 
                     ' Closing writes and releases the file, which must happen before it is opened.
+                    ' iTextSharp.LGPLv2.Core leaves the stream open on Close, so it is closed here.
                     doc.Close()
+                    fichero.Close()
 
                     ' Opens each report with the default PDF viewer, one window per address.
                     Process.Start(path)
