@@ -562,6 +562,53 @@ Public Class P2Tests
         Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM MODIFPETICIONES WHERE IDPETICION = '7702' AND MODIFICACION = 'CPD Y CONTRATO PETICION'")))
     End Sub
 
+    <Fact>
+    Public Sub ConciliacionBuscaElDiaYEscribeElPdfDelCliente()
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM empres WHERE epempresa = '3') INSERT INTO empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM centro WHERE ctrid = '71') INSERT INTO centro (ctrid, ctrcentro) VALUES ('71', 'CENTRO P2'); IF NOT EXISTS (SELECT 1 FROM DETALLECENTROS WHERE DETCCENTRO = '71') INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('71', '3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7205, '71', '3', 'CLIENTE P2 CONCILIA', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('7205', '71', 3, 1, 'HOTEL P2 CONCILIA')")
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (650, 'XHABITACIONES P2')")
+        Entorno.Ejecutar("no3001", "INSERT INTO servlineas (sliservcontra, sliempresa, slicentro, slilinea, slicliente, sliobservaciones) VALUES ('SV7205', '3', '71', 1, '7205', 'LIMPIEZA DE PISOS P2')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRASERV) VALUES (7205, '3', '71', 7205, '1', @f, 'DIARIO DE CONTRATO', 'SV7205')", "@f", New Date(2030, 4, 12))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, HORASPISOS, PLINEA, CONCILIADO) VALUES (7205, 650, 14, 7, '1', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO VALORCONCILIACION (IDVALORCONCILIACION, TIPOVALIDACION, VALORCONCILIACION, VALORVALIDO) VALUES ('7291', '1', 'HABITACIONES FACTURADAS', 'S')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CORRCONCILIA (Correo, idcliente, empresa, centro, idsubcliente) VALUES ('hotel@p2.example', 7205, '3', '71', '1')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM CONCILIACIONES) INSERT INTO CONCILIACIONES (IDCONCILIACION) VALUES (1); IF NOT EXISTS (SELECT 1 FROM DETALLECONCILIACION) INSERT INTO DETALLECONCILIACION (IDDETCONCILIACION) VALUES (1)")
+        ' The company and centre another screen (an ETT one) left in the shared values.
+        valorEmpresa = "1" : valorCentro = "1"
+        Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
+        Using m As New Mensajes
+            Dim empresa = f.ListBoxempVCON.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = "3")
+            f.ListBoxempVCON.SelectedItem = empresa
+            GetType(Conciliacion).GetField("elidVCOn", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, empresa)
+            Clic(f.ListBoxempVCON)
+            f.ComboBox2.SelectedValue = "71"
+            f.DateTimePickerconcilia.Value = New Date(2030, 4, 12)
+            f.TextBox8con.Text = "CLIENTE P2 CONCILIA"
+            f.ListBox3con.SelectedValue = 7205
+            Clic(f.ListBox3con)
+            f.ComboBox1.Text = "HOTEL P2 CONCILIA"
+            f.CheckBox4.Checked = False
+            Clic(f.PictureBox1)
+            Assert.Equal({"HABITACIONES P2 14"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells(0).Value} {r.Cells(1).Value}").ToArray())
+            Dim fila = f.DataGridView2cnf.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("IDVALORCONCILIACION").Value) = "7291")
+            fila.Cells("Observacion").Value = "14"
+            f.DataGridView2cnf.CurrentCell = fila.Cells(0)
+            f.CheckBox3.Checked = True
+            ' The job ends opening the PDF: under Mono, Process.Start finds no program for a document.
+            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox5))
+            Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim id = Valor("PRIVAVIA", "SELECT IDCONCILIACION FROM CONCILIACIONES WHERE IDCLIENTE = 7205 AND ENVIADOC = 'S' AND EMPRESA = '3' AND CENTRO = '71'")
+        Assert.Equal("14", CStr(Valor("PRIVAVIA", "SELECT OBSERVACION FROM DETALLECONCILIACION WHERE IDCONCILIACION = @i AND IDVLAORCONCILIA = '7291'", "@i", id)))
+        Dim pdf = Path.Combine(BelteLio.My.MyProject.Application.Info.DirectoryPath, "PRIVAVIA OUTSOURCING Conciliación 20300412007205030110371" & "0.pdf")
+        Dim texto = iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(New iTextSharp.text.pdf.PdfReader(pdf), 1)
+        Assert.Contains("LIMPIEZA DE PISOS P2", texto)
+        Assert.Contains("HABITACIONES P2", texto)
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
