@@ -609,6 +609,78 @@ Public Class P2Tests
         Assert.Contains("HABITACIONES P2", texto)
     End Sub
 
+    ''' <summary>Picks a company in a screen's owner-drawn company list, as the user's click does (the screen keeps the item its DrawItem drew last).</summary>
+    Private Shared Sub ElegirEmpresa(f As Form, lista As ListBox, campo As String, codigo As String)
+        Dim empresa = lista.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = codigo)
+        lista.SelectedItem = empresa
+        f.GetType().GetField(campo, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, empresa)
+        Clic(lista)
+    End Sub
+
+    Private Shared Sub Empresa3Centro71()
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM empres WHERE epempresa = '3') INSERT INTO empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM centro WHERE ctrid = '71') INSERT INTO centro (ctrid, ctrcentro) VALUES ('71', 'CENTRO P2'); IF NOT EXISTS (SELECT 1 FROM DETALLECENTROS WHERE DETCCENTRO = '71') INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('71', '3')")
+    End Sub
+
+    <Fact>
+    Public Sub VerConciliacionesListaLasEnviadasYSacaSuPdf()
+        Empresa3Centro71()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7206, '71', '3', 'CLIENTE P2 VER', 'N')")
+        Dim pdf = Text.Encoding.ASCII.GetBytes("%PDF-1.4 conciliacion 7206")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONCILIACIONPDF (clpid, clpempresa, clpcentro, CLPIDCLIENTE, CLPFECHA, CLPUSUARIO, CLPISCONCILIACION, CLPCONCILIACION) VALUES ('72061', '3', '71', '7206', @f, '1', 'S', @pdf)", "@f", New Date(2030, 5, 14), "@pdf", pdf)
+        Dim f = Abrir(Of VerConciliaciones)("CuadrantesToolStripMenuItem")
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-verconci-" & Entorno.Puerto)
+        Directory.CreateDirectory(carpeta)
+        Dim antes = Directory.GetCurrentDirectory()
+        Using m As New Mensajes
+            ElegirEmpresa(f, f.ListBoxempVCO, "elidVCO", "3")
+            f.ComboBox2NPIll.SelectedValue = "71"
+            f.DateTimePicker2.Value = New Date(2030, 5, 31)
+            f.DateTimePicker1.Value = New Date(2030, 5, 1)
+            Clic(f.PictureBox2NPI)
+            Dim fila = Assert.Single(f.DataGridView1vll.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow))
+            Assert.Equal("CLIENTE P2 VER admin", $"{fila.Cells("clnombre").Value} {fila.Cells("nombre").Value}")
+            f.DataGridView1vll.CurrentCell = fila.Cells(0)
+            Try
+                Directory.SetCurrentDirectory(carpeta)
+                GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1vll, {New DataGridViewCellEventArgs(0, fila.Index)})
+            Finally
+                Directory.SetCurrentDirectory(antes)
+            End Try
+            ' The PDF is opened last: under Mono, Process.Start finds no program for a document and the screen shows why.
+            Assert.Equal(1, m.Textos.Count)
+        End Using
+        Assert.Equal(pdf, File.ReadAllBytes(Path.Combine(carpeta, Trim(NOMBREACCESO) & "72061" & "1.PDF")))
+    End Sub
+
+    <Fact>
+    Public Sub CorreosConciliacionAnadeYQuitaElCorreoDelCliente()
+        Empresa3Centro71()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7207, '71', '3', 'CLIENTE P2 CORREOS', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('7207', '71', 3, 2, 'SUB P2 CORREOS')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM CORRCONCILIA WHERE idcorreo IS NOT NULL) INSERT INTO CORRCONCILIA (idcorreo) VALUES ('7000')")
+        Dim f = Abrir(Of CorreosConciliacion)("GestiónCorreosToolStripMenuItem1")
+        Using m As New Mensajes
+            ElegirEmpresa(f, f.ListBoxempguvGC, "elidGC", "3")
+            f.ComboBoxdrelGC.SelectedValue = "71"
+            f.TextBox8gc.Text = "CLIENTE P2 CORREOS"
+            f.ListBox3gc.SelectedValue = 7207
+            Clic(f.ListBox3gc)
+            f.ComboBoxsubGC.Text = "SUB P2 CORREOS"
+            f.TextBox2.Text = "LAURA GOBERNANTA" : f.TextBox3.Text = "GOBERNANTA" : f.TextBox1.Text = "gobernanta@p2.example" : f.TextBox4.Text = "910000000"
+            Clic(f.PictureBox2)
+            Assert.Empty(m.Textos)
+            Assert.Equal("2 3 71 Conciliación 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT idsubcliente, empresa, centro, TIPONOMBRE, TIPO FROM CORRCONCILIA WHERE idcliente = 7207 AND Correo = 'gobernanta@p2.example'").Rows(0).ItemArray))
+            Dim fila = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("correo").Value) = "gobernanta@p2.example")
+            f.DataGridView1.ClearSelection()
+            fila.Cells("des").Selected = True
+            Clic(f.PictureBox3)
+            ' The add clears the client, so the list is not refreshed after the deletion.
+            Assert.Equal({"Falta el cliente"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CORRCONCILIA WHERE idcliente = 7207")))
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
