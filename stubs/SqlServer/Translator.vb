@@ -46,7 +46,8 @@ Public Class Tx
         If TypeOf n Is BooleanComparisonExpression Then
             Dim c = CType(n, BooleanComparisonExpression)
             Return TypeOf c.FirstExpression Is VariableReference OrElse TypeOf c.SecondExpression Is VariableReference OrElse
-                (TypeOf c.FirstExpression Is StringLiteral Xor TypeOf c.SecondExpression Is StringLiteral)
+                (TypeOf c.FirstExpression Is StringLiteral Xor TypeOf c.SecondExpression Is StringLiteral) OrElse
+                TypeOf c.FirstExpression Is FunctionCall OrElse TypeOf c.SecondExpression Is FunctionCall
         End If
         Return TypeOf n Is NamedTableReference OrElse TypeOf n Is ColumnReferenceExpression OrElse TypeOf n Is FunctionCall OrElse
             TypeOf n Is LeftFunctionCall OrElse TypeOf n Is RightFunctionCall OrElse TypeOf n Is ConvertCall OrElse TypeOf n Is CastCall OrElse
@@ -486,9 +487,9 @@ Public Class Tx
     ' ---------------------------------------------------------------- types
     ''' The T-SQL type of an expression where it can be told without running it (Nothing otherwise).
     ''' <summary>
-    ''' Text (a parameter or a literal) compared with a computed number (YEAR(x) = @anno, DAY(x) < '10'): SQL Server
-    ''' converts the text to the number, SQLite compares text and number as unequal, so the text is cast. A column
-    ''' needs no cast: its affinity converts the text.
+    ''' Text (a parameter, a literal or a string function) compared with a computed number (YEAR(x) = @anno,
+    ''' DAY(x) < '10', SUBSTRING(zona,1,1) = 3): SQL Server converts the text to the number, SQLite compares text and
+    ''' number as unequal, so the text is cast. A column needs no cast: its affinity converts the text.
     ''' </summary>
     ''' A CONVERT or CAST to a date type compares as a date with text (CONVERT(DATE, x) <= @hasta), as a date column does.
     Function FechaTSQL(t As DataTypeReference, s As String) As String
@@ -497,7 +498,8 @@ Public Class Tx
 
     Function Comparison(c As BooleanComparisonExpression) As String
         Dim a = Emit(c.FirstExpression), b = Emit(c.SecondExpression)
-        Dim texto = Function(e As ScalarExpression) TypeOf e Is VariableReference OrElse TypeOf e Is StringLiteral
+        Dim texto = Function(e As ScalarExpression) TypeOf e Is VariableReference OrElse TypeOf e Is StringLiteral OrElse
+            (TypeOf e Is FunctionCall AndAlso IsStringType(BaseType(If(TypeOf_(e), ""))))
         Dim numero = Function(e As ScalarExpression) Not TypeOf e Is ColumnReferenceExpression AndAlso Not texto(e) AndAlso IsNumType(BaseType(If(TypeOf_(e), "")))
         If texto(c.SecondExpression) AndAlso numero(c.FirstExpression) Then b = "CAST(" & b & " AS NUMERIC)"
         If texto(c.FirstExpression) AndAlso numero(c.SecondExpression) Then a = "CAST(" & a & " AS NUMERIC)"

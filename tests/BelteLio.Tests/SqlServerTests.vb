@@ -213,6 +213,7 @@ Public Class SqlServerTests
             Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #n WHERE YEAR(d) = @a AND @m = MONTH(d) AND c = @c", "@a", "2026", "@m", "12", "@c", "7"))
             Assert.Equal(0, Valor(cn, "SELECT COUNT(*) FROM #n WHERE YEAR(d) <> @a", "@a", "2026"))
             Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #n WHERE DAY(d) < '20' AND c <> '07'"))
+            Assert.Equal(1, Valor(cn, "SELECT COUNT(*) FROM #n WHERE SUBSTRING(c + '93', 2, 2) = 93 AND SUBSTRING(c, 1, 1) = CAST(@c AS int)", "@c", "7"))
         End Using
     End Sub
 
