@@ -681,6 +681,98 @@ Public Class P2Tests
         Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CORRCONCILIA WHERE idcliente = 7207")))
     End Sub
 
+    <Fact>
+    Public Sub ResumenParteNaranjaSumaPorTrabajadorYLaborYLoExporta()
+        Sembrar99()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-resumen-" & Entorno.Puerto)
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Dim f = Abrir(Of ParteNaranja)("ControlPorTrabajadoresToolStripMenuItem1")
+        Using m As New Mensajes
+            f.ComboBox2.SelectedValue = "73"
+            f.DateTimePicker1.Value = New Date(2030, 6, 1)
+            f.DateTimePicker2.Value = New Date(2030, 6, 12)
+            f.Button2.PerformClick()
+            Dim r = BelteLio.My.MyProject.Forms.ResumenParteNaranja
+            Assert.Equal({"7302 ANA P2 LIMPIEZA P2 24"}, r.DataGridViewRPN.Rows.Cast(Of DataGridViewRow).Select(Function(x) $"{x.Cells(0).Value} {x.Cells(1).Value} {x.Cells(2).Value} {x.Cells(3).Value:0}").ToArray())
+            Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", carpeta)
+            Try
+                Clic(r.PictureBox1)
+            Finally
+                Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", Nothing)
+            End Try
+            r.Close()
+            Assert.Empty(m.Textos)
+        End Using
+        Dim hoja = File.ReadAllLines(Directory.GetFiles(carpeta).Single())
+        Assert.Equal({"SYDANIA;Trabajador;Labor;Cantidad", "7302;ANA P2;LIMPIEZA P2;24.0000"}, hoja.Skip(7).Take(2).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ControlPisosListaLasNotasDelDepartamentoYMarcaLasDescartadas()
+        Dim sql = "INSERT INTO NOTASDPTO (Id, FECHANOTA, FECHAi, asunto, NOTA, USUARIO, descartada, departamento) VALUES (@id, @f, @f, @a, 'NOTA P2', 'admin', @d, @dp)"
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 7801, "@f", New Date(2030, 7, 3), "@a", "P2 PENDIENTE", "@d", "N", "@dp", "PisosNH")
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 7802, "@f", New Date(2030, 7, 4), "@a", "P2 HECHA", "@d", "S", "@dp", "PisosNH")
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 7803, "@f", New Date(2030, 7, 5), "@a", "P2 OTRO DPTO", "@d", "N", "@dp", "PisosAD")
+        Dim f = Abrir(Of Controlpisos)("ToolStripStatusLabel30")
+        f.DateTimePicker2.Value = New Date(2030, 7, 31)
+        f.DateTimePicker1.Value = New Date(2030, 7, 1)
+        f.CheckBox7.Checked = True
+        f.Button1.PerformClick()
+        Dim filas = Function() f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells("asunto").Value} {r.Cells("YA").Value}").ToArray()
+        Assert.Equal({"P2 PENDIENTE "}, filas())
+        f.CheckBox5.Checked = True
+        f.Button1.PerformClick()
+        Assert.Equal({"P2 PENDIENTE ", "P2 HECHA True"}, filas())
+    End Sub
+
+    <Fact>
+    Public Sub PendientesFacturarJuntaLasCuentasDeCadaSubcliente()
+        For Each c In {7901, 7902}
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (@c, '1', '1', @n, 'N')", "@c", c, "@n", "CLIENTE P2 PEND " & c)
+            Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES (@c, '1', 1, 1, 'SUB PEND')", "@c", CStr(c))
+        Next
+        Dim sql = "INSERT INTO contra (ctempresa, ctcentro, ctcontrato, cttrabajador, ctcliente, ctcencli, ctfechaini, ctfechafinreal) VALUES ('1', '1', @k, '7901', @c, '1', @i, @r)"
+        Entorno.Ejecutar("no3001", sql, "@k", "C79011", "@c", 7901, "@i", New Date(2031, 2, 3), "@r", New Date(2031, 2, 10))
+        Entorno.Ejecutar("no3001", sql, "@k", "C79012", "@c", 7901, "@i", New Date(2031, 2, 5), "@r", DBNull.Value)
+        Entorno.Ejecutar("no3001", sql, "@k", "C79021", "@c", 7902, "@i", New Date(2031, 2, 7), "@r", DBNull.Value)
+        Entorno.Ejecutar("no3001", "INSERT INTO presen (prcontrato, prfecha, prpunteada, prfacturada, prempresa, prcentro) VALUES ('C79011', @f, 'S', 'S', '1', '1')", "@f", New Date(2031, 2, 4))
+        Dim f = Abrir(Of PendientesFacturar)("PendientesCerrarToolStripMenuItem")
+        f.DateTimePicker2.Value = New Date(2031, 2, 28)
+        f.DateTimePicker1.Value = New Date(2031, 2, 1)
+        f.Button1.PerformClick()
+        Assert.Equal({"7901 2 1 1 0", "7902 1 0 0 0"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible AndAlso Not r.IsNewRow).
+            Select(Function(r) $"{r.Cells("ctcliente").Value} {r.Cells("Contratos").Value} {r.Cells("Punteadas").Value} {r.Cells("Facturadas").Value} {r.Cells("Traspasadas").Value}").ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub PuntearFacturacionPasaLosPisosDelMesAFacturacion()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (793, '1', '3', 'CLIENTE P2 FACTURA')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO) VALUES (79031, '3', '1', 793, '1', @f)", "@f", New Date(2031, 3, 4))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, ZONA, IDCATEGORIA, TIPOCONTRATO, FECHAINICIO) VALUES (79032, '1', '1', '3793', 14, 'DIARIO DE CONTRATO', @f)", "@f", New Date(2031, 3, 4))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, PLINEA) VALUES (79032, 710, 20, '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO servcontratos (scoempresa, scocentro, scocliente, scocodigo) VALUES ('3', '1', '793', 'SC793')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, utunitario, utconcfact) VALUES (3, 1, '793', '1', '14', 710, 'CF793')")
+        Entorno.Ejecutar("no3001", "INSERT INTO servpreciosfac (spfempresa, spfservcontra, spfcatepuesto, spflinea, spfcentro, spfconcfact, spfvalor) VALUES (3, 'SC793', '14', '1', '1', 'CF793', 2.5)")
+        Dim f = Abrir(Of PuntearFacturacion)("PunteoFacturaciónToolStripMenuItem")
+        Using m As New Mensajes
+            f.ComboBox3emp.Text = "OUTSOURCING"
+            f.ComboBox2PETTF.Text = "Madrid"
+            f.ComboBox5PETTF.Text = "2031"
+            f.ComboBox7PETTF.Text = "MARZO"
+            Clic(f.PictureBox1PETT)
+            Dim fila = Assert.Single(f.DataGridPETT1F.Rows.Cast(Of DataGridViewRow))
+            Assert.Equal("CLIENTE P2 FACTURA", fila.Cells("clnombre").Value)
+            fila.Selected = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal({"Facturada con exito"}, m.Textos.ToArray())
+            Clic(f.PictureBox1PETT)
+            Assert.Empty(f.DataGridPETT1F.Rows)
+            Assert.Equal("CLIENTE P2 FACTURA", Assert.Single(f.DataGridViewpisfac1f.Rows.Cast(Of DataGridViewRow)).Cells("clnombre").Value)
+        End Using
+        Dim r = Entorno.Ejecutar("no3001", "SELECT smvservcontra, smvservlinea, smvconcepto, smvunidad, smvprecio, smvcliente, smvcencli, smvfecha FROM servmovtos WHERE smvcliente = '793'").Rows(0)
+        Assert.Equal("SC793 1 CF793 20 2,5 793 1 01/03/2031", $"{r(0)} {r(1)} {r(2)} {r(3):0.##} {r(4):0.##} {r(5)} {r(6)} {r(7):dd/MM/yyyy}")
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
