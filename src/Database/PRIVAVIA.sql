@@ -245,7 +245,7 @@ CREATE TABLE [dbo].[CLIENTESCERRADOSCOMIDAS] (
     [CCEMPRESA] nvarchar(255) NULL,
     [CCIDCLIENTE] nvarchar(255) NULL,
     [CCIDSUBCLIENTE] nvarchar(255) NULL,
-    [ccmes] nvarchar(255) NULL,
+    [ccmes] int NULL,
     [ccyear] int NULL
 )
 GO
