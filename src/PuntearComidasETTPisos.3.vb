@@ -433,7 +433,7 @@ Partial Public Class PuntearComidasETTPisos
                                 sqlErasePresen814B.Parameters.AddWithValue("@cli", If(Cli, ""))
                                 sqlErasePresen814B.Parameters.AddWithValue("@cli2", If(CLI2, ""))
                                 sqlErasePresen814B.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresptti), ""))
-                                sqlErasePresen814B.Parameters.AddWithValue("@valorcentro", If(valorCentro, ""))
+                                sqlErasePresen814B.Parameters.AddWithValue("@valorcentro", If(CStr(valorCentrptt), ""))
                                 sqlErasePresen814B.Parameters.AddWithValue("@anio", ComboBox1.Text)
                                 Dim sdasErasepresen814B As SqlDataAdapter = New SqlDataAdapter(sqlErasePresen814B)
                                 Dim dtErasePresen814B As DataTable = New DataTable

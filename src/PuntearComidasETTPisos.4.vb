@@ -336,10 +336,10 @@ Partial Public Class PuntearComidasETTPisos
                 Dim fech2a As String = Format("dd/MM/yyyy", DateSerial(ComboBox1.Text, MES + 1, 0))
                 Dim wherecli As String = ""
                 PictureBox3PREP.Select()
-                ' For each client row ticked in "Sel", Cli and CLI2 are set and its names are
-                ' shown in the labels while it is processed.
-                For Each rw2av As DataGridViewRow In DataGridView199.Rows
-                    Dim EstaSeleccionado2av As Boolean = rw2av.Cells("Sel").Value
+                ' For each closed client row ticked in "Self", Cli and CLI2 are set and its names
+                ' are shown in the labels while it is processed.
+                For Each rw2av As DataGridViewRow In DataGridView1fac.Rows
+                    Dim EstaSeleccionado2av As Boolean = rw2av.Cells("Self").Value
                     If EstaSeleccionado2av = True Then
                         Cli = rw2av.Cells("idcliente").Value
                         CLI2 = rw2av.Cells("idsubcliente").Value
@@ -398,7 +398,7 @@ Partial Public Class PuntearComidasETTPisos
                                 montamelocon11.Parameters.AddWithValue("@cli", Cli & "")
                                 montamelocon11.Parameters.AddWithValue("@cli2", CLI2 & "")
                                 montamelocon11.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
-                                montamelocon11.Parameters.AddWithValue("@centro", valorCentro & "")
+                                montamelocon11.Parameters.AddWithValue("@centro", valorCentrptt & "")
                                 montamelocon11.Parameters.AddWithValue("@anio", ComboBox1.Text)
                                 Dim unidaptier11 As New SqlDataAdapter(montamelocon11)
                                 Dim yipuntes11b As New DataTable
@@ -437,7 +437,7 @@ Partial Public Class PuntearComidasETTPisos
                         ' was zero. Each row ticked in "Self" loses its closure mark for this
                         ' month and year, so that month can be ticked again. Cli and CLI2 are
                         ' reassigned here from that row.
-                        For Each rw2avGH As DataGridViewRow In DataGridView199.Rows
+                        For Each rw2avGH As DataGridViewRow In DataGridView1fac.Rows
                             Dim EstaSeleccionado2avtyu As Boolean = rw2avGH.Cells("Self").Value
                             If EstaSeleccionado2avtyu = True Then
                                 Cli = rw2avGH.Cells("idcliente").Value
