@@ -414,6 +414,8 @@ Public Class P2Tests
             Assert.Equal(2, Imprimir(f.PrintDocument2))
         End Using
         Assert.Equal("13 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT COUNT(*) FROM RESTAURACION WHERE IDCLIENTE = 7401 GROUP BY IMPRESO ORDER BY IMPRESO DESC").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))))
+        ' Other parts' tests read every row marked printed.
+        Entorno.Ejecutar("PRIVAVIA", "UPDATE RESTAURACION SET IMPRESO = NULL WHERE IDCLIENTE = 7401")
     End Sub
 
     <Fact>
@@ -771,6 +773,35 @@ Public Class P2Tests
         End Using
         Dim r = Entorno.Ejecutar("no3001", "SELECT smvservcontra, smvservlinea, smvconcepto, smvunidad, smvprecio, smvcliente, smvcencli, smvfecha FROM servmovtos WHERE smvcliente = '793'").Rows(0)
         Assert.Equal("SC793 1 CF793 20 2,5 793 1 01/03/2031", $"{r(0)} {r(1)} {r(2)} {r(3):0.##} {r(4):0.##} {r(5)} {r(6)} {r(7):dd/MM/yyyy}")
+    End Sub
+
+    <Fact>
+    Public Sub PuntearComidasPunteaLasComidasDelMesYLasReabre()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (794, '1', '1', 'CLIENTE P2 COMIDAS')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('794', '1', 1, 1, 'SUB COMIDAS')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cpd (cpdempresa, cpdcentro, cpdcodigo, cpdcliente, cpdcencli) VALUES ('1', '1', 'CPD794', '794', '1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRATO, CPD, IDTRABAJADOR, TRABAJADOR) VALUES (79401, '1', '1', 794, '1', @f, 'DIARIO DE CONTRATO', 79401, 'CPD794', 7940, 'COMENSAL P2')", "@f", New Date(2031, 4, 8))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, CONCILIADO) VALUES (79401, 814, 'S')")
+        ' The centre another screen left in the shared value.
+        valorCentro = "3"
+        Dim f = Abrir(Of PuntearComidasETTPisos)("PunteoETTDeOUTComidasToolStripMenuItem")
+        Using m As New Mensajes With {.Respuesta = DialogResult.OK}
+            f.ComboBox4.Text = "ETT" : f.ComboBox3.Text = "Madrid" : f.ComboBox1.Text = "2031" : f.ComboBox2.Text = "ABRIL"
+            Clic(f.PictureBox3)
+            Dim fila = Assert.Single(f.DataGridView199.Rows.Cast(Of DataGridViewRow))
+            Assert.Equal("794 1 1", $"{fila.Cells("idcliente").Value} {fila.Cells("idsubcliente").Value} {fila.Cells("presenciasSG").Value}")
+            fila.Cells("Sel").Value = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal("79401 814 1814 7940 08/04/2031", String.Join(" ", Entorno.Ejecutar("no3001", "SELECT prcontrato, prconcepto, prasociado, prtrabajador, CONVERT(varchar(10), prfecha, 103) FROM presen WHERE prcpd = 'CPD794'").Rows(0).ItemArray))
+            Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOSCOMIDAS WHERE CCIDCLIENTE = '794' AND CCMES = '4' AND CCYEAR = '2031'")))
+            Clic(f.PictureBox3)
+            Assert.Empty(f.DataGridView199.Rows)
+            Assert.Single(f.DataGridView1fac.Rows).Cells("Self").Value = True
+            Clic(f.PictureBox4PREP)
+            Assert.Equal({"¡¡Completado!!", "Se han detectado 1 presencias en este cliente ¿Seguro que quieres eliminarlas"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, CInt(Valor("no3001", "SELECT COUNT(*) FROM presen WHERE prcpd = 'CPD794'")))
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOSCOMIDAS WHERE CCIDCLIENTE = '794'")))
     End Sub
 
     Private Shared Function PuertoLibre() As Integer
