@@ -804,6 +804,46 @@ Public Class P2Tests
         Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOSCOMIDAS WHERE CCIDCLIENTE = '794'")))
     End Sub
 
+    Private Shared Function AbrirPasarPunteo(mes As String) As PasarPunteoTTIETT
+        Dim f = Abrir(Of PasarPunteoTTIETT)("PunteoEspecial1995204022681000ToolStripMenuItem")
+        f.ComboBox3emp.Text = "ETT" : f.ComboBox2del.Text = "Madrid" : f.ComboBox5ano.Text = "2031" : f.ComboBox7mes.Text = mes
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub PasarPunteoCierraElMesDelClienteConciliado()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (795, '1', '1', 'CLIENTE P2 PASAR')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('795', '1', 1, 1, 'SUB PASAR')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, CONTROLPARTE) VALUES (79501, '1', '1', 795, '1', @f, '2')", "@f", New Date(2031, 9, 10))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, CONCILIADO) VALUES (79501, 650, 'S')")
+        Dim f = AbrirPasarPunteo("SEPTIEMBRE")
+        Using m As New Mensajes
+            Clic(f.PictureBox3)
+            Assert.Equal("795 1", $"{Assert.Single(f.DataGridView199.Rows).Cells("IDCLIENTE").Value} {f.DataGridView199.Rows(0).Cells("presenciasSG").Value}")
+            f.DataGridView199.Rows(0).Cells("Sel").Value = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal({"¡¡Completado!!"}, m.Textos.ToArray())
+        End Using
+        Assert.Empty(f.DataGridView199.Rows)
+        Assert.Equal(795, CInt(Assert.Single(f.DataGridView1fac.Rows).Cells("IDCLIENTE").Value))
+        Assert.Equal("3", Valor("PRIVAVIA", "SELECT CONTROLPARTE FROM RESTAURACION WHERE Id = 79501"))
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '795' AND ccmes = '9' AND ccyear = 2031")))
+    End Sub
+
+    <Fact>
+    Public Sub PasarPunteoActualizaContratoYCpdDeLosPartesDiarios()
+        Dim sql = "INSERT INTO RESTAURACION (Id, NEXO, TIPOCONTRATO, CONTRATO, CPD, FECHAINICIO, FECHAFIN, ESTADO) VALUES (@id, 79510, @t, @c, @cpd, @i, @f, @e)"
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 79510, "@t", "EVENTUAL", "@c", 795100, "@cpd", "CPD7951", "@i", New Date(2031, 9, 1), "@f", New Date(2031, 9, 30), "@e", DBNull.Value)
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 79511, "@t", "DIARIO DE CONTRATO", "@c", DBNull.Value, "@cpd", DBNull.Value, "@i", New Date(2031, 9, 2), "@f", New Date(2031, 9, 2), "@e", " ")
+        Dim f = AbrirPasarPunteo("SEPTIEMBRE")
+        Using m As New Mensajes
+            Clic(f.PictureBox1)
+            Assert.Equal({"ACTUALIZACION COMPLETA"}, m.Textos.ToArray())
+        End Using
+        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT CONTRATO, CPD, FECHAINICIOPUNTEO, FECHAFINPUNTEO, ESTADO FROM RESTAURACION WHERE Id = 79511").Rows(0)
+        Assert.Equal("795100 CPD7951 01/09/2031 30/09/2031 True", $"{r(0)} {r(1)} {r(2):dd/MM/yyyy} {r(3):dd/MM/yyyy} {IsDBNull(r(4))}")
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
