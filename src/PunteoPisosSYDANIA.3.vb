@@ -472,7 +472,7 @@ FROM            PISOS INNER JOIN
 WHERE        ((PISOS.CONCILIADO = N'N') AND (PRIVAVIA.DBO.RESTAURACION.CENTRO = '" & valorCentrptt & "')) AND RESTAURACION.EMPRESA = '" & valorEmpresptti & "'" & Cadena1 & "
 and ((PRIVAVIA.DBO.PISOS.IDLABOR >= '600' AND PRIVAVIA.DBO.PISOS.IDLABOR < '800') 
 and (ESTADO is null or  (ESTADO <> 'C' and ESTADO <> 'F')))
-or ( (PISOS.idlabor > '599' and PISOS.idlabor < '800')) And SUBSTRING(ZONA,1,1) = '" & valorEmpresptti & "' 
+or ( (PISOS.idlabor > '599' and PISOS.idlabor < '800') And SUBSTRING(ZONA,1,1) = '" & valorEmpresptti & "' 
 AND (PISOS.CONCILIADO = N'N')  AND EMPRESA = '1' and (ESTADO is null or  (ESTADO <> 'C' and ESTADO <> 'F')) " & Cadena1 & ")
 group by RESTAURACION.IDCLIENTE,clnombre, RESTAURACION.IDSUBCLIENTE, cclnombre order by clnombre", ConexionPrivavia)
         ' This command runs on ConexionPrivavia, unlike the others, which use ConexionSYDANIA. Its
