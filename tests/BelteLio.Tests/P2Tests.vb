@@ -844,6 +844,38 @@ Public Class P2Tests
         Assert.Equal("795100 CPD7951 01/09/2031 30/09/2031 True", $"{r(0)} {r(1)} {r(2):dd/MM/yyyy} {r(3):dd/MM/yyyy} {IsDBNull(r(4))}")
     End Sub
 
+    <Fact>
+    Public Sub PunteoPisosSydaniaSeparaLosClientesDelMesYFacturaYDesbloqueaElCerrado()
+        Dim clientes = {796, 797, 798, 799}
+        For Each c In clientes
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (@c, '1', '3', @n)", "@c", c, "@n", "CLIENTE P2 SYD " & c)
+            Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES (@c, '1', 3, 1, 'SUB SYD')", "@c", CStr(c))
+            Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utunitario) VALUES (3, 1, @c, '1', 650)", "@c", CStr(c))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTROLPARTE) VALUES (@id, '3', '1', @c, '1', @f, 'DIARIO DE CONTRATO', @cp)", "@id", c * 100 + 1, "@c", c, "@f", New Date(2031, 10, 6), "@cp", If(c = 799, "3", "2"))
+        Next
+        ' 796 conciliated, 797 not yet conciliated, 798 without floor work, 799 conciliated and closed.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, CONCILIADO) VALUES (79601, 650, 10, 'S'), (79701, 650, 10, 'N'), (79901, 650, 10, 'S')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CLIENTESCERRADOS (CCEMPRESA, CCCENTRO, CCIDCLIENTE, CCIDSUBCLIENTE, ccmes, ccyear) VALUES ('3', '1', '799', '1', '10', 2031)")
+        Dim f = Abrir(Of PunteoPisosSYDANIA)("PunteoToolStripMenuItem1")
+        Dim ids = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("IDCLIENTE").Value)).Where(Function(c) clientes.Contains(c)).ToArray()
+        Using m As New Mensajes
+            f.ComboBox3emp.Text = "OUTSOURCING" : f.ComboBox2del.Text = "Madrid" : f.ComboBox5ano.Text = "2031" : f.ComboBox7mes.Text = "OCTUBRE"
+            Clic(f.PictureBox1bs)
+            Assert.Equal({796}, ids(f.DataGridView1sinbl))
+            Assert.Equal({799}, ids(f.DataGridView4bloq))
+            Assert.Equal({797}, ids(f.DataGridView2sinc))
+            Assert.Equal({798}, ids(f.DataGridView3sina))
+            f.DataGridView4bloq.Rows(0).Cells("Selfb").Value = True
+            Clic(f.PictureBox2)
+            Assert.Equal("1 10 2031", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT CCFCENTRO, CCFMES, CCFYEAR FROM CLIENTESFACTURADOS WHERE CCFIDCLIENTE = '799' AND CCFEMPRESA = 3").Rows(0).ItemArray))
+            Clic(f.PictureBox4PREP)
+            Assert.Equal({"Añadido con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '799'")))
+        Assert.Equal("2", Valor("PRIVAVIA", "SELECT CONTROLPARTE FROM RESTAURACION WHERE Id = 79901"))
+        Assert.Equal({796, 799}, ids(f.DataGridView1sinbl).OrderBy(Function(c) c).ToArray())
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
