@@ -876,6 +876,32 @@ Public Class P2Tests
         Assert.Equal({796, 799}, ids(f.DataGridView1sinbl).OrderBy(Function(c) c).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub GridLibreMuestraGuardaYAnadeUnaLineaAlCuadrante()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7304, '1', '3', 'CLIENTE P2 GRID')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTESLIBRES (CUANO, CUMES, CUIDCLIENTE, CUEMPRESA, CUCENTRO, CUGOBER, CUPISOS, CUZONAS, CUVALET, CUPISOSEX, CUCRISTAL, CUCONVENCION, CULENCERIA, CUVARIOS, CUMINIBAR) VALUES ('2030', '8', '7304', '3', '1', 1, 2, 0, 0, 0, 0, 0, 0, 0, 0)")
+        Dim id = CInt(Valor("PRIVAVIA", "SELECT CUID FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7304'"))
+        ' The values VerPeticionesPisos sets before it opens the roster screens.
+        ppturempc = "3" : ppturcentc = "1" : ppturclic = "7304" : ppturañoc = "2030" : ppturmesc = "8" : ppturnomclic = "CLIENTE P2 GRID"
+        Dim g = BelteLio.My.MyProject.Forms.gridlibre
+        Using m As New Mensajes
+            g.Show()
+            g.ComboBoxCuDisp.SelectedValue = id
+            g.Button3.PerformClick()
+            Dim celdas = g.FlowLayoutPanelcu.Controls.OfType(Of TextBox).ToList()
+            Dim libre = celdas.First(Function(c) c.Text = "" AndAlso c.AccessibleName <> "1" AndAlso c.AccessibleName <> "2")
+            libre.Text = "ANA GRID"
+            g.Button1.PerformClick()
+            Assert.Equal(celdas.Where(Function(c) c.Text <> "" AndAlso c.AccessibleName <> "1" AndAlso c.AccessibleName <> "2").Count(), CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CUADRANTEEXCEL WHERE EXIDCUADRANTE = @i", "@i", CStr(id))))
+            Assert.Equal(libre.Name, CStr(Valor("PRIVAVIA", "SELECT EXCELDAARRIBA FROM CUADRANTEEXCEL WHERE EXIDCUADRANTE = @i AND EXTEXTO = 'ANA GRID'", "@i", CStr(id))))
+            g.ComboBoxnuevalinea.Text = "Pisos"
+            g.Buttonnuevalinea.PerformClick()
+            Assert.Equal({"Guardado con exito", "linea añadida con exito, dale mostrar para ver los cambios"}, m.Textos.ToArray())
+        End Using
+        g.Close()
+        Assert.Equal(3, CInt(Valor("PRIVAVIA", "SELECT CUPISOS FROM CUADRANTESLIBRES WHERE CUID = @i", "@i", id)))
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
