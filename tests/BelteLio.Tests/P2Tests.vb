@@ -902,6 +902,51 @@ Public Class P2Tests
         Assert.Equal(3, CInt(Valor("PRIVAVIA", "SELECT CUPISOS FROM CUADRANTESLIBRES WHERE CUID = @i", "@i", id)))
     End Sub
 
+    <Fact>
+    Public Sub RestAdminPoneElContratoDeSydaniaALasPeticionesSinContrato()
+        Dim sql = "INSERT INTO RESTAURACION (Id, NEXO, TIPOCONTRATO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, IDTRABAJADOR, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, SALON, GRUPO, PROYECTO) VALUES (@id, 7710, @t, '3', '1', 7710, '1', 12, 7710, @i, @f, '08:00', '16:00', 'SALA ADM', 'G1', 'P1')"
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 7710, "@t", "EVENTUAL", "@i", New Date(2030, 12, 2), "@f", New Date(2030, 12, 3))
+        Entorno.Ejecutar("PRIVAVIA", sql, "@id", 7711, "@t", "DIARIO DE CONTRATO", "@i", New Date(2030, 12, 2), "@f", New Date(2030, 12, 2))
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxfechaini, cxfechafinprev, cxcliente, cxcencli, cxtrabajador, cxempresa, cxcentrocontrato, cxcatepuesto, cxcontrato) VALUES (@i, @f, '7710', '1', '7710', 3, '1', '12', '77100')", "@i", New Date(2030, 12, 2), "@f", New Date(2030, 12, 3))
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctempresa, ctcentro, ctcontrato) VALUES ('3', '1', '77100')")
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM supuesto WHERE sutipcon = '0') INSERT INTO supuesto (sutipcon, sutexto) VALUES ('0', 'SERVICIO')")
+        Dim f = Abrir(Of RestAdmin)("CerrarSolicitudesToolStripMenuItem")
+        Using m As New Mensajes
+            f.CheckBox18RESADM.Checked = True
+            f.ComboBox1RESADM.Text = "Madrid"
+            f.DateTimePicker4RESADM.Value = New Date(2030, 12, 31)
+            f.DateTimePicker3RESADM.Value = New Date(2030, 12, 1)
+            f.TextBox8RESADM.Text = "7710"
+            Clic(f.PictureBox4RESADM)
+            Assert.Equal({"1 PETICIONES ACTUALIZADAS CORRECTAMENTE"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"77100 0 S", "77100 0 S"}, Entorno.Ejecutar("PRIVAVIA", "SELECT CONTRATO, CPD, CONTABILIZADA FROM RESTAURACION WHERE NEXO = 7710 ORDER BY Id").Rows.Cast(Of DataRow).Select(Function(r) $"{r(0)} {r(1)} {r(2)}").ToArray())
+        Dim c = Entorno.Ejecutar("no3001", "SELECT ctclausulas, ctobra FROM contra WHERE ctcontrato = '77100'").Rows(0)
+        Assert.EndsWith("2/12/2030 Horario de 08:00 a 16:00", CStr(c(0)))
+        Assert.Equal("SERVICIO P1 SALA ADM G1", CStr(c(1)))
+    End Sub
+
+    <Fact>
+    Public Sub RestAdminReservaYLiberaLaPeticionConfirmada()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, CONFIRMADO, CONTABILIZADA, CPD, FECHAINICIO, FECHAFIN, IDCLIENTE, TIPOCONTRATO) VALUES (7720, 7720, 'S', 'N', '0 ', @f, @f, 7720, 'EVENTUAL'), (7721, 7721, 'N', 'N', NULL, @f, @f, 7720, 'EVENTUAL')", "@f", New Date(2030, 12, 9))
+        Dim f = Abrir(Of RestAdmin)("CerrarSolicitudesToolStripMenuItem")
+        Dim pulsar = Sub(id As String)
+                         f.TextBox2RESADM.Text = id
+                         Clic(f.PictureBox3RESADM)
+                         f.DataGridView1RESADM.Rows(0).Selected = True
+                         Clic(f.PictureBox1RESADM)
+                     End Sub
+        Using m As New Mensajes
+            pulsar("7720")
+            Assert.Equal("S admin", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT CONTABILIZADA, USUARIORESERVA FROM RESTAURACION WHERE Id = 7720").Rows(0).ItemArray))
+            pulsar("7720")
+            Assert.Equal("N", Valor("PRIVAVIA", "SELECT CONTABILIZADA FROM RESTAURACION WHERE Id = 7720"))
+            pulsar("7721")
+            Assert.Equal({"no esta confirmada la petición '7721'"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("N", Valor("PRIVAVIA", "SELECT CONTABILIZADA FROM RESTAURACION WHERE Id = 7721"))
+    End Sub
+
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
