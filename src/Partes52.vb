@@ -230,12 +230,11 @@ Public Class Partes52
             s = dt.Rows.Count
 
             With Me.ComboBox1
-                ' DataSource is set before ValueMember. A selection change raised in between gives
-                ' ComboBox1_SelectedIndexChanged the row object instead of a nexo, and the print
-                ' checks NEXO for that text.
-                .DataSource = dt
+                ' ValueMember is set before DataSource, so the selection change raised by binding
+                ' gives ComboBox1_SelectedIndexChanged the nexo of the first request.
                 .DisplayMember = "pedido"
                 .ValueMember = "nexo"
+                .DataSource = dt
             End With
             Me.Cursor = Cursors.Default
 
@@ -291,8 +290,8 @@ Public Class Partes52
         conn.Open()
 
         If CheckBox4.Checked = True Then
-            ' NEXO holds the type name System.Data.DataRowView when ComboBox1 reported a change
-            ' before its value member was set. Leaving here ends the job after this page, since
+            ' NEXO holds the type name System.Data.DataRowView when ComboBox1 reported a row
+            ' object instead of a nexo. Leaving here ends the job after this page, since
             ' HasMorePages stays False.
             If NEXO = "System.Data.DataRowView" Then
                 MsgBox("Selecciona una peticion")
