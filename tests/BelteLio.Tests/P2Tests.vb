@@ -419,6 +419,30 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub Partes52ImprimeLaHojaDeFirmaDeUnaPeticion()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7402, '1', '1', 'CLIENTE P2 PEDIDO', 'N')")
+        Dim sql = "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, IDPADRE, NEXO, TIPOCONTRATO, FECHAINICIO, FECHAFIN, TRABAJADOR, CATEGORIA, SALON, GRUPO, HORAENTRADA, HORASALIDA, IDTRABAJADOR) VALUES ('1', '1', 7402, 7402, 74020, @t, @i, @f, 'PEDIDO P2', 'CAMARERO', 'SALA', '', '09:00', '17:00', 7402)"
+        Entorno.Ejecutar("PRIVAVIA", sql, "@t", "EVENTUAL", "@i", New Date(2030, 8, 20), "@f", New Date(2030, 8, 22))
+        For d = 20 To 22
+            Entorno.Ejecutar("PRIVAVIA", sql, "@t", "DIARIO DE CONTRATO", "@i", New Date(2030, 8, d), "@f", New Date(2030, 8, d))
+        Next
+        CadenaSublientes = ""
+        Using f As New Partes52, m As New Mensajes
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.ComboBox4.SelectedValue = 7402
+            f.DateTimePicker1.Value = New Date(2030, 8, 20)
+            f.CheckBox4.Checked = True
+            Assert.Equal("7402-PEDIDO P2", f.ComboBox1.GetItemText(f.ComboBox1.Items(0)))
+            Assert.Equal(1, Imprimir(f.PrintDocument1))
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal("3 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT COUNT(*) FROM RESTAURACION WHERE NEXO = 74020 GROUP BY IMPRESO ORDER BY IMPRESO DESC").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))))
+        ' Other parts' tests read every row marked printed.
+        Entorno.Ejecutar("PRIVAVIA", "UPDATE RESTAURACION SET IMPRESO = NULL WHERE NEXO = 74020")
+    End Sub
+
+    <Fact>
     Public Sub CrearPartes200ImprimeDoceTrabajadoresPorHoja()
         For d = 1 To 13
             Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (NEXO, TIPOCONTRATO, fechainicio, fechafin, TRABAJADOR, SALON, GRUPO, HORAENTRADA, HORASALIDA, IDTRABAJADOR) VALUES (100010196, 'DIARIO DE CONTRATO', @f, @f, @t, 'SALON 200', '', '09:00', '17:00', 7402)", "@f", New Date(2030, 8, 1), "@t", "TRABAJADOR 200 " & d)
