@@ -345,21 +345,11 @@ Public Class P2Tests
         Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-opera-" & http)
         Directory.CreateDirectory(carpeta)
         File.WriteAllLines(Path.Combine(carpeta, "rooms.txt"), {"101;Limpia", "102;Sucia"})
-        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
-        Dim p = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{carpeta}"" --smtp-port {smtp} --http-port {http}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p = Servicios(carpeta, smtp, http)
         Dim antes = BelteLio.My.MySettings.Default.OperaUrl
         Dim salida = Console.Out
         Dim texto As New StringWriter
         Try
-            For i = 1 To 300
-                Try
-                    Using c As New TcpClient("127.0.0.1", http)
-                    End Using
-                    Exit For
-                Catch ex As SocketException
-                    Threading.Thread.Sleep(100)
-                End Try
-            Next
             BelteLio.My.MySettings.Default.OperaUrl = "http://127.0.0.1:" & http
             Console.SetOut(texto)
             ConexionOpera.GetRoomStatus()
@@ -514,6 +504,8 @@ Public Class P2Tests
 
     <Fact>
     Public Sub ControlMovilidadBuscaYEnviaElCertificadoDeDesplazamiento()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-movilidad-" & Entorno.Puerto)
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto, trnombre, trnif, tremail) VALUES ('1', 7601, 'PEDRO MOVIL P2', 'PEDRO', '07601000M', 'pedro@p2.example')")
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7601, '1', '1', 'CLIENTE P2 MOVIL', 'N')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, ccldirec) VALUES ('7601', '1', 1, 1, 'SUB MOVIL', 'CALLE MAYOR 1')")
@@ -533,9 +525,22 @@ Public Class P2Tests
             f.DateTimePicker4.Value = New Date(2021, 5, 10)
             f.DataGridViewmov.ClearSelection()
             fila.Selected = True
-            Clic(f.PictureBox2)
+            Dim smtp = PuertoLibre(), http = PuertoLibre()
+            Dim p = Servicios(carpeta, smtp, http)
+            Dim antes = {BelteLio.My.MySettings.Default.MailEmpresa, CStr(BelteLio.My.MySettings.Default.SmtpPort)}
+            Try
+                BelteLio.My.MySettings.Default.MailEmpresa = "127.0.0.1" : BelteLio.My.MySettings.Default.SmtpPort = smtp
+                Clic(f.PictureBox2)
+            Finally
+                BelteLio.My.MySettings.Default.MailEmpresa = antes(0) : BelteLio.My.MySettings.Default.SmtpPort = CInt(antes(1))
+                p.Kill()
+                p.WaitForExit(5000)
+            End Try
             Assert.Equal({"Partes enviados con exito"}, m.Textos.ToArray())
         End Using
+        Dim correo = File.ReadAllText(Directory.GetFiles(Path.Combine(carpeta, "mail")).Single())
+        Assert.Contains("pedro@p2.example", correo)
+        Assert.Contains("Certificado desplazamiento 7601.pdf", correo)
         Assert.Equal("S", Valor("PRIVAVIA", "SELECT ENVIADOCERTI FROM RESTAURACION WHERE Id = 7601"))
         Dim lector As New iTextSharp.text.pdf.PdfReader(Path.Combine(BelteLio.My.MyProject.Application.Info.DirectoryPath, "Certificado desplazamiento 7601.pdf"))
         Assert.Contains("PEDRO MOVIL P2, con DNI, 07601000M", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1).Replace(vbLf, " "))
@@ -970,6 +975,21 @@ Public Class P2Tests
         End Using
         Assert.Equal("N", Valor("PRIVAVIA", "SELECT CONTABILIZADA FROM RESTAURACION WHERE Id = 7721"))
     End Sub
+
+    ''' <summary>Starts the mail and web stand-in of stubs/Services on the ports given, keeping what it receives in carpeta.</summary>
+    Private Shared Function Servicios(carpeta As String, smtp As Integer, http As Integer) As Process
+        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
+        Servicios = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{carpeta}"" --smtp-port {smtp} --http-port {http}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        For i = 1 To 300
+            Try
+                Using c As New TcpClient("127.0.0.1", http)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Function
 
     Private Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
