@@ -833,6 +833,28 @@ Public Class P2Tests
         Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOSCOMIDAS WHERE CCIDCLIENTE = '794'")))
     End Sub
 
+    <Fact>
+    Public Sub PunteoPisosSydaniaPunteaElMesDelClienteEnSydania()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (780, '1', '3', 'CLIENTE P2 PUNTEO')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('780', '1', 3, 1, 'SUB PUNTEO')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utunitario, utcategoria, utconcfact) VALUES (3, 1, '780', '1', 650, '14', '65')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcentrocontrato, cxlineaxcontra, cxcliente, cxcencli, cxtrabajador, cxcontrato, cxfechaini, cxfechafinprev) VALUES (3, '1', '1', '780', '1', '7800', '78000', @i, @f)", "@i", New Date(2031, 11, 1), "@f", New Date(2031, 11, 30))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRATO, CONTRASERV, IDCATEGORIA, IDTRABAJADOR) VALUES (78001, '3', '1', 780, '1', @f, 'DIARIO DE CONTRATO', 78000, 'SV780', 14, 7800)", "@f", New Date(2031, 11, 5))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, PLINEA, CONCILIADO) VALUES (78001, 650, 12, '1', 'S')")
+        Dim f = Abrir(Of PunteoPisosSYDANIA)("PunteoToolStripMenuItem1")
+        Using m As New Mensajes With {.Respuesta = DialogResult.OK}
+            f.ComboBox3emp.Text = "OUTSOURCING" : f.ComboBox2del.Text = "Madrid" : f.ComboBox5ano.Text = "2031" : f.ComboBox7mes.Text = "NOVIEMBRE"
+            Clic(f.PictureBox1bs)
+            Dim fila = f.DataGridView1sinbl.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDCLIENTE").Value) = 780)
+            fila.Cells("Sel").Value = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal("Precencias creadas con exito", m.Textos.Last())
+        End Using
+        Dim p = Entorno.Ejecutar("no3001", "SELECT sprservcontra, sprlinea, sprcontrato, sprconcepto, sprtrabajador, sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780'").Rows(0)
+        Assert.Equal("SV780 1 78000 65 7800 12 05/11/2031", $"{p(0)} {p(1)} {p(2)} {p(3)} {p(4)} {p(5):0} {p(6):dd/MM/yyyy}")
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '780' AND ccmes = '11' AND ccyear = 2031")))
+    End Sub
+
     Private Shared Function AbrirPasarPunteo(mes As String) As PasarPunteoTTIETT
         Dim f = Abrir(Of PasarPunteoTTIETT)("PunteoEspecial1995204022681000ToolStripMenuItem")
         f.ComboBox3emp.Text = "ETT" : f.ComboBox2del.Text = "Madrid" : f.ComboBox5ano.Text = "2031" : f.ComboBox7mes.Text = mes
