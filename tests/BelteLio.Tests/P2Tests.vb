@@ -179,6 +179,51 @@ Public Class P2Tests
         End Using
     End Sub
 
+    ''' <summary>Closes the folder dialog a job opens (its SelectedPath set beforehand), as the user's OK leaves it.</summary>
+    Private Class Carpeta
+        Implements IDisposable
+        Private WithEvents reloj As New Timer With {.Interval = 50}
+        Public Sub New()
+            reloj.Start()
+        End Sub
+        Private Sub Mirar(sender As Object, e As EventArgs) Handles reloj.Tick
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                If f.GetType().Namespace = "System.Windows.Forms" AndAlso f.GetType().Name <> "MessageBoxForm" Then f.Close()
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            reloj.Stop()
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub CuadranteClienteExportaElCuadranteDelMes()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (centro, empresa, idcliente, IDEMPLEADO, idsubcliente) VALUES ('1', '1', 7311, '1', '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, clbloqueado) VALUES (7311, '1', '1', 'CLIENTE P2 EXPORTA', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES ('7311', '1', 1, 1, 'SUB EXPORTA', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (empresa, centro, idcliente, idsubcliente, SUBCLIENTE, CATEGORIA, TIPOCONTRATO, fechainicio, HORAS2, N1, PARTEOK, DEPARTAMENTO) VALUES ('1', '1', 7311, '1', 'SUB EXPORTA', 'COCINERO', 'DIARIO DE CONTRATO', @f, 7, 0, 'S', 'Restauracion')", "@f", New Date(2030, 9, 4))
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-cuadrante-" & Entorno.Puerto)
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Directory.CreateDirectory(carpeta)
+        Dim f = Abrir(Of Cuadrantecliente)("ETTToolStripMenuItem1")
+        Using m As New Mensajes, d As New Carpeta
+            f.ComboBoxCuCentro.SelectedItem = "Madrid"
+            f.ComboBox1CCLI.Text = "CLIENTE P2 EXPORTA"
+            f.CheckBox5CCLI.Checked = True : f.CheckBox6CCLI.Checked = True : f.CheckBox1CCLI.Checked = True : f.CheckBox3CCLI.Checked = True : f.CheckBox4CCLI.Checked = True
+            f.ComboBox5CCLI.Text = "2030"
+            f.ComboBox7CCLI.Text = "SEPTIEMBRE"
+            Clic(f.PictureBox2CCLI)
+            f.FolderBrowserDialog1.SelectedPath = carpeta
+            ' After saving, the job hands Excel's objects to Marshal.ReleaseComObject, which takes only
+            ' COM objects: the Office stand-in's are not, so the job stops there, after the file is written.
+            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1CCLI))
+            Assert.IsType(Of ArgumentException)(ex.InnerException)
+        End Using
+        Dim hoja = File.ReadAllText(Directory.GetFiles(carpeta, "Cuadrante*.xlsx").Single())
+        Assert.Contains("COCINERO", hoja)
+        Assert.Contains("NORMALES", hoja)
+    End Sub
+
     <Fact>
     Public Sub CuadrantePisosMarcaLosDiasDeCadaLabor()
         Sembrar99()
@@ -862,7 +907,7 @@ Public Class P2Tests
     End Function
 
     <Fact>
-    Public Sub PasarPunteoCierraElMesDelClienteConciliado()
+    Public Sub PasarPunteoCierraYReabreElMesDelClienteConciliado()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (795, '1', '1', 'CLIENTE P2 PASAR')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('795', '1', 1, 1, 'SUB PASAR')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, CONTROLPARTE) VALUES (79501, '1', '1', 795, '1', @f, '2')", "@f", New Date(2031, 9, 10))
@@ -879,6 +924,11 @@ Public Class P2Tests
         Assert.Equal(795, CInt(Assert.Single(f.DataGridView1fac.Rows).Cells("IDCLIENTE").Value))
         Assert.Equal("3", Valor("PRIVAVIA", "SELECT CONTROLPARTE FROM RESTAURACION WHERE Id = 79501"))
         Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '795' AND ccmes = '9' AND ccyear = 2031")))
+        f.DataGridView1fac.Rows(0).Cells("Self").Value = True
+        Clic(f.PictureBox4PREP)
+        Assert.Equal("2", Valor("PRIVAVIA", "SELECT CONTROLPARTE FROM RESTAURACION WHERE Id = 79501"))
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '795'")))
+        Assert.Equal(795, CInt(Assert.Single(f.DataGridView199.Rows).Cells("IDCLIENTE").Value))
     End Sub
 
     <Fact>
