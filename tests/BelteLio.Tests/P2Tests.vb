@@ -105,6 +105,29 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub PunteoETTAnadeElCosteExtraDeLosContratos75Y76DelClienteCerrado()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7102, '1', '1', 'CLIENTE P2 EXTRA')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('7102', '1', 1, 1, 'SUB EXTRA')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (empresa, centro, idcliente, idsubcliente, CONTRATO, fechainicio, TIPOCONTRATO, OKENTRADA, OKSALIDA, cliente) VALUES ('1', '1', 7102, '1', 71021, @f, 'DIARIO DE CONTRATO', 'S', 'S', 'CLIENTE P2 EXTRA')", "@f", New Date(2030, 5, 6))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CLIENTESCERRADOS (CCEMPRESA, CCCENTRO, CCIDCLIENTE, CCIDSUBCLIENTE, ccmes, ccyear) VALUES ('1', '1', '7102', '1', '5', 2030)")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctempresa, ctcentro, ctcontrato, cttrabajador, ctcliente, ctcencli, ctcpd, cttipcon, ctfechaini) VALUES ('1', '1', '71022', '7102', 7102, '1', 'CPD7102', 75, @f)", "@f", New Date(2030, 5, 6))
+        Dim f = Abrir(Of PuntearETT)("PunteoToolStripMenuItem")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.ComboBox2PETT.Text = "Madrid"
+            f.ComboBox5PETT.Text = "2030"
+            f.ComboBox7PETT.Text = "MAYO"
+            Clic(f.PictureBox1PETT)
+            f.DataGridViewpisfac1.Rows.Cast(Of DataGridViewRow).Single(Function(x) CStr(x.Cells("IDCLIENTE").Value) = "7102").Cells("Selff").Value = True
+            f.TextBox1mov.Text = "12,5"
+            Clic(f.PictureBox1)
+            Assert.Equal({"¿Estas seguro de añadir el coste extra del cliente 7102 de 1 trabajadores?", "Añadido con exito"}, m.Textos.ToArray())
+        End Using
+        Dim r = Entorno.Ejecutar("no3001", "SELECT mvcpd, mvlinea, mvtrabajador, mvconcepto, mvprecio, mvfecha FROM movtos WHERE mvcliente = '7102'").Rows(0)
+        Assert.Equal("CPD7102 1 7102 13 12,5 06/05/2030", $"{r(0)} {r(1)} {r(2)} {r(3)} {r(4):0.##} {r(5):dd/MM/yyyy}")
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESFACTURADOS WHERE CCFIDCLIENTE = '7102' AND CCFMES = '5' AND CCFYEAR = '2030'")))
+    End Sub
+
+    <Fact>
     Public Sub ConciliacionConciliaYDeshaceLosPisosDelDia()
         Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES ('71', 'CENTRO P2'); INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('71', '3')")
