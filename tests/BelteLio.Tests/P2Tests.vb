@@ -335,6 +335,47 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub ControlRatiosExportaLaListaAExcel()
+        Sembrar99()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-ratios-" & Entorno.Puerto)
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Dim f = Abrir(Of ControlRatios)("ControlRatiosToolStripMenuItem")
+        f.ComboBoxcentrat.SelectedValue = "73"
+        f.TextBox11VPETTr.Text = "7302"
+        f.DateTimePickerratios.Value = New Date(2030, 6, 1)
+        f.DateTimePickerratios2.Value = New Date(2030, 6, 30)
+        Clic(f.Button1u)
+        Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", carpeta)
+        Try
+            Clic(f.PictureBox2CUPIS)
+        Finally
+            Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", Nothing)
+        End Try
+        Dim hoja = File.ReadAllLines(Directory.GetFiles(carpeta).Single())
+        Assert.Equal(2, hoja.Skip(7).Count(Function(l) l.Contains("ANA P2")))
+    End Sub
+
+    <Fact>
+    Public Sub CuadranteAnualExportaElAnoAExcel()
+        Sembrar99()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-anual-" & Entorno.Puerto)
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Dim f = Abrir(Of CuadranteAnual)("CuadranteAnualToolStripMenuItem")
+        f.ComboBox2CUPISa.SelectedValue = "73"
+        f.ComboBox5CUPISa.Text = "2030"
+        Clic(f.PictureBox1CUPISa)
+        Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", carpeta)
+        Try
+            Clic(f.PictureBox2CUPISa)
+        Finally
+            Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", Nothing)
+        End Try
+        Dim hoja = File.ReadAllText(Directory.GetFiles(carpeta).Single())
+        Assert.Contains("CUADRANTE ANUAL", hoja)
+        Assert.Contains("ANA P2", hoja)
+    End Sub
+
+    <Fact>
     Public Sub ParteNaranjaListaLasLaboresDelPeriodo()
         Sembrar99()
         Dim f = Abrir(Of ParteNaranja)("ControlPorTrabajadoresToolStripMenuItem1")
@@ -350,7 +391,7 @@ Public Class P2Tests
     End Sub
 
     <Fact>
-    Public Sub DetalleStatusAbreElStatusDelDiaYGuardaSusTrabajos()
+    Public Sub DetalleStatusAbreElStatusDelDiaGuardaYQuitaSusTrabajos()
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM STATUS) INSERT INTO STATUS (IDSTATUS) VALUES (1)")
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM DETALLESTATUS) INSERT INTO DETALLESTATUS (IDDETSTATUS) VALUES (1)")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO VALORSTATUS (VALORSTATUS, IDVALORSTATUS) VALUES ('AVERIAS P2', '5')")
@@ -371,6 +412,13 @@ Public Class P2Tests
             BelteLio.My.MyProject.Forms.Averias.Close()
             Clic(s.PictureBox3)
             Assert.Equal("101,210", CStr(Valor("PRIVAVIA", "SELECT OBSERVACION FROM DETALLESTATUS WHERE IDSTATUS = @i AND IDVALSTATUS = '5'", "@i", id)))
+            ' The saved line is removed by selecting its Eliminar cell.
+            Dim guardada = Assert.Single(s.DataGridView2.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
+            s.DataGridView2.ClearSelection()
+            guardada.Cells("des").Selected = True
+            Clic(s.PictureBox4)
+            Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM DETALLESTATUS WHERE IDSTATUS = @i", "@i", id)))
+            Assert.Empty(s.DataGridView2.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
             s.TextBox2.Text = "Todo revisado"
             Clic(s.PictureBox2)
             Assert.Equal("Todo revisado", CStr(Valor("PRIVAVIA", "SELECT status FROM STATUS WHERE IDSTATUS = @i", "@i", id)))
@@ -393,6 +441,19 @@ Public Class P2Tests
         Assert.Equal($"2 {f.ComboBox1.SelectedItem} 1.5 12 8 1 3", String.Join(" ", t.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(v)))))
         Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("CLIENTE").Value) = "CLIENTE P2 LABOR")
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LaboresQuitaLaLaborElegida()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO LABORES (IDLABOR, LABOR, IDCLIENTE) VALUES (7399, 'BORRAR P2', 7399)")
+        Using f As New Labores, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "7399").Cells(0)
+            f.Button3.PerformClick()
+            Assert.Equal({"VA A ELIMINAR EL REGISTRO: 7399"}, m.Textos.ToArray())
+            Assert.DoesNotContain(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = "7399")
+        End Using
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM LABORES WHERE IDLABOR = 7399")))
     End Sub
 
     <Fact>
