@@ -963,7 +963,7 @@ Public Class P2Tests
     End Sub
 
     <Fact>
-    Public Sub PunteoPisosSydaniaPunteaElMesDelClienteEnSydania()
+    Public Sub PunteoPisosSydaniaPunteaElMesDelClienteYLos9CtsEnSydania()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (780, '1', '3', 'CLIENTE P2 PUNTEO')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('780', '1', 3, 1, 'SUB PUNTEO')")
         Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utunitario, utcategoria, utconcfact) VALUES (3, 1, '780', '1', 650, '14', '65')")
@@ -978,8 +978,11 @@ Public Class P2Tests
             fila.Cells("Sel").Value = True
             Clic(f.PictureBox3PREP)
             Assert.Equal("Precencias creadas con exito", m.Textos.Last())
+            ' Then the monthly share (rooms / 176) of the 9 cts concept for each worker.
+            f.Button1.PerformClick()
         End Using
-        Dim p = Entorno.Ejecutar("no3001", "SELECT sprservcontra, sprlinea, sprcontrato, sprconcepto, sprtrabajador, sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780'").Rows(0)
+        Assert.Equal("0,0682 01/11/2031", String.Join(" ", Entorno.Ejecutar("no3001", "SELECT sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780' AND sprconcepto = '1932'").Rows.Cast(Of DataRow).Select(Function(x) $"{x(0):0.0000} {x(1):dd/MM/yyyy}")))
+        Dim p = Entorno.Ejecutar("no3001", "SELECT sprservcontra, sprlinea, sprcontrato, sprconcepto, sprtrabajador, sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780' AND sprconcepto = '65'").Rows(0)
         Assert.Equal("SV780 1 78000 65 7800 12 05/11/2031", $"{p(0)} {p(1)} {p(2)} {p(3)} {p(4)} {p(5):0} {p(6):dd/MM/yyyy}")
         Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '780' AND ccmes = '11' AND ccyear = 2031")))
     End Sub
