@@ -923,11 +923,20 @@ Public Class P2Tests
             Dim fila = Assert.Single(f.DataGridPETT1F.Rows.Cast(Of DataGridViewRow))
             Assert.Equal("CLIENTE P2 FACTURA", fila.Cells("clnombre").Value)
             fila.Selected = True
+            ' A click on the row header shows the month's lines and the client's totals so far.
+            Dim cabecera = GetType(DataGridView).GetMethod("OnRowHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+            cabecera.Invoke(f.DataGridPETT1F, {New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Dim linea = Assert.Single(f.DataGridViewdetfac.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
+            Assert.Equal("20 2,5 0,00", $"{linea.Cells("cantidad").Value:0.##} {linea.Cells("precio").Value:0.##} {f.Label1tatalg.Text}")
             Clic(f.PictureBox3PREP)
             Assert.Equal({"Facturada con exito"}, m.Textos.ToArray())
             Clic(f.PictureBox1PETT)
             Assert.Empty(f.DataGridPETT1F.Rows)
-            Assert.Equal("CLIENTE P2 FACTURA", Assert.Single(f.DataGridViewpisfac1f.Rows.Cast(Of DataGridViewRow)).Cells("clnombre").Value)
+            Dim facturada = Assert.Single(f.DataGridViewpisfac1f.Rows.Cast(Of DataGridViewRow))
+            Assert.Equal("CLIENTE P2 FACTURA", facturada.Cells("clnombre").Value)
+            facturada.Selected = True
+            cabecera.Invoke(f.DataGridViewpisfac1f, {New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Assert.Equal("50,00", f.Label1tatalg.Text)
         End Using
         Dim r = Entorno.Ejecutar("no3001", "SELECT smvservcontra, smvservlinea, smvconcepto, smvunidad, smvprecio, smvcliente, smvcencli, smvfecha FROM servmovtos WHERE smvcliente = '793'").Rows(0)
         Assert.Equal("SC793 1 CF793 20 2,5 793 1 01/03/2031", $"{r(0)} {r(1)} {r(2)} {r(3):0.##} {r(4):0.##} {r(5)} {r(6)} {r(7):dd/MM/yyyy}")
