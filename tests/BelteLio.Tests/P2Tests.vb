@@ -1094,6 +1094,15 @@ Public Class P2Tests
             g.ComboBoxnuevalinea.Text = "Pisos"
             g.Buttonnuevalinea.PerformClick()
             Assert.Equal({"Guardado con exito", "linea añadida con exito, dale mostrar para ver los cambios"}, m.Textos.ToArray())
+            ' The month chosen lists the rosters of that month only.
+            Dim lista = Function() g.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))).ToArray()
+            g.ComboBoxañocu.Text = "2030"
+            g.ComboBoxmescu.Text = "SEPTIEMBRE"
+            g.Button4.PerformClick()
+            Assert.DoesNotContain("3 CLIENTE P2 GRID", lista())
+            g.ComboBoxmescu.Text = "AGOSTO"
+            g.Button4.PerformClick()
+            Assert.Contains("3 CLIENTE P2 GRID", lista())
         End Using
         g.Close()
         Assert.Equal(3, CInt(Valor("PRIVAVIA", "SELECT CUPISOS FROM CUADRANTESLIBRES WHERE CUID = @i", "@i", id)))
