@@ -511,6 +511,10 @@ Public Class P2Tests
                 If Not e.HasMorePages Then Exit Do
             End Using
         Loop
+        ' The handlers leave their fonts to the finalizer. libgdiplus frees font families unsafely when
+        ' fonts are finalized while the UI thread draws, so they are finalized here, with this thread waiting.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Function
 
     <Fact>
