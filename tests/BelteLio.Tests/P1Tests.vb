@@ -429,4 +429,92 @@ Public Class P1Tests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub ImortarPedidoCreaUnDiarioPorUnidadDeCadaLineaDelPedidoDeExcel()
+        ' Mono reads the job's C:\Dallaren\pedido.xlsx as the relative path C:/Dallaren/pedido.xlsx.
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-pedido-" & Entorno.Puerto)
+        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "C:", "Dallaren"))
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "C:", "Dallaren", "pedido.xlsx"), "#DATOS" & vbCrLf &
+            "FECHA;;FACTURAR;FUNCIONES;CANTIDAD;ENTRADA;HORAS;;SERVICIO;DIMENSION;SALON;EVENTO" & vbCrLf &
+            "2031-09-03;;FACT P1;CAMARERO;2;900;8;;COMIDA;100;SALON P1;BODA P1" & vbCrLf)
+        Dim antes = Environment.CurrentDirectory
+        Environment.CurrentDirectory = carpeta
+        Try
+            Using m As New Mensajes
+                ' Nothing in the program opens this screen: it is shown as a form of its own.
+                Dim f As New ImortarPedido
+                f.Show()
+                f.ComboBox6.SelectedItem = "Restauracion"
+                f.TextBox5.Text = "JEFE P1"
+                f.Button1.PerformClick()
+                Assert.Equal({"2 Peticiones importadas"}, m.Textos.ToArray())
+            End Using
+        Finally
+            Environment.CurrentDirectory = antes
+        End Try
+        Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHAINICIO, HORAENTRADA, HORASALIDA, CATEGORIA, IDCLIENTE, SALON, TIPOCONTRATO, departamento, horas FROM Restauracion WHERE pedidopor = 'JEFE P1'")
+        Assert.Equal(2, filas.Rows.Count)
+        Assert.All(filas.Rows.Cast(Of DataRow), Sub(r)
+                                                     Assert.Equal(New Date(2031, 9, 3), CDate(r(0)))
+                                                     Assert.Equal({"09:00", "17:00", "CAMARER@", "267", "COMIDA/SALON P1/BODA P1", "DIARIO", "Restauracion", "8"}, {CStr(r(1)), CStr(r(2)), CStr(r(3)), CStr(r(4)), CStr(r(5)), CStr(r(6)), CStr(r(7)), CDec(r(8)).ToString("0")})
+                                                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HacerPeticionesFDPideEnNet4UnaPeticionPorTurnoYAsignaAlTrabajador()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre, cacno, caocupa) VALUES (9961, 'COCINERO FD', '5120', 'OC1');
+            INSERT INTO datcatcon (dcccategoria, dccgrutar, dccriesgolab) VALUES (9961, '7', 'R1');
+            INSERT INTO riesgolab (ricodigo, ritexto) VALUES ('R1', 'CORTES');
+            INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro, ftcatesalario) VALUES ('9961', '2', '9961', '1', '1', 'S3');
+            INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trfijodiscontinuo) VALUES (9961, 99610, '1', 'N');
+            INSERT INTO peticion (ptcempresa, ptccentro, ptccodigo) VALUES (1, 1, 99600)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, IDTRABAJADOR, FECHAINICIO, HORAENTRADA2, HORASALIDA2, horas2, TIPOCONTRATO, SALON, GRUPO) VALUES " &
+                         "(9961, 9961, 9961, '1', '1', 9961, '2', 9961, 9961, @d, '08:00', '14:00', 6, 'EVENTUAL', 'COCINA', 'BANQUETE')", "@d", New Date(2022, 4, 2))
+        Using m As New Mensajes
+            Dim f = Abrir(Of HacerPeticionesFD)("PeticionesFDToolStripMenuItem")
+            Try
+                f.Button1.PerformClick()
+                Assert.Equal({"Fin"}, m.Textos.ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim peticion = Entorno.Ejecutar("no3001", "SELECT ptccodigo, ptccliente, ptccencli, ptcfuncion, ptctxtsupuesto, ptctxtriesgo, ptchordes1, ptchorhas1 FROM peticion WHERE ptccliente = '9961'")
+        Assert.Equal(1, peticion.Rows.Count)
+        Dim p = peticion.Rows(0)
+        Assert.Equal({"99601", "2", "02/04/2022 de 08:00 hasta 14:00", "COCINA / BANQUETE", "CORTES", "08.00", "14.00"}, {CStr(p(0)), CStr(p(2)), CStr(p(3)), CStr(p(4)), CStr(p(5)), CStr(p(6)), CStr(p(7))})
+        Assert.Equal("S", Entorno.Ejecutar("no3001", "SELECT trfijodiscontinuo FROM trabajador WHERE trtrabajador = 9961").Rows(0)(0))
+        Dim asignacion = Entorno.Ejecutar("no3001", "SELECT asgpeticion, asgcandidato, asgestado FROM asignaciones WHERE asgtrabajador = 9961").Rows(0)
+        Assert.Equal({"99601", "99610", "A"}, {CStr(asignacion(0)), CStr(asignacion(1)), CStr(asignacion(2))})
+    End Sub
+
+    <Fact>
+    Public Sub VerificarPeticionesListaLosDiariosDelClienteYLosDaTodosPorRecibidos()
+        Dim dia = New Date(2031, 10, 7)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 9971, '1', 'VERIFICA P1', 'N');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '9971', 2, '1', 'SALA P1', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, TRABAJADOR, IDTRABAJADOR, FECHAINICIO, FECHAFIN, HORAENTRADA2, HORASALIDA2, horas2, TIPOCONTRATO, departamento) VALUES " &
+                         "(9971, 9971, 9971, '1', '1', 9971, '2', 'VERIFICA P1', 'SALA P1', 'ROJO P1', 91, @d, @d, '09:00', '15:00', 6, 'DIARIO DE CONTRATO', 'Restauracion'), " &
+                         "(9972, 9972, 9972, '1', '1', 9971, '2', 'VERIFICA P1', 'SALA P1', 'AZUL P1', 92, @d, @d, '10:00', '16:00', 6, 'DIARIO DE CONTRATO', 'Restauracion'), " &
+                         "(9973, 9973, 9973, '1', '1', 9971, '2', 'VERIFICA P1', 'SALA P1', 'SIN CONTRATO P1', 93, @d, @d, '10:00', '16:00', 6, 'EVENTUAL', 'Restauracion')", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of VerificarPeticiones)("ControlPartesToolStripMenuItem")
+            Try
+                f.ComboBox5VPADM.SelectedItem = "Madrid"
+                f.DateTimePicker1VPADM.Value = dia : f.DateTimePicker2VPADM.Value = dia
+                f.Button3VPADM.PerformClick()
+                f.ComboBox4VPADM.SelectedValue = 9971
+                f.Button1VPADM.PerformClick()
+                Dim ids = f.DataGridView1VPADM.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).OrderBy(Function(i) i).ToArray()
+                Assert.Equal({9971, 9972}, ids)
+                f.ComboBox3VPADM.SelectedValue = 2
+                f.Button2VPADM.PerformClick()
+                Assert.Equal({"Todos recibidos"}, m.Textos.Skip(1).ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim recibidas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9971 AND PARTEPENDIENTE = 'N' ORDER BY ID")
+        Assert.Equal({9971, 9972}, recibidas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
 End Class
