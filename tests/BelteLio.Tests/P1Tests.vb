@@ -110,8 +110,9 @@ Public Class P1Tests
     <Fact>
     Public Sub VerPeticionesETTListaLasPeticionesDelCentroYSoloConCanceladasLasCanceladas()
         Dim dia = New Date(2031, 4, 9)
+        ' The open request has no worker yet: it is listed all the same.
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, IDCLIENTE, CLIENTE, ESTADO, IDDPTO, TRABAJADOR, TIPOCONTRATO, FECHAFIN, CONFIRMADO, RESUELTA, MODIFICADA, CONTABILIZADA) VALUES " &
-                         "(9401, 9401, 9401, '1', '1', @d, 9401, 'ABIERTA P1', NULL, '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), (9402, 9402, 9402, '1', '1', @d, 9401, 'CANCELADA P1', 'C', '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), " &
+                         "(9401, 9401, 9401, '1', '1', @d, 9401, 'ABIERTA P1', NULL, '1', NULL, 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), (9402, 9402, 9402, '1', '1', @d, 9401, 'CANCELADA P1', 'C', '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), " &
                          "(9403, 9403, 9403, '1', '19', @d, 9401, 'OTRO CENTRO P1', NULL, '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N')", "@d", dia)
         Using m As New Mensajes
             Dim f = Abrir(Of VerPeticionesETT)("ToolStripMenuItem1")
@@ -516,5 +517,65 @@ Public Class P1Tests
         End Using
         Dim recibidas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9971 AND PARTEPENDIENTE = 'N' ORDER BY ID")
         Assert.Equal({9971, 9972}, recibidas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+    ''' <summary>The printer Mono lacks here: runs the document's pages on bitmaps, as a printer's driver does, counts them and ends the job.</summary>
+    Private Class Impresora
+        Inherits Drawing.Printing.PrintController
+        Public Paginas As Integer
+
+        Public Overrides Sub OnStartPrint(document As Drawing.Printing.PrintDocument, e As Drawing.Printing.PrintEventArgs)
+            Dim hoja = New Drawing.Rectangle(0, 0, 1169, 827)
+            Dim args As Drawing.Printing.PrintPageEventArgs
+            Do
+                Using imagen As New Drawing.Bitmap(hoja.Width, hoja.Height), g = Drawing.Graphics.FromImage(imagen)
+                    args = New Drawing.Printing.PrintPageEventArgs(g, hoja, hoja, New Drawing.Printing.PageSettings)
+                    GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(document, {args})
+                End Using
+                Paginas += 1
+            Loop While args.HasMorePages
+            e.Cancel = True
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub CreaMailImprimeLosDiariosConfirmadosDelDiaConUnaHojaPorUbicacionYLosMarcaImpresos()
+        Dim dia = New Date(2031, 11, 4)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 9981, '1', 'MAIL P1', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO, CONFIRMADO, TIPOCONTRATO, TRABAJADOR, IDTRABAJADOR, CATEGORIA, HORAENTRADA, HORASALIDA, SALON, GRUPO) VALUES " &
+                         "(9981, 9981, 9981, '1', '1', 9981, @d, 'S', 'DIARIO DE CONTRATO', 'ALBA P1', 81, 'CAMARERO', '09:00', '15:00', 'SALA A', ''), " &
+                         "(9982, 9982, 9982, '1', '1', 9981, @d, 'S', 'DIARIO DE CONTRATO', 'BRUNO P1', 82, 'CAMARERO', '10:00', '16:00', 'SALA A', ''), " &
+                         "(9983, 9983, 9983, '1', '1', 9981, @d, 'S', 'DIARIO DE CONTRATO', 'CARLA P1', 83, 'CAMARERO', '11:00', '17:00', 'SALA B', ''), " &
+                         "(9984, 9984, 9984, '1', '1', 9981, @d, 'N', 'DIARIO DE CONTRATO', 'SIN CONFIRMAR P1', 84, 'CAMARERO', '11:00', '17:00', 'SALA B', '')", "@d", dia)
+        AsignacionVariables.CadenaSublientes = "" : AsignacionVariables.cadenaUbicaciones = ""
+        Dim impresora As New Impresora
+        Using m As New Mensajes
+            Dim f = Abrir(Of CreaMail)("NormalToolStripMenuItem")
+            ' The print dialog is closed as soon as it shows: the job prints on whatever it gives back.
+            Dim reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                           d.Close()
+                                       Next
+                                   End Sub
+            reloj.Start()
+            Try
+                f.ComboBox5CREM.SelectedItem = "Madrid"
+                ' The list opens on its first client: the user's pick is a change from no client.
+                f.ComboBox4CREM.SelectedIndex = -1
+                f.ComboBox4CREM.SelectedValue = 9981
+                f.DateTimePicker1CREM.Value = dia
+                f.CheckBox1CREM.Checked = True
+                f.CheckBox2CREM.Checked = True
+                f.PrintDocument1.PrintController = impresora
+                f.Button1CREM.PerformClick()
+                Assert.True(f.IsDisposed)
+            Finally
+                reloj.Stop()
+                f.Close()
+            End Try
+        End Using
+        Assert.Equal(2, impresora.Paginas)
+        Assert.Equal({9981, 9982, 9983}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9981 AND IMPRESO = '@' ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
     End Sub
 End Class
