@@ -285,22 +285,11 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox3NPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Me.ActiveControl = ComboBox6NPI
-            ComboBox6NPI.Select()
-
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, ComboBox6NPI)
     End Sub
 
     Private Sub ComboBox6_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox6NPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Me.ActiveControl = TextBox11NPI
-            TextBox11NPI.Select()
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBox11NPI)
     End Sub
 
     ''' <summary>
@@ -383,13 +372,7 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ListBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox5NPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Me.ActiveControl = TextBox6NPI
-            TextBox6NPI.Select()
-
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBox6NPI)
     End Sub
 
     ''' <summary>
@@ -397,29 +380,15 @@ Partial Public Class NuevaPeticion
     ''' same pattern.
     ''' </summary>
     Private Sub TextBox4_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4NPI.KeyPress
-        If e.KeyChar = Chr(13) Then
-            e.Handled = True
-            Me.ActiveControl = TextBoxproyNPI
-            TextBoxproyNPI.Select()
-
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBoxproyNPI)
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5NPI.KeyPress
-        If e.KeyChar = Chr(13) Then
-            e.Handled = True
-            Me.ActiveControl = ComboBox4NPI
-            ComboBox4NPI.Select()
-
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, ComboBox4NPI)
     End Sub
 
     Private Sub TextBox6_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6NPI.KeyPress
-        If e.KeyChar = Chr(13) Then
-            e.Handled = True
-            Me.ActiveControl = TextBox1NPI
-            TextBox1NPI.Select()
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBox1NPI)
     End Sub
 
     ''' <summary>
@@ -445,40 +414,19 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ComboBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox4NPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Me.ActiveControl = CantidadNPI
-            CantidadNPI.Select()
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, CantidadNPI)
     End Sub
 
     Private Sub Cantidad_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CantidadNPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Me.ActiveControl = DateTimePicker1NPI
-            DateTimePicker1NPI.Select()
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, DateTimePicker1NPI)
     End Sub
 
     Private Sub DateTimePicker1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker1NPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Me.ActiveControl = DateTimePicker2NPI
-            DateTimePicker2NPI.Select()
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, DateTimePicker2NPI)
     End Sub
 
     Private Sub DateTimePicker2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker2NPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Me.ActiveControl = MaskedTextBox1NPI
-            MaskedTextBox1NPI.Select()
-
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, MaskedTextBox1NPI)
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox2NPI.CheckedChanged
@@ -497,12 +445,7 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ListBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox1NPI.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-            e.Handled = True
-            Me.ActiveControl = PictureBox2NPI
-            PictureBox2NPI.Select()
-
-        End If
+        RecepcionNuevaPeticion.SaltarConEnter(Me, e, PictureBox2NPI)
     End Sub
 
     ''' <summary>
