@@ -163,8 +163,8 @@ Public Class P1Tests
 
     Private Shared clienteAsignado As Boolean
 
-    ''' <summary>Opens PeticionesCliente from its menu item for the user with client 9601 assigned to it (DETALLEEMPLEADOS), its centre, category and department.</summary>
-    Private Shared Function AbrirPeticionesCliente() As PeticionesCliente
+    ''' <summary>Assigns the user client 9601 (DETALLEEMPLEADOS), with its centre, category and department.</summary>
+    Private Shared Sub AsignarCliente()
         If Not clienteAsignado Then
             clienteAsignado = True
             ' A first request too: the new one takes MAX(IDPETCLI) + 1.
@@ -176,6 +176,11 @@ Public Class P1Tests
                 INSERT INTO catego (cacodigo, canombre) VALUES (9602, 'CAMARERO P1');
                 INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('9602', '1', '9601', '1', '901')")
         End If
+    End Sub
+
+    ''' <summary>Opens PeticionesCliente from its menu item for the user with client 9601 assigned to it.</summary>
+    Private Shared Function AbrirPeticionesCliente() As PeticionesCliente
+        AsignarCliente()
         Dim f = Abrir(Of PeticionesCliente)("VerPeticionesToolStripMenuItem1")
         ' Another part may have assigned the user a client too: the company and centre go with the chosen one.
         If CInt(f.ComboBox1NPC.SelectedValue) <> 9601 Then
@@ -577,5 +582,32 @@ Public Class P1Tests
         End Using
         Assert.Equal(2, impresora.Paginas)
         Assert.Equal({9981, 9982, 9983}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9981 AND IMPRESO = '@' ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+    <Fact>
+    Public Sub HistorialPeticionesClienteListaLasPeticionesDelClienteEnLasFechasConSuEstado()
+        AsignarCliente()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCLIENTE, PCSUBCLIENTE, PCCATEGORIA, PCFECHAINICIO, PCVALIDADO, PCCOMPLETADA) VALUES " &
+                         "(9610, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d1, 'S', 'S'), (9611, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d2, 'S', 'N'), " &
+                         "(9612, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @fuera, 'S', 'S')", "@d1", New Date(2031, 12, 1), "@d2", New Date(2031, 12, 2), "@fuera", New Date(2031, 12, 20))
+        Using m As New Mensajes
+            Dim f = Abrir(Of HistorialPeticionesCliente)("HistorialPeticionesClienteToolStripMenuItem")
+            Try
+                ' Another part may have assigned the user a client too: the company and centre go with the chosen one.
+                If CInt(f.ComboBox1HPECL.SelectedValue) <> 9601 Then
+                    AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
+                    f.ComboBox1HPECL.SelectedValue = 9601
+                End If
+                f.DateTimePicker1HPECL.Value = New Date(2031, 12, 1) : f.DateTimePicker2HPECL.Value = New Date(2031, 12, 5)
+                Pulsar(f.PictureBox2HPECL)
+                Dim filas = Function() f.DataGridHPECL.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("IDPETCLI").Value) & " " & CStr(r.Cells("estado").Value)).ToArray()
+                Assert.Equal({"00009611 Solicitada a Privavia", "00009610 Confirmada por Privavia"}, filas())
+                f.CheckBox3HPECL.Checked = True
+                Pulsar(f.PictureBox2HPECL)
+                Assert.Equal({"00009610 Confirmada por Privavia"}, filas())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
     End Sub
 End Class
