@@ -199,7 +199,7 @@ Public Class P1Tests
                 f.MaskedTextBox1NPC.Text = "0900" : f.MaskedTextBox2NPC.Text = "1700" : f.TextBox2NPC.Text = "8"
                 f.CantidadNPC.Text = "2" : f.TextBox1NPC.Text = "BARRA P1"
                 Pulsar(f.PictureBox2NPC)
-                Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT IDPETCLI, PCHORAS, PCCANTIDAD, PCIDSUBCLIENTE, PCCATEGORIA, PCTIPOCAT, PCUBICACION, PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601'")
+                Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT IDPETCLI, PCHORAS, PCCANTIDAD, PCIDSUBCLIENTE, PCCATEGORIA, PCTIPOCAT, PCUBICACION, PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601' AND PCUBICACION = 'BARRA P1'")
                 Assert.Equal(1, filas.Rows.Count)
                 Dim fila = filas.Rows(0)
                 Assert.Equal({"8", "2", "1", "CAMARERO P1", "1", "BARRA P1", "N"}, {CDec(fila("PCHORAS")).ToString("0"), CStr(fila("PCCANTIDAD")), CStr(fila("PCIDSUBCLIENTE")), CStr(fila("PCCATEGORIA")), CStr(fila("PCTIPOCAT")), CStr(fila("PCUBICACION")), CStr(fila("PCVALIDADO"))})
@@ -208,7 +208,7 @@ Public Class P1Tests
                 f.DataGridViewPC.ClearSelection()
                 pendiente.Selected = True
                 Pulsar(f.PictureBox4NPC)
-                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601'").Rows(0)(0))
+                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601' AND PCUBICACION = 'BARRA P1'").Rows(0)(0))
                 Assert.Contains("Peticiones solicitadas con exito", m.Textos)
                 Assert.Contains(f.DataGridsolicitados.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
             Finally
@@ -543,6 +543,18 @@ Public Class P1Tests
         End Sub
     End Class
 
+    ''' <summary>Closes the print dialog as soon as it shows: the job prints on whatever it gives back.</summary>
+    Private Shared Function CerrarDialogos() As Timer
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                       d.Close()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
     <Fact>
     Public Sub CreaMailImprimeLosDiariosConfirmadosDelDiaConUnaHojaPorUbicacionYLosMarcaImpresos()
         Dim dia = New Date(2031, 11, 4)
@@ -556,14 +568,7 @@ Public Class P1Tests
         Dim impresora As New Impresora
         Using m As New Mensajes
             Dim f = Abrir(Of CreaMail)("NormalToolStripMenuItem")
-            ' The print dialog is closed as soon as it shows: the job prints on whatever it gives back.
-            Dim reloj As New Timer With {.Interval = 100}
-            AddHandler reloj.Tick, Sub()
-                                       For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
-                                           d.Close()
-                                       Next
-                                   End Sub
-            reloj.Start()
+            Dim reloj = CerrarDialogos()
             Try
                 f.ComboBox5CREM.SelectedItem = "Madrid"
                 ' The list opens on its first client: the user's pick is a change from no client.
@@ -604,6 +609,78 @@ Public Class P1Tests
                 f.CheckBox3HPECL.Checked = True
                 Pulsar(f.PictureBox2HPECL)
                 Assert.Equal({"00009610 Confirmada por Privavia"}, filas())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CreaMailConSubclientesElegidosImprimeYMarcaSoloLosDeEsosSubclientes()
+        Dim dia = New Date(2031, 11, 5)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 9991, '1', 'MAIL SUB P1', 'N');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '9991', 2, '1', 'COMEDOR P1', 'N'), (1, '9991', 3, '1', 'TERRAZA P1', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, CONFIRMADO, TIPOCONTRATO, TRABAJADOR, IDTRABAJADOR, CATEGORIA, HORAENTRADA, HORASALIDA, SALON, GRUPO) VALUES " &
+                         "(9991, 9991, 9991, '1', '1', 9991, '2', @d, 'S', 'DIARIO DE CONTRATO', 'DIEGO P1', 91, 'CAMARERO', '09:00', '15:00', 'COMEDOR', ''), " &
+                         "(9992, 9992, 9992, '1', '1', 9991, '3', @d, 'S', 'DIARIO DE CONTRATO', 'ELENA P1', 92, 'CAMARERO', '09:00', '15:00', 'TERRAZA', '')", "@d", dia)
+        AsignacionVariables.CadenaSublientes = "" : AsignacionVariables.cadenaUbicaciones = ""
+        Dim impresora As New Impresora
+        Using m As New Mensajes
+            Dim f = Abrir(Of CreaMail)("NormalToolStripMenuItem")
+            Dim reloj = CerrarDialogos()
+            Try
+                f.ComboBox5CREM.SelectedItem = "Madrid"
+                f.ComboBox4CREM.SelectedIndex = -1
+                f.ComboBox4CREM.SelectedValue = 9991
+                f.DateTimePicker1CREM.Value = dia
+                f.Button2CREM.PerformClick()
+                Dim subclientes = Application.OpenForms.OfType(Of SeleccionaSubCliente)().Single()
+                Assert.Equal({"COMEDOR P1", "TERRAZA P1"}, subclientes.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("cclnombre").Value)).OrderBy(Function(n) n).ToArray())
+                subclientes.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("cclCENTROCLIENTE").Value) = 2).Cells("OK").Value = True
+                subclientes.Button1.PerformClick()
+                f.CheckBox1CREM.Checked = True
+                f.PrintDocument1.PrintController = impresora
+                f.Button1CREM.PerformClick()
+            Finally
+                reloj.Stop()
+                f.Close()
+            End Try
+        End Using
+        Assert.Equal(1, impresora.Paginas)
+        Assert.Equal({9991}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9991 AND IMPRESO = '@'").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+    ''' <summary>Picks a company in a screen's owner-drawn company list as a click does: the item is drawn (the list reads the company from the item it draws), then clicked.</summary>
+    Private Shared Sub ElegirEmpresa(lista As ListBox, empresa As String)
+        Dim i = Enumerable.Range(0, lista.Items.Count).First(Function(n) CStr(CallByName(lista.Items(n), "CampoOculto", CallType.Get)) = empresa)
+        lista.SelectedIndex = i
+        Using g = lista.CreateGraphics()
+            GetType(ListBox).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {New DrawItemEventArgs(g, lista.Font, lista.GetItemRectangle(i), i, DrawItemState.Selected)})
+        End Using
+        Pulsar(lista)
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesPisosListaLasPeticionesDelCentroYConPendientesSoloLosDiariosSinPisos()
+        Dim dia = New Date(2031, 9, 16)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, CATEGORIA, TRABAJADOR, IDTRABAJADOR, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(9701, 9701, 9701, '1', '901', @d, @d, 9701, '1', 'PISOS P1', 'PLANTA', 'CAMARERA PISOS', 'LUNA P1', 71, 'DIARIO DE CONTRATO', 'S', 6), " &
+                         "(9702, 9702, 9702, '1', '901', @d, @d, 9701, '1', 'PISOS P1', 'PLANTA', 'CAMARERA PISOS', 'MAR P1', 72, 'DIARIO DE CONTRATO', 'S', 6), " &
+                         "(9703, 9703, 9703, '1', '901', @d, @d, 9701, '1', 'PISOS P1', 'PLANTA', 'CAMARERA PISOS', 'SOL P1', 73, 'EVENTUAL', 'N', 6);
+            INSERT INTO PISOS (idpisos, IDPETICION, FECHA, HABITACIONES) VALUES (9701, 9701, @d, 14)", "@d", dia)
+        Using m As New Mensajes
+            Dim f = Abrir(Of VerPeticionesPisos)("PeticionesToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvpp, "1")
+                End Using
+                f.ComboBox2.SelectedValue = "901"
+                f.DateTimePicker1VPPIS.Value = dia : f.DateTimePicker2VPPIS.Value = dia
+                f.Button1.PerformClick()
+                Dim ids = Function() f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).ToArray()
+                Assert.Equal({9701, 9702, 9703}, ids())
+                f.CheckBoxPendientes.Checked = True
+                f.Button1.PerformClick()
+                Assert.Equal({9702}, ids())
                 Assert.Empty(m.Textos)
             Finally
                 f.Close()
