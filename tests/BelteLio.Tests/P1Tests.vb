@@ -687,4 +687,47 @@ Public Class P1Tests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub VerPeticionesPisosRepiteElContratoElegidoEnLasFechasNuevasConSuPeticionYSusDiarios()
+        Dim dia = New Date(2031, 9, 22)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, TIPOCONTRATO, CONFIRMADO, IDPETICIONN4, departamento, IDDPTO, SALON, GRUPO, PEDIDOPOR, linea, contraserv, zona, IMPREVISTO) VALUES " &
+                         "(9711, 9711, 9711, '1', '901', @d, @d, '08:00', '14:00', 6, 6, 9711, '1', 'COPIA P1', 'PLANTA', 12, 'CAMARERA PISOS', 'NIEVES P1', 75, 'EVENTUAL', 'S', 9711, 'PisosETT', 3, 'PLANTA 1', 'G1', 'JEFA P1', 'L1', 'C1', 'Z1', 'N')", "@d", dia)
+        Entorno.Ejecutar("no3001", "INSERT INTO peticion (ptcempresa, ptccentro, ptccodigo, ptccliente, ptcfuncion) VALUES (1, 901, 9711, '9711', 'LIMPIEZA P1');
+            INSERT INTO asignaciones (asgempresa, asgcentro, asgpeticion, asgcandidato, asgtrabajador, asgestado) VALUES (1, 901, 9711, '750', '75', 'A')")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of VerPeticionesPisos)("PeticionesToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvpp, "1")
+                End Using
+                f.ComboBox2.SelectedValue = "901"
+                f.DateTimePicker1VPPIS.Value = dia : f.DateTimePicker2VPPIS.Value = dia
+                f.Button1.PerformClick()
+                f.DataGridViewVerPetPis.ClearSelection()
+                f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("id").Value) = 9711).Selected = True
+                Dim copiados As List(Of KeyValuePair(Of Integer, String)) = Nothing
+                Using fechas = AlAbrirse(Of FechaCopiarCont)(Sub(d)
+                                                        d.DateCopINI.Value = dia.AddDays(8) : d.DateCopFIN.Value = dia.AddDays(9)
+                                                        d.Button1.PerformClick()
+                                                    End Sub),
+                      listado = AlAbrirse(Of ListadoCopiados)(Sub(d)
+                                                        copiados = d.ListadoCopiados
+                                                        d.DialogResult = DialogResult.OK
+                                                    End Sub)
+                    f.ButRepCont.PerformClick()
+                End Using
+                Assert.Equal({"75 NIEVES P1"}, copiados.Select(Function(k) k.Key & " " & k.Value).ToArray())
+                Assert.Equal("Contratos creados con exito con sus presencias.", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO, FECHAINICIO, FECHAFIN, IDPETICIONN4, IDPADRE FROM Restauracion WHERE IDTRABAJADOR = 75 AND IDCLIENTE = 9711 AND ID <> 9711 ORDER BY ID")
+        Assert.Equal({"EVENTUAL 30/09/2031 01/10/2031 9712", "DIARIO DE CONTRATO 30/09/2031 30/09/2031 9712", "DIARIO DE CONTRATO 01/10/2031 01/10/2031 9712"},
+                     nuevas.Rows.Cast(Of DataRow).Select(Function(r) $"{r(0)} {CDate(r(1)):dd/MM/yyyy} {CDate(r(2)):dd/MM/yyyy} {r(3)}").ToArray())
+        Assert.Single(nuevas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(4))).Distinct())
+        Dim peticion = Entorno.Ejecutar("no3001", "SELECT ptcfuncion, ptcfechaini, ptchormar, ptchormie, ptchorjue FROM peticion WHERE ptcempresa = 1 AND ptccentro = 901 AND ptccodigo = 9712").Rows(0)
+        Assert.Equal({"LIMPIEZA P1", "30/09/2031", "6", "6", ""}, {CStr(peticion(0)), CDate(peticion(1)).ToString("dd/MM/yyyy"), Convert.ToDecimal(peticion(2), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToDecimal(peticion(3), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToString(peticion(4))})
+        Assert.Equal("75", Entorno.Ejecutar("no3001", "SELECT asgtrabajador FROM asignaciones WHERE asgcentro = 901 AND asgpeticion = 9712").Rows(0)(0))
+    End Sub
 End Class
