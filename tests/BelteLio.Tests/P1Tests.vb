@@ -730,4 +730,29 @@ Public Class P1Tests
         Assert.Equal({"LIMPIEZA P1", "30/09/2031", "6", "6", ""}, {CStr(peticion(0)), CDate(peticion(1)).ToString("dd/MM/yyyy"), Convert.ToDecimal(peticion(2), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToDecimal(peticion(3), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToString(peticion(4))})
         Assert.Equal("75", Entorno.Ejecutar("no3001", "SELECT asgtrabajador FROM asignaciones WHERE asgcentro = 901 AND asgpeticion = 9712").Rows(0)(0))
     End Sub
+    <Fact>
+    Public Sub PresenciasSinContratoListaLasPresenciasSinCubrirYDeLasReservadasSoloLasDelUsuario()
+        Dim dia = New Date(2031, 10, 21)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, BBDD, USUARIORESERVA, IDDPTO, idpadre2) VALUES " &
+                         "(9721, 9721, 9721, '1', '901', @d, @d, '09:00', '15:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '1', NULL, 1, '9721'), " &
+                         "(9722, 9722, 9722, '1', '901', @d, @d, '10:00', '16:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '2', 'admin', 1, '9722'), " &
+                         "(9723, 9723, 9723, '1', '901', @d, @d, '11:00', '17:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '2', 'otro', 1, '9723'), " &
+                         "(9724, 9724, 9724, '1', '901', @d, @d, '12:00', '18:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'EVENTUAL', '1', NULL, 1, '9724')", "@d", dia)
+        Using m As New Mensajes
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia
+                f.Button1VPETTSC.PerformClick()
+                Dim ids = f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("ID").Value)).ToArray()
+                Assert.Equal({9721, 9722}, ids)
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
 End Class
