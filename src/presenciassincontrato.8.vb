@@ -32,7 +32,7 @@ Partial Public Class presenciassincontrato
         For Each row As DataGridViewRow In DataGridView1VPETTSC.SelectedRows
                 ' Rows with a null or empty entry time are skipped. fecha2 keeps the start date of
                 ' the last row that has an entry time, and the date checks below use that date.
-                If row.Cells("HORAENTRADA").Value = DBNull.Value Then
+                If row.Cells("HORAENTRADA").Value Is DBNull.Value Then
                 Else
                     If row.Cells("HORAENTRADA").Value > "0" Then
                         If HORA1 <> "" Then
@@ -48,7 +48,7 @@ Partial Public Class presenciassincontrato
 
         Next
         For Each row As DataGridViewRow In DataGridView1VPETTSC.SelectedRows
-            If row.Cells("horasalida").Value = DBNull.Value Then
+            If row.Cells("horasalida").Value Is DBNull.Value Then
             Else
                 If row.Cells("horasalida").Value > "0" Then
                     If HORA2 <> "" Then
