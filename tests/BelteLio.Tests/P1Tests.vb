@@ -755,4 +755,51 @@ Public Class P1Tests
             End Try
         End Using
     End Sub
+    ''' <summary>Answers the InputBoxes the job shows next, one text each in turn, as the user types it and presses OK.</summary>
+    Private Shared Function ResponderInputBox(ParamArray textos() As String) As Timer
+        Dim pendientes As New Queue(Of String)(textos)
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim caja = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox).Any())
+                                   If caja Is Nothing OrElse pendientes.Count = 0 Then Exit Sub
+                                   caja.Controls.OfType(Of TextBox).Single().Text = pendientes.Dequeue()
+                                   caja.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub PresenciasSinContratoCambiaLasHorasDeLasElegidasYRechazaMasDeOcho()
+        Dim dia = New Date(2031, 10, 22)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, BBDD, IDDPTO, idpadre2) VALUES " &
+                         "(9731, 9731, 9731, '1', '901', @d, @d, '09:00', '15:00', 6, 9731, '1', 'HORAS P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '1', 1, '9731'), " &
+                         "(9732, 9732, 9732, '1', '901', @d, @d, '09:00', '15:00', 6, 9731, '1', 'HORAS P1', 'SALA', 13, 'COCINERO', 'PRESENCIA SIN', '1', 1, '9732')", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia
+                f.Button1VPETTSC.PerformClick()
+                f.DataGridView1VPETTSC.ClearSelection()
+                For Each r In f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow)
+                    r.Selected = True
+                Next
+                Using ResponderInputBox("0900", "1500", "0800", "1700")
+                    f.Button2VPETT.PerformClick()
+                End Using
+                Using ResponderInputBox("0900", "1500", "1000", "1630")
+                    f.Button2VPETT.PerformClick()
+                End Using
+                Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS", "2 presencias cambiadas con exito"}, m.Textos.Where(Function(t) Not t.StartsWith("¿Quieres")).ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, horas FROM Restauracion WHERE IDCLIENTE = 9731 ORDER BY ID")
+        Assert.All(filas.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"10:00", "16:30", "10:00", "16:30", "6"}, {CStr(r(0)), CStr(r(1)), CStr(r(2)), CStr(r(3)), CDec(r(4)).ToString("0")}))
+    End Sub
 End Class
