@@ -615,7 +615,7 @@ Partial Public Class VerPeticionesETT
     ''' Runs the search, as VerPeticionesPisos does: builds the SQL from the filter controls, fills
     ''' dt8p4 and lays out the grid. The five button columns go first, in the order the CellClick
     ''' handler reads them: confirm, modify, cancel, daily entries and call. The colours and totals
-    ''' come from the loop a column sort runs, which filters no row out.
+    ''' come from the instant-search filter, run here with the boxes as they are.
     ''' </summary>
     Private Sub Button1VPETT_Click(sender As Object, e As EventArgs) Handles Button1VPETT.Click
         ListBox1VPETT.Visible = False
@@ -720,10 +720,10 @@ Partial Public Class VerPeticionesETT
         Me.DataGridView1VPETT.Columns("okentrada").HeaderText = "E"
         Me.DataGridView1VPETT.Columns("oksalida").HeaderText = "S"
 
-        ' The sort's loop colours the rows and counts the daily-contract ones.
+        ' The instant-search filter colours the rows and counts the daily-contract ones.
         totalMarca = 0
         totalConf = 0
-        DataGridView1_ColumnHeaderMouseClick(DataGridView1VPETT, Nothing)
+        TextBox6_TextChanged(TextBox6, EventArgs.Empty)
         Label11VPETT.Text = totalMarca
         Label13VPETT.Text = totalConf
         Label15VPETT.Text = totalMarca - totalConf
