@@ -27,9 +27,10 @@ Partial Public Class VerPeticionesETT
         Try
             ' Every clause appended above begins with " and", so the worker-name test always comes
             ' first and the others can be added in any order. For example, "ana" here with "sur"
-            ' in TextBox4 gives "trabajador LIKE '%ana%' and cliente LIKE '%sur%'". If the
-            ' expression fails to parse, the exception is discarded and the previous filter stays.
-            dt8p4.DefaultView.RowFilter = "trabajador LIKE '%" & TextBox6.Text & "%'" & filtroadd
+            ' in TextBox4 gives "ISNULL(trabajador, '') LIKE '%ana%' and cliente LIKE '%sur%'", and
+            ' an empty box keeps the requests without a worker. If the expression fails to parse,
+            ' the exception is discarded and the previous filter stays.
+            dt8p4.DefaultView.RowFilter = "ISNULL(trabajador, '') LIKE '%" & TextBox6.Text & "%'" & filtroadd
         Catch ex As Exception
 
         End Try
