@@ -802,4 +802,24 @@ Public Class P1Tests
         Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, horas FROM Restauracion WHERE IDCLIENTE = 9731 ORDER BY ID")
         Assert.All(filas.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"10:00", "16:30", "10:00", "16:30", "6"}, {CStr(r(0)), CStr(r(1)), CStr(r(2)), CStr(r(3)), CDec(r(4)).ToString("0")}))
     End Sub
+    <Fact>
+    Public Sub RecepcionCopiaLaPeticionElegidaEnElFormularioYComunicaQueEstaProcesada()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDPADRE2, PCTIPOCONTRATO, PCVALIDADO, PCCOMPLETADA, PCIDEMP, PCTIPOCAT, PCCANTIDAD, PCFECHAINICIO, PCFECHAFIN,
+            PCHORAENTRADA, PCHORASALIDA, PCHORAS, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCIDCATEGORIA, PCLIENTE, PCSUBCLIENTE, PCCATEGORIA, PCUBICACION, PCOBSERVACIONES, PCIMPREVISTO, PCTIPOCONTRATOSG)
+            VALUES (9560, '9560', 'C', 'S', 'N', '1', 1, 3, @ini, @ini, '10:00', '16:00', 6, '9561', '1', '1', '1', '12', 'COPIA PET P1', 'SALA', 'CAMARERO', 'JARDIN', 'BODA', 'N', 'TEMPORAL')",
+            "@ini", New Date(2031, 6, 10))
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
+            Try
+                f.DataGridViewPetCli.ClearSelection()
+                f.DataGridViewPetCli.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("IDPETCLI").Value) = 9560).Selected = True
+                Pulsar(f.PictureBox4RNPE)
+                Assert.Equal({"SALA", "9561", "3", "JARDIN", "BODA", "10/06/2031"}, {f.TextBox9RNPE.Text, f.TextBox11RNPE.Text, f.CantidadRNPE.Text, f.TextBox1RNPE.Text, f.TextBox6RNPE.Text, f.DateTimePicker1RNPE.Value.ToString("dd/MM/yyyy")})
+                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCCOMPLETADA FROM PETICIONESCLIENTES WHERE IDPETCLI = 9560").Rows(0)(0))
+                Assert.Equal("Se ha comunicado al clientes que la petición ha sido procesada", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
 End Class
