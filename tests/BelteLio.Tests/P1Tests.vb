@@ -822,4 +822,40 @@ Public Class P1Tests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub PresenciasSinContratoEnviaElLlamamientoDeLasPresenciasDelTrabajadorEnUnPdf()
+        Dim dia = New Date(2031, 10, 28)
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-llamamiento-" & Entorno.Puerto)
+        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "fotos"))
+        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, BBDD, IDDPTO, idpadre2, SALON, PEDIDOPOR, GRUPO, PROYECTO) VALUES " &
+                         "(9741, 9741, 9741, '1', '901', @d1, @d1, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9741', 'TERRAZA', 'JEFA P1', '', ''), " &
+                         "(9742, 9742, 9742, '1', '901', @d2, @d2, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9742', 'TERRAZA', 'JEFA P1', '', '')", "@d1", dia, "@d2", dia.AddDays(1))
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnombre) VALUES (94, 940, '1', '901', 'PAZ')")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia.AddDays(1)
+                f.Button1VPETTSC.PerformClick()
+                For Each r In f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow)
+                    r.Cells("Selpc").Value = True
+                Next
+                f.Button1lla.PerformClick()
+                Assert.Equal("Llamamiento enviado con exito, dale al boton buscar para actualizar el estado", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim documento = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSNOMBREDOC, DSDOCUMENTO FROM DOCUMENTOS WHERE DSIDTRABAJADOR = '94'").Rows.Cast(Of DataRow).Single()
+        Assert.StartsWith("%PDF", Text.Encoding.ASCII.GetString(CType(documento("DSDOCUMENTO"), Byte()), 0, 4))
+        Assert.True(IO.File.Exists(IO.Path.Combine(carpeta, "datos", "fotos", CStr(documento("DSNOMBREDOC")))))
+        Dim detalle = Entorno.Ejecutar("PRIVAVIA", "SELECT DDPIDPETICIONSG FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id ORDER BY DDPIDPETICIONSG", "@id", documento("DSID"))
+        Assert.Equal({"9741", "9742"}, detalle.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal({"E", "E"}, Entorno.Ejecutar("PRIVAVIA", "SELECT ESTADODOCUMENTO FROM Restauracion WHERE IDCLIENTE = 9741").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
 End Class
