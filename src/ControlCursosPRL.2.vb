@@ -495,35 +495,11 @@ Partial Public Class ControlCursosPRL
     ''' <summary>
     ''' The four course states are exclusive: ticking one clears the other three.
     ''' </summary>
-    Private Sub CheckBoxetodos_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxetodos.CheckedChanged
-        If CheckBoxetodos.Checked = True Then
-            CheckBoxesin.Checked = False
-            CheckBoxeprog.Checked = False
-            CheckBoxefin.Checked = False
-        End If
-    End Sub
-
-    Private Sub CheckBoxesin_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxesin.CheckedChanged
-        If CheckBoxesin.Checked = True Then
-            CheckBoxetodos.Checked = False
-            CheckBoxeprog.Checked = False
-            CheckBoxefin.Checked = False
-        End If
-    End Sub
-
-    Private Sub CheckBoxeprog_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxeprog.CheckedChanged
-        If CheckBoxeprog.Checked = True Then
-            CheckBoxetodos.Checked = False
-            CheckBoxesin.Checked = False
-            CheckBoxefin.Checked = False
-        End If
-    End Sub
-
-    Private Sub CheckBoxefin_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxefin.CheckedChanged
-        If CheckBoxefin.Checked = True Then
-            CheckBoxetodos.Checked = False
-            CheckBoxesin.Checked = False
-            CheckBoxeprog.Checked = False
+    Private Sub CheckBoxEstado_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxetodos.CheckedChanged, CheckBoxesin.CheckedChanged, CheckBoxeprog.CheckedChanged, CheckBoxefin.CheckedChanged
+        If CType(sender, CheckBox).Checked = True Then
+            For Each casilla As CheckBox In {CheckBoxetodos, CheckBoxesin, CheckBoxeprog, CheckBoxefin}
+                If casilla IsNot sender Then casilla.Checked = False
+            Next
         End If
     End Sub
 
