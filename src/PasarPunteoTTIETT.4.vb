@@ -320,6 +320,13 @@ Partial Public Class PasarPunteoTTIETT
             Exit Sub
         End Try
 
+        CargarClientes()
+    End Sub
+
+    ''' <summary>
+    ''' Reloads the open and the closed client lists; undoing (PictureBox4PREP), Pasar and Buscar end with it.
+    ''' </summary>
+    Private Sub CargarClientes()
         ' Clients still open for billing: reconciled PISOS rows with IDLABOR from '600' up to, but
         ' not including, '800', and no CLIENTESCERRADOS row for this centre, month and year. The
         ' catalogue database name is built from "no3" plus ModoSG.
@@ -520,94 +527,5 @@ CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano)
         CadenaSIN = " AND YEAR(r.fechainicio) = '" & anoSel & "' AND MONTH(r.fechainicio) = '" & mesSel & "'"
         Return True
     End Function
-
-    ''' <summary>
-    ''' Reloads the open and the closed client lists with the queries PictureBox4PREP uses.
-    ''' </summary>
-    Private Sub CargarClientes()
-        Dim Comand40 As New SqlCommand("SELECT    distinct     can.IDCLIENTE, can.clnombre, can.IDsubCLIENTE, can.cclnombre,  
-can.presenciasSG        
- FROM  (select           RESTAURACION.IDCLIENTE, clnombre, 
- cclnombre, RESTAURACION.idsubCLIENTE,COUNT(*) AS PresenciasSG , RESTAURACION.empresa,RESTAURACION.CENTRO     
- FROM  RESTAURACION INNER JOIN                           PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join no3" & ModoSG & ".dbo.clientes on IDCLIENTE = clcodigo and clcentro = centro and clempresa = EMPRESA     
-        inner join no3" & ModoSG & ".dbo.cencli on IDCLIENTE = cclcodigo and cclcentro = centro and cclempresa = EMPRESA  and cclcentrocliente = IDSUBCLIENTE            
- WHERE   ((PISOS.IDLABOR >= '600' AND PISOS.IDLABOR < '800')) and PISOS.conciliado = 'S'        
- and RESTAURACION.EMPRESA = '1' AND (RESTAURACION.CENTRO = @centro) " & Cadena1 & "  
- and  not EXISTS (select * from CLIENTESCERRADOS where CCEMPRESA = '1' and CCCENTRO = @centro and IDCLIENTE = CCIDCLIENTE and
-CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano)
- GROUP BY RESTAURACION.IDCLIENTE, clnombre,  cclnombre ,IDsubCLIENTE,
- RESTAURACION.empresa,RESTAURACION.CENTRO) as can       
- order by can.clnombre,can.cclnombre   ", ConexionPrivavia)
-        Comand40.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrptt))
-        Comand40.Parameters.AddWithValue("@mes", Convert.ToString(MES))
-        Comand40.Parameters.AddWithValue("@ano", ComboBox5ano.Text)
-        Dim da40 As New SqlDataAdapter(Comand40)
-        Dim dt40 As New DataTable
-        Try
-            da40.Fill(dt40)
-            DataGridView199.Columns.Clear()
-            DataGridView199.DataSource = dt40
-            DataGridView199.Columns.Insert(0, celda)
-            DataGridView199.Columns(1).HeaderText = "IDC"
-            DataGridView199.Columns(1).Width = 40
-            DataGridView199.Columns(2).HeaderText = "Cliente"
-            DataGridView199.Columns(2).Width = 180
-            DataGridView199.Columns(3).HeaderText = "ISDC"
-            DataGridView199.Columns(3).Width = 40
-            DataGridView199.Columns(4).HeaderText = "Subliente"
-            DataGridView199.Columns(4).Width = 230
-            DataGridView199.Columns(5).HeaderText = "PSG"
-            DataGridView199.Columns(5).Width = 60
-            For x As Integer = 0 To 5
-                DataGridView199.Columns(x).HeaderCell.Style.BackColor = Color.Orange
-            Next
-        Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes disponibles", vbCritical)
-            Exit Sub
-        End Try
-
-        Dim Comand40f As New SqlCommand("SELECT    distinct     can.IDCLIENTE, can.clnombre, can.IDsubCLIENTE, can.cclnombre,  
-can.presenciasSG , ccid       
- FROM  (select           RESTAURACION.IDCLIENTE, clnombre, 
- cclnombre, RESTAURACION.idsubCLIENTE,COUNT(*) AS PresenciasSG , RESTAURACION.empresa,RESTAURACION.CENTRO , ccid    
- FROM  RESTAURACION INNER JOIN                           PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join no3" & ModoSG & ".dbo.clientes on IDCLIENTE = clcodigo and clcentro = centro and clempresa = EMPRESA     
-        inner join no3" & ModoSG & ".dbo.cencli on IDCLIENTE = cclcodigo and cclcentro = centro and cclempresa = EMPRESA  and cclcentrocliente = IDSUBCLIENTE 
-inner join CLIENTESCERRADOS on CCEMPRESA = '1' and CCCENTRO = CENTRO and IDCLIENTE = CCIDCLIENTE and
-CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano
- WHERE   ((PISOS.IDLABOR >= '600' AND PISOS.IDLABOR < '800')) and PISOS.conciliado = 'S'        
- and RESTAURACION.EMPRESA = '1' AND (RESTAURACION.CENTRO = @centro) " & Cadena1 & "  
- and  EXISTS (select * from CLIENTESCERRADOS where CCEMPRESA = '1' and CCCENTRO = @centro and IDCLIENTE = CCIDCLIENTE and
-CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano)
- GROUP BY RESTAURACION.IDCLIENTE, clnombre,  cclnombre ,IDsubCLIENTE,
- RESTAURACION.empresa,RESTAURACION.CENTRO, ccid) as can       
- order by can.clnombre,can.cclnombre   ", ConexionPrivavia)
-        Comand40f.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrptt))
-        Comand40f.Parameters.AddWithValue("@mes", Convert.ToString(MES))
-        Comand40f.Parameters.AddWithValue("@ano", ComboBox5ano.Text)
-        Dim da40f As New SqlDataAdapter(Comand40f)
-        Dim dt40f As New DataTable
-        Try
-            da40f.Fill(dt40f)
-            DataGridView1fac.Columns.Clear()
-            DataGridView1fac.DataSource = dt40f
-            DataGridView1fac.Columns.Insert(0, celdaf)
-            DataGridView1fac.Columns(1).HeaderText = "IDC"
-            DataGridView1fac.Columns(1).Width = 40
-            DataGridView1fac.Columns(2).HeaderText = "Cliente"
-            DataGridView1fac.Columns(2).Width = 180
-            DataGridView1fac.Columns(3).HeaderText = "ISDC"
-            DataGridView1fac.Columns(3).Width = 40
-            DataGridView1fac.Columns(4).HeaderText = "Subliente"
-            DataGridView1fac.Columns(4).Width = 230
-            DataGridView1fac.Columns(5).HeaderText = "PSG"
-            DataGridView1fac.Columns(5).Width = 60
-            DataGridView1fac.Columns(6).Visible = False
-            For x As Integer = 0 To 5
-                DataGridView1fac.Columns(x).HeaderCell.Style.BackColor = Color.Orange
-            Next
-        Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes facturados", vbCritical)
-        End Try
-    End Sub
 
 End Class
