@@ -592,7 +592,7 @@ Partial Public Class MDIMenu
     ''' <summary>
     ''' This entry opens ControlFaltaSYDANIA, with the key "ControlFaltaSYDANIA".
     ''' </summary>
-    Private Sub FaltaEnSYDANIAToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles FaltaEnSYDANIAToolStripMenuItem1.Click
+    Private Sub FaltaEnSYDANIAToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles FaltaEnSYDANIAToolStripMenuItem1.Click, ControlFaltaEnSYDANIAToolStripMenuItem.Click
         Dim nuevoform As New ControlFaltaSYDANIA
         Dim open = VerFormAbierto("ControlFaltaSYDANIA")
         If open Then

@@ -58,6 +58,14 @@ Partial Public Class MDIMenu
         AbrirEnPanel(New ComentariosTrabajador, "ComentariosTrabajador")
     End Sub
 
+    Private Sub NuevasPeticionesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuevasPeticionesToolStripMenuItem.Click
+        AbrirEnPanel(New NuevaPeticionUsuario, "NuevaPeticionUsuario")
+    End Sub
+
+    Private Sub PedalesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PedalesToolStripMenuItem.Click
+        AbrirEnPanel(New ControlPedales, "ControlPedales")
+    End Sub
+
     Private Sub ControlDiferenciasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ControlDiferenciasToolStripMenuItem.Click
         AbrirEnPanel(New controlComparacion, "controlComparacion")
     End Sub

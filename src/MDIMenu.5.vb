@@ -503,7 +503,7 @@ Partial Public Class MDIMenu
     ''' <summary>
     ''' Same steps for PeticionesCliente, from Control Operativo > Control Peticiones.
     ''' </summary>
-    Private Sub PARTETRABAJOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VerPeticionesToolStripMenuItem1.Click
+    Private Sub PARTETRABAJOToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VerPeticionesToolStripMenuItem1.Click, CrearPeticionesClienteToolStripMenuItem.Click
         Dim NuevoFrm As New PeticionesCliente
         If VerFormAbierto("PeticionesCliente") = True Then
             MsgBox("Ya esta abierto este formulario", vbInformation)
