@@ -12,6 +12,8 @@ Public Class Tx
     ReadOnly active As New HashSet(Of TSqlFragment)
     ReadOnly ctes As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
     ReadOnly applies As New Dictionary(Of String, QuerySpecification)(StringComparer.OrdinalIgnoreCase)
+    ' CROSS APPLY subqueries that give many rows: joined in as their FROM, their columns read as their expressions.
+    ReadOnly laterals As New Dictionary(Of String, QuerySpecification)(StringComparer.OrdinalIgnoreCase)
     ReadOnly root As TSqlFragment
     Dim scope As Dictionary(Of String, Dictionary(Of String, String))
     Shared uniq As Integer
@@ -143,7 +145,12 @@ Public Class Tx
             Case TypeOf f Is BinaryQueryExpression : Return Compound(CType(f, BinaryQueryExpression))
             Case TypeOf f Is SelectScalarExpression
                 Dim s = CType(f, SelectScalarExpression)
-                Return Emit(s.Expression) & If(s.ColumnName IsNot Nothing, " AS " & Q(s.ColumnName.Value), "")
+                Dim name = If(s.ColumnName IsNot Nothing, s.ColumnName.Value, Nothing)
+                ' A column of an APPLY subquery is read as its expression, under its own name.
+                Dim c = TryCast(s.Expression, ColumnReferenceExpression)
+                If name Is Nothing AndAlso c IsNot Nothing AndAlso c.MultiPartIdentifier IsNot Nothing AndAlso c.MultiPartIdentifier.Count >= 2 AndAlso
+                    (applies.ContainsKey(c.MultiPartIdentifier(0).Value) OrElse laterals.ContainsKey(c.MultiPartIdentifier(0).Value)) Then name = ElementName(s)
+                Return Emit(s.Expression) & If(name IsNot Nothing, " AS " & Q(name), "")
             Case TypeOf f Is BinaryExpression : Return Plus(CType(f, BinaryExpression))
             Case TypeOf f Is BooleanComparisonExpression : Return Comparison(CType(f, BooleanComparisonExpression))
             Case TypeOf f Is PivotedTableReference : Return Pivot(CType(f, PivotedTableReference))
@@ -195,6 +202,12 @@ Public Class Tx
                 tables)
             Return "(" & body & ") AS " & Q(If(aliasName, s.BaseIdentifier.Value))
         End If
+        If s.SchemaIdentifier IsNot Nothing AndAlso s.SchemaIdentifier.Value.Equals("sys", StringComparison.OrdinalIgnoreCase) AndAlso s.BaseIdentifier.Value.Equals("all_objects", StringComparison.OrdinalIgnoreCase) Then
+            ' The catalog's tables, then the system objects that a new SQL Server database lists (some 2,000).
+            Dim body = $"SELECT m.rowid AS object_id, m.name COLLATE TSQL AS name, 'U' AS type FROM {Q(CatalogOf(s))}.sqlite_master m WHERE m.type = 'table' UNION ALL " &
+                "SELECT * FROM (WITH RECURSIVE o(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM o WHERE i < 2000) SELECT -i, 'sys_object_' || i, 'S' FROM o)"
+            Return "(" & body & ") AS " & Q(If(aliasName, s.BaseIdentifier.Value))
+        End If
         If Not s.BaseIdentifier.Value.StartsWith("#") AndAlso Not (s.DatabaseIdentifier Is Nothing AndAlso ctes.Contains(s.BaseIdentifier.Value)) Then
             Dim cat = CatalogOf(s)
             Dim view = Ses.Srv.ViewText(cat, s.BaseIdentifier.Value)
@@ -209,6 +222,11 @@ Public Class Tx
         Dim ids = c.MultiPartIdentifier.Identifiers
         If ids.Count >= 2 AndAlso applies.ContainsKey(ids(0).Value) Then
             Return "(" & Query(applies(ids(0).Value), ids.Last().Value) & ")"
+        End If
+        If ids.Count = 2 AndAlso laterals.ContainsKey(ids(0).Value) Then
+            Dim el = laterals(ids(0).Value).SelectElements.OfType(Of SelectScalarExpression)().FirstOrDefault(Function(e) String.Equals(ElementName(e), ids(1).Value, StringComparison.OrdinalIgnoreCase))
+            If el Is Nothing Then Throw New SqlError(207, $"Invalid column name '{ids(1).Value}'.")
+            Return "(" & Emit(el.Expression) & ")"
         End If
         If ids.Count = 1 Then Return Q(ids(0).Value)
         If ids.Count >= 4 Then Return Q(Ses.Srv.CatalogName(ids(ids.Count - 4).Value)) & "." & Q(ids(ids.Count - 2).Value) & "." & Q(ids.Last().Value)
@@ -245,7 +263,14 @@ Public Class Tx
                     CType(q.TopRowFilter.Expression, IntegerLiteral).Value = "1") OrElse (q.GroupByClause Is Nothing AndAlso q.SelectElements.All(
                     Function(e) TypeOf e Is SelectScalarExpression AndAlso TypeOf CType(e, SelectScalarExpression).Expression Is FunctionCall AndAlso
                         agg.Contains(CType(CType(e, SelectScalarExpression).Expression, FunctionCall).FunctionName.Value.ToLowerInvariant()))))
-                If Not oneRow Then Throw New SqlError(102, "The SQL Server stand-in runs CROSS/OUTER APPLY only over a subquery that gives one row (TOP 1 or aggregates).")
+                If q IsNot Nothing AndAlso q.FromClause Is Nothing Then oneRow = True
+                If Not oneRow AndAlso q IsNot Nothing AndAlso u.UnqualifiedJoinType = UnqualifiedJoinType.CrossApply AndAlso q.TopRowFilter Is Nothing AndAlso
+                    q.GroupByClause Is Nothing AndAlso q.UniqueRowFilter <> UniqueRowFilter.Distinct AndAlso q.FromClause.TableReferences.Count = 1 Then
+                    laterals(d.Alias.Value) = q
+                    RegisterApplies(q.FromClause.TableReferences(0))
+                    Exit Sub
+                End If
+                If Not oneRow Then Throw New SqlError(102, "The SQL Server stand-in runs CROSS/OUTER APPLY only over a subquery that gives one row (TOP 1 or aggregates) or a CROSS APPLY over one table.")
                 applies(d.Alias.Value) = q
             Else
                 RegisterApplies(u.SecondTableReference)
@@ -267,7 +292,8 @@ Public Class Tx
     End Function
 
     ''' A SELECT; only: the one column of an APPLY subquery that a column reference reads.
-    Public Function Query(q As QuerySpecification, Optional only As String = Nothing) As String
+    ''' numbered: the TOP is left to the caller, and each row gets its number in that column instead.
+    Public Function Query(q As QuerySpecification, Optional only As String = Nothing, Optional numbered As String = Nothing) As String
         Dim fromText = From(q.FromClause)
         Dim sb As New StringBuilder("SELECT ")
         If q.UniqueRowFilter = UniqueRowFilter.Distinct Then sb.Append("DISTINCT ")
@@ -285,6 +311,7 @@ Public Class Tx
         Else
             sb.Append(String.Join(", ", q.SelectElements.Select(Function(e) If(TypeOf e Is SelectSetVariable, Emit(CType(e, SelectSetVariable).Expression), Emit(e)))))
         End If
+        If numbered IsNot Nothing Then sb.Append(", ROW_NUMBER() OVER () AS ").Append(Tx.Q(numbered))
         sb.Append(fromText)
         If q.WhereClause IsNot Nothing Then sb.Append(" ").Append(Emit(q.WhereClause))
         If q.GroupByClause IsNot Nothing Then
@@ -292,7 +319,7 @@ Public Class Tx
         End If
         If q.HavingClause IsNot Nothing Then sb.Append(" ").Append(Emit(q.HavingClause))
         sb.Append(" ").Append(orderText)
-        sb.Append(Limit(q.TopRowFilter, q.OffsetClause))
+        If numbered Is Nothing Then sb.Append(Limit(q.TopRowFilter, q.OffsetClause))
         If only IsNot Nothing AndAlso q.TopRowFilter Is Nothing Then sb.Append(" LIMIT 1")
         Return sb.ToString()
     End Function
@@ -358,6 +385,19 @@ Public Class Tx
         Dim d = CType(u.SecondTableReference, QueryDerivedTable)
         If u.UnqualifiedJoinType = UnqualifiedJoinType.OuterApply Then Return first
         Dim q = CType(d.QueryExpression, QuerySpecification)
+        If laterals.ContainsKey(d.Alias.Value) Then
+            ' Many rows per outer row: the subquery's table joins in with its WHERE as the join condition. A derived
+            ' table there whose TOP reads the outer row (a numbers table: TOP (n) ROW_NUMBER() ... FROM sys.all_objects)
+            ' numbers its rows, and the join keeps those up to n.
+            Dim src = q.FromClause.TableReferences(0)
+            Dim cond = If(q.WhereClause Is Nothing, "1", Emit(q.WhereClause.SearchCondition))
+            Dim dt = TryCast(src, QueryDerivedTable)
+            Dim dq = If(dt Is Nothing, Nothing, TryCast(dt.QueryExpression, QuerySpecification))
+            If dq IsNot Nothing AndAlso dq.TopRowFilter IsNot Nothing AndAlso Not dq.TopRowFilter.Percent AndAlso dq.OrderByClause Is Nothing AndAlso dt.Columns.Count = 0 Then
+                Return first & " INNER JOIN (" & Query(dq, numbered:="__top") & ") AS " & Tx.Q(dt.Alias.Value) & " ON " & Tx.Q(dt.Alias.Value) & ".[__top] <= (" & Emit(dq.TopRowFilter.Expression) & ") AND (" & cond & ")"
+            End If
+            Return first & " INNER JOIN " & Emit(src) & " ON " & cond
+        End If
         uniq += 1
         Return first & " INNER JOIN (SELECT 1) AS ""__ap" & uniq & """ ON EXISTS (" & Query(q) & ")"
     End Function

@@ -224,4 +224,14 @@ Public Class SqlServerTests
             Assert.Equal(0, Valor(cn, "SELECT COUNT(*) FROM #f WHERE CONVERT(DATE, d) < '15/12/2026'"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CrossApplyDeVariasFilasSobreUnaTablaDeNumeros()
+        Using cn = Abrir("no3001")
+            Filas(cn, "CREATE TABLE #c (id int, ini date, fin date); INSERT INTO #c VALUES (1, '2024-01-30', '2024-02-02'), (2, '2024-03-01', '2024-03-01')")
+            Dim dias = Tabla(cn, "WITH w AS (SELECT c.id, d.dia FROM #c c CROSS APPLY (SELECT c.ini AS inicio) r CROSS APPLY (SELECT DATEADD(DAY, n, r.inicio) AS dia FROM (SELECT TOP (DATEDIFF(DAY, c.ini, c.fin) + 1) ROW_NUMBER() OVER (ORDER BY (SELECT NULL)) - 1 AS n FROM sys.all_objects) AS x WHERE DATEADD(DAY, n, c.ini) >= '2024-01-31') AS d) SELECT id, dia FROM w ORDER BY dia")
+            Assert.Equal("1:31,1:1,1:2,2:1", String.Join(",", dias.Rows.Cast(Of DataRow).Select(Function(f) f(0) & ":" & CDate(f(1)).Day)))
+            Assert.True(CInt(Valor(cn, "SELECT COUNT(*) FROM sys.all_objects")) > 2000)
+        End Using
+    End Sub
 End Class
