@@ -259,8 +259,11 @@ Public Class Tx
                 Dim d = CType(u.SecondTableReference, QueryDerivedTable)
                 Dim q = TryCast(d.QueryExpression, QuerySpecification)
                 Dim agg = New String() {"count", "sum", "max", "min", "avg"}
-                Dim oneRow = q IsNot Nothing AndAlso ((q.TopRowFilter IsNot Nothing AndAlso TypeOf q.TopRowFilter.Expression Is IntegerLiteral AndAlso
-                    CType(q.TopRowFilter.Expression, IntegerLiteral).Value = "1") OrElse (q.GroupByClause Is Nothing AndAlso q.SelectElements.All(
+                Dim top = If(q Is Nothing OrElse q.TopRowFilter Is Nothing, Nothing, q.TopRowFilter.Expression)
+                While TypeOf top Is ParenthesisExpression
+                    top = CType(top, ParenthesisExpression).Expression
+                End While
+                Dim oneRow = q IsNot Nothing AndAlso ((TypeOf top Is IntegerLiteral AndAlso CType(top, IntegerLiteral).Value = "1") OrElse (q.GroupByClause Is Nothing AndAlso q.SelectElements.All(
                     Function(e) TypeOf e Is SelectScalarExpression AndAlso TypeOf CType(e, SelectScalarExpression).Expression Is FunctionCall AndAlso
                         agg.Contains(CType(CType(e, SelectScalarExpression).Expression, FunctionCall).FunctionName.Value.ToLowerInvariant()))))
                 If q IsNot Nothing AndAlso q.FromClause Is Nothing Then oneRow = True
