@@ -158,7 +158,7 @@ Public Class diasCotizadosTra
         If dtLimpia IsNot Nothing Then
             dtLimpia.Rows.Clear()
         End If
-        DataGridViewdiastra.DataSource = ""
+        DataGridViewdiastra.DataSource = Nothing
 
         ' Construcción de la consulta
         Dim consultavvpeza As Object =
