@@ -168,7 +168,7 @@ Public Class DiasCotizadosDesdeHasta
             If dtLimpia IsNot Nothing Then
                 dtLimpia.Rows.Clear()
             End If
-            DataGridViewdiastra.DataSource = ""
+            DataGridViewdiastra.DataSource = Nothing
             '************************************************************************************
             Dim todosdatostriz As String = ""
             ' Headers and widths at 730-752 are set by position, so the column order of this
@@ -601,7 +601,7 @@ Public Class DiasCotizadosDesdeHasta
                 If dtLimpia IsNot Nothing Then
                     dtLimpia.Rows.Clear()
                 End If
-                DataGridViewdiastra.DataSource = ""
+                DataGridViewdiastra.DataSource = Nothing
 
                 '*****************************************************************************************************
                 Dim todosdatostriz As String = ""
