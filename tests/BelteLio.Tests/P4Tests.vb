@@ -580,4 +580,66 @@ Public Class P4Tests
         Dim fichero = IO.Path.Combine(carpeta, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
         Assert.Equal("28 1111111101" & Environment.NewLine & "28 2222222202" & Environment.NewLine, IO.File.ReadAllText(fichero))
     End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosCuentaLosDiasDistintosDeContratoPorAño()
+        Trabajador(940300, "COTIZA P4 TRABAJADOR")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94300, 'CLI COTIZA P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinprev, ctfechafinreal) VALUES (940300, 1, 1, 94300, 940300, '2023-12-30', '2024-01-10', NULL), (940301, 1, 1, 94300, 940300, '2024-01-05', '2024-03-01', '2024-01-15')")
+        Using f As New diascotizados, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox11PPz.Text = "94300"
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            Dim r = f.DataGridViewdiastra.Rows.Cast(Of DataGridViewRow).Single(Function(x) CInt(x.Cells("TrabajadorID").Value) = 940300)
+            Assert.Equal("2|15|2024-01-15", r.Cells("Dias_Trabajados_2023").Value & "|" & r.Cells("Dias_Trabajados_2024").Value & "|" & CDate(r.Cells("Ultimo_Contrato_2024").Value).ToString("yyyy-MM-dd"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDelTrabajadorPorPeriodoDeSuContratoFijo()
+        Trabajador(940310, "COTIZA P4 FIJO")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9431, 'AYUDANTE P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94310, 'CLI COTIZA FIJO P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclnumss) VALUES (1, 1, 94310, 1, 'SUB COTIZA P4', '28999')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, cttrabajador, cttipcon, ctcatesalario, ctfechaini, ctfechafinprev, ctfechafinreal) VALUES " &
+                         "(940310, 1, 1, 999999, 1, 940310, 300, 9431, '2025-01-01', NULL, NULL), (940311, 1, 1, 94310, 1, 940310, 300, 9431, '2025-02-01', '2025-02-10', NULL), (940312, 1, 1, 94310, 1, 940310, 399, 9431, '2025-02-05', '2025-02-28', '2025-02-12')")
+        Using f As New diasCotizadosTra, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox1VPETTcz.Text = "940310"
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            Dim r = f.DataGridViewdiastra.Rows(0)
+            Assert.Equal(1, f.DataGridViewdiastra.Rows.Count)
+            Assert.Equal("940310 - COTIZA P4 FIJO", f.LabelTabajador.Text)
+            Assert.Equal("94310|12|2025/2026|270|AYUDANTE P4", String.Join("|", r.Cells("IDCLI").Value, r.Cells("DiasCotizados").Value, r.Cells("PeriodoTexto").Value, r.Cells("TopeDias").Value, r.Cells("Categoria").Value))
+            f.CheckBoxCCC.Checked = True
+            f.Buttonbusdias.PerformClick()
+            r = f.DataGridViewdiastra.Rows(0)
+            Assert.Equal("28999|12|1|SUB COTIZA P4", String.Join("|", r.Cells("CCC").Value, r.Cells("DiasCotizados").Value, r.Cells("IDSUB").Value, r.Cells("NombreSubcliente").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDesdeHastaSumaLosDiasDelPrimerAño()
+        Trabajador(940320, "COTIZA P4 DESDE HASTA")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES (940320, 1, 1, 94320, 940320, 300, '2025-03-01', '2025-03-10'), (940321, 1, 1, 94320, 940320, 401, '2025-04-01', '2025-04-10')")
+        Using f As New DiasCotizadosDesdeHasta, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox1VPETTcz.Text = "940320"
+            f.CheckBoxvtotz.Checked = True
+            f.Buttonbusdias.PerformClick()
+            f.TextBoxdctipcont.Text = "300, 399"
+            f.DateTimePickerfechah.Value = New Date(2025, 12, 31)
+            f.DateTimePickerfechaD.Value = New Date(2025, 1, 1)
+            f.Buttonbusdias.PerformClick()
+            Assert.Equal({"Hay que poner al menos un tipo de contrato"}, m.Textos.ToArray())
+            Dim r = f.DataGridViewctfinal.Rows(0)
+            Assert.Equal("940320|10|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
+            Assert.Equal("10", f.Labeltotlis.Text)
+        End Using
+    End Sub
 End Class
