@@ -135,8 +135,8 @@ Public Class TrabajadoresPorMeses
         and ((@mes between month(FECHAINICIO) and month(FECHAFIN)) and (@anyo between year(FECHAINICIO) and  year(FECHAFIN)))
         and TIPOCONTRATO <> 'DIARIO DE CONTRATO' and (ESTADO is null or  (ESTADO <> 'C' and ESTADO <> 'F'))
         ORDER BY TRABAJADOR,FECHAINICIO", ConexionPrivavia)
-            ' The client filter is Clil, which is set only when an entry is clicked in
-            ' ListBox3CUPISl. Until then it is "0", whatever code is typed in TextBox11CUPISl.
+            ' The client filter is Clil, set when an entry is clicked in ListBox3CUPISl or a code
+            ' is confirmed with Enter in TextBox11CUPISl. Until then it is "0".
             Comando.Parameters.AddWithValue("@cliente", Convert.ToString(Clil))
             Comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresal))
             Comando.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrol))
@@ -449,7 +449,7 @@ Public Class TrabajadoresPorMeses
                         ' With no matching client, Rows(0) throws. The outer Catch turns that into
                         ' "Cliente bloqueado o no existe".
                         TextBox8CUPISl.Text = Convert.ToString(tablaComandoA.Rows(0).Item("CLNOMBRE"))
-                        Cli = Convert.ToString(tablaComandoA.Rows(0).Item("CLCODIGO"))
+                        Clil = Convert.ToString(tablaComandoA.Rows(0).Item("CLCODIGO"))
                     Catch Excep As Exception
                         MsgBox("Cliente bloqueado o no existe", vbInformation)
                         Cursor = Cursors.Default
@@ -458,7 +458,7 @@ Public Class TrabajadoresPorMeses
                     Cursor = Cursors.Default
                     e.Handled = True
                     ' Setting the name above fires the name search that fills ListBox3CUPISl.
-                    ' Focus moves there so a click on the list sets Clil.
+                    ' Focus moves there so a click on the list can pick another client.
                     ActiveControl = ListBox3CUPISl
                 End If
             End If
