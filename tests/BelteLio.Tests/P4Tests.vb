@@ -642,4 +642,63 @@ Public Class P4Tests
             Assert.Equal("10", f.Labeltotlis.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AnticiposXyNListaQuienTieneNominaXSinNominaN()
+        For Each id In {940330, 940331}
+            Trabajador(id, "ANTICIPO XN P4 " & id)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinreal) VALUES (@id, 1, 1, 94330, @id, '2031-03-02', '2031-03-20')", "@id", id)
+            Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', @id, 'X', 1, 50)", "@id", id)
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', 940331, 'N', 1, 900)")
+        Using f As New AnticiposXyN
+            f.Show()
+            f.DateTimePickerantxn.Value = New Date(2031, 3, 15)
+            Pulsar(f.PictureBox2CCF)
+            Dim ids = f.DataGridCCF.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).Where(Function(s) s.StartsWith("94033")).ToArray()
+            Assert.Equal({"940330"}, ids)
+            Assert.Equal("SYDANIA", f.DataGridCCF.Columns(0).HeaderText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HorasRestantesDiceCuantoFaltaParaOchoHoras()
+        For Each r In {({"940340", "2.5"}), ({"940340", "3"}), ({"940341", "8"})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, CATEGORIA, CLIENTE, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, DEPARTAMENTO, HORAS2) VALUES (@id, 'RESTO P4 ' + @id, 'CAMARERO', 'CLI RESTO P4', '94340', '1', '1', '2031-06-10', '2031-06-10', 'DIARIO DE CONTRATO', 'Restauracion', @h)",
+                             "@id", r(0), "@h", Decimal.Parse(r(1), Globalization.CultureInfo.InvariantCulture))
+        Next
+        AsignacionVariables.cadenaUbicaciones = ""
+        Using f As New HorasRestantes
+            f.Show()
+            f.ComboBox6.SelectedItem = "Restauracion"
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox11.Text = "94340"
+            f.DateTimePicker1.Value = New Date(2031, 6, 10)
+            f.Button1.PerformClick()
+            Assert.Equal("1", f.Label14.Text)
+            Dim fila = f.DataGridView1.Rows(0)
+            Assert.Equal("940340|2|2.5", fila.Cells(0).Value & "|" & fila.Cells(4).Value & "|" & CDec(fila.Cells(6).Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrabajadoresPorMesesListaLosContratosDelClienteEscritoEnElMes()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94350, 'CLI MESES P4', 'N')")
+        For Each r In {({"940350", "2031-03-01", "2031-06-30", ""}), ({"940351", "2031-03-01", "2031-06-30", "C"}), ({"940352", "2031-05-01", "2031-06-30", ""})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, IDCLIENTE, CLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, ESTADO) VALUES (@id, 'MESES P4 ' + @id, 94350, 'CLI MESES P4', '1', '1', @i, @f, 'MENSUAL', NULLIF(@e, ''))",
+                             "@id", r(0), "@i", r(1), "@f", r(2), "@e", r(3))
+        Next
+        Using f As New TrabajadoresPorMeses, m As New Mensajes
+            f.Show()
+            Pulsar(f.PictureBox1CUPISl)
+            f.ComboBox5CUPISl.Text = "2031"
+            f.ComboBox7CUPISl.Text = "ABRIL"
+            f.TextBox11CUPISl.Text = "94350"
+            Tecla(f.TextBox11CUPISl, ChrW(13))
+            Assert.Equal("CLI MESES P4", f.TextBox8CUPISl.Text)
+            Pulsar(f.PictureBox1CUPISl)
+            Assert.Equal({"Falta el cliente"}, m.Textos.ToArray())
+            Assert.Equal({"940350"}, f.DataGridView1CUPISl.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToArray())
+        End Using
+    End Sub
 End Class
