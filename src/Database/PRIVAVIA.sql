@@ -1446,7 +1446,7 @@ CREATE TABLE [dbo].[UCENTROBASE2] (
     [utporindemn] decimal(18,4) NULL,
     [utpropio] nvarchar(255) NULL,
     [uttiposal] nvarchar(255) NULL,
-    [utunitario] decimal(18,4) NULL,
+    [utunitario] int NULL,
     [utvalor] decimal(18,4) NULL
 )
 GO
