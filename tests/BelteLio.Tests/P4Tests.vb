@@ -701,4 +701,104 @@ Public Class P4Tests
             Assert.Equal({"940350"}, f.DataGridView1CUPISl.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PonerParcialidadCalculaLasHorasSemanalesYGuardaLaTraza()
+        Trabajador(940360, "PARCIAL P4 TRABAJADOR")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, cthorassemana, ctfechaini, ctfechafinprev) VALUES (940360, 1, 1, 94360, 940360, 401, 20, '2031-07-01', '2031-07-14')")
+        For Each d In {"2031-07-02", "2031-07-09"}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (CONTRATO, IDTRABAJADOR, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, TIPOCONTRATO, PARTEOK, IDDPTO, HORAS2) VALUES ('940360', 940360, '94360', '1', '1', @d, 'DIARIO DE CONTRATO', 'S', 1, 15)", "@d", d)
+        Next
+        Using f As New PonerParcialidad, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.ComboBox2del.Text = "Madrid"
+            f.ComboBox7mes.Text = "JULIO"
+            f.ComboBox5ano.Text = "2031"
+            f.CheckBox1.Checked = True
+            Pulsar(f.PictureBox1bus)
+            Dim fila = f.DataGridView199pp.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("CTCONTRATO").Value) = "940360")
+            Assert.Equal("30|15,00", CDec(fila.Cells("horas").Value).ToString("0.##") & "|" & fila.Cells("horas3").Value)
+            Pulsar(f.PictureBox1)
+            fila.Cells("Sel").Value = True
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"No hay nada seleccionado", "Se van a confirmar que se han procesado 1 contratos"}, m.Textos.ToArray())
+        End Using
+        Dim t = Entorno.Ejecutar("PRIVAVIA", "SELECT TPCENTRO, TPHORASANTIGUAS, TPHORASNUEVAS FROM TRAZASPARCIALIDAD WHERE TPCONTRATO = '940360'")
+        Assert.Equal("1|20|15.00", String.Join("|", t.Rows(0).ItemArray))
+    End Sub
+
+    ''' <summary>Presses a button of the next form of type T shown as a dialog, and keeps what the form showed.</summary>
+    Private Shared Function PulsarEnDialogo(Of T As Form)(boton As Func(Of T, Button), Optional visto As Action(Of T) = Nothing) As Timer
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of T).Where(Function(x) x.Visible).ToList()
+                                       reloj.Stop()
+                                       If visto IsNot Nothing Then visto(f)
+                                       boton(f).PerformClick()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub CopiarUnitariosPasaLosDelClienteDeOrigenAlDeEttYActualizaPisos()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (747, 'HABITACION P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (6, 1, 94370, 'CLI ORIGEN P4', 'N'), (1, 1, 94371, 'CLI ETT UNIT P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (6, 1, 94370, 1, 'SUB ORIGEN P4'), (1, 1, 94371, 1, 'SUB ETT P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, uttiposal, utunitario, utfinicio, utffinal, utvalor, utporinc, utporindemn) VALUES " &
+                         "(6, 1, 94370, 1, 9437, 1, 747, '2031-01-01', NULL, 10, 1.5, 2), (1, 1, 94371, 1, 9437, 1, 747, '2031-01-01', NULL, 5, 1, 1), (1, 1, 94371, 1, 9437, 1, 747, '2030-01-01', '2031-02-28', 4, 1, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, FECHAINICIO) VALUES (94370, '1', '1', 94371, 1, 9437, '2031-05-01')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO pisos (IDPETICION, IDLABOR, PESO, RATIO, HABITACIONES, HORASTOTAL) VALUES (94370, 747, 1, 1, 10, 80)")
+        Dim vista = ""
+        Using f As New Copiarunitarios, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox11VERF.Text = "94370"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            Pulsar(f.PictureBox2CCF)
+            Assert.Equal("CLI ORIGEN P4|1", f.TextBox8VERF.Text & "|" & f.LabelBase.Text)
+            f.DataGridViewBase.Rows(0).Cells("Sel").Value = True
+            f.TextBox2.Text = "94371"
+            Tecla(f.TextBox2, ChrW(13))
+            Pulsar(f.PictureBox4)
+            Assert.Equal("1", f.LabelETT.Text)
+            f.DateActPisos.Value = New Date(2031, 4, 1)
+            Using PulsarEnDialogo(Of frmPisosPreview)(Function(p) p.ButtonAceptar, Sub(p) vista = p.LabelTotal.Text)
+                Pulsar(f.PictureBox1)
+            End Using
+            Assert.Equal("Tabla pisos actualizada. Filas afectadas: 1", m.Textos.Last())
+        End Using
+        Assert.Equal("1 peticiones", vista)
+        Dim u = Entorno.Ejecutar("no3001", "SELECT utfinicio, utvalor FROM ucentr WHERE utcliente = 94371 AND utffinal IS NULL").Rows
+        Assert.Equal("2031-03-01|10", CDate(u(0)(0)).ToString("yyyy-MM-dd") & "|" & CDec(u(0)(1)).ToString("0.##"))
+        Assert.Equal(1, u.Count)
+        Dim pisos = Entorno.Ejecutar("PRIVAVIA", "SELECT PESO, RATIO, HORASTOTAL FROM pisos WHERE IDPETICION = 94370").Rows(0)
+        Assert.Equal("1.5|2|60", String.Join("|", pisos.ItemArray.Select(Function(x) CDec(x).ToString("0.##", Globalization.CultureInfo.InvariantCulture))))
+    End Sub
+
+    <Fact>
+    Public Sub PropagarUcentroAsignaUnUnitarioDeLaBaseAlClienteYLoQuita()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (757, 'MINIBAR P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9438, 'PROPAGA P4 CAT')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94380, 'CLI PROPAGA P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 94380, 1, 'SUB PROPAGA P4')")
+        Using f As New PropagarUcentro, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox11VERF.Text = "94380"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            Pulsar(f.PictureBox2CCF)
+            f.DataGridViewBase.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("utunitario").Value) = 757).Cells("Sel").Value = True
+            f.TextBoxCodUnit.Text = "9438"
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBoxCodUnit, {New KeyEventArgs(Keys.Enter)})
+            Pulsar(f.PictureBox4)
+            Assert.Equal("1", f.LabelAsig2.Text)
+            Dim u = Entorno.Ejecutar("no3001", "SELECT utcategoria, utunitario, uttiposal FROM ucentr WHERE utcliente = '94380' AND utempresa = 1 AND utcencli = '1'").Rows
+            Assert.Equal("9438|757|T", String.Join("|", u(0).ItemArray))
+            f.DataGridViewunit.Rows(0).Cells("Sel2").Value = True
+            Pulsar(f.PictureBox5)
+            Assert.Equal({"¿Seguro que quieres eliminar los registros seleccionados?", "Registros eliminados con exito"}, m.Textos.ToArray())
+            Assert.Equal("0", f.LabelAsig2.Text)
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("no3001", "SELECT utunitario FROM ucentr WHERE utcliente = '94380'").Rows.Count)
+    End Sub
 End Class
