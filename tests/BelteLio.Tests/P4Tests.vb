@@ -801,4 +801,54 @@ Public Class P4Tests
         End Using
         Assert.Equal(0, Entorno.Ejecutar("no3001", "SELECT utunitario FROM ucentr WHERE utcliente = '94380'").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub AltasGSHListaLosContactosDelClienteEscrito()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94390, 'CLI GSH P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 94390, 2, 'PISOS GSH P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ALTACLIENTESGM (DACID, dacempresa, daccentro, daccliente, DACSUBCLIENTE, DACRESPONSABLE, DACNOMBRE, DACEMAIL, DACBLOQUEADO) VALUES ('94390', '1', '1', '94390', '2', 'GOBERNANTA', 'MIREN P4', 'miren@p4.example', 'N')")
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        Using f As New AltasGSH
+            f.Show()
+            f.TextBox11VPETTac.Text = "94390"
+            Tecla(f.TextBox11VPETTac, ChrW(13))
+            Assert.Equal("CLI GSH P4", f.TextBox8VPETTac.Text)
+            f.Button1VPETT.PerformClick()
+            Dim r = f.DataGridViewAC3.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal("94390-CLI GSH P4|2-PISOS GSH P4|MIREN P4|miren@p4.example", String.Join("|", r.Cells(4).Value, r.Cells(6).Value, r.Cells(8).Value, r.Cells(9).Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmarAltaAceptaElUsuarioYLoBloquea()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ACCESOHOTELES (idacceso, Nombre, USUARIO, Pass, DPTO, EMAIL, ACEPTADA, idcliente, cliente, AUTORIZADOPOR, centro, empresa, idsubcliente, SUBCLIENTE, bloqueado) VALUES ('94400', 'ANE P4', 'anep4', 'x1', '3', 'ane@p4.example', 'N', 94400, 'CLI ALTA P4', 'JEFA P4', '1', '1', '1', 'SUB ALTA P4', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) SELECT 1, 'P4' WHERE NOT EXISTS (SELECT 1 FROM MODIFPETICIONES)")
+        Dim fila = Function(f As ConfirmarAlta) f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(13).Value) = "94400")
+        Dim clic = Sub(f As ConfirmarAlta, columna As Integer)
+                       f.DataGridView1.CurrentCell = fila(f).Cells(columna)
+                       GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(columna, fila(f).Index)})
+                   End Sub
+        Using f As New ConfirmarAlta, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.CheckBox3.Checked = False
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox11.Text = "94400"
+            f.Button4.PerformClick()
+            Assert.Equal("1", f.Label3.Text)
+            clic(f, 1)
+            Assert.Equal("ANE P4|anep4|Pisos (3)", f.TextBox1.Text & "|" & f.TextBox2.Text & "|" & f.ComboBox1.Text)
+            Pulsar(f.PictureBox3)
+            f.ComboBox2.SelectedItem = "Aceptada"
+            f.ComboBox1.SelectedItem = "Sala y cocina (10)"
+            Pulsar(f.PictureBox3)
+            Assert.Equal("S|10|CLI ALTA P4", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT ACEPTADA, DPTO, cliente FROM ACCESOHOTELES WHERE idacceso = '94400'").Rows(0).ItemArray))
+            f.CheckBox1.Checked = False
+            f.Button4.PerformClick()
+            clic(f, 0)
+            Assert.Equal({"Falta poner el estado de la petición", "SE VA A BLOQUEAR AL USUARIO anep4"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("S|R", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT bloqueado, ACEPTADA FROM ACCESOHOTELES WHERE idacceso = '94400'").Rows(0).ItemArray))
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION FROM MODIFPETICIONES WHERE modificacion = 'BLOQUEADO USUARIO anep4 DE SGM'").Rows.Count)
+    End Sub
 End Class
