@@ -140,6 +140,7 @@ Public Class PonTrabajadorPC
         conection22.Open()
         valorDoble = ""
         Dim respuuestaHOY As MsgBoxResult = MsgBox("SE VA A ASIGNAR A " & ResTrabajador & " A ESTA PETICION", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
+        If respuuestaHOY = MsgBoxResult.No Then conection22.Close() : Me.Cursor = Cursors.Default : Exit Sub
         If respuuestaHOY = MsgBoxResult.Yes Then
             ' Counts only open daily-contract bookings that overlap the request dates. Status null
             ' or anything but C, F or P counts as open.
