@@ -851,4 +851,23 @@ Public Class P4Tests
         Assert.Equal("S|R", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT bloqueado, ACEPTADA FROM ACCESOHOTELES WHERE idacceso = '94400'").Rows(0).ItemArray))
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION FROM MODIFPETICIONES WHERE modificacion = 'BLOQUEADO USUARIO anep4 DE SGM'").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorPCNoAsignaCuandoSeRespondeNo()
+        Trabajador(940410, "PC P4 RECHAZADO ZZR", nif:="94041000R")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDTRABAJADOR, RESUELTA, CONFIRMADO) VALUES (94410, '1', '2031-04-03 09:00', '2031-04-03 15:00', 'DIARIO DE CONTRATO', 0, 'S', 'S')")
+        AsignacionVariables.VatIDPC = "94410"
+        AsignacionVariables.Resfechaini = "03/04/2031 9:00:00"
+        AsignacionVariables.Reshorafin = "03/04/2031 15:00:00"
+        AsignacionVariables.Resfechafin = "03/04/2031 15:00:00"
+        Using f As New PonTrabajadorPC, m As New Mensajes With {.Respuesta = DialogResult.No}
+            f.Show()
+            f.TextBox1.Text = "RECHAZADO ZZR"
+            f.ListBox1.SelectedIndex = 0
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+            Assert.Equal({"SE VA A ASIGNAR A  PC P4 RECHAZADO ZZR A ESTA PETICION"}, m.Textos.ToArray())
+            Assert.True(f.Visible)
+        End Using
+        Assert.Equal("0|S|S", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, RESUELTA, CONFIRMADO FROM RESTAURACION WHERE Id = 94410").Rows(0).ItemArray))
+    End Sub
 End Class
