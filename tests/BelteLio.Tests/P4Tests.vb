@@ -563,6 +563,10 @@ Public Class P4Tests
         Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "beltelio-p4")
         IO.Directory.CreateDirectory(carpeta)
         AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        Dim fichero = IO.Path.Combine(carpeta, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
+        For Each f In {fichero, fichero.Replace("94280_", "94281_")}.Where(AddressOf IO.File.Exists)
+            IO.File.Delete(f)
+        Next
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94280, 'CLI TC2 P4'), (1, 1, 94281, 'CLI TC2 P4 B')")
         For Each t In {({"940280", "281111111101", "94280"}), ({"940281", "282222222202", "94280"}), ({"940282", "283333333303", "94281"})}
             Trabajador(CInt(t(0)), "TC2 P4 " & t(0), numss:=t(1))
@@ -577,8 +581,9 @@ Public Class P4Tests
             f.Button1.PerformClick()
             Assert.Equal({"Ficheros generados con exito"}, m.Textos.ToArray())
         End Using
-        Dim fichero = IO.Path.Combine(carpeta, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
         Assert.Equal("28 1111111101" & Environment.NewLine & "28 2222222202" & Environment.NewLine, IO.File.ReadAllText(fichero))
+        ' The grid's new-row placeholder closes the last client, whose one worker is written as a one-row group is.
+        Assert.Equal("28 3333333303", IO.File.ReadAllText(fichero.Replace("94280_", "94281_")))
     End Sub
 
     <Fact>
