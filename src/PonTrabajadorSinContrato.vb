@@ -145,6 +145,7 @@ Public Class PonTrabajadorSinContrato
             valorDoble = ""
 
             Dim RESPU8 As MsgBoxResult = MsgBox("SE VA A ASIGNAR A " + ResTrabajador + " A ESTA PETICION", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
+            If RESPU8 = vbNo Then cnV.Close() : Me.Cursor = Cursors.Default : Exit Sub
             If RESPU8 = vbYes Then
 
                 ' Same-day check: only open requests (ESTADO null or not C, F or P) of type
