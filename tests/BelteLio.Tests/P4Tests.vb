@@ -875,4 +875,50 @@ Public Class P4Tests
         End Using
         Assert.Equal("0|S|S", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, RESUELTA, CONFIRMADO FROM RESTAURACION WHERE Id = 94410").Rows(0).ItemArray))
     End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorAsignaATodaLaPeticionPadreYLaVacia()
+        Trabajador(940420, "PADRE P4 ASIGNADA ZZS", nif:="94042000S")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDPADRE, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, RESUELTA, CONFIRMADO) VALUES (94420, 94420, '1', '2031-04-05 09:00', '2031-04-05 15:00', 'DIARIO DE CONTRATO', 'S', 'S'), (94421, 94420, '1', '2031-04-06 09:00', '2031-04-06 15:00', 'DIARIO DE CONTRATO', 'S', 'S')")
+        AsignacionVariables.ResIDPadre = "94420"
+        AsignacionVariables.Resfechaini = "05/04/2031 9:00:00"
+        AsignacionVariables.Reshorafin = "05/04/2031 15:00:00"
+        AsignacionVariables.Resfechafin = "05/04/2031 15:00:00"
+        Dim filas = Function() String.Join(",", Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(IDTRABAJADOR, -1), ISNULL(DNI, ''), RESUELTA FROM RESTAURACION WHERE IDPADRE = 94420 ORDER BY Id").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+        Using f As New PonTrabajador, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox1.Text = "ASIGNADA ZZS"
+            f.ListBox1.SelectedIndex = 0
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+            Assert.Equal({"SE VA A ASIGNAR A PADRE P4 ASIGNADA ZZS A ESTA PETICION"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("940420|94042000S|N,940420|94042000S|N", filas())
+        Using f As New PonTrabajador
+            f.Show()
+            f.CheckBox1.Checked = True
+        End Using
+        Assert.Equal("-1||N,-1||N", filas())
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorSinContratoAsignaSoloSiSeRespondeSi()
+        Trabajador(940430, "SINCONTRATO P4 ZZT", nif:="94043000T")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, RESUELTA, CONFIRMADO) VALUES (94430, '1', '2031-04-07 09:00', '2031-04-07 15:00', 'DIARIO DE CONTRATO', 'S', 'S')")
+        AsignacionVariables.ResID = "94430"
+        AsignacionVariables.Resfechaini = "07/04/2031 9:00:00"
+        AsignacionVariables.Reshorafin = "07/04/2031 15:00:00"
+        AsignacionVariables.Resfechafin = "07/04/2031 15:00:00"
+        Dim fila = Function() String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(IDTRABAJADOR, -1), ISNULL(DNI, ''), RESUELTA FROM RESTAURACION WHERE Id = 94430").Rows(0).ItemArray)
+        For Each respuesta In {DialogResult.No, DialogResult.Yes}
+            Using f As New PonTrabajadorSinContrato, m As New Mensajes With {.Respuesta = respuesta}
+                f.Show()
+                f.TextBox1.Text = "SINCONTRATO P4"
+                f.ListBox1.SelectedIndex = 0
+                GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+                Assert.Equal({"SE VA A ASIGNAR A SINCONTRATO P4 ZZT A ESTA PETICION"}, m.Textos.ToArray())
+                Assert.Equal(respuesta = DialogResult.No, f.Visible)
+            End Using
+            Assert.Equal(If(respuesta = DialogResult.No, "-1||S", "940430|94043000T|N"), fila())
+        Next
+    End Sub
 End Class
