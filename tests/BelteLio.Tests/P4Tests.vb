@@ -921,4 +921,72 @@ Public Class P4Tests
             Assert.Equal(If(respuesta = DialogResult.No, "-1||S", "940430|94043000T|N"), fila())
         Next
     End Sub
+
+    ''' <summary>The request of a monthly cover that PonTrabajadorMensual's searches read from the shared values.</summary>
+    Private Shared Sub PeticionMensual(cliente As String, categoria As String, dia As Date)
+        AsignacionVariables.CliTraMensual = cliente
+        AsignacionVariables.SubTraMensual = "1"
+        AsignacionVariables.CatTraMensual = categoria
+        AsignacionVariables.finiTraMensual = dia.ToString("dd/MM/yyyy")
+        AsignacionVariables.ffinTraMensual = dia.ToString("dd/MM/yyyy")
+        AsignacionVariables.stfechainicio = dia.ToString("dd/MM/yyyy")
+        AsignacionVariables.stidcliente = cliente
+        AsignacionVariables.lashoras(1) = "9"
+        AsignacionVariables.SelecTipoContrato = ""
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorMensualBuscaFijosDeLaCategoriaYEligeUno()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trnombre, trempresa, trcentro, trfijodiscontinuo, trcodigo, trnif) VALUES (940440, 'MENSUAL P4 FIJA', 'IRATI', '1', '1', 'S', 940440, '94044000M')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (940440, 1, 1, 94440, 940440, 9444, '2023-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94440, 'CLI MENSUAL P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9444, 'AYUDANTE MENSUAL P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9444, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFEMPRESA, CFCANDIDATO, cfcurso) VALUES ('1', '940440', 'RIESGOS LABORALES P4')")
+        PeticionMensual("94440", "9444", New Date(2031, 8, 4))
+        Using f As New PonTrabajadorMensual, m As New Mensajes
+            f.Show()
+            f.ComboBox4VPETTSC.SelectedItem = "ETT"
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.Button1.PerformClick()
+            Dim fila = f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TRTRABAJADOR").Value) = "940440")
+            Assert.Equal("S|CLI MENSUAL P4|0", fila.Cells("trfijodiscontinuo").Value & "|" & fila.Cells("clnombre").Value & "|" & fila.Cells("VECES").Value)
+            f.DataGridViewRPNPTM.ClearSelection()
+            Pulsar(f.PictureBox1guatm)
+            f.DataGridViewRPNPTM.CurrentCell = fila.Cells(2)
+            fila.Selected = True
+            Pulsar(f.PictureBox1guatm)
+            Assert.Equal({"No se ha seleccionado ningun", "Trabajador añadido con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("940440|MENSUAL P4 FIJA|94044000M|9444", String.Join("|", AsignacionVariables.ResIdTraPeticion, AsignacionVariables.ResTraPeticion, AsignacionVariables.DNI, AsignacionVariables.CatTraMensual2))
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorMensual2SoloDejaElegirAlDeMasAntiguedad()
+        For Each t In {({"940450", "2023-01-01"}), ({"940451", "2024-01-01"})}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo, trnif) VALUES (@id, 'MENSUAL2 P4 ' + @id, '1', '1', 'S', @id, 'NIF' + @id)", "@id", t(0))
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (@id, 1, 1, 94450, @id, 9445, @d)", "@id", t(0), "@d", t(1))
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94450, 'CLI MENSUAL2 P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9445, 'AYUDANTE MENSUAL2 P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9445, 1)")
+        PeticionMensual("94450", "9445", New Date(2031, 8, 5))
+        AsignacionVariables.CAT = "9445"
+        AsignacionVariables.HoraNuevPet = 9
+        Using f As New PonTrabajadorMensual2, m As New Mensajes
+            f.Show()
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox2ptm.Text = "MENSUAL2 P4"
+            f.Button1.PerformClick()
+            Assert.Equal({"940450", "940451"}, f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TRTRABAJADOR").Value)).ToArray())
+            For Each fila In {f.DataGridViewRPNPTM.Rows(1), f.DataGridViewRPNPTM.Rows(0)}
+                f.DataGridViewRPNPTM.CurrentCell = fila.Cells(2)
+                f.DataGridViewRPNPTM.ClearSelection()
+                fila.Selected = True
+                Pulsar(f.PictureBox1guatm)
+            Next
+            Assert.Equal({"Selecciona otro trabajados com mayor antiguedad", "Trabajador añadido con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("940450|MENSUAL2 P4 940450|NIF940450", String.Join("|", AsignacionVariables.ResTrabajadorSYDANIA, AsignacionVariables.ResTrabajador, AsignacionVariables.DNI))
+    End Sub
 End Class
