@@ -989,4 +989,32 @@ Public Class P4Tests
         End Using
         Assert.Equal("940450|MENSUAL2 P4 940450|NIF940450", String.Join("|", AsignacionVariables.ResTrabajadorSYDANIA, AsignacionVariables.ResTrabajador, AsignacionVariables.DNI))
     End Sub
+
+    <Fact>
+    Public Sub BuscarTrabajadorMensualFiltraPorDiasDeLaSemanaYRechazos()
+        For Each id In {940460, 940461, 940462}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (@id, 'BUSCAMENSUAL P4 ' + CONVERT(varchar, @id), '1', '1', 'S', @id)", "@id", id)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (@id, 1, 1, 94460, @id, 9446, '2023-02-01')", "@id", id)
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94460, 'CLI BUSCA P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9446, 'BUSCA MENSUAL P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9446, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DIASASOCIADOSTRA (DAIDTRABAJADOR, DADIASSEMANA) VALUES ('940460', '3'), ('940461', '1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FECHASASOCIADASTRA (FIIDTRABAJADOR, FIEMPRESA, FIDESDE, FIHASTA, FICAUSA) VALUES ('940462', '1', '01/08/2031', '10/08/2031', 'VIAJE')")
+        AsignacionVariables.lashoras(1) = "9"
+        Using f As New BuscarTrabajadorMensual
+            f.Show()
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox2ptm.Text = "BUSCAMENSUAL P4"
+            f.DateTimePicker2VPETTSC.Value = New Date(2031, 8, 5)
+            f.DateTimePicker1VPETTSC.Value = New Date(2031, 8, 5)
+            Dim lista = Function() String.Join(",", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("TRTRABAJADOR").Value & r.Cells("rechazo").Value))
+            Pulsar(f.PictureBox1vp)
+            Assert.Equal("940460", lista())
+            Assert.Equal("01/02/2023", f.DataGridViewRPNPTM.Rows(0).Cells("ctfechaini").Value)
+            f.CheckBox2vr.Checked = True
+            Pulsar(f.PictureBox1vp)
+            Assert.Equal("940462R", lista())
+        End Using
+    End Sub
 End Class
