@@ -1017,4 +1017,48 @@ Public Class P4Tests
             Assert.Equal("940462R", lista())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RevisionConceptoANominaListaLosConceptosDelMesYCliente()
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES (940470, 1, 1, 94470, 940470, '2031-01-01'), (940471, 1, 1, 94471, 940471, '2031-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hnanyoliq, hnmesliq, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', '940470', 2031, 9, 'N', 94701, 10), (1, '1', '940470', 2031, 9, 'N', 94702, 20), (1, '1', '940470', 2031, 9, 'N', 94703, 30), (1, '1', '940470', 2031, 8, 'N', 94701, 40), (1, '1', '940471', 2031, 9, 'N', 94701, 50)")
+        Using f As New RevisionConceptoaNomina, m As New Mensajes
+            f.Show()
+            f.ComboBoxantur.Text = "ETT"
+            f.ComboBox7mesr.Text = "SEPTIEMBRE"
+            f.ComboBox5anor.Text = "2031"
+            f.TextBoxclir.Text = "94470"
+            f.Button1u.PerformClick()
+            f.TextBoxconcp.Text = "94701, '94703'"
+            f.Button1u.PerformClick()
+            Assert.Equal({"No has puesto conceptos"}, m.Textos.ToArray())
+            Assert.Equal("2", f.Labelantcantu.Text)
+            Assert.Equal({10D, 30D}, f.DataGridViewanticiposu.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells("hnimporte").Value)).OrderBy(Function(x) x).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SubirPreciosNListaLosPreciosConLaSubidaYLaRegistra()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94480, 'CLI NOMINA P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclconvenio, cclconveniolaboral) VALUES (1, 1, 94480, 1, 'SUB NOMINA P4', 94480, 94481)")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9448, 'PLANCHADOR P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, utunitario, utconcfact, utfinicio, utffinal, utvalor) VALUES (1, 1, 94480, 1, 9448, 748, 94480, '2031-01-01', NULL, 12.345), (1, 1, 94480, 1, 9448, 749, 94481, '2030-01-01', '2030-12-31', 11)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('1', '1', 94480, '2031-12-02')")
+        Using f As New SubirPreciosN, m As New Mensajes
+            f.Show()
+            f.TextBoxcliSI.Text = "94480"
+            f.TextBoxincren.Text = "1,1"
+            f.DateTimePickercontfecha.Value = New Date(2031, 11, 1)
+            f.DateTimePickerb2.Value = New Date(2031, 6, 1)
+            f.Button4n.PerformClick()
+            Assert.Equal("1", f.labelempn.Text)
+            Dim fila = f.DataGridViewsubpren.Rows(0)
+            Assert.Equal("94480|13.58|94481", fila.Cells("utconcfact").Value & "|" & CDec(fila.Cells("Con_subida").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & "|" & fila.Cells("cclconveniolaboral").Value)
+            f.Button1n.PerformClick()
+            Assert.Equal({"Actualización completada"}, m.Textos.ToArray())
+        End Using
+        Dim c = Entorno.Ejecutar("PRIVAVIA", "SELECT APPRECIOANT, APPRECIONUEV, APANOSUBIDA, APTIPO, APCONVENIOLAB FROM CONTROLSUBIDAS WHERE APCLIENTE = '94480'").Rows
+        Assert.Equal(1, c.Count)
+        Assert.Equal("12.345|13.58|2031|N|94481", String.Join("|", CDec(c(0)(0)).ToString("0.###", Globalization.CultureInfo.InvariantCulture), CDec(c(0)(1)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), c(0)(2), c(0)(3), c(0)(4)))
+    End Sub
 End Class
