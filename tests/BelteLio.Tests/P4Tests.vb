@@ -1061,4 +1061,27 @@ Public Class P4Tests
         Assert.Equal(1, c.Count)
         Assert.Equal("12.345|13.58|2031|N|94481", String.Join("|", CDec(c(0)(0)).ToString("0.###", Globalization.CultureInfo.InvariantCulture), CDec(c(0)(1)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), c(0)(2), c(0)(3), c(0)(4)))
     End Sub
+
+    <Fact>
+    Public Sub FuncionesAnadeElTextoDeUnaCategoriaYLoModifica()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9449, 'AAA FUNCIONES P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, IDCATEGORIA, FECHAINICIO) VALUES ('1', 9449, @d)", "@d", Date.Today)
+        Using f As New Funciones, m As New Mensajes
+            f.Show()
+            f.ComboBoxCat.SelectedIndex = -1
+            f.ComboBoxCat.SelectedItem = f.ComboBoxCat.Items.Cast(Of DataRowView).Single(Function(r) CInt(r("cacodigo")) = 9449)
+            Assert.Equal("9449", f.TextBoxCodCat.Text)
+            Pulsar(f.PictureBoxasignar)
+            f.TextBoxTXT.Text = "Servir mesas"
+            Pulsar(f.PictureBoxasignar)
+            Assert.Equal("AAA FUNCIONES P4|Servir mesas", f.DataGridViewFun.Rows(0).Cells(2).Value & "|" & f.DataGridViewFun.Rows(0).Cells(3).Value)
+            f.DataGridViewFun.ClearSelection()
+            Pulsar(f.PictureBox1)
+            f.DataGridViewFun.Rows(0).Selected = True
+            f.TextBoxTXT.Text = "Servir y recoger mesas"
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"No se ha puesto las funciones de la categoría", "No se ha nada para modificar"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"Servir y recoger mesas"}, Entorno.Ejecutar("PRIVAVIA", "SELECT funtexto FROM FUNCIONES WHERE FUNIDCATEGORIA = '9449'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
 End Class
