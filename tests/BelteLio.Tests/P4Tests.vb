@@ -1084,4 +1084,26 @@ Public Class P4Tests
         End Using
         Assert.Equal({"Servir y recoger mesas"}, Entorno.Ejecutar("PRIVAVIA", "SELECT funtexto FROM FUNCIONES WHERE FUNIDCATEGORIA = '9449'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DatosTrabajadorConFiltrosBuscaCandidatosEntrevistadosConSusEstrellas()
+        Entorno.Ejecutar("no3001", "INSERT INTO wsectores (seid, sedescri) VALUES ('94490', 'HOSTELERIA P4'); INSERT INTO wpuestos (puid, pudescri) VALUES ('94490', 'CAMARERO P4'); INSERT INTO wnivelexpe (nexid, nexdescri) VALUES ('94490', 'MUCHA P4')")
+        For Each c In {({"94490", "S", "2"}), ({"94491", "N", "2"}), ({"94492", "S", "1"})}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trcodigo, trnombrecompleto, trsector, trpuestopri, trnivelexpe, trentrevista, ValoracionEstrellas, trfecha, trfechanac) VALUES (@c, 'CANDIDATO P4 ' + @c, '94490', '94490', '94490', @e, @v, '2031-10-10', '1990-05-05')", "@c", c(0), "@e", c(1), "@v", c(2))
+        Next
+        Using f As New DatosTrabajadorConFiltros, m As New Mensajes
+            f.Show()
+            f.DateTimePicker2.Value = New Date(2031, 10, 31)
+            f.DateTimePicker1.Value = New Date(2031, 10, 1)
+            f.CheckBox1.Checked = True
+            f.CheckBox8.Checked = True
+            f.CheckBox14.Checked = True
+            f.Button1.PerformClick()
+            Assert.Equal({"94490"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+            Assert.Equal("1", f.Cantidad.Text)
+            f.DateTimePicker1.Value = New Date(2031, 10, 11)
+            f.Button1.PerformClick()
+            Assert.Equal({"NO HAY NINGUN REGISTRO CON ESOS CRITERIOS"}, m.Textos.ToArray())
+        End Using
+    End Sub
 End Class
