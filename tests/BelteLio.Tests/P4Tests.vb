@@ -1106,4 +1106,21 @@ Public Class P4Tests
             Assert.Equal({"NO HAY NINGUN REGISTRO CON ESOS CRITERIOS"}, m.Textos.ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SqlTrabajadoresCopiaTrabajadoresYCentrosALaEmpresa6()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnif, trnombrecompleto) VALUES (940500, 940500, '5', '1', '94050000Q', 'COPIA P4 EMPRESA5')")
+        Entorno.Ejecutar("no3006", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 5, 3, 1, 'SUB COPIA P4')")
+        Using f As New sqltrabajadores, m As New Mensajes
+            f.Show()
+            f.Button1.PerformClick()
+            f.Button2.PerformClick()
+            Assert.Equal({"Fin", "Fin"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("14|1", String.Join("|", Entorno.Ejecutar("no3001", "SELECT cclcodigo, cclcentrocliente FROM cencli WHERE cclempresa = 6 AND CCLNOMBRE = 'SUB COPIA P4'").Rows(0).ItemArray))
+        Dim copia = Entorno.Ejecutar("no3001", "SELECT trcodigo, trtrabajador, trnif FROM trabajador WHERE trempresa = '6' AND trnombrecompleto = 'COPIA P4 EMPRESA5'").Rows
+        Assert.Equal(1, copia.Count)
+        Assert.Equal(copia(0)(0).ToString(), copia(0)(1).ToString())
+        Assert.True(CInt(copia(0)(0)) >= 36)
+    End Sub
 End Class
