@@ -1123,4 +1123,41 @@ Public Class P4Tests
         Assert.Equal(copia(0)(0).ToString(), copia(0)(1).ToString())
         Assert.True(CInt(copia(0)(0)) >= 36)
     End Sub
+
+    <Fact>
+    Public Sub SelecTrabajadorDevuelveElTrabajadorElegidoDeLaLista()
+        Array.Clear(AsignacionVariables.varnomtraNom, 0, 11)
+        AsignacionVariables.varnomtraID(0) = "940510" : AsignacionVariables.varnomtraNom(0) = "ELEGIBLE P4 UNO"
+        AsignacionVariables.varnomtraID(1) = "940511" : AsignacionVariables.varnomtraNom(1) = "ELEGIBLE P4 DOS"
+        Using f As New SelecTrabajador
+            f.Show()
+            Assert.Equal({"ELEGIBLE P4 UNO", "ELEGIBLE P4 DOS"}, f.ListBox1.Items.Cast(Of String).ToArray())
+            f.ListBox1.SelectedIndex = 1
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+            Assert.False(f.Visible)
+        End Using
+        Assert.Equal("940511|ELEGIBLE P4 DOS", AsignacionVariables.IDSelecPSC & "|" & AsignacionVariables.NomSelecPSC)
+    End Sub
+
+    <Fact>
+    Public Sub SeleccionBusquedaTrabajadorAbreLaBusquedaMarcada()
+        Dim abierta As String = Nothing
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       abierta = d.Name
+                                       d.Close()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Using f As New seleccionbusquedatrabajador
+            f.Show()
+            f.CheckBoxMisClib.Checked = True
+            f.CheckBox1Libreb.Checked = True
+            Assert.False(f.CheckBoxMisClib.Checked)
+            f.Button1VPETTSC.PerformClick()
+        End Using
+        reloj.Stop()
+        Assert.Equal("PonTrabajadorSinContrato", abierta)
+    End Sub
 End Class
