@@ -586,6 +586,13 @@ Public Class P4Tests
         Assert.Equal("28 3333333303", IO.File.ReadAllText(fichero.Replace("94280_", "94281_")))
     End Sub
 
+    ''' <summary>The lines of the workbook the Office stand-in wrote when the program last showed Excel.</summary>
+    Private Shared Function LibroMostrado() As String()
+        Dim carpeta = Environment.GetEnvironmentVariable("BELTELIO_OFFICE_DIR")
+        If String.IsNullOrEmpty(carpeta) Then carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "BelteLio-Office")
+        Return IO.File.ReadAllLines(New IO.DirectoryInfo(carpeta).GetFiles("*.csv").OrderBy(Function(x) x.LastWriteTimeUtc).Last().FullName)
+    End Function
+
     <Fact>
     Public Sub DiasCotizadosCuentaLosDiasDistintosDeContratoPorAño()
         Trabajador(940300, "COTIZA P4 TRABAJADOR")
@@ -599,6 +606,10 @@ Public Class P4Tests
             Assert.Empty(m.Textos)
             Dim r = f.DataGridViewdiastra.Rows.Cast(Of DataGridViewRow).Single(Function(x) CInt(x.Cells("TrabajadorID").Value) = 940300)
             Assert.Equal("2|15|2024-01-15", r.Cells("Dias_Trabajados_2023").Value & "|" & r.Cells("Dias_Trabajados_2024").Value & "|" & CDate(r.Cells("Ultimo_Contrato_2024").Value).ToString("yyyy-MM-dd"))
+            Pulsar(f.PictureBox2expy)
+            Dim libro = LibroMostrado()
+            Assert.StartsWith("TrabajadorID;Nombre;Cliente;Dias_Trabajados_2023", libro(Array.IndexOf(libro, "#Hoja2") + 7))
+            Assert.Equal("940300;COTIZA P4 TRABAJADOR;CLI COTIZA P4;2", String.Join(";", libro(Array.IndexOf(libro, "#Hoja2") + 8).Split(";"c).Take(4)))
         End Using
     End Sub
 
@@ -704,6 +715,10 @@ Public Class P4Tests
             Pulsar(f.PictureBox1CUPISl)
             Assert.Equal({"Falta el cliente"}, m.Textos.ToArray())
             Assert.Equal({"940350"}, f.DataGridView1CUPISl.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToArray())
+            Pulsar(f.PictureBox2CUPISl)
+            Dim libro = LibroMostrado()
+            Assert.Equal({";;;Trabajadores", "CPD;Cliente;Subcliente;SYDANIA;Trabajador;Categoría;Inicio;Fin"}, {libro(3), libro(7)})
+            Assert.Equal(";CLI MESES P4;;940350;MESES P4 940350", String.Join(";", libro(8).Split(";"c).Take(5)))
         End Using
     End Sub
 
@@ -1054,6 +1069,11 @@ Public Class P4Tests
             Assert.Equal("1", f.labelempn.Text)
             Dim fila = f.DataGridViewsubpren.Rows(0)
             Assert.Equal("94480|13.58|94481", fila.Cells("utconcfact").Value & "|" & CDec(fila.Cells("Con_subida").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & "|" & fila.Cells("cclconveniolaboral").Value)
+            Pulsar(f.PictureBox1CCLIn)
+            Dim libro = LibroMostrado()
+            Assert.Equal("Listado precios nómina", libro(4).Trim(";"c))
+            Assert.Contains("Con_subida", libro(7).Split(";"c))
+            Assert.Equal("1;1;94480;CLI NOMINA P4;1;SUB NOMINA P4;9448", String.Join(";", libro(8).Split(";"c).Take(7).Select(Function(x) x.Trim(""""c))))
             f.Button1n.PerformClick()
             Assert.Equal({"Actualización completada"}, m.Textos.ToArray())
         End Using
