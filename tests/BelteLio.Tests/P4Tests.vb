@@ -1180,4 +1180,29 @@ Public Class P4Tests
         reloj.Stop()
         Assert.Equal("PonTrabajadorSinContrato", abierta)
     End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorMensualPasaAlSegundoPasoYBuscaEnElGrupoDeCategorias()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trnombre, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (940530, 'GRUPO P4 COCINERA', 'UXUE', '1', '1', 'S', 940530)")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (940530, 1, 1, 94530, 940530, 9453, '2023-03-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94530, 'CLI GRUPO P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9453, 'COCINERA GRUPO P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9453, 2)")
+        PeticionMensual("94530", "9454", New Date(2031, 8, 6))
+        Using f As New PonTrabajadorMensual, m As New Mensajes
+            f.Show()
+            f.ComboBox4VPETTSC.SelectedItem = "ETT"
+            f.ComboBox2NPIpt.Text = "Madrid"
+            Assert.False(f.Button2.Enabled)
+            f.Button1.PerformClick()
+            Assert.Equal({"Se va a activar el 2º paso"}, m.Textos.ToArray())
+            Assert.True(f.Button2.Enabled)
+            f.ComboBoxcatVPETTpt.Text = "Cocina"
+            f.Button2.PerformClick()
+            Assert.Contains("940530", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TRTRABAJADOR").Value)))
+            f.ComboBoxcatVPETTpt.Text = "Sala"
+            f.Button2.PerformClick()
+            Assert.DoesNotContain("940530", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TRTRABAJADOR").Value)))
+        End Using
+    End Sub
 End Class
