@@ -1205,4 +1205,25 @@ Public Class P4Tests
             Assert.DoesNotContain("940530", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TRTRABAJADOR").Value)))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDesdeHastaCuentaDesdeElOrigenDelFijoDiscontinuo()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (940540, 'ORIGEN P4 FIJA', '1', '1', 'S', 940540)")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94540, 'CLI ORIGEN P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclnumss) VALUES (1, 1, 94540, 1, 'SUB ORIGEN P4', '28777')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES (940540, 1, 1, 999999, 940540, 300, '2025-01-01', NULL), (940541, 1, 1, 94540, 940540, 300, '2025-02-01', '2025-02-10'), (940542, 1, 1, 94540, 940540, 399, '2025-03-01', '2025-03-05')")
+        Using f As New DiasCotizadosDesdeHasta, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox1VPETTcz.Text = "940540"
+            f.CheckBoxvtotz.Checked = False
+            f.DateTimePickerfechah.Value = New Date(2025, 12, 31)
+            f.DateTimePickerfechaD.Value = New Date(2025, 1, 1)
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            Assert.Equal(2, f.DataGridViewdiastra.Rows.Count)
+            Dim r = f.DataGridViewctfinal.Rows(0)
+            Assert.Equal("940540|15|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
+        End Using
+    End Sub
 End Class
