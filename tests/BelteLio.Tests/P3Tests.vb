@@ -393,4 +393,37 @@ Public Class P3Tests
             End Using
         Next
     End Sub
+
+    ''' <summary>A click on a grid cell (the grid's CellClick), with that cell made current first.</summary>
+    Private Shared Sub ClicCelda(g As DataGridView, fila As Integer, columna As Integer)
+        g.CurrentCell = g.Rows(fila).Cells(columna)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(columna, fila)})
+    End Sub
+
+    <Fact>
+    Public Sub VerDocumentosNet4BuscaLosDocumentosYSacaElElegido()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9371', '1', '1', 'ROSA DOCUMENTOS P3')")
+        Dim pdf = Text.Encoding.ASCII.GetBytes("%PDF-1.4 P3")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, doentidad, dofecha, dodescripcion, dotipodoc, donombrefichero, doimagen) VALUES ('1', '00009371', @f, 'NOMINA', 'NOM', 'DOC9371.PDF', @i)", "@f", Date.Today, "@i", pdf)
+        AsignacionVariables.NOMBREACCESO = "P3"
+        Dim salida = Path.Combine(Compartida, "datos", "fotos", "TUFICHEROP3.PDF")
+        If File.Exists(salida) Then File.Delete(salida)
+        Using f As New VerDocumentosNet4, m As New Mensajes
+            f.Show()
+            f.ComboBox1NPIll4.Text = "ETT"
+            f.DateTimePicker14.Value = Date.Today.AddDays(-1)
+            f.DateTimePicker24.Value = Date.Today.AddDays(1)
+            f.TextBox1lla4.Text = "9371"
+            ' Mono's DataGridView makes no column for the binary doimagen (it skips every ICollection
+            ' property, byte() too), so the search stops at Columns(8), past the rows it bound.
+            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox2NPI4))
+            Assert.IsType(Of ArgumentOutOfRangeException)(ex.InnerException)
+            Assert.Equal(1, f.DataGridView1vll4.Rows.Count)
+            Assert.Equal("ROSA DOCUMENTOS P3", f.DataGridView1vll4.Rows(0).Cells("trnombrecompleto").Value)
+            ' The view button writes the document to the share, then Process.Start finds nothing to open it.
+            ClicCelda(f.DataGridView1vll4, 0, 0)
+            Assert.Equal(1, m.Textos.Count)
+        End Using
+        Assert.Equal(pdf, File.ReadAllBytes(salida))
+    End Sub
 End Class
