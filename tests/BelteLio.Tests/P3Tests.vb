@@ -426,4 +426,78 @@ Public Class P3Tests
         End Using
         Assert.Equal(pdf, File.ReadAllBytes(salida))
     End Sub
+
+    <Fact>
+    Public Sub ClienteDatosContratoPasaElClienteYSubclienteAlContrato()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9392, 'HOTEL ELEGIDO P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9392', 2, 'TERRAZA P3')")
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        Using f As New clienteDatosContrato, m As New Mensajes
+            f.Show()
+            f.TextBox11.Text = "939200"
+            Tecla(f.TextBox11, ChrW(13))
+            Assert.Equal({"Cliente bloqueado o no existe"}, m.Textos.ToArray())
+            f.TextBox11.Text = "9392"
+            Tecla(f.TextBox11, ChrW(13))
+            f.ListBox3.SelectedValue = 9392
+            Clic(f.ListBox3)
+            f.ListBox4.SelectedValue = 2
+            Clic(f.ListBox4)
+            Clic(f.PictureBox6)
+        End Using
+        Assert.Equal("HOTEL ELEGIDO P3 - TERRAZA P3", BelteLio.My.MyProject.Forms.DatosContrato.Label11.Text)
+        Assert.Equal({"9392", "2", "TERRAZA P3"}, {AsignacionVariables.Cli, AsignacionVariables.CLI2, AsignacionVariables.CLIE2})
+        BelteLio.My.MyProject.Forms.DatosContrato = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub VerPendienteFirmaListaLosContratosAvisadosSinFirmar()
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) SELECT '1', 'ETT' WHERE NOT EXISTS (SELECT * FROM empres WHERE epempresa = '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9381, 'AYUDANTE P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9381, 'HOTEL FIRMA P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9381', 1, 'SALA FIRMA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9381', '1', '1', 'MARTA FIRMA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO produc (prempresa, productor, prnombrecompleto, praceptafirmadigital, prtelefmovil) VALUES ('1', '9381', 'MARTA FIRMA P3', 'S', '600009381')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, ctcatesalario, cttrabajador, ctfechaini, ctestado) VALUES ('93817', '1', '1', 9381, '1', '9381', '9381', '9381', @hoy, 'A')", "@hoy", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcentrocontrato, cxcontrato, cxtipoxcontra) VALUES (1, '1', '93817', 'CPD')")
+        Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', 93817, 0, 'EEATR', @f, '1')", "@f", Date.Now.AddHours(-1))
+        Using f As New VerPendienteFirma, m As New Mensajes
+            f.Show()
+            f.ComboBox6.SelectedItem = "ETT"
+            f.DateTimePicker2.Value = Date.Today.AddDays(1)
+            f.DateTimePicker1.Value = Date.Today.AddDays(-1)
+            f.Button6.PerformClick()
+            Dim fila = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ctcontrato").Value) = "93817")
+            Assert.Equal({"ETT", "Madrid", "MARTA FIRMA P3", "Contrato", "Avisado para firmar"}, {fila.Cells("Empresa").Value, fila.Cells("Centro").Value, fila.Cells("prnombrecompleto").Value, fila.Cells("tipogrid").Value, fila.Cells("estadofd").Value})
+            ' The name search lists the contracts with no worker's signature yet.
+            f.TextBox1.Text = "MARTA FIRMA"
+            Assert.Equal("93817", CStr(f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single().Cells("ctcontrato").Value))
+            Assert.Equal("SALA FIRMA P3", f.DataGridView1.Rows(0).Cells("cclnombre").Value)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImprimirItextsherpEscribeElPdfDeEjemplo()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "ejemplo.pdf")
+        Dim logo = Path.Combine(Path.GetDirectoryName(GetType(Imprimir_itextsherp).Assembly.Location), "expertos1024x500.png")
+        If File.Exists(logo) Then File.Delete(logo)
+        Using f As New Imprimir_itextsherp
+            f.Show()
+            ' Without the logo beside the program the half-written PDF is deleted.
+            Dim ex = Assert.ThrowsAny(Of Exception)(Sub() f.Button1.PerformClick())
+            Assert.StartsWith("Error al generar archivo PDF (", ex.Message)
+            Assert.False(File.Exists(pdf))
+            Using b As New Drawing.Bitmap(20, 10)
+                b.Save(logo, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            f.Button1.PerformClick()
+        End Using
+        ' The program leaves its FileStream (FileShare.None) open after Doc.Close until it is collected.
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Assert.Contains("Ejemplo basico con iTextSharp", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+        lector.Close()
+    End Sub
 End Class
