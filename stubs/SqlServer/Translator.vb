@@ -271,7 +271,7 @@ Public Class Tx
         Dim fromText = From(q.FromClause)
         Dim sb As New StringBuilder("SELECT ")
         If q.UniqueRowFilter = UniqueRowFilter.Distinct Then sb.Append("DISTINCT ")
-        Dim orderText = Emit(q.OrderByClause)
+        Dim orderText = OrderBy(q)
         If only IsNot Nothing Then
             Dim el = q.SelectElements.OfType(Of SelectScalarExpression)().FirstOrDefault(Function(e) String.Equals(ElementName(e), only, StringComparison.OrdinalIgnoreCase))
             If el Is Nothing Then Throw New SqlError(207, $"Invalid column name '{only}'.")
@@ -295,6 +295,35 @@ Public Class Tx
         sb.Append(Limit(q.TopRowFilter, q.OffsetClause))
         If only IsNot Nothing AndAlso q.TopRowFilter Is Nothing Then sb.Append(" LIMIT 1")
         Return sb.ToString()
+    End Function
+
+    ''' The ORDER BY of a SELECT. An item naming, unqualified, a column of none of its own tables but of another table of
+    ''' the statement is an outer reference of a correlated subquery, the same for every row: SQL Server accepts it, SQLite
+    ''' cannot resolve it there, so it is left out.
+    Function OrderBy(q As QuerySpecification) As String
+        Dim o = q.OrderByClause
+        If o Is Nothing OrElse q.FromClause Is Nothing OrElse Not q.FromClause.TableReferences.All(Function(t) TypeOf t Is NamedTableReference) Then Return Emit(o)
+        Dim own As New HashSet(Of String)(q.SelectElements.OfType(Of SelectScalarExpression)().Select(Function(e) ElementName(e)), StringComparer.OrdinalIgnoreCase)
+        For Each t As NamedTableReference In q.FromClause.TableReferences
+            Dim cols As List(Of Col)
+            Try
+                cols = Ses.Columns(CatalogOf(t.SchemaObject), t.SchemaObject.BaseIdentifier.Value)
+            Catch ex As Exception
+                Return Emit(o)
+            End Try
+            If cols.Count = 0 Then Return Emit(o)
+            own.UnionWith(cols.Select(Function(c) c.Name))
+        Next
+        If scope Is Nothing Then BuildScope()
+        Dim outer = Function(x As ExpressionWithSortOrder)
+                        Dim c = TryCast(x.Expression, ColumnReferenceExpression)
+                        If c Is Nothing OrElse c.MultiPartIdentifier Is Nothing OrElse c.MultiPartIdentifier.Count <> 1 Then Return False
+                        Dim n = c.MultiPartIdentifier.Identifiers(0).Value
+                        Return Not own.Contains(n) AndAlso scope.Values.Any(Function(m) m.ContainsKey(n))
+                    End Function
+        Dim kept = o.OrderByElements.Where(Function(x) Not outer(x)).ToList()
+        If kept.Count = o.OrderByElements.Count Then Return Emit(o)
+        Return If(kept.Count = 0, "", "ORDER BY " & String.Join(", ", kept.Select(Function(x) Emit(x))))
     End Function
 
     Function Limit(top As TopRowFilter, off As OffsetClause) As String

@@ -224,4 +224,13 @@ Public Class SqlServerTests
             Assert.Equal(0, Valor(cn, "SELECT COUNT(*) FROM #f WHERE CONVERT(DATE, d) < '15/12/2026'"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UnaSubconsultaOrdenaPorUnaColumnaDeFueraComoConstante()
+        Using cn = Abrir()
+            Filas(cn, "CREATE TABLE #p (k int, nombre nvarchar(10)); CREATE TABLE #o (k int, v nvarchar(10), t int); INSERT INTO #p VALUES (1, 'uno'); INSERT INTO #o VALUES (1, 'a', 1); INSERT INTO #o VALUES (1, 'b', 2)")
+            Assert.Equal("b", Valor(cn, "SELECT (SELECT TOP(1) v FROM #o WHERE k = p.k ORDER BY nombre, t DESC) FROM #p p"))
+            Assert.Equal("uno", Valor(cn, "SELECT nombre FROM #p p WHERE (SELECT TOP(1) v FROM #o WHERE k = p.k ORDER BY nombre, t) = 'a'"))
+        End Using
+    End Sub
 End Class
