@@ -558,4 +558,63 @@ Public Class P3Tests
         Assert.Contains("Peticiones del dia " & ayer.ToString("dd/MM/yyyy"), correo)
         Assert.Contains("SALON REAL", correo)
     End Sub
+
+    ''' <summary>The workbook the Excel stand-in writes when a job shows Excel without saving, written since a moment.</summary>
+    Private Shared Function LibroMostrado(desde As Date) As String
+        Dim carpeta = Environment.GetEnvironmentVariable("BELTELIO_OFFICE_DIR")
+        If String.IsNullOrEmpty(carpeta) Then carpeta = Path.Combine(Path.GetTempPath(), "BelteLio-Office")
+        Return File.ReadAllText(New DirectoryInfo(carpeta).GetFiles("*.csv").Where(Function(a) a.LastWriteTime >= desde).OrderBy(Function(a) a.LastWriteTime).Last().FullName)
+    End Function
+
+    ''' <summary>A contract of company 1, centre 1 whose latest signature action is accion, for PendienteDeFIrma.</summary>
+    Private Shared Sub ContratoConFirma(contrato As String, trabajador As String, nombre As String, accion As String)
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, '600000000')", "@t", trabajador, "@n", nombre)
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini, ctestado) VALUES (@c, '1', '1', 9381, '1', '9381', @t, @hoy, 'A')", "@c", contrato, "@t", trabajador, "@hoy", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', @c, 0, 'EEATR', @f, '1')", "@c", CInt(contrato), "@f", Date.Now.AddHours(-2))
+        If accion <> "EEATR" Then Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', @c, 0, @a, @f, '1')", "@c", CInt(contrato), "@a", accion, "@f", Date.Now.AddHours(-1))
+    End Sub
+
+    <Fact>
+    Public Sub PendienteDeFirmaListaLosContratosSinFirmarYLosPasaAExcel()
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) SELECT '1', 'ETT' WHERE NOT EXISTS (SELECT * FROM empres WHERE epempresa = '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) SELECT 9381, 'AYUDANTE P3' WHERE NOT EXISTS (SELECT * FROM catego WHERE cacodigo = 9381)")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) SELECT 1, '1', '9381', 1, 'SALA FIRMA P3' WHERE NOT EXISTS (SELECT * FROM cencli WHERE cclcodigo = '9381')")
+        ContratoConFirma("93827", "9382", "NURIA PENDIENTE P3", "ATPDF")
+        ' Signed by worker and company: it leaves the list.
+        ContratoConFirma("93837", "9383", "OLGA FIRMADA P3", "FIEMP")
+        Dim desde = Date.Now.AddSeconds(-1)
+        Using f As New PendienteDeFIrma, m As New Mensajes
+            f.Show()
+            f.ComboBox4vp.SelectedItem = "ETT"
+            f.DateTimePicker1vp.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1vp)
+            Dim filas = f.DataGridVerfir.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("cttrabajador").Value) Like "938[23]").ToList()
+            Assert.Equal("93827", CStr(filas.Single().Cells("ctcontrato").Value))
+            Assert.Equal({"Contrato", "Visto por el trabajador"}, {filas(0).Cells("tipogrid").Value, filas(0).Cells("estadofd").Value})
+            Clic(f.PictureBox1vfc)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim libro = LibroMostrado(desde).Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Contains("Pendientes de firma", libro(3))
+        Assert.StartsWith("Emp;Centro;Contrato;SYDANIA;Trabajador", libro(7))
+        Assert.Contains(libro.Skip(8), Function(l) l.Contains("NURIA PENDIENTE P3") AndAlso l.Contains("Visto por el trabajador"))
+    End Sub
+
+    <Fact>
+    Public Sub PendienteDeFirmaOtrosListaLosDocumentosAvisados()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, traceptafirmadigital) VALUES ('9384', '1', '1', 'INES OTROS P3', 'S')")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO tipodocumentos (tdcodigo, tddescripcion) VALUES ('P3D', 'AVISO P3')")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, docentro, dotipoentidad, doentidad, dotipodoc, docontador, dofecha, donombrefichero, dodescripcion) VALUES ('1', '1', 1, '9384', 'P3D', '5', @hoy, 'AVISO9384.pdf', 'Aviso de P3')", "@hoy", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdempanex, rdsucanex, rdaccion, rdtipodoc, rdtipoentidad, rdentidad, rdnumdoc, rdcontador, rdcontrato, rdempresa, rdcentro, rdiddoc) VALUES ('1', '1', 1000, 'P3D', '1', '9384', '5', '5', 0, '1', '1', 'D9384')")
+        Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen, acfiddoc, acftrabajador) VALUES ('1', '1', 0, 1000, 'EEATR', @f, '5', 'D9384', '9384')", "@f", Date.Now.AddHours(-1))
+        Using f As New PendienteDeFirmaOtros, m As New Mensajes
+            f.Show()
+            f.ComboBox4vp.SelectedItem = "ETT"
+            f.DateTimePicker1vp.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1vp)
+            Dim fila = f.DataGridVerfir.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("doentidad").Value) = "9384")
+            Assert.Equal({"INES OTROS P3", "AVISO P3", "Avisado para firmar"}, {fila.Cells("nombre").Value, fila.Cells("tddescripcion").Value, fila.Cells("estado").Value})
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
 End Class
