@@ -617,4 +617,33 @@ Public Class P3Tests
             Assert.Empty(m.Textos)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PendientesFirmaPRLListaFirmadosYSinFirmarYLosPasaAExcel()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9385, 'LIMPIEZA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9385, 'HOTEL PRL P3', 'N')")
+        For Each t In {Tuple.Create("9385", "PEDRO SIN FIRMAR P3", CObj(DBNull.Value)), Tuple.Create("9386", "LUIS FIRMADO P3", CObj(Date.Today))}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, '600000000')", "@t", t.Item1, "@n", t.Item2)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini) VALUES (@c, '1', '1', 9385, '1', '9385', @t, @ini)", "@c", t.Item1 & "7", "@t", t.Item1, "@ini", Date.Today.AddDays(-10))
+            Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdtipodoc, rdcontrato, rdempresa, rdcentro, rdfechaestado) VALUES ('N4FR', @c, '1', '1', @f)", "@c", CInt(t.Item1 & "7"), "@f", t.Item3)
+        Next
+        Dim desde = Date.Now.AddSeconds(-1)
+        Using f As New PendientesFirmaPRL, m As New Mensajes
+            f.Show()
+            f.TextBox11VPETT.Text = "9385"
+            Clic(f.PictureBox1vp)
+            Assert.Equal({"9385 PEDRO SIN FIRMAR P3 N", "9386 LUIS FIRMADO P3 F"}, f.DataGridVerfirprl.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells("trtrabajador").Value} {r.Cells("trnombrecompleto").Value} {r.Cells("firmado").Value}").ToArray())
+            f.CheckBox2vf.Checked = False
+            Clic(f.PictureBox1vp)
+            Assert.Equal("9385", CStr(f.DataGridVerfirprl.Rows.Cast(Of DataGridViewRow).Single().Cells("trtrabajador").Value))
+            f.CheckBox1vf.Checked = False
+            Clic(f.PictureBox1vp)
+            Assert.Equal({"Selecciona que quieres ver"}, m.Textos.ToArray())
+            Clic(f.PictureBox1vfc)
+        End Using
+        Dim libro = LibroMostrado(desde).Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Contains("PRLs pendientes de firma", libro(5))
+        Assert.StartsWith("EMP;CT;CLI;CLiente", libro(7))
+        Assert.Contains("PEDRO SIN FIRMAR P3", libro(8))
+    End Sub
 End Class
