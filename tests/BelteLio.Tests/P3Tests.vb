@@ -646,4 +646,39 @@ Public Class P3Tests
         Assert.StartsWith("EMP;CT;CLI;CLiente", libro(7))
         Assert.Contains("PEDRO SIN FIRMAR P3", libro(8))
     End Sub
+
+    <Fact>
+    Public Sub ControlCambioContratoPasaLosDatosDelContratoALasPresencias()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9387, 'COCINERO NUEVO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9387', '5', '1', 'ANTONIO CAMBIO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcatepuesto, cthorasdia, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES ('93877', '5', '1', 9387, '9387', '8', '9387', 1, @ini, @fin)", "@ini", Date.Today.AddDays(-30), "@fin", Date.Today.AddDays(30))
+        For d = 0 To 1
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, CONTRATO, IDCATEGORIA, CATEGORIA, horas, HORAS2, IDTRABAJADOR, TRABAJADOR, empresa, centro, TIPOCONTRATO, fechainicio) VALUES (@id, 111, 1, 'VIEJA', 4, 4, 9387, 'ANTONIO CAMBIO P3', '5', '1', 'EVENTUAL', @dia)", "@id", 93870 + d, "@dia", Date.Today.AddDays(d))
+        Next
+        Using f As New ControlCambioContrato, m As New Mensajes
+            f.Show()
+            f.TextBoxcc1.Text = "9387"
+            Tecla(f.TextBoxcc1, ChrW(13))
+            Assert.Equal("ANTONIO CAMBIO P3", f.TextBoxcc2.Text)
+            f.DateTimeDesCont.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1bs)
+            Assert.Equal(2, f.DataGridcamcontra.Rows.Count)
+            Dim fila = f.DataGridcamcontra.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = 93870)
+            Assert.Equal(Drawing.Color.Red, fila.Cells("ctcontrato").Style.BackColor)
+            f.DataGridcamcontra.ClearSelection()
+            fila.Selected = True
+            f.Button2.PerformClick()
+            f.DateTimePickercc1.Value = Date.Today.AddDays(-1)
+            m.Respuesta = DialogResult.Yes
+            Clic(f.PictureBox1)
+            ' After a save the date has to be picked again before the next one.
+            Clic(f.PictureBox1)
+            Assert.Equal({"¿Quieres actualizar el contrato de 9387?", "Datos actualizados con exito.", "selecciona fecha desde cuando quieres actualizar las presencias"}, m.Textos.ToArray())
+        End Using
+        Dim presencias = Entorno.Ejecutar("PRIVAVIA", "SELECT CONTRATO, IDCATEGORIA, CATEGORIA, horas, HORAS2 FROM RESTAURACION WHERE IDTRABAJADOR = 9387 ORDER BY Id")
+        Assert.Equal(2, presencias.Rows.Count)
+        For Each p As DataRow In presencias.Rows
+            Assert.Equal({"93877", "9387", "COCINERO NUEVO P3", "8", "8"}, {CStr(p(0)), CStr(p(1)), CStr(p(2)), CDec(p(3)).ToString("0"), CDec(p(4)).ToString("0")})
+        Next
+    End Sub
 End Class
