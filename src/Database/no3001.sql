@@ -152,7 +152,7 @@ CREATE TABLE [dbo].[contra] (
     [ctcliente] int NULL,
     [ctcodconcatenado] nvarchar(255) NULL,
     [ctcontrato] nvarchar(255) NULL,
-    [ctcpd] datetime NULL,
+    [ctcpd] int NULL,
     [ctdurcontra] nvarchar(255) NULL,
     [ctempresa] nvarchar(255) NULL,
     [ctestado] nvarchar(255) NULL,
