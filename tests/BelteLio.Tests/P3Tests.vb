@@ -681,4 +681,31 @@ Public Class P3Tests
             Assert.Equal({"93877", "9387", "COCINERO NUEVO P3", "8", "8"}, {CStr(p(0)), CStr(p(1)), CStr(p(2)), CDec(p(3)).ToString("0"), CDec(p(4)).ToString("0")})
         Next
     End Sub
+
+    <Fact>
+    Public Sub ControlContratosCruzaLosContratosDeSGYDeNet4()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, CPD, CONTRATO, cliente, IDTRABAJADOR, TRABAJADOR, empresa, centro, TIPOCONTRATO, fechainicio, FECHAFIN) VALUES (93880, '93880', 93887, 'HOTEL CONTROL P3', 9388, 'JUAN SOLO SG P3', '1', '1', 'EVENTUAL', @ini, @fin)", "@ini", Date.Today.AddDays(-1), "@fin", Date.Today.AddDays(1))
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9389, 'BARMAN P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9389, 'HOTEL NET4 P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9389', 1, 'SALA NET4 P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9389', '1', '1', 'ELENA SOLO NET4 P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctcpd, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini, ctfechafinprev) VALUES ('93897', 93890, '1', '1', 9389, '1', '9389', '9389', @hoy, @fin)", "@hoy", Date.Today, "@fin", Date.Today.AddDays(5))
+        Using f As New ControlContratos, m As New Mensajes
+            f.Show()
+            f.DateTimePicker2VPETTc.Value = Date.Today.AddDays(1)
+            f.DateTimePicker1VPETTc.Value = Date.Today
+            Clic(f.PictureBox1)
+            Assert.Contains(f.DataGridPETT1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("TRABAJADOR").Value) = "JUAN SOLO SG P3")
+            Clic(f.PictureBox2)
+            Assert.Equal("Estamos viendo contratos que estan en Net4 y no en SG", f.Label1.Text)
+            Dim fila = f.DataGridPETT1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ctcontrato").Value) = "93897")
+            Assert.Equal({"ELENA SOLO NET4 P3", "HOTEL NET4 P3", "SALA NET4 P3"}, {fila.Cells("trnombrecompleto").Value, fila.Cells("clnombre").Value, fila.Cells("cclnombre").Value})
+            Assert.DoesNotContain(f.DataGridPETT1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ctcontrato").Value) = "93887")
+            ' The other reports run against the same dates.
+            For Each b In {f.PictureBox3, f.PictureBox4, f.PictureBox5, f.PictureBox6, f.PictureBox7}
+                Clic(b)
+            Next
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
 End Class
