@@ -497,7 +497,7 @@ Public Class P3Tests
             End Using
             f.Button1.PerformClick()
         End Using
-        ' The program leaves its FileStream (FileShare.None) open after Doc.Close until it is collected.
+        ' iTextSharp.LGPLv2.Core's writer does not close the FileStream it is given (FileShare.None): it stays open until collected.
         GC.Collect() : GC.WaitForPendingFinalizers()
         Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
         Assert.Contains("Ejemplo basico con iTextSharp", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
@@ -707,5 +707,39 @@ Public Class P3Tests
             Next
             Assert.Empty(m.Textos)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerfirmavbMuestraLasFirmasYLasPasaAExcelYAPdf()
+        Dim ayer = Date.Today.AddDays(-1)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, cliente, SUBCLIENTE, IDTRABAJADOR, TRABAJADOR, CATEGORIA, HORAENTRADA2, OKENTRADA, HORASALIDA2, OKSALIDA, HORAS2, SALON, PARTEOK, iddpto) VALUES (93900, '1', '1', 'DIARIO DE CONTRATO', @ayer, 9390, 'HOTEL FIRMAS P3', 'TERRAZA', 9390, 'CARMEN FIRMAS P3', 'CAMARERA', '08:00', 'S', '16:00', 'N', 8, 'SALON AZUL', 'N', 1)", "@ayer", ayer)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (IDPEDIDO, tipo, HORAREAL, PROCEDENCIA) VALUES ('93900', 'Entrada   ', @h, 'APP')", "@h", ayer.AddHours(8).AddMinutes(5))
+        Dim carpeta = Path.Combine(Compartida, "controlhoras")
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Directory.CreateDirectory(carpeta)
+        Dim desde = Date.Now.AddSeconds(-1)
+        Using f As New verfirmavb, m As New Mensajes, c As New Carpetas
+            f.Show()
+            f.ComboBox1VERF.SelectedItem = "ETT"
+            f.ComboBox5VERF.SelectedItem = "Madrid"
+            f.DateTimePicker1VERF.Value = ayer
+            f.DateTimePicker2VERF.Value = ayer
+            f.TextBox11VERF.Text = "9390"
+            f.Button4VERF.PerformClick()
+            Dim fila = f.DataGridView1VERF.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal({"CARMEN FIRMAS P3", "Control realizado", "Sin realizar"}, {fila.Cells("trabajador").Value, fila.Cells("OKENTRADA").Value, fila.Cells("OKSALIDA").Value})
+            f.Button2.PerformClick()
+            f.FolderBrowserDialog1lc.SelectedPath = carpeta
+            ' The PDF is written, then Process.Start finds no program to show it.
+            Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() f.Button5VERF.PerformClick())
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Contains(LibroMostrado(desde).Split({vbCrLf}, StringSplitOptions.None), Function(l) l.Contains("CARMEN FIRMAS P3") AndAlso l.Contains("Sin realizar"))
+        Dim pdf = Directory.GetFiles(carpeta, "PRIVAVIA Control de horas *.pdf").Single()
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Assert.Contains("CARMEN FIRMAS P3", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+        lector.Close()
+        Assert.Equal("I", Entorno.Ejecutar("PRIVAVIA", "SELECT CONTROLFIRMAS FROM RESTAURACION WHERE Id = 93900").Rows(0)(0))
     End Sub
 End Class
