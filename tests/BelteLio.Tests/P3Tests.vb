@@ -742,4 +742,40 @@ Public Class P3Tests
         lector.Close()
         Assert.Equal("I", Entorno.Ejecutar("PRIVAVIA", "SELECT CONTROLFIRMAS FROM RESTAURACION WHERE Id = 93900").Rows(0)(0))
     End Sub
+
+    <Fact>
+    Public Sub VerfirmasconimagenMuestraLasFirmasYSacaElPdfDelCliente()
+        Dim ayer = Date.Today.AddDays(-1)
+        Dim firma As Byte()
+        Using b As New Drawing.Bitmap(20, 10), ms As New MemoryStream
+            b.Save(ms, Drawing.Imaging.ImageFormat.Png)
+            firma = ms.ToArray()
+        End Using
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, cliente, SUBCLIENTE, IDTRABAJADOR, TRABAJADOR, CATEGORIA, HORAENTRADA2, OKENTRADA, HORASALIDA2, OKSALIDA, HORAS2) VALUES (93910, '1', '1', 'DIARIO DE CONTRATO', @ayer, 9391, 'HOTEL IMAGEN P3', 'SALA', 9391, 'TERESA IMAGEN P3', 'CAMARERA', '08:00', 'S', '16:00', 'S', 8)", "@ayer", ayer)
+        For Each t In {Tuple.Create("Entrada", 8), Tuple.Create("Salida", 16)}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (idfirma, IDPEDIDO, tipo, FECHA, HORAREAL, PROCEDENCIA, FIRMA) VALUES (@id, '93910', @t, @f, @f, 'APP', @firma)", "@id", "9391" & t.Item2, "@t", t.Item1, "@f", ayer.AddHours(t.Item2), "@firma", firma)
+        Next
+        Dim carpeta = Path.Combine(Compartida, "conimagen")
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Directory.CreateDirectory(carpeta)
+        Using f As New verfirmasconimagen, m As New Mensajes, c As New Carpetas
+            f.Show()
+            f.DateTimePicker1VFCI.Value = ayer
+            f.DateTimePicker2VFCI.Value = ayer
+            f.TextBox11VFCI.Text = "9391"
+            f.Button4VFCI.PerformClick()
+            Dim fila = f.DataGridView1VFCI.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal("TERESA IMAGEN P3", fila.Cells("trabajador").Value)
+            Assert.IsType(Of DataGridViewImageColumn)(f.DataGridView1VFCI.Columns("FIRMA"))
+            Assert.Equal(firma, fila.Cells("FIRMASAL").Value)
+            f.FolderBrowserDialog1.SelectedPath = carpeta
+            f.Button5VFCI.PerformClick()
+            Assert.Equal({"PDF creado con éxito"}, m.Textos.ToArray())
+        End Using
+        Dim pdf = Directory.GetFiles(carpeta, "*Control de horas de HOTEL IMAGEN P3*.pdf").Single()
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Assert.Contains("TERESA IMAGEN P3", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+        lector.Close()
+    End Sub
 End Class
