@@ -1180,7 +1180,7 @@ CREATE TABLE [dbo].[RESTAURACION] (
     [HORASALIDA] nvarchar(255) NULL,
     [HORASALIDA2] nvarchar(255) NULL,
     [HORASALIDAREAL] nvarchar(255) NULL,
-    [HORASCONTRATO] decimal(18,4) NULL,
+    [HORASCONTRATO] nvarchar(255) NULL,
     [HORASCONTRATO2] decimal(18,4) NULL,
     [HORASDIA2] nvarchar(255) NULL,
     [Id] int NULL,
