@@ -408,8 +408,8 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9371', '1', '1', 'ROSA DOCUMENTOS P3')")
         Dim pdf = Text.Encoding.ASCII.GetBytes("%PDF-1.4 P3")
         Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, doentidad, dofecha, dodescripcion, dotipodoc, donombrefichero, doimagen) VALUES ('1', '00009371', @f, 'NOMINA', 'NOM', 'DOC9371.PDF', @i)", "@f", Date.Today, "@i", pdf)
-        AsignacionVariables.NOMBREACCESO = "P3"
-        Dim salida = Path.Combine(Compartida, "datos", "fotos", "TUFICHEROP3.PDF")
+        ' The viewer names its copy after the signed-in user.
+        Dim salida = Path.Combine(Compartida, "datos", "fotos", "TUFICHERO" & AsignacionVariables.NOMBREACCESO & ".PDF")
         If File.Exists(salida) Then File.Delete(salida)
         Using f As New VerDocumentosNet4, m As New Mensajes
             f.Show()
@@ -457,9 +457,9 @@ Public Class P3Tests
     <Fact>
     Public Sub VerPendienteFirmaListaLosContratosAvisadosSinFirmar()
         Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) SELECT '1', 'ETT' WHERE NOT EXISTS (SELECT * FROM empres WHERE epempresa = '1')")
-        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9381, 'AYUDANTE P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) SELECT 9381, 'AYUDANTE P3' WHERE NOT EXISTS (SELECT * FROM catego WHERE cacodigo = 9381)")
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9381, 'HOTEL FIRMA P3', 'N')")
-        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9381', 1, 'SALA FIRMA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) SELECT 1, '1', '9381', 1, 'SALA FIRMA P3' WHERE NOT EXISTS (SELECT * FROM cencli WHERE cclcodigo = '9381')")
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9381', '1', '1', 'MARTA FIRMA P3')")
         Entorno.Ejecutar("no3001", "INSERT INTO produc (prempresa, productor, prnombrecompleto, praceptafirmadigital, prtelefmovil) VALUES ('1', '9381', 'MARTA FIRMA P3', 'S', '600009381')")
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, ctcatesalario, cttrabajador, ctfechaini, ctestado) VALUES ('93817', '1', '1', 9381, '1', '9381', '9381', '9381', @hoy, 'A')", "@hoy", Date.Today)
@@ -777,5 +777,43 @@ Public Class P3Tests
         Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
         Assert.Contains("TERESA IMAGEN P3", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
         lector.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2ListaElMesElegidoYGuardaUnDia()
+        ' The contract (a request row) of March 2025 and one day of it: the year list of the screen ends at 2025.
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9392, 'AYUDANTE DIAS P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO) VALUES (93920, '9392', 93920, 'EVENTUAL', 9392, 'HOTEL DIAS P3', '1', 'SALA DIAS P3', 9392, 'AYUDANTE DIAS P3', 'PABLO DIAS P3', 9392, '1', '1', '2025-03-01', '2025-03-31', '08:00', '12:00', 4, '40', 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas) VALUES (93921, '9392', 93920, 'DIARIO DE CONTRATO', 9392, 'HOTEL DIAS P3', 'PABLO DIAS P3', 9392, '1', '1', '2025-03-03', '2025-03-03', '08:00', '12:00', 4)")
+        ' What the caller of the contract screen sets (the names DatosContrato2 reads).
+        AsignacionVariables.NEXO = "9392"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9392"
+        AsignacionVariables.ResTrabajador = "PABLO DIAS P3"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9392"
+        AsignacionVariables.CAT = "9392"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            Clic(f.PictureBox8DC)
+            Assert.Empty(m.Textos)
+            Assert.Equal(93921, f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single().Cells("id").Value)
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 10)
+            f.MaskedTextBox1DC.Text = "08:00"
+            f.MaskedTextBox2DC.Text = "12:00"
+            f.TextBox2DC.Text = "4"
+            f.TextBox3DC.Text = "SALON DIAS P3"
+            Clic(f.PictureBox3DC)
+            Assert.Empty(m.Textos)
+            Assert.Equal(2, f.DataGridView1DC.Rows.Count)
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio, horas, SALON, cliente, CATEGORIA, IDTRABAJADOR FROM RESTAURACION WHERE NEXO = '9392' AND TIPOCONTRATO = 'DIARIO DE CONTRATO' AND Id <> 93921")
+        Assert.Equal(New Date(2025, 3, 10), CDate(d.Rows(0)("fechainicio")))
+        Assert.Equal({"4", "SALON DIAS P3", "HOTEL DIAS P3", "AYUDANTE DIAS P3", "9392"}, {CDec(d.Rows(0)("horas")).ToString("0"), CStr(d.Rows(0)("SALON")), CStr(d.Rows(0)("cliente")), CStr(d.Rows(0)("CATEGORIA")), CStr(d.Rows(0)("IDTRABAJADOR"))})
     End Sub
 End Class
