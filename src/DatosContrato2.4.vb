@@ -48,6 +48,7 @@ Partial Public Class DatosContrato2
 
             For Each fila As DataGridViewRow In DataGridView1DC.SelectedRows
                 Dim id As String = Trim(fila.Cells("id").Value)
+                dt5.Clear()
                 ' lApETICION is a form field. It only holds the parent of the row being processed.
                 lApETICION = Trim(fila.Cells("idpadre").Value)
                 Dim fechainicio As String = Trim(fila.Cells("fechainicio").Value)
@@ -65,9 +66,7 @@ Partial Public Class DatosContrato2
                         cnn1.Parameters.AddWithValue("@id", id)
                         Dim aa1 As New SqlDataAdapter(cnn1)
                         Try
-                            ' Fill appends to dt5, which is not cleared in this handler. Rows(0)
-                            ' is therefore always the first row ever loaded into it, not
-                            ' necessarily this row's record.
+                            ' dt5 is emptied for each row, so Rows(0) is this row's record.
                             aa1.Fill(dt5)
                             Dim validado As String = Convert.ToString(dt5.Rows(0).Item("CONTROLPARTE"))
                             Dim fechanom As String = Convert.ToString(dt5.Rows(0).Item("FECHAINICIO"))
@@ -163,7 +162,7 @@ Partial Public Class DatosContrato2
                 End Try
 
                 ' Assignment cleanup depends on dt5 having a row, which the verified and
-                ' reconciled checks fill. The values used are those of the first row in dt5.
+                ' reconciled checks fill with this row's record.
                 If dt5.Rows.Count > 0 Then
                     Dim contraser As String = Convert.ToString(dt5.Rows(0).Item("CONTRASERV"))
                     Dim cliente As String = Convert.ToString(dt5.Rows(0).Item("IDCLIENTE"))
