@@ -816,4 +816,41 @@ Public Class P3Tests
         Assert.Equal(New Date(2025, 3, 10), CDate(d.Rows(0)("fechainicio")))
         Assert.Equal({"4", "SALON DIAS P3", "HOTEL DIAS P3", "AYUDANTE DIAS P3", "9392"}, {CDec(d.Rows(0)("horas")).ToString("0"), CStr(d.Rows(0)("SALON")), CStr(d.Rows(0)("cliente")), CStr(d.Rows(0)("CATEGORIA")), CStr(d.Rows(0)("IDTRABAJADOR"))})
     End Sub
+
+    <Fact>
+    Public Sub DatosContrato2AnulaElDiaElegidoPeroNoUnoVerificado()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas) VALUES (93930, '9393', 93930, 'EVENTUAL', 9393, 'HOTEL ANULA P3', 'ROCIO ANULA P3', 9393, '1', '1', '2025-03-01', '2025-03-31', 4)")
+        For Each d In {Tuple.Create(93931, 4, "0"), Tuple.Create(93932, 5, "2")}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, CONTROLPARTE) VALUES (@id, '9393', 93930, 'DIARIO DE CONTRATO', 9393, 'HOTEL ANULA P3', 'ROCIO ANULA P3', 9393, '1', '1', @dia, @dia, 4, @v)", "@id", d.Item1, "@dia", New Date(2025, 3, d.Item2), "@v", d.Item3)
+        Next
+        AsignacionVariables.NEXO = "9393"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9393"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        ' A user below level 5, whose cancellations are checked against the verified days.
+        Dim acceso = AsignacionVariables.VarAcceso
+        AsignacionVariables.VarAcceso = "1"
+        Try
+            Using f As New DatosContrato2, m As New Mensajes
+                f.Show()
+                f.ComboBox5DC.SelectedItem = "2025"
+                f.ComboBox7DC.SelectedItem = "MARZO"
+                m.Respuesta = DialogResult.Yes
+                For Each id In {93931, 93932}
+                    Clic(f.PictureBox8DC)
+                    f.DataGridView1DC.ClearSelection()
+                    f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id").Value) = id).Selected = True
+                    Clic(f.PictureBox2DC)
+                Next
+                Assert.Equal({"Se va eliminar 1 Peticiones", "Se va eliminar 1 Peticiones", "la pertición del día 05/03/2025 0:00:00 no se puede eliminar porque esta verificada"}, m.Textos.ToArray())
+            End Using
+        Finally
+            AsignacionVariables.VarAcceso = acceso
+        End Try
+        Dim estados = Entorno.Ejecutar("PRIVAVIA", "SELECT estado FROM RESTAURACION WHERE Id IN (93931, 93932) ORDER BY Id")
+        Assert.Equal({"C", ""}, estados.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(0))).ToArray())
+    End Sub
 End Class
