@@ -853,4 +853,36 @@ Public Class P3Tests
         Dim estados = Entorno.Ejecutar("PRIVAVIA", "SELECT estado FROM RESTAURACION WHERE Id IN (93931, 93932) ORDER BY Id")
         Assert.Equal({"C", ""}, estados.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(0))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DatosContrato2PoneLaUbicacionALosDiasElegidos()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas) VALUES (93940, '9394', 93940, 'EVENTUAL', 9394, 'HOTEL UBICA P3', 'ALBA UBICA P3', 9394, '1', '1', '2025-03-01', '2025-03-31', 4)")
+        For Each d In {93941, 93942}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, SALON) VALUES (@id, '9394', 93940, 'DIARIO DE CONTRATO', 9394, 'HOTEL UBICA P3', 'ALBA UBICA P3', 9394, '1', '1', @dia, @dia, 4, 'VIEJO')", "@id", d, "@dia", New Date(2025, 3, d - 93935))
+        Next
+        AsignacionVariables.NEXO = "9394"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9394"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            Clic(f.PictureBox8DC)
+            f.DataGridView1DC.ClearSelection()
+            f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id").Value) = 93942).Selected = True
+            f.TextBox3DC.Text = "TERRAZA P3"
+            f.TextBox1DC.Text = "GRUPO P3"
+            f.TextBoxpDC.Text = "7"
+            f.TextBoxOBINTDC.Text = "Nota P3"
+            Clic(f.PictureBox6DC)
+            Assert.Equal({"1 Presencias cambiadas"}, m.Textos.ToArray())
+            Assert.Equal("TERRAZA P3", f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id").Value) = 93942).Cells("salon").Value)
+        End Using
+        Dim d2 = Entorno.Ejecutar("PRIVAVIA", "SELECT Id, SALON, GRUPO, PROYECTO, observaciones FROM RESTAURACION WHERE Id IN (93941, 93942) ORDER BY Id")
+        Assert.Equal({"93941 VIEJO", "93942 TERRAZA P3 GRUPO P3 7 Nota P3"}, d2.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(v) Convert.ToString(v)).Where(Function(v) v <> ""))).ToArray())
+    End Sub
 End Class
