@@ -885,4 +885,50 @@ Public Class P3Tests
         Dim d2 = Entorno.Ejecutar("PRIVAVIA", "SELECT Id, SALON, GRUPO, PROYECTO, observaciones FROM RESTAURACION WHERE Id IN (93941, 93942) ORDER BY Id")
         Assert.Equal({"93941 VIEJO", "93942 TERRAZA P3 GRUPO P3 7 Nota P3"}, d2.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(v) Convert.ToString(v)).Where(Function(v) v <> ""))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DatosContrato2GuardaUnDiaEnOtroClienteConSuAsignacion()
+        ' An OUTSOURCING contract (company 3) with its CSE line, and another client of the same centre with a contracting line.
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9395, 'LIMPIADOR OTRO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('3', '1', 9396, 'HOTEL OTRO P3', 'N')")
+        For Each c In {Tuple.Create(2, "BAR OTRO P3"), Tuple.Create(3, "SALA OTRA P3")}
+            Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (3, '1', '9396', @c, @n)", "@c", c.Item1, "@n", c.Item2)
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO servlineas (sliempresa, slicentro, sliservcontra, slilinea, slicliente, slicencli, sliobservaciones, slifechaini) VALUES ('3', '1', 'SRV9396', 1, '9396', '2', 'LIMPIEZA P3', '2025-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcentrocontrato, cxcontrato, cxtipoxcontra, cxtrabajador, cxtipsal, cxcatesalario, cxhorasdia) VALUES (3, '1', '93957', 'cse', '9395', 'H', '9395', 4)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, HORASCONTRATO, IDDPTO) VALUES (93950, '9395', 93950, 'EVENTUAL', 93957, 9395, 'HOTEL BASE P3', '1', 'SALA BASE P3', 9395, 'LIMPIADOR OTRO P3', 'IRENE OTRO P3', 9395, '3', '1', '2025-03-01', '2025-03-31', 4, '20', 1)")
+        AsignacionVariables.NEXO = "9395"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9395"
+        AsignacionVariables.ResTrabajador = "IRENE OTRO P3"
+        AsignacionVariables.valorEmpresa = "3"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9395"
+        AsignacionVariables.CAT = "9395"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 12)
+            Clic(f.PictureBox7DC)
+            f.TextBox11DC.Text = "9396"
+            Tecla(f.TextBox11DC, ChrW(13))
+            Assert.Equal("HOTEL OTRO P3", f.TextBox8DC.Text)
+            f.ListBox3DC.SelectedValue = 9396
+            Clic(f.ListBox3DC)
+            ' The user picks the second sub-client (Mono's list raises no SelectedValueChanged when it binds the first).
+            f.ComboBox3DC.SelectedValue = 3
+            Assert.Equal("LIMPIEZA P3", f.ComboBox1DC.Text)
+            f.MaskedTextBox1DC.Text = "09:00"
+            f.MaskedTextBox2DC.Text = "13:00"
+            f.TextBox2DC.Text = "4"
+            Clic(f.PictureBox1DC)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT IDCLIENTE, IDSUBCLIENTE, CLIENTE, contraserv, contrato, estado FROM RESTAURACION WHERE NEXO = 9395 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
+        Assert.Equal({"9396", "3", "HOTEL OTRO P3", "SRV9396", "93957", "L"}, d.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
+        Assert.Equal(1, Entorno.Ejecutar("no3001", "SELECT * FROM contraxref WHERE cxcontrato = '93957' AND cxtipoxcontra = 'CSE' AND cxcliente = '9396' AND cxcodigoxcontra = 'SRV9396' AND cxcausabaja = '1'").Rows.Count)
+    End Sub
 End Class
