@@ -397,11 +397,17 @@ Public Class P3Tests
         Next
     End Sub
 
-    ''' <summary>A click on a grid cell (the grid's CellClick), with that cell made current first.</summary>
-    Private Shared Sub ClicCelda(g As DataGridView, fila As Integer, columna As Integer)
+    ''' <summary>A click on a grid cell (the grid's CellClick, or CellContentClick), with that cell made current first.</summary>
+    Private Shared Sub ClicCelda(g As DataGridView, fila As Integer, columna As Integer, Optional evento As String = "OnCellClick")
         g.CurrentCell = g.Rows(fila).Cells(columna)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(columna, fila)})
+        GetType(DataGridView).GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(columna, fila)})
     End Sub
+
+    ''' <summary>The mobile number the phone screen (opened by a list's cell click) shows; the screen is closed.</summary>
+    Private Shared Function TelefonoMostrado() As String
+        TelefonoMostrado = BelteLio.My.MyProject.Forms.Telefono.TextBox1.Text
+        BelteLio.My.MyProject.Forms.Telefono = Nothing
+    End Function
 
     <Fact>
     Public Sub VerDocumentosNet4BuscaLosDocumentosYSacaElElegido()
@@ -473,6 +479,8 @@ Public Class P3Tests
             f.Button6.PerformClick()
             Dim fila = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ctcontrato").Value) = "93817")
             Assert.Equal({"ETT", "Madrid", "MARTA FIRMA P3", "Contrato", "Avisado para firmar"}, {fila.Cells("Empresa").Value, fila.Cells("Centro").Value, fila.Cells("prnombrecompleto").Value, fila.Cells("tipogrid").Value, fila.Cells("estadofd").Value})
+            ClicCelda(f.DataGridView1, fila.Index, 4)
+            Assert.Equal("600009381", TelefonoMostrado())
             ' The name search lists the contracts with no worker's signature yet.
             f.TextBox1.Text = "MARTA FIRMA"
             Assert.Equal("93817", CStr(f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single().Cells("ctcontrato").Value))
@@ -568,7 +576,7 @@ Public Class P3Tests
 
     ''' <summary>A contract of company 1, centre 1 whose latest signature action is accion, for PendienteDeFIrma.</summary>
     Private Shared Sub ContratoConFirma(contrato As String, trabajador As String, nombre As String, accion As String)
-        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, '600000000')", "@t", trabajador, "@n", nombre)
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, @m)", "@t", trabajador, "@n", nombre, "@m", "60000" & trabajador)
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini, ctestado) VALUES (@c, '1', '1', 9381, '1', '9381', @t, @hoy, 'A')", "@c", contrato, "@t", trabajador, "@hoy", Date.Today)
         Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', @c, 0, 'EEATR', @f, '1')", "@c", CInt(contrato), "@f", Date.Now.AddHours(-2))
         If accion <> "EEATR" Then Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', @c, 0, @a, @f, '1')", "@c", CInt(contrato), "@a", accion, "@f", Date.Now.AddHours(-1))
@@ -591,6 +599,8 @@ Public Class P3Tests
             Dim filas = f.DataGridVerfir.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("cttrabajador").Value) Like "938[23]").ToList()
             Assert.Equal("93827", CStr(filas.Single().Cells("ctcontrato").Value))
             Assert.Equal({"Contrato", "Visto por el trabajador"}, {filas(0).Cells("tipogrid").Value, filas(0).Cells("estadofd").Value})
+            ClicCelda(f.DataGridVerfir, filas(0).Index, 5, "OnCellContentClick")
+            Assert.Equal("600009382", TelefonoMostrado())
             Clic(f.PictureBox1vfc)
             Assert.Empty(m.Textos)
         End Using
@@ -602,7 +612,7 @@ Public Class P3Tests
 
     <Fact>
     Public Sub PendienteDeFirmaOtrosListaLosDocumentosAvisados()
-        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, traceptafirmadigital) VALUES ('9384', '1', '1', 'INES OTROS P3', 'S')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, traceptafirmadigital, trtelefmovil) VALUES ('9384', '1', '1', 'INES OTROS P3', 'S', '600009384')")
         Entorno.Ejecutar("ttidoc001", "INSERT INTO tipodocumentos (tdcodigo, tddescripcion) VALUES ('P3D', 'AVISO P3')")
         Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, docentro, dotipoentidad, doentidad, dotipodoc, docontador, dofecha, donombrefichero, dodescripcion) VALUES ('1', '1', 1, '9384', 'P3D', '5', @hoy, 'AVISO9384.pdf', 'Aviso de P3')", "@hoy", Date.Today)
         Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdempanex, rdsucanex, rdaccion, rdtipodoc, rdtipoentidad, rdentidad, rdnumdoc, rdcontador, rdcontrato, rdempresa, rdcentro, rdiddoc) VALUES ('1', '1', 1000, 'P3D', '1', '9384', '5', '5', 0, '1', '1', 'D9384')")
@@ -614,6 +624,8 @@ Public Class P3Tests
             Clic(f.PictureBox1vp)
             Dim fila = f.DataGridVerfir.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("doentidad").Value) = "9384")
             Assert.Equal({"INES OTROS P3", "AVISO P3", "Avisado para firmar"}, {fila.Cells("nombre").Value, fila.Cells("tddescripcion").Value, fila.Cells("estado").Value})
+            ClicCelda(f.DataGridVerfir, fila.Index, 5, "OnCellContentClick")
+            Assert.Equal("600009384", TelefonoMostrado())
             Assert.Empty(m.Textos)
         End Using
     End Sub
@@ -623,7 +635,7 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9385, 'LIMPIEZA P3')")
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9385, 'HOTEL PRL P3', 'N')")
         For Each t In {Tuple.Create("9385", "PEDRO SIN FIRMAR P3", CObj(DBNull.Value)), Tuple.Create("9386", "LUIS FIRMADO P3", CObj(Date.Today))}
-            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, '600000000')", "@t", t.Item1, "@n", t.Item2)
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, @m)", "@t", t.Item1, "@n", t.Item2, "@m", "60000" & t.Item1)
             Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini) VALUES (@c, '1', '1', 9385, '1', '9385', @t, @ini)", "@c", t.Item1 & "7", "@t", t.Item1, "@ini", Date.Today.AddDays(-10))
             Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdtipodoc, rdcontrato, rdempresa, rdcentro, rdfechaestado) VALUES ('N4FR', @c, '1', '1', @f)", "@c", CInt(t.Item1 & "7"), "@f", t.Item3)
         Next
@@ -633,6 +645,8 @@ Public Class P3Tests
             f.TextBox11VPETT.Text = "9385"
             Clic(f.PictureBox1vp)
             Assert.Equal({"9385 PEDRO SIN FIRMAR P3 N", "9386 LUIS FIRMADO P3 F"}, f.DataGridVerfirprl.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells("trtrabajador").Value} {r.Cells("trnombrecompleto").Value} {r.Cells("firmado").Value}").ToArray())
+            ClicCelda(f.DataGridVerfirprl, 1, 7)
+            Assert.Equal("600009386", TelefonoMostrado())
             f.CheckBox2vf.Checked = False
             Clic(f.PictureBox1vp)
             Assert.Equal("9385", CStr(f.DataGridVerfirprl.Rows.Cast(Of DataGridViewRow).Single().Cells("trtrabajador").Value))
