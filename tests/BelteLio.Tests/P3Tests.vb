@@ -945,4 +945,34 @@ Public Class P3Tests
         Assert.Equal({"9396", "3", "HOTEL OTRO P3", "SRV9396", "93957", "L"}, d.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
         Assert.Equal(1, Entorno.Ejecutar("no3001", "SELECT * FROM contraxref WHERE cxcontrato = '93957' AND cxtipoxcontra = 'CSE' AND cxcliente = '9396' AND cxcodigoxcontra = 'SRV9396' AND cxcausabaja = '1'").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub DatosContrato2RellenaLosDiasDelContratoSalvoLosQueSeRechazan()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, HORASCONTRATO, IDDPTO) VALUES (93970, '9397', 93970, 'EVENTUAL', 9397, 'HOTEL RELLENA P3', 9397, 'COCINERA P3', 'MAR RELLENA P3', 9397, '1', '1', '2025-04-01', '2025-04-03', 4, '12', 1)")
+        ' The same worker already works the second day somewhere else.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas) VALUES (93975, '9398', 93975, 'DIARIO DE CONTRATO', 'OTRO HOTEL P3', 'MAR RELLENA P3', 9397, '1', '1', '2025-04-02', '2025-04-02', 3)")
+        AsignacionVariables.NEXO = "9397"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9397"
+        AsignacionVariables.ResTrabajador = "MAR RELLENA P3"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9397"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/04/2025"
+        AsignacionVariables.Resfechafin = "03/04/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "ABRIL"
+            f.MaskedTextBox1DC.Text = "08:00"
+            f.MaskedTextBox2DC.Text = "12:00"
+            f.TextBox2DC.Text = "4"
+            m.Respuesta = DialogResult.No
+            Clic(f.PictureBox5DC)
+            Assert.StartsWith("EL TRABAJADOR MAR RELLENA P3 YA TIENE UNA PETICION ASIGNADA EL DIA ", m.Textos.Single())
+            Assert.Equal(2, f.DataGridView1DC.Rows.Count)
+        End Using
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9397 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
+        Assert.Equal({New Date(2025, 4, 1), New Date(2025, 4, 3)}, dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+    End Sub
 End Class
