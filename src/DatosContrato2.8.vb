@@ -18,7 +18,7 @@ Partial Public Class DatosContrato2
         ' Day 0 of the following month is the last day of the picked month, e.g. February 2024
         ' gives 29/02/2024. December rolls over into the next year correctly.
         Dim ultimo As Date = DateSerial(Year(DateTimePicker1DC.Value), Month(DateTimePicker1DC.Value) + 1, 0)
-        Dim ultimocontrato As Date = DateSerial(Year(fechs2), Month(fechs2) + 1, Mid(fechs2, 1, 2))
+        Dim ultimocontrato As Date = DateSerial(Year(fechs2), Month(fechs2), Mid(fechs2, 1, 2))
 
         If ultimocontrato < ultimo Then
             ultimo = ultimocontrato
