@@ -975,4 +975,34 @@ Public Class P3Tests
         Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9397 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
         Assert.Equal({New Date(2025, 4, 1), New Date(2025, 4, 3)}, dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DatosContrato2RellenaElMesDeUnFinDeObraSoloHastaSuFin()
+        ' A contract for a piece of work that ends on 5 June 2025.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, HORASCONTRATO, IDDPTO) VALUES (93980, '9399', 93980, 'FIN DE OBRA', 9398, 'HOTEL OBRA P3', 9398, 'PINTOR P3', 'LEO OBRA P3', 9398, '1', '1', '2025-06-01', '2025-06-05', 8, '40', 1)")
+        AsignacionVariables.NEXO = "9399"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9398"
+        AsignacionVariables.ResTrabajador = "LEO OBRA P3"
+        AsignacionVariables.ResTipoContrato = "FIN DE OBRA"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9398"
+        AsignacionVariables.HorasDia = 8
+        AsignacionVariables.Resfechaini = "01/06/2025"
+        AsignacionVariables.Resfechafin = "05/06/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            Assert.True(f.PictureBox4DC.Visible)
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "JUNIO"
+            f.DateTimePicker1DC.Value = New Date(2025, 6, 1)
+            f.MaskedTextBox1DC.Text = "08:00"
+            f.MaskedTextBox2DC.Text = "16:00"
+            f.TextBox2DC.Text = "8"
+            Clic(f.PictureBox4DC)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9399 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
+        Assert.Equal(Enumerable.Range(1, 5).Select(Function(d) New Date(2025, 6, d)).ToArray(), dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+    End Sub
 End Class
