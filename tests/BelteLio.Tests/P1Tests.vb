@@ -110,8 +110,9 @@ Public Class P1Tests
     <Fact>
     Public Sub VerPeticionesETTListaLasPeticionesDelCentroYSoloConCanceladasLasCanceladas()
         Dim dia = New Date(2031, 4, 9)
+        ' The open request has no worker yet: it is listed all the same.
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, IDCLIENTE, CLIENTE, ESTADO, IDDPTO, TRABAJADOR, TIPOCONTRATO, FECHAFIN, CONFIRMADO, RESUELTA, MODIFICADA, CONTABILIZADA) VALUES " &
-                         "(9401, 9401, 9401, '1', '1', @d, 9401, 'ABIERTA P1', NULL, '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), (9402, 9402, 9402, '1', '1', @d, 9401, 'CANCELADA P1', 'C', '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), " &
+                         "(9401, 9401, 9401, '1', '1', @d, 9401, 'ABIERTA P1', NULL, '1', NULL, 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), (9402, 9402, 9402, '1', '1', @d, 9401, 'CANCELADA P1', 'C', '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N'), " &
                          "(9403, 9403, 9403, '1', '19', @d, 9401, 'OTRO CENTRO P1', NULL, '1', 'GARCIA P1', 'EVENTUAL', @d, 'N', 'N', 'N', 'N')", "@d", dia)
         Using m As New Mensajes
             Dim f = Abrir(Of VerPeticionesETT)("ToolStripMenuItem1")
@@ -162,8 +163,8 @@ Public Class P1Tests
 
     Private Shared clienteAsignado As Boolean
 
-    ''' <summary>Opens PeticionesCliente from its menu item for the user with client 9601 assigned to it (DETALLEEMPLEADOS), its centre, category and department.</summary>
-    Private Shared Function AbrirPeticionesCliente() As PeticionesCliente
+    ''' <summary>Assigns the user client 9601 (DETALLEEMPLEADOS), with its centre, category and department.</summary>
+    Private Shared Sub AsignarCliente()
         If Not clienteAsignado Then
             clienteAsignado = True
             ' A first request too: the new one takes MAX(IDPETCLI) + 1.
@@ -175,6 +176,11 @@ Public Class P1Tests
                 INSERT INTO catego (cacodigo, canombre) VALUES (9602, 'CAMARERO P1');
                 INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('9602', '1', '9601', '1', '901')")
         End If
+    End Sub
+
+    ''' <summary>Opens PeticionesCliente from its menu item for the user with client 9601 assigned to it.</summary>
+    Private Shared Function AbrirPeticionesCliente() As PeticionesCliente
+        AsignarCliente()
         Dim f = Abrir(Of PeticionesCliente)("VerPeticionesToolStripMenuItem1")
         ' Another part may have assigned the user a client too: the company and centre go with the chosen one.
         If CInt(f.ComboBox1NPC.SelectedValue) <> 9601 Then
@@ -193,7 +199,7 @@ Public Class P1Tests
                 f.MaskedTextBox1NPC.Text = "0900" : f.MaskedTextBox2NPC.Text = "1700" : f.TextBox2NPC.Text = "8"
                 f.CantidadNPC.Text = "2" : f.TextBox1NPC.Text = "BARRA P1"
                 Pulsar(f.PictureBox2NPC)
-                Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT IDPETCLI, PCHORAS, PCCANTIDAD, PCIDSUBCLIENTE, PCCATEGORIA, PCTIPOCAT, PCUBICACION, PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601'")
+                Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT IDPETCLI, PCHORAS, PCCANTIDAD, PCIDSUBCLIENTE, PCCATEGORIA, PCTIPOCAT, PCUBICACION, PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601' AND PCUBICACION = 'BARRA P1'")
                 Assert.Equal(1, filas.Rows.Count)
                 Dim fila = filas.Rows(0)
                 Assert.Equal({"8", "2", "1", "CAMARERO P1", "1", "BARRA P1", "N"}, {CDec(fila("PCHORAS")).ToString("0"), CStr(fila("PCCANTIDAD")), CStr(fila("PCIDSUBCLIENTE")), CStr(fila("PCCATEGORIA")), CStr(fila("PCTIPOCAT")), CStr(fila("PCUBICACION")), CStr(fila("PCVALIDADO"))})
@@ -202,7 +208,7 @@ Public Class P1Tests
                 f.DataGridViewPC.ClearSelection()
                 pendiente.Selected = True
                 Pulsar(f.PictureBox4NPC)
-                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601'").Rows(0)(0))
+                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601' AND PCUBICACION = 'BARRA P1'").Rows(0)(0))
                 Assert.Contains("Peticiones solicitadas con exito", m.Textos)
                 Assert.Contains(f.DataGridsolicitados.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
             Finally
@@ -428,5 +434,428 @@ Public Class P1Tests
                 f.Close()
             End Try
         End Using
+    End Sub
+    <Fact>
+    Public Sub ImortarPedidoCreaUnDiarioPorUnidadDeCadaLineaDelPedidoDeExcel()
+        ' Mono reads the job's C:\Dallaren\pedido.xlsx as the relative path C:/Dallaren/pedido.xlsx.
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-pedido-" & Entorno.Puerto)
+        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "C:", "Dallaren"))
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "C:", "Dallaren", "pedido.xlsx"), "#DATOS" & vbCrLf &
+            "FECHA;;FACTURAR;FUNCIONES;CANTIDAD;ENTRADA;HORAS;;SERVICIO;DIMENSION;SALON;EVENTO" & vbCrLf &
+            "2031-09-03;;FACT P1;CAMARERO;2;900;8;;COMIDA;100;SALON P1;BODA P1" & vbCrLf)
+        Dim antes = Environment.CurrentDirectory
+        Environment.CurrentDirectory = carpeta
+        Try
+            Using m As New Mensajes
+                ' Nothing in the program opens this screen: it is shown as a form of its own.
+                Dim f As New ImortarPedido
+                f.Show()
+                f.ComboBox6.SelectedItem = "Restauracion"
+                f.TextBox5.Text = "JEFE P1"
+                f.Button1.PerformClick()
+                Assert.Equal({"2 Peticiones importadas"}, m.Textos.ToArray())
+            End Using
+        Finally
+            Environment.CurrentDirectory = antes
+        End Try
+        Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHAINICIO, HORAENTRADA, HORASALIDA, CATEGORIA, IDCLIENTE, SALON, TIPOCONTRATO, departamento, horas FROM Restauracion WHERE pedidopor = 'JEFE P1'")
+        Assert.Equal(2, filas.Rows.Count)
+        Assert.All(filas.Rows.Cast(Of DataRow), Sub(r)
+                                                     Assert.Equal(New Date(2031, 9, 3), CDate(r(0)))
+                                                     Assert.Equal({"09:00", "17:00", "CAMARER@", "267", "COMIDA/SALON P1/BODA P1", "DIARIO", "Restauracion", "8"}, {CStr(r(1)), CStr(r(2)), CStr(r(3)), CStr(r(4)), CStr(r(5)), CStr(r(6)), CStr(r(7)), CDec(r(8)).ToString("0")})
+                                                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HacerPeticionesFDPideEnNet4UnaPeticionPorTurnoYAsignaAlTrabajador()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre, cacno, caocupa) VALUES (9961, 'COCINERO FD', '5120', 'OC1');
+            INSERT INTO datcatcon (dcccategoria, dccgrutar, dccriesgolab) VALUES (9961, '7', 'R1');
+            INSERT INTO riesgolab (ricodigo, ritexto) VALUES ('R1', 'CORTES');
+            INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro, ftcatesalario) VALUES ('9961', '2', '9961', '1', '1', 'S3');
+            INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trfijodiscontinuo) VALUES (9961, 99610, '1', 'N');
+            INSERT INTO peticion (ptcempresa, ptccentro, ptccodigo) VALUES (1, 1, 99600)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, IDTRABAJADOR, FECHAINICIO, HORAENTRADA2, HORASALIDA2, horas2, TIPOCONTRATO, SALON, GRUPO) VALUES " &
+                         "(9961, 9961, 9961, '1', '1', 9961, '2', 9961, 9961, @d, '08:00', '14:00', 6, 'EVENTUAL', 'COCINA', 'BANQUETE')", "@d", New Date(2022, 4, 2))
+        Using m As New Mensajes
+            Dim f = Abrir(Of HacerPeticionesFD)("PeticionesFDToolStripMenuItem")
+            Try
+                f.Button1.PerformClick()
+                Assert.Equal({"Fin"}, m.Textos.ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim peticion = Entorno.Ejecutar("no3001", "SELECT ptccodigo, ptccliente, ptccencli, ptcfuncion, ptctxtsupuesto, ptctxtriesgo, ptchordes1, ptchorhas1 FROM peticion WHERE ptccliente = '9961'")
+        Assert.Equal(1, peticion.Rows.Count)
+        Dim p = peticion.Rows(0)
+        Assert.Equal({"99601", "2", "02/04/2022 de 08:00 hasta 14:00", "COCINA / BANQUETE", "CORTES", "08.00", "14.00"}, {CStr(p(0)), CStr(p(2)), CStr(p(3)), CStr(p(4)), CStr(p(5)), CStr(p(6)), CStr(p(7))})
+        Assert.Equal("S", Entorno.Ejecutar("no3001", "SELECT trfijodiscontinuo FROM trabajador WHERE trtrabajador = 9961").Rows(0)(0))
+        Dim asignacion = Entorno.Ejecutar("no3001", "SELECT asgpeticion, asgcandidato, asgestado FROM asignaciones WHERE asgtrabajador = 9961").Rows(0)
+        Assert.Equal({"99601", "99610", "A"}, {CStr(asignacion(0)), CStr(asignacion(1)), CStr(asignacion(2))})
+    End Sub
+
+    <Fact>
+    Public Sub VerificarPeticionesListaLosDiariosDelClienteYLosDaTodosPorRecibidos()
+        Dim dia = New Date(2031, 10, 7)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 9971, '1', 'VERIFICA P1', 'N');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '9971', 2, '1', 'SALA P1', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, TRABAJADOR, IDTRABAJADOR, FECHAINICIO, FECHAFIN, HORAENTRADA2, HORASALIDA2, horas2, TIPOCONTRATO, departamento) VALUES " &
+                         "(9971, 9971, 9971, '1', '1', 9971, '2', 'VERIFICA P1', 'SALA P1', 'ROJO P1', 91, @d, @d, '09:00', '15:00', 6, 'DIARIO DE CONTRATO', 'Restauracion'), " &
+                         "(9972, 9972, 9972, '1', '1', 9971, '2', 'VERIFICA P1', 'SALA P1', 'AZUL P1', 92, @d, @d, '10:00', '16:00', 6, 'DIARIO DE CONTRATO', 'Restauracion'), " &
+                         "(9973, 9973, 9973, '1', '1', 9971, '2', 'VERIFICA P1', 'SALA P1', 'SIN CONTRATO P1', 93, @d, @d, '10:00', '16:00', 6, 'EVENTUAL', 'Restauracion')", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of VerificarPeticiones)("ControlPartesToolStripMenuItem")
+            Try
+                f.ComboBox5VPADM.SelectedItem = "Madrid"
+                f.DateTimePicker1VPADM.Value = dia : f.DateTimePicker2VPADM.Value = dia
+                f.Button3VPADM.PerformClick()
+                f.ComboBox4VPADM.SelectedValue = 9971
+                f.Button1VPADM.PerformClick()
+                Dim ids = f.DataGridView1VPADM.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).OrderBy(Function(i) i).ToArray()
+                Assert.Equal({9971, 9972}, ids)
+                f.ComboBox3VPADM.SelectedValue = 2
+                f.Button2VPADM.PerformClick()
+                Assert.Equal({"Todos recibidos"}, m.Textos.Skip(1).ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim recibidas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9971 AND PARTEPENDIENTE = 'N' ORDER BY ID")
+        Assert.Equal({9971, 9972}, recibidas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+    ''' <summary>The printer Mono lacks here: runs the document's pages on bitmaps, as a printer's driver does, counts them and ends the job.</summary>
+    Private Class Impresora
+        Inherits Drawing.Printing.PrintController
+        Public Paginas As Integer
+
+        Public Overrides Sub OnStartPrint(document As Drawing.Printing.PrintDocument, e As Drawing.Printing.PrintEventArgs)
+            Dim hoja = New Drawing.Rectangle(0, 0, 1169, 827)
+            Dim args As Drawing.Printing.PrintPageEventArgs
+            Do
+                Using imagen As New Drawing.Bitmap(hoja.Width, hoja.Height), g = Drawing.Graphics.FromImage(imagen)
+                    args = New Drawing.Printing.PrintPageEventArgs(g, hoja, hoja, New Drawing.Printing.PageSettings)
+                    GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(document, {args})
+                End Using
+                Paginas += 1
+            Loop While args.HasMorePages
+            e.Cancel = True
+        End Sub
+    End Class
+
+    ''' <summary>Closes the print dialog as soon as it shows: the job prints on whatever it gives back.</summary>
+    Private Shared Function CerrarDialogos() As Timer
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                       d.Close()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub CreaMailImprimeLosDiariosConfirmadosDelDiaConUnaHojaPorUbicacionYLosMarcaImpresos()
+        Dim dia = New Date(2031, 11, 4)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 9981, '1', 'MAIL P1', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO, CONFIRMADO, TIPOCONTRATO, TRABAJADOR, IDTRABAJADOR, CATEGORIA, HORAENTRADA, HORASALIDA, SALON, GRUPO) VALUES " &
+                         "(9981, 9981, 9981, '1', '1', 9981, @d, 'S', 'DIARIO DE CONTRATO', 'ALBA P1', 81, 'CAMARERO', '09:00', '15:00', 'SALA A', ''), " &
+                         "(9982, 9982, 9982, '1', '1', 9981, @d, 'S', 'DIARIO DE CONTRATO', 'BRUNO P1', 82, 'CAMARERO', '10:00', '16:00', 'SALA A', ''), " &
+                         "(9983, 9983, 9983, '1', '1', 9981, @d, 'S', 'DIARIO DE CONTRATO', 'CARLA P1', 83, 'CAMARERO', '11:00', '17:00', 'SALA B', ''), " &
+                         "(9984, 9984, 9984, '1', '1', 9981, @d, 'N', 'DIARIO DE CONTRATO', 'SIN CONFIRMAR P1', 84, 'CAMARERO', '11:00', '17:00', 'SALA B', '')", "@d", dia)
+        AsignacionVariables.CadenaSublientes = "" : AsignacionVariables.cadenaUbicaciones = ""
+        Dim impresora As New Impresora
+        Using m As New Mensajes
+            Dim f = Abrir(Of CreaMail)("NormalToolStripMenuItem")
+            Dim reloj = CerrarDialogos()
+            Try
+                f.ComboBox5CREM.SelectedItem = "Madrid"
+                ' The list opens on its first client: the user's pick is a change from no client.
+                f.ComboBox4CREM.SelectedIndex = -1
+                f.ComboBox4CREM.SelectedValue = 9981
+                f.DateTimePicker1CREM.Value = dia
+                f.CheckBox1CREM.Checked = True
+                f.CheckBox2CREM.Checked = True
+                f.PrintDocument1.PrintController = impresora
+                f.Button1CREM.PerformClick()
+                Assert.True(f.IsDisposed)
+            Finally
+                reloj.Stop()
+                f.Close()
+            End Try
+        End Using
+        Assert.Equal(2, impresora.Paginas)
+        Assert.Equal({9981, 9982, 9983}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9981 AND IMPRESO = '@' ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+    <Fact>
+    Public Sub HistorialPeticionesClienteListaLasPeticionesDelClienteEnLasFechasConSuEstado()
+        AsignarCliente()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCLIENTE, PCSUBCLIENTE, PCCATEGORIA, PCFECHAINICIO, PCVALIDADO, PCCOMPLETADA) VALUES " &
+                         "(9610, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d1, 'S', 'S'), (9611, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d2, 'S', 'N'), " &
+                         "(9612, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @fuera, 'S', 'S')", "@d1", New Date(2031, 12, 1), "@d2", New Date(2031, 12, 2), "@fuera", New Date(2031, 12, 20))
+        Using m As New Mensajes
+            Dim f = Abrir(Of HistorialPeticionesCliente)("HistorialPeticionesClienteToolStripMenuItem")
+            Try
+                ' Another part may have assigned the user a client too: the company and centre go with the chosen one.
+                If CInt(f.ComboBox1HPECL.SelectedValue) <> 9601 Then
+                    AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
+                    f.ComboBox1HPECL.SelectedValue = 9601
+                End If
+                f.DateTimePicker1HPECL.Value = New Date(2031, 12, 1) : f.DateTimePicker2HPECL.Value = New Date(2031, 12, 5)
+                Pulsar(f.PictureBox2HPECL)
+                Dim filas = Function() f.DataGridHPECL.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("IDPETCLI").Value) & " " & CStr(r.Cells("estado").Value)).ToArray()
+                Assert.Equal({"00009611 Solicitada a Privavia", "00009610 Confirmada por Privavia"}, filas())
+                f.CheckBox3HPECL.Checked = True
+                Pulsar(f.PictureBox2HPECL)
+                Assert.Equal({"00009610 Confirmada por Privavia"}, filas())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub CreaMailConSubclientesElegidosImprimeYMarcaSoloLosDeEsosSubclientes()
+        Dim dia = New Date(2031, 11, 5)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 9991, '1', 'MAIL SUB P1', 'N');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '9991', 2, '1', 'COMEDOR P1', 'N'), (1, '9991', 3, '1', 'TERRAZA P1', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, CONFIRMADO, TIPOCONTRATO, TRABAJADOR, IDTRABAJADOR, CATEGORIA, HORAENTRADA, HORASALIDA, SALON, GRUPO) VALUES " &
+                         "(9991, 9991, 9991, '1', '1', 9991, '2', @d, 'S', 'DIARIO DE CONTRATO', 'DIEGO P1', 91, 'CAMARERO', '09:00', '15:00', 'COMEDOR', ''), " &
+                         "(9992, 9992, 9992, '1', '1', 9991, '3', @d, 'S', 'DIARIO DE CONTRATO', 'ELENA P1', 92, 'CAMARERO', '09:00', '15:00', 'TERRAZA', '')", "@d", dia)
+        AsignacionVariables.CadenaSublientes = "" : AsignacionVariables.cadenaUbicaciones = ""
+        Dim impresora As New Impresora
+        Using m As New Mensajes
+            Dim f = Abrir(Of CreaMail)("NormalToolStripMenuItem")
+            Dim reloj = CerrarDialogos()
+            Try
+                f.ComboBox5CREM.SelectedItem = "Madrid"
+                f.ComboBox4CREM.SelectedIndex = -1
+                f.ComboBox4CREM.SelectedValue = 9991
+                f.DateTimePicker1CREM.Value = dia
+                f.Button2CREM.PerformClick()
+                Dim subclientes = Application.OpenForms.OfType(Of SeleccionaSubCliente)().Single()
+                Assert.Equal({"COMEDOR P1", "TERRAZA P1"}, subclientes.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("cclnombre").Value)).OrderBy(Function(n) n).ToArray())
+                subclientes.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("cclCENTROCLIENTE").Value) = 2).Cells("OK").Value = True
+                subclientes.Button1.PerformClick()
+                f.CheckBox1CREM.Checked = True
+                f.PrintDocument1.PrintController = impresora
+                f.Button1CREM.PerformClick()
+            Finally
+                reloj.Stop()
+                f.Close()
+            End Try
+        End Using
+        Assert.Equal(1, impresora.Paginas)
+        Assert.Equal({9991}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9991 AND IMPRESO = '@'").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+    ''' <summary>Picks a company in a screen's owner-drawn company list as a click does: the item is drawn (the list reads the company from the item it draws), then clicked.</summary>
+    Private Shared Sub ElegirEmpresa(lista As ListBox, empresa As String)
+        Dim i = Enumerable.Range(0, lista.Items.Count).First(Function(n) CStr(CallByName(lista.Items(n), "CampoOculto", CallType.Get)) = empresa)
+        lista.SelectedIndex = i
+        Using g = lista.CreateGraphics()
+            GetType(ListBox).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {New DrawItemEventArgs(g, lista.Font, lista.GetItemRectangle(i), i, DrawItemState.Selected)})
+        End Using
+        Pulsar(lista)
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesPisosListaLasPeticionesDelCentroYConPendientesSoloLosDiariosSinPisos()
+        Dim dia = New Date(2031, 9, 16)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, CATEGORIA, TRABAJADOR, IDTRABAJADOR, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(9701, 9701, 9701, '1', '901', @d, @d, 9701, '1', 'PISOS P1', 'PLANTA', 'CAMARERA PISOS', 'LUNA P1', 71, 'DIARIO DE CONTRATO', 'S', 6), " &
+                         "(9702, 9702, 9702, '1', '901', @d, @d, 9701, '1', 'PISOS P1', 'PLANTA', 'CAMARERA PISOS', 'MAR P1', 72, 'DIARIO DE CONTRATO', 'S', 6), " &
+                         "(9703, 9703, 9703, '1', '901', @d, @d, 9701, '1', 'PISOS P1', 'PLANTA', 'CAMARERA PISOS', 'SOL P1', 73, 'EVENTUAL', 'N', 6);
+            INSERT INTO PISOS (idpisos, IDPETICION, FECHA, HABITACIONES) VALUES (9701, 9701, @d, 14)", "@d", dia)
+        Using m As New Mensajes
+            Dim f = Abrir(Of VerPeticionesPisos)("PeticionesToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvpp, "1")
+                End Using
+                f.ComboBox2.SelectedValue = "901"
+                f.DateTimePicker1VPPIS.Value = dia : f.DateTimePicker2VPPIS.Value = dia
+                f.Button1.PerformClick()
+                Dim ids = Function() f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).ToArray()
+                Assert.Equal({9701, 9702, 9703}, ids())
+                f.CheckBoxPendientes.Checked = True
+                f.Button1.PerformClick()
+                Assert.Equal({9702}, ids())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub VerPeticionesPisosRepiteElContratoElegidoEnLasFechasNuevasConSuPeticionYSusDiarios()
+        Dim dia = New Date(2031, 9, 22)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, TIPOCONTRATO, CONFIRMADO, IDPETICIONN4, departamento, IDDPTO, SALON, GRUPO, PEDIDOPOR, linea, contraserv, zona, IMPREVISTO) VALUES " &
+                         "(9711, 9711, 9711, '1', '901', @d, @d, '08:00', '14:00', 6, 6, 9711, '1', 'COPIA P1', 'PLANTA', 12, 'CAMARERA PISOS', 'NIEVES P1', 75, 'EVENTUAL', 'S', 9711, 'PisosETT', 3, 'PLANTA 1', 'G1', 'JEFA P1', 'L1', 'C1', 'Z1', 'N')", "@d", dia)
+        Entorno.Ejecutar("no3001", "INSERT INTO peticion (ptcempresa, ptccentro, ptccodigo, ptccliente, ptcfuncion) VALUES (1, 901, 9711, '9711', 'LIMPIEZA P1');
+            INSERT INTO asignaciones (asgempresa, asgcentro, asgpeticion, asgcandidato, asgtrabajador, asgestado) VALUES (1, 901, 9711, '750', '75', 'A')")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of VerPeticionesPisos)("PeticionesToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvpp, "1")
+                End Using
+                f.ComboBox2.SelectedValue = "901"
+                f.DateTimePicker1VPPIS.Value = dia : f.DateTimePicker2VPPIS.Value = dia
+                f.Button1.PerformClick()
+                f.DataGridViewVerPetPis.ClearSelection()
+                f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("id").Value) = 9711).Selected = True
+                Dim copiados As List(Of KeyValuePair(Of Integer, String)) = Nothing
+                Using fechas = AlAbrirse(Of FechaCopiarCont)(Sub(d)
+                                                        d.DateCopINI.Value = dia.AddDays(8) : d.DateCopFIN.Value = dia.AddDays(9)
+                                                        d.Button1.PerformClick()
+                                                    End Sub),
+                      listado = AlAbrirse(Of ListadoCopiados)(Sub(d)
+                                                        copiados = d.ListadoCopiados
+                                                        d.DialogResult = DialogResult.OK
+                                                    End Sub)
+                    f.ButRepCont.PerformClick()
+                End Using
+                Assert.Equal({"75 NIEVES P1"}, copiados.Select(Function(k) k.Key & " " & k.Value).ToArray())
+                Assert.Equal("Contratos creados con exito con sus presencias.", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO, FECHAINICIO, FECHAFIN, IDPETICIONN4, IDPADRE FROM Restauracion WHERE IDTRABAJADOR = 75 AND IDCLIENTE = 9711 AND ID <> 9711 ORDER BY ID")
+        Assert.Equal({"EVENTUAL 30/09/2031 01/10/2031 9712", "DIARIO DE CONTRATO 30/09/2031 30/09/2031 9712", "DIARIO DE CONTRATO 01/10/2031 01/10/2031 9712"},
+                     nuevas.Rows.Cast(Of DataRow).Select(Function(r) $"{r(0)} {CDate(r(1)):dd/MM/yyyy} {CDate(r(2)):dd/MM/yyyy} {r(3)}").ToArray())
+        Assert.Single(nuevas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(4))).Distinct())
+        Dim peticion = Entorno.Ejecutar("no3001", "SELECT ptcfuncion, ptcfechaini, ptchormar, ptchormie, ptchorjue FROM peticion WHERE ptcempresa = 1 AND ptccentro = 901 AND ptccodigo = 9712").Rows(0)
+        Assert.Equal({"LIMPIEZA P1", "30/09/2031", "6", "6", ""}, {CStr(peticion(0)), CDate(peticion(1)).ToString("dd/MM/yyyy"), Convert.ToDecimal(peticion(2), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToDecimal(peticion(3), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToString(peticion(4))})
+        Assert.Equal("75", Entorno.Ejecutar("no3001", "SELECT asgtrabajador FROM asignaciones WHERE asgcentro = 901 AND asgpeticion = 9712").Rows(0)(0))
+    End Sub
+    <Fact>
+    Public Sub PresenciasSinContratoListaLasPresenciasSinCubrirYDeLasReservadasSoloLasDelUsuario()
+        Dim dia = New Date(2031, 10, 21)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, BBDD, USUARIORESERVA, IDDPTO, idpadre2) VALUES " &
+                         "(9721, 9721, 9721, '1', '901', @d, @d, '09:00', '15:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '1', NULL, 1, '9721'), " &
+                         "(9722, 9722, 9722, '1', '901', @d, @d, '10:00', '16:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '2', 'admin', 1, '9722'), " &
+                         "(9723, 9723, 9723, '1', '901', @d, @d, '11:00', '17:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '2', 'otro', 1, '9723'), " &
+                         "(9724, 9724, 9724, '1', '901', @d, @d, '12:00', '18:00', 6, 9721, '1', 'SIN CUBRIR P1', 'SALA', 12, 'CAMARERO', 'EVENTUAL', '1', NULL, 1, '9724')", "@d", dia)
+        Using m As New Mensajes
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia
+                f.Button1VPETTSC.PerformClick()
+                Dim ids = f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("ID").Value)).ToArray()
+                Assert.Equal({9721, 9722}, ids)
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+    ''' <summary>Answers the InputBoxes the job shows next, one text each in turn, as the user types it and presses OK.</summary>
+    Private Shared Function ResponderInputBox(ParamArray textos() As String) As Timer
+        Dim pendientes As New Queue(Of String)(textos)
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   Dim caja = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso f.Controls.OfType(Of TextBox).Any())
+                                   If caja Is Nothing OrElse pendientes.Count = 0 Then Exit Sub
+                                   caja.Controls.OfType(Of TextBox).Single().Text = pendientes.Dequeue()
+                                   caja.Controls.OfType(Of Button).First(Function(b) b.DialogResult = DialogResult.OK).PerformClick()
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub PresenciasSinContratoCambiaLasHorasDeLasElegidasYRechazaMasDeOcho()
+        Dim dia = New Date(2031, 10, 22)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, BBDD, IDDPTO, idpadre2) VALUES " &
+                         "(9731, 9731, 9731, '1', '901', @d, @d, '09:00', '15:00', 6, 9731, '1', 'HORAS P1', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '1', 1, '9731'), " &
+                         "(9732, 9732, 9732, '1', '901', @d, @d, '09:00', '15:00', 6, 9731, '1', 'HORAS P1', 'SALA', 13, 'COCINERO', 'PRESENCIA SIN', '1', 1, '9732')", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia
+                f.Button1VPETTSC.PerformClick()
+                f.DataGridView1VPETTSC.ClearSelection()
+                For Each r In f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow)
+                    r.Selected = True
+                Next
+                Using ResponderInputBox("0900", "1500", "0800", "1700")
+                    f.Button2VPETT.PerformClick()
+                End Using
+                Using ResponderInputBox("0900", "1500", "1000", "1630")
+                    f.Button2VPETT.PerformClick()
+                End Using
+                Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS", "2 presencias cambiadas con exito"}, m.Textos.Where(Function(t) Not t.StartsWith("¿Quieres")).ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, horas FROM Restauracion WHERE IDCLIENTE = 9731 ORDER BY ID")
+        Assert.All(filas.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"10:00", "16:30", "10:00", "16:30", "6"}, {CStr(r(0)), CStr(r(1)), CStr(r(2)), CStr(r(3)), CDec(r(4)).ToString("0")}))
+    End Sub
+    <Fact>
+    Public Sub RecepcionCopiaLaPeticionElegidaEnElFormularioYComunicaQueEstaProcesada()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDPADRE2, PCTIPOCONTRATO, PCVALIDADO, PCCOMPLETADA, PCIDEMP, PCTIPOCAT, PCCANTIDAD, PCFECHAINICIO, PCFECHAFIN,
+            PCHORAENTRADA, PCHORASALIDA, PCHORAS, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCIDCATEGORIA, PCLIENTE, PCSUBCLIENTE, PCCATEGORIA, PCUBICACION, PCOBSERVACIONES, PCIMPREVISTO, PCTIPOCONTRATOSG)
+            VALUES (9560, '9560', 'C', 'S', 'N', '1', 1, 3, @ini, @ini, '10:00', '16:00', 6, '9561', '1', '1', '1', '12', 'COPIA PET P1', 'SALA', 'CAMARERO', 'JARDIN', 'BODA', 'N', 'TEMPORAL')",
+            "@ini", New Date(2031, 6, 10))
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
+            Try
+                f.DataGridViewPetCli.ClearSelection()
+                f.DataGridViewPetCli.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("IDPETCLI").Value) = 9560).Selected = True
+                Pulsar(f.PictureBox4RNPE)
+                Assert.Equal({"SALA", "9561", "3", "JARDIN", "BODA", "10/06/2031"}, {f.TextBox9RNPE.Text, f.TextBox11RNPE.Text, f.CantidadRNPE.Text, f.TextBox1RNPE.Text, f.TextBox6RNPE.Text, f.DateTimePicker1RNPE.Value.ToString("dd/MM/yyyy")})
+                Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCCOMPLETADA FROM PETICIONESCLIENTES WHERE IDPETCLI = 9560").Rows(0)(0))
+                Assert.Equal("Se ha comunicado al clientes que la petición ha sido procesada", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub PresenciasSinContratoEnviaElLlamamientoDeLasPresenciasDelTrabajadorEnUnPdf()
+        Dim dia = New Date(2031, 10, 28)
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-llamamiento-" & Entorno.Puerto)
+        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "fotos"))
+        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, BBDD, IDDPTO, idpadre2, SALON, PEDIDOPOR, GRUPO, PROYECTO) VALUES " &
+                         "(9741, 9741, 9741, '1', '901', @d1, @d1, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9741', 'TERRAZA', 'JEFA P1', '', ''), " &
+                         "(9742, 9742, 9742, '1', '901', @d2, @d2, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9742', 'TERRAZA', 'JEFA P1', '', '')", "@d1", dia, "@d2", dia.AddDays(1))
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnombre) VALUES (94, 940, '1', '901', 'PAZ')")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia.AddDays(1)
+                f.Button1VPETTSC.PerformClick()
+                For Each r In f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow)
+                    r.Cells("Selpc").Value = True
+                Next
+                f.Button1lla.PerformClick()
+                Assert.Equal("Llamamiento enviado con exito, dale al boton buscar para actualizar el estado", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim documento = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSNOMBREDOC, DSDOCUMENTO FROM DOCUMENTOS WHERE DSIDTRABAJADOR = '94'").Rows.Cast(Of DataRow).Single()
+        Assert.StartsWith("%PDF", Text.Encoding.ASCII.GetString(CType(documento("DSDOCUMENTO"), Byte()), 0, 4))
+        Assert.True(IO.File.Exists(IO.Path.Combine(carpeta, "datos", "fotos", CStr(documento("DSNOMBREDOC")))))
+        Dim detalle = Entorno.Ejecutar("PRIVAVIA", "SELECT DDPIDPETICIONSG FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id ORDER BY DDPIDPETICIONSG", "@id", documento("DSID"))
+        Assert.Equal({"9741", "9742"}, detalle.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal({"E", "E"}, Entorno.Ejecutar("PRIVAVIA", "SELECT ESTADODOCUMENTO FROM Restauracion WHERE IDCLIENTE = 9741").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 End Class
