@@ -429,6 +429,11 @@ Public Class P3Tests
             Assert.IsType(Of ArgumentOutOfRangeException)(ex.InnerException)
             Assert.Equal(1, f.DataGridView1vll4.Rows.Count)
             Assert.Equal("ROSA DOCUMENTOS P3", f.DataGridView1vll4.Rows(0).Cells("trnombrecompleto").Value)
+            ' The name filter narrows the rows shown, and the clear button brings them back.
+            f.TextBox6brll4.Text = "NADIE P3"
+            Assert.Equal("0", f.Label3tfd.Text)
+            f.Button2.PerformClick()
+            Assert.Equal("1", f.Label3tfd.Text)
             ' The view button writes the document to the share, then Process.Start finds nothing to open it.
             ClicCelda(f.DataGridView1vll4, 0, 0)
             Assert.Equal(1, m.Textos.Count)
