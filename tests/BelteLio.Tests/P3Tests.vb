@@ -4,10 +4,13 @@ Imports BelteLio
 
 ''' <summary>P3: contracts, documents, signatures and PDFs.</summary>
 Public Class P3Tests
+    Implements IClassFixture(Of ServiciosP6)
+    Private ReadOnly servicios As ServiciosP6
     ''' <summary>Where the jobs write the share \\rutacapIP\datos\fotos (Mono maps it under MONO_IOMAP).</summary>
     Private Shared ReadOnly Compartida As String = Path.Combine(Path.GetTempPath(), "beltelio-p3")
 
-    Public Sub New()
+    Public Sub New(servicios As ServiciosP6)
+        Me.servicios = servicios
         Entorno.Preparar()
         Directory.CreateDirectory(Path.Combine(Compartida, "datos", "fotos"))
         AsignacionVariables.rutacapIP = Compartida.TrimStart("/"c)
@@ -392,5 +395,619 @@ Public Class P3Tests
                 Assert.Equal(caso.Item2, String.Join(" ", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ctcontrato").Value)).OrderBy(Function(c) c)))
             End Using
         Next
+    End Sub
+
+    ''' <summary>A click on a grid cell (the grid's CellClick, or CellContentClick), with that cell made current first.</summary>
+    Private Shared Sub ClicCelda(g As DataGridView, fila As Integer, columna As Integer, Optional evento As String = "OnCellClick")
+        g.CurrentCell = g.Rows(fila).Cells(columna)
+        GetType(DataGridView).GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(columna, fila)})
+    End Sub
+
+    ''' <summary>The mobile number the phone screen (opened by a list's cell click) shows; the screen is closed.</summary>
+    Private Shared Function TelefonoMostrado() As String
+        TelefonoMostrado = BelteLio.My.MyProject.Forms.Telefono.TextBox1.Text
+        BelteLio.My.MyProject.Forms.Telefono = Nothing
+    End Function
+
+    <Fact>
+    Public Sub VerDocumentosNet4BuscaLosDocumentosYSacaElElegido()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9371', '1', '1', 'ROSA DOCUMENTOS P3')")
+        Dim pdf = Text.Encoding.ASCII.GetBytes("%PDF-1.4 P3")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, doentidad, dofecha, dodescripcion, dotipodoc, donombrefichero, doimagen) VALUES ('1', '00009371', @f, 'NOMINA', 'NOM', 'DOC9371.PDF', @i)", "@f", Date.Today, "@i", pdf)
+        ' The viewer names its copy after the signed-in user.
+        Dim salida = Path.Combine(Compartida, "datos", "fotos", "TUFICHERO" & AsignacionVariables.NOMBREACCESO & ".PDF")
+        If File.Exists(salida) Then File.Delete(salida)
+        Using f As New VerDocumentosNet4, m As New Mensajes
+            f.Show()
+            f.ComboBox1NPIll4.Text = "ETT"
+            f.DateTimePicker14.Value = Date.Today.AddDays(-1)
+            f.DateTimePicker24.Value = Date.Today.AddDays(1)
+            f.TextBox1lla4.Text = "9371"
+            ' Mono's DataGridView makes no column for the binary doimagen (it skips every ICollection
+            ' property, byte() too), so the search stops at Columns(8), past the rows it bound.
+            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox2NPI4))
+            Assert.IsType(Of ArgumentOutOfRangeException)(ex.InnerException)
+            Assert.Equal(1, f.DataGridView1vll4.Rows.Count)
+            Assert.Equal("ROSA DOCUMENTOS P3", f.DataGridView1vll4.Rows(0).Cells("trnombrecompleto").Value)
+            ' The name filter narrows the rows shown, and the clear button brings them back.
+            f.TextBox6brll4.Text = "NADIE P3"
+            Assert.Equal("0", f.Label3tfd.Text)
+            f.Button2.PerformClick()
+            Assert.Equal("1", f.Label3tfd.Text)
+            ' The view button writes the document to the share, then Process.Start finds nothing to open it.
+            ClicCelda(f.DataGridView1vll4, 0, 0)
+            Assert.Equal(1, m.Textos.Count)
+        End Using
+        Assert.Equal(pdf, File.ReadAllBytes(salida))
+    End Sub
+
+    <Fact>
+    Public Sub ClienteDatosContratoPasaElClienteYSubclienteAlContrato()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9392, 'HOTEL ELEGIDO P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9392', 2, 'TERRAZA P3')")
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        Using f As New clienteDatosContrato, m As New Mensajes
+            f.Show()
+            f.TextBox11.Text = "939200"
+            Tecla(f.TextBox11, ChrW(13))
+            Assert.Equal({"Cliente bloqueado o no existe"}, m.Textos.ToArray())
+            f.TextBox11.Text = "9392"
+            Tecla(f.TextBox11, ChrW(13))
+            f.ListBox3.SelectedValue = 9392
+            Clic(f.ListBox3)
+            f.ListBox4.SelectedValue = 2
+            Clic(f.ListBox4)
+            Clic(f.PictureBox6)
+        End Using
+        Assert.Equal("HOTEL ELEGIDO P3 - TERRAZA P3", BelteLio.My.MyProject.Forms.DatosContrato.Label11.Text)
+        Assert.Equal({"9392", "2", "TERRAZA P3"}, {AsignacionVariables.Cli, AsignacionVariables.CLI2, AsignacionVariables.CLIE2})
+        BelteLio.My.MyProject.Forms.DatosContrato = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub VerPendienteFirmaListaLosContratosAvisadosSinFirmar()
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) SELECT '1', 'ETT' WHERE NOT EXISTS (SELECT * FROM empres WHERE epempresa = '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) SELECT 9381, 'AYUDANTE P3' WHERE NOT EXISTS (SELECT * FROM catego WHERE cacodigo = 9381)")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9381, 'HOTEL FIRMA P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) SELECT 1, '1', '9381', 1, 'SALA FIRMA P3' WHERE NOT EXISTS (SELECT * FROM cencli WHERE cclcodigo = '9381')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9381', '1', '1', 'MARTA FIRMA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO produc (prempresa, productor, prnombrecompleto, praceptafirmadigital, prtelefmovil) VALUES ('1', '9381', 'MARTA FIRMA P3', 'S', '600009381')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, ctcatesalario, cttrabajador, ctfechaini, ctestado) VALUES ('93817', '1', '1', 9381, '1', '9381', '9381', '9381', @hoy, 'A')", "@hoy", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcentrocontrato, cxcontrato, cxtipoxcontra) VALUES (1, '1', '93817', 'CPD')")
+        Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', 93817, 0, 'EEATR', @f, '1')", "@f", Date.Now.AddHours(-1))
+        Using f As New VerPendienteFirma, m As New Mensajes
+            f.Show()
+            f.ComboBox6.SelectedItem = "ETT"
+            f.DateTimePicker2.Value = Date.Today.AddDays(1)
+            f.DateTimePicker1.Value = Date.Today.AddDays(-1)
+            f.Button6.PerformClick()
+            Dim fila = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ctcontrato").Value) = "93817")
+            Assert.Equal({"ETT", "Madrid", "MARTA FIRMA P3", "Contrato", "Avisado para firmar"}, {fila.Cells("Empresa").Value, fila.Cells("Centro").Value, fila.Cells("prnombrecompleto").Value, fila.Cells("tipogrid").Value, fila.Cells("estadofd").Value})
+            ClicCelda(f.DataGridView1, fila.Index, 4)
+            Assert.Equal("600009381", TelefonoMostrado())
+            ' The name search lists the contracts with no worker's signature yet.
+            f.TextBox1.Text = "MARTA FIRMA"
+            Assert.Equal("93817", CStr(f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single().Cells("ctcontrato").Value))
+            Assert.Equal("SALA FIRMA P3", f.DataGridView1.Rows(0).Cells("cclnombre").Value)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImprimirItextsherpEscribeElPdfDeEjemplo()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "ejemplo.pdf")
+        Dim logo = Path.Combine(Path.GetDirectoryName(GetType(Imprimir_itextsherp).Assembly.Location), "expertos1024x500.png")
+        If File.Exists(logo) Then File.Delete(logo)
+        Using f As New Imprimir_itextsherp
+            f.Show()
+            ' Without the logo beside the program the half-written PDF is deleted.
+            Dim ex = Assert.ThrowsAny(Of Exception)(Sub() f.Button1.PerformClick())
+            Assert.StartsWith("Error al generar archivo PDF (", ex.Message)
+            Assert.False(File.Exists(pdf))
+            Using b As New Drawing.Bitmap(20, 10)
+                b.Save(logo, Drawing.Imaging.ImageFormat.Png)
+            End Using
+            f.Button1.PerformClick()
+        End Using
+        ' iTextSharp.LGPLv2.Core's writer does not close the FileStream it is given (FileShare.None): it stays open until collected.
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Assert.Contains("Ejemplo basico con iTextSharp", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+        lector.Close()
+    End Sub
+
+    ''' <summary>Runs a job with a setting of My.Settings pointed elsewhere, then puts it back.</summary>
+    Private Shared Sub ConAjuste(nombre As String, valor As Object, trabajo As Action)
+        Dim antes = BelteLio.My.MySettings.Default(nombre)
+        BelteLio.My.MySettings.Default(nombre) = valor
+        Try
+            trabajo()
+        Finally
+            BelteLio.My.MySettings.Default(nombre) = antes
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TrazasDocumentoMuestraElEstadoDelCursoEnLaPlataforma()
+        ' The worker and course the screen's query names (28037, course 34), in a company of its own.
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trcodigo, trnif, trnombrecompleto) VALUES ('28037', '94', '1', 9394, '00009394F', 'SARA TRAZAS P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFEMPRESA, CFCANDIDATO, CFIDCURSO, cfcurso, CFENVIADOCERTIFICADO, CFPRESENCIAL) VALUES ('94', '9394', 34, 'PRL P3', 0, 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO) VALUES ('94', '1', 28037, 'SARA TRAZAS P3', 'DIARIO DE CONTRATO')")
+        ConAjuste("ServidorWeb", "http://127.0.0.1:" & servicios.PuertoHttp,
+            Sub()
+                Using f As New TrazasDocumento, m As New Mensajes
+                    f.Show()
+                    Dim celda = f.DataGridViewTZDoc.Rows(0).Cells("Estado")
+                    Dim hasta = Date.Now.AddSeconds(20)
+                    Do While CStr(celda.Value) = "Sin información" AndAlso Date.Now < hasta
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    Loop
+                    Assert.Equal("SARA TRAZAS P3", f.DataGridViewTZDoc.Rows(0).Cells("TRABAJADOR").Value)
+                    Assert.Equal("Sin iniciar", celda.Value)
+                    Assert.Empty(m.Textos)
+                End Using
+            End Sub)
+        Assert.Contains(servicios.Recibidos("consulta.php"), Function(t) t.Contains("00009394F"))
+    End Sub
+
+    <Fact>
+    Public Sub ImprimirItextsherpEnviaLosTrabajadoresDeAyerPorCorreo()
+        Dim ayer = Date.Today.AddDays(-1)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9395, 'HOTEL SGM P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contacencli (coclcliente, coclcempresa, coclccentro, coclnombre, coclemail) VALUES ('9395', '1', '1', 'RESPONSABLE SGM', 'sgm@p3.example')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO SGMCLIENTES (Id, idcliente, empresa, centro) VALUES (9395, 9395, '1', '1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, CLIENTE, TRABAJADOR, CATEGORIA, SALON, HORAENTRADA2, HORASALIDA2, HORAS2, OKENTRADA, TIPOCONTRATO, fechainicio) VALUES ('1', '1', 9395, 'HOTEL SGM P3', 'PACO SGM P3', 'CAMARERO', 'SALON REAL', '08:00', '16:00', 8, 'S', 'DIARIO DE CONTRATO', @ayer)", "@ayer", ayer)
+        ConAjuste("MailEmpresa", "127.0.0.1",
+            Sub()
+                Using f As New Imprimir_itextsherp, g As New Drawing.Bitmap(10, 10), lienzo = Drawing.Graphics.FromImage(g)
+                    ' The page of PrintDocument1 as a printer asks for it.
+                    Dim pagina As New Drawing.Printing.PrintPageEventArgs(lienzo, New Drawing.Rectangle(0, 0, 10, 10), New Drawing.Rectangle(0, 0, 10, 10), Nothing)
+                    GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.PrintDocument1, {pagina})
+                End Using
+            End Sub)
+        Dim correo = servicios.Recibidos("mail").Single(Function(t) t.Contains("PACO SGM P3"))
+        Assert.Contains("Peticiones del dia " & ayer.ToString("dd/MM/yyyy"), correo)
+        Assert.Contains("SALON REAL", correo)
+    End Sub
+
+    ''' <summary>The workbook the Excel stand-in writes when a job shows Excel without saving, written since a moment.</summary>
+    Private Shared Function LibroMostrado(desde As Date) As String
+        Dim carpeta = Environment.GetEnvironmentVariable("BELTELIO_OFFICE_DIR")
+        If String.IsNullOrEmpty(carpeta) Then carpeta = Path.Combine(Path.GetTempPath(), "BelteLio-Office")
+        Return File.ReadAllText(New DirectoryInfo(carpeta).GetFiles("*.csv").Where(Function(a) a.LastWriteTime >= desde).OrderBy(Function(a) a.LastWriteTime).Last().FullName)
+    End Function
+
+    ''' <summary>A contract of company 1, centre 1 whose latest signature action is accion, for PendienteDeFIrma.</summary>
+    Private Shared Sub ContratoConFirma(contrato As String, trabajador As String, nombre As String, accion As String)
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, @m)", "@t", trabajador, "@n", nombre, "@m", "60000" & trabajador)
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini, ctestado) VALUES (@c, '1', '1', 9381, '1', '9381', @t, @hoy, 'A')", "@c", contrato, "@t", trabajador, "@hoy", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', @c, 0, 'EEATR', @f, '1')", "@c", CInt(contrato), "@f", Date.Now.AddHours(-2))
+        If accion <> "EEATR" Then Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen) VALUES ('1', '1', @c, 0, @a, @f, '1')", "@c", CInt(contrato), "@a", accion, "@f", Date.Now.AddHours(-1))
+    End Sub
+
+    <Fact>
+    Public Sub PendienteDeFirmaListaLosContratosSinFirmarYLosPasaAExcel()
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) SELECT '1', 'ETT' WHERE NOT EXISTS (SELECT * FROM empres WHERE epempresa = '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) SELECT 9381, 'AYUDANTE P3' WHERE NOT EXISTS (SELECT * FROM catego WHERE cacodigo = 9381)")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) SELECT 1, '1', '9381', 1, 'SALA FIRMA P3' WHERE NOT EXISTS (SELECT * FROM cencli WHERE cclcodigo = '9381')")
+        ContratoConFirma("93827", "9382", "NURIA PENDIENTE P3", "ATPDF")
+        ' Signed by worker and company: it leaves the list.
+        ContratoConFirma("93837", "9383", "OLGA FIRMADA P3", "FIEMP")
+        Dim desde = Date.Now.AddSeconds(-1)
+        Using f As New PendienteDeFIrma, m As New Mensajes
+            f.Show()
+            f.ComboBox4vp.SelectedItem = "ETT"
+            f.DateTimePicker1vp.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1vp)
+            Dim filas = f.DataGridVerfir.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("cttrabajador").Value) Like "938[23]").ToList()
+            Assert.Equal("93827", CStr(filas.Single().Cells("ctcontrato").Value))
+            Assert.Equal({"Contrato", "Visto por el trabajador"}, {filas(0).Cells("tipogrid").Value, filas(0).Cells("estadofd").Value})
+            ClicCelda(f.DataGridVerfir, filas(0).Index, 5, "OnCellContentClick")
+            Assert.Equal("600009382", TelefonoMostrado())
+            Clic(f.PictureBox1vfc)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim libro = LibroMostrado(desde).Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Contains("Pendientes de firma", libro(3))
+        Assert.StartsWith("Emp;Centro;Contrato;SYDANIA;Trabajador", libro(7))
+        Assert.Contains(libro.Skip(8), Function(l) l.Contains("NURIA PENDIENTE P3") AndAlso l.Contains("Visto por el trabajador"))
+    End Sub
+
+    <Fact>
+    Public Sub PendienteDeFirmaOtrosListaLosDocumentosAvisados()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, traceptafirmadigital, trtelefmovil) VALUES ('9384', '1', '1', 'INES OTROS P3', 'S', '600009384')")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO tipodocumentos (tdcodigo, tddescripcion) VALUES ('P3D', 'AVISO P3')")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, docentro, dotipoentidad, doentidad, dotipodoc, docontador, dofecha, donombrefichero, dodescripcion) VALUES ('1', '1', 1, '9384', 'P3D', '5', @hoy, 'AVISO9384.pdf', 'Aviso de P3')", "@hoy", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdempanex, rdsucanex, rdaccion, rdtipodoc, rdtipoentidad, rdentidad, rdnumdoc, rdcontador, rdcontrato, rdempresa, rdcentro, rdiddoc) VALUES ('1', '1', 1000, 'P3D', '1', '9384', '5', '5', 0, '1', '1', 'D9384')")
+        Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen, acfiddoc, acftrabajador) VALUES ('1', '1', 0, 1000, 'EEATR', @f, '5', 'D9384', '9384')", "@f", Date.Now.AddHours(-1))
+        Using f As New PendienteDeFirmaOtros, m As New Mensajes
+            f.Show()
+            f.ComboBox4vp.SelectedItem = "ETT"
+            f.DateTimePicker1vp.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1vp)
+            Dim fila = f.DataGridVerfir.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("doentidad").Value) = "9384")
+            Assert.Equal({"INES OTROS P3", "AVISO P3", "Avisado para firmar"}, {fila.Cells("nombre").Value, fila.Cells("tddescripcion").Value, fila.Cells("estado").Value})
+            ClicCelda(f.DataGridVerfir, fila.Index, 5, "OnCellContentClick")
+            Assert.Equal("600009384", TelefonoMostrado())
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PendientesFirmaPRLListaFirmadosYSinFirmarYLosPasaAExcel()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9385, 'LIMPIEZA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9385, 'HOTEL PRL P3', 'N')")
+        For Each t In {Tuple.Create("9385", "PEDRO SIN FIRMAR P3", CObj(DBNull.Value)), Tuple.Create("9386", "LUIS FIRMADO P3", CObj(Date.Today))}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, trtelefmovil) VALUES (@t, '1', '1', @n, @m)", "@t", t.Item1, "@n", t.Item2, "@m", "60000" & t.Item1)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini) VALUES (@c, '1', '1', 9385, '1', '9385', @t, @ini)", "@c", t.Item1 & "7", "@t", t.Item1, "@ini", Date.Today.AddDays(-10))
+            Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdtipodoc, rdcontrato, rdempresa, rdcentro, rdfechaestado) VALUES ('N4FR', @c, '1', '1', @f)", "@c", CInt(t.Item1 & "7"), "@f", t.Item3)
+        Next
+        Dim desde = Date.Now.AddSeconds(-1)
+        Using f As New PendientesFirmaPRL, m As New Mensajes
+            f.Show()
+            f.TextBox11VPETT.Text = "9385"
+            Clic(f.PictureBox1vp)
+            Assert.Equal({"9385 PEDRO SIN FIRMAR P3 N", "9386 LUIS FIRMADO P3 F"}, f.DataGridVerfirprl.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells("trtrabajador").Value} {r.Cells("trnombrecompleto").Value} {r.Cells("firmado").Value}").ToArray())
+            ClicCelda(f.DataGridVerfirprl, 1, 7)
+            Assert.Equal("600009386", TelefonoMostrado())
+            f.CheckBox2vf.Checked = False
+            Clic(f.PictureBox1vp)
+            Assert.Equal("9385", CStr(f.DataGridVerfirprl.Rows.Cast(Of DataGridViewRow).Single().Cells("trtrabajador").Value))
+            f.CheckBox1vf.Checked = False
+            Clic(f.PictureBox1vp)
+            Assert.Equal({"Selecciona que quieres ver"}, m.Textos.ToArray())
+            Clic(f.PictureBox1vfc)
+        End Using
+        Dim libro = LibroMostrado(desde).Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Contains("PRLs pendientes de firma", libro(5))
+        Assert.StartsWith("EMP;CT;CLI;CLiente", libro(7))
+        Assert.Contains("PEDRO SIN FIRMAR P3", libro(8))
+    End Sub
+
+    <Fact>
+    Public Sub ControlCambioContratoPasaLosDatosDelContratoALasPresencias()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9387, 'COCINERO NUEVO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9387', '5', '1', 'ANTONIO CAMBIO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcatepuesto, cthorasdia, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES ('93877', '5', '1', 9387, '9387', '8', '9387', 1, @ini, @fin)", "@ini", Date.Today.AddDays(-30), "@fin", Date.Today.AddDays(30))
+        For d = 0 To 1
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, CONTRATO, IDCATEGORIA, CATEGORIA, horas, HORAS2, IDTRABAJADOR, TRABAJADOR, empresa, centro, TIPOCONTRATO, fechainicio) VALUES (@id, 111, 1, 'VIEJA', 4, 4, 9387, 'ANTONIO CAMBIO P3', '5', '1', 'EVENTUAL', @dia)", "@id", 93870 + d, "@dia", Date.Today.AddDays(d))
+        Next
+        Using f As New ControlCambioContrato, m As New Mensajes
+            f.Show()
+            f.TextBoxcc1.Text = "9387"
+            Tecla(f.TextBoxcc1, ChrW(13))
+            Assert.Equal("ANTONIO CAMBIO P3", f.TextBoxcc2.Text)
+            f.DateTimeDesCont.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1bs)
+            Assert.Equal(2, f.DataGridcamcontra.Rows.Count)
+            Dim fila = f.DataGridcamcontra.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("ID").Value) = 93870)
+            Assert.Equal(Drawing.Color.Red, fila.Cells("ctcontrato").Style.BackColor)
+            f.DataGridcamcontra.ClearSelection()
+            fila.Selected = True
+            f.Button2.PerformClick()
+            f.DateTimePickercc1.Value = Date.Today.AddDays(-1)
+            m.Respuesta = DialogResult.Yes
+            Clic(f.PictureBox1)
+            ' After a save the date has to be picked again before the next one.
+            Clic(f.PictureBox1)
+            Assert.Equal({"¿Quieres actualizar el contrato de 9387?", "Datos actualizados con exito.", "selecciona fecha desde cuando quieres actualizar las presencias"}, m.Textos.ToArray())
+        End Using
+        Dim presencias = Entorno.Ejecutar("PRIVAVIA", "SELECT CONTRATO, IDCATEGORIA, CATEGORIA, horas, HORAS2 FROM RESTAURACION WHERE IDTRABAJADOR = 9387 ORDER BY Id")
+        Assert.Equal(2, presencias.Rows.Count)
+        For Each p As DataRow In presencias.Rows
+            Assert.Equal({"93877", "9387", "COCINERO NUEVO P3", "8", "8"}, {CStr(p(0)), CStr(p(1)), CStr(p(2)), CDec(p(3)).ToString("0"), CDec(p(4)).ToString("0")})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ControlContratosCruzaLosContratosDeSGYDeNet4()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, CPD, CONTRATO, cliente, IDTRABAJADOR, TRABAJADOR, empresa, centro, TIPOCONTRATO, fechainicio, FECHAFIN) VALUES (93880, '93880', 93887, 'HOTEL CONTROL P3', 9388, 'JUAN SOLO SG P3', '1', '1', 'EVENTUAL', @ini, @fin)", "@ini", Date.Today.AddDays(-1), "@fin", Date.Today.AddDays(1))
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9389, 'BARMAN P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9389, 'HOTEL NET4 P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9389', 1, 'SALA NET4 P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9389', '1', '1', 'ELENA SOLO NET4 P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctcpd, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini, ctfechafinprev) VALUES ('93897', 93890, '1', '1', 9389, '1', '9389', '9389', @hoy, @fin)", "@hoy", Date.Today, "@fin", Date.Today.AddDays(5))
+        Using f As New ControlContratos, m As New Mensajes
+            f.Show()
+            f.DateTimePicker2VPETTc.Value = Date.Today.AddDays(1)
+            f.DateTimePicker1VPETTc.Value = Date.Today
+            Clic(f.PictureBox1)
+            Assert.Contains(f.DataGridPETT1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("TRABAJADOR").Value) = "JUAN SOLO SG P3")
+            Clic(f.PictureBox2)
+            Assert.Equal("Estamos viendo contratos que estan en Net4 y no en SG", f.Label1.Text)
+            Dim fila = f.DataGridPETT1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("ctcontrato").Value) = "93897")
+            Assert.Equal({"ELENA SOLO NET4 P3", "HOTEL NET4 P3", "SALA NET4 P3"}, {fila.Cells("trnombrecompleto").Value, fila.Cells("clnombre").Value, fila.Cells("cclnombre").Value})
+            Assert.DoesNotContain(f.DataGridPETT1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ctcontrato").Value) = "93887")
+            ' The other reports run against the same dates.
+            For Each b In {f.PictureBox3, f.PictureBox4, f.PictureBox5, f.PictureBox6, f.PictureBox7}
+                Clic(b)
+            Next
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerfirmavbMuestraLasFirmasYLasPasaAExcelYAPdf()
+        Dim ayer = Date.Today.AddDays(-1)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, cliente, SUBCLIENTE, IDTRABAJADOR, TRABAJADOR, CATEGORIA, HORAENTRADA2, OKENTRADA, HORASALIDA2, OKSALIDA, HORAS2, SALON, PARTEOK, iddpto) VALUES (93900, '1', '1', 'DIARIO DE CONTRATO', @ayer, 9390, 'HOTEL FIRMAS P3', 'TERRAZA', 9390, 'CARMEN FIRMAS P3', 'CAMARERA', '08:00', 'S', '16:00', 'N', 8, 'SALON AZUL', 'N', 1)", "@ayer", ayer)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (IDPEDIDO, tipo, HORAREAL, PROCEDENCIA) VALUES ('93900', 'Entrada   ', @h, 'APP')", "@h", ayer.AddHours(8).AddMinutes(5))
+        Dim carpeta = Path.Combine(Compartida, "controlhoras")
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Directory.CreateDirectory(carpeta)
+        Dim desde = Date.Now.AddSeconds(-1)
+        Using f As New verfirmavb, m As New Mensajes, c As New Carpetas
+            f.Show()
+            f.ComboBox1VERF.SelectedItem = "ETT"
+            f.ComboBox5VERF.SelectedItem = "Madrid"
+            f.DateTimePicker1VERF.Value = ayer
+            f.DateTimePicker2VERF.Value = ayer
+            f.TextBox11VERF.Text = "9390"
+            f.Button4VERF.PerformClick()
+            Dim fila = f.DataGridView1VERF.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal({"CARMEN FIRMAS P3", "Control realizado", "Sin realizar"}, {fila.Cells("trabajador").Value, fila.Cells("OKENTRADA").Value, fila.Cells("OKSALIDA").Value})
+            f.Button2.PerformClick()
+            f.FolderBrowserDialog1lc.SelectedPath = carpeta
+            ' The PDF is written, then Process.Start finds no program to show it.
+            Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() f.Button5VERF.PerformClick())
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Contains(LibroMostrado(desde).Split({vbCrLf}, StringSplitOptions.None), Function(l) l.Contains("CARMEN FIRMAS P3") AndAlso l.Contains("Sin realizar"))
+        Dim pdf = Directory.GetFiles(carpeta, "PRIVAVIA Control de horas *.pdf").Single()
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Assert.Contains("CARMEN FIRMAS P3", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+        lector.Close()
+        Assert.Equal("I", Entorno.Ejecutar("PRIVAVIA", "SELECT CONTROLFIRMAS FROM RESTAURACION WHERE Id = 93900").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub VerfirmasconimagenMuestraLasFirmasYSacaElPdfDelCliente()
+        Dim ayer = Date.Today.AddDays(-1)
+        Dim firma As Byte()
+        Using b As New Drawing.Bitmap(20, 10), ms As New MemoryStream
+            b.Save(ms, Drawing.Imaging.ImageFormat.Png)
+            firma = ms.ToArray()
+        End Using
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, cliente, SUBCLIENTE, IDTRABAJADOR, TRABAJADOR, CATEGORIA, HORAENTRADA2, OKENTRADA, HORASALIDA2, OKSALIDA, HORAS2) VALUES (93910, '1', '1', 'DIARIO DE CONTRATO', @ayer, 9391, 'HOTEL IMAGEN P3', 'SALA', 9391, 'TERESA IMAGEN P3', 'CAMARERA', '08:00', 'S', '16:00', 'S', 8)", "@ayer", ayer)
+        For Each t In {Tuple.Create("Entrada", 8), Tuple.Create("Salida", 16)}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (idfirma, IDPEDIDO, tipo, FECHA, HORAREAL, PROCEDENCIA, FIRMA) VALUES (@id, '93910', @t, @f, @f, 'APP', @firma)", "@id", "9391" & t.Item2, "@t", t.Item1, "@f", ayer.AddHours(t.Item2), "@firma", firma)
+        Next
+        Dim carpeta = Path.Combine(Compartida, "conimagen")
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Directory.CreateDirectory(carpeta)
+        Using f As New verfirmasconimagen, m As New Mensajes, c As New Carpetas
+            f.Show()
+            f.DateTimePicker1VFCI.Value = ayer
+            f.DateTimePicker2VFCI.Value = ayer
+            f.TextBox11VFCI.Text = "9391"
+            f.Button4VFCI.PerformClick()
+            Dim fila = f.DataGridView1VFCI.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal("TERESA IMAGEN P3", fila.Cells("trabajador").Value)
+            Assert.IsType(Of DataGridViewImageColumn)(f.DataGridView1VFCI.Columns("FIRMA"))
+            Assert.Equal(firma, fila.Cells("FIRMASAL").Value)
+            f.FolderBrowserDialog1.SelectedPath = carpeta
+            f.Button5VFCI.PerformClick()
+            Assert.Equal({"PDF creado con éxito"}, m.Textos.ToArray())
+        End Using
+        Dim pdf = Directory.GetFiles(carpeta, "*Control de horas de HOTEL IMAGEN P3*.pdf").Single()
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
+        Assert.Contains("TERESA IMAGEN P3", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+        lector.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2ListaElMesElegidoYGuardaUnDia()
+        ' The contract (a request row) of March 2025 and one day of it: the year list of the screen ends at 2025.
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9392, 'AYUDANTE DIAS P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO) VALUES (93920, '9392', 93920, 'EVENTUAL', 9392, 'HOTEL DIAS P3', '1', 'SALA DIAS P3', 9392, 'AYUDANTE DIAS P3', 'PABLO DIAS P3', 9392, '1', '1', '2025-03-01', '2025-03-31', '08:00', '12:00', 4, '40', 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas) VALUES (93921, '9392', 93920, 'DIARIO DE CONTRATO', 9392, 'HOTEL DIAS P3', 'PABLO DIAS P3', 9392, '1', '1', '2025-03-03', '2025-03-03', '08:00', '12:00', 4)")
+        ' What the caller of the contract screen sets (the names DatosContrato2 reads).
+        AsignacionVariables.NEXO = "9392"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9392"
+        AsignacionVariables.ResTrabajador = "PABLO DIAS P3"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9392"
+        AsignacionVariables.CAT = "9392"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            Clic(f.PictureBox8DC)
+            Assert.Empty(m.Textos)
+            Assert.Equal(93921, f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single().Cells("id").Value)
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 10)
+            f.MaskedTextBox1DC.Text = "08:00"
+            f.MaskedTextBox2DC.Text = "12:00"
+            f.TextBox2DC.Text = "4"
+            f.TextBox3DC.Text = "SALON DIAS P3"
+            Clic(f.PictureBox3DC)
+            Assert.Empty(m.Textos)
+            Assert.Equal(2, f.DataGridView1DC.Rows.Count)
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio, horas, SALON, cliente, CATEGORIA, IDTRABAJADOR FROM RESTAURACION WHERE NEXO = '9392' AND TIPOCONTRATO = 'DIARIO DE CONTRATO' AND Id <> 93921")
+        Assert.Equal(New Date(2025, 3, 10), CDate(d.Rows(0)("fechainicio")))
+        Assert.Equal({"4", "SALON DIAS P3", "HOTEL DIAS P3", "AYUDANTE DIAS P3", "9392"}, {CDec(d.Rows(0)("horas")).ToString("0"), CStr(d.Rows(0)("SALON")), CStr(d.Rows(0)("cliente")), CStr(d.Rows(0)("CATEGORIA")), CStr(d.Rows(0)("IDTRABAJADOR"))})
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2AnulaElDiaElegidoPeroNoUnoVerificado()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas) VALUES (93930, '9393', 93930, 'EVENTUAL', 9393, 'HOTEL ANULA P3', 'ROCIO ANULA P3', 9393, '1', '1', '2025-03-01', '2025-03-31', 4)")
+        For Each d In {Tuple.Create(93931, 4, "0"), Tuple.Create(93932, 5, "2")}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, CONTROLPARTE) VALUES (@id, '9393', 93930, 'DIARIO DE CONTRATO', 9393, 'HOTEL ANULA P3', 'ROCIO ANULA P3', 9393, '1', '1', @dia, @dia, 4, @v)", "@id", d.Item1, "@dia", New Date(2025, 3, d.Item2), "@v", d.Item3)
+        Next
+        AsignacionVariables.NEXO = "9393"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9393"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        ' A user below level 5, whose cancellations are checked against the verified days.
+        Dim acceso = AsignacionVariables.VarAcceso
+        AsignacionVariables.VarAcceso = "1"
+        Try
+            Using f As New DatosContrato2, m As New Mensajes
+                f.Show()
+                f.ComboBox5DC.SelectedItem = "2025"
+                f.ComboBox7DC.SelectedItem = "MARZO"
+                m.Respuesta = DialogResult.Yes
+                For Each id In {93931, 93932}
+                    Clic(f.PictureBox8DC)
+                    f.DataGridView1DC.ClearSelection()
+                    f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id").Value) = id).Selected = True
+                    Clic(f.PictureBox2DC)
+                Next
+                Assert.Equal({"Se va eliminar 1 Peticiones", "Se va eliminar 1 Peticiones", "la pertición del día 05/03/2025 0:00:00 no se puede eliminar porque esta verificada"}, m.Textos.ToArray())
+            End Using
+        Finally
+            AsignacionVariables.VarAcceso = acceso
+        End Try
+        Dim estados = Entorno.Ejecutar("PRIVAVIA", "SELECT estado FROM RESTAURACION WHERE Id IN (93931, 93932) ORDER BY Id")
+        Assert.Equal({"C", ""}, estados.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2PoneLaUbicacionALosDiasElegidos()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas) VALUES (93940, '9394', 93940, 'EVENTUAL', 9394, 'HOTEL UBICA P3', 'ALBA UBICA P3', 9394, '1', '1', '2025-03-01', '2025-03-31', 4)")
+        For Each d In {93941, 93942}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, SALON) VALUES (@id, '9394', 93940, 'DIARIO DE CONTRATO', 9394, 'HOTEL UBICA P3', 'ALBA UBICA P3', 9394, '1', '1', @dia, @dia, 4, 'VIEJO')", "@id", d, "@dia", New Date(2025, 3, d - 93935))
+        Next
+        AsignacionVariables.NEXO = "9394"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9394"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            Clic(f.PictureBox8DC)
+            f.DataGridView1DC.ClearSelection()
+            f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id").Value) = 93942).Selected = True
+            f.TextBox3DC.Text = "TERRAZA P3"
+            f.TextBox1DC.Text = "GRUPO P3"
+            f.TextBoxpDC.Text = "7"
+            f.TextBoxOBINTDC.Text = "Nota P3"
+            Clic(f.PictureBox6DC)
+            Assert.Equal({"1 Presencias cambiadas"}, m.Textos.ToArray())
+            Assert.Equal("TERRAZA P3", f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("id").Value) = 93942).Cells("salon").Value)
+        End Using
+        Dim d2 = Entorno.Ejecutar("PRIVAVIA", "SELECT Id, SALON, GRUPO, PROYECTO, observaciones FROM RESTAURACION WHERE Id IN (93941, 93942) ORDER BY Id")
+        Assert.Equal({"93941 VIEJO", "93942 TERRAZA P3 GRUPO P3 7 Nota P3"}, d2.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(v) Convert.ToString(v)).Where(Function(v) v <> ""))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2GuardaUnDiaEnOtroClienteConSuAsignacion()
+        ' An OUTSOURCING contract (company 3) with its CSE line, and another client of the same centre with a contracting line.
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9395, 'LIMPIADOR OTRO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('3', '1', 9396, 'HOTEL OTRO P3', 'N')")
+        For Each c In {Tuple.Create(2, "BAR OTRO P3"), Tuple.Create(3, "SALA OTRA P3")}
+            Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (3, '1', '9396', @c, @n)", "@c", c.Item1, "@n", c.Item2)
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO servlineas (sliempresa, slicentro, sliservcontra, slilinea, slicliente, slicencli, sliobservaciones, slifechaini) VALUES ('3', '1', 'SRV9396', 1, '9396', '2', 'LIMPIEZA P3', '2025-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcentrocontrato, cxcontrato, cxtipoxcontra, cxtrabajador, cxtipsal, cxcatesalario, cxhorasdia) VALUES (3, '1', '93957', 'cse', '9395', 'H', '9395', 4)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, HORASCONTRATO, IDDPTO) VALUES (93950, '9395', 93950, 'EVENTUAL', 93957, 9395, 'HOTEL BASE P3', '1', 'SALA BASE P3', 9395, 'LIMPIADOR OTRO P3', 'IRENE OTRO P3', 9395, '3', '1', '2025-03-01', '2025-03-31', 4, '20', 1)")
+        AsignacionVariables.NEXO = "9395"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9395"
+        AsignacionVariables.ResTrabajador = "IRENE OTRO P3"
+        AsignacionVariables.valorEmpresa = "3"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9395"
+        AsignacionVariables.CAT = "9395"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 12)
+            Clic(f.PictureBox7DC)
+            f.TextBox11DC.Text = "9396"
+            Tecla(f.TextBox11DC, ChrW(13))
+            Assert.Equal("HOTEL OTRO P3", f.TextBox8DC.Text)
+            f.ListBox3DC.SelectedValue = 9396
+            Clic(f.ListBox3DC)
+            ' The user picks the second sub-client (Mono's list raises no SelectedValueChanged when it binds the first).
+            f.ComboBox3DC.SelectedValue = 3
+            Assert.Equal("LIMPIEZA P3", f.ComboBox1DC.Text)
+            f.MaskedTextBox1DC.Text = "09:00"
+            f.MaskedTextBox2DC.Text = "13:00"
+            f.TextBox2DC.Text = "4"
+            Clic(f.PictureBox1DC)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT IDCLIENTE, IDSUBCLIENTE, CLIENTE, contraserv, contrato, estado FROM RESTAURACION WHERE NEXO = 9395 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
+        Assert.Equal({"9396", "3", "HOTEL OTRO P3", "SRV9396", "93957", "L"}, d.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
+        Assert.Equal(1, Entorno.Ejecutar("no3001", "SELECT * FROM contraxref WHERE cxcontrato = '93957' AND cxtipoxcontra = 'CSE' AND cxcliente = '9396' AND cxcodigoxcontra = 'SRV9396' AND cxcausabaja = '1'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2RellenaLosDiasDelContratoSalvoLosQueSeRechazan()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, HORASCONTRATO, IDDPTO) VALUES (93970, '9397', 93970, 'EVENTUAL', 9397, 'HOTEL RELLENA P3', 9397, 'COCINERA P3', 'MAR RELLENA P3', 9397, '1', '1', '2025-04-01', '2025-04-03', 4, '12', 1)")
+        ' The same worker already works the second day somewhere else.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, cliente, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas) VALUES (93975, '9398', 93975, 'DIARIO DE CONTRATO', 'OTRO HOTEL P3', 'MAR RELLENA P3', 9397, '1', '1', '2025-04-02', '2025-04-02', 3)")
+        AsignacionVariables.NEXO = "9397"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9397"
+        AsignacionVariables.ResTrabajador = "MAR RELLENA P3"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9397"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/04/2025"
+        AsignacionVariables.Resfechafin = "03/04/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "ABRIL"
+            f.MaskedTextBox1DC.Text = "08:00"
+            f.MaskedTextBox2DC.Text = "12:00"
+            f.TextBox2DC.Text = "4"
+            m.Respuesta = DialogResult.No
+            Clic(f.PictureBox5DC)
+            Assert.StartsWith("EL TRABAJADOR MAR RELLENA P3 YA TIENE UNA PETICION ASIGNADA EL DIA ", m.Textos.Single())
+            Assert.Equal(2, f.DataGridView1DC.Rows.Count)
+        End Using
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9397 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
+        Assert.Equal({New Date(2025, 4, 1), New Date(2025, 4, 3)}, dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2RellenaElMesDeUnFinDeObraSoloHastaSuFin()
+        ' A contract for a piece of work that ends on 5 June 2025.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, HORASCONTRATO, IDDPTO) VALUES (93980, '9399', 93980, 'FIN DE OBRA', 9398, 'HOTEL OBRA P3', 9398, 'PINTOR P3', 'LEO OBRA P3', 9398, '1', '1', '2025-06-01', '2025-06-05', 8, '40', 1)")
+        AsignacionVariables.NEXO = "9399"
+        AsignacionVariables.ResTrabajadorSYDANIA = "9398"
+        AsignacionVariables.ResTrabajador = "LEO OBRA P3"
+        AsignacionVariables.ResTipoContrato = "FIN DE OBRA"
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.Cli = "9398"
+        AsignacionVariables.HorasDia = 8
+        AsignacionVariables.Resfechaini = "01/06/2025"
+        AsignacionVariables.Resfechafin = "05/06/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            Assert.True(f.PictureBox4DC.Visible)
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "JUNIO"
+            f.DateTimePicker1DC.Value = New Date(2025, 6, 1)
+            f.MaskedTextBox1DC.Text = "08:00"
+            f.MaskedTextBox2DC.Text = "16:00"
+            f.TextBox2DC.Text = "8"
+            Clic(f.PictureBox4DC)
+            Assert.Empty(m.Textos)
+        End Using
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9399 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
+        Assert.Equal(Enumerable.Range(1, 5).Select(Function(d) New Date(2025, 6, d)).ToArray(), dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
     End Sub
 End Class
