@@ -1200,10 +1200,10 @@ Public Class NuevaPeticionUsuario
 
             Me.Cursor = Cursors.Default
             ' The contract form opens only for a request with a worker. Show is not modal and
-            ' returns at once, but DatosContrato's Load runs inside it, before the worker values
+            ' returns at once, but DatosContrato2's Load runs inside it, before the worker values
             ' below are cleared.
             If Trim(AsignacionVariables.ResTrabajador) <> "" Then
-                DatosContrato.Show()
+                DatosContrato2.Show()
             End If
 
 
