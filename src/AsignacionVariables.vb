@@ -131,7 +131,7 @@ Public Module AsignacionVariables
     Public DiasSemanal As Integer = 0
     Public ESTADO As String = ""
     Public FORMAPEDIDO As String = ""
-    Public HorasContrato As String = ""
+    Public HorasContrato As String = "0"
     Public HorasDia As Double = 0
     Public HorasDia2 As String = ""
     Public IDPEDAL As String = ""
