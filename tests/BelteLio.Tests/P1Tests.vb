@@ -858,4 +858,94 @@ Public Class P1Tests
         Assert.Equal({"9741", "9742"}, detalle.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         Assert.Equal({"E", "E"}, Entorno.Ejecutar("PRIVAVIA", "SELECT ESTADODOCUMENTO FROM Restauracion WHERE IDCLIENTE = 9741").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
+    Private Shared usuarioCliente As Boolean
+
+    ''' <summary>Signs in through Acceso as 'cliente p1', level 20, whose EMPLEADO row names client 9651, subclient 2, company 1, centre 901, and opens MDIMenu for it.</summary>
+    Private Shared Function EntrarComoCliente() As MDIMenu
+        If Not usuarioCliente Then
+            usuarioCliente = True
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO, idcliente, idsubcliente, empresa, centro) VALUES (9650, 'cliente p1', 'clave20', '20', 'Restauracion', 'S', 'S', '1', 9651, 2, 1, 901);
+                INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9652, 1)")
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 9651, '901', 'USUARIO P1');
+                INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE) VALUES (1, '9651', 2, '901', 'COMEDOR P1');
+                INSERT INTO catego (cacodigo, canombre) VALUES (9652, 'AYUDANTE P1');
+                INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('9652', '2', '9651', '1', '901');
+                INSERT INTO trabajador (trtrabajador, trempresa, trnombrecompleto, trnif, trbloqueado) VALUES (9653, '1', 'OLMO P1 JUAN', '1X', 'N'), (9654, '1', 'PINO P1 ANA', '2X', 'N')")
+        End If
+        Entrar("cliente p1", "clave20")
+        Dim m As New MDIMenu
+        m.Show()
+        Return m
+    End Function
+
+    Private Shared Sub Entrar(usuario As String, clave As String)
+        Using a As New Acceso
+            a.Show()
+            a.TextBoxUsuario.Text = usuario
+            a.TextBoxPass.Text = clave
+            a.ButtonEntrar.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>Fills NuevaPeticionUsuario's dates, hours and contract type and picks the worker from the list its search fills, as the user does.</summary>
+    Private Shared Sub Rellenar(f As NuevaPeticionUsuario, desde As Date, hasta As Date, tipo As String, busca As String, trabajador As Integer)
+        f.DateTimePicker1.Value = desde : f.DateTimePicker2.Value = hasta
+        f.MaskedTextBox1.Text = "0900" : f.MaskedTextBox2.Text = "1500"
+        f.ComboBox1.SelectedItem = tipo
+        f.TextBox7.Text = busca
+        f.ListBox5.SelectedValue = trabajador
+        Pulsar(f.ListBox5)
+    End Sub
+
+    <Fact>
+    Public Sub NuevaPeticionUsuarioGuardaLaPeticionDelClienteDelUsuarioYAbreSuContrato()
+        Dim m20 As MDIMenu = Nothing
+        Try
+            Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+                m20 = EntrarComoCliente()
+                Assert.False(m20.RestauraciónToolStripMenuItem.Available)
+                m20.NuevasPeticionesToolStripMenuItem.PerformClick()
+                Dim f = m20.PanelContenedor.Controls.OfType(Of NuevaPeticionUsuario)().Single()
+                Assert.Equal({"USUARIO P1", "COMEDOR P1", "AYUDANTE P1"}, {f.LabelCliente.Text, f.LabelSubcliente.Text, f.ComboBox2.Text})
+                f.TextBox6.Text = "boda"
+                Rellenar(f, New Date(2031, 12, 15), New Date(2031, 12, 21), "SEMANAL", "OLMO", 9653)
+                Pulsar(f.PictureBox2)
+                Assert.Equal("Registro Añadido Correctamente", m.Textos.Last())
+                Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT NEXO, FECHAINICIO, FECHAFIN, horas, HORASCONTRATO2, IDSUBCLIENTE, CATEGORIA, idtrabajador, trabajador, CONFIRMADO, TIPOCONTRATO, DOBLA, observaciones, RECIBIDOPOR, departamento, IDDPTO FROM Restauracion WHERE IDCLIENTE = 9651 AND TIPOCONTRATO = 'SEMANAL'").Rows.Cast(Of DataRow).Single()
+                Assert.Equal({"15/12/2031", "21/12/2031", "6", "30", "2", "AYUDANTE P1", "9653", "OLMO P1 JUAN", "S", "SEMANAL", "I", "BODA", "cliente p1", "Restauracion", "1"},
+                             {CDate(fila(1)).ToString("dd/MM/yyyy"), CDate(fila(2)).ToString("dd/MM/yyyy"), CDec(fila(3)).ToString("0"), CDec(fila(4)).ToString("0"), CStr(fila(5)), CStr(fila(6)), CStr(fila(7)), CStr(fila(8)), CStr(fila(9)), CStr(fila(10)), CStr(fila(11)), CStr(fila(12)), CStr(fila(13)), CStr(fila(14)), CStr(fila(15))})
+                ' The worker's contract form opens on the new request.
+                Dim contrato = Application.OpenForms.OfType(Of DatosContrato2)().Single()
+                Assert.Equal({CStr(fila(0)), "OLMO P1 JUAN", "USUARIO P1"}, {contrato.Label9DC.Text, contrato.Label10DC.Text, contrato.Label11.Text})
+                contrato.Close()
+            End Using
+        Finally
+            If m20 IsNot Nothing Then m20.Dispose()
+            Entrar("admin", "clave")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NuevaPeticionUsuarioRechazaAlClienteUnaFechaPasadaYUnTrabajadorYaOcupadoEseDia()
+        Dim ocupado = New Date(2031, 12, 11)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO, FECHAFIN, idtrabajador, TIPOCONTRATO, horas) VALUES (9655, 9655, 9655, '1', '901', 9655, @d, @d, 9654, 'DIARIO DE CONTRATO', 8)", "@d", ocupado)
+        Dim m20 As MDIMenu = Nothing
+        Try
+            Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+                m20 = EntrarComoCliente()
+                m20.NuevasPeticionesToolStripMenuItem.PerformClick()
+                Dim f = m20.PanelContenedor.Controls.OfType(Of NuevaPeticionUsuario)().Single()
+                Rellenar(f, Date.Today.AddDays(-1), Date.Today.AddDays(-1), "DIARIO", "OLMO", 9653)
+                Pulsar(f.PictureBox2)
+                Rellenar(f, ocupado, ocupado, "DIARIO", "PINO", 9654)
+                Pulsar(f.PictureBox2)
+                Assert.Equal({"La fecha no puede ser inferior a la de hoy", "La fecha no puede ser inferior a la de hoy", "EL TRABAJADOR PINO P1 ANA YA TIENE UNA PETICION ASIGNADA EL MISMO DIA, SELECCIONA OTRO TRABAJADOR"},
+                             m.Textos.Where(Function(t) Not t.StartsWith("SE VA A ASIGNAR")).ToArray())
+            End Using
+            Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE IDCLIENTE = 9651 AND TIPOCONTRATO = 'DIARIO'").Rows)
+        Finally
+            If m20 IsNot Nothing Then m20.Dispose()
+            Entrar("admin", "clave")
+        End Try
+    End Sub
 End Class
