@@ -1180,7 +1180,7 @@ CREATE TABLE [dbo].[RESTAURACION] (
     [HORASALIDA] nvarchar(255) NULL,
     [HORASALIDA2] nvarchar(255) NULL,
     [HORASALIDAREAL] nvarchar(255) NULL,
-    [HORASCONTRATO] decimal(18,4) NULL,
+    [HORASCONTRATO] nvarchar(255) NULL,
     [HORASCONTRATO2] decimal(18,4) NULL,
     [HORASDIA2] nvarchar(255) NULL,
     [Id] int NULL,
@@ -1228,9 +1228,9 @@ CREATE TABLE [dbo].[RESTAURACION] (
     [OBSERVAPARTES] nvarchar(max) NULL,
     [OBSERVARATIO1] nvarchar(max) NULL,
     [OBSERVARATIO2] nvarchar(max) NULL,
-    [OKENTRADA] nvarchar(255) NULL,
+    [OKENTRADA] nvarchar(255) NULL DEFAULT 'N',
     [OKNOVACION] nvarchar(255) NULL,
-    [OKSALIDA] nvarchar(255) NULL,
+    [OKSALIDA] nvarchar(255) NULL DEFAULT 'N',
     [OKTRABAJADOR] nvarchar(255) NULL,
     [PARCIALIDAD] nvarchar(255) NULL,
     [PARTEOK] nvarchar(255) NULL DEFAULT 'N',
@@ -1446,7 +1446,7 @@ CREATE TABLE [dbo].[UCENTROBASE2] (
     [utporindemn] decimal(18,4) NULL,
     [utpropio] nvarchar(255) NULL,
     [uttiposal] nvarchar(255) NULL,
-    [utunitario] decimal(18,4) NULL,
+    [utunitario] int NULL,
     [utvalor] decimal(18,4) NULL
 )
 GO

@@ -152,7 +152,7 @@ CREATE TABLE [dbo].[contra] (
     [ctcliente] int NULL,
     [ctcodconcatenado] nvarchar(255) NULL,
     [ctcontrato] nvarchar(255) NULL,
-    [ctcpd] nvarchar(255) NULL,
+    [ctcpd] int NULL,
     [ctdurcontra] nvarchar(255) NULL,
     [ctempresa] nvarchar(255) NULL,
     [ctestado] nvarchar(255) NULL,
@@ -928,7 +928,7 @@ CREATE TABLE [dbo].[ucentr] (
     [utporindemn] decimal(18,4) NULL,
     [utpropio] nvarchar(255) NULL,
     [uttiposal] nvarchar(255) NULL,
-    [utunitario] decimal(18,4) NULL,
+    [utunitario] int NULL,
     [utvalor] decimal(18,4) NULL
 )
 GO

@@ -563,6 +563,10 @@ Public Class P4Tests
         Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "beltelio-p4")
         IO.Directory.CreateDirectory(carpeta)
         AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        Dim fichero = IO.Path.Combine(carpeta, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
+        For Each f In {fichero, fichero.Replace("94280_", "94281_")}.Where(AddressOf IO.File.Exists)
+            IO.File.Delete(f)
+        Next
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94280, 'CLI TC2 P4'), (1, 1, 94281, 'CLI TC2 P4 B')")
         For Each t In {({"940280", "281111111101", "94280"}), ({"940281", "282222222202", "94280"}), ({"940282", "283333333303", "94281"})}
             Trabajador(CInt(t(0)), "TC2 P4 " & t(0), numss:=t(1))
@@ -577,7 +581,649 @@ Public Class P4Tests
             f.Button1.PerformClick()
             Assert.Equal({"Ficheros generados con exito"}, m.Textos.ToArray())
         End Using
-        Dim fichero = IO.Path.Combine(carpeta, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
         Assert.Equal("28 1111111101" & Environment.NewLine & "28 2222222202" & Environment.NewLine, IO.File.ReadAllText(fichero))
+        ' The grid's new-row placeholder closes the last client, whose one worker is written as a one-row group is.
+        Assert.Equal("28 3333333303", IO.File.ReadAllText(fichero.Replace("94280_", "94281_")))
+    End Sub
+
+    ''' <summary>The lines of the workbook the Office stand-in wrote when the program last showed Excel.</summary>
+    Private Shared Function LibroMostrado() As String()
+        Dim carpeta = Environment.GetEnvironmentVariable("BELTELIO_OFFICE_DIR")
+        If String.IsNullOrEmpty(carpeta) Then carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "BelteLio-Office")
+        Return IO.File.ReadAllLines(New IO.DirectoryInfo(carpeta).GetFiles("*.csv").OrderBy(Function(x) x.LastWriteTimeUtc).Last().FullName)
+    End Function
+
+    <Fact>
+    Public Sub DiasCotizadosCuentaLosDiasDistintosDeContratoPorAño()
+        Trabajador(940300, "COTIZA P4 TRABAJADOR")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94300, 'CLI COTIZA P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinprev, ctfechafinreal) VALUES (940300, 1, 1, 94300, 940300, '2023-12-30', '2024-01-10', NULL), (940301, 1, 1, 94300, 940300, '2024-01-05', '2024-03-01', '2024-01-15')")
+        Using f As New diascotizados, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox11PPz.Text = "94300"
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            Dim r = f.DataGridViewdiastra.Rows.Cast(Of DataGridViewRow).Single(Function(x) CInt(x.Cells("TrabajadorID").Value) = 940300)
+            Assert.Equal("2|15|2024-01-15", r.Cells("Dias_Trabajados_2023").Value & "|" & r.Cells("Dias_Trabajados_2024").Value & "|" & CDate(r.Cells("Ultimo_Contrato_2024").Value).ToString("yyyy-MM-dd"))
+            Pulsar(f.PictureBox2expy)
+            Dim libro = LibroMostrado()
+            Assert.StartsWith("TrabajadorID;Nombre;Cliente;Dias_Trabajados_2023", libro(Array.IndexOf(libro, "#Hoja2") + 7))
+            Assert.Equal("940300;COTIZA P4 TRABAJADOR;CLI COTIZA P4;2", String.Join(";", libro(Array.IndexOf(libro, "#Hoja2") + 8).Split(";"c).Take(4)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDelTrabajadorPorPeriodoDeSuContratoFijo()
+        Trabajador(940310, "COTIZA P4 FIJO")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9431, 'AYUDANTE P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94310, 'CLI COTIZA FIJO P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclnumss) VALUES (1, 1, 94310, 1, 'SUB COTIZA P4', '28999')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, cttrabajador, cttipcon, ctcatesalario, ctfechaini, ctfechafinprev, ctfechafinreal) VALUES " &
+                         "(940310, 1, 1, 999999, 1, 940310, 300, 9431, '2025-01-01', NULL, NULL), (940311, 1, 1, 94310, 1, 940310, 300, 9431, '2025-02-01', '2025-02-10', NULL), (940312, 1, 1, 94310, 1, 940310, 399, 9431, '2025-02-05', '2025-02-28', '2025-02-12')")
+        Using f As New diasCotizadosTra, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox1VPETTcz.Text = "940310"
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            Dim r = f.DataGridViewdiastra.Rows(0)
+            Assert.Equal(1, f.DataGridViewdiastra.Rows.Count)
+            Assert.Equal("940310 - COTIZA P4 FIJO", f.LabelTabajador.Text)
+            Assert.Equal("94310|12|2025/2026|270|AYUDANTE P4", String.Join("|", r.Cells("IDCLI").Value, r.Cells("DiasCotizados").Value, r.Cells("PeriodoTexto").Value, r.Cells("TopeDias").Value, r.Cells("Categoria").Value))
+            f.CheckBoxCCC.Checked = True
+            f.Buttonbusdias.PerformClick()
+            r = f.DataGridViewdiastra.Rows(0)
+            Assert.Equal("28999|12|1|SUB COTIZA P4", String.Join("|", r.Cells("CCC").Value, r.Cells("DiasCotizados").Value, r.Cells("IDSUB").Value, r.Cells("NombreSubcliente").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDesdeHastaSumaLosDiasDelPrimerAño()
+        Trabajador(940320, "COTIZA P4 DESDE HASTA")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES (940320, 1, 1, 94320, 940320, 300, '2025-03-01', '2025-03-10'), (940321, 1, 1, 94320, 940320, 401, '2025-04-01', '2025-04-10')")
+        Using f As New DiasCotizadosDesdeHasta, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox1VPETTcz.Text = "940320"
+            f.CheckBoxvtotz.Checked = True
+            f.Buttonbusdias.PerformClick()
+            f.TextBoxdctipcont.Text = "300, 399"
+            f.DateTimePickerfechah.Value = New Date(2025, 12, 31)
+            f.DateTimePickerfechaD.Value = New Date(2025, 1, 1)
+            f.Buttonbusdias.PerformClick()
+            Assert.Equal({"Hay que poner al menos un tipo de contrato"}, m.Textos.ToArray())
+            Dim r = f.DataGridViewctfinal.Rows(0)
+            Assert.Equal("940320|10|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
+            Assert.Equal("10", f.Labeltotlis.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnticiposXyNListaQuienTieneNominaXSinNominaN()
+        For Each id In {940330, 940331}
+            Trabajador(id, "ANTICIPO XN P4 " & id)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinreal) VALUES (@id, 1, 1, 94330, @id, '2031-03-02', '2031-03-20')", "@id", id)
+            Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', @id, 'X', 1, 50)", "@id", id)
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', 940331, 'N', 1, 900)")
+        Using f As New AnticiposXyN
+            f.Show()
+            f.DateTimePickerantxn.Value = New Date(2031, 3, 15)
+            Pulsar(f.PictureBox2CCF)
+            Dim ids = f.DataGridCCF.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).Where(Function(s) s.StartsWith("94033")).ToArray()
+            Assert.Equal({"940330"}, ids)
+            Assert.Equal("SYDANIA", f.DataGridCCF.Columns(0).HeaderText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HorasRestantesDiceCuantoFaltaParaOchoHoras()
+        For Each r In {({"940340", "2.5"}), ({"940340", "3"}), ({"940341", "8"})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, CATEGORIA, CLIENTE, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, DEPARTAMENTO, HORAS2) VALUES (@id, 'RESTO P4 ' + @id, 'CAMARERO', 'CLI RESTO P4', '94340', '1', '1', '2031-06-10', '2031-06-10', 'DIARIO DE CONTRATO', 'Restauracion', @h)",
+                             "@id", r(0), "@h", Decimal.Parse(r(1), Globalization.CultureInfo.InvariantCulture))
+        Next
+        AsignacionVariables.cadenaUbicaciones = ""
+        Using f As New HorasRestantes
+            f.Show()
+            f.ComboBox6.SelectedItem = "Restauracion"
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox11.Text = "94340"
+            f.DateTimePicker1.Value = New Date(2031, 6, 10)
+            f.Button1.PerformClick()
+            Assert.Equal("1", f.Label14.Text)
+            Dim fila = f.DataGridView1.Rows(0)
+            Assert.Equal("940340|2|2.5", fila.Cells(0).Value & "|" & fila.Cells(4).Value & "|" & CDec(fila.Cells(6).Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrabajadoresPorMesesListaLosContratosDelClienteEscritoEnElMes()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94350, 'CLI MESES P4', 'N')")
+        For Each r In {({"940350", "2031-03-01", "2031-06-30", ""}), ({"940351", "2031-03-01", "2031-06-30", "C"}), ({"940352", "2031-05-01", "2031-06-30", ""})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, IDCLIENTE, CLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, ESTADO) VALUES (@id, 'MESES P4 ' + @id, 94350, 'CLI MESES P4', '1', '1', @i, @f, 'MENSUAL', NULLIF(@e, ''))",
+                             "@id", r(0), "@i", r(1), "@f", r(2), "@e", r(3))
+        Next
+        Using f As New TrabajadoresPorMeses, m As New Mensajes
+            f.Show()
+            Pulsar(f.PictureBox1CUPISl)
+            f.ComboBox5CUPISl.Text = "2031"
+            f.ComboBox7CUPISl.Text = "ABRIL"
+            f.TextBox11CUPISl.Text = "94350"
+            Tecla(f.TextBox11CUPISl, ChrW(13))
+            Assert.Equal("CLI MESES P4", f.TextBox8CUPISl.Text)
+            Pulsar(f.PictureBox1CUPISl)
+            Assert.Equal({"Falta el cliente"}, m.Textos.ToArray())
+            Assert.Equal({"940350"}, f.DataGridView1CUPISl.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToArray())
+            Pulsar(f.PictureBox2CUPISl)
+            Dim libro = LibroMostrado()
+            Assert.Equal({";;;Trabajadores", "CPD;Cliente;Subcliente;SYDANIA;Trabajador;Categoría;Inicio;Fin"}, {libro(3), libro(7)})
+            Assert.Equal(";CLI MESES P4;;940350;MESES P4 940350", String.Join(";", libro(8).Split(";"c).Take(5)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PonerParcialidadCalculaLasHorasSemanalesYGuardaLaTraza()
+        Trabajador(940360, "PARCIAL P4 TRABAJADOR")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, cthorassemana, ctfechaini, ctfechafinprev) VALUES (940360, 1, 1, 94360, 940360, 401, 20, '2031-07-01', '2031-07-14')")
+        For Each d In {"2031-07-02", "2031-07-09"}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (CONTRATO, IDTRABAJADOR, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, TIPOCONTRATO, PARTEOK, IDDPTO, HORAS2) VALUES ('940360', 940360, '94360', '1', '1', @d, 'DIARIO DE CONTRATO', 'S', 1, 15)", "@d", d)
+        Next
+        Using f As New PonerParcialidad, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.ComboBox2del.Text = "Madrid"
+            f.ComboBox7mes.Text = "JULIO"
+            f.ComboBox5ano.Text = "2031"
+            f.CheckBox1.Checked = True
+            Pulsar(f.PictureBox1bus)
+            Dim fila = f.DataGridView199pp.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("CTCONTRATO").Value) = "940360")
+            Assert.Equal("30|15,00", CDec(fila.Cells("horas").Value).ToString("0.##") & "|" & fila.Cells("horas3").Value)
+            Pulsar(f.PictureBox1)
+            fila.Cells("Sel").Value = True
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"No hay nada seleccionado", "Se van a confirmar que se han procesado 1 contratos"}, m.Textos.ToArray())
+        End Using
+        Dim t = Entorno.Ejecutar("PRIVAVIA", "SELECT TPCENTRO, TPHORASANTIGUAS, TPHORASNUEVAS FROM TRAZASPARCIALIDAD WHERE TPCONTRATO = '940360'")
+        Assert.Equal("1|20|15.00", String.Join("|", t.Rows(0).ItemArray))
+    End Sub
+
+    ''' <summary>Presses a button of the next form of type T shown as a dialog, and keeps what the form showed.</summary>
+    Private Shared Function PulsarEnDialogo(Of T As Form)(boton As Func(Of T, Button), Optional visto As Action(Of T) = Nothing) As Timer
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of T).Where(Function(x) x.Visible).ToList()
+                                       reloj.Stop()
+                                       If visto IsNot Nothing Then visto(f)
+                                       boton(f).PerformClick()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub CopiarUnitariosPasaLosDelClienteDeOrigenAlDeEttYActualizaPisos()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (747, 'HABITACION P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (6, 1, 94370, 'CLI ORIGEN P4', 'N'), (1, 1, 94371, 'CLI ETT UNIT P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (6, 1, 94370, 1, 'SUB ORIGEN P4'), (1, 1, 94371, 1, 'SUB ETT P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, uttiposal, utunitario, utfinicio, utffinal, utvalor, utporinc, utporindemn) VALUES " &
+                         "(6, 1, 94370, 1, 9437, 1, 747, '2031-01-01', NULL, 10, 1.5, 2), (1, 1, 94371, 1, 9437, 1, 747, '2031-01-01', NULL, 5, 1, 1), (1, 1, 94371, 1, 9437, 1, 747, '2030-01-01', '2031-02-28', 4, 1, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, FECHAINICIO) VALUES (94370, '1', '1', 94371, 1, 9437, '2031-05-01')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO pisos (IDPETICION, IDLABOR, PESO, RATIO, HABITACIONES, HORASTOTAL) VALUES (94370, 747, 1, 1, 10, 80)")
+        Dim vista = ""
+        Using f As New Copiarunitarios, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox11VERF.Text = "94370"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            Pulsar(f.PictureBox2CCF)
+            Assert.Equal("CLI ORIGEN P4|1", f.TextBox8VERF.Text & "|" & f.LabelBase.Text)
+            f.DataGridViewBase.Rows(0).Cells("Sel").Value = True
+            f.TextBox2.Text = "94371"
+            Tecla(f.TextBox2, ChrW(13))
+            Pulsar(f.PictureBox4)
+            Assert.Equal("1", f.LabelETT.Text)
+            f.DateActPisos.Value = New Date(2031, 4, 1)
+            Using PulsarEnDialogo(Of frmPisosPreview)(Function(p) p.ButtonAceptar, Sub(p) vista = p.LabelTotal.Text)
+                Pulsar(f.PictureBox1)
+            End Using
+            Assert.Equal("Tabla pisos actualizada. Filas afectadas: 1", m.Textos.Last())
+        End Using
+        Assert.Equal("1 peticiones", vista)
+        Dim u = Entorno.Ejecutar("no3001", "SELECT utfinicio, utvalor FROM ucentr WHERE utcliente = 94371 AND utffinal IS NULL").Rows
+        Assert.Equal("2031-03-01|10", CDate(u(0)(0)).ToString("yyyy-MM-dd") & "|" & CDec(u(0)(1)).ToString("0.##"))
+        Assert.Equal(1, u.Count)
+        Dim pisos = Entorno.Ejecutar("PRIVAVIA", "SELECT PESO, RATIO, HORASTOTAL FROM pisos WHERE IDPETICION = 94370").Rows(0)
+        Assert.Equal("1.5|2|60", String.Join("|", pisos.ItemArray.Select(Function(x) CDec(x).ToString("0.##", Globalization.CultureInfo.InvariantCulture))))
+    End Sub
+
+    <Fact>
+    Public Sub PropagarUcentroAsignaUnUnitarioDeLaBaseAlClienteYLoQuita()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (757, 'MINIBAR P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9438, 'PROPAGA P4 CAT')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94380, 'CLI PROPAGA P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 94380, 1, 'SUB PROPAGA P4')")
+        Using f As New PropagarUcentro, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox11VERF.Text = "94380"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            Pulsar(f.PictureBox2CCF)
+            f.DataGridViewBase.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("utunitario").Value) = 757).Cells("Sel").Value = True
+            f.TextBoxCodUnit.Text = "9438"
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBoxCodUnit, {New KeyEventArgs(Keys.Enter)})
+            Pulsar(f.PictureBox4)
+            Assert.Equal("1", f.LabelAsig2.Text)
+            Dim u = Entorno.Ejecutar("no3001", "SELECT utcategoria, utunitario, uttiposal FROM ucentr WHERE utcliente = '94380' AND utempresa = 1 AND utcencli = '1'").Rows
+            Assert.Equal("9438|757|T", String.Join("|", u(0).ItemArray))
+            f.DataGridViewunit.Rows(0).Cells("Sel2").Value = True
+            Pulsar(f.PictureBox5)
+            Assert.Equal({"¿Seguro que quieres eliminar los registros seleccionados?", "Registros eliminados con exito"}, m.Textos.ToArray())
+            Assert.Equal("0", f.LabelAsig2.Text)
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("no3001", "SELECT utunitario FROM ucentr WHERE utcliente = '94380'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AltasGSHListaLosContactosDelClienteEscrito()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94390, 'CLI GSH P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 94390, 2, 'PISOS GSH P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ALTACLIENTESGM (DACID, dacempresa, daccentro, daccliente, DACSUBCLIENTE, DACRESPONSABLE, DACNOMBRE, DACEMAIL, DACBLOQUEADO) VALUES ('94390', '1', '1', '94390', '2', 'GOBERNANTA', 'MIREN P4', 'miren@p4.example', 'N')")
+        AsignacionVariables.valorEmpresa = "1"
+        AsignacionVariables.valorCentro = "1"
+        Using f As New AltasGSH
+            f.Show()
+            f.TextBox11VPETTac.Text = "94390"
+            Tecla(f.TextBox11VPETTac, ChrW(13))
+            Assert.Equal("CLI GSH P4", f.TextBox8VPETTac.Text)
+            f.Button1VPETT.PerformClick()
+            Dim r = f.DataGridViewAC3.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal("94390-CLI GSH P4|2-PISOS GSH P4|MIREN P4|miren@p4.example", String.Join("|", r.Cells(4).Value, r.Cells(6).Value, r.Cells(8).Value, r.Cells(9).Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmarAltaAceptaElUsuarioYLoBloquea()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ACCESOHOTELES (idacceso, Nombre, USUARIO, Pass, DPTO, EMAIL, ACEPTADA, idcliente, cliente, AUTORIZADOPOR, centro, empresa, idsubcliente, SUBCLIENTE, bloqueado) VALUES ('94400', 'ANE P4', 'anep4', 'x1', '3', 'ane@p4.example', 'N', 94400, 'CLI ALTA P4', 'JEFA P4', '1', '1', '1', 'SUB ALTA P4', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) SELECT 1, 'P4' WHERE NOT EXISTS (SELECT 1 FROM MODIFPETICIONES)")
+        Dim fila = Function(f As ConfirmarAlta) f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(13).Value) = "94400")
+        Dim clic = Sub(f As ConfirmarAlta, columna As Integer)
+                       f.DataGridView1.CurrentCell = fila(f).Cells(columna)
+                       GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(columna, fila(f).Index)})
+                   End Sub
+        Using f As New ConfirmarAlta, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.CheckBox3.Checked = False
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox11.Text = "94400"
+            f.Button4.PerformClick()
+            Assert.Equal("1", f.Label3.Text)
+            clic(f, 1)
+            Assert.Equal("ANE P4|anep4|Pisos (3)", f.TextBox1.Text & "|" & f.TextBox2.Text & "|" & f.ComboBox1.Text)
+            Pulsar(f.PictureBox3)
+            f.ComboBox2.SelectedItem = "Aceptada"
+            f.ComboBox1.SelectedItem = "Sala y cocina (10)"
+            Pulsar(f.PictureBox3)
+            Assert.Equal("S|10|CLI ALTA P4", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT ACEPTADA, DPTO, cliente FROM ACCESOHOTELES WHERE idacceso = '94400'").Rows(0).ItemArray))
+            f.CheckBox1.Checked = False
+            f.Button4.PerformClick()
+            clic(f, 0)
+            Assert.Equal({"Falta poner el estado de la petición", "SE VA A BLOQUEAR AL USUARIO anep4"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("S|R", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT bloqueado, ACEPTADA FROM ACCESOHOTELES WHERE idacceso = '94400'").Rows(0).ItemArray))
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION FROM MODIFPETICIONES WHERE modificacion = 'BLOQUEADO USUARIO anep4 DE SGM'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorPCNoAsignaCuandoSeRespondeNo()
+        Trabajador(940410, "PC P4 RECHAZADO ZZR", nif:="94041000R")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDTRABAJADOR, RESUELTA, CONFIRMADO) VALUES (94410, '1', '2031-04-03 09:00', '2031-04-03 15:00', 'DIARIO DE CONTRATO', 0, 'S', 'S')")
+        AsignacionVariables.VatIDPC = "94410"
+        AsignacionVariables.Resfechaini = "03/04/2031 9:00:00"
+        AsignacionVariables.Reshorafin = "03/04/2031 15:00:00"
+        AsignacionVariables.Resfechafin = "03/04/2031 15:00:00"
+        Using f As New PonTrabajadorPC, m As New Mensajes With {.Respuesta = DialogResult.No}
+            f.Show()
+            f.TextBox1.Text = "RECHAZADO ZZR"
+            f.ListBox1.SelectedIndex = 0
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+            Assert.Equal({"SE VA A ASIGNAR A  PC P4 RECHAZADO ZZR A ESTA PETICION"}, m.Textos.ToArray())
+            Assert.True(f.Visible)
+        End Using
+        Assert.Equal("0|S|S", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, RESUELTA, CONFIRMADO FROM RESTAURACION WHERE Id = 94410").Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorAsignaATodaLaPeticionPadreYLaVacia()
+        Trabajador(940420, "PADRE P4 ASIGNADA ZZS", nif:="94042000S")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDPADRE, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, RESUELTA, CONFIRMADO) VALUES (94420, 94420, '1', '2031-04-05 09:00', '2031-04-05 15:00', 'DIARIO DE CONTRATO', 'S', 'S'), (94421, 94420, '1', '2031-04-06 09:00', '2031-04-06 15:00', 'DIARIO DE CONTRATO', 'S', 'S')")
+        AsignacionVariables.ResIDPadre = "94420"
+        AsignacionVariables.Resfechaini = "05/04/2031 9:00:00"
+        AsignacionVariables.Reshorafin = "05/04/2031 15:00:00"
+        AsignacionVariables.Resfechafin = "05/04/2031 15:00:00"
+        Dim filas = Function() String.Join(",", Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(IDTRABAJADOR, -1), ISNULL(DNI, ''), RESUELTA FROM RESTAURACION WHERE IDPADRE = 94420 ORDER BY Id").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+        Using f As New PonTrabajador, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox1.Text = "ASIGNADA ZZS"
+            f.ListBox1.SelectedIndex = 0
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+            Assert.Equal({"SE VA A ASIGNAR A PADRE P4 ASIGNADA ZZS A ESTA PETICION"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("940420|94042000S|N,940420|94042000S|N", filas())
+        Using f As New PonTrabajador
+            f.Show()
+            f.CheckBox1.Checked = True
+        End Using
+        Assert.Equal("-1||N,-1||N", filas())
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorSinContratoAsignaSoloSiSeRespondeSi()
+        Trabajador(940430, "SINCONTRATO P4 ZZT", nif:="94043000T")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, RESUELTA, CONFIRMADO) VALUES (94430, '1', '2031-04-07 09:00', '2031-04-07 15:00', 'DIARIO DE CONTRATO', 'S', 'S')")
+        AsignacionVariables.ResID = "94430"
+        AsignacionVariables.Resfechaini = "07/04/2031 9:00:00"
+        AsignacionVariables.Reshorafin = "07/04/2031 15:00:00"
+        AsignacionVariables.Resfechafin = "07/04/2031 15:00:00"
+        Dim fila = Function() String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(IDTRABAJADOR, -1), ISNULL(DNI, ''), RESUELTA FROM RESTAURACION WHERE Id = 94430").Rows(0).ItemArray)
+        For Each respuesta In {DialogResult.No, DialogResult.Yes}
+            Using f As New PonTrabajadorSinContrato, m As New Mensajes With {.Respuesta = respuesta}
+                f.Show()
+                f.TextBox1.Text = "SINCONTRATO P4"
+                f.ListBox1.SelectedIndex = 0
+                GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+                Assert.Equal({"SE VA A ASIGNAR A SINCONTRATO P4 ZZT A ESTA PETICION"}, m.Textos.ToArray())
+                Assert.Equal(respuesta = DialogResult.No, f.Visible)
+            End Using
+            Assert.Equal(If(respuesta = DialogResult.No, "-1||S", "940430|94043000T|N"), fila())
+        Next
+    End Sub
+
+    ''' <summary>The request of a monthly cover that PonTrabajadorMensual's searches read from the shared values.</summary>
+    Private Shared Sub PeticionMensual(cliente As String, categoria As String, dia As Date)
+        AsignacionVariables.CliTraMensual = cliente
+        AsignacionVariables.SubTraMensual = "1"
+        AsignacionVariables.CatTraMensual = categoria
+        AsignacionVariables.finiTraMensual = dia.ToString("dd/MM/yyyy")
+        AsignacionVariables.ffinTraMensual = dia.ToString("dd/MM/yyyy")
+        AsignacionVariables.stfechainicio = dia.ToString("dd/MM/yyyy")
+        AsignacionVariables.stidcliente = cliente
+        AsignacionVariables.lashoras(1) = "9"
+        AsignacionVariables.SelecTipoContrato = ""
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorMensualBuscaFijosDeLaCategoriaYEligeUno()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trnombre, trempresa, trcentro, trfijodiscontinuo, trcodigo, trnif) VALUES (940440, 'MENSUAL P4 FIJA', 'IRATI', '1', '1', 'S', 940440, '94044000M')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (940440, 1, 1, 94440, 940440, 9444, '2023-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94440, 'CLI MENSUAL P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9444, 'AYUDANTE MENSUAL P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9444, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFEMPRESA, CFCANDIDATO, cfcurso) VALUES ('1', '940440', 'RIESGOS LABORALES P4')")
+        PeticionMensual("94440", "9444", New Date(2031, 8, 4))
+        Using f As New PonTrabajadorMensual, m As New Mensajes
+            f.Show()
+            f.ComboBox4VPETTSC.SelectedItem = "ETT"
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.Button1.PerformClick()
+            Dim fila = f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TRTRABAJADOR").Value) = "940440")
+            Assert.Equal("S|CLI MENSUAL P4|0", fila.Cells("trfijodiscontinuo").Value & "|" & fila.Cells("clnombre").Value & "|" & fila.Cells("VECES").Value)
+            f.DataGridViewRPNPTM.ClearSelection()
+            Pulsar(f.PictureBox1guatm)
+            f.DataGridViewRPNPTM.CurrentCell = fila.Cells(2)
+            fila.Selected = True
+            Pulsar(f.PictureBox1guatm)
+            Assert.Equal({"No se ha seleccionado ningun", "Trabajador añadido con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("940440|MENSUAL P4 FIJA|94044000M|9444", String.Join("|", AsignacionVariables.ResIdTraPeticion, AsignacionVariables.ResTraPeticion, AsignacionVariables.DNI, AsignacionVariables.CatTraMensual2))
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorMensual2SoloDejaElegirAlDeMasAntiguedad()
+        For Each t In {({"940450", "2023-01-01"}), ({"940451", "2024-01-01"})}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo, trnif) VALUES (@id, 'MENSUAL2 P4 ' + @id, '1', '1', 'S', @id, 'NIF' + @id)", "@id", t(0))
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (@id, 1, 1, 94450, @id, 9445, @d)", "@id", t(0), "@d", t(1))
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94450, 'CLI MENSUAL2 P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9445, 'AYUDANTE MENSUAL2 P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9445, 1)")
+        PeticionMensual("94450", "9445", New Date(2031, 8, 5))
+        AsignacionVariables.CAT = "9445"
+        AsignacionVariables.HoraNuevPet = 9
+        Using f As New PonTrabajadorMensual2, m As New Mensajes
+            f.Show()
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox2ptm.Text = "MENSUAL2 P4"
+            f.Button1.PerformClick()
+            Assert.Equal({"940450", "940451"}, f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TRTRABAJADOR").Value)).ToArray())
+            For Each fila In {f.DataGridViewRPNPTM.Rows(1), f.DataGridViewRPNPTM.Rows(0)}
+                f.DataGridViewRPNPTM.CurrentCell = fila.Cells(2)
+                f.DataGridViewRPNPTM.ClearSelection()
+                fila.Selected = True
+                Pulsar(f.PictureBox1guatm)
+            Next
+            Assert.Equal({"Selecciona otro trabajados com mayor antiguedad", "Trabajador añadido con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("940450|MENSUAL2 P4 940450|NIF940450", String.Join("|", AsignacionVariables.ResTrabajadorSYDANIA, AsignacionVariables.ResTrabajador, AsignacionVariables.DNI))
+    End Sub
+
+    <Fact>
+    Public Sub BuscarTrabajadorMensualFiltraPorDiasDeLaSemanaYRechazos()
+        For Each id In {940460, 940461, 940462}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (@id, 'BUSCAMENSUAL P4 ' + CONVERT(varchar, @id), '1', '1', 'S', @id)", "@id", id)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (@id, 1, 1, 94460, @id, 9446, '2023-02-01')", "@id", id)
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94460, 'CLI BUSCA P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9446, 'BUSCA MENSUAL P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9446, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DIASASOCIADOSTRA (DAIDTRABAJADOR, DADIASSEMANA) VALUES ('940460', '3'), ('940461', '1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FECHASASOCIADASTRA (FIIDTRABAJADOR, FIEMPRESA, FIDESDE, FIHASTA, FICAUSA) VALUES ('940462', '1', '01/08/2031', '10/08/2031', 'VIAJE')")
+        AsignacionVariables.lashoras(1) = "9"
+        Using f As New BuscarTrabajadorMensual
+            f.Show()
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox2ptm.Text = "BUSCAMENSUAL P4"
+            f.DateTimePicker2VPETTSC.Value = New Date(2031, 8, 5)
+            f.DateTimePicker1VPETTSC.Value = New Date(2031, 8, 5)
+            Dim lista = Function() String.Join(",", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("TRTRABAJADOR").Value & r.Cells("rechazo").Value))
+            Pulsar(f.PictureBox1vp)
+            Assert.Equal("940460", lista())
+            Assert.Equal("01/02/2023", f.DataGridViewRPNPTM.Rows(0).Cells("ctfechaini").Value)
+            f.CheckBox2vr.Checked = True
+            Pulsar(f.PictureBox1vp)
+            Assert.Equal("940462R", lista())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RevisionConceptoANominaListaLosConceptosDelMesYCliente()
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES (940470, 1, 1, 94470, 940470, '2031-01-01'), (940471, 1, 1, 94471, 940471, '2031-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hnanyoliq, hnmesliq, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', '940470', 2031, 9, 'N', 94701, 10), (1, '1', '940470', 2031, 9, 'N', 94702, 20), (1, '1', '940470', 2031, 9, 'N', 94703, 30), (1, '1', '940470', 2031, 8, 'N', 94701, 40), (1, '1', '940471', 2031, 9, 'N', 94701, 50)")
+        Using f As New RevisionConceptoaNomina, m As New Mensajes
+            f.Show()
+            f.ComboBoxantur.Text = "ETT"
+            f.ComboBox7mesr.Text = "SEPTIEMBRE"
+            f.ComboBox5anor.Text = "2031"
+            f.TextBoxclir.Text = "94470"
+            f.Button1u.PerformClick()
+            f.TextBoxconcp.Text = "94701, '94703'"
+            f.Button1u.PerformClick()
+            Assert.Equal({"No has puesto conceptos"}, m.Textos.ToArray())
+            Assert.Equal("2", f.Labelantcantu.Text)
+            Assert.Equal({10D, 30D}, f.DataGridViewanticiposu.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDec(r.Cells("hnimporte").Value)).OrderBy(Function(x) x).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SubirPreciosNListaLosPreciosConLaSubidaYLaRegistra()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94480, 'CLI NOMINA P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclconvenio, cclconveniolaboral) VALUES (1, 1, 94480, 1, 'SUB NOMINA P4', 94480, 94481)")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9448, 'PLANCHADOR P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, utunitario, utconcfact, utfinicio, utffinal, utvalor) VALUES (1, 1, 94480, 1, 9448, 748, 94480, '2031-01-01', NULL, 12.345), (1, 1, 94480, 1, 9448, 749, 94481, '2030-01-01', '2030-12-31', 11)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('1', '1', 94480, '2031-12-02')")
+        Using f As New SubirPreciosN, m As New Mensajes
+            f.Show()
+            f.TextBoxcliSI.Text = "94480"
+            f.TextBoxincren.Text = "1,1"
+            f.DateTimePickercontfecha.Value = New Date(2031, 11, 1)
+            f.DateTimePickerb2.Value = New Date(2031, 6, 1)
+            f.Button4n.PerformClick()
+            Assert.Equal("1", f.labelempn.Text)
+            Dim fila = f.DataGridViewsubpren.Rows(0)
+            Assert.Equal("94480|13.58|94481", fila.Cells("utconcfact").Value & "|" & CDec(fila.Cells("Con_subida").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & "|" & fila.Cells("cclconveniolaboral").Value)
+            Pulsar(f.PictureBox1CCLIn)
+            Dim libro = LibroMostrado()
+            Assert.Equal("Listado precios nómina", libro(4).Trim(";"c))
+            Assert.Contains("Con_subida", libro(7).Split(";"c))
+            Assert.Equal("1;1;94480;CLI NOMINA P4;1;SUB NOMINA P4;9448", String.Join(";", libro(8).Split(";"c).Take(7).Select(Function(x) x.Trim(""""c))))
+            f.Button1n.PerformClick()
+            Assert.Equal({"Actualización completada"}, m.Textos.ToArray())
+        End Using
+        Dim c = Entorno.Ejecutar("PRIVAVIA", "SELECT APPRECIOANT, APPRECIONUEV, APANOSUBIDA, APTIPO, APCONVENIOLAB FROM CONTROLSUBIDAS WHERE APCLIENTE = '94480'").Rows
+        Assert.Equal(1, c.Count)
+        Assert.Equal("12.345|13.58|2031|N|94481", String.Join("|", CDec(c(0)(0)).ToString("0.###", Globalization.CultureInfo.InvariantCulture), CDec(c(0)(1)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), c(0)(2), c(0)(3), c(0)(4)))
+    End Sub
+
+    <Fact>
+    Public Sub FuncionesAnadeElTextoDeUnaCategoriaYLoModifica()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9449, 'AAA FUNCIONES P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, IDCATEGORIA, FECHAINICIO) VALUES ('1', 9449, @d)", "@d", Date.Today)
+        Using f As New Funciones, m As New Mensajes
+            f.Show()
+            f.ComboBoxCat.SelectedIndex = -1
+            f.ComboBoxCat.SelectedItem = f.ComboBoxCat.Items.Cast(Of DataRowView).Single(Function(r) CInt(r("cacodigo")) = 9449)
+            Assert.Equal("9449", f.TextBoxCodCat.Text)
+            Pulsar(f.PictureBoxasignar)
+            f.TextBoxTXT.Text = "Servir mesas"
+            Pulsar(f.PictureBoxasignar)
+            Assert.Equal("AAA FUNCIONES P4|Servir mesas", f.DataGridViewFun.Rows(0).Cells(2).Value & "|" & f.DataGridViewFun.Rows(0).Cells(3).Value)
+            f.DataGridViewFun.ClearSelection()
+            Pulsar(f.PictureBox1)
+            f.DataGridViewFun.Rows(0).Selected = True
+            f.TextBoxTXT.Text = "Servir y recoger mesas"
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"No se ha puesto las funciones de la categoría", "No se ha nada para modificar"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"Servir y recoger mesas"}, Entorno.Ejecutar("PRIVAVIA", "SELECT funtexto FROM FUNCIONES WHERE FUNIDCATEGORIA = '9449'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DatosTrabajadorConFiltrosBuscaCandidatosEntrevistadosConSusEstrellas()
+        Entorno.Ejecutar("no3001", "INSERT INTO wsectores (seid, sedescri) VALUES ('94490', 'HOSTELERIA P4'); INSERT INTO wpuestos (puid, pudescri) VALUES ('94490', 'CAMARERO P4'); INSERT INTO wnivelexpe (nexid, nexdescri) VALUES ('94490', 'MUCHA P4')")
+        For Each c In {({"94490", "S", "2"}), ({"94491", "N", "2"}), ({"94492", "S", "1"})}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trcodigo, trnombrecompleto, trsector, trpuestopri, trnivelexpe, trentrevista, ValoracionEstrellas, trfecha, trfechanac) VALUES (@c, 'CANDIDATO P4 ' + @c, '94490', '94490', '94490', @e, @v, '2031-10-10', '1990-05-05')", "@c", c(0), "@e", c(1), "@v", c(2))
+        Next
+        Using f As New DatosTrabajadorConFiltros, m As New Mensajes
+            f.Show()
+            f.DateTimePicker2.Value = New Date(2031, 10, 31)
+            f.DateTimePicker1.Value = New Date(2031, 10, 1)
+            f.CheckBox1.Checked = True
+            f.CheckBox8.Checked = True
+            f.CheckBox14.Checked = True
+            f.Button1.PerformClick()
+            Assert.Equal({"94490"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+            Assert.Equal("1", f.Cantidad.Text)
+            f.DateTimePicker1.Value = New Date(2031, 10, 11)
+            f.Button1.PerformClick()
+            Assert.Equal({"NO HAY NINGUN REGISTRO CON ESOS CRITERIOS"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SqlTrabajadoresCopiaTrabajadoresYCentrosALaEmpresa6()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnif, trnombrecompleto) VALUES (940500, 940500, '5', '1', '94050000Q', 'COPIA P4 EMPRESA5')")
+        Entorno.Ejecutar("no3006", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 5, 3, 1, 'SUB COPIA P4')")
+        Using f As New sqltrabajadores, m As New Mensajes
+            f.Show()
+            f.Button1.PerformClick()
+            f.Button2.PerformClick()
+            Assert.Equal({"Fin", "Fin"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("14|1", String.Join("|", Entorno.Ejecutar("no3001", "SELECT cclcodigo, cclcentrocliente FROM cencli WHERE cclempresa = 6 AND CCLNOMBRE = 'SUB COPIA P4'").Rows(0).ItemArray))
+        Dim copia = Entorno.Ejecutar("no3001", "SELECT trcodigo, trtrabajador, trnif FROM trabajador WHERE trempresa = '6' AND trnombrecompleto = 'COPIA P4 EMPRESA5'").Rows
+        Assert.Equal(1, copia.Count)
+        Assert.Equal(copia(0)(0).ToString(), copia(0)(1).ToString())
+        Assert.True(CInt(copia(0)(0)) >= 36)
+    End Sub
+
+    <Fact>
+    Public Sub SelecTrabajadorDevuelveElTrabajadorElegidoDeLaLista()
+        Array.Clear(AsignacionVariables.varnomtraNom, 0, 11)
+        AsignacionVariables.varnomtraID(0) = "940510" : AsignacionVariables.varnomtraNom(0) = "ELEGIBLE P4 UNO"
+        AsignacionVariables.varnomtraID(1) = "940511" : AsignacionVariables.varnomtraNom(1) = "ELEGIBLE P4 DOS"
+        Using f As New SelecTrabajador
+            f.Show()
+            Assert.Equal({"ELEGIBLE P4 UNO", "ELEGIBLE P4 DOS"}, f.ListBox1.Items.Cast(Of String).ToArray())
+            f.ListBox1.SelectedIndex = 1
+            GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
+            Assert.False(f.Visible)
+        End Using
+        Assert.Equal("940511|ELEGIBLE P4 DOS", AsignacionVariables.IDSelecPSC & "|" & AsignacionVariables.NomSelecPSC)
+    End Sub
+
+    <Fact>
+    Public Sub SeleccionBusquedaTrabajadorAbreLaBusquedaMarcada()
+        Dim abierta As String = Nothing
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       abierta = d.Name
+                                       d.Close()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Using f As New seleccionbusquedatrabajador
+            f.Show()
+            f.CheckBoxMisClib.Checked = True
+            f.CheckBox1Libreb.Checked = True
+            Assert.False(f.CheckBoxMisClib.Checked)
+            f.Button1VPETTSC.PerformClick()
+        End Using
+        reloj.Stop()
+        Assert.Equal("PonTrabajadorSinContrato", abierta)
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorMensualPasaAlSegundoPasoYBuscaEnElGrupoDeCategorias()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trnombre, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (940530, 'GRUPO P4 COCINERA', 'UXUE', '1', '1', 'S', 940530)")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (940530, 1, 1, 94530, 940530, 9453, '2023-03-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94530, 'CLI GRUPO P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9453, 'COCINERA GRUPO P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9453, 2)")
+        PeticionMensual("94530", "9454", New Date(2031, 8, 6))
+        Using f As New PonTrabajadorMensual, m As New Mensajes
+            f.Show()
+            f.ComboBox4VPETTSC.SelectedItem = "ETT"
+            f.ComboBox2NPIpt.Text = "Madrid"
+            Assert.False(f.Button2.Enabled)
+            f.Button1.PerformClick()
+            Assert.Equal({"Se va a activar el 2º paso"}, m.Textos.ToArray())
+            Assert.True(f.Button2.Enabled)
+            f.ComboBoxcatVPETTpt.Text = "Cocina"
+            f.Button2.PerformClick()
+            Assert.Contains("940530", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TRTRABAJADOR").Value)))
+            f.ComboBoxcatVPETTpt.Text = "Sala"
+            f.Button2.PerformClick()
+            Assert.DoesNotContain("940530", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("TRTRABAJADOR").Value)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDesdeHastaCuentaDesdeElOrigenDelFijoDiscontinuo()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (940540, 'ORIGEN P4 FIJA', '1', '1', 'S', 940540)")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94540, 'CLI ORIGEN P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclnumss) VALUES (1, 1, 94540, 1, 'SUB ORIGEN P4', '28777')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES (940540, 1, 1, 999999, 940540, 300, '2025-01-01', NULL), (940541, 1, 1, 94540, 940540, 300, '2025-02-01', '2025-02-10'), (940542, 1, 1, 94540, 940540, 399, '2025-03-01', '2025-03-05')")
+        Using f As New DiasCotizadosDesdeHasta, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox1VPETTcz.Text = "940540"
+            f.CheckBoxvtotz.Checked = False
+            f.DateTimePickerfechah.Value = New Date(2025, 12, 31)
+            f.DateTimePickerfechaD.Value = New Date(2025, 1, 1)
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            Assert.Equal(2, f.DataGridViewdiastra.Rows.Count)
+            Dim r = f.DataGridViewctfinal.Rows(0)
+            Assert.Equal("940540|15|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
+        End Using
     End Sub
 End Class
