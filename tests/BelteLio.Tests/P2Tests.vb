@@ -1,14 +1,15 @@
 Imports BelteLio
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 
 ''' <summary>P2: time marking (punteo), conciliation, rosters, ratios, partes and the hotel system.</summary>
 Public Class P2Tests
+    Implements IClassFixture(Of Servicios)
     Private Shared menu As MDIMenu
+    Private ReadOnly servicios As Servicios
 
-    Public Sub New()
+    Public Sub New(servicios As Servicios)
+        Me.servicios = servicios
         Entorno.Preparar()
         If menu Is Nothing OrElse menu.IsDisposed Then
             menu = New MDIMenu
@@ -496,16 +497,10 @@ Public Class P2Tests
 
     <Fact>
     Public Sub EstadoDeHabitacionesDelSistemaDelHotel()
-        Dim smtp = PuertoLibre(), http = PuertoLibre()
-        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-opera-" & http)
-        Directory.CreateDirectory(carpeta)
-        File.WriteAllLines(Path.Combine(carpeta, "rooms.txt"), {"101;Limpia", "102;Sucia"})
-        Dim p = Servicios(carpeta, smtp, http)
-        Dim antes = BelteLio.My.MySettings.Default.OperaUrl
+        File.WriteAllLines(Path.Combine(servicios.Carpeta, "rooms.txt"), {"101;Limpia", "102;Sucia"})
         Dim salida = Console.Out
         Dim texto As New StringWriter
         Try
-            BelteLio.My.MySettings.Default.OperaUrl = "http://127.0.0.1:" & http
             Console.SetOut(texto)
             ConexionOpera.GetRoomStatus()
             Dim fin = Date.Now.AddSeconds(20)
@@ -515,9 +510,6 @@ Public Class P2Tests
             Loop
         Finally
             Console.SetOut(salida)
-            BelteLio.My.MySettings.Default.OperaUrl = antes
-            p.Kill()
-            p.WaitForExit(5000)
         End Try
         Assert.Equal({"Habitación: 101, Estado: Limpia", "Habitación: 102, Estado: Sucia"}, texto.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
@@ -663,8 +655,6 @@ Public Class P2Tests
 
     <Fact>
     Public Sub ControlMovilidadBuscaYEnviaElCertificadoDeDesplazamiento()
-        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-movilidad-" & Entorno.Puerto)
-        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto, trnombre, trnif, tremail) VALUES ('1', 7601, 'PEDRO MOVIL P2', 'PEDRO', '07601000M', 'pedro@p2.example')")
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7601, '1', '1', 'CLIENTE P2 MOVIL', 'N')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, ccldirec) VALUES ('7601', '1', 1, 1, 'SUB MOVIL', 'CALLE MAYOR 1')")
@@ -684,21 +674,10 @@ Public Class P2Tests
             f.DateTimePicker4.Value = New Date(2021, 5, 10)
             f.DataGridViewmov.ClearSelection()
             fila.Selected = True
-            Dim smtp = PuertoLibre(), http = PuertoLibre()
-            Dim p = Servicios(carpeta, smtp, http)
-            Dim antes = {BelteLio.My.MySettings.Default.MailEmpresa, CStr(BelteLio.My.MySettings.Default.SmtpPort)}
-            Try
-                BelteLio.My.MySettings.Default.MailEmpresa = "127.0.0.1" : BelteLio.My.MySettings.Default.SmtpPort = smtp
-                Clic(f.PictureBox2)
-            Finally
-                BelteLio.My.MySettings.Default.MailEmpresa = antes(0) : BelteLio.My.MySettings.Default.SmtpPort = CInt(antes(1))
-                p.Kill()
-                p.WaitForExit(5000)
-            End Try
+            Clic(f.PictureBox2)
             Assert.Equal({"Partes enviados con exito"}, m.Textos.ToArray())
         End Using
-        Dim correo = File.ReadAllText(Directory.GetFiles(Path.Combine(carpeta, "mail")).Single())
-        Assert.Contains("pedro@p2.example", correo)
+        Dim correo = servicios.Recibidos("mail").Single(Function(t) t.Contains("pedro@p2.example"))
         Assert.Contains("Certificado desplazamiento 7601.pdf", correo)
         Assert.Equal("S", Valor("PRIVAVIA", "SELECT ENVIADOCERTI FROM RESTAURACION WHERE Id = 7601"))
         Dim lector As New iTextSharp.text.pdf.PdfReader(Path.Combine(BelteLio.My.MyProject.Application.Info.DirectoryPath, "Certificado desplazamiento 7601.pdf"))
@@ -1182,26 +1161,4 @@ Public Class P2Tests
         End Using
         Assert.Equal("N", Valor("PRIVAVIA", "SELECT CONTABILIZADA FROM RESTAURACION WHERE Id = 7721"))
     End Sub
-
-    ''' <summary>Starts the mail and web stand-in of stubs/Services on the ports given, keeping what it receives in carpeta.</summary>
-    Private Shared Function Servicios(carpeta As String, smtp As Integer, http As Integer) As Process
-        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
-        Servicios = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{carpeta}"" --smtp-port {smtp} --http-port {http}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        For i = 1 To 300
-            Try
-                Using c As New TcpClient("127.0.0.1", http)
-                End Using
-                Exit For
-            Catch ex As SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
-    End Function
-
-    Private Shared Function PuertoLibre() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-    End Function
 End Class

@@ -4,12 +4,12 @@ Imports BelteLio
 
 ''' <summary>P3: contracts, documents, signatures and PDFs.</summary>
 Public Class P3Tests
-    Implements IClassFixture(Of ServiciosP6)
-    Private ReadOnly servicios As ServiciosP6
+    Implements IClassFixture(Of Servicios)
+    Private ReadOnly servicios As Servicios
     ''' <summary>Where the jobs write the share \\rutacapIP\datos\fotos (Mono maps it under MONO_IOMAP).</summary>
     Private Shared ReadOnly Compartida As String = Path.Combine(Path.GetTempPath(), "beltelio-p3")
 
-    Public Sub New(servicios As ServiciosP6)
+    Public Sub New(servicios As Servicios)
         Me.servicios = servicios
         Entorno.Preparar()
         Directory.CreateDirectory(Path.Combine(Compartida, "datos", "fotos"))
@@ -517,38 +517,24 @@ Public Class P3Tests
         lector.Close()
     End Sub
 
-    ''' <summary>Runs a job with a setting of My.Settings pointed elsewhere, then puts it back.</summary>
-    Private Shared Sub ConAjuste(nombre As String, valor As Object, trabajo As Action)
-        Dim antes = BelteLio.My.MySettings.Default(nombre)
-        BelteLio.My.MySettings.Default(nombre) = valor
-        Try
-            trabajo()
-        Finally
-            BelteLio.My.MySettings.Default(nombre) = antes
-        End Try
-    End Sub
-
     <Fact>
     Public Sub TrazasDocumentoMuestraElEstadoDelCursoEnLaPlataforma()
         ' The worker and course the screen's query names (28037, course 34), in a company of its own.
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trcodigo, trnif, trnombrecompleto) VALUES ('28037', '94', '1', 9394, '00009394F', 'SARA TRAZAS P3')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFEMPRESA, CFCANDIDATO, CFIDCURSO, cfcurso, CFENVIADOCERTIFICADO, CFPRESENCIAL) VALUES ('94', '9394', 34, 'PRL P3', 0, 'N')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO) VALUES ('94', '1', 28037, 'SARA TRAZAS P3', 'DIARIO DE CONTRATO')")
-        ConAjuste("ServidorWeb", "http://127.0.0.1:" & servicios.PuertoHttp,
-            Sub()
-                Using f As New TrazasDocumento, m As New Mensajes
-                    f.Show()
-                    Dim celda = f.DataGridViewTZDoc.Rows(0).Cells("Estado")
-                    Dim hasta = Date.Now.AddSeconds(20)
-                    Do While CStr(celda.Value) = "Sin información" AndAlso Date.Now < hasta
-                        Application.DoEvents()
-                        Threading.Thread.Sleep(20)
-                    Loop
-                    Assert.Equal("SARA TRAZAS P3", f.DataGridViewTZDoc.Rows(0).Cells("TRABAJADOR").Value)
-                    Assert.Equal("Sin iniciar", celda.Value)
-                    Assert.Empty(m.Textos)
-                End Using
-            End Sub)
+        Using f As New TrazasDocumento, m As New Mensajes
+            f.Show()
+            Dim celda = f.DataGridViewTZDoc.Rows(0).Cells("Estado")
+            Dim hasta = Date.Now.AddSeconds(20)
+            Do While CStr(celda.Value) = "Sin información" AndAlso Date.Now < hasta
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.Equal("SARA TRAZAS P3", f.DataGridViewTZDoc.Rows(0).Cells("TRABAJADOR").Value)
+            Assert.Equal("Sin iniciar", celda.Value)
+            Assert.Empty(m.Textos)
+        End Using
         Assert.Contains(servicios.Recibidos("consulta.php"), Function(t) t.Contains("00009394F"))
     End Sub
 
@@ -559,14 +545,11 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO contacencli (coclcliente, coclcempresa, coclccentro, coclnombre, coclemail) VALUES ('9395', '1', '1', 'RESPONSABLE SGM', 'sgm@p3.example')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO SGMCLIENTES (Id, idcliente, empresa, centro) VALUES (9395, 9395, '1', '1')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, CLIENTE, TRABAJADOR, CATEGORIA, SALON, HORAENTRADA2, HORASALIDA2, HORAS2, OKENTRADA, TIPOCONTRATO, fechainicio) VALUES ('1', '1', 9395, 'HOTEL SGM P3', 'PACO SGM P3', 'CAMARERO', 'SALON REAL', '08:00', '16:00', 8, 'S', 'DIARIO DE CONTRATO', @ayer)", "@ayer", ayer)
-        ConAjuste("MailEmpresa", "127.0.0.1",
-            Sub()
-                Using f As New Imprimir_itextsherp, g As New Drawing.Bitmap(10, 10), lienzo = Drawing.Graphics.FromImage(g)
-                    ' The page of PrintDocument1 as a printer asks for it.
-                    Dim pagina As New Drawing.Printing.PrintPageEventArgs(lienzo, New Drawing.Rectangle(0, 0, 10, 10), New Drawing.Rectangle(0, 0, 10, 10), Nothing)
-                    GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.PrintDocument1, {pagina})
-                End Using
-            End Sub)
+        Using f As New Imprimir_itextsherp, g As New Drawing.Bitmap(10, 10), lienzo = Drawing.Graphics.FromImage(g)
+            ' The page of PrintDocument1 as a printer asks for it.
+            Dim pagina As New Drawing.Printing.PrintPageEventArgs(lienzo, New Drawing.Rectangle(0, 0, 10, 10), New Drawing.Rectangle(0, 0, 10, 10), Nothing)
+            GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.PrintDocument1, {pagina})
+        End Using
         Dim correo = servicios.Recibidos("mail").Single(Function(t) t.Contains("PACO SGM P3"))
         Assert.Contains("Peticiones del dia " & ayer.ToString("dd/MM/yyyy"), correo)
         Assert.Contains("SALON REAL", correo)

@@ -1,73 +1,14 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports BelteLio
 
-''' <summary>
-''' The mail and web stand-in of stubs/Services on free loopback ports, with the course platform's
-''' settings (as the call sites read them) and the training mail pointed at it while P5's tests run.
-''' </summary>
-Public Class ServiciosP5
-    Implements IDisposable
-    Private ReadOnly proceso As Process
-    Public ReadOnly Carpeta As String
-    Private ReadOnly antes As New Dictionary(Of String, Object)
-    Private Shared ReadOnly Ajustes As String() = {"ApiTrainingPortal", "ApiCompany", "ApiEmpresa", "ApiTraining", "ServidorWeb", "MailFormacion", "MailEmpresa", "SmtpPort"}
-
-    Public Sub New()
-        Dim smtp = PuertoLibre(), http = PuertoLibre()
-        Carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p5-services-" & http)
-        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
-        proceso = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{Carpeta}"" --smtp-port {smtp} --http-port {http}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        proceso.BeginOutputReadLine()
-        For i = 1 To 300
-            Try
-                Using c As New TcpClient("127.0.0.1", http)
-                End Using
-                Exit For
-            Catch ex As SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
-        Dim valores = BelteLio.My.MySettings.Default
-        For Each a In Ajustes
-            antes(a) = valores(a)
-            valores(a) = If(a = "SmtpPort", CObj(smtp), If(a.StartsWith("Mail"), "127.0.0.1", "http://127.0.0.1:" & http))
-        Next
-    End Sub
-
-    Private Shared Function PuertoLibre() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-    End Function
-
-    ''' <summary>The texts of the calls received at a path (e.g. "Moodle_enrol.php"), or of the mails ("mail").</summary>
-    Public Function Recibidos(nombre As String) As String()
-        Dim dir = Path.Combine(Carpeta, If(nombre = "mail", "mail", "http"))
-        If Not Directory.Exists(dir) Then Return {}
-        Return Directory.GetFiles(dir, "*" & nombre & "*").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each a In antes
-            BelteLio.My.MySettings.Default(a.Key) = a.Value
-        Next
-        proceso.Kill()
-        proceso.WaitForExit(5000)
-    End Sub
-End Class
-
-
 ''' <summary>P5: training, courses and candidates (EDUCA, PRL).</summary>
 Public Class P5Tests
-    Implements IDisposable, IClassFixture(Of ServiciosP5)
+    Implements IDisposable, IClassFixture(Of Servicios)
     Private ReadOnly menu As MDIMenu
-    Private ReadOnly servicios As ServiciosP5
+    Private ReadOnly servicios As Servicios
 
-    Public Sub New(servicios As ServiciosP5)
+    Public Sub New(servicios As Servicios)
         Me.servicios = servicios
         Entorno.Preparar()
         menu = New MDIMenu

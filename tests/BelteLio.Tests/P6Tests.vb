@@ -1,77 +1,13 @@
 Imports BelteLio
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
-
-''' <summary>
-''' The mail and web stand-in of stubs/Services on free loopback ports, with the group mail server
-''' (MailGrupo, SmtpPort) pointed at it and its STARTTLS certificate trusted while P6's tests run.
-''' </summary>
-Public Class ServiciosP6
-    Implements IDisposable
-    Private ReadOnly proceso As Process
-    Public ReadOnly Carpeta As String
-    Public ReadOnly PuertoHttp As Integer
-    Private ReadOnly antes As New Dictionary(Of String, Object)
-    Private ReadOnly validacion As Security.RemoteCertificateValidationCallback = ServicePointManager.ServerCertificateValidationCallback
-
-    Public Sub New()
-        Dim smtp = PuertoLibre()
-        PuertoHttp = PuertoLibre()
-        Carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p6-services-" & PuertoHttp)
-        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
-        Dim inicio As New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{Carpeta}"" --smtp-port {smtp} --http-port {PuertoHttp}") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        ' As run.sh starts it: the TLS versions and ciphers Mono's mail client offers.
-        inicio.EnvironmentVariables("OPENSSL_CONF") = Path.Combine(Entorno.Raiz, "stubs", "Services", "openssl-tls1.cnf")
-        proceso = Process.Start(inicio)
-        proceso.BeginOutputReadLine()
-        For i = 1 To 300
-            Try
-                Using c As New TcpClient("127.0.0.1", PuertoHttp)
-                End Using
-                Exit For
-            Catch ex As SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
-        Dim valores = BelteLio.My.MySettings.Default
-        antes("MailGrupo") = valores("MailGrupo") : antes("SmtpPort") = valores("SmtpPort")
-        valores("MailGrupo") = "127.0.0.1"
-        valores("SmtpPort") = smtp
-        ServicePointManager.ServerCertificateValidationCallback = Function(o, c, ch, e) True
-    End Sub
-
-    Private Shared Function PuertoLibre() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-    End Function
-
-    ''' <summary>The texts of the calls received at a path (e.g. "sendSMS"), or of the mails ("mail").</summary>
-    Public Function Recibidos(nombre As String) As String()
-        Dim dir = Path.Combine(Carpeta, If(nombre = "mail", "mail", "http"))
-        If Not Directory.Exists(dir) Then Return {}
-        Return Directory.GetFiles(dir, "*" & nombre & "*").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each a In antes
-            BelteLio.My.MySettings.Default(a.Key) = a.Value
-        Next
-        ServicePointManager.ServerCertificateValidationCallback = validacion
-        proceso.Kill()
-        proceso.WaitForExit(5000)
-    End Sub
-End Class
 
 ''' <summary>P6: uniforms, stock, incidents, notes and messages.</summary>
 Public Class P6Tests
-    Implements IClassFixture(Of ServiciosP6)
-    Private ReadOnly servicios As ServiciosP6
+    Implements IClassFixture(Of Servicios)
+    Private ReadOnly servicios As Servicios
 
-    Public Sub New(servicios As ServiciosP6)
+    Public Sub New(servicios As Servicios)
         Me.servicios = servicios
         Entorno.Preparar()
     End Sub

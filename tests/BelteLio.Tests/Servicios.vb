@@ -1,0 +1,69 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+
+''' <summary>
+''' The mail and web stand-in of stubs/Services on free loopback ports, started as run.sh starts it
+''' with an empty data folder; the web services, the hotel system and the mail servers of
+''' My.Settings point at it, and its STARTTLS certificate is trusted, while a test class runs.
+''' </summary>
+Public Class Servicios
+    Implements IDisposable
+    Private ReadOnly proceso As Process
+    Public ReadOnly Carpeta As String
+    Public ReadOnly PuertoHttp As Integer
+    Private ReadOnly antes As New Dictionary(Of String, Object)
+    Private ReadOnly validacion As Security.RemoteCertificateValidationCallback = ServicePointManager.ServerCertificateValidationCallback
+    Private Shared ReadOnly Ajustes As String() = {"ApiTrainingPortal", "ApiCompany", "ApiEmpresa", "ApiTraining", "ServidorWeb", "OperaUrl", "MailFormacion", "MailEmpresa", "MailGrupo", "SmtpPort"}
+
+    Public Sub New()
+        Dim smtp = PuertoLibre()
+        PuertoHttp = PuertoLibre()
+        Carpeta = Path.Combine(Path.GetTempPath(), "beltelio-services-" & PuertoHttp)
+        If Directory.Exists(Carpeta) Then Directory.Delete(Carpeta, True)
+        Dim dll = Path.Combine(Entorno.Raiz, "stubs", "Services", "bin", "Release", "net10.0", "BelteLio.Services.dll")
+        Dim inicio As New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{Carpeta}"" --smtp-port {smtp} --http-port {PuertoHttp}") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        ' As run.sh starts it: the TLS versions and ciphers Mono's mail client offers.
+        inicio.EnvironmentVariables("OPENSSL_CONF") = Path.Combine(Entorno.Raiz, "stubs", "Services", "openssl-tls1.cnf")
+        proceso = Process.Start(inicio)
+        proceso.BeginOutputReadLine()
+        For i = 1 To 300
+            Try
+                Using c As New TcpClient("127.0.0.1", PuertoHttp)
+                End Using
+                Exit For
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Dim valores = BelteLio.My.MySettings.Default
+        For Each a In Ajustes
+            antes(a) = valores(a)
+            valores(a) = If(a = "SmtpPort", CObj(smtp), If(a.StartsWith("Mail"), "127.0.0.1", "http://127.0.0.1:" & PuertoHttp))
+        Next
+        ServicePointManager.ServerCertificateValidationCallback = Function(o, c, ch, e) True
+    End Sub
+
+    Private Shared Function PuertoLibre() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ''' <summary>The texts of the calls received at a path (e.g. "Moodle_enrol.php", "sendSMS"), or of the mails ("mail").</summary>
+    Public Function Recibidos(nombre As String) As String()
+        Dim dir = Path.Combine(Carpeta, If(nombre = "mail", "mail", "http"))
+        If Not Directory.Exists(dir) Then Return {}
+        Return Directory.GetFiles(dir, "*" & nombre & "*").OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)).ToArray()
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each a In antes
+            BelteLio.My.MySettings.Default(a.Key) = a.Value
+        Next
+        ServicePointManager.ServerCertificateValidationCallback = validacion
+        proceso.Kill()
+        proceso.WaitForExit(5000)
+    End Sub
+End Class
