@@ -71,6 +71,18 @@ Public Module Entorno
             Return dt
         End Using
     End Function
+
+    ''' <summary>Closes the print dialog as soon as it shows: the job prints on whatever it gives back.</summary>
+    Public Function CerrarDialogos() As Timer
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                       d.Close()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
 End Module
 
 ''' <summary>
@@ -101,5 +113,31 @@ Public Class Mensajes
 
     Public Sub Dispose() Implements IDisposable.Dispose
         reloj.Stop()
+    End Sub
+End Class
+
+''' <summary>
+''' The printer Mono lacks here: runs the document's pages on bitmaps, as a printer's driver does,
+''' counts them and ends the job. Set it as the PrintController of the job's PrintDocument.
+''' </summary>
+Public Class Impresora
+    Inherits Drawing.Printing.PrintController
+    Public Paginas As Integer
+
+    Public Overrides Sub OnStartPrint(document As Drawing.Printing.PrintDocument, e As Drawing.Printing.PrintEventArgs)
+        Dim hoja = New Drawing.Rectangle(0, 0, 1169, 827)
+        Dim args As Drawing.Printing.PrintPageEventArgs
+        Do
+            Using imagen As New Drawing.Bitmap(hoja.Width, hoja.Height), g = Drawing.Graphics.FromImage(imagen)
+                args = New Drawing.Printing.PrintPageEventArgs(g, hoja, hoja, New Drawing.Printing.PageSettings)
+                GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(document, {args})
+            End Using
+            Paginas += 1
+        Loop While args.HasMorePages
+        ' The handlers leave their fonts to the finalizer. libgdiplus frees font families unsafely when
+        ' fonts are finalized while the UI thread draws, so they are finalized here, with this thread waiting.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        e.Cancel = True
     End Sub
 End Class

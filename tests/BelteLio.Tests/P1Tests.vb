@@ -103,7 +103,7 @@ Public Class P1Tests
         Dim hoja = IO.File.ReadAllText(IO.Path.Combine(carpeta, "datos", "shercocap", "restauracion", "@", "PETICION PRIVAVIA RESTAURACION 14 03 2031.xlsx"))
         Assert.Contains("PEREZ P1", hoja)
         Assert.DoesNotContain("SIN CONFIRMAR P1", hoja)
-        Dim impresas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@'")
+        Dim impresas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@' AND ID IN (9301, 9302)")
         Assert.Equal({9301}, impresas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
     End Sub
 
@@ -523,37 +523,6 @@ Public Class P1Tests
         Dim recibidas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9971 AND PARTEPENDIENTE = 'N' ORDER BY ID")
         Assert.Equal({9971, 9972}, recibidas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
     End Sub
-
-    ''' <summary>The printer Mono lacks here: runs the document's pages on bitmaps, as a printer's driver does, counts them and ends the job.</summary>
-    Private Class Impresora
-        Inherits Drawing.Printing.PrintController
-        Public Paginas As Integer
-
-        Public Overrides Sub OnStartPrint(document As Drawing.Printing.PrintDocument, e As Drawing.Printing.PrintEventArgs)
-            Dim hoja = New Drawing.Rectangle(0, 0, 1169, 827)
-            Dim args As Drawing.Printing.PrintPageEventArgs
-            Do
-                Using imagen As New Drawing.Bitmap(hoja.Width, hoja.Height), g = Drawing.Graphics.FromImage(imagen)
-                    args = New Drawing.Printing.PrintPageEventArgs(g, hoja, hoja, New Drawing.Printing.PageSettings)
-                    GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(document, {args})
-                End Using
-                Paginas += 1
-            Loop While args.HasMorePages
-            e.Cancel = True
-        End Sub
-    End Class
-
-    ''' <summary>Closes the print dialog as soon as it shows: the job prints on whatever it gives back.</summary>
-    Private Shared Function CerrarDialogos() As Timer
-        Dim reloj As New Timer With {.Interval = 100}
-        AddHandler reloj.Tick, Sub()
-                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
-                                       d.Close()
-                                   Next
-                               End Sub
-        reloj.Start()
-        Return reloj
-    End Function
 
     <Fact>
     Public Sub CreaMailImprimeLosDiariosConfirmadosDelDiaConUnaHojaPorUbicacionYLosMarcaImpresos()

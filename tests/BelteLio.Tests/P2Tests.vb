@@ -514,31 +514,20 @@ Public Class P2Tests
         Assert.Equal({"Habitación: 101, Estado: Limpia", "Habitación: 102, Estado: Sucia"}, texto.ToString().Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
 
-    ''' <summary>
-    ''' Prints a PrintDocument page by page into a bitmap, as Print does through a printer: under Mono
-    ''' Print needs an installed (CUPS) printer and throws InvalidPrinterException without one.
-    ''' Returns the number of pages the PrintPage handler asked for.
-    ''' </summary>
-    Private Shared Function Imprimir(doc As Drawing.Printing.PrintDocument) As Integer
-        Dim pagina = GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Do
-            Imprimir += 1
-            Using b As New Drawing.Bitmap(1169, 827), g = Drawing.Graphics.FromImage(b)
-                Dim e As New Drawing.Printing.PrintPageEventArgs(g, New Drawing.Rectangle(50, 50, 1069, 727), New Drawing.Rectangle(0, 0, 1169, 827), Nothing)
-                pagina.Invoke(doc, {e})
-                If Not e.HasMorePages Then Exit Do
-            End Using
-        Loop
-        ' The handlers leave their fonts to the finalizer. libgdiplus frees font families unsafely when
-        ' fonts are finalized while the UI thread draws, so they are finalized here, with this thread waiting.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
+    ''' <summary>Presses the job's print button with Impresora as the printer and the print dialog closed as it shows; returns the pages printed.</summary>
+    Private Shared Function Imprimir(doc As Drawing.Printing.PrintDocument, boton As Button) As Integer
+        Dim impresora As New Impresora
+        doc.PrintController = impresora
+        Using CerrarDialogos()
+            boton.PerformClick()
+        End Using
+        Return impresora.Paginas
     End Function
 
     <Fact>
     Public Sub Partes52ImprimeLasHojasDeFirmaDelPeriodoYLasMarcaImpresas()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7401, '1', '1', 'CLIENTE P2 PARTES', 'N')")
-        Dim sql = "INSERT INTO RESTAURACION (empresa, centro, idcliente, DEPARTAMENTO, CONFIRMADO, TIPOCONTRATO, fechainicio, TRABAJADOR, CATEGORIA, SALON, GRUPO, HORAENTRADA, HORASALIDA, IDTRABAJADOR) VALUES ('1', '1', 7401, 'Restauracion', 'S', 'DIARIO DE CONTRATO', @f, 'TRABAJADOR P2', 'CAMARERO', 'SALON A', '', '08:00', '16:00', 7401)"
+        Dim sql = "INSERT INTO RESTAURACION (empresa, centro, idcliente, DEPARTAMENTO, CONFIRMADO, TIPOCONTRATO, fechainicio, TRABAJADOR, CATEGORIA, SALON, GRUPO, HORAENTRADA, HORASALIDA, IDTRABAJADOR, LETRACONTRATO) VALUES ('1', '1', 7401, 'Restauracion', 'S', 'DIARIO DE CONTRATO', @f, 'TRABAJADOR P2', 'CAMARERO', 'SALON A', '', '08:00', '16:00', 7401, 'D')"
         For d = 1 To 13
             Entorno.Ejecutar("PRIVAVIA", sql, "@f", New Date(2030, 8, d))
         Next
@@ -552,11 +541,9 @@ Public Class P2Tests
             f.CheckBox5.Checked = True
             f.DateTimePicker1.Value = New Date(2030, 8, 1)
             f.DateTimePicker2.Value = New Date(2030, 8, 31)
-            Assert.Equal(2, Imprimir(f.PrintDocument2))
+            Assert.Equal(2, Imprimir(f.PrintDocument2, f.Button1))
         End Using
         Assert.Equal("13 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT COUNT(*) FROM RESTAURACION WHERE IDCLIENTE = 7401 GROUP BY IMPRESO ORDER BY IMPRESO DESC").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))))
-        ' Other parts' tests read every row marked printed.
-        Entorno.Ejecutar("PRIVAVIA", "UPDATE RESTAURACION SET IMPRESO = NULL WHERE IDCLIENTE = 7401")
     End Sub
 
     <Fact>
@@ -575,12 +562,10 @@ Public Class P2Tests
             f.DateTimePicker1.Value = New Date(2030, 8, 20)
             f.CheckBox4.Checked = True
             Assert.Equal("7402-PEDIDO P2", f.ComboBox1.GetItemText(f.ComboBox1.Items(0)))
-            Assert.Equal(1, Imprimir(f.PrintDocument1))
+            Assert.Equal(1, Imprimir(f.PrintDocument1, f.Button1))
             Assert.Empty(m.Textos)
         End Using
         Assert.Equal("3 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT COUNT(*) FROM RESTAURACION WHERE NEXO = 74020 GROUP BY IMPRESO ORDER BY IMPRESO DESC").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))))
-        ' Other parts' tests read every row marked printed.
-        Entorno.Ejecutar("PRIVAVIA", "UPDATE RESTAURACION SET IMPRESO = NULL WHERE NEXO = 74020")
     End Sub
 
     <Fact>
@@ -591,7 +576,7 @@ Public Class P2Tests
         NEXO = ""
         Using f As New CrearPartes200
             f.Show()
-            Assert.Equal(2, Imprimir(f.PrintDocument1))
+            Assert.Equal(2, Imprimir(f.PrintDocument1, f.Button1))
         End Using
     End Sub
 
