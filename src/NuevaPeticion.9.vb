@@ -285,11 +285,11 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox3NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, ComboBox6NPI)
+        SaltarConEnter(e, ComboBox6NPI)
     End Sub
 
     Private Sub ComboBox6_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox6NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBox11NPI)
+        SaltarConEnter(e, TextBox11NPI)
     End Sub
 
     ''' <summary>
@@ -372,23 +372,31 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ListBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox5NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBox6NPI)
+        SaltarConEnter(e, TextBox6NPI)
     End Sub
 
     ''' <summary>
-    ''' Enter moves focus to the next field instead of being typed; the handlers below follow the
-    ''' same pattern.
+    ''' Enter moves focus to the next field instead of being typed, as on RecepcionNuevaPeticion; the
+    ''' short Enter-key handlers of this screen run it with the field that follows.
     ''' </summary>
+    Private Sub SaltarConEnter(e As KeyPressEventArgs, siguiente As Control)
+        If e.KeyChar = Chr(13) Then
+            e.Handled = True
+            Me.ActiveControl = siguiente
+            siguiente.Select()
+        End If
+    End Sub
+
     Private Sub TextBox4_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBoxproyNPI)
+        SaltarConEnter(e, TextBoxproyNPI)
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, ComboBox4NPI)
+        SaltarConEnter(e, ComboBox4NPI)
     End Sub
 
     Private Sub TextBox6_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, TextBox1NPI)
+        SaltarConEnter(e, TextBox1NPI)
     End Sub
 
     ''' <summary>
@@ -414,19 +422,19 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ComboBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox4NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, CantidadNPI)
+        SaltarConEnter(e, CantidadNPI)
     End Sub
 
     Private Sub Cantidad_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CantidadNPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, DateTimePicker1NPI)
+        SaltarConEnter(e, DateTimePicker1NPI)
     End Sub
 
     Private Sub DateTimePicker1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker1NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, DateTimePicker2NPI)
+        SaltarConEnter(e, DateTimePicker2NPI)
     End Sub
 
     Private Sub DateTimePicker2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker2NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, MaskedTextBox1NPI)
+        SaltarConEnter(e, MaskedTextBox1NPI)
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox2NPI.CheckedChanged
@@ -445,7 +453,7 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub ListBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox1NPI.KeyPress
-        RecepcionNuevaPeticion.SaltarConEnter(Me, e, PictureBox2NPI)
+        SaltarConEnter(e, PictureBox2NPI)
     End Sub
 
     ''' <summary>

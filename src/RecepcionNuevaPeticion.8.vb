@@ -209,27 +209,33 @@ Partial Public Class RecepcionNuevaPeticion
     End Sub
 
     ''' <summary>
-    ''' Enter moves focus to the next field instead of being typed. The short Enter-key handlers of
-    ''' this screen and of NuevaPeticion run it with their screen and the field that follows.
+    ''' Enter moves focus to the next field instead of being typed; the handlers below follow the
+    ''' same pattern.
     ''' </summary>
-    Friend Shared Sub SaltarConEnter(pantalla As Form, e As KeyPressEventArgs, siguiente As Control)
+    Private Sub TextBox4_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4RNPE.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
-            pantalla.ActiveControl = siguiente
-            siguiente.Select()
+            Me.ActiveControl = TextBoxproyRNPE
+            TextBoxproyRNPE.Select()
+
         End If
     End Sub
 
-    Private Sub TextBox4_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4RNPE.KeyPress
-        SaltarConEnter(Me, e, TextBoxproyRNPE)
-    End Sub
-
     Private Sub TextBox5_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5RNPE.KeyPress
-        SaltarConEnter(Me, e, ComboBox4RNPE)
+        If e.KeyChar = Chr(13) Then
+            e.Handled = True
+            Me.ActiveControl = ComboBox4RNPE
+            ComboBox4RNPE.Select()
+
+        End If
     End Sub
 
     Private Sub TextBox6_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6RNPE.KeyPress
-        SaltarConEnter(Me, e, TextBox1RNPE)
+        If e.KeyChar = Chr(13) Then
+            e.Handled = True
+            Me.ActiveControl = TextBox1RNPE
+            TextBox1RNPE.Select()
+        End If
     End Sub
 
     ''' <summary>

@@ -164,13 +164,24 @@ Partial Public Class RecepcionNuevaPeticion
         End If
     End Sub
     Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox3RNPE.KeyPress
-        SaltarConEnter(Me, e, ComboBox6RNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+
+            e.Handled = True
+            Me.ActiveControl = ComboBox6RNPE
+            ComboBox6RNPE.Select()
+
+        End If
     End Sub
 
 
 
     Private Sub ComboBox6_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox6RNPE.KeyPress
-        SaltarConEnter(Me, e, TextBox11RNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+
+            e.Handled = True
+            Me.ActiveControl = TextBox11RNPE
+            TextBox11RNPE.Select()
+        End If
     End Sub
 
     ''' <summary>
@@ -196,7 +207,13 @@ Partial Public Class RecepcionNuevaPeticion
         End If
     End Sub
     Private Sub ListBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox5RNPE.KeyPress
-        SaltarConEnter(Me, e, TextBox6RNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+
+            e.Handled = True
+            Me.ActiveControl = TextBox6RNPE
+            TextBox6RNPE.Select()
+
+        End If
     End Sub
 
     ''' <summary>
@@ -221,21 +238,47 @@ Partial Public Class RecepcionNuevaPeticion
         End If
     End Sub
     Private Sub ComboBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox4RNPE.KeyPress
-        SaltarConEnter(Me, e, CantidadRNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+
+            e.Handled = True
+            Me.ActiveControl = CantidadRNPE
+            CantidadRNPE.Select()
+        End If
     End Sub
     Private Sub Cantidad_KeyPress(sender As Object, e As KeyPressEventArgs) Handles CantidadRNPE.KeyPress
-        SaltarConEnter(Me, e, DateTimePicker1RNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+
+            e.Handled = True
+            Me.ActiveControl = DateTimePicker1RNPE
+            DateTimePicker1RNPE.Select()
+        End If
     End Sub
     Private Sub DateTimePicker1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker1RNPE.KeyPress
-        SaltarConEnter(Me, e, DateTimePicker2RNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+
+            e.Handled = True
+            Me.ActiveControl = DateTimePicker2RNPE
+            DateTimePicker2RNPE.Select()
+        End If
     End Sub
 
     Private Sub DateTimePicker2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker2RNPE.KeyPress
-        SaltarConEnter(Me, e, MaskedTextBox1RNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+
+            e.Handled = True
+            Me.ActiveControl = MaskedTextBox1RNPE
+            MaskedTextBox1RNPE.Select()
+
+        End If
     End Sub
 
     Private Sub ListBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox1RNPE.KeyPress
-        SaltarConEnter(Me, e, PictureBox2RNPE)
+        If e.KeyChar = ChrW(Keys.Enter) Then
+            e.Handled = True
+            Me.ActiveControl = PictureBox2RNPE
+            PictureBox2RNPE.Select()
+
+        End If
     End Sub
 
     ''' <summary>
