@@ -311,23 +311,10 @@ Partial Public Class AgendaV2
     End Sub
 
     ''' <summary>
-    ''' Mono's DataGridView makes no column for a byte-array field (agimagen, DAG2IMAGEN), which the
-    ''' list code reads by name and counts in its column indexes: the missing image column goes in
-    ''' after the field that precedes it in the table, where .NET puts it.
+    ''' The image columns (agimagen, DAG2IMAGEN) that Mono's DataGridView leaves out, put back.
     ''' </summary>
     Private Sub DataGridViewAG2_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridViewAG2.DataBindingComplete, DataGridViewAG2D.DataBindingComplete
-        Dim grid As DataGridView = DirectCast(sender, DataGridView)
-        Dim tabla As DataTable = TryCast(grid.DataSource, DataTable)
-        If tabla Is Nothing Then Exit Sub
-        For Each campo As DataColumn In tabla.Columns
-            If campo.DataType Is GetType(Byte()) AndAlso Not grid.Columns.Contains(campo.ColumnName) Then
-                Dim posicion As Integer = 0
-                If campo.Ordinal > 0 AndAlso grid.Columns.Contains(tabla.Columns(campo.Ordinal - 1).ColumnName) Then
-                    posicion = grid.Columns(tabla.Columns(campo.Ordinal - 1).ColumnName).Index + 1
-                End If
-                grid.Columns.Insert(posicion, New DataGridViewImageColumn With {.Name = campo.ColumnName, .DataPropertyName = campo.ColumnName})
-            End If
-        Next
+        PonerColumnasBinarias(sender, e)
     End Sub
 
 End Class

@@ -1211,4 +1211,10 @@ Public Class Cursos
         MyBase.Dispose()
         Me.Close()
     End Sub
+    ''' <summary>
+    ''' The payment image column (TCUIMAGEN) that Mono's DataGridView leaves out, put back.
+    ''' </summary>
+    Private Sub DataGridView4ASCU_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView4ASCU.DataBindingComplete
+        PonerColumnasBinarias(sender, e)
+    End Sub
 End Class

@@ -299,4 +299,10 @@ Public Class IncidenciasInformatica
     Dim FechaSalida2 As String
     Dim FechaSalida3 As String
     Dim folderPath
+    ''' <summary>
+    ''' The screenshot column (pantallazo) that Mono's DataGridView leaves out, put back.
+    ''' </summary>
+    Private Sub DataGridView1IF_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1IF.DataBindingComplete
+        PonerColumnasBinarias(sender, e)
+    End Sub
 End Class

@@ -684,4 +684,10 @@ Public Class NotasDpto
         MessageBox.Show("Host Name: " & hostName & "; " & "IP Address: " & IpAd)
 
     End Sub
+    ''' <summary>
+    ''' The screenshot column (pantallazo) that Mono's DataGridView leaves out, put back.
+    ''' </summary>
+    Private Sub DataGridView1notas_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1notas.DataBindingComplete
+        PonerColumnasBinarias(sender, e)
+    End Sub
 End Class

@@ -864,19 +864,10 @@ Public Class VerConciliaciones
         Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>
-    ''' Mono's DataGridView makes no column for a byte-array field (CLPCONCILIACION), which the list
-    ''' code counts in its column indexes: the missing column goes in after the field that precedes
-    ''' it in the table, where .NET puts it.
+    ''' The PDF column (CLPCONCILIACION) that Mono's DataGridView leaves out, put back.
     ''' </summary>
     Private Sub DataGridView1vll_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1vll.DataBindingComplete
-        Dim tabla As DataTable = TryCast(DataGridView1vll.DataSource, DataTable)
-        If tabla Is Nothing Then Exit Sub
-        For Each campo As DataColumn In tabla.Columns
-            If campo.DataType Is GetType(Byte()) AndAlso Not DataGridView1vll.Columns.Contains(campo.ColumnName) Then
-                Dim posicion As Integer = DataGridView1vll.Columns(tabla.Columns(campo.Ordinal - 1).ColumnName).Index + 1
-                DataGridView1vll.Columns.Insert(posicion, New DataGridViewImageColumn With {.Name = campo.ColumnName, .DataPropertyName = campo.ColumnName})
-            End If
-        Next
+        PonerColumnasBinarias(sender, e)
     End Sub
 
     Private Sub CheckBoxGuardiaVCO_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxGuardiaVCO.CheckedChanged

@@ -322,4 +322,10 @@ Public Class VerDocumentosNet4
         TextBox6brll4.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' The document column (doimagen) that Mono's DataGridView leaves out, put back.
+    ''' </summary>
+    Private Sub DataGridView1vll4_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1vll4.DataBindingComplete
+        PonerColumnasBinarias(sender, e)
+    End Sub
 End Class

@@ -539,11 +539,6 @@ SALTA1K:
         CADENA1VF = ""
 
         DataGridView1VFCI.DataSource = dt4b2q2
-        ' Mono's DataGridView makes no column for a byte() field, where .NET makes an image column: the
-        ' two signatures go back where .NET puts them, so the indexes below and the images hold.
-        For Each firma In {"FIRMA", "FIRMASAL"}
-            If Not DataGridView1VFCI.Columns.Contains(firma) Then DataGridView1VFCI.Columns.Insert(dt4b2q2.Columns(firma).Ordinal, New DataGridViewImageColumn With {.Name = firma, .DataPropertyName = firma})
-        Next
 
         ' Indexes follow the select list: 0-7 shift data, 8 FIRMA, 9 fechaent, 10 HORAREAL, 11
         ' HORASALIDA2, 12 FIRMASAL, 13 fechasal, 14 HORAREALS, 15 HORAS2, 16-17 verifiers and
@@ -738,4 +733,10 @@ SALTA1K:
     End Function
 
 
+    ''' <summary>
+    ''' The signature columns (FIRMA, FIRMASAL) that Mono's DataGridView leaves out, put back.
+    ''' </summary>
+    Private Sub DataGridView1VFCI_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1VFCI.DataBindingComplete
+        PonerColumnasBinarias(sender, e)
+    End Sub
 End Class

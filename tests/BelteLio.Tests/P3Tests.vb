@@ -423,10 +423,7 @@ Public Class P3Tests
             f.DateTimePicker14.Value = Date.Today.AddDays(-1)
             f.DateTimePicker24.Value = Date.Today.AddDays(1)
             f.TextBox1lla4.Text = "9371"
-            ' Mono's DataGridView makes no column for the binary doimagen (it skips every ICollection
-            ' property, byte() too), so the search stops at Columns(8), past the rows it bound.
-            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox2NPI4))
-            Assert.IsType(Of ArgumentOutOfRangeException)(ex.InnerException)
+            Clic(f.PictureBox2NPI4)
             Assert.Equal(1, f.DataGridView1vll4.Rows.Count)
             Assert.Equal("ROSA DOCUMENTOS P3", f.DataGridView1vll4.Rows(0).Cells("trnombrecompleto").Value)
             ' The name filter narrows the rows shown, and the clear button brings them back.

@@ -362,12 +362,8 @@ Public Class P5Tests
             Assert.Equal({"7802", "10", "180", "Familia numerosa"}, {CStr(alta(1)), CDec(alta(2)).ToString("0"), CDec(alta(3)).ToString("0"), CStr(alta(4))})
             Dim inscrito = f.DataGridView2ASCU.Rows.Cast(Of DataGridViewRow).Single()
             f.DataGridView2ASCU.CurrentCell = inscrito.Cells("CUNOMBRECURSO")
-            ' A click on the enrolment picks it for the payment (and lists its payments: under Mono that
-            ' listing stops at Columns(8), as Mono's DataGridView makes no column for the varbinary TCUIMAGEN).
-            Try
-                GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView2ASCU, {New DataGridViewCellEventArgs(inscrito.Cells("CUNOMBRECURSO").ColumnIndex, 0)})
-            Catch ex As TargetInvocationException When TypeOf ex.InnerException Is ArgumentOutOfRangeException
-            End Try
+            ' A click on the enrolment picks it for the payment and lists its payments.
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView2ASCU, {New DataGridViewCellEventArgs(inscrito.Cells("CUNOMBRECURSO").ColumnIndex, 0)})
             inscrito.Cells("Seldc").Selected = True
             Dim tarjeta = f.DataGridView3ASCU.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("tpid").Value) = "78")
             tarjeta.Cells("cant").Value = "50" : tarjeta.Cells("fech").Value = "01/02/2025" : tarjeta.Cells("obs").Value = "Primer plazo"
