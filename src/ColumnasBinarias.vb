@@ -10,6 +10,8 @@ Module ColumnasBinarias
         Dim tabla As DataTable = TryCast(grid.DataSource, DataTable)
         If tabla Is Nothing Then Exit Sub
         For Each campo As DataColumn In tabla.Columns
+            ' A column put in for an earlier table stays where it was, before the new table's columns: it is put in again.
+            If campo.DataType Is GetType(Byte()) AndAlso grid.Columns.Contains(campo.ColumnName) AndAlso Equals(grid.Columns(campo.ColumnName).Tag, "ColumnasBinarias") Then grid.Columns.Remove(campo.ColumnName)
             If campo.DataType Is GetType(Byte()) AndAlso Not grid.Columns.Contains(campo.ColumnName) Then
                 Dim posicion As Integer = 0
                 If campo.Ordinal > 0 AndAlso grid.Columns.Contains(tabla.Columns(campo.Ordinal - 1).ColumnName) Then
@@ -17,7 +19,7 @@ Module ColumnasBinarias
                 End If
                 RemoveHandler grid.CellFormatting, AddressOf SinImagen
                 AddHandler grid.CellFormatting, AddressOf SinImagen
-                grid.Columns.Insert(posicion, New DataGridViewImageColumn With {.Name = campo.ColumnName, .DataPropertyName = campo.ColumnName})
+                grid.Columns.Insert(posicion, New DataGridViewImageColumn With {.Name = campo.ColumnName, .DataPropertyName = campo.ColumnName, .Tag = "ColumnasBinarias"})
             End If
         Next
     End Sub
