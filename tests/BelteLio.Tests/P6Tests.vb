@@ -542,4 +542,171 @@ Public Class P6Tests
             Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE IDPETICION = 6195 AND MODIFICACION = 'ELIMINAR PEDAL' AND USUARIO = 'admin'").Rows.Count)
         End Using
     End Sub
+
+    ''' <summary>A PNG of 3 x 2 pixels, as a screenshot.</summary>
+    Private Shared Function Pantallazo() As Byte()
+        Dim png As New IO.MemoryStream
+        Call New Drawing.Bitmap(3, 2).Save(png, Drawing.Imaging.ImageFormat.Png)
+        Return png.ToArray()
+    End Function
+
+    ''' <summary>Runs an action on the first visible form of type T once it opens (a dialog shown with ShowDialog).</summary>
+    Private Shared Function AlAbrir(Of T As Form)(accion As Action(Of T)) As Timer
+        Dim reloj As New Timer With {.Interval = 20}
+        AddHandler reloj.Tick, Sub()
+                                   Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                   If d Is Nothing Then Exit Sub
+                                   reloj.Stop()
+                                   accion(d)
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub NotasDptoListaLasPendientesDelDepartamentoYAbreSuPantallazo()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, asunto, departamento, descartada, FECHANOTA, pantallazo) VALUES (6200, 'P6 con imagen', 'Pantalla', 'INFORMATICA', 'N', GETDATE(), @img)", "@img", Pantallazo())
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (6201, 'P6 sin imagen', 'INFORMATICA', 'N', GETDATE()), (6202, 'P6 ya hecha', 'INFORMATICA', 'S', GETDATE()), (6203, 'P6 de cocina', 'Cocina', 'N', GETDATE())")
+        Using f As New NotasDpto
+            f.Show()
+            Dim g = f.DataGridView1notas
+            Assert.Equal({-1, -1}, {Fila(g, "NOTA", "P6 ya hecha"), Fila(g, "NOTA", "P6 de cocina")})
+            Assert.Equal(10, g.Columns("pantallazo").Index)
+            Assert.Equal("Imagen", g.Columns(10).HeaderText)
+            Assert.IsType(Of Drawing.Bitmap)(g.Rows(Fila(g, "NOTA", "P6 con imagen")).Cells(10).FormattedValue)
+            Assert.Null(g.Rows(Fila(g, "NOTA", "P6 sin imagen")).Cells(10).FormattedValue)
+            Assert.Equal("INFORMATICA", f.Label8.Text)
+            Dim ancho = 0
+            Using AlAbrir(Of VerImagenInci)(Sub(v)
+                                                ancho = v.PictureBox1pago.Image.Width
+                                                v.Close()
+                                            End Sub)
+                PulsarCelda(g, "OnCellClick", 10, Fila(g, "NOTA", "P6 con imagen"))
+            End Using
+            Assert.Equal(3, ancho)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NotasDptoAñadeLaNotaAlDepartamentoDelUsuario()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento) VALUES (6205, 'otra', 'Cocina')")
+        NOMBREACCESO = "admin"
+        Using f As New NotasDpto, m As New Mensajes
+            f.Show()
+            f.TextBox3ND.Text = "Asunto P6"
+            f.TextBox1ND.Text = "P6 nueva nota dpto"
+            f.Button3ND.PerformClick()
+            Assert.Empty(m.Textos)
+            Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT departamento, usuario, IDUSUARIO, asunto, GUARDIA, descartada, Id FROM NOTASDPTO WHERE NOTA = 'P6 nueva nota dpto'").Rows(0)
+            Assert.Equal({"INFORMATICA", "admin", "1", "Asunto P6", "N", "N"}, r.ItemArray.Take(6).Select(Function(v) CStr(v)).ToArray())
+            Assert.Equal(CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT MAX(Id) FROM NOTASDPTO WHERE NOTA <> 'P6 nueva nota dpto'").Rows(0)(0)) + 1, CInt(r("Id")))
+            Assert.True(Fila(f.DataGridView1notas, "NOTA", "P6 nueva nota dpto") >= 0)
+            Assert.Equal("", f.TextBox1ND.Text & f.TextBox3ND.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NotasDptoBuscaLasFinalizadasPorTextoYFecha()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (6210, 'P6 buscada hoy', 'INFORMATICA', 'S', GETDATE()), (6211, 'P6 buscada antigua', 'INFORMATICA', 'S', DATEADD(day, -30, GETDATE())), (6212, 'P6 buscada pendiente', 'INFORMATICA', 'N', GETDATE())")
+        Using f As New NotasDpto
+            f.Show()
+            f.CheckBox4ND.Checked = True
+            f.CheckBox1ND.Checked = False
+            f.DateTimePicker1ND.Value = Today.AddDays(-7)
+            f.DateTimePicker2ND.Value = Today.AddDays(1)
+            f.TextBox2ND.Text = "P6 buscada"
+            f.Button1ND.PerformClick()
+            Assert.False(f.CheckBox6ND.Checked)
+            Assert.Equal({"P6 buscada hoy"}, f.DataGridView1notas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NOTA").Value)).ToArray())
+            Assert.True(CBool(f.DataGridView1notas.Rows(0).Cells("YA").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NotasDptoDeInformaticaPideLaResolucionAlDescartar()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Correo) VALUES (6220, 'luis', 'luis.p6@example.com')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, IDUSUARIO, NOTA, asunto, departamento, descartada, FECHANOTA) VALUES (6220, '6220', 'P6 sin red', 'Red P6', 'Informatica', 'N', GETDATE())")
+        Dim dpto = VarIDDPTOUsuario
+        VarIDDPTOUsuario = "Informatica"
+        Try
+            Using f As New NotasDpto, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+                f.Show()
+                Using AlAbrir(Of DetalleIncidenciaInformatica)(Sub(d)
+                                                                   d.TextBox1.Text = "P6 cable nuevo"
+                                                                   Pulsar(d.PictureBox4NUGSH)
+                                                               End Sub)
+                    PulsarCelda(f.DataGridView1notas, "OnCellClick", 0, Fila(f.DataGridView1notas, "NOTA", "P6 sin red"))
+                End Using
+                Assert.Equal({"Se va a descartar esta nota", "Su mensaje de correo ha sido enviado."}, m.Textos.ToArray())
+                Assert.Equal({"S", "P6 cable nuevo"}, Entorno.Ejecutar("PRIVAVIA", "SELECT descartada, resolucion FROM NOTASDPTO WHERE Id = 6220").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
+                Assert.Equal(-1, Fila(f.DataGridView1notas, "NOTA", "P6 sin red"))
+            End Using
+        Finally
+            VarIDDPTOUsuario = dpto
+        End Try
+        Assert.Contains(servicios.Recibidos("mail"), Function(t) t.Contains("luis.p6@example.com"))
+    End Sub
+
+    <Fact>
+    Public Sub NotasDptoReactivaLaFinalizadaSoloSiSeConfirma()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (6240, 'P6 reactivar', 'INFORMATICA', 'S', GETDATE())")
+        Using f As New NotasDpto, m As New Mensajes With {.Respuesta = DialogResult.No}
+            f.Show()
+            f.CheckBox4ND.Checked = True
+            f.TextBox2ND.Text = "P6 reactivar"
+            f.Button1ND.PerformClick()
+            PulsarCelda(f.DataGridView1notas, "OnCellClick", 0, 0)
+            Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT descartada FROM NOTASDPTO WHERE Id = 6240").Rows(0)(0))
+            m.Respuesta = DialogResult.Yes
+            PulsarCelda(f.DataGridView1notas, "OnCellClick", 0, 0)
+            Assert.Equal({"Se va a activar esta nota", "Se va a activar esta nota"}, m.Textos.ToArray())
+            Assert.Equal("N", Entorno.Ejecutar("PRIVAVIA", "SELECT descartada FROM NOTASDPTO WHERE Id = 6240").Rows(0)(0))
+            Assert.True(Fila(f.DataGridView1notas, "NOTA", "P6 reactivar") >= 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncidenciasInformaticaAñadeLaIncidenciaConSuPantallazoYAvisa()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento) VALUES (6225, 'otra', 'Cocina')")
+        NOMBREACCESO = "admin"
+        Dim api = BelteLio.My.MySettings.Default.TelegramApi
+        BelteLio.My.MySettings.Default.TelegramApi = "http://127.0.0.1:" & servicios.PuertoHttp
+        Try
+            Using f As New IncidenciasInformatica, m As New Mensajes
+                f.Show()
+                f.TextBox3IF.Text = "Pantalla P6"
+                f.TextBox1IF.Text = "P6 pantalla en negro"
+                f.PictureBox1.Image = Drawing.Image.FromStream(New IO.MemoryStream(Pantallazo()))
+                Pulsar(f.PictureBox7IF)
+                Assert.Equal({"Imagen añadida correctamente", "¡¡ Presencia informatica añadida con exito !!"}, m.Textos.ToArray())
+                Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT departamento, usuario, IDUSUARIO, asunto, GUARDIA, pantallazo FROM NOTASDPTO WHERE NOTA = 'P6 pantalla en negro'").Rows(0)
+                Assert.Equal({"Informatica", "admin", "1", "Pantalla P6", "N"}, r.ItemArray.Take(5).Select(Function(v) CStr(v)).ToArray())
+                Assert.Equal(3, Drawing.Image.FromStream(New IO.MemoryStream(CType(r("pantallazo"), Byte()))).Width)
+                Dim g = f.DataGridView1IF
+                Assert.Equal(9, g.Columns("pantallazo").Index)
+                Assert.IsType(Of Drawing.Bitmap)(g.Rows(Fila(g, "NOTA", "P6 pantalla en negro")).Cells(9).FormattedValue)
+                Assert.Equal("", f.TextBox1IF.Text & f.TextBox3IF.Text)
+            End Using
+        Finally
+            BelteLio.My.MySettings.Default.TelegramApi = api
+        End Try
+        Assert.Contains(servicios.Recibidos("sendMessage"), Function(t) Uri.UnescapeDataString(t).Contains("text=Nota pendiente de revisar de admin del dia " & Today.ToString("dd/MM/yyyy")))
+    End Sub
+
+    <Fact>
+    Public Sub IncidenciasInformaticaListaLasPendientesDelUsuario()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, usuario, departamento, descartada, FECHANOTA, pantallazo) VALUES (6230, 'P6 mia', 'admin', 'Informatica', 'N', GETDATE(), @img)", "@img", Pantallazo())
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, usuario, departamento, descartada, FECHANOTA) VALUES (6231, 'P6 ajena', 'pedro', 'Informatica', 'N', GETDATE()), (6232, 'P6 cerrada', 'admin', 'Informatica', 'S', GETDATE()), (6233, 'P6 otro dpto', 'admin', 'Cocina', 'N', GETDATE())")
+        NOMBREACCESO = "admin"
+        Using f As New IncidenciasInformatica
+            f.Show()
+            Pulsar(f.PictureBox3IF)
+            Pulsar(f.PictureBox3IF)
+            Dim g = f.DataGridView1IF
+            Assert.Equal({-1, -1, -1}, {Fila(g, "NOTA", "P6 ajena"), Fila(g, "NOTA", "P6 cerrada"), Fila(g, "NOTA", "P6 otro dpto")})
+            Assert.Equal({"Imagen", "pantallazo"}, {g.Columns(9).HeaderText, g.Columns(9).Name})
+            Assert.IsType(Of Drawing.Bitmap)(g.Rows(Fila(g, "NOTA", "P6 mia")).Cells(9).FormattedValue)
+            Assert.Equal(Today.ToString("dd-MM-yyyy"), g.Rows(Fila(g, "NOTA", "P6 mia")).Cells("FECHANOTA").Value)
+        End Using
+    End Sub
 End Class
