@@ -7,15 +7,29 @@ Imports System.Deployment.Application
 Public Class ActualizacionForm
 
     Private Sub ActualizacionForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If ApplicationDeployment.IsNetworkDeployed Then
-            Label2.Text = ApplicationDeployment.CurrentDeployment.CurrentVersion.ToString
-        Else
+        Try
+            Label2.Text = VersionInstalada()
+        Catch ex As TypeLoadException
+            ' Mono has no ClickOnce (System.Deployment): the version running is the program's own.
             Label2.Text = Application.ProductVersion
-        End If
+        End Try
         Label4.Text = VERSIONsgt
     End Sub
 
+    Private Function VersionInstalada() As String
+        If ApplicationDeployment.IsNetworkDeployed Then Return ApplicationDeployment.CurrentDeployment.CurrentVersion.ToString
+        Return Application.ProductVersion
+    End Function
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Try
+            Actualizar()
+        Catch ex As TypeLoadException
+            MsgBox("Este programa no se ha instalado desde la red, no se puede actualizar desde aqui", MsgBoxStyle.Information)
+        End Try
+    End Sub
+
+    Private Sub Actualizar()
         If Not ApplicationDeployment.IsNetworkDeployed Then
             MsgBox("Este programa no se ha instalado desde la red, no se puede actualizar desde aqui", MsgBoxStyle.Information)
             Exit Sub

@@ -73,4 +73,16 @@ Public Class MenuPrincipalTests
             AsignacionVariables.VarAcceso = nivel
         End Try
     End Sub
+    <Fact>
+    Public Sub ActualizarMuestraLaVersionYNoActualizaSinInstalacionDeRed()
+        Using mensajes As New Mensajes With {.Respuesta = DialogResult.OK}
+            Dim m = Abrir()
+            m.ActualizarToolStripMenuItem.PerformClick()
+            Dim f = m.PanelContenedor.Controls.OfType(Of ActualizacionForm)().Single()
+            Assert.Equal(Application.ProductVersion, f.Label2.Text)
+            f.Button1.PerformClick()
+            Assert.Equal({"Este programa no se ha instalado desde la red, no se puede actualizar desde aqui"}, mensajes.Textos.ToArray())
+            m.Dispose()
+        End Using
+    End Sub
 End Class
