@@ -25,17 +25,13 @@ Public Class Servicios
         Dim inicio As New ProcessStartInfo("dotnet", $"""{dll}"" --data ""{Carpeta}"" --smtp-port {smtp} --http-port {PuertoHttp}") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         ' As run.sh starts it: the TLS versions and ciphers Mono's mail client offers.
         inicio.EnvironmentVariables("OPENSSL_CONF") = Path.Combine(Entorno.Raiz, "stubs", "Services", "openssl-tls1.cnf")
-        proceso = Process.Start(inicio)
+        ' Ready when it says so: a connection made while .NET's HttpListener is still starting can crash it.
+        Dim listo As New Threading.ManualResetEventSlim
+        proceso = New Process With {.StartInfo = inicio}
+        AddHandler proceso.OutputDataReceived, Sub(o, ev) If ev.Data IsNot Nothing AndAlso ev.Data.StartsWith("SMTP on") Then listo.Set()
+        proceso.Start()
         proceso.BeginOutputReadLine()
-        For i = 1 To 300
-            Try
-                Using c As New TcpClient("127.0.0.1", PuertoHttp)
-                End Using
-                Exit For
-            Catch ex As SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
+        listo.Wait(30000)
         Dim valores = BelteLio.My.MySettings.Default
         For Each a In Ajustes
             antes(a) = valores(a)
