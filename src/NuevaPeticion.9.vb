@@ -404,21 +404,7 @@ Partial Public Class NuevaPeticion
     ''' TextBox5NPI.
     ''' </summary>
     Private Sub TextBoxproy_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxproyNPI.KeyPress
-        If TextBox13NPI.Visible = True Then
-            If e.KeyChar = ChrW(Keys.Enter) Then
-
-                e.Handled = True
-                Me.ActiveControl = TextBox13NPI
-                TextBox13NPI.Select()
-            End If
-        Else
-            If e.KeyChar = ChrW(Keys.Enter) Then
-
-                e.Handled = True
-                Me.ActiveControl = TextBox5NPI
-                TextBox5NPI.Select()
-            End If
-        End If
+        SaltarConEnter(e, If(TextBox13NPI.Visible, CType(TextBox13NPI, Control), TextBox5NPI))
     End Sub
 
     Private Sub ComboBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox4NPI.KeyPress
@@ -468,12 +454,10 @@ Partial Public Class NuevaPeticion
     ''' Start fields only check length and move to the matching end field. Hours are worked out when
     ''' Enter is pressed in the end field, so editing a start time alone does not refresh the hours.
     ''' </summary>
-    Private Sub MaskedTextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox3.KeyPress
-
+    Private Sub HoraDeInicio(e As KeyPressEventArgs, inicio As MaskedTextBox, fin As MaskedTextBox)
         If e.KeyChar = ChrW(Keys.Enter) Then
-
             e.Handled = True
-            Dim horanormal As String = Trim(MaskedTextBox3.Text)
+            Dim horanormal As String = Trim(inicio.Text)
             Dim long2 As Integer
             long2 = horanormal.Length
             ' long2 is compared as a number here. The trimmed text must be at least five
@@ -481,14 +465,17 @@ Partial Public Class NuevaPeticion
             ' also counts as a character.
             If long2 < "5" Or long2 = "1" Then
                 MsgBox("LA HORA DEBE TENER 4 CIFRAS")
-                Me.ActiveControl = MaskedTextBox3
-                MaskedTextBox3.Select()
-
+                Me.ActiveControl = inicio
+                inicio.Select()
                 Exit Sub
             End If
-            Me.ActiveControl = MaskedTextBox4
-            MaskedTextBox4.Select()
+            Me.ActiveControl = fin
+            fin.Select()
         End If
+    End Sub
+
+    Private Sub MaskedTextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox3.KeyPress
+        HoraDeInicio(e, MaskedTextBox3, MaskedTextBox4)
     End Sub
 
     ''' <summary>
@@ -501,69 +488,15 @@ Partial Public Class NuevaPeticion
     End Sub
 
     Private Sub MaskedTextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox5.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-
-            e.Handled = True
-            Dim horanormal As String = Trim(MaskedTextBox5.Text)
-            Dim long2 As Integer
-            long2 = horanormal.Length
-            If long2 < "5" Or long2 = "1" Then
-                MsgBox("LA HORA DEBE TENER 4 CIFRAS")
-                Me.ActiveControl = MaskedTextBox5
-                MaskedTextBox5.Select()
-
-
-                Exit Sub
-            End If
-
-            Me.ActiveControl = MaskedTextBox6
-            MaskedTextBox6.Select()
-
-        End If
+        HoraDeInicio(e, MaskedTextBox5, MaskedTextBox6)
     End Sub
 
     Private Sub MaskedTextBox7_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox7.KeyPress
-        If e.KeyChar = ChrW(Keys.Enter) Then
-            e.Handled = True
-            Dim horanormal As String = Trim(MaskedTextBox7.Text)
-            Dim long2 As Integer
-            long2 = horanormal.Length
-            If long2 < "5" Or long2 = "1" Then
-                MsgBox("LA HORA DEBE TENER 4 CIFRAS")
-                Me.ActiveControl = MaskedTextBox7
-                MaskedTextBox7.Select()
-
-
-                Exit Sub
-            End If
-            Me.ActiveControl = MaskedTextBox8
-            MaskedTextBox8.Select()
-
-
-        End If
+        HoraDeInicio(e, MaskedTextBox7, MaskedTextBox8)
     End Sub
 
     Private Sub MaskedTextBox9_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox9.KeyPress
-
-
-        If e.KeyChar = ChrW(Keys.Enter) Then
-            e.Handled = True
-            Dim horanormal As String = Trim(MaskedTextBox9.Text)
-            Dim long2 As Integer
-            long2 = horanormal.Length
-            If long2 < "5" Or long2 = "1" Then
-                MsgBox("LA HORA DEBE TENER 4 CIFRAS")
-                Me.ActiveControl = MaskedTextBox9
-                MaskedTextBox9.Select()
-
-
-                Exit Sub
-            End If
-            Me.ActiveControl = MaskedTextBox10
-            MaskedTextBox10.Select()
-
-
-        End If
+        HoraDeInicio(e, MaskedTextBox9, MaskedTextBox10)
     End Sub
 
     ''' <summary>
