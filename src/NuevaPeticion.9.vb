@@ -306,22 +306,7 @@ Partial Public Class NuevaPeticion
     ''' TextBox6NPI.
     ''' </summary>
     Private Sub TextBox8_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox8NPI.KeyPress
-        If ComboBox5NPI.Visible = True Then
-            If e.KeyChar = ChrW(Keys.Enter) Then
-
-                e.Handled = True
-                Me.ActiveControl = ComboBox5NPI
-                ComboBox5NPI.Select()
-            End If
-        Else
-            If e.KeyChar = ChrW(Keys.Enter) Then
-
-                e.Handled = True
-                Me.ActiveControl = TextBox6NPI
-                TextBox6NPI.Select()
-            End If
-
-        End If
+        SaltarConEnter(e, If(ComboBox5NPI.Visible, CType(ComboBox5NPI, Control), TextBox6NPI))
     End Sub
 
     ''' <summary>
