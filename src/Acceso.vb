@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Sign-in: checks the name and password against EMPLEADO of PRIVAVIA, keeps the user's values in
-''' AsignacionVariables and builds both connection strings from the ServidorSQL setting.
+''' AsignacionVariables and builds the connection strings from the ServidorSQL setting.
 ''' </summary>
 Public Class Acceso
 
@@ -16,8 +16,14 @@ Public Class Acceso
         ' Same form of connection string as CambiarBBDD, on the server the setting names.
         CadenaConexionPrivavia = "Data Source=" & My.Settings.ServidorSQL & ";User ID=sa; password=<password>;initial catalog=PRIVAVIA" & ModoSG2 & ";Integrated Security=false;Connection Timeout=100"
         CadenaConexionSYDANIA = "Data Source=" & My.Settings.ServidorSQL & ";User ID=sa; password=<password>;initial catalog=no3" & ModoSG & ";Integrated Security=false;Connection Timeout=100"
+        CadenaConexionSMS = "Data Source=" & My.Settings.ServidorSQL & ";User ID=sa; password=<password>;initial catalog=BELTELIOHOTEL;Integrated Security=false;Connection Timeout=100"
+        TipoConexion = "Conectado a " & My.Settings.ServidorSQL
+        ' The file server of the share \\rutacapIP\datos\..., the network folder closed with the main window.
+        rutacapIP = My.Settings.ServidorFicheros
+        rutaCompartida = "\\" & rutacapIP & "\datos"
+        VERSIONsgt = My.Application.Info.Version.ToString
 
-        Dim comando As New SqlCommand("SELECT Id, Nombre, Correo, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO FROM EMPLEADO WHERE Nombre = @Nombre", New SqlConnection(CadenaConexionPrivavia))
+        Dim comando As New SqlCommand("SELECT Id, Nombre, Correo, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO, empresa, centro FROM EMPLEADO WHERE Nombre = @Nombre", New SqlConnection(CadenaConexionPrivavia))
         comando.Parameters.AddWithValue("@Nombre", Trim(TextBoxUsuario.Text))
         Dim Datos As New DataTable
         Try
@@ -45,6 +51,8 @@ Public Class Acceso
         VarIDDPTOUsuario = Trim(Convert.ToString(fila("DPTO")))
         varAutorizado = Trim(Convert.ToString(fila("Autorizado")))
         VarGrado = Val(Convert.ToString(fila("GRADO")))
+        valorEmpresa = Trim(Convert.ToString(fila("empresa")))
+        valorCentro = Trim(Convert.ToString(fila("centro")))
 
         ' A user who has not accepted the legal conditions accepts them first; condicioneslegales
         ' mails a new password, with which the user signs in again.

@@ -353,9 +353,10 @@ Partial Public Class MDIMenu
     End Sub
 
     ''' <summary>
-    ''' Opens RecepcionNuevaPeticion once, under the key "RecepcionNuevaPeticion".
+    ''' Opens RecepcionNuevaPeticion once, under the key "RecepcionNuevaPeticion"; ETT > Gestión
+    ''' Peticiones opens it too (GestionPeticiones holds only a copy of its layout).
     ''' </summary>
-    Private Sub PeticionesDeLosClientesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PeticionesDeLosClientesToolStripMenuItem.Click, RecepciónPeticionesDelClienteToolStripMenuItem1.Click, ToolStripStatusLabel15.Click
+    Private Sub PeticionesDeLosClientesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PeticionesDeLosClientesToolStripMenuItem.Click, RecepciónPeticionesDelClienteToolStripMenuItem1.Click, ToolStripStatusLabel15.Click, GestiónPeticionesToolStripMenuItem.Click
         Dim FormNuevaPet As RecepcionNuevaPeticion
         FormNuevaPet = New RecepcionNuevaPeticion
         If VerFormAbierto("RecepcionNuevaPeticion") Then

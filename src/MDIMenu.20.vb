@@ -114,10 +114,6 @@ Partial Public Class MDIMenu
         AbrirEnPanel(New AltasGSH, "AltasGSH")
     End Sub
 
-    Private Sub GestiónPeticionesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestiónPeticionesToolStripMenuItem.Click
-        AbrirEnPanel(New GestionPeticiones, "GestionPeticiones")
-    End Sub
-
     Private Sub HistorialPeticionesClienteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HistorialPeticionesClienteToolStripMenuItem.Click
         AbrirEnPanel(New HistorialPeticionesCliente, "HistorialPeticionesCliente")
     End Sub

@@ -205,6 +205,18 @@ Namespace My
                 Me("ChatHost") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("tmp/BelteLio-ficheros")>  _
+        Public Property ServidorFicheros() As String
+            Get
+                Return CType(Me("ServidorFicheros"),String)
+            End Get
+            Set
+                Me("ServidorFicheros") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

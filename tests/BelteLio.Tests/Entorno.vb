@@ -6,11 +6,14 @@ Imports System.Net.Sockets
 ''' <summary>
 ''' What every test runs behind: the SQL Server stand-in of stubs/SqlServer on a free loopback port
 ''' with an empty data folder and the schema of src/Database, the ServidorSQL setting pointed at it,
-''' and a user signed in through the program's own Acceso form.
+''' the ServidorFicheros setting at a temporary folder, and a user (empresa 1, centro 1) signed in
+''' through the program's own Acceso form.
 ''' </summary>
 Public Module Entorno
     Private servidor As Process
     Public Puerto As Integer
+    ''' <summary>The file server's share \\ServidorFicheros\datos\... of the jobs (Mono maps it under MONO_IOMAP).</summary>
+    Public Compartida As String
     Public ReadOnly Raiz As String = BuscarRaiz()
 
     Private Function BuscarRaiz() As String
@@ -46,11 +49,18 @@ Public Module Entorno
             End Try
         Next
         BelteLio.My.MySettings.Default.ServidorSQL = "127.0.0.1," & Puerto
-        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO) VALUES (1, 'admin', 'clave', '10', 'INFORMATICA', 'S', 'S', '1')")
+        Compartida = Path.Combine(Path.GetTempPath(), "beltelio-share-" & Puerto)
+        BelteLio.My.MySettings.Default.ServidorFicheros = Compartida.TrimStart("/"c)
+        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO, empresa, centro) VALUES (1, 'admin', 'clave', '10', 'INFORMATICA', 'S', 'S', '1', 1, 1)")
+        Entrar("admin", "clave")
+    End Sub
+
+    ''' <summary>Signs in through the program's Acceso form.</summary>
+    Public Sub Entrar(usuario As String, clave As String)
         Using f As New BelteLio.Acceso
             f.Show()
-            f.TextBoxUsuario.Text = "admin"
-            f.TextBoxPass.Text = "clave"
+            f.TextBoxUsuario.Text = usuario
+            f.TextBoxPass.Text = clave
             f.ButtonEntrar.PerformClick()
         End Using
     End Sub
