@@ -584,7 +584,7 @@ Partial Public Class NuevaPeticion
             cm.Parameters.AddWithValue("@idpadre", nuevaIDP)
             cm.Parameters.AddWithValue("@nexo", nuevaIDX)
             cm.Parameters.AddWithValue("@tipocontrato", ComboBox4NPI.Text)
-            cm.Parameters.AddWithValue("@horas", TextBox2NPI.Text)
+            cm.Parameters.AddWithValue("@horas", Minutos / 60)
             cm.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
             cm.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
             cm.Parameters.AddWithValue("@departamento", Trim(VarIDDPTOUsuario & ""))

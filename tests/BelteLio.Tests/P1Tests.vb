@@ -41,14 +41,14 @@ Public Class P1Tests
             Try
                 f.TextBox11NPI.Text = "9101" : f.TextBox3NPI.Text = "9102" : f.TextBox15NPI.Text = "9103"
                 f.ComboBox4NPI.Text = "EVENTUAL"
-                f.MaskedTextBox1NPI.Text = "2200" : f.MaskedTextBox2NPI.Text = "0600"
+                f.MaskedTextBox1NPI.Text = "2200" : f.MaskedTextBox2NPI.Text = "0630"
                 f.CantidadNPI.Text = "2"
                 f.TextBox1NPI.Text = "SALON P1"
                 Pulsar(f.PictureBox2NPI)
                 Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID, IDPADRE, horas, CONFIRMADO, SALON, RECIBIDOPOR FROM Restauracion WHERE IDCLIENTE = 9101 ORDER BY ID")
                 Assert.Equal(2, filas.Rows.Count)
                 Assert.Equal(filas.Rows(0)("IDPADRE"), filas.Rows(1)("IDPADRE"))
-                Assert.Equal(8D, CDec(filas.Rows(0)("horas")))
+                Assert.Equal(8.5D, CDec(filas.Rows(0)("horas")))
                 Assert.Equal("N", filas.Rows(0)("CONFIRMADO"))
                 Assert.Equal("admin", filas.Rows(0)("RECIBIDOPOR"))
                 Assert.Contains("Registro Añadido Correctamente", m.Textos)
