@@ -572,20 +572,23 @@ Partial Class PunteoPisosSYDANIA
                             CLI2 = fila3.Cells("idsubcliente").Value
                         End If
                     Next
-                    Dim querycerrados = "insert into PRIVAVIA.DBO.CLIENTESCERRADOS ([CCEMPRESA],[CCCENTRO],[CCIDCLIENTE],[CCIDSUBCLIENTE],[CCMES],[CCYEAR])  
-                    values ('" & valorEmpresptti & "','" & valorCentrptt & "',@cli,@cli2,'" & MES & "','" & CInt(ComboBox5ano.Text) & "')"
+                    ' The client is closed once, with its first presence row.
+                    If registro = 0 Then
+                        Dim querycerrados = "insert into PRIVAVIA.DBO.CLIENTESCERRADOS ([CCEMPRESA],[CCCENTRO],[CCIDCLIENTE],[CCIDSUBCLIENTE],[CCMES],[CCYEAR])  
+                        values ('" & valorEmpresptti & "','" & valorCentrptt & "',@cli,@cli2,'" & MES & "','" & CInt(ComboBox5ano.Text) & "')"
 
-                    Dim comandocerrados = New SqlClient.SqlCommand(querycerrados, ConexionSYDANIA)
-                    comandocerrados.Parameters.AddWithValue("@cli", Cli)
-                    comandocerrados.Parameters.AddWithValue("@cli2", CLI2)
+                        Dim comandocerrados = New SqlClient.SqlCommand(querycerrados, ConexionSYDANIA)
+                        comandocerrados.Parameters.AddWithValue("@cli", Cli)
+                        comandocerrados.Parameters.AddWithValue("@cli2", CLI2)
 
-                    Dim adapcerrados = New SqlClient.SqlDataAdapter(comandocerrados)
-                    Dim dtcerrados = New DataTable
+                        Dim adapcerrados = New SqlClient.SqlDataAdapter(comandocerrados)
+                        Dim dtcerrados = New DataTable
 
-                    Try
-                        adapcerrados.Fill(dtcerrados)
-                    Catch ex As Exception
-                    End Try
+                        Try
+                            adapcerrados.Fill(dtcerrados)
+                        Catch ex As Exception
+                        End Try
+                    End If
 
                     Dim query9 = New SqlClient.SqlCommand("insert into [servpresencias] ([sprempresa],[sprcentroservcontra],[sprservcontra],[sprlinea],[sprcentrocontrato],[sprcontrato],[sprfecha],[sprconcepto],[sprtipo],[sprasociado],[sprtrabajador]
                     ,[sprcantidad] ,[sprpunteada],[sprtraspasada],[sprfacturada],[sprlineattc])

@@ -971,8 +971,11 @@ Public Class P2Tests
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('780', '1', 3, 1, 'SUB PUNTEO')")
         Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utunitario, utcategoria, utconcfact) VALUES (3, 1, '780', '1', 650, '14', '65')")
         Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcentrocontrato, cxlineaxcontra, cxcliente, cxcencli, cxtrabajador, cxcontrato, cxfechaini, cxfechafinprev) VALUES (3, '1', '1', '780', '1', '7800', '78000', @i, @f)", "@i", New Date(2031, 11, 1), "@f", New Date(2031, 11, 30))
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRATO, CONTRASERV, IDCATEGORIA, IDTRABAJADOR) VALUES (78001, '3', '1', 780, '1', @f, 'DIARIO DE CONTRATO', 78000, 'SV780', 14, 7800)", "@f", New Date(2031, 11, 5))
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, PLINEA, CONCILIADO) VALUES (78001, 650, 12, '1', 'S')")
+        ' Two days of work: the client is closed once.
+        For Each d In {5, 6}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRATO, CONTRASERV, IDCATEGORIA, IDTRABAJADOR) VALUES (@id, '3', '1', 780, '1', @f, 'DIARIO DE CONTRATO', 78000, 'SV780', 14, 7800)", "@id", 78000 + d, "@f", New Date(2031, 11, d))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, PLINEA, CONCILIADO) VALUES (@id, 650, 6, '1', 'S')", "@id", 78000 + d)
+        Next
         Dim f = Abrir(Of PunteoPisosSYDANIA)("PunteoToolStripMenuItem1")
         Using m As New Mensajes With {.Respuesta = DialogResult.OK}
             f.ComboBox3emp.Text = "OUTSOURCING" : f.ComboBox2del.Text = "Madrid" : f.ComboBox5ano.Text = "2031" : f.ComboBox7mes.Text = "NOVIEMBRE"
@@ -981,12 +984,13 @@ Public Class P2Tests
             fila.Cells("Sel").Value = True
             Clic(f.PictureBox3PREP)
             Assert.Equal("Precencias creadas con exito", m.Textos.Last())
+            Assert.Single(f.DataGridView4Bloq.Rows.Cast(Of DataGridViewRow).Where(Function(r) CInt(r.Cells("IDCLIENTE").Value) = 780))
             ' Then the monthly share (rooms / 176) of the 9 cts concept for each worker.
             f.Button1.PerformClick()
         End Using
         Assert.Equal("0,0682 01/11/2031", String.Join(" ", Entorno.Ejecutar("no3001", "SELECT sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780' AND sprconcepto = '1932'").Rows.Cast(Of DataRow).Select(Function(x) $"{x(0):0.0000} {x(1):dd/MM/yyyy}")))
-        Dim p = Entorno.Ejecutar("no3001", "SELECT sprservcontra, sprlinea, sprcontrato, sprconcepto, sprtrabajador, sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780' AND sprconcepto = '65'").Rows(0)
-        Assert.Equal("SV780 1 78000 65 7800 12 05/11/2031", $"{p(0)} {p(1)} {p(2)} {p(3)} {p(4)} {p(5):0} {p(6):dd/MM/yyyy}")
+        Dim p = Entorno.Ejecutar("no3001", "SELECT sprservcontra, sprlinea, sprcontrato, sprconcepto, sprtrabajador, sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780' AND sprconcepto = '65' ORDER BY sprfecha")
+        Assert.Equal({"SV780 1 78000 65 7800 6 05/11/2031", "SV780 1 78000 65 7800 6 06/11/2031"}, p.Rows.Cast(Of DataRow).Select(Function(x) $"{x(0)} {x(1)} {x(2)} {x(3)} {x(4)} {x(5):0} {x(6):dd/MM/yyyy}").ToArray())
         Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '780' AND ccmes = '11' AND ccyear = 2031")))
     End Sub
 
