@@ -69,11 +69,11 @@ Public Class PendientesFacturar
         End Select
 
         If TextBox11.Text <> "" Then
-            CadenaCliente = " and contra.ctcliente = '" & Cli & "'" & " and (presen.prempresa = '" & valorEmpresa & "' AND presen.prcentro = '" & valorCentro & "')"
+            CadenaCliente = " and contra.ctcliente = '" & Cli & "'" & " and (contra.ctempresa = '" & valorEmpresa & "' AND contra.ctcentro = '" & valorCentro & "')"
 
 
         Else
-            CadenaCliente = " and (presen.prempresa = '" & valorEmpresa & "' AND presen.prcentro = '" & valorCentro & "')"
+            CadenaCliente = " and (contra.ctempresa = '" & valorEmpresa & "' AND contra.ctcentro = '" & valorCentro & "')"
 
         End If
 
@@ -92,7 +92,7 @@ Public Class PendientesFacturar
 	  and clientes.clempresa = contra.ctempresa and clientes.clcentro = contra.ctcentro inner join cencli on contra.ctcencli = cencli.cclcentrocliente
 	  and contra.ctempresa = cencli.cclempresa and contra.ctcentro = cencli.cclcentro and contra.ctcliente = cencli.cclcodigo 
       WHERE (((ctfechaini >= @desde) AND (ctfechaini <= @hasta)) or ((ctfechafinprev >= @desde) AND (ctfechafinprev <= @hasta)))  
-      and contra.ctempresa = '1' and CLBLOQUEADO = 'N' 
+      and contra.ctempresa = '1' and CLBLOQUEADO = 'N' " & CadenaCliente & "
 	  GROUP BY ctcliente,clnombre, ctcencli, cclnombre
 	  union
 	  
@@ -102,7 +102,7 @@ Public Class PendientesFacturar
 	  and contra.ctempresa = cencli.cclempresa and contra.ctcentro = cencli.cclcentro and contra.ctcliente = cencli.cclcodigo
       WHERE contra.ctempresa = '1' and CLBLOQUEADO = 'N' and
 	  exists (select distinct prcontrato from presen where 
-	  (presen.prfecha >= @desde) AND (presen.prfecha <= @hasta) AND (presen.prpunteada = 'S') and presen.prcontrato = contra.ctcontrato and ctfechafinreal is not null) 
+	  (presen.prfecha >= @desde) AND (presen.prfecha <= @hasta) AND (presen.prpunteada = 'S') and presen.prcontrato = contra.ctcontrato and ctfechafinreal is not null) " & CadenaCliente & "
 	  GROUP BY ctcliente,clnombre, ctcencli, cclnombre
 
 	  union
@@ -113,7 +113,7 @@ Public Class PendientesFacturar
 	  and contra.ctempresa = cencli.cclempresa and contra.ctcentro = cencli.cclcentro and contra.ctcliente = cencli.cclcodigo
       WHERE contra.ctempresa = '1' and CLBLOQUEADO = 'N' and
 	  exists (select distinct prcontrato from presen where 
-	  (presen.prfecha >= @desde) AND (presen.prfecha <= @hasta) AND (presen.prfacturada = 'S') and presen.prcontrato = contra.ctcontrato and ctfechafinreal is not null) 
+	  (presen.prfecha >= @desde) AND (presen.prfecha <= @hasta) AND (presen.prfacturada = 'S') and presen.prcontrato = contra.ctcontrato and ctfechafinreal is not null) " & CadenaCliente & "
 	  GROUP BY ctcliente,clnombre, ctcencli, cclnombre
 
 	  union
@@ -124,7 +124,7 @@ Public Class PendientesFacturar
 	  and contra.ctempresa = cencli.cclempresa and contra.ctcentro = cencli.cclcentro and contra.ctcliente = cencli.cclcodigo
       WHERE contra.ctempresa = '1' and CLBLOQUEADO = 'N' and
 	  exists (select distinct prcontrato from presen where 
-	  (presen.prfecha >= @desde) AND (presen.prfecha <= @hasta) AND (presen.prtraspasada = 'S') and presen.prcontrato = contra.ctcontrato and ctfechafinreal is not null) 
+	  (presen.prfecha >= @desde) AND (presen.prfecha <= @hasta) AND (presen.prtraspasada = 'S') and presen.prcontrato = contra.ctcontrato and ctfechafinreal is not null) " & CadenaCliente & "
 	  GROUP BY ctcliente,clnombre, ctcencli, cclnombre
 
 	  order by contra.ctcliente, contra.ctcencli", conexion)

@@ -893,9 +893,15 @@ Public Class P2Tests
         Dim f = Abrir(Of PendientesFacturar)("PendientesCerrarToolStripMenuItem")
         f.DateTimePicker2.Value = New Date(2031, 2, 28)
         f.DateTimePicker1.Value = New Date(2031, 2, 1)
+        Dim filas = Function() f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible AndAlso Not r.IsNewRow).
+            Select(Function(r) $"{r.Cells("ctcliente").Value} {r.Cells("Contratos").Value} {r.Cells("Punteadas").Value} {r.Cells("Facturadas").Value} {r.Cells("Traspasadas").Value}").ToArray()
         f.Button1.PerformClick()
-        Assert.Equal({"7901 2 1 1 0", "7902 1 0 0 0"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible AndAlso Not r.IsNewRow).
-            Select(Function(r) $"{r.Cells("ctcliente").Value} {r.Cells("Contratos").Value} {r.Cells("Punteadas").Value} {r.Cells("Facturadas").Value} {r.Cells("Traspasadas").Value}").ToArray())
+        Assert.Equal({"7901 2 1 1 0", "7902 1 0 0 0"}, filas())
+        ' A client chosen (code and Enter) lists that client only.
+        f.TextBox11.Text = "7901"
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11, {New KeyPressEventArgs(ChrW(13))})
+        f.Button1.PerformClick()
+        Assert.Equal({"7901 2 1 1 0"}, filas())
     End Sub
 
     <Fact>
