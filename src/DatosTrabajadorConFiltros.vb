@@ -226,35 +226,6 @@ Public Class DatosTrabajadorConFiltros
         ' trabajador.ValoracionEstrellas = '3')".
         If check5b = 1 Or check8b = 1 Or check14b = 1 Or check15b = 1 Then
             anidar = check5b + check8b + check14b + check15b
-            If criterio = "" Then
-                If anidar = 1 Then
-                    If check5b = 1 Then criterio = "WHERE " & check5 + ""
-                    If check8b = 1 Then criterio = "WHERE " & check8 + ""
-                    If check14b = 1 Then criterio = "WHERE " & check14 + ""
-                    If check15b = 1 Then criterio = "WHERE " & check15 + ""
-
-                Else
-                    If check5b = 1 Then criterio = "WHERE " & check5
-                    If criterio = "" Then
-                        If check8b = 1 Then criterio = "WHERE " & check8
-                    Else
-                        If check8b = 1 Then criterio = criterio + " OR " & check8
-                    End If
-                    If criterio = "" Then
-                        If check14b = 1 Then criterio = "WHERE " & check14
-                    Else
-                        If check14b = 1 Then criterio = criterio + " OR " & check14
-                    End If
-                    If criterio = "" Then
-                        If check15b = 1 Then criterio = "WHERE " & check15
-                    Else
-                        If check15b = 1 Then criterio = criterio + " OR " & check15
-                    End If
-                End If
-            Else
-
-            End If
-            anidar = check5b + check8b + check14b + check15b
             If criterio2 = "" Then
                 If anidar = 1 Then
                     If check5b = 1 Then criterio2 = "" & check5 + ""
@@ -283,7 +254,11 @@ Public Class DatosTrabajadorConFiltros
             Else
 
             End If
-            criterio = criterio + " AND (" + criterio2 + ")"
+            If criterio = "" Then
+                criterio = "WHERE (" + criterio2 + ")"
+            Else
+                criterio = criterio + " AND (" + criterio2 + ")"
+            End If
         End If
 
         USUARIOTXT = ""

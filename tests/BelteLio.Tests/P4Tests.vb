@@ -1123,7 +1123,9 @@ Public Class P4Tests
             Assert.Equal("1", f.Cantidad.Text)
             f.DateTimePicker1.Value = New Date(2031, 10, 11)
             f.Button1.PerformClick()
-            Assert.Equal({"NO HAY NINGUN REGISTRO CON ESOS CRITERIOS"}, m.Textos.ToArray())
+            f.CheckBox1.Checked = False
+            f.Button1.PerformClick()
+            Assert.Equal({"NO HAY NINGUN REGISTRO CON ESOS CRITERIOS", "NO HAY NINGUN REGISTRO CON ESOS CRITERIOS"}, m.Textos.ToArray())
         End Using
     End Sub
 
