@@ -35,6 +35,7 @@ Public Class unirtramossiltra
                 valorCentro = "99"
         End Select
         ANNO = ComboBox5CUPIS.Text
+        Cadena1 = ""
         If Cadena1 = "" Then
             ' Doubling quotes keeps the typed year inside the SQL literal.
             Cadena1 = " AND YEAR(htfechadesde)='" & Replace(ComboBox5CUPIS.Text, "'", "''") & "' "

@@ -98,11 +98,10 @@ Public Class P4Tests
     End Sub
     <Fact>
     Public Sub UnirTramosSiltraMarcaTodosMenosElPrimero()
-        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttipcon, ctfechaini, ctfechafinprev) VALUES (940010, 1, 1, 502, '2023-03-01', '2023-03-31')")
-        For Each d In {"2023-03-01", "2023-03-08", "2023-03-15", "2023-03-22"}
-            Entorno.Ejecutar("no3001", "INSERT INTO histramo (htempresa, htcentro, htcontrato, htnumero, htfechadesde) VALUES ('1', '1', '940010', '94001', @d)", "@d", d)
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttipcon, ctfechaini, ctfechafinprev) VALUES (940010, 1, 1, 502, '2023-03-01', '2023-03-31'), (940011, 1, 1, 502, '2023-04-01', '2023-04-30')")
+        For Each d In {"2023-03-01", "2023-03-08", "2023-03-15", "2023-03-22", "2023-04-03", "2023-04-10", "2023-04-17", "2023-04-24"}
+            Entorno.Ejecutar("no3001", "INSERT INTO histramo (htempresa, htcentro, htcontrato, htnumero, htfechadesde) VALUES ('1', '1', @c, @c, @d)", "@c", If(d < "2023-04", 940010, 940011), "@d", d)
         Next
-        AsignacionVariables.Cadena1 = ""
         Using f As New unirtramossiltra, m As New Mensajes
             f.Show()
             f.ComboBox3CUPIS.Text = "ETT"
@@ -110,10 +109,12 @@ Public Class P4Tests
             f.ComboBox5CUPIS.Text = "2023"
             f.ComboBox7CUPIS.Text = "MARZO"
             f.Button1VPETT.PerformClick()
-            Assert.Equal({"Operacion realizada con exito"}, m.Textos.ToArray())
+            f.ComboBox7CUPIS.Text = "ABRIL"
+            f.Button1VPETT.PerformClick()
+            Assert.Equal({"Operacion realizada con exito", "Operacion realizada con exito"}, m.Textos.ToArray())
         End Using
-        Dim t = Entorno.Ejecutar("no3001", "SELECT ISNULL(htunir, '') FROM histramo WHERE htnumero = '94001' ORDER BY htfechadesde")
-        Assert.Equal({"", "S", "S", "S"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Dim t = Entorno.Ejecutar("no3001", "SELECT ISNULL(htunir, '') FROM histramo WHERE htnumero IN ('940010', '940011') ORDER BY htfechadesde")
+        Assert.Equal({"", "S", "S", "S", "", "S", "S", "S"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
     <Fact>
