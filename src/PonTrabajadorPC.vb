@@ -86,9 +86,8 @@ Public Class PonTrabajadorPC
     Private Sub ListBox1_DoubleClick(sender As Object, e As EventArgs) Handles ListBox1.DoubleClick
         ' Characters 1 to 8 are the zero-padded worker code built by the search query.
         ResTrabajadorSYDANIA = Mid(CType(ListBox1.SelectedItem, String), 1, 8)
-        ' Starts at character 9, the separating space, so the name keeps a leading space and at
-        ' most 33 name characters.
-        ResTrabajador = Mid(CType(ListBox1.SelectedItem, String), 9, 34)
+        ' The name follows the separating space at character 9.
+        ResTrabajador = Mid(CType(ListBox1.SelectedItem, String), 10)
 
         Dim conection21 As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionSYDANIA)
         conection21.Open()

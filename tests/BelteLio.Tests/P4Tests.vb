@@ -230,7 +230,7 @@ Public Class P4Tests
 
     <Fact>
     Public Sub PonTrabajadorPCAsignaElTrabajadorALaPeticion()
-        Trabajador(940110, "PC P4 ASIGNABLE ZZQ", nif:="94011000P")
+        Trabajador(940110, "PC P4 ASIGNABLE ZZQ DE NOMBRE MUY LARGO", nif:="94011000P")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDTRABAJADOR, RESUELTA, CONFIRMADO) VALUES (94110, '1', '2031-04-02 09:00', '2031-04-02 15:00', 'DIARIO DE CONTRATO', 0, 'S', 'S')")
         AsignacionVariables.VatIDPC = "94110"
         AsignacionVariables.Resfechaini = "02/04/2031 9:00:00"
@@ -242,10 +242,10 @@ Public Class P4Tests
             Assert.Equal(1, f.ListBox1.Items.Count)
             f.ListBox1.SelectedIndex = 0
             GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
-            Assert.Equal({"SE VA A ASIGNAR A  PC P4 ASIGNABLE ZZQ A ESTA PETICION"}, m.Textos.ToArray())
+            Assert.Equal({"SE VA A ASIGNAR A PC P4 ASIGNABLE ZZQ DE NOMBRE MUY LARGO A ESTA PETICION"}, m.Textos.ToArray())
         End Using
-        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, LTRIM(TRABAJADOR), RESUELTA, CONFIRMADO, DNI FROM RESTAURACION WHERE Id = 94110").Rows(0)
-        Assert.Equal("940110|PC P4 ASIGNABLE ZZQ|N|N|94011000P", String.Join("|", r.ItemArray))
+        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, TRABAJADOR, RESUELTA, CONFIRMADO, DNI FROM RESTAURACION WHERE Id = 94110").Rows(0)
+        Assert.Equal("940110|PC P4 ASIGNABLE ZZQ DE NOMBRE MUY LARGO|N|N|94011000P", String.Join("|", r.ItemArray))
         Assert.Equal("00940110", AsignacionVariables.SYDANIATraPC)
     End Sub
 
@@ -886,7 +886,7 @@ Public Class P4Tests
             f.TextBox1.Text = "RECHAZADO ZZR"
             f.ListBox1.SelectedIndex = 0
             GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
-            Assert.Equal({"SE VA A ASIGNAR A  PC P4 RECHAZADO ZZR A ESTA PETICION"}, m.Textos.ToArray())
+            Assert.Equal({"SE VA A ASIGNAR A PC P4 RECHAZADO ZZR A ESTA PETICION"}, m.Textos.ToArray())
             Assert.True(f.Visible)
         End Using
         Assert.Equal("0|S|S", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, RESUELTA, CONFIRMADO FROM RESTAURACION WHERE Id = 94410").Rows(0).ItemArray))
