@@ -83,8 +83,8 @@ Public Class TrabajadoresHoras
 
 
         USUARIOTXT = ""
-        ' Re-reads both pickers, because USUARIOTXT and USUARIOTXT2 may have been rewritten in
-        ' MM/dd/yyyy form by the Enter handler on the second picker.
+        ' Re-reads both pickers, because USUARIOTXT and USUARIOTXT2 may have been rewritten by the
+        ' Enter handler on the second picker.
         USUARIOTXT = Mid(DateTimePicker1.Value, 1, 10)
 
         USUARIOTXT2 = ""
@@ -333,10 +333,10 @@ Public Class TrabajadoresHoras
             Dim fechafin As Integer
 
 
-            ' Slicing by position assumes the date's string form starts MM/dd/yyyy: characters 1-2
-            ' are the month, 4-5 the day and 7-10 the year.
-            Mesinicio = Mid(DateTimePicker1.Value, 1, 2)
-            Diainicio = Mid(DateTimePicker1.Value, 4, 2)
+            ' Slicing by position assumes the date's string form starts dd/MM/yyyy: characters 1-2
+            ' are the day, 4-5 the month and 7-10 the year.
+            Diainicio = Mid(DateTimePicker1.Value, 1, 2)
+            Mesinicio = Mid(DateTimePicker1.Value, 4, 2)
 
 
             añoinicio = Mid(DateTimePicker1.Value, 7, 4)
@@ -345,21 +345,21 @@ Public Class TrabajadoresHoras
 
             fechainicio = añoinicio & Mesinicio & Diainicio
 
-            ' Rebuilds the range bounds in MM/dd/yyyy form. These are the values the hours query
-            ' receives as @desde and @hasta.
-            USUARIOTXT = Mesinicio & "/" & Diainicio & "/" & añoinicio
+            ' Rebuilds the range bounds in dd/MM/yyyy form, as the name search and DateDiff below
+            ' read them.
+            USUARIOTXT = Diainicio & "/" & Mesinicio & "/" & añoinicio
 
             Dim STRYEAR As String = añoinicio & Mesinicio & Diainicio
 
-            Mesfin = Mid(DateTimePicker2.Value, 1, 2)
-            Diafin = Mid(DateTimePicker2.Value, 4, 2)
+            Diafin = Mid(DateTimePicker2.Value, 1, 2)
+            Mesfin = Mid(DateTimePicker2.Value, 4, 2)
             añofin = Mid(DateTimePicker2.Value, 7, 4)
 
             fechafin = añofin & Mesfin & Diafin
 
             USUARIOTXT2 = ""
 
-            USUARIOTXT2 = Mesfin & "/" & Diafin & "/" & añofin
+            USUARIOTXT2 = Diafin & "/" & Mesfin & "/" & añofin
 
             Dim STRYEAR2 As String = añofin & Mesfin & Diafin
 

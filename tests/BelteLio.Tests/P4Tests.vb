@@ -256,7 +256,7 @@ Public Class P4Tests
         Turno(940120, New Date(2031, 5, 4), 94120, 4, 4)
         Turno(940120, New Date(2031, 5, 4), 94121, 8, 7)
         Turno(940120, New Date(2031, 6, 4), 94120, 8, 8)
-        Using f As New TrabajadoresHoras
+        Using f As New TrabajadoresHoras, m As New Mensajes
             f.Show()
             f.ComboBox5.SelectedItem = "Madrid"
             f.DateTimePicker2.Value = New Date(2031, 5, 31)
@@ -266,6 +266,11 @@ Public Class P4Tests
             f.Button2.PerformClick()
             Assert.Equal("1", f.Label6.Text)
             Assert.Equal({10D, 9.5D}, {CDec(f.DataGridViewPetMad1.Rows(0).Cells(6).Value), CDec(f.DataGridViewPetMad1.Rows(0).Cells(7).Value)})
+            f.DateTimePicker1.Value = New Date(2031, 5, 31)
+            f.DateTimePicker2.Value = New Date(2031, 6, 4)
+            Tecla(f.DateTimePicker2, Chr(13))
+            Assert.Empty(m.Textos)
+            Assert.Equal(5, AsignacionVariables.DiasSemanal)
         End Using
     End Sub
 
