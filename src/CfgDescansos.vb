@@ -313,9 +313,11 @@ Public Class CfgDescansos
         Dim zSTRSQL As String
         zSTRSQL = "select distinct clempresa,clcentro,clcodigo,clnombre,DCNUMDESCANSOS,DCID from DESCANSOSCLIENTE
         left join no3001.dbo.clientes  on clempresa = DCEMPRESA and clcentro = DCCENTRO and clcodigo = DCIDCLIENTE
-        where DCEMPRESA = 6 and DCCENTRO = 1
+        where DCEMPRESA = @empresa and DCCENTRO = @centro
         order by clnombre"
         Dim zcmd As New SqlCommand(zSTRSQL, ConexionPrivavia)
+        zcmd.Parameters.AddWithValue("@empresa", EmpresaDWD)
+        zcmd.Parameters.AddWithValue("@centro", PcenD)
         Dim zda As New SqlDataAdapter(zcmd)
         Dim zdt As New DataTable()
 

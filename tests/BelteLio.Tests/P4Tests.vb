@@ -416,12 +416,12 @@ Public Class P4Tests
 
     <Fact>
     Public Sub CfgDescansosAsignaYQuitaDescansosAlCliente()
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (6, 1, 94230, 'CLI DESCANSO P4', 'N')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('6', '1', 94230, @d)", "@d", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94230, 'CLI DESCANSO P4', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('1', '1', 94230, @d)", "@d", Date.Today)
         Dim fila = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).SingleOrDefault(Function(r) CStr(r.Cells("clcodigo").Value) = "94230")
         Using f As New CfgDescansos, m As New Mensajes With {.Respuesta = DialogResult.Yes}
             f.Show()
-            f.ComboBoxPEmpD.SelectedItem = "RIARYS"
+            f.ComboBoxPEmpD.SelectedItem = "ETT"
             Pulsar(f.PictureBox2CCF)
             f.DataGridViewCliDisp.ClearSelection()
             Pulsar(f.PictureBox4)
