@@ -181,7 +181,7 @@ Public Class ControlAnticipos
                 xrowa.Cells("trnombrecompleto").Style.BackColor = Color.Red
                 xrowa.Cells("AG2IDTRABAJADOR").Style.BackColor = Color.Red
             End If
-            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "0" Then
+            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "1" Then
                 xrowa.Cells("selpcR").Value = True
             End If
         Next
@@ -204,7 +204,7 @@ Public Class ControlAnticipos
                 xrowa.Cells("trnombrecompleto").Style.BackColor = Color.Red
                 xrowa.Cells("AG2IDTRABAJADOR").Style.BackColor = Color.Red
             End If
-            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "0" Then
+            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "1" Then
                 xrowa.Cells("selpcR").Value = True
             End If
         Next
@@ -485,7 +485,7 @@ Public Class ControlAnticipos
                 xrowa.Cells("trnombrecompleto").Style.BackColor = Color.Red
                 xrowa.Cells("AG2IDTRABAJADOR").Style.BackColor = Color.Red
             End If
-            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "0" Then
+            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "1" Then
                 xrowa.Cells("selpcR").Value = True
             End If
         Next
@@ -516,7 +516,7 @@ Public Class ControlAnticipos
                 xrowa.Cells("trnombrecompleto").Style.BackColor = Color.Red
                 xrowa.Cells("AG2IDTRABAJADOR").Style.BackColor = Color.Red
             End If
-            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "0" Then
+            If Trim(xrowa.Cells("AGRECALCULAR").Value) = "1" Then
                 xrowa.Cells("selpcR").Value = True
             End If
         Next

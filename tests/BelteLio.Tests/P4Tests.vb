@@ -178,13 +178,14 @@ Public Class P4Tests
     <Fact>
     Public Sub AnticiposDelPeriodoConSuTotalOcultandoCanceladosYSoloPendientes()
         Trabajador(940050, "ETXEBERRIA P4 ANTICIPO")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDTIPO, AG2EMPRESA, AG2IDTRABAJADOR, AG2CANTIDAD, AG2ESTADO, AGANTICIPO, AG2FECHA) VALUES (1, 1, '940050', 200, 0, 0, '2031-03-10'), (1, 1, '940050', 50, 9, 0, '2031-03-11'), (1, 1, '940050', 70, 0, 1, '2031-03-12')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDTIPO, AG2EMPRESA, AG2IDTRABAJADOR, AG2CANTIDAD, AG2ESTADO, AGANTICIPO, AGRECALCULAR, AG2FECHA) VALUES (1, 1, '940050', 200, 0, 0, 0, '2031-03-10'), (1, 1, '940050', 50, 9, 0, 0, '2031-03-11'), (1, 1, '940050', 70, 0, 1, 1, '2031-03-12')")
         Using f As New ControlAnticipos
             f.Show()
             f.DateTimePicker2VPETTSCa.Value = New Date(2031, 3, 31)
             f.DateTimePicker1VPETTSCa.Value = New Date(2031, 3, 1)
             f.Button1.PerformClick()
             Assert.Equal("2:270", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
+            Assert.Equal({"200:False", "70:True"}, f.DataGridViewanticipos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("AG2CANTIDAD").Value) & ":" & CBool(r.Cells("SelpcR").Value)).OrderBy(Function(x) x))
             f.CheckBoxantcancel.Checked = False
             f.Button1.PerformClick()
             Assert.Equal("3:320", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
