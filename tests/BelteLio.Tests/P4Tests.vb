@@ -98,11 +98,10 @@ Public Class P4Tests
     End Sub
     <Fact>
     Public Sub UnirTramosSiltraMarcaTodosMenosElPrimero()
-        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttipcon, ctfechaini, ctfechafinprev) VALUES (940010, 1, 1, 502, '2023-03-01', '2023-03-31')")
-        For Each d In {"2023-03-01", "2023-03-08", "2023-03-15", "2023-03-22"}
-            Entorno.Ejecutar("no3001", "INSERT INTO histramo (htempresa, htcentro, htcontrato, htnumero, htfechadesde) VALUES ('1', '1', '940010', '94001', @d)", "@d", d)
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttipcon, ctfechaini, ctfechafinprev) VALUES (940010, 1, 1, 502, '2023-03-01', '2023-03-31'), (940011, 1, 1, 502, '2023-04-01', '2023-04-30')")
+        For Each d In {"2023-03-01", "2023-03-08", "2023-03-15", "2023-03-22", "2023-04-03", "2023-04-10", "2023-04-17", "2023-04-24"}
+            Entorno.Ejecutar("no3001", "INSERT INTO histramo (htempresa, htcentro, htcontrato, htnumero, htfechadesde) VALUES ('1', '1', @c, @c, @d)", "@c", If(d < "2023-04", 940010, 940011), "@d", d)
         Next
-        AsignacionVariables.Cadena1 = ""
         Using f As New unirtramossiltra, m As New Mensajes
             f.Show()
             f.ComboBox3CUPIS.Text = "ETT"
@@ -110,10 +109,12 @@ Public Class P4Tests
             f.ComboBox5CUPIS.Text = "2023"
             f.ComboBox7CUPIS.Text = "MARZO"
             f.Button1VPETT.PerformClick()
-            Assert.Equal({"Operacion realizada con exito"}, m.Textos.ToArray())
+            f.ComboBox7CUPIS.Text = "ABRIL"
+            f.Button1VPETT.PerformClick()
+            Assert.Equal({"Operacion realizada con exito", "Operacion realizada con exito"}, m.Textos.ToArray())
         End Using
-        Dim t = Entorno.Ejecutar("no3001", "SELECT ISNULL(htunir, '') FROM histramo WHERE htnumero = '94001' ORDER BY htfechadesde")
-        Assert.Equal({"", "S", "S", "S"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Dim t = Entorno.Ejecutar("no3001", "SELECT ISNULL(htunir, '') FROM histramo WHERE htnumero IN ('940010', '940011') ORDER BY htfechadesde")
+        Assert.Equal({"", "S", "S", "S", "", "S", "S", "S"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
     <Fact>
@@ -177,13 +178,14 @@ Public Class P4Tests
     <Fact>
     Public Sub AnticiposDelPeriodoConSuTotalOcultandoCanceladosYSoloPendientes()
         Trabajador(940050, "ETXEBERRIA P4 ANTICIPO")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDTIPO, AG2EMPRESA, AG2IDTRABAJADOR, AG2CANTIDAD, AG2ESTADO, AGANTICIPO, AG2FECHA) VALUES (1, 1, '940050', 200, 0, 0, '2031-03-10'), (1, 1, '940050', 50, 9, 0, '2031-03-11'), (1, 1, '940050', 70, 0, 1, '2031-03-12')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDTIPO, AG2EMPRESA, AG2IDTRABAJADOR, AG2CANTIDAD, AG2ESTADO, AGANTICIPO, AGRECALCULAR, AG2FECHA) VALUES (1, 1, '940050', 200, 0, 0, 0, '2031-03-10'), (1, 1, '940050', 50, 9, 0, 0, '2031-03-11'), (1, 1, '940050', 70, 0, 1, 1, '2031-03-12')")
         Using f As New ControlAnticipos
             f.Show()
             f.DateTimePicker2VPETTSCa.Value = New Date(2031, 3, 31)
             f.DateTimePicker1VPETTSCa.Value = New Date(2031, 3, 1)
             f.Button1.PerformClick()
             Assert.Equal("2:270", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
+            Assert.Equal({"200:False", "70:True"}, f.DataGridViewanticipos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("AG2CANTIDAD").Value) & ":" & CBool(r.Cells("SelpcR").Value)).OrderBy(Function(x) x))
             f.CheckBoxantcancel.Checked = False
             f.Button1.PerformClick()
             Assert.Equal("3:320", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
@@ -229,7 +231,7 @@ Public Class P4Tests
 
     <Fact>
     Public Sub PonTrabajadorPCAsignaElTrabajadorALaPeticion()
-        Trabajador(940110, "PC P4 ASIGNABLE ZZQ", nif:="94011000P")
+        Trabajador(940110, "PC P4 ASIGNABLE ZZQ DE NOMBRE MUY LARGO", nif:="94011000P")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDTRABAJADOR, RESUELTA, CONFIRMADO) VALUES (94110, '1', '2031-04-02 09:00', '2031-04-02 15:00', 'DIARIO DE CONTRATO', 0, 'S', 'S')")
         AsignacionVariables.VatIDPC = "94110"
         AsignacionVariables.Resfechaini = "02/04/2031 9:00:00"
@@ -241,10 +243,10 @@ Public Class P4Tests
             Assert.Equal(1, f.ListBox1.Items.Count)
             f.ListBox1.SelectedIndex = 0
             GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
-            Assert.Equal({"SE VA A ASIGNAR A  PC P4 ASIGNABLE ZZQ A ESTA PETICION"}, m.Textos.ToArray())
+            Assert.Equal({"SE VA A ASIGNAR A PC P4 ASIGNABLE ZZQ DE NOMBRE MUY LARGO A ESTA PETICION"}, m.Textos.ToArray())
         End Using
-        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, LTRIM(TRABAJADOR), RESUELTA, CONFIRMADO, DNI FROM RESTAURACION WHERE Id = 94110").Rows(0)
-        Assert.Equal("940110|PC P4 ASIGNABLE ZZQ|N|N|94011000P", String.Join("|", r.ItemArray))
+        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, TRABAJADOR, RESUELTA, CONFIRMADO, DNI FROM RESTAURACION WHERE Id = 94110").Rows(0)
+        Assert.Equal("940110|PC P4 ASIGNABLE ZZQ DE NOMBRE MUY LARGO|N|N|94011000P", String.Join("|", r.ItemArray))
         Assert.Equal("00940110", AsignacionVariables.SYDANIATraPC)
     End Sub
 
@@ -255,7 +257,7 @@ Public Class P4Tests
         Turno(940120, New Date(2031, 5, 4), 94120, 4, 4)
         Turno(940120, New Date(2031, 5, 4), 94121, 8, 7)
         Turno(940120, New Date(2031, 6, 4), 94120, 8, 8)
-        Using f As New TrabajadoresHoras
+        Using f As New TrabajadoresHoras, m As New Mensajes
             f.Show()
             f.ComboBox5.SelectedItem = "Madrid"
             f.DateTimePicker2.Value = New Date(2031, 5, 31)
@@ -265,6 +267,11 @@ Public Class P4Tests
             f.Button2.PerformClick()
             Assert.Equal("1", f.Label6.Text)
             Assert.Equal({10D, 9.5D}, {CDec(f.DataGridViewPetMad1.Rows(0).Cells(6).Value), CDec(f.DataGridViewPetMad1.Rows(0).Cells(7).Value)})
+            f.DateTimePicker1.Value = New Date(2031, 5, 31)
+            f.DateTimePicker2.Value = New Date(2031, 6, 4)
+            Tecla(f.DateTimePicker2, Chr(13))
+            Assert.Empty(m.Textos)
+            Assert.Equal(5, AsignacionVariables.DiasSemanal)
         End Using
     End Sub
 
@@ -410,12 +417,12 @@ Public Class P4Tests
 
     <Fact>
     Public Sub CfgDescansosAsignaYQuitaDescansosAlCliente()
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (6, 1, 94230, 'CLI DESCANSO P4', 'N')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('6', '1', 94230, @d)", "@d", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94230, 'CLI DESCANSO P4', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('1', '1', 94230, @d)", "@d", Date.Today)
         Dim fila = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).SingleOrDefault(Function(r) CStr(r.Cells("clcodigo").Value) = "94230")
         Using f As New CfgDescansos, m As New Mensajes With {.Respuesta = DialogResult.Yes}
             f.Show()
-            f.ComboBoxPEmpD.SelectedItem = "RIARYS"
+            f.ComboBoxPEmpD.SelectedItem = "ETT"
             Pulsar(f.PictureBox2CCF)
             f.DataGridViewCliDisp.ClearSelection()
             Pulsar(f.PictureBox4)
@@ -885,7 +892,7 @@ Public Class P4Tests
             f.TextBox1.Text = "RECHAZADO ZZR"
             f.ListBox1.SelectedIndex = 0
             GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {EventArgs.Empty})
-            Assert.Equal({"SE VA A ASIGNAR A  PC P4 RECHAZADO ZZR A ESTA PETICION"}, m.Textos.ToArray())
+            Assert.Equal({"SE VA A ASIGNAR A PC P4 RECHAZADO ZZR A ESTA PETICION"}, m.Textos.ToArray())
             Assert.True(f.Visible)
         End Using
         Assert.Equal("0|S|S", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, RESUELTA, CONFIRMADO FROM RESTAURACION WHERE Id = 94410").Rows(0).ItemArray))
@@ -1123,7 +1130,9 @@ Public Class P4Tests
             Assert.Equal("1", f.Cantidad.Text)
             f.DateTimePicker1.Value = New Date(2031, 10, 11)
             f.Button1.PerformClick()
-            Assert.Equal({"NO HAY NINGUN REGISTRO CON ESOS CRITERIOS"}, m.Textos.ToArray())
+            f.CheckBox1.Checked = False
+            f.Button1.PerformClick()
+            Assert.Equal({"NO HAY NINGUN REGISTRO CON ESOS CRITERIOS", "NO HAY NINGUN REGISTRO CON ESOS CRITERIOS"}, m.Textos.ToArray())
         End Using
     End Sub
 
