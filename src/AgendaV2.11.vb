@@ -306,7 +306,9 @@ Partial Public Class AgendaV2
         ' as dd/MM/yyyy. The result is spliced into the date filter.
         USUARIOTXTg = Mid(DateTimePicker1AG2.Value, 1, 10)
         USUARIOTXT2g = ""
-        USUARIOTXT2g = Mid(DateTimePicker2AG2.Value, 1, 10)
+        ' The day after the end date, as in the list's refresh: AG2FECHA carries a time, so the
+        ' request just saved today stays in the list.
+        USUARIOTXT2g = Mid(DateAdd("d", 1, DateTimePicker2AG2.Value), 1, 10)
 
 
         ' The filter is built from fragments: department (vertodosag), dates (fechasag), states

@@ -178,6 +178,9 @@ Partial Public Class AgendaV2
             USUARIOTXTg = Mid(DateTimePicker1AG2.Value, 1, 10)
             USUARIOTXT2g = ""
             USUARIOTXT2g = Mid(DateTimePicker2AG2.Value, 1, 10)
+            ' The day after the end date, as in the list's refresh: AG2FECHA carries a time, so the
+            ' task just saved today stays in the list.
+            fechahasta = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
             If CheckBoxtodos.Checked = True Then
 
                 ' Only this employee ID gets the "all" view restricted to the first 5 characters
@@ -207,9 +210,9 @@ Partial Public Class AgendaV2
                 ' fragment decides this from the ones built earlier, so the order of these blocks
                 ' matters.
                 If vertodosag = "" Then
-                    fechadesde = " (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & USUARIOTXT2g & "')"
+                    fechadesde = " (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
                 Else
-                    fechadesde = " and (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & USUARIOTXT2g & "')"
+                    fechadesde = " and (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
                 End If
 
             Else

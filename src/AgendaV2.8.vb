@@ -43,8 +43,8 @@ Partial Public Class AgendaV2
                 End If
             Else
                 If CheckBoxescaladas.Checked = True Then
-                    ' Escalated view: also matches tasks whose origin department (AG2IDORIGEN of
-                    ' the current recipient) is the user's department.
+                    ' Escalated view: also matches tasks whose origin department (the task's
+                    ' AG2IDORIGEN) is the user's department.
                     vertodosag = " ((AG2PNOMBRE = '" & Trim(VarIDDPTOUsuario) & "') or ((SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID) = '" & Trim(VarIDDPTOUsuario) & "')
                 or ((SELECT DPTO FROM EMPLEADO WHERE ag.AG2IDEMPLEADO = id ) = '" & Trim(VarIDDPTOUsuario) & "') or (ag.AG2IDEMPLEADO = '" & Trim(IDEmpleado) & "'))"
                 Else

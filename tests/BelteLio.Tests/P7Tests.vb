@@ -10,9 +10,9 @@ Public Class P7Tests
             IF NOT EXISTS (SELECT 1 FROM AG2TIPORECEPCION WHERE AG2RID = '701')
             INSERT INTO AG2TIPORECEPCION (AG2RID, AG2RNOMBRE) VALUES ('701', 'Telefono P7')
             IF NOT EXISTS (SELECT 1 FROM AG2PARAQUIEN WHERE AG2PID = '701')
-            INSERT INTO AG2PARAQUIEN (AG2PID, AG2PNOMBRE, AG2PHOTEL, AG2IDORIGEN) VALUES ('701', 'INFORMATICA', 0, 701)
+            INSERT INTO AG2PARAQUIEN (AG2PID, AG2PNOMBRE, AG2PHOTEL) VALUES ('701', 'INFORMATICA', 0)
             IF NOT EXISTS (SELECT 1 FROM AG2PARAQUIEN WHERE AG2PID = '702')
-            INSERT INTO AG2PARAQUIEN (AG2PID, AG2PNOMBRE, AG2PHOTEL, AG2IDORIGEN) VALUES ('702', 'RRHH P7', 0, 702)")
+            INSERT INTO AG2PARAQUIEN (AG2PID, AG2PNOMBRE, AG2PHOTEL) VALUES ('702', 'RRHH P7', 0)")
     End Sub
 
     ''' <summary>Raises a control's protected On... method, as a user's click does.</summary>
@@ -507,6 +507,21 @@ Public Class P7Tests
             Assert.Equal((1150D + 1150D / 11).ToString("C"), f.LblSalarioVacaciones.Text)
             f.TBpluses.Text = "abc"
             Assert.Equal({"Debe indicar un numero valido"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AgendaNuevaTareaSaleEnLaListaConSuDptoOrigen()
+        Using f As New AgendaV2, m As New Mensajes
+            f.Show()
+            Elegir(f.ComboBoxagnptp, "701")
+            Elegir(f.ComboBoxagnpre, "701")
+            Elegir(f.ComboBoxagdptnt, "702")
+            f.TextBoxdetalle.Text = "Tarea origen P7"
+            Lanzar(f.PictureBoxagbnp, "OnClick", EventArgs.Empty)
+            Dim id = CInt(Ejecutar("PRIVAVIA", "SELECT AG2ID FROM AGENDA2 WHERE AG2OBSERVACION = 'Tarea origen P7'").Rows(0)(0))
+            Assert.Contains("Dpto origen: RRHH P7", CStr(Fila(f, id).Cells("Nombre").Value))
+            Assert.Empty(m.Textos)
         End Using
     End Sub
 End Class
