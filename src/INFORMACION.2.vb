@@ -648,7 +648,11 @@ Partial Public Class INFORMACION
         End If
     End Sub
 
-
-
+    ''' <summary>
+    ''' The photo column (trFoto) that Mono's DataGridView leaves out, put back.
+    ''' </summary>
+    Private Sub DataGridView1INF_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1INF.DataBindingComplete
+        PonerColumnasBinarias(sender, e)
+    End Sub
 
 End Class

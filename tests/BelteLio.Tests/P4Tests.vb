@@ -1226,4 +1226,22 @@ Public Class P4Tests
             Assert.Equal("940540|15|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub VerFotosTrabajadorMuestraLaFotoDelTrabajador()
+        Dim foto As Byte()
+        Using b As New Drawing.Bitmap(3, 2), ms As New IO.MemoryStream
+            b.Save(ms, Drawing.Imaging.ImageFormat.Png)
+            foto = ms.ToArray()
+        End Using
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trFoto) VALUES (940550, 'FOTO P4 LUR', '1', '1', @f)", "@f", foto)
+        Using f As New VerFotosTrabajador
+            f.Show()
+            f.TextBox1.Text = "FOTO P4 LUR"
+            f.Button1.PerformClick()
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(0)
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(0, 0)})
+            Assert.Equal(New Drawing.Size(3, 2), f.PictureBox1.Image.Size)
+        End Using
+    End Sub
 End Class
