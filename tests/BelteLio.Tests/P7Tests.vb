@@ -269,7 +269,7 @@ Public Class P7Tests
             Dim c = Ejecutar("PRIVAVIA", "SELECT CTFECHA, CTHORAINICIO, CTHORAFIN, ctempresa, ctcentro, CTPROCEDENCIA FROM CITASAGENDA WHERE CTIDTRABAJADOR = '70711'")
             Assert.Equal(1, c.Rows.Count)
             Assert.Equal(dia, CDate(c.Rows(0)("CTFECHA")))
-            Assert.Equal({"10:00", "10:30", "3", "1", "admin"}, c.Rows(0).ItemArray.Skip(1).Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"10:00:00", "10:30:00", "3", "1", "admin"}, c.Rows(0).ItemArray.Skip(1).Select(Function(v) v.ToString()).ToArray())
             f.TextBoxncasunt.Text = "Otra cita P7"
             f.TextBoxnctra.Text = "70712"
             f.MaskedTextBoxnchora.Text = "10:15"
