@@ -858,7 +858,7 @@ Public Class P2Tests
             Assert.Empty(m.Textos)
         End Using
         Dim hoja = File.ReadAllLines(Directory.GetFiles(carpeta).Single())
-        Assert.Equal({"SYDANIA;Trabajador;Labor;Cantidad", "7302;ANA P2;LIMPIEZA P2;24.0000"}, hoja.Skip(7).Take(2).ToArray())
+        Assert.Equal({"SYDANIA;Trabajador;Labor;Cantidad", "7302;ANA P2;LIMPIEZA P2;24.00"}, hoja.Skip(7).Take(2).ToArray())
     End Sub
 
     <Fact>
