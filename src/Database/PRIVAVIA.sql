@@ -611,7 +611,7 @@ CREATE TABLE [dbo].[DETALLEEMPLEADOS] (
 GO
 
 CREATE TABLE [dbo].[DETALLEEVALUA] (
-    [CERRADA] nvarchar(255) NULL,
+    [CERRADA] nvarchar(255) NULL DEFAULT 'N',
     [FECHA] datetime NULL,
     [IDDETALLEEVALUA] int NULL,
     [IDEMPRESA] nvarchar(255) NULL,
