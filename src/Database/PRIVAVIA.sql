@@ -1405,6 +1405,7 @@ CREATE TABLE [dbo].[trabajadoresFD] (
 GO
 
 CREATE TABLE [dbo].[TRAZAS] (
+    [TRZCENTRO] nvarchar(255) NULL,
     [TRZEMPRESA] nvarchar(255) NULL,
     [TRZFECHA] datetime NULL,
     [TRZIDCANDIDATO] nvarchar(255) NULL,
