@@ -223,7 +223,8 @@ CREATE TABLE [dbo].[CLIENTESASOCIADOSTRA] (
     [cdidcliente] nvarchar(255) NULL,
     [CDIDDOC] nvarchar(255) NULL,
     [CDIDSUBCLIENTE] nvarchar(255) NULL,
-    [CDIDTRABAJADOR] nvarchar(255) NULL
+    [CDIDTRABAJADOR] nvarchar(255) NULL,
+    UNIQUE ([CDIDTRABAJADOR], [cdidcliente], [CDIDSUBCLIENTE])
 )
 GO
 
