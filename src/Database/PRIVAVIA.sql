@@ -23,7 +23,6 @@ CREATE TABLE [dbo].[ACCESOHOTELES] (
 GO
 
 CREATE TABLE [dbo].[AG2PARAQUIEN] (
-    [AG2IDORIGEN] int NULL,
     [AG2PHOTEL] int NULL,
     [AG2PID] nvarchar(255) NULL,
     [AG2PNOMBRE] nvarchar(255) NULL
@@ -148,8 +147,8 @@ CREATE TABLE [dbo].[CITASAGENDA] (
     [ctempresa] nvarchar(255) NULL,
     [CTFECHA] datetime NULL,
     [CTFECHACREACION] datetime NULL,
-    [CTHORAFIN] nvarchar(255) NULL,
-    [CTHORAINICIO] nvarchar(255) NULL,
+    [CTHORAFIN] time NULL,
+    [CTHORAINICIO] time NULL,
     [CTIDTRABAJADOR] nvarchar(255) NULL,
     [CTOBSERVACION] nvarchar(max) NULL,
     [CTPROCEDENCIA] nvarchar(255) NULL,
@@ -224,7 +223,8 @@ CREATE TABLE [dbo].[CLIENTESASOCIADOSTRA] (
     [cdidcliente] nvarchar(255) NULL,
     [CDIDDOC] nvarchar(255) NULL,
     [CDIDSUBCLIENTE] nvarchar(255) NULL,
-    [CDIDTRABAJADOR] nvarchar(255) NULL
+    [CDIDTRABAJADOR] nvarchar(255) NULL,
+    UNIQUE ([CDIDTRABAJADOR], [cdidcliente], [CDIDSUBCLIENTE])
 )
 GO
 
@@ -612,7 +612,7 @@ CREATE TABLE [dbo].[DETALLEEMPLEADOS] (
 GO
 
 CREATE TABLE [dbo].[DETALLEEVALUA] (
-    [CERRADA] nvarchar(255) NULL,
+    [CERRADA] nvarchar(255) NULL DEFAULT 'N',
     [FECHA] datetime NULL,
     [IDDETALLEEVALUA] int NULL,
     [IDEMPRESA] nvarchar(255) NULL,
@@ -1022,7 +1022,7 @@ CREATE TABLE [dbo].[PETICIONESCLIENTES] (
     [PCFECHAINICIO] datetime NULL,
     [PCGRUPO] nvarchar(255) NULL,
     [PCHORAENTRADA] nvarchar(255) NULL,
-    [PCHORAS] decimal(18,4) NULL,
+    [PCHORAS] decimal(18,2) NULL,
     [PCHORASALIDA] nvarchar(255) NULL,
     [PCIDCATEGORIA] nvarchar(255) NULL,
     [PCIDCLIENTE] nvarchar(255) NULL,
@@ -1053,7 +1053,7 @@ CREATE TABLE [dbo].[PISOS] (
     [FECHA] datetime NULL,
     [habitacion] nvarchar(255) NULL,
     [HABITACIONES] int NULL,
-    [HORASPISOS] decimal(18,4) NULL,
+    [HORASPISOS] decimal(18,2) NULL,
     [HORASTOTAL] decimal(18,4) NULL,
     [IDLABOR] int NULL,
     [IDPETICION] int NULL,
@@ -1173,15 +1173,15 @@ CREATE TABLE [dbo].[RESTAURACION] (
     [HORAENTRADA] nvarchar(255) NULL,
     [HORAENTRADA2] nvarchar(255) NULL,
     [HORAENTRADAREAL] nvarchar(255) NULL,
-    [horas] decimal(18,4) NULL,
-    [HORAS2] decimal(18,4) NULL,
+    [horas] decimal(18,2) NULL,
+    [HORAS2] decimal(18,2) NULL,
     [HORAS3] nvarchar(255) NULL,
     [HORAS4] nvarchar(255) NULL,
     [HORASALIDA] nvarchar(255) NULL,
     [HORASALIDA2] nvarchar(255) NULL,
     [HORASALIDAREAL] nvarchar(255) NULL,
     [HORASCONTRATO] nvarchar(255) NULL,
-    [HORASCONTRATO2] decimal(18,4) NULL,
+    [HORASCONTRATO2] decimal(18,2) NULL,
     [HORASDIA2] nvarchar(255) NULL,
     [Id] int NULL,
     [idacceso] nvarchar(255) NULL,
@@ -1303,8 +1303,8 @@ CREATE TABLE [dbo].[STOCKENTREGAS] (
     [SKEEMPRESA] nvarchar(255) NULL,
     [SKEESTADO] nvarchar(255) NULL,
     [SKEFECHAENTREGA] datetime NULL,
-    [SKEFIRMADO] nvarchar(255) NULL,
-    [SKEIDDOCUMENTO] nvarchar(255) NULL,
+    [SKEFIRMADO] int NULL DEFAULT 0,
+    [SKEIDDOCUMENTO] int NULL DEFAULT 0,
     [SKEIDPRODUCTO] nvarchar(255) NULL,
     [SKEIDTRABAJADOR] nvarchar(255) NULL,
     [SKENUMSS] nvarchar(255) NULL,
@@ -1406,6 +1406,7 @@ CREATE TABLE [dbo].[trabajadoresFD] (
 GO
 
 CREATE TABLE [dbo].[TRAZAS] (
+    [TRZCENTRO] nvarchar(255) NULL,
     [TRZEMPRESA] nvarchar(255) NULL,
     [TRZFECHA] datetime NULL,
     [TRZIDCANDIDATO] nvarchar(255) NULL,
