@@ -302,13 +302,13 @@ Public Class NuevoCurso
                                 Dim ADAPTERcurset As New SqlDataAdapter(CORNOM1)
                                 Dim TABLAcurset As New DataTable
                                 Try
-                                    ' The id, dates, price and hours are all passed as strings.
+                                    ' The id, dates and hours are passed as strings; the price as the number typed.
                                     CORNOM1.Parameters.AddWithValue("@cuid", nuevonumero)
                                     CORNOM1.Parameters.AddWithValue("@tipo", tipocurso)
                                     CORNOM1.Parameters.AddWithValue("@nombre", Trim(TextBox1ncu.Text))
                                     CORNOM1.Parameters.AddWithValue("@inicio", dialogo1)
                                     CORNOM1.Parameters.AddWithValue("@fin", dialogo2)
-                                    CORNOM1.Parameters.AddWithValue("@precio", Trim(TextBox2ncu.Text))
+                                    CORNOM1.Parameters.AddWithValue("@precio", CDec(Trim(TextBox2ncu.Text)))
                                     CORNOM1.Parameters.AddWithValue("@promo", Convert.ToString(m))
                                     CORNOM1.Parameters.AddWithValue("@practica", checkprac)
                                     CORNOM1.Parameters.AddWithValue("@teoria", checkTeor)

@@ -89,13 +89,13 @@ Public Class P5Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO) VALUES (9, 'Curso nueve P5'), (10, 'Curso diez P5')")
         Dim f = Abrir(Of NuevoCurso)("NuevoCursoToolStripMenuItem1")
         Using m As New Mensajes
-            f.TextBox1ncu.Text = "Camareros P5" : f.TextBox2ncu.Text = "120" : f.TextBoxhoras.Text = "40" : f.CheckBox2ncu.Checked = False
+            f.TextBox1ncu.Text = "Camareros P5" : f.TextBox2ncu.Text = "90,5" : f.TextBoxhoras.Text = "40" : f.CheckBox2ncu.Checked = False
             Pulsar(f.PictureBox1ncu)
             Assert.Equal("Curso añadido con exito", m.Textos.Last())
         End Using
         Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT CUID, CUPRECIO, CUHORASCURSO, CUUSUARIO FROM CURSOS WHERE CUNOMBRECURSO = 'Camareros P5'").Rows(0)
         Assert.True(CInt(fila("CUID")) >= 11)
-        Assert.Equal(120D, CDec(fila("CUPRECIO")))
+        Assert.Equal(90.5D, CDec(fila("CUPRECIO")))
         Assert.Equal("40", CStr(fila("CUHORASCURSO")))
     End Sub
 
