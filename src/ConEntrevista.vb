@@ -7,9 +7,9 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class ConEntrevista
     ''' <summary>
-    ''' VALORA1 is the new HR rating, "1" to "4", set only by clicking CheckBox45 to CheckBox48. It
-    ''' is not loaded from the database. If no star is clicked before saving, it is Nothing and
-    ''' ValoracionEstrellas is written as an empty string.
+    ''' VALORA1 is the HR rating, "1" to "4": Load sets it to the stored ValoracionEstrellas and
+    ''' clicking CheckBox45 to CheckBox48 changes it, so saving without a star click keeps the
+    ''' stored rating.
     ''' </summary>
     Dim VALORA1 As String
     Dim FECHAMOD As Date = Date.Now
@@ -295,6 +295,7 @@ Public Class ConEntrevista
             ' Only "1" to "4" show a star image; any other value, including empty, shows none. The
             ' four images share one spot, and at most one is made visible.
             resultado = Convert.ToString(dTable2.Rows(0)("ValoracionEstrellas"))
+            VALORA1 = resultado
             Select Case resultado
                 Case "1"
                     PictureBox1.Visible = True

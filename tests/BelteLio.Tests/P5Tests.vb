@@ -440,6 +440,19 @@ Public Class P5Tests
         End Using
         Dim fila = Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, TRENTREVISTAPOR, TRENTREVISTAINFORME, PASADOTTI, ValoracionEstrellas FROM trabajador WHERE trcodigo = '79710'").Rows(0)
         Assert.Equal({"S", "admin", "Buena presencia P5", "ETT", "3"}, fila.ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
+        ' The interview seen again: saving another change without a star click keeps the rating.
+        Dim otra As New Timer With {.Interval = 50}
+        AddHandler otra.Tick, Sub()
+                                  Dim con = Application.OpenForms.OfType(Of ConEntrevista).FirstOrDefault()
+                                  If con Is Nothing Then Exit Sub
+                                  otra.Stop()
+                                  con.TextBox2.Text = "Muy buena presencia P5"
+                                  con.Button1.PerformClick()
+                              End Sub
+        otra.Start()
+        Pulsar(BelteLio.My.MyProject.Forms.DatosCandidato.Button4)
+        otra.Dispose()
+        Assert.Equal({"Muy buena presencia P5", "3"}, Entorno.Ejecutar("no3001", "SELECT TRENTREVISTAINFORME, ValoracionEstrellas FROM trabajador WHERE trcodigo = '79710'").Rows(0).ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
     End Sub
 
     <Fact>
