@@ -154,10 +154,8 @@ Public Class preguntas
         ' Full date and time as text in the current culture's format, so the stored form depends
         ' on the machine's regional settings.
         comando.Parameters.AddWithValue("@FECHA", CStr(Date.Now))
-        ' Takes characters 12 to 16 of the same date text. In a "dd/MM/yyyy HH:mm:ss" layout the
-        ' date fills 10 characters plus a space, so this yields "HH:mm". A culture with a
-        ' different date length or a 12-hour clock shifts the cut.
-        comando.Parameters.AddWithValue("@HORA", Mid(CStr(Date.Now), 12, 5))
+        ' The time as "HH:mm", e.g. "04:35".
+        comando.Parameters.AddWithValue("@HORA", Date.Now.ToString("HH:mm"))
         comando.Parameters.AddWithValue("@IDUSUARIO", "" & IDEmpleado)
         comando.Parameters.AddWithValue("@IDCLIENTE", "" & pregcli)
         comando.Parameters.AddWithValue("@EMPRESA", "" & pregemp)

@@ -487,9 +487,11 @@ Public Class P5Tests
             f.Buttonagact.PerformClick()
             Assert.Equal({"GRACIAS POR COLABORAR CON PRIVAVIA Y HAREMOS LO POSIBLE PARA MEJORAR LO QUE NOS SOLICITA"}, m.Textos.ToArray())
         End Using
-        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT DETPREVALORACION, DETPREIDUSUARIO, PREGUNTA FROM DETALLEPREGUNTAS d INNER JOIN PREGUNTAS p ON d.IDPREGUNTA = p.IDPREGUNTA").Rows.Cast(Of DataRow).Skip(antes).ToList()
+        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT DETPREVALORACION, DETPREIDUSUARIO, PREGUNTA, DETPREHORA FROM DETALLEPREGUNTAS d INNER JOIN PREGUNTAS p ON d.IDPREGUNTA = p.IDPREGUNTA").Rows.Cast(Of DataRow).Skip(antes).ToList()
         Assert.Equal(5, nuevas.Count)
         Assert.All(nuevas, Sub(r) Assert.Equal({"1", "1"}, {CStr(r(0)), CStr(r(1))}))
+        ' The time as HH:mm (before 10:00 too, e.g. "04:35").
+        Assert.All(nuevas, Sub(r) Assert.Contains(CStr(r(3)), {Date.Now.ToString("HH:mm"), Date.Now.AddMinutes(-1).ToString("HH:mm")}))
         Dim respondidas = nuevas.Select(Function(r) CStr(r(2))).ToList()
         Assert.Equal(5, respondidas.Distinct().Count())
         Dim c2 = Abrir(Of controlpreguntas)("RespuestasToolStripMenuItem")
