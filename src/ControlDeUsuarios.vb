@@ -156,7 +156,7 @@ Public Class ControlDeUsuarios
         End Select
         ComboBox6CDEM.SelectedText = ""
 
-        Select Case ComboBox6CDEM.SelectedItem
+        Select Case ComboBox6CDEM.Text
             Case "ETT"
                 valorEmpresa = "1"
             Case "OUTSOURCING"

@@ -358,20 +358,37 @@ Public Class P7Tests
 
     <Fact>
     Public Sub ControlDeUsuariosDaDeAltaUnUsuario()
-        Using f As New ControlDeUsuarios, m As New Mensajes
-            f.Show()
-            f.TextBox3CDEM.Text = "7090"
-            f.TextBox11CDEM.Text = "usuario p7b"
-            f.TextBox1CDEM.Text = "clave7"
-            f.TextBox2CDEM.Text = "u@p7.test"
-            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
-            f.ComboBox1CDEM.SelectedItem = "Nivel 5 (Administracion)"
-            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
-            Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, Pass, correo, autorizado, SYDANIA, grado FROM EMPLEADO WHERE NOMBRE = 'usuario p7b'")
-            Assert.Equal({"5", "clave7", "u@p7.test", "N", "7090", "3"}, u.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()).ToArray())
-            Assert.Contains(CType(f.DataGridView3CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("NOMBRE").ToString() = "usuario p7b")
-            Assert.Equal({"Nivel de acceso no seleccionado", "Usuario añadido con exito"}, m.Textos.ToArray())
-        End Using
+        Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM no3001.dbo.empres WHERE epempresa = '3') INSERT INTO no3001.dbo.empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING');
+            INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, Autorizado) VALUES (7091, 'usuario p7c', 'x', '7', 'S');
+            INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('7091', '3', 7082, '1', '1');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7082, '1', 'Cliente usuarios P7', 'N');
+            INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '7082', 1, '1', 'Sub usuarios P7', 'N')")
+        Dim empresa = AsignacionVariables.valorEmpresa, centro = AsignacionVariables.valorCentro
+        Try
+            Using f As New ControlDeUsuarios, m As New Mensajes
+                f.Show()
+                f.TextBox3CDEM.Text = "7090"
+                f.TextBox11CDEM.Text = "usuario p7b"
+                f.TextBox1CDEM.Text = "clave7"
+                f.TextBox2CDEM.Text = "u@p7.test"
+                Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+                f.ComboBox1CDEM.SelectedItem = "Nivel 5 (Administracion)"
+                Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+                Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, Pass, correo, autorizado, SYDANIA, grado FROM EMPLEADO WHERE NOMBRE = 'usuario p7b'")
+                Assert.Equal({"5", "clave7", "u@p7.test", "N", "7090", "3"}, u.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()).ToArray())
+                Assert.Contains(CType(f.DataGridView3CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("NOMBRE").ToString() = "usuario p7b")
+                Assert.Equal({"Nivel de acceso no seleccionado", "Usuario añadido con exito"}, m.Textos.ToArray())
+                ' Choosing a company and then a user lists the company's clients and the user's.
+                Elegir(f.ComboBox6CDEM, "3")
+                Dim c = f.DataGridView3CDEM.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("NOMBRE").Value.ToString() = "usuario p7c")
+                f.DataGridView3CDEM.CurrentCell = c.Cells(1)
+                Lanzar(f.DataGridView3CDEM, "OnCellContentClick", New DataGridViewCellEventArgs(1, c.Index))
+                Assert.Contains(CType(f.DataGridView1CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("cclnombre").ToString() = "Sub usuarios P7")
+                Assert.Equal("Cliente usuarios P7", CType(f.DataGridView2CDEM.DataSource, DataTable).Rows.Cast(Of DataRow).Single()("clnombre"))
+            End Using
+        Finally
+            AsignacionVariables.valorEmpresa = empresa : AsignacionVariables.valorCentro = centro
+        End Try
     End Sub
 
     <Fact>
