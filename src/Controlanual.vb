@@ -205,7 +205,8 @@ Public Class Controlanual
             ' Full-year query. Mesrat filters only on the year, and rows are grouped by worker and
             ' year, so each worker gives one row. Every subquery is correlated on rts.IDTRABAJADOR
             ' and repeats the company and centre filter. The 21 columns must keep this order
-            ' because headers are set by index after binding. Outer rows with ESTADO 'F' or 'C'
+            ' because headers are set by index after binding; id, last, is the worker's last
+            ' request, whose ratio note the edit column opens. Outer rows with ESTADO 'F' or 'C'
             ' are excluded; NULL is kept explicitly because NULL <> 'F' is not true in SQL.
             ' Horas_trabajadas sums codes 600-799 except 611, which is summed apart as
             ' Horas_Nocturnas. Dias_trabajados_con_aj adds the 803 count to the 600-799 count, so
@@ -292,7 +293,7 @@ Public Class Controlanual
 			, (select  sum(pisos.HORASTOTAL) as diastrabajados from RESTAURACION 
             inner join pisos on IDPETICION = ID
             where ((RESTAURACION. ESTADO <> 'C' and ESTADO <> 'F')  OR RESTAURACION.ESTADO IS NULL) AND IDTRABAJADOR = rts.IDTRABAJADOR   " & Mesrat & " and empresa = '" & empantc & "' and centro  = '" & valorCentror & "'
-            and PISOS.IDLABOR in (611) ) as Horas_Nocturnas
+            and PISOS.IDLABOR in (611) ) as Horas_Nocturnas, max(rts.ID) as id
                         
             from RESTAURACION rts
             inner join pisos on IDPETICION = ID
@@ -406,8 +407,8 @@ Public Class Controlanual
             ' Per-month query. Añorat holds both the year and the month condition, so every
             ' subquery and the outer filter cover one month. Grouping also by MONTH still gives
             ' one row per worker because only one month passes the filter. The SELECT list must
-            ' stay at 21 columns in this order, since the grid headers below are assigned by
-            ' position.
+            ' keep its first 21 columns in this order, since the grid headers below are assigned by
+            ' position; id, last, is the worker's last request of the month.
             SuperCadenaC = "select EMPRESA,centro,idtrabajador,trabajador,YEAR(fechainicio) as año, count(DISTINCT fechainicio) as dias_totales
 
             , (select  sum(pisos.HORASTOTAL) as diastrabajados from RESTAURACION 
@@ -488,7 +489,7 @@ Public Class Controlanual
 			, (select  sum(pisos.HORASTOTAL) as diastrabajados from RESTAURACION 
             inner join pisos on IDPETICION = ID
             where ((RESTAURACION. ESTADO <> 'C' and ESTADO <> 'F')  OR RESTAURACION.ESTADO IS NULL) AND IDTRABAJADOR = rts.IDTRABAJADOR   " & Añorat & " and empresa = '" & empantc & "' and centro  = '" & valorCentror & "'
-            and PISOS.IDLABOR in (611) ) as Horas_Nocturnas
+            and PISOS.IDLABOR in (611) ) as Horas_Nocturnas, max(rts.ID) as id
                         
             from RESTAURACION rts
             inner join pisos on IDPETICION = ID
@@ -592,10 +593,10 @@ Public Class Controlanual
         cn.Close()
     End Sub
     Private Sub DataGridViewratios_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewratiosa.CellClick
-        ' Column 0 is the image column inserted on the first search. IDRatio is assigned before
-        ' DetalleRatio opens modally.
+        ' Column 0 is the image column inserted on the first search. IDRatio2, the row's last
+        ' request (id), is assigned before DetalleRatio opens modally with its ratio note.
         If e.ColumnIndex = 0 Then
-            IDRatio = Trim(Convert.ToString(DataGridViewratiosa.CurrentRow.Cells("id").Value))
+            IDRatio2 = Trim(Convert.ToString(DataGridViewratiosa.CurrentRow.Cells("id").Value))
             DetalleRatio.ShowDialog()
         End If
     End Sub

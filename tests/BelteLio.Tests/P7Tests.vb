@@ -503,7 +503,15 @@ Public Class P7Tests
                 Assert.Equal("Cambio de hora P7", CType(c.DataGridView1.DataSource, DataTable).Rows(0)("MODIFICACION"))
             End Using
             Using p As New ControlPedidos : p.Show() : p.Button1.PerformClick() : End Using
-            Using a As New Controlanual : a.Show() : a.Button1u.PerformClick() : End Using
+            Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, TRABAJADOR, empresa, centro, fechainicio) VALUES (7095, 7095, 'Anual P7', '1', '1', '2024-01-15'); INSERT INTO pisos (IDPETICION, IDLABOR, HORASTOTAL) VALUES (7095, 600, 8)")
+            Using a As New Controlanual, d As New Dialogos("DetalleRatio")
+                a.Show() : a.Button1u.PerformClick()
+                Dim fila = a.DataGridViewratiosa.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("trabajador").Value.ToString() = "Anual P7")
+                a.DataGridViewratiosa.CurrentCell = fila.Cells(1)
+                Lanzar(a.DataGridViewratiosa, "OnCellClick", New DataGridViewCellEventArgs(0, fila.Index))
+                Assert.Equal({"DetalleRatio"}, d.Vistos.ToArray())
+                Assert.Equal("7095", AsignacionVariables.IDRatio2)
+            End Using
             Using a As New Auditoria : a.Show() : a.Button1.PerformClick() : End Using
             Using c As New ControlPresenciasComparavb : c.Show() : End Using
             Using c As New controlComparacion : c.Show() : Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty) : End Using
