@@ -471,9 +471,9 @@ Public Class Modificacionesdetectadas
             DataGridView2MODDT.EnableHeadersVisualStyles = False
             DataGridView2MODDT.SelectionMode = DataGridViewSelectionMode.FullRowSelect
             DataGridView2MODDT.ColumnHeadersVisible = False
-            ' The client code stays in column 0 because the double-click handler reads it from
-            ' there.
-            DataGridView2MODDT.Columns(0).Width = 0
+            ' The client code stays in column 0, hidden, because the double-click handler reads it
+            ' from there.
+            DataGridView2MODDT.Columns(0).Visible = False
             DataGridView2MODDT.Columns(1).Width = 240
             Cursor = Cursors.Default
         End If
@@ -568,9 +568,9 @@ Public Class Modificacionesdetectadas
             dadMODIF.Fill(dtMODIF)
             Dim NUEVO As Integer = Convert.ToString(dtMODIF.Rows(0).Item("IDMODIFICACION"))
             NUEVO = NUEVO + 1
-            ' Only 'N' switches the row to 'S'. 'S', null and anything else switch it to 'N'. The
-            ' grid cell is not refreshed, so ResCONF keeps the loaded value until the next search.
-            If ResCONF = "N" Then
+            ' As the OK box shows it, 'S' switches the row to 'N' and anything else (N, null) to 'S'.
+            ' The grid cell is not refreshed, so ResCONF keeps the loaded value until the next search.
+            If ResCONF <> "S" Then
                 Dim CmdMODIF3 As New SqlCommand("update Restauracion set OKNOVACION = 'S' from Restauracion where id = @ID", cnsherco3)
                 CmdMODIF3.Parameters.AddWithValue("@ID", ResID)
                 Dim dadMODIF3 As New SqlDataAdapter(CmdMODIF3)

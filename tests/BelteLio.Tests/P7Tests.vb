@@ -463,7 +463,8 @@ Public Class P7Tests
     <Fact>
     Public Sub ModificacionesDetectadasSeAbreDelMenuYMarcaLaNovacion()
         Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION, MODIFICACION) VALUES (7000, 1, 'Inicial P7');
-            INSERT INTO RESTAURACION (Id, IDCLIENTE, DOBLA, CONTRATO, TIPOCONTRATO, LETRACONTRATO, empresa, centro, horas, HORAS2, OKNOVACION, fechainicio, TRABAJADOR) VALUES (70791, '7079', 'N', 70791, 'diario de contrato', 'D', '1', '1', 4, 6, 'N', @d, 'Novacion P7');
+            INSERT INTO RESTAURACION (Id, IDCLIENTE, DOBLA, CONTRATO, TIPOCONTRATO, LETRACONTRATO, empresa, centro, horas, HORAS2, OKNOVACION, fechainicio, TRABAJADOR) VALUES (70791, '7079', 'N', 70791, 'diario de contrato', 'D', '1', '1', 4, 6, NULL, @d, 'Novacion P7');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 7096, '1', 'Cliente novacion P7', 'N');
             INSERT INTO no3001.dbo.contra (ctcontrato, cttrabajador, ctempresa, ctcentro, ctfechaini, ctfechafinprev, cthorassemana) VALUES ('70791', '70791', '1', '1', @d, @d, '20')", "@d", Date.Today)
         Dim empresa = AsignacionVariables.valorEmpresa, centro = AsignacionVariables.valorCentro
         Try
@@ -482,6 +483,9 @@ Public Class P7Tests
                 Celda(f.DataGridView1MODDT, "OnCellClick", fila)
                 Assert.Equal("S", Ejecutar("PRIVAVIA", "SELECT OKNOVACION FROM RESTAURACION WHERE Id = 70791").Rows(0)(0))
                 Assert.Equal({CStr(siguiente), "HACER NOVACION", "admin"}, Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION, MODIFICACION, USUARIO FROM MODIFPETICIONES WHERE IDPETICION = 70791").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+                f.TextBox6MODDT.Text = "novacion P7"
+                Celda(f.DataGridView2MODDT, "OnCellContentDoubleClick", f.DataGridView2MODDT.Rows(0), 1)
+                Assert.Equal({"7096", "Cliente novacion P7"}, {f.TextBox4MODDT.Text, f.TextBox6MODDT.Text})
                 Assert.Empty(m.Textos)
             End Using
         Finally
