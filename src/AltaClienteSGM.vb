@@ -613,12 +613,7 @@ Public Class AltaClienteSGM
 
                 For Each item As String In dtCENTROSc.Rows.OfType(Of DataRow)().Select(Function(x) x(0).ToString).ToArray()
 
-                    Dim centrocliente
-                    Try
-                        centrocliente = Convert.ToString(dtCENTROSc.Rows(item).Item("coclcentrocliente"))
-                    Catch ex As Exception
-                        centrocliente = "1"
-                    End Try
+                    Dim centrocliente = item
 
                     Dim consultaCorr As New SqlCommand(" SELECT MAX(coclnumcont) coclnumcont FROM no3001.dbo.contacencli where coclcliente = @cliente and coclcempresa = @empresa
             and coclccentro = @centro and coclcentrocliente = @centrocliente", conexion1)

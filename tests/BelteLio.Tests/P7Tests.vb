@@ -337,7 +337,7 @@ Public Class P7Tests
     Public Sub AltaClienteSGMDaDeAltaAlClienteYSuResponsable()
         Ejecutar("PRIVAVIA", "INSERT INTO SGMCLIENTES (Id, idcliente, empresa, centro) VALUES (7000, 7000, '9', '9');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 7081, '1', 'Cliente SGM P7', 'N');
-            INSERT INTO no3001.dbo.contacencli (coclcempresa, coclccentro, coclcliente, coclcentrocliente, coclnumcont, coclnombre) VALUES ('1', '1', '7081', '1', '1', 'Jefe P7')")
+            INSERT INTO no3001.dbo.contacencli (coclcempresa, coclccentro, coclcliente, coclcentrocliente, coclnumcont, coclnombre) VALUES ('1', '1', '7081', '3', '1', 'Jefe P7')")
         Dim siguiente = CInt(Ejecutar("PRIVAVIA", "SELECT MAX(Id) FROM SGMCLIENTES").Rows(0)(0)) + 1
         Using f As New AltaClienteSGM, m As New Mensajes With {.Respuesta = DialogResult.Yes}
             f.Show()
@@ -351,7 +351,7 @@ Public Class P7Tests
             Dim s = Ejecutar("PRIVAVIA", "SELECT Id, empresa, centro, USUARIO FROM SGMCLIENTES WHERE idcliente = 7081")
             Assert.Equal({CStr(siguiente), "1", "1", "admin"}, s.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
             Dim c = Ejecutar("PRIVAVIA", "SELECT coclnombre, coclcargo, coclnumcont, coclcentrocliente FROM no3001.dbo.contacencli WHERE coclcliente = '7081' AND coclemail = 'sgm@p7.test'")
-            Assert.Equal({"Responsable P7", "RESPONSABLE SGM", "2", "1"}, c.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"Responsable P7", "RESPONSABLE SGM", "2", "3"}, c.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
             Assert.Equal({"Falta poner el correo del responsable SGM", "Se va a dar de alta al cliente ", "EL cliente  ya existe"}, m.Textos.ToArray())
         End Using
     End Sub
