@@ -206,6 +206,9 @@ Public Class ConfigCliente
         AgregarComboBoxColumnTexto("CFCLIBRANZAS", "Usar Libranzas")
 
 
+        ' Mono raises CellValueChanged for each cell Rows.Add fills, and the handler would write
+        ' each back (the names, empty settings as 0), so it is off while the rows are added.
+        RemoveHandler DataGridView1.CellValueChanged, AddressOf DataGridView1_CellValueChanged
         For Each row As DataRow In dt.Rows
             ' The value order must match the order the columns were added above: CFCID, the two
             ' names, the four range columns, then the four S/N columns. The grid is not
@@ -224,6 +227,7 @@ Public Class ConfigCliente
         row("CFCLIBRANZAS").ToString()
     })
         Next
+        AddHandler DataGridView1.CellValueChanged, AddressOf DataGridView1_CellValueChanged
 
         Conexion.Close()
     End Sub

@@ -430,9 +430,10 @@ Public Class P7Tests
             f.TextBox11NPI.Text = "7080"
             f.Button1.PerformClick()
             f.ButBuscCF.PerformClick()
-            Assert.Equal({"No se ha puesto cliente", "Operación finalizada"}, m.Textos.Take(2).ToArray())
+            Assert.Equal({"No se ha puesto cliente", "Operación finalizada"}, m.Textos.ToArray())
             Dim r = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single()
             Assert.Equal("Sub config P7", r.Cells("cclnombre").Value)
+            Assert.Equal(DBNull.Value, Ejecutar("PRIVAVIA", "SELECT CFCDIASDESCANDOOBLG FROM CONFIGCLIENTEV2 WHERE CFCIDCLIENTE = '7080'").Rows(0)(0))
             r.Cells("CFCMAXHORSEMANA").Value = 40
             Dim c = Ejecutar("PRIVAVIA", "SELECT CFCIDSUBCLIENTE, CFCEMPRESA, CFCCENTRO, CFCMAXHORSEMANA FROM CONFIGCLIENTEV2 WHERE CFCIDCLIENTE = '7080'")
             Assert.Equal(1, c.Rows.Count)
