@@ -94,9 +94,9 @@ Partial Public Class AgendaV2
 
     Private Sub ComboBoxgtprenda_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxgtprenda.SelectedIndexChanged
 
-        ' Index 0 or an empty value falls back to brand 2 without a query. IDPRENDAX2 keeps its
-        ' previous garment.
-        If ComboBoxgtprenda.SelectedIndex = 0 OrElse ComboBoxgtprenda.SelectedValue Is Nothing OrElse String.IsNullOrWhiteSpace(ComboBoxgtprenda.SelectedValue.ToString()) Then
+        ' An empty value falls back to brand 2 without a query. IDPRENDAX2 keeps its previous
+        ' garment.
+        If ComboBoxgtprenda.SelectedValue Is Nothing OrElse String.IsNullOrWhiteSpace(ComboBoxgtprenda.SelectedValue.ToString()) Then
             IDMarcaAG = 2
         Else
             IDPRENDAX2 = ComboBoxgtprenda.SelectedValue

@@ -248,6 +248,11 @@ Public Class P7Tests
             Assert.Equal({"Tienes que seleccionar una prenda", "Tienes que poner una cantidad valida"}, m.Textos.ToArray())
             Dim t = Ejecutar("PRIVAVIA", "SELECT AG2PRENDA, AG2TALLA, AG2SEXO, AG2CANTPRENDA, AG2IDTIPO, AG2IDPARAQUIEN, AG2CODALMACEN, AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710'")
             Assert.Equal({"Chaqueta P7", "XP7", "FEMENINO", "2", "14", "11", "Chaqueta P7FEMENINOXP7", "7071", "7071"}, t.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            ' The list's first garment takes its own id.
+            Elegir(f.ComboBoxgtprenda, 7070)
+            Assert.Equal(0, f.ComboBoxgtprenda.SelectedIndex)
+            Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
+            Assert.Equal({"7070", "7071"}, Ejecutar("PRIVAVIA", "SELECT AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710' AND AG2PRENDA = 'Abrigo P7'").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
         End Using
     End Sub
 
