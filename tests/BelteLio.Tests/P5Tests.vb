@@ -89,13 +89,13 @@ Public Class P5Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO) VALUES (9, 'Curso nueve P5'), (10, 'Curso diez P5')")
         Dim f = Abrir(Of NuevoCurso)("NuevoCursoToolStripMenuItem1")
         Using m As New Mensajes
-            f.TextBox1ncu.Text = "Camareros P5" : f.TextBox2ncu.Text = "120" : f.TextBoxhoras.Text = "40" : f.CheckBox2ncu.Checked = False
+            f.TextBox1ncu.Text = "Camareros P5" : f.TextBox2ncu.Text = "90,5" : f.TextBoxhoras.Text = "40" : f.CheckBox2ncu.Checked = False
             Pulsar(f.PictureBox1ncu)
             Assert.Equal("Curso añadido con exito", m.Textos.Last())
         End Using
         Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT CUID, CUPRECIO, CUHORASCURSO, CUUSUARIO FROM CURSOS WHERE CUNOMBRECURSO = 'Camareros P5'").Rows(0)
         Assert.True(CInt(fila("CUID")) >= 11)
-        Assert.Equal(120D, CDec(fila("CUPRECIO")))
+        Assert.Equal(90.5D, CDec(fila("CUPRECIO")))
         Assert.Equal("40", CStr(fila("CUHORASCURSO")))
     End Sub
 
@@ -440,6 +440,19 @@ Public Class P5Tests
         End Using
         Dim fila = Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, TRENTREVISTAPOR, TRENTREVISTAINFORME, PASADOTTI, ValoracionEstrellas FROM trabajador WHERE trcodigo = '79710'").Rows(0)
         Assert.Equal({"S", "admin", "Buena presencia P5", "ETT", "3"}, fila.ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
+        ' The interview seen again: saving another change without a star click keeps the rating.
+        Dim otra As New Timer With {.Interval = 50}
+        AddHandler otra.Tick, Sub()
+                                  Dim con = Application.OpenForms.OfType(Of ConEntrevista).FirstOrDefault()
+                                  If con Is Nothing Then Exit Sub
+                                  otra.Stop()
+                                  con.TextBox2.Text = "Muy buena presencia P5"
+                                  con.Button1.PerformClick()
+                              End Sub
+        otra.Start()
+        Pulsar(BelteLio.My.MyProject.Forms.DatosCandidato.Button4)
+        otra.Dispose()
+        Assert.Equal({"Muy buena presencia P5", "3"}, Entorno.Ejecutar("no3001", "SELECT TRENTREVISTAINFORME, ValoracionEstrellas FROM trabajador WHERE trcodigo = '79710'").Rows(0).ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
     End Sub
 
     <Fact>
@@ -474,9 +487,11 @@ Public Class P5Tests
             f.Buttonagact.PerformClick()
             Assert.Equal({"GRACIAS POR COLABORAR CON PRIVAVIA Y HAREMOS LO POSIBLE PARA MEJORAR LO QUE NOS SOLICITA"}, m.Textos.ToArray())
         End Using
-        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT DETPREVALORACION, DETPREIDUSUARIO, PREGUNTA FROM DETALLEPREGUNTAS d INNER JOIN PREGUNTAS p ON d.IDPREGUNTA = p.IDPREGUNTA").Rows.Cast(Of DataRow).Skip(antes).ToList()
+        Dim nuevas = Entorno.Ejecutar("PRIVAVIA", "SELECT DETPREVALORACION, DETPREIDUSUARIO, PREGUNTA, DETPREHORA FROM DETALLEPREGUNTAS d INNER JOIN PREGUNTAS p ON d.IDPREGUNTA = p.IDPREGUNTA").Rows.Cast(Of DataRow).Skip(antes).ToList()
         Assert.Equal(5, nuevas.Count)
         Assert.All(nuevas, Sub(r) Assert.Equal({"1", "1"}, {CStr(r(0)), CStr(r(1))}))
+        ' The time as HH:mm (before 10:00 too, e.g. "04:35").
+        Assert.All(nuevas, Sub(r) Assert.Contains(CStr(r(3)), {Date.Now.ToString("HH:mm"), Date.Now.AddMinutes(-1).ToString("HH:mm")}))
         Dim respondidas = nuevas.Select(Function(r) CStr(r(2))).ToList()
         Assert.Equal(5, respondidas.Distinct().Count())
         Dim c2 = Abrir(Of controlpreguntas)("RespuestasToolStripMenuItem")

@@ -248,6 +248,11 @@ Public Class P7Tests
             Assert.Equal({"Tienes que seleccionar una prenda", "Tienes que poner una cantidad valida"}, m.Textos.ToArray())
             Dim t = Ejecutar("PRIVAVIA", "SELECT AG2PRENDA, AG2TALLA, AG2SEXO, AG2CANTPRENDA, AG2IDTIPO, AG2IDPARAQUIEN, AG2CODALMACEN, AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710'")
             Assert.Equal({"Chaqueta P7", "XP7", "FEMENINO", "2", "14", "11", "Chaqueta P7FEMENINOXP7", "7071", "7071"}, t.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            ' The list's first garment takes its own id.
+            Elegir(f.ComboBoxgtprenda, 7070)
+            Assert.Equal(0, f.ComboBoxgtprenda.SelectedIndex)
+            Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
+            Assert.Equal({"7070", "7071"}, Ejecutar("PRIVAVIA", "SELECT AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710' AND AG2PRENDA = 'Abrigo P7'").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
         End Using
     End Sub
 
@@ -337,7 +342,7 @@ Public Class P7Tests
     Public Sub AltaClienteSGMDaDeAltaAlClienteYSuResponsable()
         Ejecutar("PRIVAVIA", "INSERT INTO SGMCLIENTES (Id, idcliente, empresa, centro) VALUES (7000, 7000, '9', '9');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 7081, '1', 'Cliente SGM P7', 'N');
-            INSERT INTO no3001.dbo.contacencli (coclcempresa, coclccentro, coclcliente, coclcentrocliente, coclnumcont, coclnombre) VALUES ('1', '1', '7081', '1', '1', 'Jefe P7')")
+            INSERT INTO no3001.dbo.contacencli (coclcempresa, coclccentro, coclcliente, coclcentrocliente, coclnumcont, coclnombre) VALUES ('1', '1', '7081', '3', '1', 'Jefe P7')")
         Dim siguiente = CInt(Ejecutar("PRIVAVIA", "SELECT MAX(Id) FROM SGMCLIENTES").Rows(0)(0)) + 1
         Using f As New AltaClienteSGM, m As New Mensajes With {.Respuesta = DialogResult.Yes}
             f.Show()
@@ -351,27 +356,44 @@ Public Class P7Tests
             Dim s = Ejecutar("PRIVAVIA", "SELECT Id, empresa, centro, USUARIO FROM SGMCLIENTES WHERE idcliente = 7081")
             Assert.Equal({CStr(siguiente), "1", "1", "admin"}, s.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
             Dim c = Ejecutar("PRIVAVIA", "SELECT coclnombre, coclcargo, coclnumcont, coclcentrocliente FROM no3001.dbo.contacencli WHERE coclcliente = '7081' AND coclemail = 'sgm@p7.test'")
-            Assert.Equal({"Responsable P7", "RESPONSABLE SGM", "2", "1"}, c.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"Responsable P7", "RESPONSABLE SGM", "2", "3"}, c.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
             Assert.Equal({"Falta poner el correo del responsable SGM", "Se va a dar de alta al cliente ", "EL cliente  ya existe"}, m.Textos.ToArray())
         End Using
     End Sub
 
     <Fact>
     Public Sub ControlDeUsuariosDaDeAltaUnUsuario()
-        Using f As New ControlDeUsuarios, m As New Mensajes
-            f.Show()
-            f.TextBox3CDEM.Text = "7090"
-            f.TextBox11CDEM.Text = "usuario p7b"
-            f.TextBox1CDEM.Text = "clave7"
-            f.TextBox2CDEM.Text = "u@p7.test"
-            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
-            f.ComboBox1CDEM.SelectedItem = "Nivel 5 (Administracion)"
-            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
-            Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, Pass, correo, autorizado, SYDANIA, grado FROM EMPLEADO WHERE NOMBRE = 'usuario p7b'")
-            Assert.Equal({"5", "clave7", "u@p7.test", "N", "7090", "3"}, u.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()).ToArray())
-            Assert.Contains(CType(f.DataGridView3CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("NOMBRE").ToString() = "usuario p7b")
-            Assert.Equal({"Nivel de acceso no seleccionado", "Usuario añadido con exito"}, m.Textos.ToArray())
-        End Using
+        Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM no3001.dbo.empres WHERE epempresa = '3') INSERT INTO no3001.dbo.empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING');
+            INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, Autorizado) VALUES (7091, 'usuario p7c', 'x', '7', 'S');
+            INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('7091', '3', 7082, '1', '1');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7082, '1', 'Cliente usuarios P7', 'N');
+            INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '7082', 1, '1', 'Sub usuarios P7', 'N')")
+        Dim empresa = AsignacionVariables.valorEmpresa, centro = AsignacionVariables.valorCentro
+        Try
+            Using f As New ControlDeUsuarios, m As New Mensajes
+                f.Show()
+                f.TextBox3CDEM.Text = "7090"
+                f.TextBox11CDEM.Text = "usuario p7b"
+                f.TextBox1CDEM.Text = "clave7"
+                f.TextBox2CDEM.Text = "u@p7.test"
+                Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+                f.ComboBox1CDEM.SelectedItem = "Nivel 5 (Administracion)"
+                Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+                Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, Pass, correo, autorizado, SYDANIA, grado FROM EMPLEADO WHERE NOMBRE = 'usuario p7b'")
+                Assert.Equal({"5", "clave7", "u@p7.test", "N", "7090", "3"}, u.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()).ToArray())
+                Assert.Contains(CType(f.DataGridView3CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("NOMBRE").ToString() = "usuario p7b")
+                Assert.Equal({"Nivel de acceso no seleccionado", "Usuario añadido con exito"}, m.Textos.ToArray())
+                ' Choosing a company and then a user lists the company's clients and the user's.
+                Elegir(f.ComboBox6CDEM, "3")
+                Dim c = f.DataGridView3CDEM.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("NOMBRE").Value.ToString() = "usuario p7c")
+                f.DataGridView3CDEM.CurrentCell = c.Cells(1)
+                Lanzar(f.DataGridView3CDEM, "OnCellContentClick", New DataGridViewCellEventArgs(1, c.Index))
+                Assert.Contains(CType(f.DataGridView1CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("cclnombre").ToString() = "Sub usuarios P7")
+                Assert.Equal("Cliente usuarios P7", CType(f.DataGridView2CDEM.DataSource, DataTable).Rows.Cast(Of DataRow).Single()("clnombre"))
+            End Using
+        Finally
+            AsignacionVariables.valorEmpresa = empresa : AsignacionVariables.valorCentro = centro
+        End Try
     End Sub
 
     <Fact>
@@ -413,9 +435,10 @@ Public Class P7Tests
             f.TextBox11NPI.Text = "7080"
             f.Button1.PerformClick()
             f.ButBuscCF.PerformClick()
-            Assert.Equal({"No se ha puesto cliente", "Operación finalizada"}, m.Textos.Take(2).ToArray())
+            Assert.Equal({"No se ha puesto cliente", "Operación finalizada"}, m.Textos.ToArray())
             Dim r = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single()
             Assert.Equal("Sub config P7", r.Cells("cclnombre").Value)
+            Assert.Equal(DBNull.Value, Ejecutar("PRIVAVIA", "SELECT CFCDIASDESCANDOOBLG FROM CONFIGCLIENTEV2 WHERE CFCIDCLIENTE = '7080'").Rows(0)(0))
             r.Cells("CFCMAXHORSEMANA").Value = 40
             Dim c = Ejecutar("PRIVAVIA", "SELECT CFCIDSUBCLIENTE, CFCEMPRESA, CFCCENTRO, CFCMAXHORSEMANA FROM CONFIGCLIENTEV2 WHERE CFCIDCLIENTE = '7080'")
             Assert.Equal(1, c.Rows.Count)
@@ -446,7 +469,8 @@ Public Class P7Tests
     <Fact>
     Public Sub ModificacionesDetectadasSeAbreDelMenuYMarcaLaNovacion()
         Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION, MODIFICACION) VALUES (7000, 1, 'Inicial P7');
-            INSERT INTO RESTAURACION (Id, IDCLIENTE, DOBLA, CONTRATO, TIPOCONTRATO, LETRACONTRATO, empresa, centro, horas, HORAS2, OKNOVACION, fechainicio, TRABAJADOR) VALUES (70791, '7079', 'N', 70791, 'diario de contrato', 'D', '1', '1', 4, 6, 'N', @d, 'Novacion P7');
+            INSERT INTO RESTAURACION (Id, IDCLIENTE, DOBLA, CONTRATO, TIPOCONTRATO, LETRACONTRATO, empresa, centro, horas, HORAS2, OKNOVACION, fechainicio, TRABAJADOR) VALUES (70791, '7079', 'N', 70791, 'diario de contrato', 'D', '1', '1', 4, 6, NULL, @d, 'Novacion P7');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 7096, '1', 'Cliente novacion P7', 'N');
             INSERT INTO no3001.dbo.contra (ctcontrato, cttrabajador, ctempresa, ctcentro, ctfechaini, ctfechafinprev, cthorassemana) VALUES ('70791', '70791', '1', '1', @d, @d, '20')", "@d", Date.Today)
         Dim empresa = AsignacionVariables.valorEmpresa, centro = AsignacionVariables.valorCentro
         Try
@@ -465,6 +489,9 @@ Public Class P7Tests
                 Celda(f.DataGridView1MODDT, "OnCellClick", fila)
                 Assert.Equal("S", Ejecutar("PRIVAVIA", "SELECT OKNOVACION FROM RESTAURACION WHERE Id = 70791").Rows(0)(0))
                 Assert.Equal({CStr(siguiente), "HACER NOVACION", "admin"}, Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION, MODIFICACION, USUARIO FROM MODIFPETICIONES WHERE IDPETICION = 70791").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+                f.TextBox6MODDT.Text = "novacion P7"
+                Celda(f.DataGridView2MODDT, "OnCellContentDoubleClick", f.DataGridView2MODDT.Rows(0), 1)
+                Assert.Equal({"7096", "Cliente novacion P7"}, {f.TextBox4MODDT.Text, f.TextBox6MODDT.Text})
                 Assert.Empty(m.Textos)
             End Using
         Finally
@@ -486,7 +513,15 @@ Public Class P7Tests
                 Assert.Equal("Cambio de hora P7", CType(c.DataGridView1.DataSource, DataTable).Rows(0)("MODIFICACION"))
             End Using
             Using p As New ControlPedidos : p.Show() : p.Button1.PerformClick() : End Using
-            Using a As New Controlanual : a.Show() : a.Button1u.PerformClick() : End Using
+            Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, TRABAJADOR, empresa, centro, fechainicio) VALUES (7095, 7095, 'Anual P7', '1', '1', '2024-01-15'); INSERT INTO pisos (IDPETICION, IDLABOR, HORASTOTAL) VALUES (7095, 600, 8)")
+            Using a As New Controlanual, d As New Dialogos("DetalleRatio")
+                a.Show() : a.Button1u.PerformClick()
+                Dim fila = a.DataGridViewratiosa.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("trabajador").Value.ToString() = "Anual P7")
+                a.DataGridViewratiosa.CurrentCell = fila.Cells(1)
+                Lanzar(a.DataGridViewratiosa, "OnCellClick", New DataGridViewCellEventArgs(0, fila.Index))
+                Assert.Equal({"DetalleRatio"}, d.Vistos.ToArray())
+                Assert.Equal("7095", AsignacionVariables.IDRatio2)
+            End Using
             Using a As New Auditoria : a.Show() : a.Button1.PerformClick() : End Using
             Using c As New ControlPresenciasComparavb : c.Show() : End Using
             Using c As New controlComparacion : c.Show() : Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty) : End Using
