@@ -710,23 +710,22 @@ Public Class ControlDeUniformes
                             Dim adaptador2auf As New SqlDataAdapter(com2auf)
                             Dim dtmaf As New DataTable
                             adaptador2auf.Fill(dtmaf)
-
-                            ' Stamps the contract on every still-pending delivery of this worker
-                            ' and company, whatever its date or garment. They then leave the
-                            ' pending view, including deliveries outside the searched range.
-                            Dim com22auf As New SqlCommand("update STOCKENTREGAS set SKECONTRATO = @contrato where 
-                    SKEIDTRABAJADOR = @trabajador and SKEEMPRESA = @empresa and SKECONTRATO is null", ConexionPrivavia)
-                            com22auf.Parameters.AddWithValue("@contrato", ContratoAuf)
-                            com22auf.Parameters.AddWithValue("@trabajador", ctbactrab3auf)
-                            com22auf.Parameters.AddWithValue("@empresa", ctbactrabemp3auf)
-                            Dim dtc6ppuaf As New DataTable
-                            Dim adaptador6ppuaf As New SqlDataAdapter(com22auf)
-                            Try
-                                adaptador6ppuaf.Fill(dtc6ppuaf)
-                            Catch ex As Exception
-                                MsgBox("Error al actualizar la agenda", vbCritical)
-                            End Try
                         End If
+                        ' Stamps the contract on every still-pending delivery of this worker
+                        ' and company, whatever its date or garment. They then leave the
+                        ' pending view, including deliveries outside the searched range.
+                        Dim com22auf As New SqlCommand("update STOCKENTREGAS set SKECONTRATO = @contrato where 
+                    SKEIDTRABAJADOR = @trabajador and SKEEMPRESA = @empresa and SKECONTRATO is null", ConexionPrivavia)
+                        com22auf.Parameters.AddWithValue("@contrato", ContratoAuf)
+                        com22auf.Parameters.AddWithValue("@trabajador", ctbactrab3auf)
+                        com22auf.Parameters.AddWithValue("@empresa", ctbactrabemp3auf)
+                        Dim dtc6ppuaf As New DataTable
+                        Dim adaptador6ppuaf As New SqlDataAdapter(com22auf)
+                        Try
+                            adaptador6ppuaf.Fill(dtc6ppuaf)
+                        Catch ex As Exception
+                            MsgBox("Error al actualizar la agenda", vbCritical)
+                        End Try
 
                     End If
                 Next

@@ -244,6 +244,7 @@ Public Class P6Tests
             Assert.Equal({"No has seleccionado ningun registro", "¿Estas seguro que quieres meter los uniformes en Net4 de los registros seleccionados?", "Uniformes añadidos con exito",
                           "¿Estas seguro que quieres meter los uniformes en Net4 de los registros seleccionados?", "Ya tiene uniformes el trabajador 60110 de 15", "¿Quieres sumarle este de 10,0000?", "Uniformes añadidos con exito"}, m.Textos.ToArray())
             Assert.Equal({25D, 25D}, Entorno.Ejecutar("no3001", "SELECT vvvalor FROM varvar WHERE vvtrabajador = '60110' ORDER BY vvcodigo").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray())
+            Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM STOCKENTREGAS WHERE SKEIDTRABAJADOR = '60110' AND SKECONTRATO IS NULL").Rows.Count)
         End Using
     End Sub
 
