@@ -221,9 +221,8 @@ Partial Public Class ControlEnvioSEPE
                             ' close before they are read.
                             ConexionSYDANIA.Close()
                             Try
-                                ' If no staff row matched, Rows(0) throws and only a message is
-                                ' shown. ElNombre and ELMail then keep whatever they held before,
-                                ' and that is what the following insert writes.
+                                ' If no staff row matched, Rows(0) throws: a message is shown and
+                                ' nothing is written for that DNI.
                                 ELMail = Trim(Convert.ToString(ni.Rows(0)("tremail")))
                                 ElNombre = Trim(Convert.ToString(ni.Rows(0)("trnombrecompleto")))
 
@@ -232,6 +231,7 @@ Partial Public Class ControlEnvioSEPE
                             Catch ex As Exception
 
                                 MsgBox("Este DNI " & nodoary & " tiene un problema")
+                                Continue For
                             End Try
 
                             Dim cmd3 As New SqlClient.SqlCommand("Select count(*) as cuantos From enviosepe Where dni = @p0 and empresa = @p1
@@ -435,6 +435,7 @@ Partial Public Class ControlEnvioSEPE
                             Catch ex As Exception
 
                                 MsgBox("Este DNI " & nodoary & " tiene un problema")
+                                Continue For
                             End Try
                             Dim cmd3 As New SqlClient.SqlCommand("Select count(*) as cuantos From enviosepe Where dni = @p0 and empresa = @p1
                                                         and mesenvio = @p2  and anoenvio = @p3", ConexionPrivavia)
@@ -625,6 +626,7 @@ Partial Public Class ControlEnvioSEPE
                             Catch ex As Exception
 
                                 MsgBox("Este DNI " & nodoary & " tiene un problema")
+                                Continue For
                             End Try
 
                             Dim cmd3 As New SqlClient.SqlCommand("Select count(*) as cuantos From enviosepe Where dni = @p0 and empresa = @p1
@@ -801,6 +803,7 @@ Partial Public Class ControlEnvioSEPE
                             Catch ex As Exception
 
                                 MsgBox("Este DNI " & nodoary & " tiene un problema")
+                                Continue For
                             End Try
 
                             Dim cmd3 As New SqlClient.SqlCommand("Select count(*) as cuantos From enviosepe Where dni = @p0 and empresa = @p1

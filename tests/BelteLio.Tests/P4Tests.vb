@@ -1235,4 +1235,38 @@ Public Class P4Tests
             Assert.Equal("940540|15|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
         End Using
     End Sub
+    ''' <summary>Types a path into the next file dialog and presses Open, as a user would.</summary>
+    Private Shared Function AbrirArchivo(ruta As String) As Timer
+        Dim controles As Func(Of Control, IEnumerable(Of Control)) = Nothing
+        controles = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(controles(x)))
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.GetType().Name = "DialogForm").ToList()
+                                       reloj.Stop()
+                                       controles(d).OfType(Of ComboBox).First(Function(c) c.Visible AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = ruta
+                                       controles(d).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Return reloj
+    End Function
+
+    <Fact>
+    Public Sub EnvioSepeImportaLaRespuestaYNoEscribeElDniDesconocido()
+        Trabajador(940600, "ARANA P4 SEPE", nif:="94060000A")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ENVIOSEPE (IDSEPE, DNI) VALUES ('94600', 'P4')")
+        Dim datos = Function(dni As String) $"<Datos_Trabajador><DNI>{dni}</DNI><Periodo>1</Periodo><Datos_Actividad><Periodo_Actividad><I>20310301</I><F>20310331</F></Periodo_Actividad></Datos_Actividad></Datos_Trabajador>"
+        Dim xml = IO.Path.Combine(IO.Path.GetTempPath(), "sepe-p4.xml")
+        IO.File.WriteAllText(xml, "<Respuesta_Comunicacion_Unica><Comunicacion_Unica><Datos_Representante><a/><b/><c/><d/></Datos_Representante>" &
+                          "<Datos_Empresa><CIF>B82940339</CIF><CCC/><ERE/></Datos_Empresa>" & datos("94060000A") & datos("94069999Z") &
+                          "</Comunicacion_Unica><Resultado><Descripcion_Resultado>RECIBIDO</Descripcion_Resultado><Num_Trabajadores_Total>2</Num_Trabajadores_Total>" &
+                          "<Num_Trabajadores_Procesados>2</Num_Trabajadores_Procesados></Resultado><Huella_Digital><H>P4</H></Huella_Digital></Respuesta_Comunicacion_Unica>")
+        Using f As New ControlEnvioSEPE, m As New Mensajes, d = AbrirArchivo(xml)
+            f.Show()
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"Este DNI 94069999Z tiene un problema", "Archivo procesado"}, m.Textos.ToArray())
+        End Using
+        Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT DNI, TRABAJADOR, MESENVIO, ANOENVIO FROM ENVIOSEPE WHERE DNI LIKE '9406%'")
+        Assert.Equal({"94060000A|ARANA P4 SEPE|03|2031"}, filas.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+    End Sub
 End Class
