@@ -15,15 +15,15 @@ Partial Public Class PeticionesCliente
                     ComboBox3NPC.Text = row.Cells("pccategoria").Value 'Categoria
                     ' Text is set before SelectedValue so the combos show the row's names even
                     ' when the ID is not in their bound list.
-                    ComboBox1NPC.SelectedValue = row.Cells("pcIDcliente").Value
+                    ComboBox1NPC.SelectedValue = CInt(row.Cells("pcIDcliente").Value)
                     Cli = row.Cells("pcIDcliente").Value
                     CLI2 = row.Cells("pcIDsubcliente").Value
                     CAT = row.Cells("pcIDcategoria").Value
                     ' Setting SelectedValue can raise ComboBox2NPC.SelectedIndexChanged, which
                     ' reloads the categories using valorEmpresa and valorCentro as they stand at
                     ' that moment; both are only assigned further down.
-                    ComboBox2NPC.SelectedValue = row.Cells("pcIDsubcliente").Value
-                    ComboBox3NPC.SelectedValue = row.Cells("pcIDcategoria").Value
+                    ComboBox2NPC.SelectedValue = CInt(row.Cells("pcIDsubcliente").Value)
+                    ComboBox3NPC.SelectedValue = CInt(row.Cells("pcIDcategoria").Value)
                     ' The picker accepts only a Date, so the row must carry non-null start and end
                     ' dates.
                     DateTimePicker1NPC.Value = row.Cells("pcfechainicio").Value

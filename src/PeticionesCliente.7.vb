@@ -276,12 +276,12 @@ Partial Public Class PeticionesCliente
                     ComboBox1NPC.Text = row.Cells("PCLIENTE").Value
                     ComboBox2NPC.Text = row.Cells("pcsubcliente").Value
                     ComboBox3NPC.Text = row.Cells("pccategoria").Value
-                    ComboBox1NPC.SelectedValue = row.Cells("pcIDcliente").Value
+                    ComboBox1NPC.SelectedValue = CInt(row.Cells("pcIDcliente").Value)
                     AsignacionVariables.Cli = row.Cells("pcIDcliente").Value
                     AsignacionVariables.CLI2 = row.Cells("pcIDsubcliente").Value
                     AsignacionVariables.CAT = row.Cells("pcIDcategoria").Value
-                    ComboBox2NPC.SelectedValue = row.Cells("pcIDsubcliente").Value
-                    ComboBox3NPC.SelectedValue = row.Cells("pcIDcategoria").Value
+                    ComboBox2NPC.SelectedValue = CInt(row.Cells("pcIDsubcliente").Value)
+                    ComboBox3NPC.SelectedValue = CInt(row.Cells("pcIDcategoria").Value)
                     ' A NULL date arrives as DBNull, which cannot be converted to a Date and
                     ' throws.
                     DateTimePicker1NPC.Value = row.Cells("pcfechainicio").Value

@@ -207,6 +207,9 @@ Public Class P1Tests
                 Dim pendiente = f.DataGridViewPC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
                 f.DataGridViewPC.ClearSelection()
                 pendiente.Selected = True
+                f.TextBox1NPC.Text = "" : f.CantidadNPC.Text = ""
+                Pulsar(f.PictureBox1NPC)
+                Assert.Equal("CLIENTE P1|BANQUETES P1|CAMARERO P1|BARRA P1|2", String.Join("|", f.ComboBox1NPC.Text, f.ComboBox2NPC.Text, f.ComboBox3NPC.Text, f.TextBox1NPC.Text, f.CantidadNPC.Text))
                 Pulsar(f.PictureBox4NPC)
                 Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601' AND PCUBICACION = 'BARRA P1'").Rows(0)(0))
                 Assert.Contains("Peticiones solicitadas con exito", m.Textos)
