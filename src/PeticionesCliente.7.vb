@@ -53,8 +53,9 @@ Partial Public Class PeticionesCliente
 
                     ' Fill runs the UPDATE through a reader, and no rows come back, so tabla stays
                     ' empty. PCVALIDADO is still set to 'S', and on reload the row moves from the
-                    ' pending grid to the confirmed grid.
-                    Dim comando As New SqlCommand("update PETICIONESCLIENTES set PCVALIDADO = 'S' from [PETICIONESCLIENTES] WHERE IDPETCLI = @IDPETCLI", conexion)
+                    ' pending grid to the confirmed grid. The request is stamped as RecepcionNuevaPeticion
+                    ' lists and processes it: a contract request ('C'), its own parent, no mishap.
+                    Dim comando As New SqlCommand("update PETICIONESCLIENTES set PCVALIDADO = 'S', PCTIPOCONTRATO = 'C', PCIDPADRE2 = IDPETCLI, PCIMPREVISTO = 'N' from [PETICIONESCLIENTES] WHERE IDPETCLI = @IDPETCLI", conexion)
                     comando.Parameters.AddWithValue("@IDPETCLI", PCID)
                     Dim adaptador As New SqlDataAdapter(comando)
                     Dim tabla As New DataTable

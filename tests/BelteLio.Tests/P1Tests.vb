@@ -214,6 +214,14 @@ Public Class P1Tests
                 Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601' AND PCUBICACION = 'BARRA P1'").Rows(0)(0))
                 Assert.Contains("Peticiones solicitadas con exito", m.Textos)
                 Assert.Contains(f.DataGridsolicitados.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
+                ' The request reaches RecepcionNuevaPeticion, which makes its presences.
+                Dim recepcion = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
+                recepcion.DataGridViewPetCli.ClearSelection()
+                recepcion.DataGridViewPetCli.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI"))).Selected = True
+                recepcion.ComboBox4RNPE.Text = "TEMPORAL"
+                Pulsar(recepcion.PictureBox1)
+                Assert.Equal(4, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE IDPETICIONCLIENTE = @id", "@id", CStr(fila("IDPETCLI"))).Rows.Count)
+                recepcion.Close()
             Finally
                 f.Close()
             End Try
