@@ -53,8 +53,9 @@ Partial Public Class PeticionesCliente
 
                     ' Fill runs the UPDATE through a reader, and no rows come back, so tabla stays
                     ' empty. PCVALIDADO is still set to 'S', and on reload the row moves from the
-                    ' pending grid to the confirmed grid.
-                    Dim comando As New SqlCommand("update PETICIONESCLIENTES set PCVALIDADO = 'S' from [PETICIONESCLIENTES] WHERE IDPETCLI = @IDPETCLI", conexion)
+                    ' pending grid to the confirmed grid. The request is stamped as RecepcionNuevaPeticion
+                    ' lists and processes it: a contract request ('C'), its own parent, no mishap.
+                    Dim comando As New SqlCommand("update PETICIONESCLIENTES set PCVALIDADO = 'S', PCTIPOCONTRATO = 'C', PCIDPADRE2 = IDPETCLI, PCIMPREVISTO = 'N' from [PETICIONESCLIENTES] WHERE IDPETCLI = @IDPETCLI", conexion)
                     comando.Parameters.AddWithValue("@IDPETCLI", PCID)
                     Dim adaptador As New SqlDataAdapter(comando)
                     Dim tabla As New DataTable
@@ -276,12 +277,12 @@ Partial Public Class PeticionesCliente
                     ComboBox1NPC.Text = row.Cells("PCLIENTE").Value
                     ComboBox2NPC.Text = row.Cells("pcsubcliente").Value
                     ComboBox3NPC.Text = row.Cells("pccategoria").Value
-                    ComboBox1NPC.SelectedValue = row.Cells("pcIDcliente").Value
+                    ComboBox1NPC.SelectedValue = CInt(row.Cells("pcIDcliente").Value)
                     AsignacionVariables.Cli = row.Cells("pcIDcliente").Value
                     AsignacionVariables.CLI2 = row.Cells("pcIDsubcliente").Value
                     AsignacionVariables.CAT = row.Cells("pcIDcategoria").Value
-                    ComboBox2NPC.SelectedValue = row.Cells("pcIDsubcliente").Value
-                    ComboBox3NPC.SelectedValue = row.Cells("pcIDcategoria").Value
+                    ComboBox2NPC.SelectedValue = CInt(row.Cells("pcIDsubcliente").Value)
+                    ComboBox3NPC.SelectedValue = CInt(row.Cells("pcIDcategoria").Value)
                     ' A NULL date arrives as DBNull, which cannot be converted to a Date and
                     ' throws.
                     DateTimePicker1NPC.Value = row.Cells("pcfechainicio").Value

@@ -207,10 +207,21 @@ Public Class P1Tests
                 Dim pendiente = f.DataGridViewPC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
                 f.DataGridViewPC.ClearSelection()
                 pendiente.Selected = True
+                f.TextBox1NPC.Text = "" : f.CantidadNPC.Text = ""
+                Pulsar(f.PictureBox1NPC)
+                Assert.Equal("CLIENTE P1|BANQUETES P1|CAMARERO P1|BARRA P1|2", String.Join("|", f.ComboBox1NPC.Text, f.ComboBox2NPC.Text, f.ComboBox3NPC.Text, f.TextBox1NPC.Text, f.CantidadNPC.Text))
                 Pulsar(f.PictureBox4NPC)
                 Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT PCVALIDADO FROM PETICIONESCLIENTES WHERE PCIDCLIENTE = '9601' AND PCUBICACION = 'BARRA P1'").Rows(0)(0))
                 Assert.Contains("Peticiones solicitadas con exito", m.Textos)
                 Assert.Contains(f.DataGridsolicitados.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI")))
+                ' The request reaches RecepcionNuevaPeticion, which makes its presences.
+                Dim recepcion = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
+                recepcion.DataGridViewPetCli.ClearSelection()
+                recepcion.DataGridViewPetCli.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("IDPETCLI").Value) = CInt(fila("IDPETCLI"))).Selected = True
+                recepcion.ComboBox4RNPE.Text = "TEMPORAL"
+                Pulsar(recepcion.PictureBox1)
+                Assert.Equal(4, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE IDPETICIONCLIENTE = @id", "@id", CStr(fila("IDPETCLI"))).Rows.Count)
+                recepcion.Close()
             Finally
                 f.Close()
             End Try
