@@ -48,6 +48,14 @@ Partial Class BuscarTrabajadorV2
         Me.PictureBox2BTLIB = New System.Windows.Forms.PictureBox()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.CheckBoxCoche = New System.Windows.Forms.CheckBox()
+        Me.Label15 = New System.Windows.Forms.Label()
+        Me.DateTimePicker1BTLIB = New System.Windows.Forms.DateTimePicker()
+        Me.Label16 = New System.Windows.Forms.Label()
+        Me.DateTimePicker2BTLIB = New System.Windows.Forms.DateTimePicker()
+        Me.Label17 = New System.Windows.Forms.Label()
+        Me.ComboBoxClienteBTLIB = New System.Windows.Forms.ComboBox()
+        Me.Label18 = New System.Windows.Forms.Label()
+        Me.ComboBoxCategoriaBTLIB = New System.Windows.Forms.ComboBox()
         CType(Me.DataGridView1BTLIB, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel6.SuspendLayout()
         Me.Panel4.SuspendLayout()
@@ -310,6 +318,14 @@ Partial Class BuscarTrabajadorV2
         'Panel2
         '
         Me.Panel2.BackColor = System.Drawing.Color.DarkSeaGreen
+        Me.Panel2.Controls.Add(Me.Label15)
+        Me.Panel2.Controls.Add(Me.DateTimePicker1BTLIB)
+        Me.Panel2.Controls.Add(Me.Label16)
+        Me.Panel2.Controls.Add(Me.DateTimePicker2BTLIB)
+        Me.Panel2.Controls.Add(Me.Label17)
+        Me.Panel2.Controls.Add(Me.ComboBoxClienteBTLIB)
+        Me.Panel2.Controls.Add(Me.Label18)
+        Me.Panel2.Controls.Add(Me.ComboBoxCategoriaBTLIB)
         Me.Panel2.Controls.Add(Me.PictureBox2BTLIB)
         Me.Panel2.Controls.Add(Me.Panel6)
         Me.Panel2.Controls.Add(Me.Label9)
@@ -334,6 +350,78 @@ Partial Class BuscarTrabajadorV2
         Me.CheckBoxCoche.TabIndex = 82
         Me.CheckBoxCoche.Text = "Que tenga coche"
         Me.CheckBoxCoche.UseVisualStyleBackColor = True
+        '
+        'Label15
+        '
+        Me.Label15.AutoSize = True
+        Me.Label15.Font = New System.Drawing.Font("Arial Narrow", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label15.Location = New System.Drawing.Point(640, 17)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(45, 15)
+        Me.Label15.TabIndex = 330
+        Me.Label15.Text = "Desde"
+        '
+        'DateTimePicker1BTLIB
+        '
+        Me.DateTimePicker1BTLIB.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker1BTLIB.Location = New System.Drawing.Point(695, 14)
+        Me.DateTimePicker1BTLIB.Name = "DateTimePicker1BTLIB"
+        Me.DateTimePicker1BTLIB.Size = New System.Drawing.Size(185, 20)
+        Me.DateTimePicker1BTLIB.TabIndex = 331
+        '
+        'Label16
+        '
+        Me.Label16.AutoSize = True
+        Me.Label16.Font = New System.Drawing.Font("Arial Narrow", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label16.Location = New System.Drawing.Point(640, 43)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(45, 15)
+        Me.Label16.TabIndex = 332
+        Me.Label16.Text = "Hasta"
+        '
+        'DateTimePicker2BTLIB
+        '
+        Me.DateTimePicker2BTLIB.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker2BTLIB.Location = New System.Drawing.Point(695, 40)
+        Me.DateTimePicker2BTLIB.Name = "DateTimePicker2BTLIB"
+        Me.DateTimePicker2BTLIB.Size = New System.Drawing.Size(185, 20)
+        Me.DateTimePicker2BTLIB.TabIndex = 333
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.Font = New System.Drawing.Font("Arial Narrow", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label17.Location = New System.Drawing.Point(640, 69)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(45, 15)
+        Me.Label17.TabIndex = 334
+        Me.Label17.Text = "Cliente"
+        '
+        'ComboBoxClienteBTLIB
+        '
+        Me.ComboBoxClienteBTLIB.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBoxClienteBTLIB.Location = New System.Drawing.Point(695, 66)
+        Me.ComboBoxClienteBTLIB.Name = "ComboBoxClienteBTLIB"
+        Me.ComboBoxClienteBTLIB.Size = New System.Drawing.Size(185, 20)
+        Me.ComboBoxClienteBTLIB.TabIndex = 335
+        '
+        'Label18
+        '
+        Me.Label18.AutoSize = True
+        Me.Label18.Font = New System.Drawing.Font("Arial Narrow", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label18.Location = New System.Drawing.Point(640, 95)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(45, 15)
+        Me.Label18.TabIndex = 336
+        Me.Label18.Text = "Categoría"
+        '
+        'ComboBoxCategoriaBTLIB
+        '
+        Me.ComboBoxCategoriaBTLIB.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBoxCategoriaBTLIB.Location = New System.Drawing.Point(695, 92)
+        Me.ComboBoxCategoriaBTLIB.Name = "ComboBoxCategoriaBTLIB"
+        Me.ComboBoxCategoriaBTLIB.Size = New System.Drawing.Size(185, 20)
+        Me.ComboBoxCategoriaBTLIB.TabIndex = 337
         '
         'BuscarTrabajadorV2
         '
@@ -388,4 +476,12 @@ Partial Class BuscarTrabajadorV2
     Friend WithEvents CheckBoxsub As CheckBox
     Friend WithEvents PictureBoxasignar As PictureBox
     Friend WithEvents CheckBoxCoche As CheckBox
+    Friend WithEvents Label15 As Label
+    Friend WithEvents DateTimePicker1BTLIB As DateTimePicker
+    Friend WithEvents Label16 As Label
+    Friend WithEvents DateTimePicker2BTLIB As DateTimePicker
+    Friend WithEvents Label17 As Label
+    Friend WithEvents ComboBoxClienteBTLIB As ComboBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents ComboBoxCategoriaBTLIB As ComboBox
 End Class

@@ -6,6 +6,16 @@ Public Class BuscarTrabajadorV2
     End Sub
 
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2BTLIB.Click
+        ' The search is run for the dates, client and category on the screen; the client gives
+        ' the company and branch, the category its department.
+        Dim filaCliente As DataRowView = ComboBoxClienteBTLIB.SelectedItem
+        Dim filaCategoria As DataRowView = ComboBoxCategoriaBTLIB.SelectedItem
+        If filaCliente Is Nothing Or filaCategoria Is Nothing Then
+            MsgBox("Selecciona el cliente y la categoría", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        Dim fini As Date = DateTimePicker1BTLIB.Value.Date
+        Dim ffin As Date = DateTimePicker2BTLIB.Value.Date
         Dim liinner As String = ""
         VerBuscarPT = 1
 
@@ -54,11 +64,11 @@ Public Class BuscarTrabajadorV2
             AND (ESTADO NOT IN ('F', 'C', 'P') OR ESTADO IS NULL) AND IDTRABAJADOR = RR.IDTRABAJADOR AND EMPRESA = RR.EMPRESA)"
         End If
         Dim strLibre As Object
-        ' The rest window runs from the day after finiTraMensual to five days after it, both ends
+        ' The rest window runs from the day after the start date to five days after it, both ends
         ' included. For example, a start on the 10th gives the 11th to the 15th.
-        Dim s As Date = (DateAdd("d", 1, finiTraMensual))
+        Dim s As Date = (DateAdd("d", 1, fini))
         ' Mid keeps the first 10 characters of the date text, which is only the date part.
-        Dim r As String = Mid(DateAdd("d", 5, finiTraMensual), 1, 10)
+        Dim r As String = Mid(DateAdd("d", 5, fini), 1, 10)
         If CheckBoxlibra.Checked Then
             strLibre = ""
         Else
@@ -93,7 +103,7 @@ Public Class BuscarTrabajadorV2
             If CheckBox1fd.Checked Then
             End If
             normalYpromo = " and trfijodiscontinuo = 'S'"
-            Dim s120 As String = Mid(DateAdd("d", -120, finiTraMensual), 1, 10)
+            Dim s120 As String = Mid(DateAdd("d", -120, fini), 1, 10)
             ' Counts each worker's daily shifts from the start of last year up to @ffin and keeps
             ' those with at least @turnos. It drops anyone with a daily shift between @fini and
             ' @ffin, anyone whose latest contract ended with a cause other than '94', anyone
@@ -152,16 +162,16 @@ Public Class BuscarTrabajadorV2
             Dim sqlCmd As New SqlCommand(sCORRECION, ConexionRe)
             ' Every value is sent as text, and SQL Server converts it where it is compared.
             ' @turnos is compared with COUNT(*).
-            sqlCmd.Parameters.AddWithValue("@cliente", "" & CliTraMensual)
+            sqlCmd.Parameters.AddWithValue("@cliente", "" & filaCliente("clcodigo"))
             sqlCmd.Parameters.AddWithValue("@subcliente", "" & SubCliTraMensual)
-            sqlCmd.Parameters.AddWithValue("@categoria", "" & CatTraMensual)
-            sqlCmd.Parameters.AddWithValue("@fini", "" & finiTraMensual)
-            sqlCmd.Parameters.AddWithValue("@ffin", "" & ffinTraMensual)
+            sqlCmd.Parameters.AddWithValue("@categoria", "" & filaCategoria("cacodigo"))
+            sqlCmd.Parameters.AddWithValue("@fini", "" & fini)
+            sqlCmd.Parameters.AddWithValue("@ffin", "" & ffin)
             sqlCmd.Parameters.AddWithValue("@libraDesde", CStr(s))
             sqlCmd.Parameters.AddWithValue("@libraHasta", r)
-            sqlCmd.Parameters.AddWithValue("@empresa", "" & valorEmpresa)
-            sqlCmd.Parameters.AddWithValue("@centro", "" & valorCentro)
-            sqlCmd.Parameters.AddWithValue("@dpto", "" & v2iddpto)
+            sqlCmd.Parameters.AddWithValue("@empresa", "" & filaCliente("clempresa"))
+            sqlCmd.Parameters.AddWithValue("@centro", "" & filaCliente("clcentro"))
+            sqlCmd.Parameters.AddWithValue("@dpto", "" & filaCategoria("iddpto"))
             sqlCmd.Parameters.AddWithValue("@turnos", "" & Turnos)
             Dim TablaINTTI As New DataTable
             Dim sqlAdp2 As New SqlDataAdapter(sqlCmd)
@@ -244,6 +254,36 @@ Public Class BuscarTrabajadorV2
         CheckBoxsub.Checked = True
         CheckBoxlibra.Checked = False
         CheckBoxmensual.Checked = False
+
+        ' The clients, and the categories with their department, to search for. The request that
+        ' presenciassincontrato's selection hands over (through PonTrabajadorMensual) is shown in
+        ' the fields; from the menu the user fills them.
+        Dim tablaClientes As New DataTable
+        Dim cmdClientes As New SqlCommand("SELECT clcodigo, CLNOMBRE, clempresa, clcentro FROM clientes ORDER BY CLNOMBRE", New SqlConnection(CadenaConexionSYDANIA))
+        Call New SqlDataAdapter(cmdClientes).Fill(tablaClientes)
+        ComboBoxClienteBTLIB.DataSource = tablaClientes
+        ComboBoxClienteBTLIB.DisplayMember = "CLNOMBRE"
+        ComboBoxClienteBTLIB.SelectedIndex = -1
+        For i = 0 To tablaClientes.Rows.Count - 1
+            If Convert.ToString(tablaClientes.Rows(i)("clcodigo")) = CliTraMensual And Convert.ToString(tablaClientes.Rows(i)("clempresa")) = valorEmpresa And Convert.ToString(tablaClientes.Rows(i)("clcentro")) = valorCentro Then
+                ComboBoxClienteBTLIB.SelectedIndex = i
+            End If
+        Next
+        Dim tablaCategorias As New DataTable
+        Dim cmdCategorias As New SqlCommand("SELECT cacodigo, canombre, iddpto FROM [no3" & ModoSG & "].[dbo].[catego] INNER JOIN EnlaceDptoCat ON IDCATEGORIA = cacodigo ORDER BY canombre", ConexionPrivavia)
+        Call New SqlDataAdapter(cmdCategorias).Fill(tablaCategorias)
+        ComboBoxCategoriaBTLIB.DataSource = tablaCategorias
+        ComboBoxCategoriaBTLIB.DisplayMember = "canombre"
+        ComboBoxCategoriaBTLIB.SelectedIndex = -1
+        For i = 0 To tablaCategorias.Rows.Count - 1
+            If Convert.ToString(tablaCategorias.Rows(i)("cacodigo")) = CatTraMensual Then
+                ComboBoxCategoriaBTLIB.SelectedIndex = i
+            End If
+        Next
+        If IsDate(finiTraMensual) Then
+            DateTimePicker1BTLIB.Value = CDate(finiTraMensual)
+            DateTimePicker2BTLIB.Value = CDate(ffinTraMensual)
+        End If
     End Sub
     Private Sub DataGridView1BTLIB_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1BTLIB.RowHeaderMouseClick
         ' Cell 8 is empresa, cell 0 is idtrabajador and cell 1 is the name, following the SELECT

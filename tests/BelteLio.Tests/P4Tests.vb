@@ -208,13 +208,15 @@ Public Class P4Tests
             Next
         Next
         Turno(940101, hoy.AddDays(10))
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES ('1', '1', 94100, 'CLI P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9410, 'CAMARERO')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9410, 1)")
         AsignacionVariables.CliTraMensual = "94100"
         AsignacionVariables.CatTraMensual = "9410"
         AsignacionVariables.finiTraMensual = hoy.AddDays(10)
         AsignacionVariables.ffinTraMensual = hoy.AddDays(10)
         AsignacionVariables.valorEmpresa = "1"
         AsignacionVariables.valorCentro = "1"
-        AsignacionVariables.v2iddpto = "1"
         AsignacionVariables.Cadena1 = ""
         Using f As New BuscarTrabajadorV2
             f.Show()
@@ -1224,6 +1226,38 @@ Public Class P4Tests
             Assert.Equal(2, f.DataGridViewdiastra.Rows.Count)
             Dim r = f.DataGridViewctfinal.Rows(0)
             Assert.Equal("940540|15|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BuscarLibresDelMenuBuscaPorLasFechasClienteYCategoriaDeLaPantalla()
+        Dim dia = Date.Today.AddDays(12)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES ('1', '1', 94560, 'CLI LIBRES P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9456, 'AYUDANTE LIBRES P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9456, 2)")
+        For Each id In {940560, 940561}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo) VALUES (@id, 'LIBRES P4', '1', '1', 'S')", "@id", id)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttrabajador, ctfechaini, ctfechafinprev) VALUES (@id, 1, 1, @id, @d, @d)", "@id", id, "@d", dia.AddDays(-60))
+        Next
+        ' Two past shifts each for the client and category; 940561 already works on the day asked for.
+        For Each r In {({940560, -40}), ({940560, -39}), ({940561, -40}), ({940561, -39}), ({940561, 0})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDCLIENTE, IDCATEGORIA, IDDPTO) VALUES (@id, 'LIBRES P4', '1', '1', @d, @d, 'DIARIO DE CONTRATO', 94560, 9456, 2)",
+                             "@id", r(0), "@d", dia.AddDays(r(1)))
+        Next
+        ' Nothing handed over by presenciassincontrato's selection, as when the menu opens the screen.
+        AsignacionVariables.finiTraMensual = ""
+        AsignacionVariables.CliTraMensual = ""
+        AsignacionVariables.CatTraMensual = ""
+        Using f As New BuscarTrabajadorV2, m As New Mensajes
+            f.Show()
+            Pulsar(f.PictureBox2BTLIB)
+            Assert.Equal({"Selecciona el cliente y la categoría"}, m.Textos.ToArray())
+            f.DateTimePicker1BTLIB.Value = dia
+            f.DateTimePicker2BTLIB.Value = dia
+            f.ComboBoxClienteBTLIB.SelectedIndex = f.ComboBoxClienteBTLIB.FindStringExact("CLI LIBRES P4")
+            f.ComboBoxCategoriaBTLIB.SelectedIndex = f.ComboBoxCategoriaBTLIB.FindStringExact("AYUDANTE LIBRES P4")
+            Pulsar(f.PictureBox2BTLIB)
+            Assert.Equal({"940560"}, f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
         End Using
     End Sub
 End Class
