@@ -119,11 +119,13 @@ Public Class ComentariosTrabajador
     End Sub
 
     ''' <summary>
-    ''' Adds a comment: the text is checked first, then the type. The evalua row and its
-    ''' DETALLEEVALUA row are written, then the grid is reloaded.
+    ''' Adds a comment: the worker chosen in INFORMACION is checked first, then the text, then the
+    ''' type. The evalua row and its DETALLEEVALUA row are written, then the grid is reloaded.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        If TextBox8.Text = "" Then
+        If CodigoSYDANIA = "" Then
+            MsgBox("Selecciona un trabajador", MsgBoxStyle.Critical)
+        ElseIf TextBox8.Text = "" Then
             MsgBox("Escribe primero el comentario", MsgBoxStyle.Critical)
         Else
             If ComboBox1.Text = "Selecciona Tipo" Then

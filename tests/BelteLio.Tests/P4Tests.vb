@@ -1260,4 +1260,19 @@ Public Class P4Tests
             Assert.Equal({"940560"}, f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ComentarioSinTrabajadorNoSeEscribe()
+        Entorno.Ejecutar("no3001", "INSERT INTO parametros (parcodigo, parvalor, parnombre) VALUES ('TOBS', '8', 'TRATO P4')")
+        AsignacionVariables.CodigoSYDANIA = ""
+        Using f As New ComentariosTrabajador, m As New Mensajes
+            f.Show()
+            f.TextBox8.Text = "Sin trabajador P4"
+            f.ComboBox1.SelectedIndex = -1
+            f.ComboBox1.SelectedIndex = 0
+            f.Button2.PerformClick()
+            Assert.Equal({"Selecciona un trabajador"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("no3001", "SELECT * FROM evalua WHERE evcomentario = 'Sin trabajador P4'").Rows.Count)
+    End Sub
 End Class
