@@ -1275,4 +1275,19 @@ Public Class P4Tests
         End Using
         Assert.Equal(0, Entorno.Ejecutar("no3001", "SELECT * FROM evalua WHERE evcomentario = 'Sin trabajador P4'").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub ControlFaltaSYDANIAListaLoQueNoTieneSuTrabajadorEnSYDANIA()
+        Trabajador(940570, "ESTA EN SYDANIA P4")
+        ' 94571's worker is missing, 94572 is cancelled, 94573's worker is in SYDANIA for another company only.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (ID, EMPRESA, IDTRABAJADOR, FECHAINICIO, ESTADO) VALUES (94570, '1', 940570, '2033-02-01 09:00', NULL), (94571, '1', 940571, '2033-02-12 09:00', NULL), (94572, '1', 940572, '2033-02-12 09:00', 'C'), (94573, '3', 940570, '2033-02-05 09:00', NULL), (94574, '1', 940574, '2033-02-13 09:00', NULL)")
+        Using f As New ControlFaltaSYDANIA
+            f.Show()
+            f.DateTimePicker1.Value = New Date(2033, 2, 1)
+            f.DateTimePicker2.Value = New Date(2033, 2, 12)
+            f.Button1.PerformClick()
+            Assert.Equal({"94573", "94571"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ID").Value)).ToArray())
+            Assert.Equal("2", f.Label4.Text)
+        End Using
+    End Sub
 End Class
