@@ -709,4 +709,16 @@ Public Class P6Tests
             Assert.Equal(Today.ToString("dd-MM-yyyy"), g.Rows(Fila(g, "NOTA", "P6 mia")).Cells("FECHANOTA").Value)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ControlAlmacenCuentaLoEntradoMenosLoEntregado()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PRENDAS (IDPRENDA, PRENDA) VALUES (62401, 'P6 CHAQUETA'); INSERT INTO TALLAS (IDTALLA, TALLA) VALUES ('6240', 'P6L')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKROPA (SKIDPRODUCTO, SKTALLA, sksexo, SKNUEVO, skubicacion, skcantidad, SKFECHA) VALUES ('62401', '6240', '0', '0', 2, 10, GETDATE())")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONTROLUNIFORMES (CEIDPRENDA, CEIDTALLA, CEIDSEXO, CENUEVO, CECANTIDAD, CEESTADO, CEFECHA) VALUES ('62401', '6240', '0', '0', 3, 1, GETDATE()), ('62401', '6240', '0', '0', 5, 3, GETDATE())")
+        Using f As New ControlAlmacenvb
+            f.Show()
+            Dim r = f.DataGridViewLisUnfd.Rows(Fila(f.DataGridViewLisUnfd, "PRENDA", "P6 CHAQUETA"))
+            Assert.Equal({"FEMENINO", "P6L", "Nuevo", "7"}, {"Sexo", "TALLA", "Estado", "en_Stock"}.Select(Function(c) CStr(r.Cells(c).Value)).ToArray())
+        End Using
+    End Sub
 End Class
