@@ -721,4 +721,25 @@ Public Class P6Tests
             Assert.Equal({"FEMENINO", "P6L", "Nuevo", "7"}, {"Sexo", "TALLA", "Estado", "en_Stock"}.Select(Function(c) CStr(r.Cells(c).Value)).ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EntregasAnadeLaEntradaAlStock()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOMARCA (MAID, MANOMBRE) VALUES ('6241', 'P6 Marca'); INSERT INTO PRENDAS (IDPRENDA, PRENDA, IDMARCA) VALUES (62411, 'P6 POLO', '6241'); INSERT INTO TALLAS (IDTALLA, TALLA) VALUES ('6241', 'P6M')")
+        Using f As New Entregas, m As New Mensajes
+            f.Show()
+            f.ComboBoxgtprenda.SelectedItem = "P6 POLO"
+            f.ComboBoxuftalla.SelectedItem = "P6M"
+            f.ComboBoxufsexo.SelectedItem = "MASCULINO"
+            f.TextBoxufcant.Text = "4"
+            f.Button1.PerformClick()
+            Assert.Empty(m.Textos)
+            Assert.Equal("P6 Marca", f.TextBoxtxtmarca.Text)
+            Assert.True(Fila(f.DataGridViewLisUnfd, "PRENDA", "P6 POLO") >= 0)
+        End Using
+        Using g As New ControlAlmacenvb
+            g.Show()
+            Assert.Equal("4", CStr(g.DataGridViewLisUnfd.Rows(Fila(g.DataGridViewLisUnfd, "PRENDA", "P6 POLO")).Cells("en_Stock").Value))
+        End Using
+        Assert.Equal({"1", "6241"}, Entorno.Ejecutar("PRIVAVIA", "SELECT sksexo, SKMARCA FROM STOCKROPA WHERE SKIDPRODUCTO = '62411'").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
+    End Sub
 End Class
