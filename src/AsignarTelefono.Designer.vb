@@ -24,6 +24,13 @@ Partial Class AsignarTelefono
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.ComboBoxUsuario = New System.Windows.Forms.ComboBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.TextBoxTelefono = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.TextBoxCorto = New System.Windows.Forms.TextBox()
+        Me.ButtonGuardar = New System.Windows.Forms.Button()
         Me.Panel1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -49,20 +56,95 @@ Partial Class AsignarTelefono
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "Asignar telefono"
         '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(20, 80)
+        Me.Label2.Name = "Label2"
+        Me.Label2.TabIndex = 2
+        Me.Label2.Text = "Usuario"
+        '
+        'ComboBoxUsuario
+        '
+        Me.ComboBoxUsuario.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBoxUsuario.Location = New System.Drawing.Point(20, 100)
+        Me.ComboBoxUsuario.Name = "ComboBoxUsuario"
+        Me.ComboBoxUsuario.Size = New System.Drawing.Size(250, 21)
+        Me.ComboBoxUsuario.TabIndex = 3
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(290, 80)
+        Me.Label3.Name = "Label3"
+        Me.Label3.TabIndex = 4
+        Me.Label3.Text = "Telefono"
+        '
+        'TextBoxTelefono
+        '
+        Me.TextBoxTelefono.Location = New System.Drawing.Point(290, 100)
+        Me.TextBoxTelefono.Name = "TextBoxTelefono"
+        Me.TextBoxTelefono.Size = New System.Drawing.Size(120, 20)
+        Me.TextBoxTelefono.TabIndex = 5
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(430, 80)
+        Me.Label4.Name = "Label4"
+        Me.Label4.TabIndex = 6
+        Me.Label4.Text = "Numero corto"
+        '
+        'TextBoxCorto
+        '
+        Me.TextBoxCorto.Location = New System.Drawing.Point(430, 100)
+        Me.TextBoxCorto.Name = "TextBoxCorto"
+        Me.TextBoxCorto.Size = New System.Drawing.Size(80, 20)
+        Me.TextBoxCorto.TabIndex = 7
+        '
+        'ButtonGuardar
+        '
+        Me.ButtonGuardar.BackColor = System.Drawing.Color.Transparent
+        Me.ButtonGuardar.BackgroundImage = My.Resources.Resources.BTNNEGROGUARDAR
+        Me.ButtonGuardar.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ButtonGuardar.FlatAppearance.BorderSize = 0
+        Me.ButtonGuardar.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.ButtonGuardar.Location = New System.Drawing.Point(530, 92)
+        Me.ButtonGuardar.Name = "ButtonGuardar"
+        Me.ButtonGuardar.Size = New System.Drawing.Size(121, 35)
+        Me.ButtonGuardar.TabIndex = 8
+        Me.ButtonGuardar.UseVisualStyleBackColor = False
+        '
         'AsignarTelefono
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.DarkSeaGreen
         Me.ClientSize = New System.Drawing.Size(900, 500)
+        Me.Controls.Add(Me.ButtonGuardar)
+        Me.Controls.Add(Me.TextBoxCorto)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.TextBoxTelefono)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.ComboBoxUsuario)
+        Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Panel1)
         Me.Name = "AsignarTelefono"
         Me.Text = "Asignar telefono"
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
         Me.ResumeLayout(False)
+        Me.PerformLayout()
 
     End Sub
 
     Friend WithEvents Panel1 As Panel
     Friend WithEvents Label1 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents ComboBoxUsuario As ComboBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents TextBoxTelefono As TextBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents TextBoxCorto As TextBox
+    Friend WithEvents ButtonGuardar As Button
 End Class

@@ -742,4 +742,21 @@ Public Class P6Tests
         End Using
         Assert.Equal({"1", "6241"}, Entorno.Ejecutar("PRIVAVIA", "SELECT sksexo, SKMARCA FROM STOCKROPA WHERE SKIDPRODUCTO = '62411'").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub AsignarTelefonoGuardaElTelefonoDelUsuarioElegido()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre) VALUES (6242, 'P6 telefonos')")
+        Using f As New AsignarTelefono, m As New Mensajes
+            f.Show()
+            f.TextBoxTelefono.Text = "600000001"
+            f.ButtonGuardar.PerformClick()
+            f.ComboBoxUsuario.SelectedValue = 6242
+            f.TextBoxTelefono.Text = "600000002"
+            f.TextBoxCorto.Text = "4002"
+            f.ButtonGuardar.PerformClick()
+            Assert.Equal({"Debe indicar el usuario", "Telefono asignado"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"600000002", "4002"}, Entorno.Ejecutar("PRIVAVIA", "SELECT TelefonoEmp, TelefonoEmpCorto FROM EMPLEADO WHERE Id = 6242").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM EMPLEADO WHERE TelefonoEmp = '600000001'").Rows.Count)
+    End Sub
 End Class
