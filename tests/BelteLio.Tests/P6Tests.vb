@@ -710,4 +710,54 @@ Public Class P6Tests
             Assert.Equal(Today.ToString("dd-MM-yyyy"), g.Rows(Fila(g, "NOTA", "P6 mia")).Cells("FECHANOTA").Value)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ControlAlmacenCuentaLoEntradoMenosLoEntregado()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PRENDAS (IDPRENDA, PRENDA) VALUES (62401, 'P6 CHAQUETA'); INSERT INTO TALLAS (IDTALLA, TALLA) VALUES ('6240', 'P6L')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKROPA (SKIDPRODUCTO, SKTALLA, sksexo, SKNUEVO, skubicacion, skcantidad, SKFECHA) VALUES ('62401', '6240', '0', '0', 2, 10, GETDATE())")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONTROLUNIFORMES (CEIDPRENDA, CEIDTALLA, CEIDSEXO, CENUEVO, CECANTIDAD, CEESTADO, CEFECHA) VALUES ('62401', '6240', '0', '0', 3, 1, GETDATE()), ('62401', '6240', '0', '0', 5, 3, GETDATE())")
+        Using f As New ControlAlmacenvb
+            f.Show()
+            Dim r = f.DataGridViewLisUnfd.Rows(Fila(f.DataGridViewLisUnfd, "PRENDA", "P6 CHAQUETA"))
+            Assert.Equal({"FEMENINO", "P6L", "Nuevo", "7"}, {"Sexo", "TALLA", "Estado", "en_Stock"}.Select(Function(c) CStr(r.Cells(c).Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EntregasAnadeLaEntradaAlStock()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOMARCA (MAID, MANOMBRE) VALUES ('6241', 'P6 Marca'); INSERT INTO PRENDAS (IDPRENDA, PRENDA, IDMARCA) VALUES (62411, 'P6 POLO', '6241'); INSERT INTO TALLAS (IDTALLA, TALLA) VALUES ('6241', 'P6M')")
+        Using f As New Entregas, m As New Mensajes
+            f.Show()
+            f.ComboBoxgtprenda.SelectedItem = "P6 POLO"
+            f.ComboBoxuftalla.SelectedItem = "P6M"
+            f.ComboBoxufsexo.SelectedItem = "MASCULINO"
+            f.TextBoxufcant.Text = "4"
+            f.Button1.PerformClick()
+            Assert.Empty(m.Textos)
+            Assert.Equal("P6 Marca", f.TextBoxtxtmarca.Text)
+            Assert.True(Fila(f.DataGridViewLisUnfd, "PRENDA", "P6 POLO") >= 0)
+        End Using
+        Using g As New ControlAlmacenvb
+            g.Show()
+            Assert.Equal("4", CStr(g.DataGridViewLisUnfd.Rows(Fila(g.DataGridViewLisUnfd, "PRENDA", "P6 POLO")).Cells("en_Stock").Value))
+        End Using
+        Assert.Equal({"1", "6241"}, Entorno.Ejecutar("PRIVAVIA", "SELECT sksexo, SKMARCA FROM STOCKROPA WHERE SKIDPRODUCTO = '62411'").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub AsignarTelefonoGuardaElTelefonoDelUsuarioElegido()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre) VALUES (6242, 'P6 telefonos')")
+        Using f As New AsignarTelefono, m As New Mensajes
+            f.Show()
+            f.TextBoxTelefono.Text = "600000001"
+            f.ButtonGuardar.PerformClick()
+            f.ComboBoxUsuario.SelectedValue = 6242
+            f.TextBoxTelefono.Text = "600000002"
+            f.TextBoxCorto.Text = "4002"
+            f.ButtonGuardar.PerformClick()
+            Assert.Equal({"Debe indicar el usuario", "Telefono asignado"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"600000002", "4002"}, Entorno.Ejecutar("PRIVAVIA", "SELECT TelefonoEmp, TelefonoEmpCorto FROM EMPLEADO WHERE Id = 6242").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM EMPLEADO WHERE TelefonoEmp = '600000001'").Rows.Count)
+    End Sub
 End Class
