@@ -54,10 +54,6 @@ Partial Public Class MDIMenu
         AbrirEnPanel(New ControlContratos, "ControlContratos")
     End Sub
 
-    Private Sub GestiónComentríosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestiónComentríosToolStripMenuItem.Click, ControlComentríosToolStripMenuItem.Click
-        AbrirEnPanel(New ComentariosTrabajador, "ComentariosTrabajador")
-    End Sub
-
     Private Sub NuevasPeticionesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuevasPeticionesToolStripMenuItem.Click
         AbrirEnPanel(New NuevaPeticionUsuario, "NuevaPeticionUsuario")
     End Sub

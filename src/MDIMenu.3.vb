@@ -12,11 +12,12 @@ Partial Public Class MDIMenu
     Dim menuboton As ContextMenuStrip
 
     ''' <summary>
-    ''' Opens INFORMACION inside the window. If VerFormAbierto reports it already open, it shows a
+    ''' Opens INFORMACION inside the window; the comments menus open it too, so the worker is chosen
+    ''' before ComentariosTrabajador opens. If VerFormAbierto reports it already open, it shows a
     ''' message and stops. Every open handler below follows the same steps; only screens with a
     ''' change flag ask about saving before closing.
     ''' </summary>
-    Private Sub BuscarTrabajadorEnSYDANIAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuscarTrabajadorEnSYDANIAToolStripMenuItem.Click, TrabajadoresToolStripMenuItem1.Click
+    Private Sub BuscarTrabajadorEnSYDANIAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BuscarTrabajadorEnSYDANIAToolStripMenuItem.Click, TrabajadoresToolStripMenuItem1.Click, GestiónComentríosToolStripMenuItem.Click, ControlComentríosToolStripMenuItem.Click
         Dim infor As New INFORMACION
         ' In every handler, the name checked here, the button Name and the form type name are
         ' identical; a new screen should keep them the same.
