@@ -20,7 +20,7 @@ Module Program
             End Select
         Next
         Directory.CreateDirectory(carpeta)
-        Dim smtp As New SmtpReceiver(puertoSmtp, Path.Combine(carpeta, "mail"), carpeta)
+        Dim smtp As New SmtpReceiver(puertoSmtp, Path.Combine(carpeta, "mail"))
         Dim http As New HttpStandIn(puertoHttp, Path.Combine(carpeta, "http"))
         smtp.Start()
         http.Start()

@@ -15,32 +15,52 @@ Public Class SmtpReceiver
     Private _parado As Boolean
 
     ''' <summary>
-    ''' The certificate for STARTTLS (localhost and 127.0.0.1) is made on the first start and kept in
-    ''' the data folder as smtp-cert.pfx, with smtp-cert.pem for a client to trust (Mono: cert-sync --user).
+    ''' The certificate for STARTTLS (localhost) is made on the first start on this machine and kept
+    ''' in the user's data folder (~/.local/share/BelteLio.Services/smtp-cert.pfx and .pem), whatever
+    ''' the data folder of the run, and each start puts it in the user's Mono trust store
+    ''' (cert-sync --user), so that the program's SmtpClient with EnableSsl accepts it.
     ''' </summary>
-    Public Sub New(puerto As Integer, carpeta As String, carpetaDatos As String)
+    Public Sub New(puerto As Integer, carpeta As String)
         _listener = New TcpListener(IPAddress.Loopback, puerto)
         _carpeta = carpeta
         Directory.CreateDirectory(carpeta)
-        _certificado = Certificado(Path.Combine(carpetaDatos, "smtp-cert"))
+        Dim ruta = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData, Environment.SpecialFolderOption.Create), "BelteLio.Services")
+        Directory.CreateDirectory(ruta)
+        _certificado = Certificado(Path.Combine(ruta, "smtp-cert"))
+        Try
+            Process.Start("cert-sync", {"--quiet", "--user", Path.Combine(ruta, "smtp-cert.pem")}).WaitForExit()
+        Catch ex As ComponentModel.Win32Exception
+            Console.WriteLine("SMTP: no cert-sync, so Mono does not trust " & Path.Combine(ruta, "smtp-cert.pem"))
+        End Try
     End Sub
 
     Private Shared Function Certificado(ruta As String) As X509Certificate2
-        If File.Exists(ruta & ".pfx") Then Return X509CertificateLoader.LoadPkcs12FromFile(ruta & ".pfx", Nothing)
-        Using clave = RSA.Create(2048)
-            Dim peticion As New CertificateRequest("CN=localhost", clave, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1)
-            Dim nombres As New SubjectAlternativeNameBuilder()
-            nombres.AddDnsName("localhost")
-            nombres.AddIpAddress(IPAddress.Loopback)
-            peticion.CertificateExtensions.Add(nombres.Build())
-            peticion.CertificateExtensions.Add(New X509BasicConstraintsExtension(True, False, 0, False))
-            Using cert = peticion.CreateSelfSigned(DateTimeOffset.Now.AddDays(-1), DateTimeOffset.Now.AddYears(5))
-                File.WriteAllBytes(ruta & ".pfx", cert.Export(X509ContentType.Pfx))
-                File.WriteAllText(ruta & ".pem", cert.ExportCertificatePem() & vbLf)
-                Return X509CertificateLoader.LoadPkcs12FromFile(ruta & ".pfx", Nothing)
+        If Not File.Exists(ruta & ".pfx") Then
+            Using clave = RSA.Create(2048)
+                Dim peticion As New CertificateRequest("CN=localhost", clave, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1)
+                Dim nombres As New SubjectAlternativeNameBuilder()
+                nombres.AddDnsName("localhost")
+                peticion.CertificateExtensions.Add(nombres.Build())
+                Using nuevo = peticion.CreateSelfSigned(DateTimeOffset.Now.AddDays(-1), DateTimeOffset.Now.AddYears(20))
+                    Guarda(ruta & ".pfx", nuevo.Export(X509ContentType.Pfx))
+                End Using
             End Using
-        End Using
+        End If
+        Dim hecho = X509CertificateLoader.LoadPkcs12FromFile(ruta & ".pfx", Nothing)
+        If Not File.Exists(ruta & ".pem") Then Guarda(ruta & ".pem", Encoding.ASCII.GetBytes(hecho.ExportCertificatePem() & vbLf))
+        Return hecho
     End Function
+
+    ''' <summary>Writes the file under another name and renames it, so that a stand-in started at the same time reads all of it or none; the first rename wins.</summary>
+    Private Shared Sub Guarda(ruta As String, bytes As Byte())
+        Dim temporal = ruta & "." & Environment.ProcessId
+        File.WriteAllBytes(temporal, bytes)
+        Try
+            File.Move(temporal, ruta)
+        Catch ex As IOException
+            File.Delete(temporal)
+        End Try
+    End Sub
 
     Public Sub Start()
         _listener.Start()

@@ -849,9 +849,8 @@ Public Class P4Tests
                        f.DataGridView1.CurrentCell = fila(f).Cells(columna)
                        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(columna, fila(f).Index)})
                    End Sub
-        Using f As New ConfirmarAlta, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+        Using f As New ConfirmarAlta, m As New Mensajes With {.Respuesta = DialogResult.Yes}, servicios As New Servicios
             f.Show()
-            f.CheckBox3.Checked = False
             f.ComboBox5.SelectedItem = "Madrid"
             f.TextBox11.Text = "94400"
             f.Button4.PerformClick()
@@ -863,6 +862,10 @@ Public Class P4Tests
             f.ComboBox1.SelectedItem = "Sala y cocina (10)"
             Pulsar(f.PictureBox3)
             Assert.Equal("S|10|CLI ALTA P4", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT ACEPTADA, DPTO, cliente FROM ACCESOHOTELES WHERE idacceso = '94400'").Rows(0).ItemArray))
+            ' Sent with EnableSsl: the mail arrives only when Mono trusts the mail server's certificate.
+            Dim correo = servicios.Recibidos("mail").Single()
+            Assert.Contains("To: ane@p4.example", correo)
+            Assert.Contains("Usuario: anep4", correo)
             f.CheckBox1.Checked = False
             f.Button4.PerformClick()
             clic(f, 0)

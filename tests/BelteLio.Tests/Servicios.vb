@@ -4,8 +4,9 @@ Imports System.Net.Sockets
 
 ''' <summary>
 ''' The mail and web stand-in of stubs/Services on free loopback ports, started as run.sh starts it
-''' with an empty data folder; the web services, the hotel system and the mail servers of
-''' My.Settings point at it, and its STARTTLS certificate is trusted, while a test class runs.
+''' with an empty data folder; the web services, the hotel system and the SMTP port of My.Settings
+''' point at it while a test class runs. The mail servers stay App.config's localhost, the name
+''' of the STARTTLS certificate that the stand-in puts in Mono's trust store.
 ''' </summary>
 Public Class Servicios
     Implements IDisposable
@@ -13,8 +14,7 @@ Public Class Servicios
     Public ReadOnly Carpeta As String
     Public ReadOnly PuertoHttp As Integer
     Private ReadOnly antes As New Dictionary(Of String, Object)
-    Private ReadOnly validacion As Security.RemoteCertificateValidationCallback = ServicePointManager.ServerCertificateValidationCallback
-    Private Shared ReadOnly Ajustes As String() = {"ApiTrainingPortal", "ApiCompany", "ApiEmpresa", "ApiTraining", "ServidorWeb", "OperaUrl", "MailFormacion", "MailEmpresa", "MailGrupo", "SmtpPort"}
+    Private Shared ReadOnly Ajustes As String() = {"ApiTrainingPortal", "ApiCompany", "ApiEmpresa", "ApiTraining", "ServidorWeb", "OperaUrl", "SmtpPort"}
 
     Public Sub New()
         Dim smtp = PuertoLibre()
@@ -35,9 +35,8 @@ Public Class Servicios
         Dim valores = BelteLio.My.MySettings.Default
         For Each a In Ajustes
             antes(a) = valores(a)
-            valores(a) = If(a = "SmtpPort", CObj(smtp), If(a.StartsWith("Mail"), "127.0.0.1", "http://127.0.0.1:" & PuertoHttp))
+            valores(a) = If(a = "SmtpPort", CObj(smtp), "http://127.0.0.1:" & PuertoHttp)
         Next
-        ServicePointManager.ServerCertificateValidationCallback = Function(o, c, ch, e) True
     End Sub
 
     Private Shared Function PuertoLibre() As Integer
@@ -58,7 +57,6 @@ Public Class Servicios
         For Each a In antes
             BelteLio.My.MySettings.Default(a.Key) = a.Value
         Next
-        ServicePointManager.ServerCertificateValidationCallback = validacion
         proceso.Kill()
         proceso.WaitForExit(5000)
     End Sub
