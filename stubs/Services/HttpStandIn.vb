@@ -1,4 +1,4 @@
-' Stand-in for the web services the program calls (Telegram's bot API, the course platform's Moodle scripts, the signature upload script, the SMS gateway, the hotel system's RoomStatus): answers each by its path with a reply built from the request, and keeps every request as a file.
+' Stand-in for the web services the program calls (Telegram's bot API, the course platform's Moodle scripts, the signature upload script, the SMS gateway, the hotel system's RoomStatus): answers each by its path with a reply built from the request (a page of load.php from the enrolments sent earlier), and keeps every request as a file.
 Imports System.IO
 Imports System.Net
 Imports System.Text
@@ -86,13 +86,15 @@ Public Class HttpStandIn
 
     Private Function Responde(peticion As HttpListenerRequest, cuerpo As String, ByRef tipo As String, ByRef estado As Integer) As String
         Dim ruta = peticion.Url.AbsolutePath
-        Dim datos = Campos(peticion, cuerpo)
+        Dim datos = Campos(peticion.QueryString, peticion.ContentType, cuerpo)
         If ruta.StartsWith("/bot", StringComparison.OrdinalIgnoreCase) AndAlso ruta.IndexOf("/"c, 1) > 0 Then
             Return Telegram(ruta.Substring(ruta.IndexOf("/"c, 1) + 1), datos)
         End If
         Select Case ruta.ToLowerInvariant()
-            Case "/moodle/consulta.php", "/moodle/load.php", "/moodle/enrol.php"
+            Case "/moodle/consulta.php", "/moodle/enrol.php"
                 Return Moodle(datos)
+            Case "/moodle/load.php"
+                Return Pagina(datos)
             Case "/trabajador/uploadfirmawhatsapp_empresa.php"
                 tipo = "text/plain"
                 Return "OK " & Valor(datos, "Estado")
@@ -107,12 +109,12 @@ Public Class HttpStandIn
     End Function
 
     ''' <summary>The query string and the body (JSON object, form fields or a multipart form's text parts) as one set of fields.</summary>
-    Private Shared Function Campos(peticion As HttpListenerRequest, cuerpo As String) As Dictionary(Of String, JsonNode)
+    Private Shared Function Campos(consulta As Specialized.NameValueCollection, tipoContenido As String, cuerpo As String) As Dictionary(Of String, JsonNode)
         Dim resultado As New Dictionary(Of String, JsonNode)(StringComparer.OrdinalIgnoreCase)
-        For Each clave As String In peticion.QueryString.AllKeys
-            If clave IsNot Nothing Then resultado(clave.Trim()) = JsonValue.Create(If(peticion.QueryString(clave), "").Trim())
+        For Each clave As String In consulta.AllKeys
+            If clave IsNot Nothing Then resultado(clave.Trim()) = JsonValue.Create(If(consulta(clave), "").Trim())
         Next
-        Dim tipo = If(peticion.ContentType, "").ToLowerInvariant()
+        Dim tipo = If(tipoContenido, "").ToLowerInvariant()
         If cuerpo.TrimStart().StartsWith("{") Then
             Try
                 For Each par In JsonNode.Parse(cuerpo).AsObject()
@@ -171,36 +173,97 @@ Public Class HttpStandIn
     End Function
 
     ''' <summary>
-    ''' The course platform's consulta.php, load.php and enrol.php: a JSON array with one record
-    ''' (the fields of BuscarCurso and EnrolClass) for each worker sent (NIF or Usuario), each
-    ''' answered as done (errorno 1) with today's date and nothing started (ESTADO and PORCENTAJE 0).
+    ''' The course platform's consulta.php and enrol.php: a JSON array with one record (the fields of
+    ''' BuscarCurso and EnrolClass) for each worker sent (NIF or Usuario), each answered as done
+    ''' (errorno 1) with today's date and nothing started (ESTADO and PORCENTAJE 0); PAGINAS counts
+    ''' the pages of load.php for the courses sent.
     ''' </summary>
-    Private Shared Function Moodle(datos As Dictionary(Of String, JsonNode)) As String
+    Private Function Moodle(datos As Dictionary(Of String, JsonNode)) As String
         Dim nifs = Lista(datos, "NIF", "Usuario", "Nif", "DNI")
         Dim cursos = Lista(datos, "IDCurso", "IDCURSO", "Curso")
         Dim empresas = Lista(datos, "Empresa")
         Dim candidatos = Lista(datos, "Candidato")
         Dim pagina = Valor(datos, "Pagina")
         If nifs.Count = 0 Then nifs.Add("")
-        Dim hoy = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")
+        Dim paginas = CuentaPaginas(Matriculados().Where(Function(i) cursos.Any(Function(c) c.Trim() = Campo(i, "IDCURSO"))).Count())
         Dim filas As New JsonArray
         For i = 0 To nifs.Count - 1
-            filas.Add(New JsonObject From {
-                {"errorno", "1"},
-                {"error_mensaje", ""},
-                {"ESTADO", "0"},
-                {"NIF", nifs(i).Trim()},
-                {"IDCURSO", Elemento(cursos, i)},
-                {"FECHA", hoy},
-                {"PORCENTAJE", "0"},
-                {"PAGINAS", "1"},
-                {"EMPRESA", Elemento(empresas, i)},
-                {"CANDIDATO", Elemento(candidatos, i)},
-                {"FECHAENVIO", hoy},
-                {"PAGINA", If(pagina = "", "1", pagina)}
-            })
+            filas.Add(Ficha(nifs(i).Trim(), Elemento(cursos, i), Elemento(empresas, i), Elemento(candidatos, i), DateTime.Now, paginas, If(pagina = "", "1", pagina)))
         Next
         Return filas.ToJsonString(Json)
+    End Function
+
+    Private Shared Function Ficha(nif As String, curso As String, empresa As String, candidato As String, fecha As Date, paginas As String, pagina As String) As JsonObject
+        Dim dia = fecha.ToString("yyyy-MM-dd HH:mm:ss")
+        Return New JsonObject From {
+            {"errorno", "1"},
+            {"error_mensaje", ""},
+            {"ESTADO", "0"},
+            {"NIF", nif},
+            {"IDCURSO", curso},
+            {"FECHA", dia},
+            {"PORCENTAJE", "0"},
+            {"PAGINAS", paginas},
+            {"EMPRESA", empresa},
+            {"CANDIDATO", candidato},
+            {"FECHAENVIO", dia},
+            {"PAGINA", pagina}
+        }
+    End Function
+
+    Private Const PorPagina = 50
+
+    Private Shared Function CuentaPaginas(inscritos As Integer) As String
+        Return Math.Max(1, (inscritos + PorPagina - 1) \ PorPagina).ToString()
+    End Function
+
+    Private Shared Function Campo(registro As JsonObject, clave As String) As String
+        Return registro(clave).ToString()
+    End Function
+
+    ''' <summary>
+    ''' The course platform's load.php, a page of enrolled workers: a first record with the number of
+    ''' pages (PAGINAS) and the page (PAGINA), which the program passes over, then PorPagina records
+    ''' of the workers enrolled in the courses sent (IDCurso, several apart by commas) of the company
+    ''' sent (Empresa), or in any course when a worker (NIF) is sent instead.
+    ''' </summary>
+    Private Function Pagina(datos As Dictionary(Of String, JsonNode)) As String
+        Dim cursos = Valor(datos, "IDCurso").Split(","c).Select(Function(c) c.Trim()).Where(Function(c) c <> "").ToList()
+        Dim empresa = Valor(datos, "Empresa").Trim()
+        Dim nif = Valor(datos, "NIF").Trim()
+        Dim inscritos = Matriculados().Where(Function(i) (cursos.Count = 0 OrElse cursos.Contains(Campo(i, "IDCURSO"))) AndAlso
+                                              (empresa = "" OrElse Campo(i, "EMPRESA") = empresa) AndAlso (nif = "" OrElse Campo(i, "NIF") = nif)).ToList()
+        Dim numero = Math.Max(1, CInt(Val(Valor(datos, "Pagina"))))
+        Dim paginas = CuentaPaginas(inscritos.Count)
+        Dim filas As New JsonArray From {New JsonObject From {{"errorno", "1"}, {"error_mensaje", ""}, {"PAGINAS", paginas}, {"PAGINA", numero.ToString()}}}
+        For Each registro In inscritos.Skip((numero - 1) * PorPagina).Take(PorPagina)
+            registro("PAGINAS") = paginas
+            registro("PAGINA") = numero.ToString()
+            filas.Add(registro)
+        Next
+        Return filas.ToJsonString(Json)
+    End Function
+
+    ''' <summary>
+    ''' The workers enrolled on the platform, from the enrol.php calls kept in the request files, in
+    ''' the order they came: each enrols its worker (Usuario) in its course (Curso) on that day, or
+    ''' with Tipo D drops him from it.
+    ''' </summary>
+    Private Function Matriculados() As List(Of JsonObject)
+        Dim lista As New List(Of JsonObject)
+        For Each fichero In Directory.GetFiles(_carpeta, "*-Moodle_enrol.php.txt").OrderBy(Function(f) f)
+            Dim texto = File.ReadAllText(fichero)
+            Dim fin = texto.IndexOf(vbLf & vbLf)
+            Dim lineas = texto.Substring(0, fin).Split(vbLf(0))
+            Dim url = lineas(0).Substring(lineas(0).IndexOf(" "c) + 1)
+            Dim tipo = lineas.FirstOrDefault(Function(l) l.StartsWith("Content-Type: ", StringComparison.OrdinalIgnoreCase))?.Substring(14)
+            Dim datos = Campos(HttpUtility.ParseQueryString(If(url.Contains("?"c), url.Substring(url.IndexOf("?"c)), "")), tipo, texto.Substring(fin + 2))
+            Dim nif = Valor(datos, "Usuario").Trim()
+            Dim curso = Valor(datos, "Curso").Trim()
+            lista.RemoveAll(Function(i) Campo(i, "NIF") = nif AndAlso Campo(i, "IDCURSO") = curso)
+            If Valor(datos, "Tipo").Trim() <> "D" Then lista.Add(Ficha(nif, curso, Valor(datos, "Empresa").Trim(), Valor(datos, "Candidato").Trim(), File.GetLastWriteTime(fichero), "1", "1"))
+        Next
+        Return lista
     End Function
 
     Private Shared Function Elemento(lista As List(Of String), i As Integer) As String

@@ -314,9 +314,15 @@ Public Class P5Tests
 
     <Fact>
     Public Sub ControlCursosPRLMuestraElEstadoQueDaLaPlataformaDeCadaInscrito()
-        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7901, '79010', 'Soto P5, Luis', '79010000L')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7901, '79010', 'Soto P5, Luis', '79010000L'), ('1', '1', 7902, '79020', 'Vera P5, Ana', '79020000M')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSCURSOSSHERCO (TCPIDCURSO, TCPNOMBRE, TCPENUSO, TCPCADUCIDAD) VALUES ('7901', 'PRL hosteleria P5', 0, 365)")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO) VALUES ('79010', @hoy, 'PRL hosteleria P5', '7901', '1', 'N', '1')", "@hoy", CStr(Date.Now))
+        ' Both enrolled on the platform as AsignarCursos enrols them.
+        Using a As New AsignarCursos
+            For Each nif In {"79010000L", "79020000M"}
+                a.Mandacurso2(nif, "", "", "", "", "", "7901", "1", "", "I", "1").Wait()
+            Next
+        End Using
         Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
         f.ComboBox4empcu.Text = "ETT"
         f.ComboBoxcentcu.Text = "Madrid"
@@ -333,6 +339,13 @@ Public Class P5Tests
         Assert.Equal({"79010", "Soto P5, Luis", "PRL hosteleria P5", "Sin iniciar"}, {"trcodigo", "trnombrecompleto", "TCPNOMBRE", "CodEstado"}.Select(Function(c) Convert.ToString(fila.Cells(c).Value)).ToArray())
         Dim consulta = servicios.Recibidos("Moodle_consulta.php").Single(Function(t) t.Contains("79010000L"))
         Assert.Contains("7901", consulta)
+        ' A page of the course lists every worker enrolled in it, not only the one searched.
+        Using m As New Mensajes
+            f.Button6.PerformClick()
+            Esperar(Function() Not f.ProgressBar1.Visible OrElse m.Textos.Count > 0)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal({"Soto P5, Luis", "Vera P5, Ana"}, f.DataGridViewCONTCUR.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("trnombrecompleto").Value)).ToArray())
     End Sub
 
     <Fact>
