@@ -49,7 +49,7 @@ Public Class Tx
             Dim c = CType(n, BooleanComparisonExpression)
             Return TypeOf c.FirstExpression Is VariableReference OrElse TypeOf c.SecondExpression Is VariableReference OrElse
                 (TypeOf c.FirstExpression Is StringLiteral Xor TypeOf c.SecondExpression Is StringLiteral) OrElse
-                TypeOf c.FirstExpression Is FunctionCall OrElse TypeOf c.SecondExpression Is FunctionCall
+                TypeOf c.FirstExpression Is FunctionCall OrElse TypeOf c.SecondExpression Is FunctionCall OrElse Operador(c) <> Operador(c, True)
         End If
         Return TypeOf n Is NamedTableReference OrElse TypeOf n Is ColumnReferenceExpression OrElse TypeOf n Is FunctionCall OrElse
             TypeOf n Is LeftFunctionCall OrElse TypeOf n Is RightFunctionCall OrElse TypeOf n Is ConvertCall OrElse TypeOf n Is CastCall OrElse
@@ -57,6 +57,13 @@ Public Class Tx
             TypeOf n Is QuerySpecification OrElse TypeOf n Is BinaryQueryExpression OrElse TypeOf n Is SelectScalarExpression OrElse
             TypeOf n Is PivotedTableReference OrElse TypeOf n Is QualifiedJoin OrElse TypeOf n Is InlineDerivedTable OrElse
             (TypeOf n Is QueryDerivedTable AndAlso CType(n, QueryDerivedTable).Columns.Count > 0) OrElse TypeOf n Is BulkOpenRowset OrElse TypeOf n Is GlobalVariableExpression
+    End Function
+
+    ''' The comparison's operator as written, or, joined, without the blanks SQL Server allows inside it (FECHAINICIO < = @hasta).
+    Shared Function Operador(c As BooleanComparisonExpression, Optional unido As Boolean = False) As String
+        Dim t = c.ScriptTokenStream
+        Dim a = c.FirstExpression.LastTokenIndex + 1, b = c.SecondExpression.FirstTokenIndex - 1
+        Return String.Concat(Enumerable.Range(a, b - a + 1).Select(Function(i) t(i)).Where(Function(x) Not unido OrElse Not {TSqlTokenType.WhiteSpace, TSqlTokenType.SingleLineComment, TSqlTokenType.MultilineComment}.Contains(x.TokenType)).Select(Function(x) x.Text)).Trim()
     End Function
 
     Public Shared Function Q(name As String) As String
@@ -575,7 +582,7 @@ Public Class Tx
         Dim numero = Function(e As ScalarExpression) Not TypeOf e Is ColumnReferenceExpression AndAlso Not texto(e) AndAlso IsNumType(BaseType(If(TypeOf_(e), "")))
         If texto(c.SecondExpression) AndAlso numero(c.FirstExpression) Then b = "CAST(" & b & " AS NUMERIC)"
         If texto(c.FirstExpression) AndAlso numero(c.SecondExpression) Then a = "CAST(" & a & " AS NUMERIC)"
-        Return a & " " & EmitRange(c.FirstExpression.LastTokenIndex + 1, c.SecondExpression.FirstTokenIndex - 1) & " " & b
+        Return a & " " & Operador(c, True) & " " & b
     End Function
 
     Public Function TypeOf_(e As ScalarExpression) As String

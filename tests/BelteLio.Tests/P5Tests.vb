@@ -504,4 +504,20 @@ Public Class P5Tests
             Select(Function(r) $"{r.Cells("trnombrecompleto").Value} {CDec(r.Cells("Pagado").Value):0} {CDec(r.Cells("resto").Value):0}").ToArray()
         Assert.Equal({"Gil P5, Ada 30 70", "Paz P5, Leo 0 100"}, filas)
     End Sub
+
+    <Fact>
+    Public Sub EstudiantesDispListaLosAlumnosSinPresenciaHastaElUltimoDiaIncluido()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trfijodiscontinuo) VALUES ('1', '1', 7861, '78610', 'Luz P5, Ana', 'S'), ('1', '1', 7862, '78620', 'Rey P5, Eva', 'S'); INSERT INTO contra (cttrabajador, ctempresa, ctcentro) VALUES (7861, 1, 1), (7862, 1, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (7861, 'Pisos P5'); INSERT INTO CURSOS (CUID, CUIDTIPOCURSO, CUNOMBRECURSO) VALUES (7861, 7861, 'Camareras P5'); INSERT INTO DETALLECURSOS (DCID, DCIDCURSO, DCCODTRA, DCEMPRESA) VALUES (7861, '7861', '78610', 1), (7862, '7861', '78620', 1)")
+        ' Eva works on the last day of the range, which "FECHAINICIO < = @hasta" takes in.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, TIPOCONTRATO) VALUES (7861, 7862, '1', '1', '2031-10-10', 'DIARIO DE CONTRATO')")
+        Dim f = Abrir(Of EstudiantesDisp)("AlumnosDeCursosToolStripMenuItem")
+        f.DateTimePicker1ncul.Value = New Date(2031, 10, 1) : f.DateTimeHastaAlumn.Value = New Date(2031, 10, 10)
+        f.ComboBox2ncul.SelectedValue = 7861
+        Using m As New Mensajes
+            Pulsar(f.PictureBox1ncul)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal({"Luz P5, Ana"}, f.DataGridView2ncul.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("trnombrecompleto").Value)).ToArray())
+    End Sub
 End Class
