@@ -463,6 +463,8 @@ Public Class Tx
             If IsDateType(ta) AndAlso IsDateType(tb) Then Return "(julianday(" & x & ") - julianday(" & y & "))"
             Return "(" & x & " - " & y & ")"
         End If
+        ' datetime + datetime adds the second as days since 1900-01-01 (its julianday 2415020.5), as SQL Server does.
+        If IsDateType(ta) AndAlso IsDateType(tb) Then Return "ts_dateplus(" & x & ", julianday(" & y & ") - 2415020.5)"
         If IsDateType(ta) AndAlso Not IsDateType(tb) Then Return "ts_dateplus(" & x & ", " & y & ")"
         If IsDateType(tb) AndAlso Not IsDateType(ta) Then Return "ts_dateplus(" & y & ", " & x & ")"
         If IsNumType(ta) AndAlso IsNumType(tb) Then Return "(" & x & " + " & y & ")"

@@ -990,4 +990,44 @@ Public Class P3Tests
         Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9399 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
         Assert.Equal(Enumerable.Range(1, 5).Select(Function(d) New Date(2025, 6, d)).ToArray(), dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DatosContratoGuardaUnDiaJuntoAOtroDelMismoDiaPeroNoUnoQueSeSolapa()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9305, 'CAMARERO SOLAPA P3'); INSERT INTO servlineas (sliempresa, slicentro, slicliente, slilinea, slifechaini) VALUES ('1', '1', '9305', 1, '2026-01-01')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, CONTRATO) VALUES " &
+                         "(93050, '9305', 93050, 'EVENTUAL', 9305, 'HOTEL SOLAPA P3', '1', 9305, 'CAMARERO SOLAPA P3', 'IVAN SOLAPA P3', 9305, '1', '1', '2026-12-01', '2026-12-31', '08:00', '16:00', 8, 5), " &
+                         "(93051, '9305', 93050, 'DIARIO DE CONTRATO', 9305, 'HOTEL SOLAPA P3', '1', 9305, 'CAMARERO SOLAPA P3', 'IVAN SOLAPA P3', 9305, '1', '1', '2026-12-20', '2026-12-20', '08:00', '12:00', 4, 5)")
+        ' What VerPeticionesETT and the contract form's other buttons leave set.
+        AsignacionVariables.Resfechaini = "01/12/2026" : AsignacionVariables.Resfechafin = "31/12/2026" : AsignacionVariables.HorasDia = 8
+        AsignacionVariables.NEXODC = "9305" : AsignacionVariables.ResTrabajadorTTIDC = "9305" : AsignacionVariables.ResTrabajadorDC = "IVAN SOLAPA P3"
+        AsignacionVariables.valorEmpresaDC = "1" : AsignacionVariables.valorCentroDC = "1" : AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.CATDC = "9305" : AsignacionVariables.CliDC = "9305" : AsignacionVariables.Cli2DC = "1"
+        Dim acceso = AsignacionVariables.VarAcceso, refusals = 0
+        AsignacionVariables.VarAcceso = "5"
+        ' An overlap shows NONONORES (a modal form) and saves nothing.
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick, Sub()
+                                   For Each x In Application.OpenForms.OfType(Of NONONORES)().ToList()
+                                       refusals += 1 : x.Close()
+                                   Next
+                               End Sub
+        reloj.Start()
+        Try
+            For Each turno In {"12:00-16:00", "10:00-14:00"}
+                Using f As New DatosContrato, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+                    f.Show()
+                    f.DateTimePicker1DC.Value = New Date(2026, 12, 20)
+                    f.MaskedTextBox1DC.Text = turno.Substring(0, 5) : f.MaskedTextBox2DC.Text = turno.Substring(6) : f.TextBox2DC.Text = "4"
+                    Clic(f.PictureBox3DC)
+                    Assert.DoesNotContain("Error al verificar solapamientos", m.Textos)
+                End Using
+            Next
+        Finally
+            reloj.Stop()
+            AsignacionVariables.VarAcceso = acceso
+        End Try
+        Assert.Equal(1, refusals)
+        Dim turnos = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA FROM RESTAURACION WHERE NEXO = '9305' AND fechainicio = @d ORDER BY HORAENTRADA", "@d", New Date(2026, 12, 20))
+        Assert.Equal({"08:00", "12:00"}, turnos.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
 End Class
