@@ -146,9 +146,12 @@ Public Module TsFunc
         If TypeOf v Is Byte() Then Return 0L
         Dim s = CStr(v).Trim()
         Dim l As Long, d As Double
+        ' decimal and numeric read only a sign, digits and a point, and not an empty text; int, float and money read '' as 0.
+        Dim dec = target = "decimal" OrElse target = "numeric"
         If Long.TryParse(s, NumberStyles.AllowLeadingSign, Inv, l) Then Return l
-        If Double.TryParse(s, NumberStyles.Float, Inv, d) Then Return d
-        If s = "" AndAlso target <> "decimal" Then Return 0L
+        If Double.TryParse(s, If(dec, NumberStyles.AllowLeadingSign Or NumberStyles.AllowDecimalPoint, NumberStyles.Float), Inv, d) Then Return d
+        If dec Then Throw New ConvertError("Error converting data type nvarchar to numeric.", 8114)
+        If s = "" Then Return 0L
         Throw New ConvertError($"Conversion failed when converting the varchar value '{s}' to data type {target}.")
     End Function
 
@@ -447,6 +450,8 @@ Public Module TsFunc
         f1("ts_normdate", Function(v) If(n(v), v, CObj(DateText(ToDate(v, ses)))))
         f1("ts_normtime", Function(v) If(n(v), v, ConvertTo("time", v, Nothing, Nothing, ses)))
         f1("ts_normbit", Function(v) If(n(v), v, ConvertTo("bit", v, Nothing, Nothing, ses)))
+        ' Text written into a decimal column becomes its number, or the INSERT/UPDATE fails as on SQL Server.
+        f1("ts_normdec", Function(v) If(TypeOf v Is String, ToNum(v, "decimal"), v))
         c.CreateFunction(Of Object, Object, Object, Object, Object)("ts_convert", Function(t, v, s, src) ConvertTo(CStr(t), v, s, If(n(src), Nothing, CStr(src)), ses), False)
         c.CreateFunction(Of Object, Object, Object, Object, Object)("ts_tryconvert",
             Function(t, v, s, src)

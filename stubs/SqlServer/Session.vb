@@ -422,6 +422,7 @@ Public Class Session
         g = Regex.Match(msg, "^NOT NULL constraint failed: ([^.]+)\.(\w+)")
         If g.Success Then Return New SqlError(515, $"Cannot insert the value NULL into column '{g.Groups(2).Value}', table '{g.Groups(1).Value}'; column does not allow nulls. INSERT fails.")
         If msg.StartsWith("Conversion failed") Then Return New SqlError(If(msg.Contains("date"), 241, 245), msg)
+        If msg.StartsWith("Error converting data type") Then Return New SqlError(8114, msg)
         If msg.StartsWith("Divide by zero") Then Return New SqlError(8134, msg)
         If msg.Contains("syntax error") Then Return New SqlError(102, "Incorrect syntax: " & msg, 15)
         Return New SqlError(50000, msg)
@@ -725,7 +726,7 @@ Public Class Session
     End Function
 
     ''' CREATE TABLE: T-SQL types kept as declared types; IDENTITY as an AUTOINCREMENT key; text and
-    ''' dates with the TSQL collation; triggers keep dates, times and bits in their stored form.
+    ''' dates with the TSQL collation; triggers keep dates, times, bits and decimals in their stored form.
     Sub CreateTable(s As CreateTableStatement, tx As Tx)
         Dim name = tx.TableName(s.SchemaObjectName)
         Dim cat = tx.CatalogOf(s.SchemaObjectName)
@@ -751,7 +752,7 @@ Public Class Session
         For Each cd In def.ColumnDefinitions
             If cd.DataType Is Nothing Then Continue For
             Dim b = BaseType(tx.TypeText(cd.DataType))
-            Dim fn = If(IsDateType(b), "ts_normdate", If(b = "time", "ts_normtime", If(b = "bit", "ts_normbit", Nothing)))
+            Dim fn = If(IsDateType(b), "ts_normdate", If(b = "time", "ts_normtime", If(b = "bit", "ts_normbit", If(b = "decimal" OrElse b = "numeric", "ts_normdec", Nothing))))
             If fn Is Nothing Then Continue For
             Dim c = Tx.Q(cd.ColumnIdentifier.Value)
             For Each ev In {"INSERT", "UPDATE OF " & c}

@@ -709,4 +709,15 @@ Public Class P6Tests
             Assert.Equal(Today.ToString("dd-MM-yyyy"), g.Rows(Fila(g, "NOTA", "P6 mia")).Cells("FECHANOTA").Value)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PrendasSinPrecioNoGuardaLaPrenda()
+        Using f As New PRENDAS
+            f.Show()
+            f.TextBox1.Text = "gorra p6"
+            ' The empty price mask sends "   .", which SQL Server refuses for the decimal PRECIO.
+            Assert.Equal(8114, Assert.Throws(Of Data.SqlClient.SqlException)(Sub() f.Button2.PerformClick()).Number)
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT IDPRENDA FROM PRENDAS WHERE PRENDA = 'GORRA P6'").Rows.Count)
+    End Sub
 End Class
