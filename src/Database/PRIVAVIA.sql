@@ -813,7 +813,7 @@ CREATE TABLE [dbo].[FIRMAS] (
     [idfirma] nvarchar(255) NULL,
     [IDPEDIDO] nvarchar(255) NULL,
     [PROCEDENCIA] nvarchar(255) NULL,
-    [tipo] nvarchar(255) NULL,
+    [tipo] char(10) NULL,
     [USUARIO] nvarchar(255) NULL
 )
 GO

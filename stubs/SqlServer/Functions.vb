@@ -452,6 +452,7 @@ Public Module TsFunc
         f1("ts_normbit", Function(v) If(n(v), v, ConvertTo("bit", v, Nothing, Nothing, ses)))
         ' Text written into a decimal column becomes its number, or the INSERT/UPDATE fails as on SQL Server.
         f1("ts_normdec", Function(v) If(TypeOf v Is String, ToNum(v, "decimal"), v))
+        f2("ts_padchar", Function(v, k) If(TypeOf v Is String, CObj(CStr(v).PadRight(CInt(k))), v))
         c.CreateFunction(Of Object, Object, Object, Object, Object)("ts_convert", Function(t, v, s, src) ConvertTo(CStr(t), v, s, If(n(src), Nothing, CStr(src)), ses), False)
         c.CreateFunction(Of Object, Object, Object, Object, Object)("ts_tryconvert",
             Function(t, v, s, src)

@@ -726,7 +726,7 @@ Public Class Session
     End Function
 
     ''' CREATE TABLE: T-SQL types kept as declared types; IDENTITY as an AUTOINCREMENT key; text and
-    ''' dates with the TSQL collation; triggers keep dates, times, bits and decimals in their stored form.
+    ''' dates with the TSQL collation; triggers keep dates, times, bits, decimals and char(n) in their stored form.
     Sub CreateTable(s As CreateTableStatement, tx As Tx)
         Dim name = tx.TableName(s.SchemaObjectName)
         Dim cat = tx.CatalogOf(s.SchemaObjectName)
@@ -751,14 +751,17 @@ Public Class Session
         End If
         For Each cd In def.ColumnDefinitions
             If cd.DataType Is Nothing Then Continue For
-            Dim b = BaseType(tx.TypeText(cd.DataType))
+            Dim t = tx.TypeText(cd.DataType), b = BaseType(t)
             Dim fn = If(IsDateType(b), "ts_normdate", If(b = "time", "ts_normtime", If(b = "bit", "ts_normbit", If(b = "decimal" OrElse b = "numeric", "ts_normdec", Nothing))))
+            ' char(n) and nchar(n) keep their values padded with blanks to n.
+            Dim arg = ""
+            If b = "char" OrElse b = "nchar" Then fn = "ts_padchar" : arg = ", " & If(TypeArgs(t), {1})(0)
             If fn Is Nothing Then Continue For
             Dim c = Tx.Q(cd.ColumnIdentifier.Value)
             For Each ev In {"INSERT", "UPDATE OF " & c}
                 Dim trg = Tx.Q("__norm_" & tbl & "_" & cd.ColumnIdentifier.Value & "_" & ev.Substring(0, 1))
                 Raw($"CREATE {If(cat = "temp", "TEMP TRIGGER " & trg, "TRIGGER " & Tx.Q(cat) & "." & trg)} AFTER {ev} ON {Tx.Q(tbl)} FOR EACH ROW " &
-                    $"WHEN NEW.{c} IS NOT NULL AND NEW.{c} IS NOT ({fn}(NEW.{c}) COLLATE BINARY) BEGIN UPDATE {Tx.Q(tbl)} SET {c} = {fn}({c}) WHERE rowid = NEW.rowid; END")
+                    $"WHEN NEW.{c} IS NOT NULL AND NEW.{c} IS NOT ({fn}(NEW.{c}{arg}) COLLATE BINARY) BEGIN UPDATE {Tx.Q(tbl)} SET {c} = {fn}({c}{arg}) WHERE rowid = NEW.rowid; END")
             Next
         Next
     End Sub

@@ -305,6 +305,8 @@ Public Class P2Tests
     Public Sub ControlRatiosListaLasHorasYGuardaLaObservacion()
         Sembrar99()
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM MODIFPETICIONES) INSERT INTO MODIFPETICIONES (IDMODIFICACION) VALUES (1)")
+        ' The signatures of 7302: TIPO is char(10), which the worked time matches padded (LIKE 'Entrada   ').
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (IDPEDIDO, tipo, HORAREAL) VALUES ('7302', 'Entrada', '2030-06-02 08:00'), ('7302', 'Salida', '2030-06-02 15:30')")
         Dim f = Abrir(Of ControlRatios)("ControlRatiosToolStripMenuItem")
         Using m As New Mensajes
             f.ComboBoxcentrat.SelectedValue = "73"
@@ -319,6 +321,7 @@ Public Class P2Tests
             Assert.Empty(m.Textos)
             Dim filas = f.DataGridViewratios.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).ToList()
             Assert.Equal({"7302", "7305"}, filas.Select(Function(x) CStr(x.Cells("id").Value)).ToArray())
+            Assert.Equal({"07:30", "-00:30"}, {CStr(filas(0).Cells("Tiempo").Value), CStr(filas(0).Cells("DifTiempo").Value)})
             f.DataGridViewratios.CurrentCell = filas(0).Cells("id")
             Using d As New AlAbrir(Of DetalleRatio)(
                     Sub(r)
