@@ -464,7 +464,7 @@ CREATE TABLE [dbo].[CURSOS] (
     [CUHORAENTRADA] nvarchar(255) NULL,
     [CUHORASALIDA] nvarchar(255) NULL,
     [CUHORASCURSO] nvarchar(255) NULL,
-    [CUHORASDIA] decimal(18,4) NULL,
+    [CUHORASDIA] nvarchar(255) NULL,
     [CUID] int NULL,
     [CUIDPROF] nvarchar(255) NULL,
     [CUIDPROMO] nvarchar(255) NULL,
@@ -813,7 +813,7 @@ CREATE TABLE [dbo].[FIRMAS] (
     [idfirma] nvarchar(255) NULL,
     [IDPEDIDO] nvarchar(255) NULL,
     [PROCEDENCIA] nvarchar(255) NULL,
-    [tipo] nvarchar(255) NULL,
+    [tipo] char(10) NULL,
     [USUARIO] nvarchar(255) NULL
 )
 GO

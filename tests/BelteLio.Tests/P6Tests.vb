@@ -760,4 +760,15 @@ Public Class P6Tests
         Assert.Equal({"600000002", "4002"}, Entorno.Ejecutar("PRIVAVIA", "SELECT TelefonoEmp, TelefonoEmpCorto FROM EMPLEADO WHERE Id = 6242").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
         Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM EMPLEADO WHERE TelefonoEmp = '600000001'").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub PrendasSinPrecioNoGuardaLaPrenda()
+        Using f As New PRENDAS
+            f.Show()
+            f.TextBox1.Text = "gorra p6"
+            ' The empty price mask sends "   .", which SQL Server refuses for the decimal PRECIO.
+            Assert.Equal(8114, Assert.Throws(Of Data.SqlClient.SqlException)(Sub() f.Button2.PerformClick()).Number)
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT IDPRENDA FROM PRENDAS WHERE PRENDA = 'GORRA P6'").Rows.Count)
+    End Sub
 End Class
