@@ -1177,7 +1177,7 @@ Public Class NuevaPeticionUsuario
                 AgregarParametro(ProbaPrivavia, "@letracontrato", LETRA)
                 AgregarParametro(ProbaPrivavia, "@formapedido", AsignacionVariables.FORMAPEDIDO)
                 AgregarParametro(ProbaPrivavia, "@dni", AsignacionVariables.DNI)
-                AgregarParametro(ProbaPrivavia, "@horascontrato2", AsignacionVariables.COntratoReal)
+                ProbaPrivavia.Parameters.AddWithValue("@horascontrato2", AsignacionVariables.COntratoReal)
                 AgregarParametro(ProbaPrivavia, "@iddpto", AsignacionVariables.IDDPTO)
                 Dim AdpProbaPrivavia As New SqlClient.SqlDataAdapter(ProbaPrivavia)
 
@@ -1378,7 +1378,7 @@ Public Class NuevaPeticionUsuario
                 AgregarParametro(ProbaPrivavia, "@letracontrato", LETRA)
                 AgregarParametro(ProbaPrivavia, "@formapedido", AsignacionVariables.FORMAPEDIDO)
                 AgregarParametro(ProbaPrivavia, "@dni", AsignacionVariables.DNI)
-                AgregarParametro(ProbaPrivavia, "@horascontrato2", AsignacionVariables.COntratoReal)
+                ProbaPrivavia.Parameters.AddWithValue("@horascontrato2", AsignacionVariables.COntratoReal)
                 AgregarParametro(ProbaPrivavia, "@iddpto", AsignacionVariables.IDDPTO)
                 Dim AdpProbaPrivavia As New SqlClient.SqlDataAdapter(ProbaPrivavia)
                 Dim dt As New DataTable
@@ -1460,8 +1460,8 @@ tabla:
     ''' <summary>
     ''' Sends every value as text. Concatenating with an empty string turns Nothing into an empty
     ''' string and formats numbers and dates with the current culture. SQL Server converts the text
-    ''' to the column type, so dates travel as dd/MM/yyyy text and decimals as 8,5 under a comma
-    ''' culture.
+    ''' to the column type, so dates travel as dd/MM/yyyy text; a decimal such as 8,5 would be
+    ''' refused, so the hours go as numbers.
     ''' </summary>
     Private Shared Sub AgregarParametro(comando As SqlClient.SqlCommand, nombre As String, valor As Object)
         Dim texto As String = "" & valor

@@ -868,9 +868,9 @@ Public Class P1Tests
     End Sub
 
     ''' <summary>Fills NuevaPeticionUsuario's dates, hours and contract type and picks the worker from the list its search fills, as the user does.</summary>
-    Private Shared Sub Rellenar(f As NuevaPeticionUsuario, desde As Date, hasta As Date, tipo As String, busca As String, trabajador As Integer)
+    Private Shared Sub Rellenar(f As NuevaPeticionUsuario, desde As Date, hasta As Date, tipo As String, busca As String, trabajador As Integer, Optional salida As String = "1500")
         f.DateTimePicker1.Value = desde : f.DateTimePicker2.Value = hasta
-        f.MaskedTextBox1.Text = "0900" : f.MaskedTextBox2.Text = "1500"
+        f.MaskedTextBox1.Text = "0900" : f.MaskedTextBox2.Text = salida
         f.ComboBox1.SelectedItem = tipo
         f.TextBox7.Text = busca
         f.ListBox5.SelectedValue = trabajador
@@ -888,12 +888,12 @@ Public Class P1Tests
                 Dim f = m20.PanelContenedor.Controls.OfType(Of NuevaPeticionUsuario)().Single()
                 Assert.Equal({"USUARIO P1", "COMEDOR P1", "AYUDANTE P1"}, {f.LabelCliente.Text, f.LabelSubcliente.Text, f.ComboBox2.Text})
                 f.TextBox6.Text = "boda"
-                Rellenar(f, New Date(2031, 12, 15), New Date(2031, 12, 21), "SEMANAL", "OLMO", 9653)
+                Rellenar(f, New Date(2031, 12, 15), New Date(2031, 12, 21), "SEMANAL", "OLMO", 9653, "1530")
                 Pulsar(f.PictureBox2)
                 Assert.Equal("Registro Añadido Correctamente", m.Textos.Last())
                 Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT NEXO, FECHAINICIO, FECHAFIN, horas, HORASCONTRATO2, IDSUBCLIENTE, CATEGORIA, idtrabajador, trabajador, CONFIRMADO, TIPOCONTRATO, DOBLA, observaciones, RECIBIDOPOR, departamento, IDDPTO FROM Restauracion WHERE IDCLIENTE = 9651 AND TIPOCONTRATO = 'SEMANAL'").Rows.Cast(Of DataRow).Single()
-                Assert.Equal({"15/12/2031", "21/12/2031", "6", "30", "2", "AYUDANTE P1", "9653", "OLMO P1 JUAN", "S", "SEMANAL", "I", "BODA", "cliente p1", "Restauracion", "1"},
-                             {CDate(fila(1)).ToString("dd/MM/yyyy"), CDate(fila(2)).ToString("dd/MM/yyyy"), CDec(fila(3)).ToString("0"), CDec(fila(4)).ToString("0"), CStr(fila(5)), CStr(fila(6)), CStr(fila(7)), CStr(fila(8)), CStr(fila(9)), CStr(fila(10)), CStr(fila(11)), CStr(fila(12)), CStr(fila(13)), CStr(fila(14)), CStr(fila(15))})
+                Assert.Equal({"15/12/2031", "21/12/2031", "6,5", "32,5", "2", "AYUDANTE P1", "9653", "OLMO P1 JUAN", "S", "SEMANAL", "I", "BODA", "cliente p1", "Restauracion", "1"},
+                             {CDate(fila(1)).ToString("dd/MM/yyyy"), CDate(fila(2)).ToString("dd/MM/yyyy"), CDec(fila(3)).ToString("0.#"), CDec(fila(4)).ToString("0.#"), CStr(fila(5)), CStr(fila(6)), CStr(fila(7)), CStr(fila(8)), CStr(fila(9)), CStr(fila(10)), CStr(fila(11)), CStr(fila(12)), CStr(fila(13)), CStr(fila(14)), CStr(fila(15))})
                 ' The worker's contract form opens on the new request.
                 Dim contrato = Application.OpenForms.OfType(Of DatosContrato2)().Single()
                 Assert.Equal({CStr(fila(0)), "OLMO P1 JUAN", "USUARIO P1"}, {contrato.Label9DC.Text, contrato.Label10DC.Text, contrato.Label11.Text})
