@@ -229,8 +229,8 @@ FREGRESO:
         tituloDL = RichTextBoxtitulo.Text
 
         ' Convert.ToInt32 throws on non-numeric text before any file is created.
-        Dim valorempresa2 As Integer = Convert.ToInt32(valorEmpresa)
-        Dim valorcentro2 As Integer = Convert.ToInt32(valorCentro)
+        Dim valorempresa2 As Integer = Convert.ToInt32(empandt)
+        Dim valorcentro2 As Integer = Convert.ToInt32(valorCentroDL)
 
         Dim srcFile As String = My.Application.Info.DirectoryPath.ToString()
         Dim rutica As String = "\\" & rutacapIP & "\datos\fotos\" & PorraDoc & ".pdf"

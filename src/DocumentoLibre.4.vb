@@ -318,8 +318,8 @@ Partial Public Class DocumentoLibre
             PorraDoc = Trim(idtraba) + "-" & empandt & "Doc" & Trim(IDEmpleado) & Trim(dia) & Trim(mes) & Trim(ano) & contaddoc
             tituloDL = RichTextBoxtitulo.Text
             Application.DoEvents()
-            Dim empresa As Integer = Convert.ToInt32(valorEmpresa)
-            Dim centro As Integer = Convert.ToInt32(valorCentro)
+            Dim empresa As Integer = Convert.ToInt32(empandt)
+            Dim centro As Integer = Convert.ToInt32(valorCentroDL)
             Dim vF As String
             vF = My.Application.Info.DirectoryPath.ToString
             ' The PDF is written straight to the share, and this same path is read back by SQL

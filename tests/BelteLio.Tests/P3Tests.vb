@@ -66,9 +66,8 @@ Public Class P3Tests
     <Fact>
     Public Sub DocumentoLibreGuardaElPdfEnDocumentos()
         EmpresaConTrabajador()
-        ' The company and centre of the session (envioDocumento converts them to numbers).
-        AsignacionVariables.valorEmpresa = "93"
-        AsignacionVariables.valorCentro = "931"
+        ' As a fresh start leaves the session's company and centre: the job uses those chosen on the screen.
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         Using f As New DocumentoLibre, m As New Mensajes
             f.Show()
             f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
@@ -989,5 +988,24 @@ Public Class P3Tests
         End Using
         Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9399 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
         Assert.Equal(Enumerable.Range(1, 5).Select(Function(d) New Date(2025, 6, d)).ToArray(), dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DocumentoLibreVisualizaElPdfConLaEmpresaYElCentroDeLaPantalla()
+        EmpresaConTrabajador()
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
+        Using f As New DocumentoLibre
+            f.Show()
+            f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
+            Clic(f.ListBoxempguvpp)
+            f.ComboBoxTipoDoc.SelectedValue = "9301"
+            f.TextBoxdocttitra.Text = "9301"
+            f.CheckBoxfirtra.Checked = True
+            ' The preview ends opening the PDF with Process.Start, which Mono without a desktop refuses.
+            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.Buttonvisualiza.PerformClick())
+            Assert.Equal("Estimado LUCIA, con DNI 00000093T, le comunicamos el cambio.", f.RichTextBoxcuerpo2.Text)
+        End Using
+        Assert.StartsWith("9301-93Doc", AsignacionVariables.PorraDoc)
+        Assert.True(File.Exists(Path.Combine(Compartida, "datos", "fotos", AsignacionVariables.PorraDoc & ".pdf")))
     End Sub
 End Class
