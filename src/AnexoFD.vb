@@ -401,7 +401,7 @@ Public Class AnexoFD
   End Sub
 
   ''' <summary>
-  ''' On Enter, looks up the code only among workers with trfijodiscontinuo = 'S' in valorEmpresa.
+  ''' On Enter, looks up the code only among workers with trfijodiscontinuo = 'S' in company 1.
   ''' Writing the name at TextBox7NPIfd raises its TextChanged handler, which can show the name list
   ''' again.
   ''' </summary>
@@ -420,7 +420,7 @@ Public Class AnexoFD
                                       (trabajador.TRtrabajador = @trabajador) AND (trfijodiscontinuo = 'S')
                                       and trempresa = @empresa " & encontrartbycod & "", ConexionSYDANIA2)
       StrSQL.Parameters.AddWithValue("@trabajador", TextBox16NPIfd.Text)
-      StrSQL.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresa))
+      StrSQL.Parameters.AddWithValue("@empresa", "1")
       Dim dtTRA As New DataTable
       Dim data As New SqlClient.SqlDataAdapter(StrSQL)
       data.Fill(dtTRA)
@@ -456,7 +456,7 @@ Public Class AnexoFD
             and trempresa = @empresa 
             ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
       strSQL.Parameters.AddWithValue("@nombre", TextBox7NPIfd.Text)
-      strSQL.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresa))
+      strSQL.Parameters.AddWithValue("@empresa", "1")
       Dim dt As New DataTable
       Dim data As New SqlClient.SqlDataAdapter(strSQL)
       Try
@@ -484,7 +484,7 @@ Public Class AnexoFD
     Dim StrSQL As New SqlClient.SqlCommand("SELECT TRNUMSS,TRNOMBRECOMPLETO,TRNIF,trtrabajador FROM dbo.Trabajador WHERE TRTRABAJADOR = @trabajador and 
         trempresa = @empresa", ConexionSYDANIA)
     StrSQL.Parameters.AddWithValue("@trabajador", TextBox16NPIfd.Text)
-    StrSQL.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresa))
+    StrSQL.Parameters.AddWithValue("@empresa", "1")
 
     Dim dataAdapter As New SqlClient.SqlDataAdapter(StrSQL)
     Dim dt As New DataTable
@@ -759,8 +759,8 @@ Public Class AnexoFD
     ' year, the random part and the contract number.
     PorraDoc = Trim(trabajadar) & "3" & Trim(IDEmpleado) & "ANX" & Trim(Diafirma) & Trim(mesfirma) & Trim(anyofirma) & Trim(Randomfirma) & Trim(documento)
 
-    Dim valor1 As Integer = Convert.ToInt32(valorEmpresa)
-    Dim valor2 As Integer = Convert.ToInt32(valorCentro)
+    Dim valor1 As Integer = 1
+    Dim valor2 As Integer = Convert.ToInt32(Centroafd)
 
     Dim Programa = My.Application.Info.DirectoryPath.ToString()
     ' The file is written to the "datos\fotos" folder on the rutacapIP share under the name
@@ -982,7 +982,7 @@ Public Class AnexoFD
     strSQLdocs.Parameters.AddWithValue("@trabajador", trabajadar)
     strSQLdocs.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
     strSQLdocs.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
-    strSQLdocs.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresa))
+    strSQLdocs.Parameters.AddWithValue("@empresa", "1")
     strSQLdocs.Parameters.AddWithValue("@fechaacc", fechaMov)
 
     Dim dataAdapterdocs As New SqlClient.SqlDataAdapter(strSQLdocs)

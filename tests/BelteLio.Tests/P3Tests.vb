@@ -212,13 +212,16 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO, cldirec, clpoblac, clcodpostal) VALUES ('1', '1', 9311, 'HOTEL ANEXO P3', 'N', 'CALLE UNO', 'MADRID', '28001')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, ccldirec, cclpoblac, cclcodpostal) VALUES (1, '1', '9311', 1, 'SALA ANEXO P3', 'CALLE UNO', 'MADRID', '28001')")
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES ('93117', '1', '1', 9311, '9311', '2024-01-01')")
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         Using f As New AnexoFD, m As New Mensajes
             f.Show()
             f.ComboBox2del.Text = "Madrid"
             Clic(f.PictureBox1bus)
-            f.TextBox16NPIfd.Text = "9311"
+            f.TextBox7NPIfd.Text = "ANA ANEXO"
+            f.ListBox1NPIfd.SelectedIndex = 0
+            Clic(f.ListBox1NPIfd)
+            Assert.Equal("9311", f.TextBox16NPIfd.Text)
+            Assert.Empty(m.Textos)
             Tecla(f.TextBox16NPIfd, ChrW(13))
             Assert.Equal("ANA ANEXO P3", f.TextBox7NPIfd.Text)
             f.DataGridView199FD.ClearSelection()
@@ -229,10 +232,10 @@ Public Class P3Tests
             Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
             Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
         End Using
-        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSTIPODOC FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9311")
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSTIPODOC, DSEMPRESA FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9311")
         Assert.Equal(1, d.Rows.Count)
         Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
-        Assert.Equal(3, d.Rows(0)("DSTIPODOC"))
+        Assert.Equal({3, 1}, {d.Rows(0)("DSTIPODOC"), d.Rows(0)("DSEMPRESA")})
         Dim id = CStr(d.Rows(0)("DSID"))
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id AND DDPTIPOESTADO = '1'", "@id", id).Rows.Count)
         Assert.Equal("2", Entorno.Ejecutar("PRIVAVIA", "SELECT axnumero FROM anexos WHERE AXIDDOC = @id AND axidtrabajador = '9311'", "@id", id).Rows(0)(0))
