@@ -570,8 +570,8 @@ Partial Public Class presenciassincontrato
                             ' bulk load all find the row through this name.
                             PorraDoc = Trim(idtra) & "1" & Trim(IDEmpleado) & Trim(valorEmpresa) & Trim(valorCentro) & Trim(CliTraMensual) & Trim(CatTraMensual) & Trim(diaa) & Trim(mess) & Trim(anyoo) & Mid(HEPC, 1, 2)
 
-                            Dim empprg As Integer = Convert.ToInt32(valorEmpresa)
-                            Dim centprg As Integer = Convert.ToInt32(valorCentro)
+                            Dim empprg As Integer = Convert.ToInt32(valorEmpresaPS)
+                            Dim centprg As Integer = Convert.ToInt32(valorCentroPS)
 
                             '*****************************************************COMIENZO PDF*****************************************************
                             Dim rr As String = My.Application.Info.DirectoryPath.ToString

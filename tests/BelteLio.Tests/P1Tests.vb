@@ -797,7 +797,7 @@ Public Class P1Tests
         Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-llamamiento-" & Entorno.Puerto)
         IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "fotos"))
         AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
-        AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, BBDD, IDDPTO, idpadre2, SALON, PEDIDOPOR, GRUPO, PROYECTO) VALUES " &
                          "(9741, 9741, 9741, '1', '901', @d1, @d1, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9741', 'TERRAZA', 'JEFA P1', '', ''), " &
                          "(9742, 9742, 9742, '1', '901', @d2, @d2, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9742', 'TERRAZA', 'JEFA P1', '', '')", "@d1", dia, "@d2", dia.AddDays(1))
