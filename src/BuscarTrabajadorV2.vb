@@ -159,8 +159,8 @@ Public Class BuscarTrabajadorV2
             sqlCmd.Parameters.AddWithValue("@ffin", "" & ffinTraMensual)
             sqlCmd.Parameters.AddWithValue("@libraDesde", CStr(s))
             sqlCmd.Parameters.AddWithValue("@libraHasta", r)
-            sqlCmd.Parameters.AddWithValue("@empresa", "" & valorEmpresa)
-            sqlCmd.Parameters.AddWithValue("@centro", "" & valorCentro)
+            sqlCmd.Parameters.AddWithValue("@empresa", "" & valorEmpresaPS)
+            sqlCmd.Parameters.AddWithValue("@centro", "" & valorCentroPS)
             sqlCmd.Parameters.AddWithValue("@dpto", "" & v2iddpto)
             sqlCmd.Parameters.AddWithValue("@turnos", "" & Turnos)
             Dim TablaINTTI As New DataTable

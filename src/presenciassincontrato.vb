@@ -33,8 +33,6 @@ Partial Public Class presenciassincontrato
     Dim mensajeContrat
     Dim mensajeContrapt
     Dim mensajeContratptx
-    Dim valorEmpresaPS As String
-    Dim valorCentroPS As String
     Dim Activatra As Integer
     Dim llfechainicio, llfechafin, llcliente, llsubcliente, llhoraentrada, llhorafin, llcategoria
     ''' <summary>

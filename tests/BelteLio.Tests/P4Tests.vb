@@ -212,8 +212,9 @@ Public Class P4Tests
         AsignacionVariables.CatTraMensual = "9410"
         AsignacionVariables.finiTraMensual = hoy.AddDays(10)
         AsignacionVariables.ffinTraMensual = hoy.AddDays(10)
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
+        ' The request's company and centre as presenciassincontrato's row selection leaves them; the session's are empty.
+        AsignacionVariables.valorEmpresaPS = "1" : AsignacionVariables.valorCentroPS = "1"
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         AsignacionVariables.v2iddpto = "1"
         AsignacionVariables.Cadena1 = ""
         Using f As New BuscarTrabajadorV2
