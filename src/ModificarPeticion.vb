@@ -252,7 +252,7 @@ siguiente19c:
             MaskedTextBox6.Text = Reshorafin
             TextBox2.Text = HorasDia
             TextBox3.Text = HorasContrato
-            ComboBox1.Text = ResTipoContrato
+            ComboBox1.Text = ResTipoContratoVPE
             TextBox1.Text = ResSalon
             TextBox4.Text = ResGrupo
             TextBox5.Text = PedidoPor

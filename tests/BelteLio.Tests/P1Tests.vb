@@ -333,13 +333,13 @@ Public Class P1Tests
             Dim f = BuscarETT(dia)
             Dim cliente As String = Nothing
             Using AlAbrirse(Of ModificarPeticion)(Sub(d)
-                                                      cliente = d.TextBox8.Text
+                                                      cliente = d.TextBox8.Text & "|" & d.ComboBox1.Text
                                                       d.DateTimePicker2mc.Value = dia.AddDays(1)
                                                       d.Button2.PerformClick()
                                                   End Sub)
                 Try
                     PulsarCelda(f.DataGridView1VPETT, 9441, 1)
-                        Assert.Equal("9441 MODIFICA P1", cliente)
+                        Assert.Equal("9441 MODIFICA P1|EVENTUAL", cliente)
                     Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHAFIN, CONTABILIZADA FROM Restauracion WHERE ID = 9441").Rows(0)
                     Assert.Equal(dia.AddDays(1), CDate(fila(0)))
                     Assert.Equal("N", fila(1))
