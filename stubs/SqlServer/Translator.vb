@@ -575,6 +575,10 @@ Public Class Tx
         Dim numero = Function(e As ScalarExpression) Not TypeOf e Is ColumnReferenceExpression AndAlso Not texto(e) AndAlso IsNumType(BaseType(If(TypeOf_(e), "")))
         If texto(c.SecondExpression) AndAlso numero(c.FirstExpression) Then b = "CAST(" & b & " AS NUMERIC)"
         If texto(c.FirstExpression) AndAlso numero(c.SecondExpression) Then a = "CAST(" & a & " AS NUMERIC)"
+        ' Text compared with a date column is read as a date, so SQLite's numeric affinity does not turn a 'yyyymmdd' into a number.
+        Dim fecha = Function(e As ScalarExpression) IsDateType(BaseType(If(TypeOf_(e), "")))
+        If texto(c.SecondExpression) AndAlso fecha(c.FirstExpression) Then b = "ts_normdate(" & b & ")"
+        If texto(c.FirstExpression) AndAlso fecha(c.SecondExpression) Then a = "ts_normdate(" & a & ")"
         Return a & " " & EmitRange(c.FirstExpression.LastTokenIndex + 1, c.SecondExpression.FirstTokenIndex - 1) & " " & b
     End Function
 
