@@ -356,6 +356,10 @@ Public Class HorasRestantes
         ' USUARIOTXT is rebuilt as year, month, day here, unlike Button1, which stores the
         ' 10-character form.
         USUARIOTXT = anio & mes & dia
+        ' SeleccionarCategoria lists the categories of that day's daily contracts: from the day to
+        ' the next one, with at least one shift.
+        USUARIOTXT2 = DateTimePicker1.Value.AddDays(1).ToString("yyyyMMdd")
+        Turnos = "0"
 
         cADENAsiNcATE = ""
 

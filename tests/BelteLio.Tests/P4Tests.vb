@@ -1227,4 +1227,22 @@ Public Class P4Tests
             Assert.Equal("940540|15|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub HorasRestantesDaAElegirLasCategoriasDelDia()
+        For Each r In {({"940360", "COCINERO P4", "2031-06-11"}), ({"940361", "MAITRE P4", "2031-06-12"})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, CATEGORIA, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO) VALUES (@id, 'CATEGORIAS P4', @c, '94360', '1', '1', @d, @d, 'DIARIO DE CONTRATO')",
+                             "@id", r(0), "@c", r(1), "@d", r(2))
+        Next
+        Using f As New HorasRestantes
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox11.Text = "94360"
+            f.DateTimePicker1.Value = New Date(2031, 6, 11)
+            f.Button3.PerformClick()
+            Dim lista = Application.OpenForms.OfType(Of SeleccionarCategoria)().Single()
+            Assert.Equal({"COCINERO P4"}, lista.ListBox1.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("CATEGORIA"))).ToArray())
+            lista.Close()
+        End Using
+    End Sub
 End Class
