@@ -265,7 +265,7 @@ Public Class BuscarTrabajadorV2
         ComboBoxClienteBTLIB.DisplayMember = "CLNOMBRE"
         ComboBoxClienteBTLIB.SelectedIndex = -1
         For i = 0 To tablaClientes.Rows.Count - 1
-            If Convert.ToString(tablaClientes.Rows(i)("clcodigo")) = CliTraMensual And Convert.ToString(tablaClientes.Rows(i)("clempresa")) = valorEmpresa And Convert.ToString(tablaClientes.Rows(i)("clcentro")) = valorCentro Then
+            If Convert.ToString(tablaClientes.Rows(i)("clcodigo")) = CliTraMensual And Convert.ToString(tablaClientes.Rows(i)("clempresa")) = valorEmpresaPS And Convert.ToString(tablaClientes.Rows(i)("clcentro")) = valorCentroPS Then
                 ComboBoxClienteBTLIB.SelectedIndex = i
             End If
         Next

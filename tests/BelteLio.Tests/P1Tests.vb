@@ -344,13 +344,13 @@ Public Class P1Tests
             Dim f = BuscarETT(dia)
             Dim cliente As String = Nothing
             Using AlAbrirse(Of ModificarPeticion)(Sub(d)
-                                                      cliente = d.TextBox8.Text
+                                                      cliente = d.TextBox8.Text & "|" & d.ComboBox1.Text
                                                       d.DateTimePicker2mc.Value = dia.AddDays(1)
                                                       d.Button2.PerformClick()
                                                   End Sub)
                 Try
                     PulsarCelda(f.DataGridView1VPETT, 9441, 1)
-                        Assert.Equal("9441 MODIFICA P1", cliente)
+                        Assert.Equal("9441 MODIFICA P1|EVENTUAL", cliente)
                     Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHAFIN, CONTABILIZADA FROM Restauracion WHERE ID = 9441").Rows(0)
                     Assert.Equal(dia.AddDays(1), CDate(fila(0)))
                     Assert.Equal("N", fila(1))
@@ -808,7 +808,7 @@ Public Class P1Tests
         Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-llamamiento-" & Entorno.Puerto)
         IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "fotos"))
         AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
-        AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, BBDD, IDDPTO, idpadre2, SALON, PEDIDOPOR, GRUPO, PROYECTO) VALUES " &
                          "(9741, 9741, 9741, '1', '901', @d1, @d1, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9741', 'TERRAZA', 'JEFA P1', '', ''), " &
                          "(9742, 9742, 9742, '1', '901', @d2, @d2, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9742', 'TERRAZA', 'JEFA P1', '', '')", "@d1", dia, "@d2", dia.AddDays(1))

@@ -217,8 +217,9 @@ Public Class P4Tests
         AsignacionVariables.CatTraMensual = "9410"
         AsignacionVariables.finiTraMensual = hoy.AddDays(10)
         AsignacionVariables.ffinTraMensual = hoy.AddDays(10)
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
+        ' The request's company and centre as presenciassincontrato's row selection leaves them; the session's are empty.
+        AsignacionVariables.valorEmpresaPS = "1" : AsignacionVariables.valorCentroPS = "1"
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         AsignacionVariables.Cadena1 = ""
         Using f As New BuscarTrabajadorV2
             f.Show()
@@ -1353,6 +1354,24 @@ Public Class P4Tests
             f.Button1.PerformClick()
             Assert.Equal({"94573", "94571"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("ID").Value)).ToArray())
             Assert.Equal("2", f.Label4.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HorasRestantesDaAElegirLasCategoriasDelDia()
+        For Each r In {({"940360", "COCINERO P4", "2031-06-11"}), ({"940361", "MAITRE P4", "2031-06-12"})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, CATEGORIA, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO) VALUES (@id, 'CATEGORIAS P4', @c, '94360', '1', '1', @d, @d, 'DIARIO DE CONTRATO')",
+                             "@id", r(0), "@c", r(1), "@d", r(2))
+        Next
+        Using f As New HorasRestantes
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox11.Text = "94360"
+            f.DateTimePicker1.Value = New Date(2031, 6, 11)
+            f.Button3.PerformClick()
+            Dim lista = Application.OpenForms.OfType(Of SeleccionarCategoria)().Single()
+            Assert.Equal({"COCINERO P4"}, lista.ListBox1.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("CATEGORIA"))).ToArray())
+            lista.Close()
         End Using
     End Sub
 End Class
