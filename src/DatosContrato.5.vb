@@ -183,11 +183,11 @@ Partial Public Class DatosContrato
                 End Try
 
 
-                ' Looks up the category name. Rows(0) needs a matching row, and CATEDC is
-                ' overwritten at 321 with the contract's own CATEGORIA before the INSERT.
+                ' Looks up the name of the request's category (categoRes, set by VerPeticionesETT;
+                ' CATDC is set from the contract row only below). Rows(0) needs a matching row.
                 Dim cmd As New SqlCommand("SELECT canombre " &
                 "FROM CATEGO WHERE (cacodigo = @cacodigo)", ConexionSYDANIA)
-                cmd.Parameters.AddWithValue("@cacodigo", If(CATDC, ""))
+                cmd.Parameters.AddWithValue("@cacodigo", If(categoRes, ""))
                 Dim adapter As New SqlDataAdapter(cmd)
                 Dim tabla As New DataTable()
                 Try

@@ -990,4 +990,32 @@ Public Class P3Tests
         Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 9399 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
         Assert.Equal(Enumerable.Range(1, 5).Select(Function(d) New Date(2025, 6, d)).ToArray(), dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DatosContratoGuardaUnDiaDeOchoHorasPeroNoUnoDeMas()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (93996, 'CAMARERO OCHO P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO, CONFIRMADO, MODIFICADA, CONTABILIZADA) VALUES (93996, 93996, 93996, 'EVENTUAL', 93997, 93996, 'HOTEL OCHO P3', '1', 'SALA OCHO P3', 93996, 'CAMARERO OCHO P3', 'ANA OCHO P3', 93996, '1', '1', '2032-05-01', '2032-05-31', '08:00', '16:00', 8, '40', 1, 'S', 'N', 'N')")
+        ' Opened as the user does: VerPeticionesETT's search of Madrid, then the request's D button (column 3).
+        Using v As New VerPeticionesETT, m As New Mensajes
+            v.Show()
+            v.ComboBox2VPETT.Text = "Madrid"
+            v.DateTimePicker1VPETT.Value = New Date(2032, 5, 1) : v.DateTimePicker2VPETT.Value = New Date(2032, 5, 1)
+            v.Button1VPETT.PerformClick()
+            Dim fila = v.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = 93996)
+            v.DataGridView1VPETT.CurrentCell = fila.Cells(3)
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v.DataGridView1VPETT, {New DataGridViewCellEventArgs(3, fila.Index)})
+            Dim f = BelteLio.My.MyProject.Forms.DatosContrato
+            ' The day of the contract's 8 h (its times and hours as the screen shows them) is saved;
+            ' 8,5 h (08:00-16:30, which the whole-hour check rounds to 8) is refused.
+            f.DateTimePicker1DC.Value = New Date(2032, 5, 10)
+            Clic(f.PictureBox3DC)
+            f.DateTimePicker1DC.Value = New Date(2032, 5, 11)
+            f.MaskedTextBox2DC.Text = "16:30" : f.TextBox2DC.Text = "8,5"
+            Clic(f.PictureBox3DC)
+            Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS"}, m.Textos.ToArray())
+            f.Close()
+        End Using
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio, horas, CATEGORIA FROM RESTAURACION WHERE NEXO = 93996 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
+        Assert.Equal({New Date(2032, 5, 10), 8D, "CAMARERO OCHO P3"}, dias.Rows.Cast(Of DataRow).Single().ItemArray)
+    End Sub
 End Class
