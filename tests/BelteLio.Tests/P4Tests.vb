@@ -1302,7 +1302,7 @@ Public Class P4Tests
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9456, 'AYUDANTE LIBRES P4')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9456, 2)")
         For Each id In {940560, 940561}
-            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo) VALUES (@id, 'LIBRES P4', '1', '1', 'S')", "@id", id)
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trnumss) VALUES (@id, 'LIBRES P4', '1', '1', 'S', @id)", "@id", id)
             Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttrabajador, ctfechaini, ctfechafinprev) VALUES (@id, 1, 1, @id, @d, @d)", "@id", id, "@d", dia.AddDays(-60))
         Next
         ' Two past shifts each for the client and category; 940561 already works on the day asked for.
