@@ -24,13 +24,17 @@ Public Module Entorno
         Return d.FullName
     End Function
 
-    ''' <summary>Starts the stand-in once and signs in as an administrator (level 10).</summary>
+    ''' <summary>Starts the stand-in once and signs in as an administrator (level 10) before each test.</summary>
     Public Sub Preparar()
         ' Each test starts with no screen of an earlier one open: VerFormAbierto finds open screens by name.
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
-        If servidor IsNot Nothing Then Exit Sub
+        If servidor IsNot Nothing Then
+            ' And signed in afresh: screens keep the company and centre chosen on them in the session's values.
+            Entrar("admin", "clave")
+            Exit Sub
+        End If
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         Puerto = CType(l.LocalEndpoint, IPEndPoint).Port
