@@ -89,9 +89,8 @@ Public Class P1Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, DEPARTAMENTO, FECHAINICIO, CONFIRMADO, IDCLIENTE, IDCATEGORIA, TIPOCONTRATO, TRABAJADOR, HORAENTRADA, horas, NOVOSALON) VALUES " &
                          "(9301, 9301, 9301, 'Restauracion', @d, 'S', '267', '12', 'DIARIO DE CONTRATO', 'PEREZ P1', '09:00', 8, 'SALON P1'), " &
                          "(9302, 9302, 9302, 'Restauracion', @d, 'N', '267', '12', 'DIARIO DE CONTRATO', 'SIN CONFIRMAR P1', '09:00', 8, 'SALON P1')", "@d", dia)
-        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-dallaren-" & Entorno.Puerto)
-        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
-        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "shercocap", "restauracion", "@"))
+        Dim carpeta = IO.Path.Combine(Entorno.Compartida, "datos", "shercocap", "restauracion", "@")
+        IO.Directory.CreateDirectory(carpeta)
         Using m As New Mensajes
             Dim f = Abrir(Of ExportarDallaren)("DallarenToolStripMenuItem1")
             f.ComboBox6.SelectedItem = "Restauracion"
@@ -100,7 +99,7 @@ Public Class P1Tests
             f.Button1.PerformClick()
             Assert.Equal({"Exportacion realizada con exito"}, m.Textos.ToArray())
         End Using
-        Dim hoja = IO.File.ReadAllText(IO.Path.Combine(carpeta, "datos", "shercocap", "restauracion", "@", "PETICION PRIVAVIA RESTAURACION 14 03 2031.xlsx"))
+        Dim hoja = IO.File.ReadAllText(IO.Path.Combine(carpeta, "PETICION PRIVAVIA RESTAURACION 14 03 2031.xlsx"))
         Assert.Contains("PEREZ P1", hoja)
         Assert.DoesNotContain("SIN CONFIRMAR P1", hoja)
         Dim impresas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@' AND ID IN (9301, 9302)")
@@ -168,13 +167,13 @@ Public Class P1Tests
         If Not clienteAsignado Then
             clienteAsignado = True
             ' A first request too: the new one takes MAX(IDPETCLI) + 1.
-            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '1', 9601, '1', '901');
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '1', 9601, '1', '1');
                 INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9602, 1);
                 INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCVALIDADO, PCCOMPLETADA) VALUES (9600, 'S', 'S')")
-            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 9601, '901', 'CLIENTE P1');
-                INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '9601', 1, '901', 'BANQUETES P1', 'N');
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 9601, '1', 'CLIENTE P1');
+                INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '9601', 1, '1', 'BANQUETES P1', 'N');
                 INSERT INTO catego (cacodigo, canombre) VALUES (9602, 'CAMARERO P1');
-                INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('9602', '1', '9601', '1', '901')")
+                INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('9602', '1', '9601', '1', '1')")
         End If
     End Sub
 
@@ -182,11 +181,8 @@ Public Class P1Tests
     Private Shared Function AbrirPeticionesCliente() As PeticionesCliente
         AsignarCliente()
         Dim f = Abrir(Of PeticionesCliente)("VerPeticionesToolStripMenuItem1")
-        ' Another part may have assigned the user a client too: the company and centre go with the chosen one.
-        If CInt(f.ComboBox1NPC.SelectedValue) <> 9601 Then
-            AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
-            f.ComboBox1NPC.SelectedValue = 9601
-        End If
+        ' Another part may have assigned the user a client too.
+        If CInt(f.ComboBox1NPC.SelectedValue) <> 9601 Then f.ComboBox1NPC.SelectedValue = 9601
         Return f
     End Function
 
@@ -403,10 +399,8 @@ Public Class P1Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, DEPARTAMENTO, FECHAINICIO, CONFIRMADO, ESTADO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, TRABAJADOR, HORAENTRADA, HORASALIDA, horas, SALON, SUBCLIENTE) VALUES " &
                          "(9851, 9851, 9851, 'Restauracion', @d, 'S', 'L', 658, '7', '12', 'CAMARERO', 'DIARIO DE CONTRATO', 'RUIZ P1', '09:00', '15:00', 6, 'SALON NORTE', 'EVENTOS P1'), " &
                          "(9852, 9852, 9852, 'Restauracion', @d, 'N', 'L', 658, '7', '12', 'CAMARERO', 'DIARIO DE CONTRATO', 'SIN CONFIRMAR P1', '09:00', '15:00', 6, 'SALON NORTE', 'EVENTOS P1')", "@d", dia)
-        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-norvivia-" & Entorno.Puerto)
-        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
-        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "shercocap", "restauracion", "@"))
-        AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "1"
+        Dim carpeta = IO.Path.Combine(Entorno.Compartida, "datos", "shercocap", "restauracion", "@")
+        IO.Directory.CreateDirectory(carpeta)
         Using m As New Mensajes
             Dim f = Abrir(Of ExportarParteNorvivia)("NORVIVIAToolStripMenuItem")
             f.ComboBox6CPRIU.SelectedItem = "Restauracion"
@@ -417,7 +411,7 @@ Public Class P1Tests
             f.Button1CPRIU.PerformClick()
             Assert.Equal({"Exportacion realizada con exito"}, m.Textos.ToArray())
         End Using
-        Dim hoja = IO.File.ReadAllText(IO.Path.Combine(carpeta, "datos", "shercocap", "restauracion", "@", "PETICION NORVIVIA EVENTOS P1 12 08 2031.xlsx"))
+        Dim hoja = IO.File.ReadAllText(IO.Path.Combine(carpeta, "PETICION NORVIVIA EVENTOS P1 12 08 2031.xlsx"))
         Assert.Contains("RUIZ P1", hoja)
         Assert.DoesNotContain("SIN CONFIRMAR P1", hoja)
         Assert.Equal({9851}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@' AND IDCLIENTE = 658").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
@@ -572,16 +566,13 @@ Public Class P1Tests
     Public Sub HistorialPeticionesClienteListaLasPeticionesDelClienteEnLasFechasConSuEstado()
         AsignarCliente()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCLIENTE, PCSUBCLIENTE, PCCATEGORIA, PCFECHAINICIO, PCVALIDADO, PCCOMPLETADA) VALUES " &
-                         "(9610, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d1, 'S', 'S'), (9611, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d2, 'S', 'N'), " &
-                         "(9612, '9601', '1', '1', '901', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @fuera, 'S', 'S')", "@d1", New Date(2031, 12, 1), "@d2", New Date(2031, 12, 2), "@fuera", New Date(2031, 12, 20))
+                         "(9610, '9601', '1', '1', '1', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d1, 'S', 'S'), (9611, '9601', '1', '1', '1', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @d2, 'S', 'N'), " &
+                         "(9612, '9601', '1', '1', '1', 'CLIENTE P1', 'BANQUETES P1', 'CAMARERO P1', @fuera, 'S', 'S')", "@d1", New Date(2031, 12, 1), "@d2", New Date(2031, 12, 2), "@fuera", New Date(2031, 12, 20))
         Using m As New Mensajes
             Dim f = Abrir(Of HistorialPeticionesCliente)("HistorialPeticionesClienteToolStripMenuItem")
             Try
-                ' Another part may have assigned the user a client too: the company and centre go with the chosen one.
-                If CInt(f.ComboBox1HPECL.SelectedValue) <> 9601 Then
-                    AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "901"
-                    f.ComboBox1HPECL.SelectedValue = 9601
-                End If
+                ' Another part may have assigned the user a client too.
+                If CInt(f.ComboBox1HPECL.SelectedValue) <> 9601 Then f.ComboBox1HPECL.SelectedValue = 9601
                 f.DateTimePicker1HPECL.Value = New Date(2031, 12, 1) : f.DateTimePicker2HPECL.Value = New Date(2031, 12, 5)
                 Pulsar(f.PictureBox2HPECL)
                 Dim filas = Function() f.DataGridHPECL.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("IDPETCLI").Value) & " " & CStr(r.Cells("estado").Value)).ToArray()
@@ -805,14 +796,13 @@ Public Class P1Tests
     <Fact>
     Public Sub PresenciasSinContratoEnviaElLlamamientoDeLasPresenciasDelTrabajadorEnUnPdf()
         Dim dia = New Date(2031, 10, 28)
-        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "p1-llamamiento-" & Entorno.Puerto)
-        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "fotos"))
-        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
-        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
+        IO.Directory.CreateDirectory(IO.Path.Combine(Entorno.Compartida, "datos", "fotos"))
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, BBDD, IDDPTO, idpadre2, SALON, PEDIDOPOR, GRUPO, PROYECTO) VALUES " &
                          "(9741, 9741, 9741, '1', '901', @d1, @d1, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9741', 'TERRAZA', 'JEFA P1', '', ''), " &
                          "(9742, 9742, 9742, '1', '901', @d2, @d2, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9742', 'TERRAZA', 'JEFA P1', '', '')", "@d1", dia, "@d2", dia.AddDays(1))
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnombre) VALUES (94, 940, '1', '901', 'PAZ')")
+        ' A session without company and centre: the job uses those chosen on the screen.
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
             Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
             Try
@@ -829,11 +819,12 @@ Public Class P1Tests
                 Assert.Equal("Llamamiento enviado con exito, dale al boton buscar para actualizar el estado", m.Textos.Last())
             Finally
                 f.Close()
+                Entorno.Entrar("admin", "clave")
             End Try
         End Using
         Dim documento = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSNOMBREDOC, DSDOCUMENTO FROM DOCUMENTOS WHERE DSIDTRABAJADOR = '94'").Rows.Cast(Of DataRow).Single()
         Assert.StartsWith("%PDF", Text.Encoding.ASCII.GetString(CType(documento("DSDOCUMENTO"), Byte()), 0, 4))
-        Assert.True(IO.File.Exists(IO.Path.Combine(carpeta, "datos", "fotos", CStr(documento("DSNOMBREDOC")))))
+        Assert.True(IO.File.Exists(IO.Path.Combine(Entorno.Compartida, "datos", "fotos", CStr(documento("DSNOMBREDOC")))))
         Dim detalle = Entorno.Ejecutar("PRIVAVIA", "SELECT DDPIDPETICIONSG FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id ORDER BY DDPIDPETICIONSG", "@id", documento("DSID"))
         Assert.Equal({"9741", "9742"}, detalle.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         Assert.Equal({"E", "E"}, Entorno.Ejecutar("PRIVAVIA", "SELECT ESTADODOCUMENTO FROM Restauracion WHERE IDCLIENTE = 9741").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())

@@ -403,7 +403,7 @@ Public Class P2Tests
             Dim c = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
             m.Textos.Clear()
             ' The values the conciliation screen holds for the client of the day.
-            varidstatus = "" : Cli = "7304" : CLI2 = "1" : USUARIOTXT = "10/08/2030" : valorEmpresa = "3" : valorCentro = "71"
+            varidstatus = "" : Cli = "7304" : CLI2 = "1" : USUARIOTXT = "10/08/2030"
             Clic(c.PictureBox3)
             Dim id = varidstatus
             Assert.Equal("7304", CStr(Valor("PRIVAVIA", "SELECT IDCLIENTE FROM STATUS WHERE IDSTATUS = @i", "@i", id)))
@@ -611,10 +611,8 @@ Public Class P2Tests
 
     <Fact>
     Public Sub MandarOSEscribeLaOrdenDeServicioYLaDaPorEnviada()
-        Dim compartida = Path.Combine(Path.GetTempPath(), "beltelio-p2-os-" & Entorno.Puerto)
-        Dim carpeta = Path.Combine(compartida, "datos", "shercocap", "Plantillas_SYDANIA", "ETT", "Madrid", "200", "Os")
+        Dim carpeta = Path.Combine(Entorno.Compartida, "datos", "shercocap", "Plantillas_SYDANIA", "ETT", "Madrid", "200", "Os")
         Directory.CreateDirectory(carpeta)
-        AsignacionVariables.rutacapIP = compartida.TrimStart("/"c)
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctempresa, ctcentro, ctcontrato, cttrabajador, ctcliente, ctcencli, ctfechaini, ctfechafinprev, ctcatepuesto, ctfuncion, ctobra) VALUES ('1', '1', '75010', '7501', 200, '1', @f, @f, '14', 'LIMPIEZA DE HABITACIONES', 'OBRA P2')", "@f", New Date(2030, 11, 3))
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto) VALUES ('1', 7501, 'LUISA OS P2')")
         Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM catego WHERE cacodigo = 14) INSERT INTO catego (cacodigo, canombre) VALUES (14, 'CAMARERA PISOS')")
@@ -732,8 +730,6 @@ Public Class P2Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO VALORCONCILIACION (IDVALORCONCILIACION, TIPOVALIDACION, VALORCONCILIACION, VALORVALIDO) VALUES ('7291', '1', 'HABITACIONES FACTURADAS', 'S')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CORRCONCILIA (Correo, idcliente, empresa, centro, idsubcliente) VALUES ('hotel@p2.example', 7205, '3', '71', '1')")
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM CONCILIACIONES) INSERT INTO CONCILIACIONES (IDCONCILIACION) VALUES (1); IF NOT EXISTS (SELECT 1 FROM DETALLECONCILIACION) INSERT INTO DETALLECONCILIACION (IDDETCONCILIACION) VALUES (1)")
-        ' The company and centre another screen (an ETT one) left in the shared values.
-        valorEmpresa = "1" : valorCentro = "1"
         Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
         Using m As New Mensajes
             Dim empresa = f.ListBoxempVCON.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = "3")
@@ -952,8 +948,6 @@ Public Class P2Tests
         Entorno.Ejecutar("no3001", "INSERT INTO cpd (cpdempresa, cpdcentro, cpdcodigo, cpdcliente, cpdcencli) VALUES ('1', '1', 'CPD794', '794', '1')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRATO, CPD, IDTRABAJADOR, TRABAJADOR) VALUES (79401, '1', '1', 794, '1', @f, 'DIARIO DE CONTRATO', 79401, 'CPD794', 7940, 'COMENSAL P2')", "@f", New Date(2031, 4, 8))
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, CONCILIADO) VALUES (79401, 814, 'S')")
-        ' The centre another screen left in the shared value.
-        valorCentro = "3"
         Dim f = Abrir(Of PuntearComidasETTPisos)("PunteoETTDeOUTComidasToolStripMenuItem")
         Using m As New Mensajes With {.Respuesta = DialogResult.OK}
             f.ComboBox4.Text = "ETT" : f.ComboBox3.Text = "Madrid" : f.ComboBox1.Text = "2031" : f.ComboBox2.Text = "ABRIL"

@@ -6,14 +6,11 @@ Imports BelteLio
 Public Class P3Tests
     Implements IClassFixture(Of Servicios)
     Private ReadOnly servicios As Servicios
-    ''' <summary>Where the jobs write the share \\rutacapIP\datos\fotos (Mono maps it under MONO_IOMAP).</summary>
-    Private Shared ReadOnly Compartida As String = Path.Combine(Path.GetTempPath(), "beltelio-p3")
 
     Public Sub New(servicios As Servicios)
         Me.servicios = servicios
         Entorno.Preparar()
-        Directory.CreateDirectory(Path.Combine(Compartida, "datos", "fotos"))
-        AsignacionVariables.rutacapIP = Compartida.TrimStart("/"c)
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "fotos"))
     End Sub
 
     Private Shared Sub Clic(c As Control)
@@ -66,19 +63,23 @@ Public Class P3Tests
     <Fact>
     Public Sub DocumentoLibreGuardaElPdfEnDocumentos()
         EmpresaConTrabajador()
-        ' As a fresh start leaves the session's company and centre: the job uses those chosen on the screen.
+        ' A session without company and centre: the job uses those chosen on the screen.
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Using f As New DocumentoLibre, m As New Mensajes
-            f.Show()
-            f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
-            Clic(f.ListBoxempguvpp)
-            f.ComboBoxTipoDoc.SelectedValue = "9301"
-            f.TextBoxdocttitra.Text = "9301"
-            f.CheckBoxfirtra.Checked = True
-            f.Buttonmesant.Visible = True
-            f.Buttonmesant.PerformClick()
-            Assert.Equal({"Documento enviado con exito"}, m.Textos.ToArray())
-        End Using
+        Try
+            Using f As New DocumentoLibre, m As New Mensajes
+                f.Show()
+                f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
+                Clic(f.ListBoxempguvpp)
+                f.ComboBoxTipoDoc.SelectedValue = "9301"
+                f.TextBoxdocttitra.Text = "9301"
+                f.CheckBoxfirtra.Checked = True
+                f.Buttonmesant.Visible = True
+                f.Buttonmesant.PerformClick()
+                Assert.Equal({"Documento enviado con exito"}, m.Textos.ToArray())
+            End Using
+        Finally
+            Entorno.Entrar("admin", "clave")
+        End Try
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSTIPODOC, DSCENTRO FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9301 AND DSEMPRESA = 93")
         Assert.Equal(1, d.Rows.Count)
         Dim pdf = CType(d.Rows(0)("DSDOCUMENTO"), Byte())
@@ -90,7 +91,7 @@ Public Class P3Tests
 
     <Fact>
     Public Sub LeerPDFLeeElTextoDeLasPaginas()
-        Dim archivo = Path.Combine(Compartida, "ssett.pdf")
+        Dim archivo = Path.Combine(Entorno.Compartida, "ssett.pdf")
         Dim doc As New iTextSharp.text.Document
         Using fs As New FileStream(archivo, FileMode.Create)
             iTextSharp.text.pdf.PdfWriter.GetInstance(doc, fs)
@@ -213,25 +214,29 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, ccldirec, cclpoblac, cclcodpostal) VALUES (1, '1', '9311', 1, 'SALA ANEXO P3', 'CALLE UNO', 'MADRID', '28001')")
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES ('93117', '1', '1', 9311, '9311', '2024-01-01')")
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Using f As New AnexoFD, m As New Mensajes
-            f.Show()
-            f.ComboBox2del.Text = "Madrid"
-            Clic(f.PictureBox1bus)
-            f.TextBox7NPIfd.Text = "ANA ANEXO"
-            f.ListBox1NPIfd.SelectedIndex = 0
-            Clic(f.ListBox1NPIfd)
-            Assert.Equal("9311", f.TextBox16NPIfd.Text)
-            Assert.Empty(m.Textos)
-            Tecla(f.TextBox16NPIfd, ChrW(13))
-            Assert.Equal("ANA ANEXO P3", f.TextBox7NPIfd.Text)
-            f.DataGridView199FD.ClearSelection()
-            f.DataGridView199FD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "9311").Selected = True
-            Clic(f.PictureBox3PREP)
-            Assert.Equal(1, f.DataGridView1facd.Rows.Count)
-            ' The job ends opening the WhatsApp link with Process.Start, which Mono without a desktop refuses.
-            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
-            Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
-        End Using
+        Try
+            Using f As New AnexoFD, m As New Mensajes
+                f.Show()
+                f.ComboBox2del.Text = "Madrid"
+                Clic(f.PictureBox1bus)
+                f.TextBox7NPIfd.Text = "ANA ANEXO"
+                f.ListBox1NPIfd.SelectedIndex = 0
+                Clic(f.ListBox1NPIfd)
+                Assert.Equal("9311", f.TextBox16NPIfd.Text)
+                Assert.Empty(m.Textos)
+                Tecla(f.TextBox16NPIfd, ChrW(13))
+                Assert.Equal("ANA ANEXO P3", f.TextBox7NPIfd.Text)
+                f.DataGridView199FD.ClearSelection()
+                f.DataGridView199FD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "9311").Selected = True
+                Clic(f.PictureBox3PREP)
+                Assert.Equal(1, f.DataGridView1facd.Rows.Count)
+                ' The job ends opening the WhatsApp link with Process.Start, which Mono without a desktop refuses.
+                Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
+                Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+            End Using
+        Finally
+            Entorno.Entrar("admin", "clave")
+        End Try
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSTIPODOC, DSEMPRESA FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9311")
         Assert.Equal(1, d.Rows.Count)
         Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
@@ -249,7 +254,7 @@ Public Class P3Tests
     Public Sub AtrasosPDFEnviaLosAtrasosYLosPaga()
         EmpresaConTrabajador()
         HayModificaciones()
-        Directory.CreateDirectory(Path.Combine(Compartida, "datos", "fotos", "Atrasos"))
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "fotos", "Atrasos"))
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSDOCUMENTOS (TIID, TINOMBRE, TIACTIVO, TIINTERNO) SELECT '7', 'ATRASOS', 0, 1 WHERE NOT EXISTS (SELECT * FROM TIPOSDOCUMENTOS WHERE TIID = '7')")
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnumss, trnombre, trnombrecompleto) VALUES ('9321', '1', '1', '00009321B', '280000009321', 'RAUL', 'RAUL ATRASOS P3')")
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9321, 'HOTEL ATRASOS P3', 'N')")
@@ -281,7 +286,7 @@ Public Class P3Tests
 
     <Fact>
     Public Sub CraepdfPartidoGuardaLasNominasElegidas()
-        Dim completo = Path.Combine(Compartida, "datos", "Documentos para enviar", "Documentos Privavia PDF", "Documentos completo")
+        Dim completo = Path.Combine(Entorno.Compartida, "datos", "Documentos para enviar", "Documentos Privavia PDF", "Documentos completo")
         ' btnFiltrar writes Doc_Extraidos_Nomina and btnGuardarPDF reads Doc_Extraidos_nomina: one folder on
         ' Windows, two on Linux, so the split file is put where btnGuardarPDF reads it.
         If Directory.Exists(completo) Then Directory.Delete(completo, True)
@@ -320,9 +325,9 @@ Public Class P3Tests
 
     <Fact>
     Public Sub EnviarDocumentoWordGuardaLaPlantillaRellenaEnPdf()
-        Directory.CreateDirectory(Path.Combine(Compartida, "datos", "Documentos para enviar"))
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "Documentos para enviar"))
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombre, trapellido1, trapellido2, trnombrecompleto, trfechanac) VALUES ('9341', '1', '1', '00009341D', 'EVA', 'WORD', 'P3', 'EVA WORD P3', '1990-01-01')")
-        Dim plantilla = Path.Combine(Compartida, "PRL P3.docx")
+        Dim plantilla = Path.Combine(Entorno.Compartida, "PRL P3.docx")
         File.WriteAllText(plantilla, "Yo, «M037», con DNI «M098», recibo la formación.")
         Using f As New EnviarDocumentoWord, m As New Mensajes
             f.Show()
@@ -358,8 +363,6 @@ Public Class P3Tests
         AsignacionVariables.valorCentroDC = "1"
         AsignacionVariables.ResTrabajadorTTIDC = "9351"
         AsignacionVariables.ResTrabajadorDC = "LUIS CONTRATO P3"
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
         ' DatosContrato2 (which nothing opens) reads the same request under the names RestAdmin sets.
         AsignacionVariables.NEXO = "9351"
         AsignacionVariables.ResTrabajadorSYDANIA = "9351"
@@ -417,7 +420,7 @@ Public Class P3Tests
         Dim pdf = Text.Encoding.ASCII.GetBytes("%PDF-1.4 P3")
         Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, doentidad, dofecha, dodescripcion, dotipodoc, donombrefichero, doimagen) VALUES ('1', '00009371', @f, 'NOMINA', 'NOM', 'DOC9371.PDF', @i)", "@f", Date.Today, "@i", pdf)
         ' The viewer names its copy after the signed-in user.
-        Dim salida = Path.Combine(Compartida, "datos", "fotos", "TUFICHERO" & AsignacionVariables.NOMBREACCESO & ".PDF")
+        Dim salida = Path.Combine(Entorno.Compartida, "datos", "fotos", "TUFICHERO" & AsignacionVariables.NOMBREACCESO & ".PDF")
         If File.Exists(salida) Then File.Delete(salida)
         Using f As New VerDocumentosNet4, m As New Mensajes
             f.Show()
@@ -444,8 +447,6 @@ Public Class P3Tests
     Public Sub ClienteDatosContratoPasaElClienteYSubclienteAlContrato()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9392, 'HOTEL ELEGIDO P3', 'N')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9392', 2, 'TERRAZA P3')")
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
         Using f As New clienteDatosContrato, m As New Mensajes
             f.Show()
             f.TextBox11.Text = "939200"
@@ -715,7 +716,7 @@ Public Class P3Tests
         Dim ayer = Date.Today.AddDays(-1)
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, cliente, SUBCLIENTE, IDTRABAJADOR, TRABAJADOR, CATEGORIA, HORAENTRADA2, OKENTRADA, HORASALIDA2, OKSALIDA, HORAS2, SALON, PARTEOK, iddpto) VALUES (93900, '1', '1', 'DIARIO DE CONTRATO', @ayer, 9390, 'HOTEL FIRMAS P3', 'TERRAZA', 9390, 'CARMEN FIRMAS P3', 'CAMARERA', '08:00', 'S', '16:00', 'N', 8, 'SALON AZUL', 'N', 1)", "@ayer", ayer)
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (IDPEDIDO, tipo, HORAREAL, PROCEDENCIA) VALUES ('93900', 'Entrada   ', @h, 'APP')", "@h", ayer.AddHours(8).AddMinutes(5))
-        Dim carpeta = Path.Combine(Compartida, "controlhoras")
+        Dim carpeta = Path.Combine(Entorno.Compartida, "controlhoras")
         If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Directory.CreateDirectory(carpeta)
         Dim desde = Date.Now.AddSeconds(-1)
@@ -756,7 +757,7 @@ Public Class P3Tests
         For Each t In {Tuple.Create("Entrada", 8), Tuple.Create("Salida", 16)}
             Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (idfirma, IDPEDIDO, tipo, FECHA, HORAREAL, PROCEDENCIA, FIRMA) VALUES (@id, '93910', @t, @f, @f, 'APP', @firma)", "@id", "9391" & t.Item2, "@t", t.Item1, "@f", ayer.AddHours(t.Item2), "@firma", firma)
         Next
-        Dim carpeta = Path.Combine(Compartida, "conimagen")
+        Dim carpeta = Path.Combine(Entorno.Compartida, "conimagen")
         If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Directory.CreateDirectory(carpeta)
         Using f As New verfirmasconimagen, m As New Mensajes, c As New Carpetas
@@ -790,8 +791,6 @@ Public Class P3Tests
         AsignacionVariables.NEXO = "9392"
         AsignacionVariables.ResTrabajadorSYDANIA = "9392"
         AsignacionVariables.ResTrabajador = "PABLO DIAS P3"
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
         AsignacionVariables.Cli = "9392"
         AsignacionVariables.CAT = "9392"
         AsignacionVariables.HorasDia = 4
@@ -826,8 +825,6 @@ Public Class P3Tests
         Next
         AsignacionVariables.NEXO = "9393"
         AsignacionVariables.ResTrabajadorSYDANIA = "9393"
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
         AsignacionVariables.HorasDia = 4
         AsignacionVariables.Resfechaini = "01/03/2025"
         AsignacionVariables.Resfechafin = "31/03/2025"
@@ -863,8 +860,6 @@ Public Class P3Tests
         Next
         AsignacionVariables.NEXO = "9394"
         AsignacionVariables.ResTrabajadorSYDANIA = "9394"
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
         AsignacionVariables.HorasDia = 4
         AsignacionVariables.Resfechaini = "01/03/2025"
         AsignacionVariables.Resfechafin = "31/03/2025"
@@ -898,36 +893,41 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO servlineas (sliempresa, slicentro, sliservcontra, slilinea, slicliente, slicencli, sliobservaciones, slifechaini) VALUES ('3', '1', 'SRV9396', 1, '9396', '2', 'LIMPIEZA P3', '2025-01-01')")
         Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcentrocontrato, cxcontrato, cxtipoxcontra, cxtrabajador, cxtipsal, cxcatesalario, cxhorasdia) VALUES (3, '1', '93957', 'cse', '9395', 'H', '9395', 4)")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, horas, HORASCONTRATO, IDDPTO) VALUES (93950, '9395', 93950, 'EVENTUAL', 93957, 9395, 'HOTEL BASE P3', '1', 'SALA BASE P3', 9395, 'LIMPIADOR OTRO P3', 'IRENE OTRO P3', 9395, '3', '1', '2025-03-01', '2025-03-31', 4, '20', 1)")
+        ' A user of the contract's company and centre.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, Autorizado, OKCONDICIONES, empresa, centro) VALUES (9395, 'outsourcing p3', 'c3', '10', 'S', 'S', 3, 1)")
         AsignacionVariables.NEXO = "9395"
         AsignacionVariables.ResTrabajadorSYDANIA = "9395"
         AsignacionVariables.ResTrabajador = "IRENE OTRO P3"
-        AsignacionVariables.valorEmpresa = "3"
-        AsignacionVariables.valorCentro = "1"
         AsignacionVariables.Cli = "9395"
         AsignacionVariables.CAT = "9395"
         AsignacionVariables.HorasDia = 4
         AsignacionVariables.Resfechaini = "01/03/2025"
         AsignacionVariables.Resfechafin = "31/03/2025"
-        Using f As New DatosContrato2, m As New Mensajes
-            f.Show()
-            f.ComboBox5DC.SelectedItem = "2025"
-            f.ComboBox7DC.SelectedItem = "MARZO"
-            f.DateTimePicker1DC.Value = New Date(2025, 3, 12)
-            Clic(f.PictureBox7DC)
-            f.TextBox11DC.Text = "9396"
-            Tecla(f.TextBox11DC, ChrW(13))
-            Assert.Equal("HOTEL OTRO P3", f.TextBox8DC.Text)
-            f.ListBox3DC.SelectedValue = 9396
-            Clic(f.ListBox3DC)
-            ' The user picks the second sub-client (Mono's list raises no SelectedValueChanged when it binds the first).
-            f.ComboBox3DC.SelectedValue = 3
-            Assert.Equal("LIMPIEZA P3", f.ComboBox1DC.Text)
-            f.MaskedTextBox1DC.Text = "09:00"
-            f.MaskedTextBox2DC.Text = "13:00"
-            f.TextBox2DC.Text = "4"
-            Clic(f.PictureBox1DC)
-            Assert.Empty(m.Textos)
-        End Using
+        Try
+            Entorno.Entrar("outsourcing p3", "c3")
+            Using f As New DatosContrato2, m As New Mensajes
+                f.Show()
+                f.ComboBox5DC.SelectedItem = "2025"
+                f.ComboBox7DC.SelectedItem = "MARZO"
+                f.DateTimePicker1DC.Value = New Date(2025, 3, 12)
+                Clic(f.PictureBox7DC)
+                f.TextBox11DC.Text = "9396"
+                Tecla(f.TextBox11DC, ChrW(13))
+                Assert.Equal("HOTEL OTRO P3", f.TextBox8DC.Text)
+                f.ListBox3DC.SelectedValue = 9396
+                Clic(f.ListBox3DC)
+                ' The user picks the second sub-client (Mono's list raises no SelectedValueChanged when it binds the first).
+                f.ComboBox3DC.SelectedValue = 3
+                Assert.Equal("LIMPIEZA P3", f.ComboBox1DC.Text)
+                f.MaskedTextBox1DC.Text = "09:00"
+                f.MaskedTextBox2DC.Text = "13:00"
+                f.TextBox2DC.Text = "4"
+                Clic(f.PictureBox1DC)
+                Assert.Empty(m.Textos)
+            End Using
+        Finally
+            Entorno.Entrar("admin", "clave")
+        End Try
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT IDCLIENTE, IDSUBCLIENTE, CLIENTE, contraserv, contrato, estado FROM RESTAURACION WHERE NEXO = 9395 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
         Assert.Equal({"9396", "3", "HOTEL OTRO P3", "SRV9396", "93957", "L"}, d.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
         Assert.Equal(1, Entorno.Ejecutar("no3001", "SELECT * FROM contraxref WHERE cxcontrato = '93957' AND cxtipoxcontra = 'CSE' AND cxcliente = '9396' AND cxcodigoxcontra = 'SRV9396' AND cxcausabaja = '1'").Rows.Count)
@@ -941,8 +941,7 @@ Public Class P3Tests
         AsignacionVariables.NEXO = "9397"
         AsignacionVariables.ResTrabajadorSYDANIA = "9397"
         AsignacionVariables.ResTrabajador = "MAR RELLENA P3"
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.ResTipoContrato = "EVENTUAL"
         AsignacionVariables.Cli = "9397"
         AsignacionVariables.HorasDia = 4
         AsignacionVariables.Resfechaini = "01/04/2025"
@@ -971,8 +970,6 @@ Public Class P3Tests
         AsignacionVariables.ResTrabajadorSYDANIA = "9398"
         AsignacionVariables.ResTrabajador = "LEO OBRA P3"
         AsignacionVariables.ResTipoContrato = "FIN DE OBRA"
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
         AsignacionVariables.Cli = "9398"
         AsignacionVariables.HorasDia = 8
         AsignacionVariables.Resfechaini = "01/06/2025"
@@ -1002,7 +999,7 @@ Public Class P3Tests
         ' What VerPeticionesETT and the contract form's other buttons leave set.
         AsignacionVariables.Resfechaini = "01/12/2026" : AsignacionVariables.Resfechafin = "31/12/2026" : AsignacionVariables.HorasDia = 8
         AsignacionVariables.NEXODC = "9305" : AsignacionVariables.ResTrabajadorTTIDC = "9305" : AsignacionVariables.ResTrabajadorDC = "IVAN SOLAPA P3"
-        AsignacionVariables.valorEmpresaDC = "1" : AsignacionVariables.valorCentroDC = "1" : AsignacionVariables.valorEmpresa = "1" : AsignacionVariables.valorCentro = "1"
+        AsignacionVariables.valorEmpresaDC = "1" : AsignacionVariables.valorCentroDC = "1"
         AsignacionVariables.categoRes = "9305" : AsignacionVariables.CliDC = "9305" : AsignacionVariables.Cli2DC = "1"
         Dim acceso = AsignacionVariables.VarAcceso, refusals = 0
         AsignacionVariables.VarAcceso = "5"
@@ -1037,19 +1034,23 @@ Public Class P3Tests
     Public Sub DocumentoLibreVisualizaElPdfConLaEmpresaYElCentroDeLaPantalla()
         EmpresaConTrabajador()
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Using f As New DocumentoLibre
-            f.Show()
-            f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
-            Clic(f.ListBoxempguvpp)
-            f.ComboBoxTipoDoc.SelectedValue = "9301"
-            f.TextBoxdocttitra.Text = "9301"
-            f.CheckBoxfirtra.Checked = True
-            ' The preview ends opening the PDF with Process.Start, which Mono without a desktop refuses.
-            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.Buttonvisualiza.PerformClick())
-            Assert.Equal("Estimado LUCIA, con DNI 00000093T, le comunicamos el cambio.", f.RichTextBoxcuerpo2.Text)
-        End Using
+        Try
+            Using f As New DocumentoLibre
+                f.Show()
+                f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
+                Clic(f.ListBoxempguvpp)
+                f.ComboBoxTipoDoc.SelectedValue = "9301"
+                f.TextBoxdocttitra.Text = "9301"
+                f.CheckBoxfirtra.Checked = True
+                ' The preview ends opening the PDF with Process.Start, which Mono without a desktop refuses.
+                Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.Buttonvisualiza.PerformClick())
+                Assert.Equal("Estimado LUCIA, con DNI 00000093T, le comunicamos el cambio.", f.RichTextBoxcuerpo2.Text)
+            End Using
+        Finally
+            Entorno.Entrar("admin", "clave")
+        End Try
         Assert.StartsWith("9301-93Doc", AsignacionVariables.PorraDoc)
-        Assert.True(File.Exists(Path.Combine(Compartida, "datos", "fotos", AsignacionVariables.PorraDoc & ".pdf")))
+        Assert.True(File.Exists(Path.Combine(Entorno.Compartida, "datos", "fotos", AsignacionVariables.PorraDoc & ".pdf")))
     End Sub
 
     <Fact>

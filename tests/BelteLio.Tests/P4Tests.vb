@@ -221,14 +221,18 @@ Public Class P4Tests
         AsignacionVariables.valorEmpresaPS = "1" : AsignacionVariables.valorCentroPS = "1"
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         AsignacionVariables.Cadena1 = ""
-        Using f As New BuscarTrabajadorV2
-            f.Show()
-            f.TextBox1BTLIB.Text = "3"
-            Pulsar(f.PictureBox2BTLIB)
-            Assert.Equal("940100:3", String.Join(",", f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & ":" & r.Cells(6).Value)))
-            f.DataGridView1BTLIB.Rows(0).Selected = True
-            Pulsar(f.PictureBoxasignar)
-        End Using
+        Try
+            Using f As New BuscarTrabajadorV2
+                f.Show()
+                f.TextBox1BTLIB.Text = "3"
+                Pulsar(f.PictureBox2BTLIB)
+                Assert.Equal("940100:3", String.Join(",", f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & ":" & r.Cells(6).Value)))
+                f.DataGridView1BTLIB.Rows(0).Selected = True
+                Pulsar(f.PictureBoxasignar)
+            End Using
+        Finally
+            Entorno.Entrar("admin", "clave")
+        End Try
         Assert.Equal("940100", BelteLio.My.MyProject.Forms.PonTrabajadorMensual.TextBox1ptm.Text)
     End Sub
 
@@ -480,10 +484,7 @@ Public Class P4Tests
 
     <Fact>
     Public Sub InactividadGuardaElPeriodoConSuDocumento()
-        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "beltelio-p4")
-        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "datos", "fotos"))
-        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
-        AsignacionVariables.valorEmpresa = "1"
+        IO.Directory.CreateDirectory(IO.Path.Combine(Entorno.Compartida, "datos", "fotos"))
         FijoDiscontinuo(940250, "INACTIVA P4 TRABAJADORA")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO MODIFPETICIONES (IDMODIFICACION, MODIFICACION) VALUES (94250, 'P4')")
         Using f As New Inactividad, m As New Mensajes
@@ -503,7 +504,7 @@ Public Class P4Tests
         Dim nombre = "94025021INA0311203110112031"
         Assert.Equal("03/11/2031|10/11/2031|ESTUDIOS", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT FIDESDE, FIHASTA, FICAUSA FROM FECHASASOCIADASTRA WHERE FIIDTRABAJADOR = '940250'").Rows(0).ItemArray))
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DATALENGTH(DSDOCUMENTO), DSTIPODOC FROM DOCUMENTOS WHERE DSNOMBREDOC = @n", "@n", nombre & ".pdf").Rows(0)
-        Assert.Equal(New IO.FileInfo(IO.Path.Combine(carpeta, "datos", "fotos", nombre & ".pdf")).Length, CLng(d(1)))
+        Assert.Equal(New IO.FileInfo(IO.Path.Combine(Entorno.Compartida, "datos", "fotos", nombre & ".pdf")).Length, CLng(d(1)))
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT DDPTIPOESTADO FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id AND DDPIDTRABAJADOR = '940250'", "@id", d(0)).Rows.Count)
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT USUARIO FROM MODIFPETICIONES WHERE MODIFICACION = 'Añadida inactividad fechas de 940250'").Rows.Count)
     End Sub
@@ -570,10 +571,7 @@ Public Class P4Tests
 
     <Fact>
     Public Sub FicherosTC2EscribeLosNumerosDeSeguridadSocialDelCliente()
-        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "beltelio-p4")
-        IO.Directory.CreateDirectory(carpeta)
-        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
-        Dim fichero = IO.Path.Combine(carpeta, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
+        Dim fichero = IO.Path.Combine(Entorno.Compartida, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203303", "94280_01_03_2033_AL_31_03_2033.txt")
         For Each f In {fichero, fichero.Replace("94280_", "94281_")}.Where(AddressOf IO.File.Exists)
             IO.File.Delete(f)
         Next
@@ -837,8 +835,6 @@ Public Class P4Tests
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94390, 'CLI GSH P4', 'N')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 94390, 2, 'PISOS GSH P4')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ALTACLIENTESGM (DACID, dacempresa, daccentro, daccliente, DACSUBCLIENTE, DACRESPONSABLE, DACNOMBRE, DACEMAIL, DACBLOQUEADO) VALUES ('94390', '1', '1', '94390', '2', 'GOBERNANTA', 'MIREN P4', 'miren@p4.example', 'N')")
-        AsignacionVariables.valorEmpresa = "1"
-        AsignacionVariables.valorCentro = "1"
         Using f As New AltasGSH
             f.Show()
             f.TextBox11VPETTac.Text = "94390"

@@ -390,9 +390,7 @@ Public Class P5Tests
 
     <Fact>
     Public Sub EnviadoDiplomasCreaElDiplomaDelCursoPresencialYLoMarcaEnviado()
-        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p5")
-        Directory.CreateDirectory(Path.Combine(carpeta, "datos", "DiplomasPRL"))
-        AsignacionVariables.rutacapIP = carpeta.TrimStart("/"c)
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "DiplomasPRL"))
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7951, '79510', 'Vega P5, Rosa', '79510000R'), ('1', '1', 7952, '79520', 'Lara P5, Pablo', '79520000P')")
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM RESTAURACION) INSERT INTO RESTAURACION (IDTRABAJADOR, EMPRESA, CENTRO) VALUES (7951, 1, 1)")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO, CFENVIADOCERTIFICADO) VALUES ('79510', @hoy, 'Oficinas', '348', '1', 'S', '1', '0'), ('79520', @hoy, 'Oficinas', '348', '1', 'N', '1', '0')", "@hoy", Date.Now)

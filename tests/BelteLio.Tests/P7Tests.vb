@@ -186,24 +186,31 @@ Public Class P7Tests
 
     <Fact>
     Public Sub UsuariosDeClienteDaDeAltaUnUsuarioDelCliente()
-        Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '4', 7077, '1', '1');
+        ' A user of its own for the client of company 4, so that the other parts' users list no client of another company.
+        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, Autorizado, OKCONDICIONES, empresa, centro) VALUES (7078, 'gestor p7', 'c7', '10', 'S', 'S', 1, 1);
+            INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('7078', '4', 7077, '1', '1');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('4', 7077, '1', ' Cliente usuarios P7');
             INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE) VALUES (4, '7077', 1, '1', 'Hotel P7')")
-        Using g As New GestionUsuariosCliente, m As New Mensajes
-            g.Show()
-            Lanzar(g.PictureBox1GCGSH, "OnClick", EventArgs.Empty)
-            Dim f = BelteLio.My.MyProject.Forms.NuevoUsuario
-            Assert.True(f.Visible)
-            f.TextBox1.Text = "Usuario Cliente P7"
-            f.Button1.PerformClick()
-            f.TextBox2.Text = "ucp7"
-            f.TextBox3.Text = "clave7"
-            f.TextBox4.Text = "ucp7@p7.test"
-            f.Button1.PerformClick()
-            Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, autorizado, idcliente, empresa, centro FROM EMPLEADO WHERE NOMBRE = 'ucp7'")
-            Assert.Equal({"20", "N", AsignacionVariables.Cli, AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro}, u.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
-            Assert.Equal({"Falta el nombre de usuario", "Usuario añadido con exito"}, m.Textos.ToArray())
-        End Using
+        Try
+            Entorno.Entrar("gestor p7", "c7")
+            Using g As New GestionUsuariosCliente, m As New Mensajes
+                g.Show()
+                Lanzar(g.PictureBox1GCGSH, "OnClick", EventArgs.Empty)
+                Dim f = BelteLio.My.MyProject.Forms.NuevoUsuario
+                Assert.True(f.Visible)
+                f.TextBox1.Text = "Usuario Cliente P7"
+                f.Button1.PerformClick()
+                f.TextBox2.Text = "ucp7"
+                f.TextBox3.Text = "clave7"
+                f.TextBox4.Text = "ucp7@p7.test"
+                f.Button1.PerformClick()
+                Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, autorizado, idcliente, empresa, centro FROM EMPLEADO WHERE NOMBRE = 'ucp7'")
+                Assert.Equal({"20", "N", AsignacionVariables.Cli, AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro}, u.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+                Assert.Equal({"Falta el nombre de usuario", "Usuario añadido con exito"}, m.Textos.ToArray())
+            End Using
+        Finally
+            Entorno.Entrar("admin", "clave")
+        End Try
     End Sub
 
     ''' <summary>Sets a private field of a form, as the program's own list choice does.</summary>
@@ -472,31 +479,26 @@ Public Class P7Tests
             INSERT INTO RESTAURACION (Id, IDCLIENTE, DOBLA, CONTRATO, TIPOCONTRATO, LETRACONTRATO, empresa, centro, horas, HORAS2, OKNOVACION, fechainicio, TRABAJADOR) VALUES (70791, '7079', 'N', 70791, 'diario de contrato', 'D', '1', '1', 4, 6, NULL, @d, 'Novacion P7');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 7096, '1', 'Cliente novacion P7', 'N');
             INSERT INTO no3001.dbo.contra (ctcontrato, cttrabajador, ctempresa, ctcentro, ctfechaini, ctfechafinprev, cthorassemana) VALUES ('70791', '70791', '1', '1', @d, @d, '20')", "@d", Date.Today)
-        Dim empresa = AsignacionVariables.valorEmpresa, centro = AsignacionVariables.valorCentro
-        Try
-            Using menu As New MDIMenu, m As New Mensajes
-                menu.Show()
-                Dim f = AbrirDelMenu(Of Modificacionesdetectadas)(menu, "DiferenciasToolStripMenuItem")
-                f.ComboBox5MODDT.SelectedItem = "Madrid"
-                f.DateTimePickerMD1.Value = Date.Today
-                f.DateTimePickerMD2.Value = Date.Today
-                f.CheckBox3MODDT.Checked = True
-                f.CheckBox4MODDT.Checked = False
-                f.Button6MODDT.PerformClick()
-                Dim fila = f.DataGridView1MODDT.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("id").Value.ToString() = "70791")
-                Assert.Equal(2D, CDec(fila.Cells("Diferencia").Value))
-                Dim siguiente = CInt(Ejecutar("PRIVAVIA", "SELECT MAX(IDMODIFICACION) FROM MODIFPETICIONES").Rows(0)(0)) + 1
-                Celda(f.DataGridView1MODDT, "OnCellClick", fila)
-                Assert.Equal("S", Ejecutar("PRIVAVIA", "SELECT OKNOVACION FROM RESTAURACION WHERE Id = 70791").Rows(0)(0))
-                Assert.Equal({CStr(siguiente), "HACER NOVACION", "admin"}, Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION, MODIFICACION, USUARIO FROM MODIFPETICIONES WHERE IDPETICION = 70791").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
-                f.TextBox6MODDT.Text = "novacion P7"
-                Celda(f.DataGridView2MODDT, "OnCellContentDoubleClick", f.DataGridView2MODDT.Rows(0), 1)
-                Assert.Equal({"7096", "Cliente novacion P7"}, {f.TextBox4MODDT.Text, f.TextBox6MODDT.Text})
-                Assert.Empty(m.Textos)
-            End Using
-        Finally
-            AsignacionVariables.valorEmpresa = empresa : AsignacionVariables.valorCentro = centro
-        End Try
+        Using menu As New MDIMenu, m As New Mensajes
+            menu.Show()
+            Dim f = AbrirDelMenu(Of Modificacionesdetectadas)(menu, "DiferenciasToolStripMenuItem")
+            f.ComboBox5MODDT.SelectedItem = "Madrid"
+            f.DateTimePickerMD1.Value = Date.Today
+            f.DateTimePickerMD2.Value = Date.Today
+            f.CheckBox3MODDT.Checked = True
+            f.CheckBox4MODDT.Checked = False
+            f.Button6MODDT.PerformClick()
+            Dim fila = f.DataGridView1MODDT.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("id").Value.ToString() = "70791")
+            Assert.Equal(2D, CDec(fila.Cells("Diferencia").Value))
+            Dim siguiente = CInt(Ejecutar("PRIVAVIA", "SELECT MAX(IDMODIFICACION) FROM MODIFPETICIONES").Rows(0)(0)) + 1
+            Celda(f.DataGridView1MODDT, "OnCellClick", fila)
+            Assert.Equal("S", Ejecutar("PRIVAVIA", "SELECT OKNOVACION FROM RESTAURACION WHERE Id = 70791").Rows(0)(0))
+            Assert.Equal({CStr(siguiente), "HACER NOVACION", "admin"}, Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION, MODIFICACION, USUARIO FROM MODIFPETICIONES WHERE IDPETICION = 70791").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            f.TextBox6MODDT.Text = "novacion P7"
+            Celda(f.DataGridView2MODDT, "OnCellContentDoubleClick", f.DataGridView2MODDT.Rows(0), 1)
+            Assert.Equal({"7096", "Cliente novacion P7"}, {f.TextBox4MODDT.Text, f.TextBox6MODDT.Text})
+            Assert.Empty(m.Textos)
+        End Using
     End Sub
 
     <Fact>
