@@ -14,7 +14,7 @@ dotnet build src/BelteLio.vbproj -c Release -v q -nologo >/dev/null
 mkdir -p data/sql data/services
 # The share's folders the program writes into (FicherosTC2 and craepdfPartido make their own).
 (cd data && mkdir -p share/datos/{fotos/Atrasos,DiplomasPRL,pantallazos,Documentos,"Documentos para enviar/Documentos Privavia PDF/Documentos completo"/{Enviados_nomina,Enviados_IRPF,"Completos enviados"}} \
-  share/datos/shercocap/{restauracion/@,administracion/enviosSEPE,Plantillas_SYDANIA/ETT/Madrid/200/Os,"Administracion/MARTA/XML PERIODOS ACTIVIDAD"})
+  share/datos/shercocap/{restauracion/@,administracion/enviosSEPE,Plantillas_SYDANIA/ETT/Madrid/200/Os,"Administracion/MARTA/XML PERIODOS ACTIVIDAD/XML"})
 config=src/bin/Release/net48/BelteLio.exe.config
 sed -i "/name=\"ServidorFicheros\"/{n;s#<value>.*</value>#<value>${PWD#/}/data/share</value>#}" $config
 seed=()

@@ -1277,7 +1277,9 @@ Public Class P4Tests
         Trabajador(940600, "ARANA P4 SEPE", nif:="94060000A")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ENVIOSEPE (IDSEPE, DNI) VALUES ('94600', 'P4')")
         Dim datos = Function(dni As String) $"<Datos_Trabajador><DNI>{dni}</DNI><Periodo>1</Periodo><Datos_Actividad><Periodo_Actividad><I>20310301</I><F>20310331</F></Periodo_Actividad></Datos_Actividad></Datos_Trabajador>"
-        Dim xml = IO.Path.Combine(IO.Path.GetTempPath(), "sepe-p4.xml")
+        ' The reply lies in the share's folder that the dialog opens on.
+        Dim carpeta = IO.Directory.CreateDirectory(IO.Path.Combine(Entorno.Compartida, "datos", "shercocap", "Administracion", "MARTA", "XML PERIODOS ACTIVIDAD", "XML")).FullName
+        Dim xml = IO.Path.Combine(carpeta, "sepe-p4.xml")
         IO.File.WriteAllText(xml, "<Respuesta_Comunicacion_Unica><Comunicacion_Unica><Datos_Representante><a/><b/><c/><d/></Datos_Representante>" &
                           "<Datos_Empresa><CIF>B82940339</CIF><CCC/><ERE/></Datos_Empresa>" & datos("94060000A") & datos("94069999Z") &
                           "</Comunicacion_Unica><Resultado><Descripcion_Resultado>RECIBIDO</Descripcion_Resultado><Num_Trabajadores_Total>2</Num_Trabajadores_Total>" &
