@@ -843,20 +843,11 @@ Public Class P1Tests
                 INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('9652', '2', '9651', '1', '901');
                 INSERT INTO trabajador (trtrabajador, trempresa, trnombrecompleto, trnif, trbloqueado) VALUES (9653, '1', 'OLMO P1 JUAN', '1X', 'N'), (9654, '1', 'PINO P1 ANA', '2X', 'N')")
         End If
-        Entrar("cliente p1", "clave20")
+        Entorno.Entrar("cliente p1", "clave20")
         Dim m As New MDIMenu
         m.Show()
         Return m
     End Function
-
-    Private Shared Sub Entrar(usuario As String, clave As String)
-        Using a As New Acceso
-            a.Show()
-            a.TextBoxUsuario.Text = usuario
-            a.TextBoxPass.Text = clave
-            a.ButtonEntrar.PerformClick()
-        End Using
-    End Sub
 
     ''' <summary>Fills NuevaPeticionUsuario's dates, hours and contract type and picks the worker from the list its search fills, as the user does.</summary>
     Private Shared Sub Rellenar(f As NuevaPeticionUsuario, desde As Date, hasta As Date, tipo As String, busca As String, trabajador As Integer, Optional salida As String = "1500")
@@ -892,7 +883,7 @@ Public Class P1Tests
             End Using
         Finally
             If m20 IsNot Nothing Then m20.Dispose()
-            Entrar("admin", "clave")
+            Entorno.Entrar("admin", "clave")
         End Try
     End Sub
 
@@ -916,7 +907,7 @@ Public Class P1Tests
             Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE IDCLIENTE = 9651 AND TIPOCONTRATO = 'DIARIO'").Rows)
         Finally
             If m20 IsNot Nothing Then m20.Dispose()
-            Entrar("admin", "clave")
+            Entorno.Entrar("admin", "clave")
         End Try
     End Sub
 End Class
