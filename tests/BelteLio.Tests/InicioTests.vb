@@ -18,18 +18,14 @@ Public Class InicioTests
     <Fact>
     Public Sub AccesoTomaEmpresaYCentroDelEmpleadoYLosValoresDelInicio()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, Autorizado, OKCONDICIONES, empresa, centro) VALUES (2, 'delegacion', 'c2', '10', 'S', 'S', 3, 71)")
-        Try
-            Entorno.Entrar("delegacion", "c2")
-            Assert.Equal({"3", "71"}, {AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro})
-            Assert.Equal(Entorno.Compartida.TrimStart("/"c), AsignacionVariables.rutacapIP)
-            Assert.Contains("initial catalog=BELTELIOHOTEL", AsignacionVariables.CadenaConexionSMS)
-            Using mensajes As New Mensajes With {.Respuesta = DialogResult.Yes}, m As New MDIMenu
-                m.Show()
-                Assert.Equal(GetType(MDIMenu).Assembly.GetName().Version.ToString(), m.ToolStripStatusLabel1.Text)
-            End Using
-        Finally
-            Entorno.Entrar("admin", "clave")
-        End Try
+        Entorno.Entrar("delegacion", "c2")
+        Assert.Equal({"3", "71"}, {AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro})
+        Assert.Equal(Entorno.Compartida.TrimStart("/"c), AsignacionVariables.rutacapIP)
+        Assert.Contains("initial catalog=BELTELIOHOTEL", AsignacionVariables.CadenaConexionSMS)
+        Using mensajes As New Mensajes With {.Respuesta = DialogResult.Yes}, m As New MDIMenu
+            m.Show()
+            Assert.Equal(GetType(MDIMenu).Assembly.GetName().Version.ToString(), m.ToolStripStatusLabel1.Text)
+        End Using
     End Sub
 
     <Fact>

@@ -819,7 +819,6 @@ Public Class P1Tests
                 Assert.Equal("Llamamiento enviado con exito, dale al boton buscar para actualizar el estado", m.Textos.Last())
             Finally
                 f.Close()
-                Entorno.Entrar("admin", "clave")
             End Try
         End Using
         Dim documento = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSNOMBREDOC, DSDOCUMENTO FROM DOCUMENTOS WHERE DSIDTRABAJADOR = '94'").Rows.Cast(Of DataRow).Single()
@@ -883,7 +882,6 @@ Public Class P1Tests
             End Using
         Finally
             If m20 IsNot Nothing Then m20.Dispose()
-            Entorno.Entrar("admin", "clave")
         End Try
     End Sub
 
@@ -907,7 +905,6 @@ Public Class P1Tests
             Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE IDCLIENTE = 9651 AND TIPOCONTRATO = 'DIARIO'").Rows)
         Finally
             If m20 IsNot Nothing Then m20.Dispose()
-            Entorno.Entrar("admin", "clave")
         End Try
     End Sub
 End Class

@@ -65,21 +65,17 @@ Public Class P3Tests
         EmpresaConTrabajador()
         ' A session without company and centre: the job uses those chosen on the screen.
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Try
-            Using f As New DocumentoLibre, m As New Mensajes
-                f.Show()
-                f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
-                Clic(f.ListBoxempguvpp)
-                f.ComboBoxTipoDoc.SelectedValue = "9301"
-                f.TextBoxdocttitra.Text = "9301"
-                f.CheckBoxfirtra.Checked = True
-                f.Buttonmesant.Visible = True
-                f.Buttonmesant.PerformClick()
-                Assert.Equal({"Documento enviado con exito"}, m.Textos.ToArray())
-            End Using
-        Finally
-            Entorno.Entrar("admin", "clave")
-        End Try
+        Using f As New DocumentoLibre, m As New Mensajes
+            f.Show()
+            f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
+            Clic(f.ListBoxempguvpp)
+            f.ComboBoxTipoDoc.SelectedValue = "9301"
+            f.TextBoxdocttitra.Text = "9301"
+            f.CheckBoxfirtra.Checked = True
+            f.Buttonmesant.Visible = True
+            f.Buttonmesant.PerformClick()
+            Assert.Equal({"Documento enviado con exito"}, m.Textos.ToArray())
+        End Using
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSTIPODOC, DSCENTRO FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9301 AND DSEMPRESA = 93")
         Assert.Equal(1, d.Rows.Count)
         Dim pdf = CType(d.Rows(0)("DSDOCUMENTO"), Byte())
@@ -214,29 +210,25 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, ccldirec, cclpoblac, cclcodpostal) VALUES (1, '1', '9311', 1, 'SALA ANEXO P3', 'CALLE UNO', 'MADRID', '28001')")
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES ('93117', '1', '1', 9311, '9311', '2024-01-01')")
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Try
-            Using f As New AnexoFD, m As New Mensajes
-                f.Show()
-                f.ComboBox2del.Text = "Madrid"
-                Clic(f.PictureBox1bus)
-                f.TextBox7NPIfd.Text = "ANA ANEXO"
-                f.ListBox1NPIfd.SelectedIndex = 0
-                Clic(f.ListBox1NPIfd)
-                Assert.Equal("9311", f.TextBox16NPIfd.Text)
-                Assert.Empty(m.Textos)
-                Tecla(f.TextBox16NPIfd, ChrW(13))
-                Assert.Equal("ANA ANEXO P3", f.TextBox7NPIfd.Text)
-                f.DataGridView199FD.ClearSelection()
-                f.DataGridView199FD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "9311").Selected = True
-                Clic(f.PictureBox3PREP)
-                Assert.Equal(1, f.DataGridView1facd.Rows.Count)
-                ' The job ends opening the WhatsApp link with Process.Start, which Mono without a desktop refuses.
-                Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
-                Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
-            End Using
-        Finally
-            Entorno.Entrar("admin", "clave")
-        End Try
+        Using f As New AnexoFD, m As New Mensajes
+            f.Show()
+            f.ComboBox2del.Text = "Madrid"
+            Clic(f.PictureBox1bus)
+            f.TextBox7NPIfd.Text = "ANA ANEXO"
+            f.ListBox1NPIfd.SelectedIndex = 0
+            Clic(f.ListBox1NPIfd)
+            Assert.Equal("9311", f.TextBox16NPIfd.Text)
+            Assert.Empty(m.Textos)
+            Tecla(f.TextBox16NPIfd, ChrW(13))
+            Assert.Equal("ANA ANEXO P3", f.TextBox7NPIfd.Text)
+            f.DataGridView199FD.ClearSelection()
+            f.DataGridView199FD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "9311").Selected = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal(1, f.DataGridView1facd.Rows.Count)
+            ' The job ends opening the WhatsApp link with Process.Start, which Mono without a desktop refuses.
+            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
+            Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+        End Using
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO, DSTIPODOC, DSEMPRESA FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9311")
         Assert.Equal(1, d.Rows.Count)
         Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
@@ -903,31 +895,27 @@ Public Class P3Tests
         AsignacionVariables.HorasDia = 4
         AsignacionVariables.Resfechaini = "01/03/2025"
         AsignacionVariables.Resfechafin = "31/03/2025"
-        Try
-            Entorno.Entrar("outsourcing p3", "c3")
-            Using f As New DatosContrato2, m As New Mensajes
-                f.Show()
-                f.ComboBox5DC.SelectedItem = "2025"
-                f.ComboBox7DC.SelectedItem = "MARZO"
-                f.DateTimePicker1DC.Value = New Date(2025, 3, 12)
-                Clic(f.PictureBox7DC)
-                f.TextBox11DC.Text = "9396"
-                Tecla(f.TextBox11DC, ChrW(13))
-                Assert.Equal("HOTEL OTRO P3", f.TextBox8DC.Text)
-                f.ListBox3DC.SelectedValue = 9396
-                Clic(f.ListBox3DC)
-                ' The user picks the second sub-client (Mono's list raises no SelectedValueChanged when it binds the first).
-                f.ComboBox3DC.SelectedValue = 3
-                Assert.Equal("LIMPIEZA P3", f.ComboBox1DC.Text)
-                f.MaskedTextBox1DC.Text = "09:00"
-                f.MaskedTextBox2DC.Text = "13:00"
-                f.TextBox2DC.Text = "4"
-                Clic(f.PictureBox1DC)
-                Assert.Empty(m.Textos)
-            End Using
-        Finally
-            Entorno.Entrar("admin", "clave")
-        End Try
+        Entorno.Entrar("outsourcing p3", "c3")
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 12)
+            Clic(f.PictureBox7DC)
+            f.TextBox11DC.Text = "9396"
+            Tecla(f.TextBox11DC, ChrW(13))
+            Assert.Equal("HOTEL OTRO P3", f.TextBox8DC.Text)
+            f.ListBox3DC.SelectedValue = 9396
+            Clic(f.ListBox3DC)
+            ' The user picks the second sub-client (Mono's list raises no SelectedValueChanged when it binds the first).
+            f.ComboBox3DC.SelectedValue = 3
+            Assert.Equal("LIMPIEZA P3", f.ComboBox1DC.Text)
+            f.MaskedTextBox1DC.Text = "09:00"
+            f.MaskedTextBox2DC.Text = "13:00"
+            f.TextBox2DC.Text = "4"
+            Clic(f.PictureBox1DC)
+            Assert.Empty(m.Textos)
+        End Using
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT IDCLIENTE, IDSUBCLIENTE, CLIENTE, contraserv, contrato, estado FROM RESTAURACION WHERE NEXO = 9395 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
         Assert.Equal({"9396", "3", "HOTEL OTRO P3", "SRV9396", "93957", "L"}, d.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
         Assert.Equal(1, Entorno.Ejecutar("no3001", "SELECT * FROM contraxref WHERE cxcontrato = '93957' AND cxtipoxcontra = 'CSE' AND cxcliente = '9396' AND cxcodigoxcontra = 'SRV9396' AND cxcausabaja = '1'").Rows.Count)
@@ -1034,21 +1022,17 @@ Public Class P3Tests
     Public Sub DocumentoLibreVisualizaElPdfConLaEmpresaYElCentroDeLaPantalla()
         EmpresaConTrabajador()
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Try
-            Using f As New DocumentoLibre
-                f.Show()
-                f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
-                Clic(f.ListBoxempguvpp)
-                f.ComboBoxTipoDoc.SelectedValue = "9301"
-                f.TextBoxdocttitra.Text = "9301"
-                f.CheckBoxfirtra.Checked = True
-                ' The preview ends opening the PDF with Process.Start, which Mono without a desktop refuses.
-                Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.Buttonvisualiza.PerformClick())
-                Assert.Equal("Estimado LUCIA, con DNI 00000093T, le comunicamos el cambio.", f.RichTextBoxcuerpo2.Text)
-            End Using
-        Finally
-            Entorno.Entrar("admin", "clave")
-        End Try
+        Using f As New DocumentoLibre
+            f.Show()
+            f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
+            Clic(f.ListBoxempguvpp)
+            f.ComboBoxTipoDoc.SelectedValue = "9301"
+            f.TextBoxdocttitra.Text = "9301"
+            f.CheckBoxfirtra.Checked = True
+            ' The preview ends opening the PDF with Process.Start, which Mono without a desktop refuses.
+            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.Buttonvisualiza.PerformClick())
+            Assert.Equal("Estimado LUCIA, con DNI 00000093T, le comunicamos el cambio.", f.RichTextBoxcuerpo2.Text)
+        End Using
         Assert.StartsWith("9301-93Doc", AsignacionVariables.PorraDoc)
         Assert.True(File.Exists(Path.Combine(Entorno.Compartida, "datos", "fotos", AsignacionVariables.PorraDoc & ".pdf")))
     End Sub

@@ -221,18 +221,14 @@ Public Class P4Tests
         AsignacionVariables.valorEmpresaPS = "1" : AsignacionVariables.valorCentroPS = "1"
         AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
         AsignacionVariables.Cadena1 = ""
-        Try
-            Using f As New BuscarTrabajadorV2
-                f.Show()
-                f.TextBox1BTLIB.Text = "3"
-                Pulsar(f.PictureBox2BTLIB)
-                Assert.Equal("940100:3", String.Join(",", f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & ":" & r.Cells(6).Value)))
-                f.DataGridView1BTLIB.Rows(0).Selected = True
-                Pulsar(f.PictureBoxasignar)
-            End Using
-        Finally
-            Entorno.Entrar("admin", "clave")
-        End Try
+        Using f As New BuscarTrabajadorV2
+            f.Show()
+            f.TextBox1BTLIB.Text = "3"
+            Pulsar(f.PictureBox2BTLIB)
+            Assert.Equal("940100:3", String.Join(",", f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & ":" & r.Cells(6).Value)))
+            f.DataGridView1BTLIB.Rows(0).Selected = True
+            Pulsar(f.PictureBoxasignar)
+        End Using
         Assert.Equal("940100", BelteLio.My.MyProject.Forms.PonTrabajadorMensual.TextBox1ptm.Text)
     End Sub
 

@@ -191,26 +191,22 @@ Public Class P7Tests
             INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('7078', '4', 7077, '1', '1');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('4', 7077, '1', ' Cliente usuarios P7');
             INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE) VALUES (4, '7077', 1, '1', 'Hotel P7')")
-        Try
-            Entorno.Entrar("gestor p7", "c7")
-            Using g As New GestionUsuariosCliente, m As New Mensajes
-                g.Show()
-                Lanzar(g.PictureBox1GCGSH, "OnClick", EventArgs.Empty)
-                Dim f = BelteLio.My.MyProject.Forms.NuevoUsuario
-                Assert.True(f.Visible)
-                f.TextBox1.Text = "Usuario Cliente P7"
-                f.Button1.PerformClick()
-                f.TextBox2.Text = "ucp7"
-                f.TextBox3.Text = "clave7"
-                f.TextBox4.Text = "ucp7@p7.test"
-                f.Button1.PerformClick()
-                Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, autorizado, idcliente, empresa, centro FROM EMPLEADO WHERE NOMBRE = 'ucp7'")
-                Assert.Equal({"20", "N", AsignacionVariables.Cli, AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro}, u.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
-                Assert.Equal({"Falta el nombre de usuario", "Usuario añadido con exito"}, m.Textos.ToArray())
-            End Using
-        Finally
-            Entorno.Entrar("admin", "clave")
-        End Try
+        Entorno.Entrar("gestor p7", "c7")
+        Using g As New GestionUsuariosCliente, m As New Mensajes
+            g.Show()
+            Lanzar(g.PictureBox1GCGSH, "OnClick", EventArgs.Empty)
+            Dim f = BelteLio.My.MyProject.Forms.NuevoUsuario
+            Assert.True(f.Visible)
+            f.TextBox1.Text = "Usuario Cliente P7"
+            f.Button1.PerformClick()
+            f.TextBox2.Text = "ucp7"
+            f.TextBox3.Text = "clave7"
+            f.TextBox4.Text = "ucp7@p7.test"
+            f.Button1.PerformClick()
+            Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, autorizado, idcliente, empresa, centro FROM EMPLEADO WHERE NOMBRE = 'ucp7'")
+            Assert.Equal({"20", "N", AsignacionVariables.Cli, AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro}, u.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"Falta el nombre de usuario", "Usuario añadido con exito"}, m.Textos.ToArray())
+        End Using
     End Sub
 
     ''' <summary>Sets a private field of a form, as the program's own list choice does.</summary>
@@ -375,58 +371,48 @@ Public Class P7Tests
             INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('7091', '3', 7082, '1', '1');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7082, '1', 'Cliente usuarios P7', 'N');
             INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '7082', 1, '1', 'Sub usuarios P7', 'N')")
-        Dim empresa = AsignacionVariables.valorEmpresa, centro = AsignacionVariables.valorCentro
-        Try
-            Using f As New ControlDeUsuarios, m As New Mensajes
-                f.Show()
-                f.TextBox3CDEM.Text = "7090"
-                f.TextBox11CDEM.Text = "usuario p7b"
-                f.TextBox1CDEM.Text = "clave7"
-                f.TextBox2CDEM.Text = "u@p7.test"
-                Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
-                f.ComboBox1CDEM.SelectedItem = "Nivel 5 (Administracion)"
-                Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
-                Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, Pass, correo, autorizado, SYDANIA, grado FROM EMPLEADO WHERE NOMBRE = 'usuario p7b'")
-                Assert.Equal({"5", "clave7", "u@p7.test", "N", "7090", "3"}, u.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()).ToArray())
-                Assert.Contains(CType(f.DataGridView3CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("NOMBRE").ToString() = "usuario p7b")
-                Assert.Equal({"Nivel de acceso no seleccionado", "Usuario añadido con exito"}, m.Textos.ToArray())
-                ' Choosing a company and then a user lists the company's clients and the user's.
-                Elegir(f.ComboBox6CDEM, "3")
-                Dim c = f.DataGridView3CDEM.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("NOMBRE").Value.ToString() = "usuario p7c")
-                f.DataGridView3CDEM.CurrentCell = c.Cells(1)
-                Lanzar(f.DataGridView3CDEM, "OnCellContentClick", New DataGridViewCellEventArgs(1, c.Index))
-                Assert.Contains(CType(f.DataGridView1CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("cclnombre").ToString() = "Sub usuarios P7")
-                Assert.Equal("Cliente usuarios P7", CType(f.DataGridView2CDEM.DataSource, DataTable).Rows.Cast(Of DataRow).Single()("clnombre"))
-            End Using
-        Finally
-            AsignacionVariables.valorEmpresa = empresa : AsignacionVariables.valorCentro = centro
-        End Try
+        Using f As New ControlDeUsuarios, m As New Mensajes
+            f.Show()
+            f.TextBox3CDEM.Text = "7090"
+            f.TextBox11CDEM.Text = "usuario p7b"
+            f.TextBox1CDEM.Text = "clave7"
+            f.TextBox2CDEM.Text = "u@p7.test"
+            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+            f.ComboBox1CDEM.SelectedItem = "Nivel 5 (Administracion)"
+            Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+            Dim u = Ejecutar("PRIVAVIA", "SELECT NivelAcceso, Pass, correo, autorizado, SYDANIA, grado FROM EMPLEADO WHERE NOMBRE = 'usuario p7b'")
+            Assert.Equal({"5", "clave7", "u@p7.test", "N", "7090", "3"}, u.Rows(0).ItemArray.Select(Function(v) v.ToString().Trim()).ToArray())
+            Assert.Contains(CType(f.DataGridView3CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("NOMBRE").ToString() = "usuario p7b")
+            Assert.Equal({"Nivel de acceso no seleccionado", "Usuario añadido con exito"}, m.Textos.ToArray())
+            ' Choosing a company and then a user lists the company's clients and the user's.
+            Elegir(f.ComboBox6CDEM, "3")
+            Dim c = f.DataGridView3CDEM.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("NOMBRE").Value.ToString() = "usuario p7c")
+            f.DataGridView3CDEM.CurrentCell = c.Cells(1)
+            Lanzar(f.DataGridView3CDEM, "OnCellContentClick", New DataGridViewCellEventArgs(1, c.Index))
+            Assert.Contains(CType(f.DataGridView1CDEM.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("cclnombre").ToString() = "Sub usuarios P7")
+            Assert.Equal("Cliente usuarios P7", CType(f.DataGridView2CDEM.DataSource, DataTable).Rows.Cast(Of DataRow).Single()("clnombre"))
+        End Using
     End Sub
 
     <Fact>
     Public Sub CoordinadoresAsignaUnClienteAlCoordinador()
-        Dim empresa = AsignacionVariables.valorEmpresa
         Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado) VALUES (7701, 'Coord P7', 'x', '2', 'PISOS', 'S');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7079, '1', 'Cliente coord P7', 'N');
             INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '7079', 1, '1', 'Sub coord P7', 'N')")
-        Try
-            Using f As New ControlCoordinadores, m As New Mensajes
-                f.Show()
-                f.ComboBoxEmpCoo.SelectedItem = "OUTSOURCING"
-                Dim c = f.DataGridViewCoo.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Nombre").Value.ToString() = "Coord P7")
-                f.DataGridViewCoo.CurrentCell = c.Cells(1)
-                Lanzar(f.DataGridViewCoo, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, c.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
-                f.DataGridViewcoocli.ClearSelection()
-                f.DataGridViewcoocli.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("CLCODIGO").Value.ToString() = "7079").Selected = True
-                Lanzar(f.PictureBox2, "OnClick", EventArgs.Empty)
-                Dim a = Ejecutar("PRIVAVIA", "SELECT CACIDCLIENTE, CACIDSUBCLIENTE, CACEMPRESA, CACCENTRO FROM CLIASIGCOORDINADOR WHERE CACIDEMPLEADO = '7701'")
-                Assert.Equal({"7079", "1", "3", "1"}, a.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
-                Assert.DoesNotContain(CType(f.DataGridViewcoocli.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("CLCODIGO").ToString() = "7079")
-                Assert.Empty(m.Textos)
-            End Using
-        Finally
-            AsignacionVariables.valorEmpresa = empresa
-        End Try
+        Using f As New ControlCoordinadores, m As New Mensajes
+            f.Show()
+            f.ComboBoxEmpCoo.SelectedItem = "OUTSOURCING"
+            Dim c = f.DataGridViewCoo.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Nombre").Value.ToString() = "Coord P7")
+            f.DataGridViewCoo.CurrentCell = c.Cells(1)
+            Lanzar(f.DataGridViewCoo, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, c.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+            f.DataGridViewcoocli.ClearSelection()
+            f.DataGridViewcoocli.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("CLCODIGO").Value.ToString() = "7079").Selected = True
+            Lanzar(f.PictureBox2, "OnClick", EventArgs.Empty)
+            Dim a = Ejecutar("PRIVAVIA", "SELECT CACIDCLIENTE, CACIDSUBCLIENTE, CACEMPRESA, CACCENTRO FROM CLIASIGCOORDINADOR WHERE CACIDEMPLEADO = '7701'")
+            Assert.Equal({"7079", "1", "3", "1"}, a.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.DoesNotContain(CType(f.DataGridViewcoocli.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) r("CLCODIGO").ToString() = "7079")
+            Assert.Empty(m.Textos)
+        End Using
     End Sub
 
     <Fact>
