@@ -60,18 +60,26 @@ Public Class P3Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSDOCUMENTOS (TIID, TINOMBRE, TIACTIVO, TIINTERNO, TICUERPO2, TITITULO) VALUES ('9301', 'AVISO P3', 0, 0, 'Estimado #Nombre, con DNI #DNI, le comunicamos el cambio.', 'AVISO')")
     End Sub
 
+    ''' <summary>
+    ''' DocumentoLibre with company 93's notice chosen for its worker 9301, to sign, in a session
+    ''' without company and centre: the jobs use those chosen on the screen.
+    ''' </summary>
+    Private Shared Function DocumentoLibreElegido() As DocumentoLibre
+        EmpresaConTrabajador()
+        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
+        Dim f As New DocumentoLibre
+        f.Show()
+        f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
+        Clic(f.ListBoxempguvpp)
+        f.ComboBoxTipoDoc.SelectedValue = "9301"
+        f.TextBoxdocttitra.Text = "9301"
+        f.CheckBoxfirtra.Checked = True
+        Return f
+    End Function
+
     <Fact>
     Public Sub DocumentoLibreGuardaElPdfEnDocumentos()
-        EmpresaConTrabajador()
-        ' A session without company and centre: the job uses those chosen on the screen.
-        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Using f As New DocumentoLibre, m As New Mensajes
-            f.Show()
-            f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
-            Clic(f.ListBoxempguvpp)
-            f.ComboBoxTipoDoc.SelectedValue = "9301"
-            f.TextBoxdocttitra.Text = "9301"
-            f.CheckBoxfirtra.Checked = True
+        Using f = DocumentoLibreElegido(), m As New Mensajes
             f.Buttonmesant.Visible = True
             f.Buttonmesant.PerformClick()
             Assert.Equal({"Documento enviado con exito"}, m.Textos.ToArray())
@@ -1020,15 +1028,7 @@ Public Class P3Tests
 
     <Fact>
     Public Sub DocumentoLibreVisualizaElPdfConLaEmpresaYElCentroDeLaPantalla()
-        EmpresaConTrabajador()
-        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
-        Using f As New DocumentoLibre
-            f.Show()
-            f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
-            Clic(f.ListBoxempguvpp)
-            f.ComboBoxTipoDoc.SelectedValue = "9301"
-            f.TextBoxdocttitra.Text = "9301"
-            f.CheckBoxfirtra.Checked = True
+        Using f = DocumentoLibreElegido()
             ' The preview ends opening the PDF with Process.Start, which Mono without a desktop refuses.
             Assert.Throws(Of ComponentModel.Win32Exception)(Sub() f.Buttonvisualiza.PerformClick())
             Assert.Equal("Estimado LUCIA, con DNI 00000093T, le comunicamos el cambio.", f.RichTextBoxcuerpo2.Text)
