@@ -62,6 +62,8 @@ Public Class P7Tests
             Assert.Equal(1, t.Rows.Count)
             Assert.Equal(701, CInt(t.Rows(0)("AG2IDPARAQUIEN")))
             Assert.Equal("1", t.Rows(0)("AG2IDEMPLEADO"))
+            ' The save's own reload lists the task with its department of origin.
+            Assert.Contains("Dpto origen: INFORMATICA", CStr(Fila(f, CInt(t.Rows(0)("AG2ID"))).Cells("Nombre").Value))
             f.Buttonagact.PerformClick()
             Assert.NotNull(Fila(f, CInt(t.Rows(0)("AG2ID"))))
             Assert.Empty(m.Textos)
@@ -530,21 +532,6 @@ Public Class P7Tests
             Assert.Equal((1150D + 1150D / 11).ToString("C"), f.LblSalarioVacaciones.Text)
             f.TBpluses.Text = "abc"
             Assert.Equal({"Debe indicar un numero valido"}, m.Textos.ToArray())
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub AgendaNuevaTareaSaleEnLaListaConSuDptoOrigen()
-        Using f As New AgendaV2, m As New Mensajes
-            f.Show()
-            Elegir(f.ComboBoxagnptp, "701")
-            Elegir(f.ComboBoxagnpre, "701")
-            Elegir(f.ComboBoxagdptnt, "702")
-            f.TextBoxdetalle.Text = "Tarea origen P7"
-            Lanzar(f.PictureBoxagbnp, "OnClick", EventArgs.Empty)
-            Dim id = CInt(Ejecutar("PRIVAVIA", "SELECT AG2ID FROM AGENDA2 WHERE AG2OBSERVACION = 'Tarea origen P7'").Rows(0)(0))
-            Assert.Contains("Dpto origen: RRHH P7", CStr(Fila(f, id).Cells("Nombre").Value))
-            Assert.Empty(m.Textos)
         End Using
     End Sub
 End Class
