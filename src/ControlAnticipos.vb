@@ -389,7 +389,7 @@ Public Class ControlAnticipos
         If e.ColumnIndex = 3 Then
             Dim valpcr As Boolean
             valpcr = DataGridViewanticipos.CurrentRow.Cells("selpcR").Value
-            If valpcr = True Then
+            If valpcr = False Then
                 Dim aspcx As Object
                 aspcx = DataGridViewanticipos.CurrentRow.Cells("AGANTICIPOX").Value
                 Dim aspc As Object

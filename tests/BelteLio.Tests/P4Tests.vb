@@ -186,6 +186,11 @@ Public Class P4Tests
             f.Button1.PerformClick()
             Assert.Equal("2:270", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
             Assert.Equal({"200:False", "70:True"}, f.DataGridViewanticipos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("AG2CANTIDAD").Value) & ":" & CBool(r.Cells("SelpcR").Value)).OrderBy(Function(x) x))
+            ' A click on the ticked R of the accepted 70 clears it, as a click on A, X or C does.
+            Dim g = f.DataGridViewanticipos, fila = g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("AG2CANTIDAD").Value) = 70)
+            g.CurrentCell = fila.Cells("AG2CANTIDAD")
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(3, fila.Index)})
+            Assert.Equal("False:0", CBool(fila.Cells("SelpcR").Value) & ":" & Entorno.Ejecutar("PRIVAVIA", "SELECT AGRECALCULAR FROM AGENDA2 WHERE AG2CANTIDAD = 70 AND AG2IDTRABAJADOR = '940050'").Rows(0)(0))
             f.CheckBoxantcancel.Checked = False
             f.Button1.PerformClick()
             Assert.Equal("3:320", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
