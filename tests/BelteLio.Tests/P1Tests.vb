@@ -700,6 +700,8 @@ Public Class P1Tests
         Dim peticion = Entorno.Ejecutar("no3001", "SELECT ptcfuncion, ptcfechaini, ptchormar, ptchormie, ptchorjue FROM peticion WHERE ptcempresa = 1 AND ptccentro = 901 AND ptccodigo = 9712").Rows(0)
         Assert.Equal({"LIMPIEZA P1", "30/09/2031", "6", "6", ""}, {CStr(peticion(0)), CDate(peticion(1)).ToString("dd/MM/yyyy"), Convert.ToDecimal(peticion(2), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToDecimal(peticion(3), Globalization.CultureInfo.InvariantCulture).ToString("0"), Convert.ToString(peticion(4))})
         Assert.Equal("75", Entorno.Ejecutar("no3001", "SELECT asgtrabajador FROM asignaciones WHERE asgcentro = 901 AND asgpeticion = 9712").Rows(0)(0))
+        ' The copy's trace row, with its company and centre.
+        Assert.Equal("1|901", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT TRZEMPRESA, TRZCENTRO FROM TRAZAS WHERE TRZIDCANDIDATO = '9712'").Rows(0).ItemArray))
     End Sub
     <Fact>
     Public Sub PresenciasSinContratoListaLasPresenciasSinCubrirYDeLasReservadasSoloLasDelUsuario()
