@@ -40,6 +40,13 @@ Public Class P6Tests
             Assert.Equal(1, CInt(r.Rows(0)(1)))
             Assert.Equal(12D, CDec(r.Rows(0)(2)))
             Assert.Equal(1, f.DataGridViewSKEtra.Rows.Count)
+            ' The garment just assigned goes to sign.
+            Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "fotos"))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (empresa) SELECT '1' WHERE NOT EXISTS (SELECT * FROM RESTAURACION)")
+            f.DataGridViewSKEtra.Rows(0).Selected = True
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"Documento enviado con exito"}, m.Textos.ToArray())
+            Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DETALLEDOCUMENTOS WHERE DDPIDTRABAJADOR = '60001' AND DDPTIPOESTADO = '1'").Rows.Count)
         End Using
     End Sub
 
