@@ -233,6 +233,10 @@ Public Class P3Tests
             f.DataGridView199FD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "9311").Selected = True
             Clic(f.PictureBox3PREP)
             Assert.Equal(1, f.DataGridView1facd.Rows.Count)
+            ' The same client again is refused.
+            f.DataGridView199FD.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("clcodigo").Value) = "9311").Selected = True
+            Clic(f.PictureBox3PREP)
+            Assert.Equal({"No se ha podido añadir el cliente de actividad o esta ya metido"}, m.Textos.ToArray())
             ' The job ends opening the WhatsApp link with Process.Start, which Mono without a desktop refuses.
             Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
             Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
