@@ -159,7 +159,8 @@ Partial Public Class AgendaV2
             .DataSource = dtF
             .DisplayMember = "PRENDA"
             .ValueMember = "IDPRENDA"
-            .Text = ""
+            ' No garment chosen, so choosing the list's first garment is a change that takes its id.
+            .SelectedIndex = -1
         End With
         With ComboBoxuftalla
             .DataSource = dtTalla

@@ -243,7 +243,8 @@ Public Class P7Tests
             Campo(f, "primercentroAG", "1")
             f.TextBoxUFTTI.Text = "70710"
             Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
-            Elegir(f.ComboBoxgtprenda, 7071)
+            ' The list's first garment, picked first as the list opens, takes its own id.
+            f.ComboBoxgtprenda.SelectedValue = 7070
             f.ComboBoxufsexo.SelectedItem = "FEMENINO"
             Elegir(f.ComboBoxuftalla, "7071")
             f.TextBoxufcant.Text = "0"
@@ -252,12 +253,13 @@ Public Class P7Tests
             Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
             Assert.Equal({"Tienes que seleccionar una prenda", "Tienes que poner una cantidad valida"}, m.Textos.ToArray())
             Dim t = Ejecutar("PRIVAVIA", "SELECT AG2PRENDA, AG2TALLA, AG2SEXO, AG2CANTPRENDA, AG2IDTIPO, AG2IDPARAQUIEN, AG2CODALMACEN, AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710'")
-            Assert.Equal({"Chaqueta P7", "XP7", "FEMENINO", "2", "14", "11", "Chaqueta P7FEMENINOXP7", "7071", "7071"}, t.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
-            ' The list's first garment takes its own id.
+            Assert.Equal({"Abrigo P7", "XP7", "FEMENINO", "2", "14", "11", "Abrigo P7FEMENINOXP7", "7070", "7071"}, t.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            ' After another garment, the list's first takes its own id again.
+            Elegir(f.ComboBoxgtprenda, 7071)
             Elegir(f.ComboBoxgtprenda, 7070)
             Assert.Equal(0, f.ComboBoxgtprenda.SelectedIndex)
             Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
-            Assert.Equal({"7070", "7071"}, Ejecutar("PRIVAVIA", "SELECT AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710' AND AG2PRENDA = 'Abrigo P7'").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            Assert.Equal({"70707071", "70707071"}, Ejecutar("PRIVAVIA", "SELECT AG2IDPRENDA, AG2IDMARCA FROM AGENDA2 WHERE AG2IDTRABAJADOR = '70710'").Rows.Cast(Of DataRow).Select(Function(r) String.Concat(r.ItemArray)).ToArray())
         End Using
     End Sub
 
