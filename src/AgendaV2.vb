@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 Imports System.Threading
 Imports System.Data
 Imports Newtonsoft.Json
@@ -159,14 +159,14 @@ Partial Public Class AgendaV2
             .DataSource = dtF
             .DisplayMember = "PRENDA"
             .ValueMember = "IDPRENDA"
-            ' No garment chosen, so choosing the list's first garment is a change that takes its id.
+            ' No garment (or size) chosen, so choosing a list's first item is a change that takes its id.
             .SelectedIndex = -1
         End With
         With ComboBoxuftalla
             .DataSource = dtTalla
             .DisplayMember = "talla"
             .ValueMember = "IDTALLA"
-            .Text = ""
+            .SelectedIndex = -1
         End With
 
         Button2_Click(Buttonagact, e)

@@ -243,10 +243,10 @@ Public Class P7Tests
             Campo(f, "primercentroAG", "1")
             f.TextBoxUFTTI.Text = "70710"
             Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
-            ' The list's first garment, picked first as the list opens, takes its own id.
+            ' The lists' first garment and size, picked first as the lists open, take their own ids.
             f.ComboBoxgtprenda.SelectedValue = 7070
             f.ComboBoxufsexo.SelectedItem = "FEMENINO"
-            Elegir(f.ComboBoxuftalla, "7071")
+            f.ComboBoxuftalla.SelectedValue = "7071"
             f.TextBoxufcant.Text = "0"
             Lanzar(f.PictureBoxufsolicita, "OnClick", EventArgs.Empty)
             f.TextBoxufcant.Text = "2"
