@@ -11,14 +11,14 @@ Public Class ActualizacionForm
             Label2.Text = VersionInstalada()
         Catch ex As TypeLoadException
             ' Mono has no ClickOnce (System.Deployment): the version running is the program's own.
-            Label2.Text = Application.ProductVersion
+            Label2.Text = My.Application.Info.Version.ToString
         End Try
         Label4.Text = VERSIONsgt
     End Sub
 
     Private Function VersionInstalada() As String
         If ApplicationDeployment.IsNetworkDeployed Then Return ApplicationDeployment.CurrentDeployment.CurrentVersion.ToString
-        Return Application.ProductVersion
+        Return My.Application.Info.Version.ToString
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

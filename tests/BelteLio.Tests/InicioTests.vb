@@ -92,7 +92,7 @@ Public Class MenuPrincipalTests
             Dim m = Abrir()
             m.ActualizarToolStripMenuItem.PerformClick()
             Dim f = m.PanelContenedor.Controls.OfType(Of ActualizacionForm)().Single()
-            Assert.Equal(Application.ProductVersion, f.Label2.Text)
+            Assert.Equal(GetType(MDIMenu).Assembly.GetName().Version.ToString(), f.Label2.Text)
             f.Button1.PerformClick()
             Assert.Equal({"Este programa no se ha instalado desde la red, no se puede actualizar desde aqui"}, mensajes.Textos.ToArray())
             m.Dispose()
