@@ -69,6 +69,12 @@ Public Module Entorno
         End Using
     End Sub
 
+    ''' <summary>Signs in as a user whose EMPLEADO row has no company and centre, so the session has none.</summary>
+    Public Sub EntrarSinEmpresa()
+        Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM EMPLEADO WHERE Id = 990) INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO) VALUES (990, 'sinempresa', 'clave', '10', 'INFORMATICA', 'S', 'S', '1')")
+        Entrar("sinempresa", "clave")
+    End Sub
+
     Public Function Conexion(catalogo As String) As String
         Return $"Data Source=127.0.0.1,{Puerto};User ID=sa;password=x;initial catalog={catalogo}"
     End Function

@@ -804,7 +804,7 @@ Public Class P1Tests
                          "(9742, 9742, 9742, '1', '901', @d2, @d2, '09:00', '15:00', 6, 9741, '1', 'LLAMA P1', 'SALA', 12, 'CAMARERO', 94, 'PAZ P1', 'PRESENCIA SIN', '1', 1, '9742', 'TERRAZA', 'JEFA P1', '', '')", "@d1", dia, "@d2", dia.AddDays(1))
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnombre) VALUES (94, 940, '1', '901', 'PAZ')")
         ' A session without company and centre: the job uses those chosen on the screen.
-        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
+        Entorno.EntrarSinEmpresa()
         Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
             Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
             Try

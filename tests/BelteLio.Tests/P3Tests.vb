@@ -66,7 +66,7 @@ Public Class P3Tests
     ''' </summary>
     Private Shared Function DocumentoLibreElegido() As DocumentoLibre
         EmpresaConTrabajador()
-        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
+        Entorno.EntrarSinEmpresa()
         Dim f As New DocumentoLibre
         f.Show()
         f.ListBoxempguvpp.SelectedIndex = f.ListBoxempguvpp.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.CampoOculto = "93")
@@ -217,7 +217,7 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO, cldirec, clpoblac, clcodpostal) VALUES ('1', '1', 9311, 'HOTEL ANEXO P3', 'N', 'CALLE UNO', 'MADRID', '28001')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, ccldirec, cclpoblac, cclcodpostal) VALUES (1, '1', '9311', 1, 'SALA ANEXO P3', 'CALLE UNO', 'MADRID', '28001')")
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES ('93117', '1', '1', 9311, '9311', '2024-01-01')")
-        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
+        Entorno.EntrarSinEmpresa()
         Using f As New AnexoFD, m As New Mensajes
             f.Show()
             f.ComboBox2del.Text = "Madrid"

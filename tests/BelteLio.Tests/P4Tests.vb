@@ -224,7 +224,7 @@ Public Class P4Tests
         AsignacionVariables.ffinTraMensual = hoy.AddDays(10)
         ' The request's company and centre as presenciassincontrato's row selection leaves them; the session's are empty.
         AsignacionVariables.valorEmpresaPS = "1" : AsignacionVariables.valorCentroPS = "1"
-        AsignacionVariables.valorEmpresa = "" : AsignacionVariables.valorCentro = ""
+        Entorno.EntrarSinEmpresa()
         AsignacionVariables.Cadena1 = ""
         Using f As New BuscarTrabajadorV2
             f.Show()
