@@ -1131,7 +1131,7 @@ CREATE TABLE [dbo].[RESTAURACION] (
     [CONTABILIZADA] nvarchar(255) NULL,
     [CONTABILIZADOPOR] nvarchar(255) NULL,
     [CONTRASERV] nvarchar(255) NULL,
-    [CONTRATO] int NULL,
+    [CONTRATO] nvarchar(255) NULL,
     [CONTROLFIRMAS] nvarchar(255) NULL,
     [CONTROLPARTE] nvarchar(255) NULL,
     [CPD] nvarchar(255) NULL,

@@ -703,7 +703,10 @@ Public Class P2Tests
             Clic(f.PictureBox3RESADM)
             Assert.Equal("MARIA ADMIN P2", Assert.Single(f.DataGridView1RESADM.Rows.Cast(Of DataGridViewRow)).Cells("TRABAJADOR").Value)
             f.DataGridView1RESADM.CurrentCell = f.DataGridView1RESADM.Rows(0).Cells("CPD")
-            GetType(DataGridView).GetMethod("OnCellContentDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1RESADM, {New DataGridViewCellEventArgs(f.DataGridView1RESADM.CurrentCell.ColumnIndex, 0)})
+            ' A double-click on the request, which has no contract, begins with a click on the cell's content.
+            For Each evento In {"OnCellContentClick", "OnCellContentDoubleClick"}
+                GetType(DataGridView).GetMethod(evento, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1RESADM, {New DataGridViewCellEventArgs(f.DataGridView1RESADM.CurrentCell.ColumnIndex, 0)})
+            Next
             Dim d = BelteLio.My.MyProject.Forms.DatosResAdmin
             Assert.Equal("MARIA ADMIN P2", d.TextBox4.Text)
             Assert.Equal({"7703"}, d.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("id").Value)).ToArray())
