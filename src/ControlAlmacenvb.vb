@@ -9,9 +9,10 @@ Public Class ControlAlmacenvb
 
     ''' <summary>
     ''' Opening the screen and Button1 (refresh) list the stock. Units in stock = entries in STOCKROPA
-    ''' outside location 3, minus the units handed over (CONTROLUNIFORMES, CEESTADO = 1) and the
-    ''' entries at location 3 (Hotel), all from the same cutoff date as ControlEntregas. For example, 20
-    ''' entered, 5 handed over and 2 at location 3 give 13.
+    ''' outside location 3, minus the units handed over (CONTROLUNIFORMES, CEESTADO = 1, and those
+    ''' AsignarStock records in STOCKENTREGAS against these entries) and the entries at location 3
+    ''' (Hotel), all from the same cutoff date as ControlEntregas. For example, 20 entered, 5 handed
+    ''' over and 2 at location 3 give 13.
     ''' </summary>
     Private Sub ControlAlmacenvb_Load(sender As Object, e As EventArgs) Handles MyBase.Load, Button1.Click
         Dim cn As New SqlConnection(CadenaConexionPrivavia)
@@ -19,7 +20,8 @@ Public Class ControlAlmacenvb
             case SKNUEVO when 0 then 'Nuevo' WHEN 1 THEN 'Segunda mano' END as Estado,
             isnull((SELECT SUM([SKCANTIDAD]) FROM [PRIVAVIA].[dbo].[STOCKROPA]
             WHERE SKIDPRODUCTO = SK.SKIDPRODUCTO and SKTALLA = SK.SKTALLA and SKUBICACION <> 3 AND SKSEXO = SK.SKSEXO AND SKNUEVO = SK.SKNUEVO AND SKFECHA >= @desde),0) - (isnull((SELECT SUM([CECANTIDAD]) FROM [PRIVAVIA].[dbo].[CONTROLUNIFORMES]
-            WHERE [CEIDPRENDA] = SK.SKIDPRODUCTO and [CEIDTALLA] = SK.SKTALLA AND CEIDSEXO = SK.SKSEXO AND CENUEVO = SK.SKNUEVO AND [CEESTADO] = 1 AND CEFECHA >= @desde),0) + isnull((SELECT SUM([SKCANTIDAD]) FROM [PRIVAVIA].[dbo].[STOCKROPA]
+            WHERE [CEIDPRENDA] = SK.SKIDPRODUCTO and [CEIDTALLA] = SK.SKTALLA AND CEIDSEXO = SK.SKSEXO AND CENUEVO = SK.SKNUEVO AND [CEESTADO] = 1 AND CEFECHA >= @desde),0) + isnull((SELECT SUM([SKECANTIDAD]) FROM [PRIVAVIA].[dbo].[STOCKENTREGAS] INNER JOIN [PRIVAVIA].[dbo].[STOCKROPA] ON SKEIDPRODUCTO = SKID
+            WHERE SKIDPRODUCTO = SK.SKIDPRODUCTO and SKTALLA = SK.SKTALLA and SKUBICACION <> 3 AND SKSEXO = SK.SKSEXO AND SKNUEVO = SK.SKNUEVO AND SKFECHA >= @desde),0) + isnull((SELECT SUM([SKCANTIDAD]) FROM [PRIVAVIA].[dbo].[STOCKROPA]
             WHERE SKIDPRODUCTO = SK.SKIDPRODUCTO and SKTALLA = SK.SKTALLA and SKUBICACION = 3 AND SKSEXO = SK.SKSEXO AND SKNUEVO = SK.SKNUEVO AND SKFECHA >= @desde),0)) as en_Stock
             FROM PRIVAVIA.dbo.STOCKROPA SK
             inner join PRIVAVIA.dbo.PRENDAS on SKIDPRODUCTO = IDPRENDA

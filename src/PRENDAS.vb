@@ -48,7 +48,7 @@ Public Class PRENDAS
         ' Names are stored in upper case.
         TextBox1.Text = TextBox1.Text.ToUpper
 
-        If MaskedTextBox1.Text = "" Then
+        If MaskedTextBox1.MaskedTextProvider.ToString(False, False) = "" Then
             MsgBox("Añade el precio de la prenda", vbCritical)
             Exit Sub
         End If

@@ -1315,6 +1315,7 @@ CREATE TABLE [dbo].[STOCKENTREGAS] (
 GO
 
 CREATE TABLE [dbo].[STOCKROPA] (
+    [skid] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [skcantidad] int NULL,
     [SKcentro] nvarchar(255) NULL,
     [SKDESCRPCION] nvarchar(255) NULL,
@@ -1322,7 +1323,6 @@ CREATE TABLE [dbo].[STOCKROPA] (
     [skestado] int NULL,
     [SKFECHA] datetime NULL,
     [SKGRUPO] nvarchar(255) NULL,
-    [skid] nvarchar(255) NULL,
     [SKIDCLIENTE] nvarchar(255) NULL,
     [SKIDPRODUCTO] nvarchar(255) NULL,
     [SKMARCA] nvarchar(255) NULL,

@@ -19,7 +19,7 @@ Public Class P6Tests
     Private Shared Sub SembrarStock(skid As String, trabajador As Integer, numss As String)
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TALLAS (IDTALLA, TALLA) VALUES (@t, 'XL')", "@t", skid & "T")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PRENDAS (IDPRENDA, PRENDA, PRECIO) VALUES (@p, @n, 12)", "@p", trabajador, "@n", "CAMISA " & skid)
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKROPA (skid, SKIDPRODUCTO, SKTALLA, sksexo, skubicacion, skestado, skcantidad, SKPRECIO, SKMARCA) VALUES (@s, @p, @t, '1', 1, 0, 5, 12, '1')", "@s", skid, "@p", CStr(trabajador), "@t", skid & "T")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKROPA (SKIDPRODUCTO, SKTALLA, sksexo, skubicacion, skestado, skcantidad, SKPRECIO, SKMARCA) VALUES (@p, @t, '1', 1, 0, 5, 12, '1')", "@p", CStr(trabajador), "@t", skid & "T")
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnumss, trnif, trnombrecompleto) VALUES ('1', @t, @ss, 'X1', 'PEREZ')", "@t", trabajador, "@ss", numss)
         sktrabador = "PEREZ" : skidtrabador = CStr(trabajador) : skempresaTra = "1"
     End Sub
@@ -70,11 +70,12 @@ Public Class P6Tests
         Using f As New PRENDAS, m As New Mensajes
             f.Show()
             f.Button2.PerformClick()
-            Dim maximo = CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(MAX(IDPRENDA), 0) FROM PRENDAS").Rows(0)(0))
-            f.TextBox1.Text = "polo p6"
             f.MaskedTextBox1.Text = "01250"
             f.Button2.PerformClick()
-            Assert.Equal({"Añade el nombre de una prenda"}, m.Textos.ToArray())
+            Dim maximo = CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(MAX(IDPRENDA), 0) FROM PRENDAS").Rows(0)(0))
+            f.TextBox1.Text = "polo p6"
+            f.Button2.PerformClick()
+            Assert.Equal({"Añade el precio de la prenda", "Añade el nombre de una prenda"}, m.Textos.ToArray())
             Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT IDPRENDA, PRECIO FROM PRENDAS WHERE PRENDA = 'POLO P6'")
             Assert.Equal(maximo + 1, CInt(r.Rows(0)(0)))
             Assert.Equal(12.5D, CDec(r.Rows(0)(1)))
@@ -723,15 +724,17 @@ Public Class P6Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PRENDAS (IDPRENDA, PRENDA) VALUES (62401, 'P6 CHAQUETA'); INSERT INTO TALLAS (IDTALLA, TALLA) VALUES ('6240', 'P6L')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKROPA (SKIDPRODUCTO, SKTALLA, sksexo, SKNUEVO, skubicacion, skcantidad, SKFECHA) VALUES ('62401', '6240', '0', '0', 2, 10, GETDATE())")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONTROLUNIFORMES (CEIDPRENDA, CEIDTALLA, CEIDSEXO, CENUEVO, CECANTIDAD, CEESTADO, CEFECHA) VALUES ('62401', '6240', '0', '0', 3, 1, GETDATE()), ('62401', '6240', '0', '0', 5, 3, GETDATE())")
+        ' Two more handed over on AsignarStock, which records them in STOCKENTREGAS against the entry.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKENTREGAS (SKEIDPRODUCTO, skecantidad) SELECT skid, 2 FROM STOCKROPA WHERE SKIDPRODUCTO = '62401'")
         Using f As New ControlAlmacenvb
             f.Show()
             Dim r = f.DataGridViewLisUnfd.Rows(Fila(f.DataGridViewLisUnfd, "PRENDA", "P6 CHAQUETA"))
-            Assert.Equal({"FEMENINO", "P6L", "Nuevo", "7"}, {"Sexo", "TALLA", "Estado", "en_Stock"}.Select(Function(c) CStr(r.Cells(c).Value)).ToArray())
+            Assert.Equal({"FEMENINO", "P6L", "Nuevo", "5"}, {"Sexo", "TALLA", "Estado", "en_Stock"}.Select(Function(c) CStr(r.Cells(c).Value)).ToArray())
         End Using
     End Sub
 
     <Fact>
-    Public Sub EntregasAnadeLaEntradaAlStock()
+    Public Sub EntregasAnadeLaEntradaAlStockQueAsignarStockEntregaAlTrabajador()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOMARCA (MAID, MANOMBRE) VALUES ('6241', 'P6 Marca'); INSERT INTO PRENDAS (IDPRENDA, PRENDA, IDMARCA) VALUES (62411, 'P6 POLO', '6241'); INSERT INTO TALLAS (IDTALLA, TALLA) VALUES ('6241', 'P6M')")
         Using f As New Entregas, m As New Mensajes
             f.Show()
@@ -747,6 +750,22 @@ Public Class P6Tests
         Using g As New ControlAlmacenvb
             g.Show()
             Assert.Equal("4", CStr(g.DataGridViewLisUnfd.Rows(Fila(g.DataGridViewLisUnfd, "PRENDA", "P6 POLO")).Cells("en_Stock").Value))
+        End Using
+        ' The database numbers the entry, so AsignarStock hands one unit of it to a worker.
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnumss, trnif, trnombrecompleto) VALUES ('1', '62412', 'SS62412', 'X2', 'PEREZ')")
+        sktrabador = "PEREZ" : skidtrabador = "62412" : skempresaTra = "1"
+        Using f As New AsignarStock, m As New Mensajes
+            f.Show()
+            f.DataGridSKASig.ClearSelection()
+            f.DataGridSKASig.Rows(Fila(f.DataGridSKASig, "prenda", "P6 POLO")).Selected = True
+            f.TextBoxSKACant.Text = "12"
+            Pulsar(f.PictureBox3PREP)
+            Assert.Empty(m.Textos)
+            Assert.Equal(1, f.DataGridViewSKEtra.Rows.Count)
+        End Using
+        Using g As New ControlAlmacenvb
+            g.Show()
+            Assert.Equal("3", CStr(g.DataGridViewLisUnfd.Rows(Fila(g.DataGridViewLisUnfd, "PRENDA", "P6 POLO")).Cells("en_Stock").Value))
         End Using
         Assert.Equal({"1", "6241"}, Entorno.Ejecutar("PRIVAVIA", "SELECT sksexo, SKMARCA FROM STOCKROPA WHERE SKIDPRODUCTO = '62411'").Rows(0).ItemArray.Select(Function(v) CStr(v)).ToArray())
     End Sub
@@ -770,11 +789,12 @@ Public Class P6Tests
 
     <Fact>
     Public Sub PrendasSinPrecioNoGuardaLaPrenda()
-        Using f As New PRENDAS
+        Using f As New PRENDAS, m As New Mensajes
             f.Show()
             f.TextBox1.Text = "gorra p6"
-            ' The empty price mask sends "   .", which SQL Server refuses for the decimal PRECIO.
-            Assert.Equal(8114, Assert.Throws(Of Data.SqlClient.SqlException)(Sub() f.Button2.PerformClick()).Number)
+            ' The empty price mask reads "   ." under the Spanish culture, not "".
+            f.Button2.PerformClick()
+            Assert.Equal({"Añade el precio de la prenda"}, m.Textos.ToArray())
         End Using
         Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT IDPRENDA FROM PRENDAS WHERE PRENDA = 'GORRA P6'").Rows.Count)
     End Sub
