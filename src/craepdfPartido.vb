@@ -407,9 +407,8 @@ Public Class craepdfPartido
             RutaDocumentoCarga = ""
             ' The file is read from the fixed share folder for the chosen type, not from the
             ' folder shown in the grid. These folder names must match "Doc_Extraidos_" &
-            ' tipoDocPDF in btnExtraer_Click; Windows paths ignore case, so "nomina" matches
-            ' "Nomina".
-            If TipoDocumento = 24 Then RutaDocumentoCarga = "\\" & rutacapIP & "\datos\Documentos para enviar\Documentos Privavia PDF\Documentos completo\Doc_Extraidos_nomina\" & NombreDocumento
+            ' tipoDocPDF in btnExtraer_Click, letter case included.
+            If TipoDocumento = 24 Then RutaDocumentoCarga = "\\" & rutacapIP & "\datos\Documentos para enviar\Documentos Privavia PDF\Documentos completo\Doc_Extraidos_Nomina\" & NombreDocumento
             If TipoDocumento = 23 Then RutaDocumentoCarga = "\\" & rutacapIP & "\datos\Documentos para enviar\Documentos Privavia PDF\Documentos completo\Doc_Extraidos_IRPF\" & NombreDocumento
             If TipoDocumento = 27 Then RutaDocumentoCarga = "\\" & rutacapIP & "\datos\Documentos para enviar\Documentos Privavia PDF\Documentos completo\Doc_Extraidos_Nomina_Liquidacion\" & NombreDocumento
             If TipoDocumento = 28 Then RutaDocumentoCarga = "\\" & rutacapIP & "\datos\Documentos para enviar\Documentos Privavia PDF\Documentos completo\Doc_Extraidos_Nomina_Atrasos\" & NombreDocumento

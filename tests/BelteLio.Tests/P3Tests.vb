@@ -291,39 +291,67 @@ Public Class P3Tests
     <Fact>
     Public Sub CraepdfPartidoGuardaLasNominasElegidas()
         Dim completo = Path.Combine(Entorno.Compartida, "datos", "Documentos para enviar", "Documentos Privavia PDF", "Documentos completo")
-        ' btnFiltrar writes Doc_Extraidos_Nomina and btnGuardarPDF reads Doc_Extraidos_nomina: one folder on
-        ' Windows, two on Linux, so the split file is put where btnGuardarPDF reads it.
         If Directory.Exists(completo) Then Directory.Delete(completo, True)
-        Directory.CreateDirectory(Path.Combine(completo, "Doc_Extraidos_nomina"))
+        Directory.CreateDirectory(completo)
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombrecompleto) VALUES ('9331', '5', '1', '00009331C', 'PILAR NOMINA P3')")
-        Dim nombre = "050001_00009331C_2024-05.pdf"
-        For Each archivo In {Path.Combine(completo, "Doc_Extraidos_nomina", nombre), Path.Combine(completo, "050001NominasP3.pdf")}
-            Dim doc As New iTextSharp.text.Document
-            Using fs As New FileStream(archivo, FileMode.Create)
-                iTextSharp.text.pdf.PdfWriter.GetInstance(doc, fs)
-                doc.Open()
-                doc.Add(New iTextSharp.text.Paragraph("NOMINA 00009331C"))
-                doc.Close()
-            End Using
-        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombrecompleto) VALUES ('9332', '5', '1', '00009332D', 'JUAN NOMINA P3')")
+        ' The combined PDF: one payroll page per worker.
+        Dim doc As New iTextSharp.text.Document
+        Using fs As New FileStream(Path.Combine(completo, "050001NominasP3.pdf"), FileMode.Create)
+            iTextSharp.text.pdf.PdfWriter.GetInstance(doc, fs)
+            doc.Open()
+            doc.Add(New iTextSharp.text.Paragraph("NOMINA 00009331C"))
+            doc.NewPage()
+            doc.Add(New iTextSharp.text.Paragraph("NOMINA 00009332D"))
+            doc.Close()
+        End Using
+        Dim extraidos As String = Nothing
         Using f As New craepdfPartido, m As New Mensajes
             f.Show()
-            ' The combined PDF that btnAbrirPDF picks, and the split file btnCargar lists.
+            ' The combined PDF that btnAbrirPDF picks.
             Campo(f, "rutaPDF", Path.Combine(completo, "050001NominasP3.pdf"))
             Campo(f, "NombreCompleto", "050001NominasP3.pdf")
-            f.DataGridViewVerPDF.Columns.Add("Nombre", "Nombre")
-            f.DataGridViewVerPDF.Rows.Add(nombre)
-            f.DataGridViewVerPDF.Rows(0).Selected = True
+            f.CheckBoxNomina.Checked = True
+            f.TextBoxPeriodo.Text = "052024"
+            ' btnFiltrar splits in the background and names the folder it wrote.
+            f.btnFiltrar.PerformClick()
+            Dim hasta = Date.Now.AddSeconds(30)
+            Do While (m.Textos.Count = 0 OrElse Not f.btnFiltrar.Enabled) AndAlso Date.Now < hasta
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Assert.StartsWith("Proceso completado. PDFs guardados en: ", m.Textos(0))
+            extraidos = m.Textos(0).Substring("Proceso completado. PDFs guardados en: ".Length)
+            ' btnCargar's folder dialog: the folder the split named is picked and OK pressed.
+            Dim reloj As New Timer With {.Interval = 50}
+            AddHandler reloj.Tick, Sub()
+                                       For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                                           f.FolderBrowserDialog1.SelectedPath = extraidos
+                                           d.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                                       Next
+                                   End Sub
+            reloj.Start()
+            f.btnCargar.PerformClick()
+            reloj.Stop()
+            Assert.Equal("2", f.CuantosLB.Text)
+            For Each fila As DataGridViewRow In f.DataGridViewVerPDF.Rows
+                fila.Selected = True
+            Next
+            f.CheckBoxNomina.Checked = False
             f.btnGuardarPDF.PerformClick()
-            Assert.Equal("No se ha seleccionado que tipo de documento es en nombre archivo de salida.", m.Textos(0))
+            Assert.Equal("No se ha seleccionado que tipo de documento es en nombre archivo de salida.", m.Textos.Last())
             f.CheckBoxNomina.Checked = True
             f.btnGuardarPDF.PerformClick()
-            Assert.Equal("1 Documentos enviado a la base de datos correctamente.", m.Textos.Last())
+            Assert.Equal("2 Documentos enviado a la base de datos correctamente.", m.Textos.Last())
         End Using
-        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSDOCUMENTO, DSTIPODOC, DSEMPRESA, DSCENTRO, dsIDTRABAJADOR FROM DOCUMENTOS WHERE DSNOMBREDOC = @n", "@n", nombre)
-        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
-        Assert.Equal({24, 5, 1, 9331}, {d.Rows(0)("DSTIPODOC"), d.Rows(0)("DSEMPRESA"), d.Rows(0)("DSCENTRO"), d.Rows(0)("dsIDTRABAJADOR")})
-        Assert.True(File.Exists(Path.Combine(completo, "Enviados_nomina", nombre)))
+        For Each t In {Tuple.Create("00009331C", 9331), Tuple.Create("00009332D", 9332)}
+            Dim nombre = "050001_" & t.Item1 & "_Nomina_052024.pdf"
+            Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSDOCUMENTO, DSTIPODOC, DSEMPRESA, DSCENTRO, dsIDTRABAJADOR FROM DOCUMENTOS WHERE DSNOMBREDOC = @n", "@n", nombre)
+            Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(0)("DSDOCUMENTO"), Byte()), 0, 4))
+            Assert.Equal({24, 5, 1, t.Item2}, {d.Rows(0)("DSTIPODOC"), d.Rows(0)("DSEMPRESA"), d.Rows(0)("DSCENTRO"), d.Rows(0)("dsIDTRABAJADOR")})
+            Assert.True(File.Exists(Path.Combine(completo, "Enviados_nomina", nombre)))
+        Next
+        Assert.Empty(Directory.GetFiles(extraidos))
         Assert.True(File.Exists(Path.Combine(completo, "Completos enviados", "050001NominasP3.pdf")))
     End Sub
 
