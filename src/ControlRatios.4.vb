@@ -211,6 +211,7 @@ Partial Public Class ControlRatios
             IDRatio2 = Trim(Convert.ToString(DataGridViewratios.CurrentRow.Cells("id").Value))
 
             DetalleRatio.ShowDialog()
+            DetalleRatio.Dispose()
         End If
     End Sub
 

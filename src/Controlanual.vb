@@ -598,6 +598,7 @@ Public Class Controlanual
         If e.ColumnIndex = 0 Then
             IDRatio2 = Trim(Convert.ToString(DataGridViewratiosa.CurrentRow.Cells("id").Value))
             DetalleRatio.ShowDialog()
+            DetalleRatio.Dispose()
         End If
     End Sub
     ''' <summary>

@@ -207,7 +207,6 @@ Public Class CrearCuadranteLibre
             DataGridViewCUEX.Columns(cicolor).HeaderCell.Style.BackColor = Color.Orange
         Next
         MsgBox("Cuadrante creado con exito")
-        Me.Dispose()
         Me.Close()
     End Sub
 
@@ -552,7 +551,6 @@ Public Class CrearCuadranteLibre
         Next
 
         MsgBox("Cuadrante creado con exito")
-        Me.Dispose()
         Me.Close()
 
     End Sub

@@ -44,10 +44,12 @@ Public Class DatosCandidato
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Entrevista.ShowDialog()
+        Entrevista.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         EntrevistaPro.ShowDialog()
+        EntrevistaPro.Dispose()
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click

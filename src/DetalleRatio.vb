@@ -73,7 +73,6 @@ Public Class DetalleRatio
         dtable2 = New DataTable
         SqlDAdapter2.Fill(dtable2)
         con.Close()
-        Dispose()
         Close()
     End Sub
 

@@ -75,7 +75,6 @@ Public Class DetalleRatio2
             ' After saving, the attendance screen is closed along with this form.
             PresenciasPisos.Dispose()
             PresenciasPisos.Close()
-            Dispose()
             Close()
 
 

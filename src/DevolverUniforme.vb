@@ -154,7 +154,6 @@ Public Class DevolverUniforme
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
-        Dispose()
         Close()
 
     End Sub

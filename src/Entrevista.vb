@@ -327,7 +327,6 @@ Public Class Entrevista
 
 
             Me.Cursor = Cursors.Default
-            Me.Dispose()
             Me.Close()
             DatosCandidato.Close()
 
@@ -367,7 +366,6 @@ Public Class Entrevista
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Me.Dispose()
         Me.Close()
     End Sub
 

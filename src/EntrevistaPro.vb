@@ -68,7 +68,6 @@ Public Class EntrevistaPro
                 Exit Sub
             End If
                 Me.Cursor = Cursors.Default
-                Me.Dispose()
                 Me.Close()
 
             End If
@@ -104,7 +103,6 @@ Public Class EntrevistaPro
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Me.Dispose()
         Me.Close()
     End Sub
 

@@ -641,6 +641,7 @@ Partial Public Class INFORMACION
 
             Else
                 DevolverUniforme.ShowDialog()
+                DevolverUniforme.Dispose()
 
             End If
 

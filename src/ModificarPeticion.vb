@@ -16,7 +16,6 @@ Public Class ModificarPeticion
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Me.Dispose()
         Me.Close()
     End Sub
 
@@ -222,7 +221,6 @@ siguiente19c:
             ' Users outside the listed access levels cannot open a request whose end date has
             ' already passed.
             MsgBox("La fecha fin de este contrato es inferior a la fecha de hoy, no se puede modificar.")
-            Me.Dispose()
             Me.Close()
             Exit Sub
         End If
@@ -367,7 +365,6 @@ siguiente19c:
 
             MsgBox("Tarea enviada al gestor con exito.")
 
-        Me.Dispose()
         Me.Close()
 
     End Sub

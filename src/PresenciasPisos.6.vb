@@ -395,6 +395,7 @@ Partial Public Class PresenciasPisos
                     ' against.
                     AsignacionVariables.IDRatio = Trim(AsignacionVariables.ResID)
                     DetalleRatio2.ShowDialog()
+                    DetalleRatio2.Dispose()
                 End If
                 Sqlconex.Close()
             End If

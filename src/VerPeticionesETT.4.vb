@@ -189,6 +189,7 @@ Partial Public Class VerPeticionesETT
                             AsignacionVariables.cpdmp = cpetconf
                             AsignacionVariables.contratomp = AsignacionVariables.contrato
                             ModificarPeticion.ShowDialog()
+                            ModificarPeticion.Dispose()
                         End If
                     End If
 

@@ -45,6 +45,7 @@ Partial Public Class VerPeticionesPisos
                     ppturmesc = mesactual
                     ppturnomclic = Trim(TextBox8PP.Text)
                     CrearCuadranteLibre.ShowDialog()
+                    CrearCuadranteLibre.Dispose()
                     MsgBox("Cuadrante de turnos creado, dale al boton turnos para verlo")
                 End If
             Else

@@ -335,7 +335,8 @@ Public Class P1Tests
     Public Sub ModificarPeticionDesdeElGridCortaLaFechaFinYAvisaAlGestor()
         Dim dia = New Date(2031, 4, 23)
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, IDCLIENTE, CLIENTE, IDTRABAJADOR, TRABAJADOR, CONTRATO, TIPOCONTRATO, CONFIRMADO, CONTABILIZADA, horas) VALUES " &
-                         "(9441, 9441, 9441, '1', '1', '1', @d, @f, '09:00', '17:00', 9441, 'MODIFICA P1', 79, 'VEGA P1', 0, 'EVENTUAL', 'S', 'S', 8)", "@d", dia, "@f", dia.AddDays(2))
+                         "(9441, 9441, 9441, '1', '1', '1', @d, @f, '09:00', '17:00', 9441, 'MODIFICA P1', 79, 'VEGA P1', 0, 'EVENTUAL', 'S', 'S', 8), " &
+                         "(9442, 9442, 9442, '1', '1', '1', @d, @f, '10:00', '18:00', 9442, 'OTRA P1', 80, 'LUNA P1', 0, 'EXTRA', 'S', 'S', 8)", "@d", dia, "@f", dia.AddDays(2))
         Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
             Dim f = BuscarETT(dia)
             Dim cliente As String = Nothing
@@ -353,6 +354,16 @@ Public Class P1Tests
                     Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE IDPETICION = 9441 AND MODIFICACION = 'SOLICITAR MODIFICACION'").Rows.Count)
                     Assert.Contains("Fecha fin Nueva: 24/04/2031", CStr(Entorno.Ejecutar("PRIVAVIA", "SELECT AG2OBSERVACION FROM AGENDA2 WHERE AG2OBSERVACION LIKE '%petición: 9441%'").Rows(0)(0)))
                     Assert.Equal({"Tarea enviada al gestor con exito."}, m.Textos.ToArray())
+                    ' After the save the main window and the screen answer again, and the next request opens the dialog with its own values.
+                    Assert.True(menu.Enabled AndAlso f.Enabled)
+                    Using AlAbrirse(Of ModificarPeticion)(Sub(d)
+                                                              cliente = d.TextBox8.Text & "|" & d.ComboBox1.Text
+                                                              d.Button4.PerformClick()
+                                                          End Sub)
+                        PulsarCelda(f.DataGridView1VPETT, 9442, 1)
+                    End Using
+                    Assert.Equal("9442 OTRA P1|EXTRA", cliente)
+                    Assert.True(menu.Enabled AndAlso f.Enabled)
                 Finally
                     f.Close()
                 End Try
