@@ -333,6 +333,8 @@ Public Class P2Tests
                 GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridViewratios, {New DataGridViewCellEventArgs(0, 0)})
             End Using
             Assert.Equal({"La observación es insuficiente, Desarróllala mas."}, m.Textos.ToArray())
+            ' After DetalleRatio's save the main window and the screen answer again.
+            Assert.True(menu.Enabled AndAlso f.Enabled)
         End Using
         Assert.StartsWith("La camarera hizo doce", CStr(Valor("PRIVAVIA", "SELECT OBSERVARATIO2 FROM RESTAURACION WHERE Id = 7302")))
         Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM MODIFPETICIONES WHERE IDPETICION = '7302' AND MODIFICACION LIKE 'Observacion coordinadora actualizada de ratios a La camarera%'")))
