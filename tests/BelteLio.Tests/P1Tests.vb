@@ -34,6 +34,24 @@ Public Class P1Tests
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Types into a grid cell through its editing control, as the user does (into the new row too); the edit ends with Intro or a move to another cell.</summary>
+    Private Shared Sub Teclear(g As DataGridView, fila As Integer, columna As String, texto As String)
+        g.CurrentCell = g.Rows(fila).Cells(columna)
+        g.BeginEdit(True)
+        g.EditingControl.Text = texto
+        g.NotifyCurrentCellDirty(True)
+    End Sub
+
+    ''' <summary>The Enter key on a grid.</summary>
+    Private Shared Sub Intro(g As DataGridView)
+        GetType(DataGridView).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    ''' <summary>The texts of a grid's rows in a column, its new row left out.</summary>
+    Private Shared Function Textos(g As DataGridView, columna As String) As String()
+        Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells(columna).Value)).ToArray()
+    End Function
+
     <Fact>
     Public Sub NuevaPeticionGuardaUnaFilaPorUnidadEnRestauracion()
         Using m As New Mensajes
@@ -68,14 +86,18 @@ Public Class P1Tests
             Try
                 f.TextBoxEmpresa.Text = "1" : f.TextBoxCentro.Text = "901" : f.TextBoxCliente.Text = "9201"
                 f.ButtonBuscar.PerformClick()
-                Dim dt = CType(f.DataGridView1.DataSource, DataTable)
-                Assert.Equal(1, dt.Rows.Count)
-                dt.Rows(0)("UBICACION") = "terraza norte"
-                dt.Rows.Add(DBNull.Value, "salon azul")
+                Dim g = f.DataGridView1
+                Assert.Equal({"TERRAZA"}, Textos(g, "UBICACION"))
+                ' As the user does: a new text over the row's, two locations typed into the grid's new row (one ended
+                ' with Enter, one by clicking another row) and a new row left blank, which is not written.
+                Teclear(g, 0, "UBICACION", "terraza norte") : Intro(g)
+                Teclear(g, g.NewRowIndex, "UBICACION", "salon azul") : Intro(g)
+                Teclear(g, g.NewRowIndex, "UBICACION", "jardin") : g.CurrentCell = g.Rows(0).Cells("UBICACION")
+                Teclear(g, g.NewRowIndex, "UBICACION", "") : Intro(g)
                 f.ButtonGuardar.PerformClick()
                 Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT UBICACION FROM UBICACIONES WHERE IDCLIENTE = '9201' AND IDEMPRESA = '1' AND IDCENTRO = '901' ORDER BY UBICACION")
-                Assert.Equal({"SALON AZUL", "TERRAZA NORTE"}, filas.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
-                Assert.Equal(2, CType(f.DataGridView1.DataSource, DataTable).Rows.Count)
+                Assert.Equal({"JARDIN", "SALON AZUL", "TERRAZA NORTE"}, filas.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(0))).ToArray())
+                Assert.Equal({"JARDIN", "SALON AZUL", "TERRAZA NORTE"}, Textos(g, "UBICACION"))
                 Assert.Equal({"Cambios guardados"}, m.Textos.ToArray())
             Finally
                 f.Close()
@@ -427,13 +449,18 @@ Public Class P1Tests
                 f.ButtonBuscar.PerformClick()
                 f.TextBoxEmpresa.Text = "1" : f.TextBoxCentro.Text = "901" : f.TextBoxCliente.Text = "9901"
                 f.ButtonBuscar.PerformClick()
-                Dim dt = CType(f.DataGridView1.DataSource, DataTable)
-                Assert.Equal(2, dt.Rows.Count)
-                dt.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("RESPONSABLE")) = "LUIS").Delete()
-                dt.Rows.Add(DBNull.Value, "marta")
+                Dim g = f.DataGridView1
+                Assert.Equal({"ANA", "LUIS"}, Textos(g, "RESPONSABLE"))
+                ' LUIS deleted with the Delete key, two people typed into the grid's new row and a new row left blank.
+                g.CurrentCell = g.Rows(1).Cells("RESPONSABLE") : g.ClearSelection() : g.Rows(1).Selected = True
+                GetType(DataGridView).GetMethod("ProcessDeleteKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {Keys.Delete})
+                Teclear(g, g.NewRowIndex, "RESPONSABLE", "marta") : Intro(g)
+                Teclear(g, g.NewRowIndex, "RESPONSABLE", "jose luis") : g.CurrentCell = g.Rows(0).Cells("RESPONSABLE")
+                Teclear(g, g.NewRowIndex, "RESPONSABLE", " ") : Intro(g)
                 f.ButtonGuardar.PerformClick()
                 Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT RESPONSABLE FROM RESPONSABLES WHERE idcliente = 9901 AND IDEMPRESA = '1' AND IDCENTRO = '901' ORDER BY RESPONSABLE")
-                Assert.Equal({"ANA", "MARTA"}, filas.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                Assert.Equal({"ANA", "JOSE LUIS", "MARTA"}, filas.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(0))).ToArray())
+                Assert.Equal({"ANA", "JOSE LUIS", "MARTA"}, Textos(g, "RESPONSABLE"))
                 Assert.Equal({"Busca primero el cliente", "Falta la empresa, el centro o el cliente", "Cambios guardados"}, m.Textos.ToArray())
             Finally
                 f.Close()
