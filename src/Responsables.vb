@@ -34,16 +34,7 @@ Public Class Responsables
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        ' Mono's grid cannot add its new row to a bound table, so the grid is filled row by row, each row
-        ' keeping in its Tag the DataRow it shows; GUARDAR puts the grid's rows back into dtLista.
-        DataGridView1.Rows.Clear()
-        If DataGridView1.Columns.Count = 0 Then
-            DataGridView1.Columns.Add("ID", "ID")
-            DataGridView1.Columns.Add("RESPONSABLE", "RESPONSABLE")
-        End If
-        For Each fila As DataRow In dtLista.Rows
-            DataGridView1.Rows(DataGridView1.Rows.Add(fila("ID"), fila("RESPONSABLE"))).Tag = fila
-        Next
+        LlenarLista(DataGridView1, dtLista, "RESPONSABLE")
         DataGridView1.Columns("ID").ReadOnly = True
         DataGridView1.Columns("RESPONSABLE").Width = 400
         Me.Cursor = Cursors.Default
@@ -57,19 +48,7 @@ Public Class Responsables
             MsgBox("Busca primero el cliente")
             Exit Sub
         End If
-        ' A read row gone from the grid is deleted, a changed text is set, a row typed into the grid's new row is
-        ' added; a blank text is not written.
-        For Each fila As DataRow In dtLista.Select()
-            Dim enGrid = DataGridView1.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) r.Tag Is fila)
-            If enGrid Is Nothing Then
-                fila.Delete()
-            ElseIf Trim(Convert.ToString(enGrid.Cells("RESPONSABLE").Value)) <> "" AndAlso Convert.ToString(enGrid.Cells("RESPONSABLE").Value) <> Convert.ToString(fila("RESPONSABLE")) Then
-                fila("RESPONSABLE") = enGrid.Cells("RESPONSABLE").Value
-            End If
-        Next
-        For Each r As DataGridViewRow In DataGridView1.Rows
-            If Not r.IsNewRow AndAlso r.Tag Is Nothing AndAlso Trim(Convert.ToString(r.Cells("RESPONSABLE").Value)) <> "" Then r.Tag = dtLista.Rows.Add(DBNull.Value, r.Cells("RESPONSABLE").Value)
-        Next
+        VolcarLista(DataGridView1, dtLista, "RESPONSABLE")
         Try
             For Each fila As DataRow In dtLista.Rows
                 Select Case fila.RowState
