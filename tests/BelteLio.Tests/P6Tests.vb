@@ -69,10 +69,11 @@ Public Class P6Tests
     Public Sub PrendasAltaConElSiguienteNumeroYPideNombreYPrecio()
         Using f As New PRENDAS, m As New Mensajes
             f.Show()
+            ' The empty price mask reads "   ." under the Spanish culture, not "": the refused clicks store nothing.
+            Dim maximo = CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(MAX(IDPRENDA), 0) FROM PRENDAS").Rows(0)(0))
             f.Button2.PerformClick()
             f.MaskedTextBox1.Text = "01250"
             f.Button2.PerformClick()
-            Dim maximo = CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT ISNULL(MAX(IDPRENDA), 0) FROM PRENDAS").Rows(0)(0))
             f.TextBox1.Text = "polo p6"
             f.Button2.PerformClick()
             Assert.Equal({"Añade el precio de la prenda", "Añade el nombre de una prenda"}, m.Textos.ToArray())
@@ -787,15 +788,4 @@ Public Class P6Tests
         Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM EMPLEADO WHERE TelefonoEmp = '600000001'").Rows.Count)
     End Sub
 
-    <Fact>
-    Public Sub PrendasSinPrecioNoGuardaLaPrenda()
-        Using f As New PRENDAS, m As New Mensajes
-            f.Show()
-            f.TextBox1.Text = "gorra p6"
-            ' The empty price mask reads "   ." under the Spanish culture, not "".
-            f.Button2.PerformClick()
-            Assert.Equal({"Añade el precio de la prenda"}, m.Textos.ToArray())
-        End Using
-        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT IDPRENDA FROM PRENDAS WHERE PRENDA = 'GORRA P6'").Rows.Count)
-    End Sub
 End Class
