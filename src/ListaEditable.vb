@@ -22,9 +22,10 @@ Module ListaEditable
             Dim enGrid = grid.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) r.Tag Is fila)
             If enGrid Is Nothing Then
                 fila.Delete()
-            ElseIf Trim(Convert.ToString(enGrid.Cells(columna).Value)) <> "" AndAlso Convert.ToString(enGrid.Cells(columna).Value) <> Convert.ToString(fila(columna)) Then
-                fila(columna) = enGrid.Cells(columna).Value
+                Continue For
             End If
+            Dim texto = Convert.ToString(enGrid.Cells(columna).Value)
+            If Trim(texto) <> "" AndAlso texto <> Convert.ToString(fila(columna)) Then fila(columna) = texto
         Next
         For Each r As DataGridViewRow In grid.Rows
             If Not r.IsNewRow AndAlso r.Tag Is Nothing AndAlso Trim(Convert.ToString(r.Cells(columna).Value)) <> "" Then r.Tag = dt.Rows.Add(DBNull.Value, r.Cells(columna).Value)
