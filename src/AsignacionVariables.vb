@@ -244,12 +244,13 @@ Public Module AsignacionVariables
     Public skidtrabador As String = ""
     Public sktrabador As String = ""
 
-    ' Roster (CrearCuadranteLibre)
-    Public ppturañoc As String = ""
+    ' Roster (CrearCuadranteLibre, gridlibre): month and year start at this month, as
+    ' VerPeticionesPisos' Turnos sets them, so the menu opens gridlibre on it
+    Public ppturañoc As String = Format(Now, "yyyy")
     Public ppturcentc As String = ""
     Public ppturclic As String = ""
     Public ppturempc As String = ""
-    Public ppturmesc As String = ""
+    Public ppturmesc As String = Format(Now, "MM")
     Public ppturnomclic As String = ""
 
     ' Imported orders (ImortarPedido, EspecialHK)

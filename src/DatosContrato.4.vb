@@ -52,7 +52,7 @@ Partial Public Class DatosContrato
                 Dim fechatexto As String = Trim(Row2.Cells("fechainicio").Value)
                 Dim contraserv As Integer = 0
 
-                If Row2.Cells("contrato").Value Is DBNull.Value Then
+                If Trim(Convert.ToString(Row2.Cells("contrato").Value)) = "" Then
                 Else
                     contraserv = Trim(Row2.Cells("contrato").Value)
                 End If

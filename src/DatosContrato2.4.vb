@@ -53,7 +53,7 @@ Partial Public Class DatosContrato2
                 lApETICION = Trim(fila.Cells("idpadre").Value)
                 Dim fechainicio As String = Trim(fila.Cells("fechainicio").Value)
                 Dim idcontrato As Integer = 0
-                If Not fila.Cells("contrato").Value Is DBNull.Value Then
+                If Trim(Convert.ToString(fila.Cells("contrato").Value)) <> "" Then
                     idcontrato = Trim(fila.Cells("contrato").Value)
                 End If
 
@@ -145,7 +145,7 @@ Partial Public Class DatosContrato2
                     aa.Fill(dt)
 
                     ' Messages go only for company "1", after a Yes, and for a row with a
-                    ' contract. Rows with a null contrato keep idcontrato at 0.
+                    ' contract. Rows with a null or empty contrato keep idcontrato at 0.
                     If valorempresa = "1" And avisar = 1 And idcontrato > 0 Then
                         Call MandaMensajeAdminp(Trim(idcontrato), Trim(Label10DC.Text), fechainicio, idpadre)
                         Call MandaMensajeSupervisionp(Trim(idcontrato), Trim(Label10DC.Text), fechainicio, idpadre)

@@ -1096,4 +1096,35 @@ Public Class P3Tests
         Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio, horas, CATEGORIA FROM RESTAURACION WHERE NEXO = 93996 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
         Assert.Equal({New Date(2032, 5, 10), 8D, "CAMARERO OCHO P3"}, dias.Rows.Cast(Of DataRow).Single().ItemArray)
     End Sub
+
+    <Fact>
+    Public Sub DatosContratoEnviaUnDiaSinContratoAPresenciasSinCubrir()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (93998, 'CAMARERO SIN P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO, CONFIRMADO, MODIFICADA, CONTABILIZADA) VALUES (93998, 93998, 93998, 'EVENTUAL', 93999, 93998, 'HOTEL SIN P3', '1', 'SALA SIN P3', 93998, 'CAMARERO SIN P3', 'LUIS SIN P3', 93998, '1', '1', '2027-06-01', '2027-06-30', '08:00', '12:00', 4, '20', 1, 'S', 'N', 'N')")
+        Using v As New VerPeticionesETT, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            v.Show()
+            v.ComboBox2VPETT.Text = "Madrid"
+            v.DateTimePicker1VPETT.Value = New Date(2027, 6, 1) : v.DateTimePicker2VPETT.Value = New Date(2027, 6, 1)
+            v.Button1VPETT.PerformClick()
+            Dim fila = v.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = 93998)
+            v.DataGridView1VPETT.CurrentCell = fila.Cells(3)
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v.DataGridView1VPETT, {New DataGridViewCellEventArgs(3, fila.Index)})
+            Dim f = BelteLio.My.MyProject.Forms.DatosContrato
+            ' The day rows the screen saves carry no contract number (CONTRATO '').
+            For Each d In {3, 4}
+                f.DateTimePicker1DC.Value = New Date(2027, 6, d)
+                Clic(f.PictureBox3DC)
+            Next
+            f.ComboBox5DC.SelectedItem = "2027" : f.ComboBox7DC.SelectedItem = "JUNIO"
+            Clic(f.PictureBox8DC)
+            m.Textos.Clear()
+            f.DataGridView1DC.ClearSelection()
+            f.DataGridView1DC.Rows.Cast(Of DataGridViewRow).Single(Function(r) CDate(r.Cells("fechainicio").Value) = New Date(2027, 6, 4)).Selected = True
+            Clic(f.PictureBox2DC)
+            Assert.Equal({"Se va eliminar 1 Peticiones", "Presencia enviada a presencias sin cubrir"}, m.Textos.ToArray())
+            f.Close()
+        End Using
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO FROM RESTAURACION WHERE NEXO = 93998 AND Id <> 93998 ORDER BY fechainicio")
+        Assert.Equal({"DIARIO DE CONTRATO", "PRESENCIA SIN"}, dias.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
 End Class
