@@ -1069,20 +1069,24 @@ Public Class P3Tests
         Assert.True(File.Exists(Path.Combine(Entorno.Compartida, "datos", "fotos", AsignacionVariables.PorraDoc & ".pdf")))
     End Sub
 
+    ''' <summary>Opens DatosContrato as the user does: VerPeticionesETT's search of Madrid on the request's first day, then the request's D button (column 3).</summary>
+    Private Shared Function DatosContratoDeLaPeticion(v As VerPeticionesETT, id As Integer, dia As Date) As DatosContrato
+        v.Show()
+        v.ComboBox2VPETT.Text = "Madrid"
+        v.DateTimePicker1VPETT.Value = dia : v.DateTimePicker2VPETT.Value = dia
+        v.Button1VPETT.PerformClick()
+        Dim fila = v.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = id)
+        v.DataGridView1VPETT.CurrentCell = fila.Cells(3)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v.DataGridView1VPETT, {New DataGridViewCellEventArgs(3, fila.Index)})
+        Return BelteLio.My.MyProject.Forms.DatosContrato
+    End Function
+
     <Fact>
     Public Sub DatosContratoGuardaUnDiaDeOchoHorasPeroNoUnoDeMas()
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (93996, 'CAMARERO OCHO P3')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO, CONFIRMADO, MODIFICADA, CONTABILIZADA) VALUES (93996, 93996, 93996, 'EVENTUAL', 93997, 93996, 'HOTEL OCHO P3', '1', 'SALA OCHO P3', 93996, 'CAMARERO OCHO P3', 'ANA OCHO P3', 93996, '1', '1', '2032-05-01', '2032-05-31', '08:00', '16:00', 8, '40', 1, 'S', 'N', 'N')")
-        ' Opened as the user does: VerPeticionesETT's search of Madrid, then the request's D button (column 3).
         Using v As New VerPeticionesETT, m As New Mensajes
-            v.Show()
-            v.ComboBox2VPETT.Text = "Madrid"
-            v.DateTimePicker1VPETT.Value = New Date(2032, 5, 1) : v.DateTimePicker2VPETT.Value = New Date(2032, 5, 1)
-            v.Button1VPETT.PerformClick()
-            Dim fila = v.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = 93996)
-            v.DataGridView1VPETT.CurrentCell = fila.Cells(3)
-            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v.DataGridView1VPETT, {New DataGridViewCellEventArgs(3, fila.Index)})
-            Dim f = BelteLio.My.MyProject.Forms.DatosContrato
+            Dim f = DatosContratoDeLaPeticion(v, 93996, New Date(2032, 5, 1))
             ' The day of the contract's 8 h (its times and hours as the screen shows them) is saved;
             ' 8,5 h (08:00-16:30, which the whole-hour check rounds to 8) is refused.
             f.DateTimePicker1DC.Value = New Date(2032, 5, 10)
@@ -1100,16 +1104,10 @@ Public Class P3Tests
     <Fact>
     Public Sub DatosContratoEnviaUnDiaSinContratoAPresenciasSinCubrir()
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (93998, 'CAMARERO SIN P3')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO, CONFIRMADO, MODIFICADA, CONTABILIZADA) VALUES (93998, 93998, 93998, 'EVENTUAL', 93999, 93998, 'HOTEL SIN P3', '1', 'SALA SIN P3', 93998, 'CAMARERO SIN P3', 'LUIS SIN P3', 93998, '1', '1', '2027-06-01', '2027-06-30', '08:00', '12:00', 4, '20', 1, 'S', 'N', 'N')")
+        ' The request's id is above every fixed id of the tests, so no save that numbers its row as the highest id plus one has taken it.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO, CONFIRMADO, MODIFICADA, CONTABILIZADA) VALUES (9399800, 9399800, 9399800, 'EVENTUAL', 93999, 93998, 'HOTEL SIN P3', '1', 'SALA SIN P3', 93998, 'CAMARERO SIN P3', 'LUIS SIN P3', 93998, '1', '1', '2027-06-01', '2027-06-30', '08:00', '12:00', 4, '20', 1, 'S', 'N', 'N')")
         Using v As New VerPeticionesETT, m As New Mensajes With {.Respuesta = DialogResult.Yes}
-            v.Show()
-            v.ComboBox2VPETT.Text = "Madrid"
-            v.DateTimePicker1VPETT.Value = New Date(2027, 6, 1) : v.DateTimePicker2VPETT.Value = New Date(2027, 6, 1)
-            v.Button1VPETT.PerformClick()
-            Dim fila = v.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = 93998)
-            v.DataGridView1VPETT.CurrentCell = fila.Cells(3)
-            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v.DataGridView1VPETT, {New DataGridViewCellEventArgs(3, fila.Index)})
-            Dim f = BelteLio.My.MyProject.Forms.DatosContrato
+            Dim f = DatosContratoDeLaPeticion(v, 9399800, New Date(2027, 6, 1))
             ' The day rows the screen saves carry no contract number (CONTRATO '').
             For Each d In {3, 4}
                 f.DateTimePicker1DC.Value = New Date(2027, 6, d)
@@ -1124,7 +1122,7 @@ Public Class P3Tests
             Assert.Equal({"Se va eliminar 1 Peticiones", "Presencia enviada a presencias sin cubrir"}, m.Textos.ToArray())
             f.Close()
         End Using
-        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO FROM RESTAURACION WHERE NEXO = 93998 AND Id <> 93998 ORDER BY fechainicio")
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO FROM RESTAURACION WHERE NEXO = 9399800 AND Id <> 9399800 ORDER BY fechainicio")
         Assert.Equal({"DIARIO DE CONTRATO", "PRESENCIA SIN"}, dias.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 End Class
