@@ -6,11 +6,14 @@ Imports System.Reflection
 Public Class P2Tests
     Implements IClassFixture(Of Servicios)
     Private Shared menu As MDIMenu
+    ' The roster's month and year as the program starts with them, put back before each test (the roster tests set them as VerPeticionesPisos does).
+    Private Shared ReadOnly turnoInicial As String() = {ppturañoc, ppturmesc}
     Private ReadOnly servicios As Servicios
 
     Public Sub New(servicios As Servicios)
         Me.servicios = servicios
         Entorno.Preparar()
+        ppturañoc = turnoInicial(0) : ppturmesc = turnoInicial(1)
         If menu Is Nothing OrElse menu.IsDisposed Then
             menu = New MDIMenu
             menu.Show()
@@ -282,29 +285,23 @@ Public Class P2Tests
     Public Sub CuadranteLibreSeCreaYSeAbreEnLaRejilla()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7303, '1', '3', 'CLIENTE P2 LIBRE')")
         ' The values VerPeticionesPisos sets before it opens the roster screens.
-        Dim turno = {ppturañoc, ppturmesc}
-        Try
-            ppturempc = "3" : ppturcentc = "1" : ppturclic = "7303" : ppturañoc = "2030" : ppturmesc = "07" : ppturnomclic = "CLIENTE P2 LIBRE"
-            Using m As New Mensajes, d As New AlAbrir(Of CrearCuadranteLibre)(
-                    Sub(c)
-                        c.TextBoxgob.Text = "1" : c.TextBoxpisos.Text = "4" : c.TextBoxzonas.Text = "2" : c.TextBoxvalet.Text = "0"
-                        c.TextBoxpisett.Text = "0" : c.TextBoxcrist.Text = "0" : c.TextBoxconven.Text = "0" : c.TextBoxlence.Text = "1" : c.TextBoxvarios.Text = "0" : c.TextBoxbar.Text = "0"
-                        c.Button1.PerformClick()
-                    End Sub)
-                BelteLio.My.MyProject.Forms.CrearCuadranteLibre.ShowDialog()
-                Assert.Equal({"Creado con exito", "Cuadrante creado con exito"}, m.Textos.ToArray())
-            End Using
-            Assert.Equal("4 2 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT CUPISOS, CUZONAS, CULENCERIA FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7303' AND CUMES = '07' AND CUANO = '2030'").Rows(0).ItemArray))
-            ppturmesc = "7"
-            Entorno.Ejecutar("PRIVAVIA", "UPDATE CUADRANTESLIBRES SET CUMES = '7' WHERE CUIDCLIENTE = '7303'")
-            BelteLio.My.MyProject.Forms.gridlibre.Show()
-            Assert.Contains("3 CLIENTE P2 LIBRE", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))))
-            Assert.Equal("JULIO", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxmescu.Text)
-            BelteLio.My.MyProject.Forms.gridlibre.Close()
-        Finally
-            ' The menu opens the roster with the values the program starts with.
-            ppturañoc = turno(0) : ppturmesc = turno(1)
-        End Try
+        ppturempc = "3" : ppturcentc = "1" : ppturclic = "7303" : ppturañoc = "2030" : ppturmesc = "07" : ppturnomclic = "CLIENTE P2 LIBRE"
+        Using m As New Mensajes, d As New AlAbrir(Of CrearCuadranteLibre)(
+                Sub(c)
+                    c.TextBoxgob.Text = "1" : c.TextBoxpisos.Text = "4" : c.TextBoxzonas.Text = "2" : c.TextBoxvalet.Text = "0"
+                    c.TextBoxpisett.Text = "0" : c.TextBoxcrist.Text = "0" : c.TextBoxconven.Text = "0" : c.TextBoxlence.Text = "1" : c.TextBoxvarios.Text = "0" : c.TextBoxbar.Text = "0"
+                    c.Button1.PerformClick()
+                End Sub)
+            BelteLio.My.MyProject.Forms.CrearCuadranteLibre.ShowDialog()
+            Assert.Equal({"Creado con exito", "Cuadrante creado con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("4 2 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT CUPISOS, CUZONAS, CULENCERIA FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7303' AND CUMES = '07' AND CUANO = '2030'").Rows(0).ItemArray))
+        ppturmesc = "7"
+        Entorno.Ejecutar("PRIVAVIA", "UPDATE CUADRANTESLIBRES SET CUMES = '7' WHERE CUIDCLIENTE = '7303'")
+        BelteLio.My.MyProject.Forms.gridlibre.Show()
+        Assert.Contains("3 CLIENTE P2 LIBRE", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))))
+        Assert.Equal("JULIO", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxmescu.Text)
+        BelteLio.My.MyProject.Forms.gridlibre.Close()
     End Sub
 
     <Fact>
@@ -1091,39 +1088,33 @@ Public Class P2Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTESLIBRES (CUANO, CUMES, CUIDCLIENTE, CUEMPRESA, CUCENTRO, CUGOBER, CUPISOS, CUZONAS, CUVALET, CUPISOSEX, CUCRISTAL, CUCONVENCION, CULENCERIA, CUVARIOS, CUMINIBAR) VALUES ('2030', '8', '7304', '3', '1', 1, 2, 0, 0, 0, 0, 0, 0, 0, 0)")
         Dim id = CInt(Valor("PRIVAVIA", "SELECT CUID FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7304'"))
         ' The values VerPeticionesPisos sets before it opens the roster screens.
-        Dim turno = {ppturañoc, ppturmesc}
-        Try
-            ppturempc = "3" : ppturcentc = "1" : ppturclic = "7304" : ppturañoc = "2030" : ppturmesc = "8" : ppturnomclic = "CLIENTE P2 GRID"
-            Dim g = BelteLio.My.MyProject.Forms.gridlibre
-            Using m As New Mensajes
-                g.Show()
-                g.ComboBoxCuDisp.SelectedValue = id
-                g.Button3.PerformClick()
-                Dim celdas = g.FlowLayoutPanelcu.Controls.OfType(Of TextBox).ToList()
-                Dim libre = celdas.First(Function(c) c.Text = "" AndAlso c.AccessibleName <> "1" AndAlso c.AccessibleName <> "2")
-                libre.Text = "ANA GRID"
-                g.Button1.PerformClick()
-                Assert.Equal(celdas.Where(Function(c) c.Text <> "" AndAlso c.AccessibleName <> "1" AndAlso c.AccessibleName <> "2").Count(), CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CUADRANTEEXCEL WHERE EXIDCUADRANTE = @i", "@i", CStr(id))))
-                Assert.Equal(libre.Name, CStr(Valor("PRIVAVIA", "SELECT EXCELDAARRIBA FROM CUADRANTEEXCEL WHERE EXIDCUADRANTE = @i AND EXTEXTO = 'ANA GRID'", "@i", CStr(id))))
-                g.ComboBoxnuevalinea.Text = "Pisos"
-                g.Buttonnuevalinea.PerformClick()
-                Assert.Equal({"Guardado con exito", "linea añadida con exito, dale mostrar para ver los cambios"}, m.Textos.ToArray())
-                ' The month chosen lists the rosters of that month only.
-                Dim lista = Function() g.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))).ToArray()
-                g.ComboBoxañocu.Text = "2030"
-                g.ComboBoxmescu.Text = "SEPTIEMBRE"
-                g.Button4.PerformClick()
-                Assert.DoesNotContain("3 CLIENTE P2 GRID", lista())
-                g.ComboBoxmescu.Text = "AGOSTO"
-                g.Button4.PerformClick()
-                Assert.Contains("3 CLIENTE P2 GRID", lista())
-            End Using
-            g.Close()
-            Assert.Equal(3, CInt(Valor("PRIVAVIA", "SELECT CUPISOS FROM CUADRANTESLIBRES WHERE CUID = @i", "@i", id)))
-        Finally
-            ' The menu opens the roster with the values the program starts with.
-            ppturañoc = turno(0) : ppturmesc = turno(1)
-        End Try
+        ppturempc = "3" : ppturcentc = "1" : ppturclic = "7304" : ppturañoc = "2030" : ppturmesc = "8" : ppturnomclic = "CLIENTE P2 GRID"
+        Dim g = BelteLio.My.MyProject.Forms.gridlibre
+        Using m As New Mensajes
+            g.Show()
+            g.ComboBoxCuDisp.SelectedValue = id
+            g.Button3.PerformClick()
+            Dim celdas = g.FlowLayoutPanelcu.Controls.OfType(Of TextBox).ToList()
+            Dim libre = celdas.First(Function(c) c.Text = "" AndAlso c.AccessibleName <> "1" AndAlso c.AccessibleName <> "2")
+            libre.Text = "ANA GRID"
+            g.Button1.PerformClick()
+            Assert.Equal(celdas.Where(Function(c) c.Text <> "" AndAlso c.AccessibleName <> "1" AndAlso c.AccessibleName <> "2").Count(), CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CUADRANTEEXCEL WHERE EXIDCUADRANTE = @i", "@i", CStr(id))))
+            Assert.Equal(libre.Name, CStr(Valor("PRIVAVIA", "SELECT EXCELDAARRIBA FROM CUADRANTEEXCEL WHERE EXIDCUADRANTE = @i AND EXTEXTO = 'ANA GRID'", "@i", CStr(id))))
+            g.ComboBoxnuevalinea.Text = "Pisos"
+            g.Buttonnuevalinea.PerformClick()
+            Assert.Equal({"Guardado con exito", "linea añadida con exito, dale mostrar para ver los cambios"}, m.Textos.ToArray())
+            ' The month chosen lists the rosters of that month only.
+            Dim lista = Function() g.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))).ToArray()
+            g.ComboBoxañocu.Text = "2030"
+            g.ComboBoxmescu.Text = "SEPTIEMBRE"
+            g.Button4.PerformClick()
+            Assert.DoesNotContain("3 CLIENTE P2 GRID", lista())
+            g.ComboBoxmescu.Text = "AGOSTO"
+            g.Button4.PerformClick()
+            Assert.Contains("3 CLIENTE P2 GRID", lista())
+        End Using
+        g.Close()
+        Assert.Equal(3, CInt(Valor("PRIVAVIA", "SELECT CUPISOS FROM CUADRANTESLIBRES WHERE CUID = @i", "@i", id)))
     End Sub
 
     <Fact>
