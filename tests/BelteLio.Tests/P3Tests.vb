@@ -1075,9 +1075,7 @@ Public Class P3Tests
         v.ComboBox2VPETT.Text = "Madrid"
         v.DateTimePicker1VPETT.Value = dia : v.DateTimePicker2VPETT.Value = dia
         v.Button1VPETT.PerformClick()
-        Dim fila = v.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = id)
-        v.DataGridView1VPETT.CurrentCell = fila.Cells(3)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v.DataGridView1VPETT, {New DataGridViewCellEventArgs(3, fila.Index)})
+        ClicCelda(v.DataGridView1VPETT, v.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = id).Index, 3)
         Return BelteLio.My.MyProject.Forms.DatosContrato
     End Function
 
