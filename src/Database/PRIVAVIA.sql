@@ -443,7 +443,7 @@ CREATE TABLE [dbo].[CUADRANTESLIBRES] (
     [CUIDCLIENTE] nvarchar(255) NULL,
     [CUIDEMPLEADO] nvarchar(255) NULL,
     [CULENCERIA] int NULL,
-    [CUMES] nvarchar(255) NULL,
+    [CUMES] int NULL,
     [CUMINIBAR] int NULL,
     [CUPISOS] int NULL,
     [CUPISOSEX] int NULL,

@@ -296,12 +296,33 @@ Public Class P2Tests
             Assert.Equal({"Creado con exito", "Cuadrante creado con exito"}, m.Textos.ToArray())
         End Using
         Assert.Equal("4 2 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT CUPISOS, CUZONAS, CULENCERIA FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7303' AND CUMES = '07' AND CUANO = '2030'").Rows(0).ItemArray))
-        ppturmesc = "7"
-        Entorno.Ejecutar("PRIVAVIA", "UPDATE CUADRANTESLIBRES SET CUMES = '7' WHERE CUIDCLIENTE = '7303'")
-        BelteLio.My.MyProject.Forms.gridlibre.Show()
-        Assert.Contains("3 CLIENTE P2 LIBRE", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))))
-        Assert.Equal("JULIO", BelteLio.My.MyProject.Forms.gridlibre.ComboBoxmescu.Text)
-        BelteLio.My.MyProject.Forms.gridlibre.Close()
+        Dim g = BelteLio.My.MyProject.Forms.gridlibre
+        g.Show()
+        Assert.Contains("3 CLIENTE P2 LIBRE", g.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))))
+        Assert.Equal("JULIO", g.ComboBoxmescu.Text)
+        ' Button4 asks for the month as "7", the roster was stored from "07".
+        g.Button4.PerformClick()
+        Assert.Contains("3 CLIENTE P2 LIBRE", g.ComboBoxCuDisp.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("cliente"))))
+        g.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CuadranteLibreCopiaLasCeldasDelMesAnterior()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7306, '1', '3', 'CLIENTE P2 COPIA')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTESLIBRES (CUANO, CUMES, CUIDCLIENTE, CUEMPRESA, CUCENTRO, CUGOBER, CUPISOS, CUZONAS, CUVALET, CUPISOSEX, CUCRISTAL, CUCONVENCION, CULENCERIA, CUVARIOS, CUMINIBAR) VALUES ('2032', '07', '7306', '3', '1', 1, 4, 0, 0, 0, 0, 0, 0, 0, 0)")
+        Dim julio = CStr(Entorno.Ejecutar("PRIVAVIA", "SELECT CUID FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7306'").Rows(0)(0))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTEEXCEL (EXTEXTO, EXIDCUADRANTE, EXCELDAIZQ, EXCELDAARRIBA) VALUES ('ANA P2', @id, 2, '3'), ('TOTAL', @id, 2, '9')", "@id", julio)
+        ppturempc = "3" : ppturcentc = "1" : ppturclic = "7306" : ppturañoc = "2032" : ppturmesc = "08" : ppturnomclic = "CLIENTE P2 COPIA"
+        Using m As New Mensajes, d As New AlAbrir(Of CrearCuadranteLibre)(
+                Sub(c)
+                    c.CheckBox7.Checked = True
+                    c.Buttonmesant.PerformClick()
+                    c.Close()
+                End Sub)
+            BelteLio.My.MyProject.Forms.CrearCuadranteLibre.ShowDialog()
+            Assert.Equal({"Cuadrante crado con exito", "Cuadrante creado con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("ANA P2", CStr(Assert.Single(Entorno.Ejecutar("PRIVAVIA", "SELECT EXTEXTO FROM CUADRANTEEXCEL WHERE EXIDCUADRANTE IN (SELECT CAST(CUID AS NVARCHAR) FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7306' AND CUMES = '08')").Rows.Cast(Of DataRow))(0)))
     End Sub
 
     <Fact>
