@@ -41,6 +41,13 @@ Public Class P2Tests
         Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))
     End Function
 
+    ''' <summary>Client CLIENTE of company 3, centre 1, with a roster (one governess, two floors) for month MES of AÑO; returns the roster's CUID.</summary>
+    Private Shared Function ClienteConCuadrante(cliente As Integer, nombre As String, año As String, mes As String) As String
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (@c, '1', '3', @n)", "@c", cliente, "@n", nombre)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTESLIBRES (CUANO, CUMES, CUIDCLIENTE, CUEMPRESA, CUCENTRO, CUGOBER, CUPISOS, CUZONAS, CUVALET, CUPISOSEX, CUCRISTAL, CUCONVENCION, CULENCERIA, CUVARIOS, CUMINIBAR) VALUES (@a, @m, @c, '3', '1', 1, 2, 0, 0, 0, 0, 0, 0, 0, 0)", "@a", año, "@m", mes, "@c", CStr(cliente))
+        Return CStr(Valor("PRIVAVIA", "SELECT CUID FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = @c", "@c", CStr(cliente)))
+    End Function
+
     ''' <summary>Runs an action on the first visible form of type T once it opens (a dialog shown with ShowDialog).</summary>
     Private Class AlAbrir(Of T As Form)
         Implements IDisposable
@@ -308,9 +315,7 @@ Public Class P2Tests
 
     <Fact>
     Public Sub CuadranteLibreCopiaLasCeldasDelMesAnterior()
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7306, '1', '3', 'CLIENTE P2 COPIA')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTESLIBRES (CUANO, CUMES, CUIDCLIENTE, CUEMPRESA, CUCENTRO, CUGOBER, CUPISOS, CUZONAS, CUVALET, CUPISOSEX, CUCRISTAL, CUCONVENCION, CULENCERIA, CUVARIOS, CUMINIBAR) VALUES ('2032', '07', '7306', '3', '1', 1, 4, 0, 0, 0, 0, 0, 0, 0, 0)")
-        Dim julio = CStr(Entorno.Ejecutar("PRIVAVIA", "SELECT CUID FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7306'").Rows(0)(0))
+        Dim julio = ClienteConCuadrante(7306, "CLIENTE P2 COPIA", "2032", "07")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTEEXCEL (EXTEXTO, EXIDCUADRANTE, EXCELDAIZQ, EXCELDAARRIBA) VALUES ('ANA P2', @id, 2, '3'), ('TOTAL', @id, 2, '9')", "@id", julio)
         ppturempc = "3" : ppturcentc = "1" : ppturclic = "7306" : ppturañoc = "2032" : ppturmesc = "08" : ppturnomclic = "CLIENTE P2 COPIA"
         Using m As New Mensajes, d As New AlAbrir(Of CrearCuadranteLibre)(
@@ -1105,9 +1110,7 @@ Public Class P2Tests
 
     <Fact>
     Public Sub GridLibreMuestraGuardaYAnadeUnaLineaAlCuadrante()
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7304, '1', '3', 'CLIENTE P2 GRID')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTESLIBRES (CUANO, CUMES, CUIDCLIENTE, CUEMPRESA, CUCENTRO, CUGOBER, CUPISOS, CUZONAS, CUVALET, CUPISOSEX, CUCRISTAL, CUCONVENCION, CULENCERIA, CUVARIOS, CUMINIBAR) VALUES ('2030', '8', '7304', '3', '1', 1, 2, 0, 0, 0, 0, 0, 0, 0, 0)")
-        Dim id = CInt(Valor("PRIVAVIA", "SELECT CUID FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '7304'"))
+        Dim id = CInt(ClienteConCuadrante(7304, "CLIENTE P2 GRID", "2030", "8"))
         ' The values VerPeticionesPisos sets before it opens the roster screens.
         ppturempc = "3" : ppturcentc = "1" : ppturclic = "7304" : ppturañoc = "2030" : ppturmesc = "8" : ppturnomclic = "CLIENTE P2 GRID"
         Dim g = BelteLio.My.MyProject.Forms.gridlibre
@@ -1185,8 +1188,7 @@ Public Class P2Tests
 
     <Fact>
     Public Sub GridLibreSeAbreDesdeSuMenuEnElMesEnCursoYListaLosCuadrantesDelMesElegido()
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (7305, '1', '3', 'CLIENTE P2 MENU')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CUADRANTESLIBRES (CUANO, CUMES, CUIDCLIENTE, CUEMPRESA, CUCENTRO, CUGOBER, CUPISOS, CUZONAS, CUVALET, CUPISOSEX, CUCRISTAL, CUCONVENCION, CULENCERIA, CUVARIOS, CUMINIBAR) VALUES ('2031', '3', '7305', '3', '1', 1, 2, 0, 0, 0, 0, 0, 0, 0, 0)")
+        ClienteConCuadrante(7305, "CLIENTE P2 MENU", "2031", "3")
         Using m As New Mensajes
             Dim g = Abrir(Of gridlibre)("CuadrantelibreToolStripMenuItem")
             Assert.Empty(m.Textos)
