@@ -23,6 +23,7 @@ Public Class AccionesEspeciales
         Catch ex As Exception
             MsgBox("algo ha fallado" & vbNewLine & ex.Message)
         End Try
+        conexion.Close()
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -45,13 +46,13 @@ Public Class AccionesEspeciales
         Dim conexion As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
         conexion.Open()
 
-        ' Only presen rows with both prnumerofac and prtraspasada NULL qualify in the subquery;
+        ' Only presen rows with both prnumerofac and prtraspasada NULL are deleted;
         ' the client is matched through cpd on empresa, centro and code together.
-        Dim sql As String = "DELETE FROM presen WHERE prcpd IN (SELECT presen.prcpd FROM presen INNER JOIN
+        Dim sql As String = "DELETE presen FROM presen INNER JOIN
                       cpd ON presen.prempresa = cpd.cpdempresa AND presen.prcentro = cpd.cpdcentro AND presen.prcpd = cpd.cpdcodigo INNER JOIN
                       clientes ON cpd.cpdcliente = clientes.clcodigo and cpd.cpdempresa = clientes.clempresa and cpd.cpdcentro =clientes.clcentro
                       WHERE clientes.clcodigo = @codigo_cliente AND prfecha >= @FechaDesde and clientes.clempresa = @empresa and 
-                      clientes.clcentro = @centro AND prnumerofac IS NULL and prtraspasada is null)"
+                      clientes.clcentro = @centro AND prnumerofac IS NULL and prtraspasada is null"
         Dim comando As New SqlCommand(sql, conexion)
         comando.Parameters.AddWithValue("@codigo_cliente", codigo_cliente)
         ' The date goes as text and SQL Server converts it, so whether DD/MM/AAAA is read
@@ -122,6 +123,7 @@ Public Class AccionesEspeciales
         End Try
         FechaHasta = ""
         FechaDesde = ""
+        conexionSH.Close()
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -168,6 +170,7 @@ Public Class AccionesEspeciales
         End Try
         empresa = ""
         FechaDesde = ""
+        conexionSH.Close()
         Me.Cursor = Cursors.Default
     End Sub
 End Class
