@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Public Class ActualizarConvenio
     ''' <summary>
     ''' One connection serves every command; each Fill opens it if closed and closes it again
-    ''' afterwards.
+    ''' afterwards. Button2 opens it itself and holds it open for each contract's transaction.
     ''' </summary>
     Dim ConexionSYDANIA As New SqlConnection(CadenaConexionSYDANIA)
 
@@ -80,9 +80,14 @@ Public Class ActualizarConvenio
             CMD3.Parameters.AddWithValue("@contrato", dgvr2.Cells("ctcontrato").Value)
             Dim sda3 As New SqlDataAdapter(CMD3)
             Dim table3 As New DataTable
+            Dim tran As SqlTransaction = Nothing
             Try
+                If ConexionSYDANIA.State <> ConnectionState.Open Then ConexionSYDANIA.Open()
+                tran = ConexionSYDANIA.BeginTransaction()
+                CMD3.Transaction = tran
                 sda3.Fill(table3)
             Catch ex As Exception
+                ConexionSYDANIA.Close()
                 MsgBox("No se ha podido eliminar" + vbLf + ex.Message, MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
@@ -108,6 +113,7 @@ Public Class ActualizarConvenio
                     ,'N','N')"
 
                     Dim CMD As New SqlCommand(cmdText, ConexionSYDANIA)
+                    CMD.Transaction = tran
                     Dim sda As New SqlDataAdapter(CMD)
                     Dim table As New DataTable
                     Try
@@ -126,12 +132,15 @@ Public Class ActualizarConvenio
                         CMD.Parameters.AddWithValue("@param3", vinccoste)
                         sda.Fill(table)
                     Catch ex As Exception
+                        ConexionSYDANIA.Close()
                         MsgBox("No se ha podido insertar" + vbLf + ex.Message, MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
                 End If
             Next
+            tran.Commit()
+            ConexionSYDANIA.Close()
         Next
 
 
