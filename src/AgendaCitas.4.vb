@@ -312,10 +312,12 @@ Partial Public Class AgendaCitas
         ' The selected tab is drawn in bold red, and the other tabs in the normal font in black.
         If TabC.SelectedIndex = e.Index Then
             Fuente = New Font(Fuente, FontStyle.Bold)
-            Pincel = New SolidBrush(Color.Red)
+            Pincel.Color = Color.Red
         End If
 
         Grafico.DrawString(TabC.TabPages(e.Index).Text, Fuente, Pincel, Rectangulo)
+        Pincel.Dispose()
+        If Fuente IsNot TabC.Font Then Fuente.Dispose()
 
     End Sub
 
