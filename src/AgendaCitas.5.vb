@@ -92,6 +92,12 @@ Partial Public Class AgendaCitas
             Exit Sub
         End If
 
+        Dim mf As String = Mid(MaskedTextBoxnchoraf.Text, 4, 2)
+        If Len(MaskedTextBoxnchoraf.Text) <> 5 Or (mf <> "00" And mf <> "15" And mf <> "30" And mf <> "45") Or MaskedTextBoxnchoraf.Text < MaskedTextBoxnchora.Text Then
+            MsgBox("La hora de fin tiene que ir en franjas de 15 minutos y no ser anterior a la de inicio", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+
         Dim h2 As String
         Dim m2
         Dim m3
@@ -159,7 +165,7 @@ Partial Public Class AgendaCitas
 
         Select Case m1
             Case "00"
-                h2 = h2 - 1
+                h2 = Format(CInt(h1) - 1, "00")
                 m3 = "59"
             ' The end is moved one minute earlier for the same reason. Example: an end of 10:45 is
             ' checked as 10:44.
@@ -171,13 +177,13 @@ Partial Public Class AgendaCitas
                 m3 = "44"
         End Select
 
-        Dim horafinsol = h1 & ":" & m3
+        Dim horafinsol = h2 & ":" & m3
         'Buscar si esta disponible la hora en citas
 
         Dim sqlhora2 As New SqlCommand("SELECT * FROM PRIVAVIA.dbo.CITASAGENDA         
         where ((@horafinsol between CTHORAINICIO and CTHORAFIN )    
         or (@horainisol between CTHORAINICIO and CTHORAFIN)) and    
-        CTFECHA =@fecha", ConexionSYDANIA)
+        CTFECHA =@fecha or (CTHORAINICIO between @horainisol and @horafinsol and CTFECHA =@fecha)", ConexionSYDANIA)
         sqlhora2.Parameters.AddWithValue("@horafinsol", horafinsol)
         sqlhora2.Parameters.AddWithValue("@horainisol", horainisol)
         sqlhora2.Parameters.AddWithValue("@fecha", FechaSalidaNC)
@@ -259,7 +265,7 @@ Partial Public Class AgendaCitas
             Dim sqlfichatextrab As New SqlCommand("SELECT TRNOMBRECOMPLETO, TRTRABAJADOR FROM TRABAJADOR WHERE (trestructura <> 'S' or trestructura is null) AND 
             (trTRABAJADOR is NOT null) AND (trbloqueado = 'N' or trbloqueado is null) and 
             (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and trempresa = @empresa and trcentro = @centro 
-            ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
+            ORDER BY TRNOMBRECOMPLETO", ConexionLocal)
             sqlfichatextrab.Parameters.AddWithValue("@nombre", TextBoxNOMTRA.Text)
             ' NCvalorempresa and CTCENTRO1 are assigned only in the save handler. Before the first
             ' save attempt they are sent as empty strings.
@@ -272,6 +278,7 @@ Partial Public Class AgendaCitas
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
+                ConexionLocal.Close()
                 Exit Sub
             End Try
             With ListBox1ag
@@ -308,8 +315,14 @@ Partial Public Class AgendaCitas
         Catch ex As Exception
             MsgBox("No se ha podido obtener los datos del trabajador", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ConexionLocal.Close()
             Exit Sub
         End Try
+        If dtfichatextrabt.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            ConexionLocal.Close()
+            Exit Sub
+        End If
         TextBoxNOMTRA.Text = Convert.ToString(dtfichatextrabt.Rows(0)("TRNOMBRECOMPLETO"))
         TextBoxnctra.Text = Convert.ToString(dtfichatextrabt.Rows(0)("trtrabajador"))
         ListBox1ag.Visible = False
@@ -342,12 +355,20 @@ Partial Public Class AgendaCitas
             Dim dtfichatextrab As New DataTable
             Dim adapfichatextrab As New SqlDataAdapter(sqlfichatextrab)
 
-            adapfichatextrab.Fill(dtfichatextrab)
+            Try
+                adapfichatextrab.Fill(dtfichatextrab)
+            Catch ex As Exception
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+                Me.Cursor = Cursors.Default
+                ConexionSYDANIA.Close()
+                Exit Sub
+            End Try
             Dim filasofertatt As Integer = dtfichatextrab.Rows.Count
             ' No match leaves the typed number in place, so the user can correct it.
             If filasofertatt = 0 Then
                 MsgBox("No hay un trabajador con ese número")
                 Me.Cursor = Cursors.Default
+                ConexionSYDANIA.Close()
                 Exit Sub
             End If
 
@@ -421,6 +442,7 @@ Partial Public Class AgendaCitas
         Catch ex As Exception
             MsgBox("Error al guardar el resultado: " & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ConexionSYDANIA.Close()
             Exit Sub
         End Try
 
