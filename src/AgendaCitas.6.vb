@@ -179,7 +179,7 @@ Partial Public Class AgendaCitas
             nombreimagen = ""
             nombreimagen2 = ""
         Else
-            PictureBoxagg.BackgroundImage = Image.FromFile(dialogo.FileName)
+            CargarImagen(dialogo.FileName)
         End If
 
         Dim conn As New SqlConnection(CadenaConexionPrivavia)                                                  'Creamos la conexion
@@ -221,6 +221,12 @@ Partial Public Class AgendaCitas
 
 
     End Sub
+    Private Sub CargarImagen(ruta As String)
+        Dim anterior As Image = PictureBoxagg.BackgroundImage
+        PictureBoxagg.BackgroundImage = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(ruta)))
+        If anterior IsNot Nothing Then anterior.Dispose()
+    End Sub
+
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
         dialogo.Filter = "Imagenes JPG|*.jpg|Imagenes PNG|*.png|Imagenes JPEG|*.jpeg|Imagenes PDF|*.PDF"
@@ -228,7 +234,7 @@ Partial Public Class AgendaCitas
         ' If the dialog is cancelled, the previous image stays, and the label below still reflects
         ' it.
         If dialogo.ShowDialog = Windows.Forms.DialogResult.OK Then
-            PictureBoxagg.BackgroundImage = Image.FromFile(dialogo.FileName)
+            CargarImagen(dialogo.FileName)
         End If
 
         If PictureBoxagg.BackgroundImage Is Nothing Then
@@ -281,7 +287,7 @@ Partial Public Class AgendaCitas
                         mi = "45"
                     Case "45"
                         mi = "00"
-                        horafi = 1 + horafi
+                        horafi = Format(CInt(horafi) + 1, "00")
                 End Select
 
                 Dim nuevahora As Object = horafi + ":" & mi
