@@ -47,7 +47,9 @@ Partial Public Class AgendaV2
                 ' question, because that part runs only inside this branch.
                 Dim q2 As String = "¿Estas seguro que quieres meter el anicipo en Net4 de los registros seleccionados?"
                 Dim msm As MsgBoxResult = MsgBox(q2, MsgBoxStyle.YesNo)
+                Try
                 If msm = MsgBoxResult.Yes Then
+                    Dim procesados As New System.Collections.Generic.List(Of Integer)
                     For q = 0 To DataGridViewAG2.Rows.Count - 1
                         If DataGridViewAG2.Rows(q).Selected = True Then
                             Dim idtrabajador = Trim(DataGridViewAG2.Rows(q).Cells("AG2IDtrabajador").Value)
@@ -195,10 +197,10 @@ Partial Public Class AgendaV2
                                 ' stays empty.
                                 ada13.Fill(dt29cxagc)
                             Catch erra As Exception
-                                ' A failed insert is only reported. The loop continues, so the 103
-                                ' row, the log and the agenda mark are still written even without
-                                ' the 108 row.
+                                ' A failed insert is reported and this worker is skipped, so no 103
+                                ' row, log or agenda mark is written without the 108 row.
                                 MsgBox("Error al añadir el 108", vbCritical)
+                                Continue For
                             End Try
 
                             Dim cs2a As String
@@ -220,11 +222,11 @@ Partial Public Class AgendaV2
                                 MsgBox("Error al añadir el 103", vbCritical)
                             End Try
 
-                            ' The next log id is MAX + 1. This needs the table to hold at least
-                            ' one row: on an empty table MAX returns NULL, which becomes an empty
-                            ' string and fails the Integer conversion. Errors in this query and
-                            ' the insert below are not caught.
-                            Dim cs177 As String = " SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES"
+                            ' The next log id is MAX + 1, an empty table counting as 0. The
+                            ' insert below takes it again under lock, so two runs at once cannot
+                            ' store the same id. Errors in this query and the insert below are not
+                            ' caught.
+                            Dim cs177 As String = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
                             Dim ct17 As New SqlClient.SqlCommand(cs177, sqlcnnasp)
                             Dim da17 As New SqlClient.SqlDataAdapter(ct17)
                             Dim dt177 As New DataTable
@@ -233,8 +235,8 @@ Partial Public Class AgendaV2
                             Dim idm As Integer = Convert.ToString(dt177.Rows(0).Item("IDMODIFICACION"))
                             idm = idm + 1
                             Dim cs16 As String = "INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@idm,@usuario,@fechamod,
-                    @modificacion)"
+                    SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fechamod,
+                    @modificacion FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)"
                             '16/11/2021
                             Dim sqlcnn16 As New SqlClient.SqlCommand(cs16, sqlcnnasp)
                             sqlcnn16.Parameters.AddWithValue("@idm", idm)
@@ -278,18 +280,19 @@ Partial Public Class AgendaV2
                             Catch ex As Exception
                                 MsgBox("No se ha podido añadir la traza al anticipo" & vbLf & ex.Message, vbCritical)
                             End Try
+                            procesados.Add(q)
 
                         End If
                     Next
 
-                    ' The mail loop walks the selection again. It sends for every selected row,
-                    ' including rows skipped above for having no contract or for a declined extra
-                    ' advance.
+                    ' The mail loop walks the selection again. It sends only for selected rows
+                    ' whose advance was entered above; rows skipped for having no contract or for
+                    ' a declined extra advance get no mail.
                     Dim q3 As String = "¿Quieres mandar un correo a los trabajadores de los registros seleccionados diciendo que ya esta hecho?"
                     Dim msg3 As MsgBoxResult = MsgBox(q3, MsgBoxStyle.YesNo)
                     If msg3 = MsgBoxResult.Yes Then
                         For q = 0 To DataGridViewAG2.Rows.Count - 1
-                            If DataGridViewAG2.Rows(q).Selected = True Then
+                            If DataGridViewAG2.Rows(q).Selected = True AndAlso procesados.Contains(q) Then
                                 Dim cantidad As Integer = Trim(DataGridViewAG2.Rows(q).Cells("AG2CANTIDAD").Value)
                                 Dim fechaini = Trim(DataGridViewAG2.Rows(q).Cells("AG2FECHA").Value)
                                 Dim idagenda = Trim(DataGridViewAG2.Rows(q).Cells("AG2ID").Value)
@@ -298,8 +301,8 @@ Partial Public Class AgendaV2
                                 Dim csemail As String
                                 csemail = "select trnombrecompleto, tremail from no3001.dbo.trabajador where trtrabajador = @trabajador
                         and trempresa  = @empresa"
-                                ' A failed lookup is reported and the loop continues. It then
-                                ' reaches Rows(0) on an empty table, which throws.
+                                ' A failed lookup is reported and the loop continues. The empty
+                                ' result is caught below and the worker is skipped.
                                 Dim sqlcnnmail137 As New SqlClient.SqlDataAdapter(csemail, sqlcnnasp)
                                 sqlcnnmail137.SelectCommand.Parameters.AddWithValue("@trabajador", idtrabajador)
                                 sqlcnnmail137.SelectCommand.Parameters.AddWithValue("@empresa", empresa)
@@ -326,9 +329,17 @@ Partial Public Class AgendaV2
                                 Dim link As String = "http://www.empresa.example/politica-de-privacidad/"
                                 Dim caracteresfuente As String = "1"
                                 ' Uses the first matching worker. If no worker matches trabajador
-                                ' and empresa, Rows(0) throws.
+                                ' and empresa, or the worker has no address, no mail is sent.
+                                If dtmail16191.Rows.Count = 0 Then
+                                    MsgBox("No se ha encontrado el trabajador " & idtrabajador, vbCritical)
+                                    Continue For
+                                End If
                                 nombretrabajador = Trim(Convert.ToString(dtmail16191.Rows(0).Item("trnombrecompleto")))
                                 emailtrabajador = Trim(Convert.ToString(dtmail16191.Rows(0).Item("tremail")))
+                                If emailtrabajador = "" Then
+                                    MsgBox("El trabajador " & idtrabajador & " no tiene correo", vbCritical)
+                                    Continue For
+                                End If
                                 ' A new client and message are built per row, so each selected row
                                 ' sends its own mail.
                                 Dim SmtpServer As New SmtpClient
@@ -341,8 +352,8 @@ Partial Public Class AgendaV2
                                 End With
                                 With mail
                                     .From = New MailAddress("comunicaciones@empresa.example")
-                                    ' Recipient is a fixed address, the same for every row.
-                                    .To.Add("informatica@empresa.example")
+                                    ' Recipient is the worker's own address.
+                                    .To.Add(emailtrabajador)
                                     .Subject = "¡Anticipo aceptado!"
                                     ' ISO-8859-1 covers the accented Spanish characters in the
                                     ' body.
@@ -360,12 +371,14 @@ Partial Public Class AgendaV2
                                     .Priority = MailPriority.Normal
                                 End With
                                 Try
-                                    ' A failed send is ignored without any message, and the loop
-                                    ' moves on to the next row.
+                                    ' A failed send is reported, and the loop moves on to the next
+                                    ' row.
                                     SmtpServer.Send(mail)
                                 Catch ex As Exception
-
+                                    MsgBox("No se ha podido enviar el correo al trabajador " & idtrabajador & vbLf & ex.Message, vbCritical)
                                 End Try
+                                mail.Dispose()
+                                SmtpServer.Dispose()
                             End If
                         Next
 
@@ -375,6 +388,9 @@ Partial Public Class AgendaV2
                     ' connection themselves.
                     sqlcnnasp.Close()
                 End If
+                Finally
+                    sqlcnnasp.Close()
+                End Try
 
             End If
         End If
