@@ -73,6 +73,7 @@ Partial Public Class AgendaV2
         Dim fechainicontra As String
         Dim fechafincontra As String
         con.Open()
+        Try
         ' In this single-line If, the Exit Sub belongs to the Else branch only.
         If (con.State = ConnectionState.Open) Then Me.Cursor = Cursors.Default Else MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical) : Exit Sub
 
@@ -260,8 +261,8 @@ Partial Public Class AgendaV2
         ' brand.
         Dim borreto92 As String = ComboBoxgtprenda.Text.Trim & ComboBoxufsexo.Text.Trim & ComboBoxuftalla.Text.Trim
 
-        ' The insert runs through Fill. A failure only shows the message, and the list refresh and
-        ' notification still run.
+        ' The insert runs through Fill. A failure shows the message and ends the request, so the
+        ' list refresh and notification do not run.
         Dim cmduftt = New SqlCommand("insert into agenda2 (AG2IDEMPLEADO,AG2IDPARAQUIEN,AG2IDTRABAJADOR,AG2EMPRESA,AG2IDTIPO,AG2CANTIDAD
         ,AG2IDRECEPCION,AG2OBSERVACION,AG2IDORIGEN,AG2FECHA,AG2PRENDA,AG2SEXO,AG2TALLA,AG2CANTPRENDA,AG2SINCOSTE,AG2CODALMACEN,[AG2IDPRENDA],[AG2IDTALLA],[AG2IDSEXO],AG2NUEVO,AG2ESCURSO,AG2CENTRO,AG2IDMARCA)
         values (@idempleado,@paraquien,@trabajador,@empresa,@tipo,@cantidad,
@@ -299,7 +300,7 @@ Partial Public Class AgendaV2
         Try
             adauftt.Fill(dtuftt)
 
-        Catch ex As Exception : MsgBox("Error al insertar la nueva tarea" & vbLf & ex.Message) : End Try
+        Catch ex As Exception : MsgBox("Error al insertar la nueva tarea" & vbLf & ex.Message) : Exit Sub : End Try
 
         USUARIOTXTg = ""
         ' Mid keeps the first ten characters, which is the date part when the culture writes dates
@@ -570,7 +571,9 @@ Partial Public Class AgendaV2
         Labelmaxat.Text = "0"
         Labelagimagen.Text = "Sin imagen"
         PictureBoxag.Image = Nothing
-        con.Close()
+        Finally
+            con.Close()
+        End Try
         ComboBoxDEP.Text = ""
         ComboBoxagdptnt.Text = ""
         ComboBoxagnptp.Text = ""
