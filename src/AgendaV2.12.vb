@@ -25,7 +25,8 @@ Partial Public Class AgendaV2
 
             ' Fires only on Enter. The office name is mapped to its centre code again here, so the
             ' lookup uses the office shown even if its change event never ran.
-            If (TextBoxUFTTI.Text > "0" And TextBoxUFTTI.Text < "999999999") Then
+            Dim numeroTrabajador As Long
+            If Long.TryParse(TextBoxUFTTI.Text, numeroTrabajador) AndAlso numeroTrabajador > 0 AndAlso numeroTrabajador < 999999999 Then
 
                 ' A name outside this list leaves primercentroAG unchanged, which may be a value
                 ' set by ComboBoxDelSel.
@@ -48,7 +49,7 @@ Partial Public Class AgendaV2
 
                 TextBoxUFNOMB.Text = ""
                 ListBoxIFLIST.Visible = False
-                Dim conexion As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+                Using conexion As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
                 conexion.Open()
                 If conexion.State = ConnectionState.Open Then
                 Else
@@ -78,6 +79,7 @@ Partial Public Class AgendaV2
                 TextBoxUFNOMB.Text = Convert.ToString(dt1.Rows(0).Item("TRNOMBRECOMPLETO"))
 
                 conexion.Close()
+                End Using
                 Cursor = Cursors.Default
                 e.Handled = True
                 ' On success, focus moves to the garment list as the next field to fill.
