@@ -8,9 +8,9 @@ Partial Public Class AgendaV2
             ' The text is captured before CampoVisible is changed below, so this paint draws the
             ' item's earlier state.
             Dim textoListaguv As String = ListBoxempguvGCnt.Items(e.Index).ToString()
-            ' The Click handler reads the item kept in this field. Items must be listavvr,
+            ' This local hides the field, and the Click handler reads the selected item. Items must be listavvr,
             ' otherwise TryCast gives Nothing and the Select Case below throws.
-            elidAG1 = TryCast(ListBoxempguvGCnt.Items(e.Index), listavvr)
+            Dim elidAG1 As listavvr = TryCast(ListBoxempguvGCnt.Items(e.Index), listavvr)
 
             Dim backColor As Color = Color.White
 
@@ -40,7 +40,9 @@ Partial Public Class AgendaV2
             End Select
 
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
+            Using pincelFondo As New SolidBrush(backColor)
+                e.Graphics.FillRectangle(pincelFondo, e.Bounds)
+            End Using
             e.Graphics.DrawString(textoListaguv, ListBoxempguvGCnt.Font, Brushes.White, e.Bounds)
 
             ' The focus rectangle is only drawn on the selected row, because the custom fill
@@ -53,7 +55,7 @@ Partial Public Class AgendaV2
     Private Sub ListBox1_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ListBox1.DrawItem
         If e.Index >= 0 AndAlso e.Index < ListBox1.Items.Count Then
             Dim textoListaguv As String = ListBox1.Items(e.Index).ToString()
-            elidAG2 = TryCast(ListBox1.Items(e.Index), listavvr)
+            Dim elidAG2 As listavvr = TryCast(ListBox1.Items(e.Index), listavvr)
 
             Dim backColor As Color = Color.White
 
@@ -81,7 +83,9 @@ Partial Public Class AgendaV2
             End Select
 
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
+            Using pincelFondo As New SolidBrush(backColor)
+                e.Graphics.FillRectangle(pincelFondo, e.Bounds)
+            End Using
             e.Graphics.DrawString(textoListaguv, ListBox1.Font, Brushes.White, e.Bounds)
 
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
@@ -90,6 +94,8 @@ Partial Public Class AgendaV2
         End If
     End Sub
     Private Sub ListBoxempguvGC_Click(sender As Object, e As EventArgs) Handles ListBoxempguvGCnt.Click
+        elidAG1 = TryCast(ListBoxempguvGCnt.SelectedItem, listavvr)
+        If elidAG1 Is Nothing Then Return
         Me.Cursor = Cursors.WaitCursor
         ' Group 1 opens this dialog modally, and the centre lookup waits until it is closed.
         If elidAG1.CampoOculto = "1" Then
@@ -132,10 +138,14 @@ Partial Public Class AgendaV2
         End If
 
         Dim sqlConnection As New SqlConnection(CadenaConexionPrivavia)
-        sqlConnection.Open()
+        Try
+            sqlConnection.Open()
+        Catch ex As SqlException
+        End Try
         If sqlConnection.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", vbCritical)
+            Me.Cursor = Cursors.Default
             Return
         End If
         Dim sqlCommand As New SqlCommand(consulta, sqlConnection)
@@ -150,6 +160,7 @@ Partial Public Class AgendaV2
             ' The cursor is restored here because this early return skips the reset at the end of
             ' the handler.
             MsgBox("No se ha podido ver a que centros tienes acceso", vbCritical)
+            sqlConnection.Close()
             Me.Cursor = Cursors.Default
             Return
         End Try
@@ -183,6 +194,8 @@ Partial Public Class AgendaV2
     End Sub
 
     Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1.Click
+        elidAG2 = TryCast(ListBox1.SelectedItem, listavvr)
+        If elidAG2 Is Nothing Then Return
         Me.Cursor = Cursors.WaitCursor
         ' Same flow as ListBoxempguvGC_Click, but it fills Panel10 and only ComboBoxdelunf, and
         ' stores the group in varagempresau.
@@ -224,10 +237,14 @@ Partial Public Class AgendaV2
         End If
 
         Dim sqlConnection As New SqlConnection(CadenaConexionPrivavia)
-        sqlConnection.Open()
+        Try
+            sqlConnection.Open()
+        Catch ex As SqlException
+        End Try
         If sqlConnection.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", vbCritical)
+            Me.Cursor = Cursors.Default
             Return
         End If
         Dim sqlCommand As New SqlCommand(consulta, sqlConnection)
@@ -239,6 +256,7 @@ Partial Public Class AgendaV2
             sqlDataAdapter.Fill(miEspacion)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", vbCritical)
+            sqlConnection.Close()
             Me.Cursor = Cursors.Default
             Return
         End Try
