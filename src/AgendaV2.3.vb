@@ -11,11 +11,13 @@ Partial Public Class AgendaV2
         Labelagid.Text = Trim(Convert.ToString((DataGridViewAG2.CurrentRow.Cells("AG2ID").Value)))
         vardestino = Trim(Convert.ToString((DataGridViewAG2.CurrentRow.Cells("AG2PNOMBRE").Value)))
         estadoag = Trim(Convert.ToString((DataGridViewAG2.CurrentRow.Cells("AG2ESTADO").Value)))
-        If e.ColumnIndex = 0 Then
-            If DataGridViewAG2.CurrentRow.Cells("AGimg").Value = My.Resources.lupaag Then
-                Dim imgsab() As Byte = DataGridViewAG2.CurrentRow.Cells("AG2imagen").Value
+        If e.ColumnIndex = -1 Then
+            If TypeOf DataGridViewAG2.CurrentRow.Cells("agimagen").Value Is Byte() Then
+                Dim imgsab() As Byte = DataGridViewAG2.CurrentRow.Cells("agimagen").Value
                 Dim ms As New MemoryStream(imgsab)
                 PictureBoxag.Image = Image.FromStream(ms)
+            Else
+                PictureBoxag.Image = Nothing
             End If
         End If
         Dim CONA As New SqlConnection(CadenaConexionPrivavia)
@@ -127,7 +129,7 @@ Partial Public Class AgendaV2
     Private Sub PictureBoxNTRZ_Click(sender As Object, e As EventArgs) Handles PictureBoxNTRZ.Click
         Dim CONAGE As SqlConnection
         Dim consult As String
-        ' "0" means no task is selected; this handler sets it back to "0" when it finishes.
+        ' "0" means no task is selected; this handler sets it back to "0" after a save.
         If Labelagid.Text = "0" Then
             MsgBox("No se ha seleccionado ninguna tarea")
         ElseIf TextBoxNACC.Text = "" And CheckBoxCERENT.Checked = False Then
@@ -221,6 +223,8 @@ Partial Public Class AgendaV2
                             Exit Sub
                         End Try
 
+                        PictureBoxag.BackgroundImage = Nothing
+                        PictureBoxIMG2.BackgroundImage = Nothing
                         CONAGE.Close()
                     Catch ex As Exception
                         MsgBox("No se ha podido añadir la traza de cierre" & vbLf & ex.Message, MsgBoxStyle.Critical)
@@ -293,6 +297,8 @@ Partial Public Class AgendaV2
                         CONAGE.Close()
                         Exit Sub
                     End Try
+                    PictureBoxag.BackgroundImage = Nothing
+                    PictureBoxIMG2.BackgroundImage = Nothing
                 Else
                     PictureBoxag.BackgroundImage = Nothing
                     PictureBoxIMG2.BackgroundImage = Nothing
@@ -395,14 +401,13 @@ Partial Public Class AgendaV2
                     "Acción: " & Trim(dt.Cells("DAG2ACCION").Value)
             Next
             CONAGE.Close()
+            ' This reset runs only after a save. Validation messages and the Exit Sub paths leave
+            ' the action text, the close box, the department choice and the selected task as they were.
+            TextBoxNACC.Text = ""
+            CheckBoxCERENT.Checked = False
+            ComboBoxDEP.Text = "Selecciona departamento"
+            Labelagid.Text = "0"
         End If
-        ' This reset also runs after every validation message, since only the Exit Sub paths leave
-        ' early. A rejected click therefore clears the action text, the close box and the
-        ' department choice, and deselects the task.
-        TextBoxNACC.Text = ""
-        CheckBoxCERENT.Checked = False
-        ComboBoxDEP.Text = "Selecciona departamento"
-        Labelagid.Text = "0"
     End Sub
 
     ''' <summary>
@@ -416,16 +421,17 @@ Partial Public Class AgendaV2
         ' Get the font of the tab page:
         Dim tabFont As Font = tabCtrl.Font
         ' Get the brush to draw the font:
-        Dim tabBrush As SolidBrush = New SolidBrush(Color.Black)
+        Dim tabBrush As Brush = Brushes.Black
         ' Get the area of the tab page (title):
         Dim rect As RectangleF = tabCtrl.GetTabRect(e.Index)
         If tabCtrl.SelectedIndex = e.Index Then
             ' Use a bold font and a red brush for the selected tab:
             tabFont = New Font(tabFont, FontStyle.Bold)
-            tabBrush = New SolidBrush(Color.Red)
+            tabBrush = Brushes.Red
         End If
         ' Draw the tab title with the chosen font and brush in the tab area:
         g.DrawString(tabCtrl.TabPages(e.Index).Text, tabFont, tabBrush, rect)
+        If tabFont IsNot tabCtrl.Font Then tabFont.Dispose()
     End Sub
 
     ''' <summary>
