@@ -44,10 +44,10 @@ Partial Public Class AgendaV2
         ' An exception from the filter expression is caught and ignored, so typing is not
         ' interrupted.
         Try
-            ' Example: company "AB" and user " Ana " give "empresa LIKE '%AB%' and Nombre LIKE
-            ' '%Ana%'". The expression's AND is case-insensitive, so mixed "and" and "And" both
-            ' work.
-            dtag.DefaultView.RowFilter = "empresa LIKE '%" & TextBoxemp.Text & "%'" & mfil
+            ' Example: company "AB" and user " Ana " give "IsNull(empresa, '') LIKE '%AB%' and
+            ' Nombre LIKE '%Ana%'". The expression's AND is case-insensitive, so mixed "and" and
+            ' "And" both work.
+            dtag.DefaultView.RowFilter = "IsNull(empresa, '') LIKE '%" & TextBoxemp.Text & "%'" & mfil
         Catch ex As Exception
         End Try
 
@@ -140,7 +140,7 @@ Partial Public Class AgendaV2
         Try
             ' The type box leads here. When it is empty the pattern is '%%', which does not narrow
             ' the rows by text.
-            dtag.DefaultView.RowFilter = "AG2TNOMBRE Like '%" & TextBoxtip.Text & "%'" & mfil
+            dtag.DefaultView.RowFilter = "IsNull(AG2TNOMBRE, '') Like '%" & TextBoxtip.Text & "%'" & mfil
         Catch ex As Exception
         End Try
         For Each dgvr As DataGridViewRow In DataGridViewAG2.Rows
@@ -222,7 +222,7 @@ Partial Public Class AgendaV2
         Try
             ' The detail box is trimmed both here and where the other handlers add it, so all four
             ' handlers build the same pattern from it.
-            dtag.DefaultView.RowFilter = "AG2OBSERVACION Like '%" & Trim(TextBoxdet.Text) & "%'" & mfil
+            dtag.DefaultView.RowFilter = "IsNull(AG2OBSERVACION, '') Like '%" & Trim(TextBoxdet.Text) & "%'" & mfil
         Catch ex As Exception
         End Try
 
@@ -304,7 +304,7 @@ Partial Public Class AgendaV2
         Try
             ' The responsible box is trimmed here as in the other handlers, so the rows shown do
             ' not depend on which box changed last.
-            dtag.DefaultView.RowFilter = "AG2RNOMBRE Like '%" & Trim(TextBoxrec.Text) & "%'" & mfil
+            dtag.DefaultView.RowFilter = "IsNull(AG2RNOMBRE, '') Like '%" & Trim(TextBoxrec.Text) & "%'" & mfil
         Catch ex As Exception
         End Try
 
