@@ -119,14 +119,17 @@ Partial Public Class AgendaV2
             img2 = ""
         Else
             ' The image that gets stored is loaded from dialogo.FileName, replacing what is
-            ' currently shown.
+            ' currently shown, which is disposed so that it frees its file.
+            Dim imgMostrada As Image = PictureBoxag.BackgroundImage
             PictureBoxag.BackgroundImage = Image.FromFile(dialogo.FileName)
+            imgMostrada.Dispose()
         End If
 
         ' Rejects a selected value of 0 for the action, even though its text passed the check
         ' above.
         If AG2IDTIPO = 0 Then
             MsgBox("Selecciona acción", MsgBoxStyle.Critical)
+            conn.Close()
             Exit Sub
         Else
 
@@ -160,15 +163,19 @@ Partial Public Class AgendaV2
                 strSql.Parameters.Add("@Imagen", SqlDbType.Image).Value = imagenabite(Me.PictureBoxag.BackgroundImage)
             End If
 
-            ' A failed insert is only reported. The list still reloads, notifications still go out
-            ' and the form is still cleared.
+            ' A failed insert is reported and the entry is kept. The list is not reloaded, no
+            ' notifications go out and the form is not cleared.
             Try
                 da.Fill(dt)
             Catch ex As Exception
                 MsgBox("Error al insertar la nueva tarea" & vbLf & ex.Message)
+                conn.Close()
+                Exit Sub
             End Try
 
+            Dim imgCargada As Image = PictureBoxag.BackgroundImage
             PictureBoxag.BackgroundImage = Nothing
+            If imgCargada IsNot Nothing Then imgCargada.Dispose()
             PictureBoxIMG2.BackgroundImage = Nothing
 
             Dim fechadesde
@@ -316,7 +323,12 @@ Partial Public Class AgendaV2
 
             Dim da2 As New SqlDataAdapter(strSql2)
 
-            da2.Fill(dtag)
+            Try
+                da2.Fill(dtag)
+            Catch
+                conn.Close()
+                Throw
+            End Try
 
             Dim totalfilas As Integer
             totalfilas = dtag.Rows.Count
