@@ -41,7 +41,7 @@ Partial Public Class AgendaV2
                         Exit Sub
                     End If
             End Select
-            Dim SqlAgendaanticipo As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+            Using SqlAgendaanticipo As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
             SqlAgendaanticipo.Open()
             If SqlAgendaanticipo.State = ConnectionState.Open Then
                 Cursor = System.Windows.Forms.Cursors.Default
@@ -135,10 +135,9 @@ Partial Public Class AgendaV2
                             cmc66.Parameters.AddWithValue("@categoria", ctx22)
                             cmc66.Parameters.AddWithValue("@empresa", ctxempresa)
                             cmc66.Parameters.AddWithValue("@centro", ctxempresa2)
-                            ' The first ten characters of the current date's text are passed as
-                            ' @fecha. Price rows count when they have no end date or end on or
-                            ' after that value.
-                            cmc66.Parameters.AddWithValue("@fecha", Mid(Date.Now, 1, 10))
+                            ' The current date is passed as @fecha. Price rows count when they
+                            ' have no end date or end on or after that value.
+                            cmc66.Parameters.AddWithValue("@fecha", Date.Today)
                             Dim dt66 As New DataTable
                             Dim da66 As New SqlDataAdapter(cmc66)
                             da66.Fill(dt66)
@@ -201,6 +200,7 @@ Partial Public Class AgendaV2
                     Labelfp.Visible = False
                     DateTimePickerfp.Visible = False
             End Select
+            End Using
         End If
     End Sub
 
@@ -229,8 +229,14 @@ Partial Public Class AgendaV2
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
+            SqlAgenda.Close()
             Exit Sub
         End Try
+        If dt3.Rows.Count = 0 Then
+            MsgBox("No hay un trabajador con ese número")
+            SqlAgenda.Close()
+            Exit Sub
+        End If
         ComboBoxagnptp.SelectedText = ""
         ' The full name is written back into the name box. That fires the name search again, which
         ' shows the list while the name is longer than 3 characters, so the list is hidden after
@@ -246,9 +252,9 @@ Partial Public Class AgendaV2
 
     Private Sub TextBoxAGTTINT_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxAGTTINT.KeyPress
         If e.KeyChar = ChrW(Keys.Return) Then
-            ' Both tests compare text, not numbers. Any text ordered between "0" and "999999999"
-            ' passes, whatever its length.
-            If TextBoxAGTTINT.Text > "0" And TextBoxAGTTINT.Text < "999999999" Then
+            ' The range tests compare text, not numbers. Any numeric text ordered between "0" and
+            ' "999999999" passes, whatever its length.
+            If IsNumeric(TextBoxAGTTINT.Text) AndAlso TextBoxAGTTINT.Text > "0" And TextBoxAGTTINT.Text < "999999999" Then
                 ListBox1ag.Visible = False
                 ' Lookups by number and by name use the SYDANIA connection and its unqualified
                 ' TRABAJADOR table. A click in the list reads NO3001.dbo.Trabajador through the
@@ -274,6 +280,7 @@ Partial Public Class AgendaV2
                 If varbuscartra = 0 Then
                     MsgBox("No hay un trabajador con ese número")
                     Cursor = System.Windows.Forms.Cursors.Default
+                    SqlAgendaSYDANIA.Close()
                     Exit Sub
                 Else
                     TextBoxNOMTRA.Text = Convert.ToString(dt1.Rows(0)("TRNOMBRECOMPLETO"))
@@ -324,6 +331,7 @@ Partial Public Class AgendaV2
             Catch ex As Exception
                 MsgBox("No se ha podido encontrar al trabajador por nombre", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
+                SqlAgendaSYDANIA.Close()
                 Exit Sub
             End Try
             With ListBox1ag
@@ -331,6 +339,7 @@ Partial Public Class AgendaV2
                 .DisplayMember = "TRNOMBRECOMPLETO"
                 .ValueMember = "TRTRABAJADOR"
             End With
+            SqlAgendaSYDANIA.Close()
             ComboBoxagnptp.SelectedText = ""
             TextBoxcanditti.Text = ""
             TextBoxcandinombre.Text = ""
@@ -342,7 +351,13 @@ Partial Public Class AgendaV2
         dialogo.Filter = "Imagenes JPG|*.jpg|Imagenes PNG|*.png|Imagenes JPEG|*.jpeg|Imagenes PDF|*.PDF"
         If dialogo.ShowDialog() = DialogResult.OK Then
             ' Image.FromFile keeps the file open while the image is in use.
-            PictureBoxag.BackgroundImage = Image.FromFile(dialogo.FileName)
+            Try
+                Dim imagenanterior As Image = PictureBoxag.BackgroundImage
+                PictureBoxag.BackgroundImage = Image.FromFile(dialogo.FileName)
+                If imagenanterior IsNot Nothing Then imagenanterior.Dispose()
+            Catch ex As Exception
+                MsgBox("No se ha podido cargar la imagen", MsgBoxStyle.Critical)
+            End Try
         End If
         ' The label follows whatever image is current. Cancelling the dialog keeps any earlier
         ' image and its "Imagen cargada" text.
