@@ -54,7 +54,7 @@ Partial Public Class AgendaV2
                 End If
             End If
 
-            Dim cons As New SqlConnection(CadenaConexionPrivavia)
+            Using cons As New SqlConnection(CadenaConexionPrivavia)
             cons.Open()
             If cons.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.Default
@@ -183,7 +183,7 @@ Partial Public Class AgendaV2
             ' AG2EMPRESA.
             Dim Cmd1 As New SqlCommand("SELECT AG2ID,
         ISNULL( (SELECT Nombre FROM EMPLEADO WHERE Id = AG2IDEMPLEADO),'' ) AS Nombre,
-        (SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID) AS ORIGEN,AG2PNOMBRE ,AG2OBSERVACION,'' as Empresa,AG2EMPRESA,
+        ISNULL( (SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID),'' ) AS ORIGEN,AG2PNOMBRE ,AG2OBSERVACION,'' as Empresa,AG2EMPRESA,
         ISNULL( (SELECT trtrabajador FROM no3001.dbo.trabajador WHERE AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA  AND trcentro = AG2centro),'' ) AS SYDANIA,
         ISNULL( (SELECT trnombrecompleto FROM no3001.dbo.trabajador WHERE AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA AND trcentro = AG2centro),'' ) AS TRABAJADOR,
         ISNULL( (SELECT trcodigo FROM no3001.dbo.trabajador WHERE AGIDCANDIDATO = trcodigo AND trempresa = AG2EMPRESA AND trcentro = AG2centro),'' ) AS CAN,
@@ -339,6 +339,7 @@ Partial Public Class AgendaV2
             Next
 
             cons.Close()
+            End Using
         Else
             ' Same load as above, but scope is never empty here, so the date clause always takes
             ' its leading "and".
@@ -357,7 +358,7 @@ Partial Public Class AgendaV2
         or ((SELECT DPTO FROM EMPLEADO WHERE ag.AG2IDEMPLEADO = id ) = '" & Trim(VarIDDPTOUsuario) & "') or (ag.AG2IDEMPLEADO = '" & Trim(IDEmpleado) & "')) "
             End If
 
-            Dim cons As New SqlConnection(CadenaConexionPrivavia)
+            Using cons As New SqlConnection(CadenaConexionPrivavia)
             cons.Open()
             If cons.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.Default
@@ -464,7 +465,7 @@ Partial Public Class AgendaV2
             ' columns.
             Dim Cmd1 As New SqlCommand("SELECT AG2ID,
         ISNULL( (SELECT Nombre FROM EMPLEADO WHERE Id = AG2IDEMPLEADO),'' ) AS Nombre,
-        (SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID) AS ORIGEN,AG2PNOMBRE ,AG2OBSERVACION,'' as Empresa,AG2EMPRESA,
+        ISNULL( (SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID),'' ) AS ORIGEN,AG2PNOMBRE ,AG2OBSERVACION,'' as Empresa,AG2EMPRESA,
         ISNULL( (SELECT trtrabajador FROM no3001.dbo.trabajador WHERE AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA  AND trcentro = AG2centro),'' ) AS SYDANIA,
         ISNULL( (SELECT trnombrecompleto FROM no3001.dbo.trabajador WHERE AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA  AND trcentro = AG2centro),'' ) AS TRABAJADOR,
         ISNULL( (SELECT trcodigo FROM no3001.dbo.trabajador WHERE AGIDCANDIDATO = trcodigo AND trempresa = AG2EMPRESA  AND trcentro = AG2centro),'' ) AS CAN,
@@ -607,6 +608,7 @@ Partial Public Class AgendaV2
             Next
 
             cons.Close()
+            End Using
 
         End If
 
