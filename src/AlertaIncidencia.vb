@@ -23,6 +23,9 @@ Public Class AlertaIncidencia
         Dim dt As New DataTable
 
         da.Fill(dt)
+        da.Dispose()
+        sqlComand.Dispose()
+        sqlConnectionPrivavia.Dispose()
         ' Wrapping with AllCells row sizing lets long notes grow the row height.
         DataGridView1ALIN.DefaultCellStyle.WrapMode = DataGridViewTriState.True
 
