@@ -186,6 +186,11 @@ Public Class AltasGSH
                 Exit Sub
             End Try
 
+            If DatostSYDANIA2.Rows.Count = 0 Then
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
+
             TextBox8VPETTac.Text = Convert.ToString(DatostSYDANIA2.Rows(0).Item("CLNOMBRE"))
             TextBox11VPETTac.Text = Convert.ToString(DatostSYDANIA2.Rows(0).Item("CLCODIGO"))
 
@@ -226,6 +231,11 @@ Public Class AltasGSH
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+
+            If Datostc2.Rows.Count = 0 Then
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             TextBox8VPETTac.Text = Convert.ToString(Datostc2.Rows(0).Item("CLNOMBRE"))
             TextBox11VPETTac.Text = Convert.ToString(Datostc2.Rows(0).Item("CLCODIGO"))
