@@ -24,7 +24,7 @@ Public Class AnexoFD
   Dim dt6fdi As New DataTable
   Private dtLimpia As New DataTable
   ''' <summary>
-  ''' Only TextBox16NPIfd_KeyPress assigns this value. It is printed in the annex header.
+  ''' TextBox16NPIfd_KeyPress and ListBox1NPIfd_Click assign this value. It is printed in the annex header.
   ''' </summary>
   Private DNINIE
 
@@ -423,10 +423,17 @@ Public Class AnexoFD
       StrSQL.Parameters.AddWithValue("@empresa", "1")
       Dim dtTRA As New DataTable
       Dim data As New SqlClient.SqlDataAdapter(StrSQL)
-      data.Fill(dtTRA)
+      Try
+        data.Fill(dtTRA)
+      Catch ex As Exception
+        ConexionSYDANIA2.Close()
+        Cursor = Cursors.Default
+        Throw
+      End Try
       Dim cantidadtrabas = dtTRA.Rows.Count
       If cantidadtrabas = 0 Then
         MsgBox("No hay un trabajador con ese número")
+        ConexionSYDANIA2.Close()
         Cursor = Cursors.Default
         Exit Sub
       End If
@@ -515,6 +522,7 @@ Public Class AnexoFD
     End If
     TextBox7NPIfd.Text = Convert.ToString(dt.Rows(0)("TRNOMBRECOMPLETO"))
     TextBox16NPIfd.Text = Convert.ToString(dt.Rows(0)("trtrabajador"))
+    DNINIE = Convert.ToString(dt.Rows(0)("TRNIF"))
     Cursor = Cursors.Default
 
     ' The list is hidden only after the name is written back, because setting TextBox7NPIfd.Text
@@ -539,9 +547,9 @@ Public Class AnexoFD
     If draaw = vbYes Then
       For posi As Integer = 0 To DataGridView1facd.Rows.Count - 1
         If DataGridView1facd.Rows(posi).Selected = True Then
-          ' The trimmed text is converted to a number to compare it with 1, so the cell must hold
-          ' numeric text. Rows marked 1 are skipped and not counted in contador12.
-          If Trim(Convert.ToString(DataGridView1facd.Rows(posi).Cells("cdaceptado").Value)) = 1 Then
+          ' The trimmed text is compared with "1" as text. Rows marked 1 are skipped and not
+          ' counted in contador12.
+          If Trim(Convert.ToString(DataGridView1facd.Rows(posi).Cells("cdaceptado").Value)) = "1" Then
             Continue For
           End If
           Dim solocli As String = Trim(Convert.ToString(DataGridView1facd.Rows(posi).Cells("cdid").Value))
@@ -733,10 +741,15 @@ Public Class AnexoFD
     dataAdapter9.Fill(dt9)
 
     Dim anexos
-    ' Only when the worker has exactly one anexos row is its number increased, for example stored
-    ' 3 gives 4 and "IV". No rows, or more than one row, gives 2.
-    If dt9.Rows.Count = 1 Then
-      anexos = Convert.ToInt32(dt9.Rows(0)("axnumero"))
+    ' When the worker has anexos rows, the highest number is increased, for example highest
+    ' 3 gives 4 and "IV". No rows gives 2.
+    If dt9.Rows.Count >= 1 Then
+      anexos = 0
+      For Each filaAnexo As DataRow In dt9.Rows
+        If Convert.ToInt32(filaAnexo("axnumero")) > anexos Then
+          anexos = Convert.ToInt32(filaAnexo("axnumero"))
+        End If
+      Next
       anexos = anexos + 1
     Else
       anexos = 2
@@ -777,6 +790,9 @@ Public Class AnexoFD
     Try
       writer = PdfWriter.GetInstance(documento1, New FileStream(rutaLocal, FileMode.Create, FileAccess.Write, FileShare.None))
     Catch createEx As Exception
+      MsgBox("No se ha podido crear el documento" & vbLf & createEx.Message, vbCritical)
+      Cursor = Cursors.Default
+      Exit Sub
     End Try
 
     documento1.AddTitle("Anexo")
@@ -861,8 +877,7 @@ Public Class AnexoFD
     documento1.Add(New Paragraph("                                                     ANEXO " & numanexo & "", FontFactory.GetFont("Helvetica", 15)))
     documento1.Add(New Paragraph("                   AL CONTRATO DE TRABAJO FIJO DISCONTINUO", FontFactory.GetFont("Helvetica", 15)))
     documento1.Add(New Paragraph("                                                                                                                                                                                   " & documento, FontFactory.GetFont("Helvetica", 10)))
-    ' DNINIE is set only by the Enter lookup on the worker code. Picking from the name list leaves
-    ' the value it had before.
+    ' DNINIE is set by the Enter lookup on the worker code and by picking from the name list.
     documento1.Add(New Paragraph("Entre el trabajador " & Trim(TextBox7NPIfd.Text) & " con DNI/NIE " & DNINIE & " y la empresa PRIVAVIA ETT con el CIF B12345678." & vbLf & vbLf, FontFactory.GetFont("Helvetica", 13)))
     documento1.Add(New Paragraph("1.- Que mediante el presente documento ambas partes acuerdan que, a partir del día " & diahoyfirma & ", los llamamientos se realizaran de cualquier manera telemática o manuscrita, según necesidad de la empresa, para prestar servicios en los centros de trabajo de las empresas usuarias que se relacionan a continuación:" & vbLf & vbLf, FontFactory.GetFont("Helvetica", 10)))
     Dim ax3 = 1
@@ -873,7 +888,7 @@ Public Class AnexoFD
     ' once. On the first row clicod is Nothing, which compares as "", so the first client is
     ' printed.
     For act21 As Integer = 0 To DataGridView1facd.Rows.Count - 1
-      If Trim(Convert.ToString(DataGridView1facd.Rows(act21).Cells("cdaceptado").Value)) = 1 Then
+      If Trim(Convert.ToString(DataGridView1facd.Rows(act21).Cells("cdaceptado").Value)) = "1" Then
         Continue For
       End If
       Dim cliente1 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act21).Cells("clcodigo").Value))
@@ -892,7 +907,7 @@ Public Class AnexoFD
     ' Prints a block for code 520: the client name once, then the address of every workplace with
     ' that code from this row on. Exit For keeps it from printing more than once.
     For act71 As Integer = 0 To DataGridView1facd.Rows.Count - 1
-      If Trim(Convert.ToString(DataGridView1facd.Rows(act71).Cells("cdaceptado").Value)) = 1 Then
+      If Trim(Convert.ToString(DataGridView1facd.Rows(act71).Cells("cdaceptado").Value)) = "1" Then
         Continue For
       End If
       Dim cliente1 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act71).Cells("clcodigo").Value))
@@ -900,6 +915,9 @@ Public Class AnexoFD
         Dim ubicaecli As String = Trim(Convert.ToString(DataGridView1facd.Rows(act71).Cells("clnombre").Value))
         documento1.Add(New Paragraph("Prestará servicios en el cliente " & ubicaecli & " en las ubicaciones: ", FontFactory.GetFont("Helvetica", 10)))
         For act72 As Integer = act71 To DataGridView1facd.Rows.Count - 1
+          If Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cdaceptado").Value)) = "1" Then
+            Continue For
+          End If
           Dim cliente2 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("clcodigo").Value))
           If cliente2 = "520" Then
             Dim ubicaecli2 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclnombre").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("ccldirec").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclcodpostal").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclpoblac").Value))
@@ -912,7 +930,7 @@ Public Class AnexoFD
 
     documento1.Add(New Paragraph(vbLf, FontFactory.GetFont("Helvetica", 9)))
     For act7 As Integer = 0 To DataGridView1facd.Rows.Count - 1
-      If Trim(Convert.ToString(DataGridView1facd.Rows(act7).Cells("cdaceptado").Value)) = 1 Then
+      If Trim(Convert.ToString(DataGridView1facd.Rows(act7).Cells("cdaceptado").Value)) = "1" Then
         Continue For
       End If
       Dim cliente1 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act7).Cells("clcodigo").Value))
@@ -920,6 +938,9 @@ Public Class AnexoFD
         Dim ubicaecli As String = Trim(Convert.ToString(DataGridView1facd.Rows(act7).Cells("clnombre").Value))
         documento1.Add(New Paragraph("Prestará servicios en el cliente " & ubicaecli & " en las ubicaciones: ", FontFactory.GetFont("Helvetica", 10)))
         For act72 As Integer = act7 To DataGridView1facd.Rows.Count - 1
+          If Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cdaceptado").Value)) = "1" Then
+            Continue For
+          End If
           Dim cliente2 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("clcodigo").Value))
           If cliente2 = "199" Then
             Dim ubicaecli2 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclnombre").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("ccldirec").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclcodpostal").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclpoblac").Value))
@@ -931,7 +952,7 @@ Public Class AnexoFD
     Next
     documento1.Add(New Paragraph(vbLf, FontFactory.GetFont("Helvetica", 9)))
     For act7r As Integer = 0 To DataGridView1facd.Rows.Count - 1
-      If Trim(Convert.ToString(DataGridView1facd.Rows(act7r).Cells("cdaceptado").Value)) = 1 Then
+      If Trim(Convert.ToString(DataGridView1facd.Rows(act7r).Cells("cdaceptado").Value)) = "1" Then
         Continue For
       End If
       Dim cliente1 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act7r).Cells("clcodigo").Value))
@@ -941,6 +962,9 @@ Public Class AnexoFD
         Dim ubicaecli As String = Trim(Convert.ToString(DataGridView1facd.Rows(act7r).Cells("clnombre").Value))
         documento1.Add(New Paragraph("Prestará servicios en el cliente " & ubicaecli & " en las ubicaciones: ", FontFactory.GetFont("Helvetica", 10)))
         For act72 As Integer = act7r To DataGridView1facd.Rows.Count - 1
+          If Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cdaceptado").Value)) = "1" Then
+            Continue For
+          End If
           Dim cliente2 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("clcodigo").Value))
           If cliente2 = "402" Or cliente2 = "1000" Or cliente2 = "268" Then
             Dim ubicaecli2 As String = Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclnombre").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("ccldirec").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclcodpostal").Value)) & " - " & Trim(Convert.ToString(DataGridView1facd.Rows(act72).Cells("cclpoblac").Value))
@@ -1067,23 +1091,29 @@ Public Class AnexoFD
     Dim dtMODIFICAR111 As New DataTable
     dataAdapterMODIFICAR111.Fill(dtMODIFICAR111)
 
-    ' The worker's unsigned links are deleted and then recreated from the grid rows with CDIDDOC
-    ' set to the new document. The grid must therefore still hold this worker's links when this
-    ' runs.
-    Dim strSQL8 As New SqlClient.SqlCommand("delete from [PRIVAVIA].[dbo].[CLIENTESASOCIADOSTRA] where CDIDTRABAJADOR = @trabajador and cdaceptado = 0", ConexionPrivavia)
-    strSQL8.Parameters.AddWithValue("@trabajador", trabajadar)
-    Dim dataAdapter8 As New SqlClient.SqlDataAdapter(strSQL8)
-    Dim dt8 As New DataTable
-    Try
-      dataAdapter8.Fill(dt8)
-    Catch ex As Exception
-      MsgBox("No se ha eliminar los clis", vbCritical)
-      Cursor = Cursors.Default
-      Exit Sub
-    End Try
+    ' The worker's unsigned links shown in the grid are deleted and then recreated from the grid
+    ' rows with CDIDDOC set to the new document. The grid must therefore still hold this worker's
+    ' links when this runs.
+    For filaBorrar As Integer = 0 To DataGridView1facd.Rows.Count - 1
+      If Trim(Convert.ToString(DataGridView1facd.Rows(filaBorrar).Cells("cdaceptado").Value)) = "1" Then
+        Continue For
+      End If
+      Dim strSQL8 As New SqlClient.SqlCommand("delete from [PRIVAVIA].[dbo].[CLIENTESASOCIADOSTRA] where CDIDTRABAJADOR = @trabajador and CDID = @cdid and cdaceptado = 0", ConexionPrivavia)
+      strSQL8.Parameters.AddWithValue("@trabajador", trabajadar)
+      strSQL8.Parameters.AddWithValue("@cdid", Trim(Convert.ToString(DataGridView1facd.Rows(filaBorrar).Cells("cdid").Value)))
+      Dim dataAdapter8 As New SqlClient.SqlDataAdapter(strSQL8)
+      Dim dt8 As New DataTable
+      Try
+        dataAdapter8.Fill(dt8)
+      Catch ex As Exception
+        MsgBox("No se ha eliminar los clis", vbCritical)
+        Cursor = Cursors.Default
+        Exit Sub
+      End Try
+    Next
 
     For cif As Integer = 0 To DataGridView1facd.Rows.Count - 1
-      If Trim(Convert.ToString(DataGridView1facd.Rows(cif).Cells("cdaceptado").Value)) = 1 Then
+      If Trim(Convert.ToString(DataGridView1facd.Rows(cif).Cells("cdaceptado").Value)) = "1" Then
         Continue For
       End If
       Dim dni As String = Trim(Convert.ToString(DataGridView1facd.Rows(cif).Cells("clcodigo").Value))
