@@ -30,7 +30,7 @@ Public Class AnticiposXyN
         and hncontrato not in ( select hncontrato from [hiscon] where hntiponom = 'N' and hncontrato = rr.hncontrato)
         and  (( MONTH( ctfechaini) = @mes and  year(ctfechaini) = @anio) or
         ( MONTH( ctfechafinreal) = @mes and  year(ctfechafinreal) = @anio) or
-        (ctfechafinreal is null) or (MONTH(ctfechafinreal) >= @mes and  year(ctfechafinreal) >= @anio))
+        (ctfechafinreal is null) or (year(ctfechafinreal) > @anio) or (MONTH(ctfechafinreal) >= @mes and  year(ctfechafinreal) = @anio))
         order by trtrabajador"
 
 
