@@ -87,13 +87,17 @@ Partial Public Class AsignarCursos
                 Dim i As Integer
                 ' Stops at the first entry whose errorno is not 1. If every entry is 1, errono and
                 ' error_mensaje hold the last entry.
-                For i = 0 To alumnoaut.Length - 1
+                For i = 0 To If(alumnoaut Is Nothing, 0, alumnoaut.Length) - 1
                     errono = alum.ElementAt(i).errorno
                     error_mensaje = alum.ElementAt(i).error_mensaje
                     If errono <> 1 Then
                         Exit For
                     End If
                 Next
+                If alumnoaut Is Nothing OrElse alumnoaut.Length = 0 OrElse errono <> 1 Then
+                    MsgBox("ERROR AL ELIMINAR EL CURSO AL TRABAJADOR" & vbLf & error_mensaje, MsgBoxStyle.Critical)
+                    Continue For
+                End If
                 ' caducidad is CFCADUCIDAD minus the days since CFFECHAENVIO. For example, 365
                 ' with a send 100 days ago gives 265. The literal date is the first 10 characters
                 ' of the current-culture Date.Now.
@@ -159,6 +163,7 @@ Partial Public Class AsignarCursos
                 End If
             End If
         Next
+        conexionCursos.Close()
 
 
         ' Builds one named parameter per ticked course: @curso0, @curso1 and so on. cursosselaut
