@@ -76,11 +76,17 @@ Partial Public Class AsignarCursos
         End Try
 
         Try
-            ' If no client matches, Rows(0) throws and the error is swallowed. Both boxes then
-            ' keep whatever text they held before.
+            ' If no client matches, Rows(0) throws. Both boxes are then cleared and the
+            ' search stops.
             TextBox8VPETTac.Text = Convert.ToString(tabla.Rows(0).Item("CLNOMBRE"))
             TextBox11VPETTac.Text = Convert.ToString(tabla.Rows(0).Item("CLCODIGO"))
         Catch ex As Exception
+            MsgBox("Error al seleccionar cliente", MsgBoxStyle.Critical, Nothing)
+            Me.Cursor = Cursors.Default
+            TextBox8VPETTac.Text = ""
+            TextBox11VPETTac.Text = ""
+            ListBox3VPETTac.Visible = False
+            Exit Sub
         End Try
 
         Dim CCLIENTE3 As String = ""
