@@ -326,9 +326,12 @@ Public Class AsignarStock
             End If
 
             Dim laCantidad2 As Decimal
-            ' The price is stored in SKEPRECIO through @param1. Convert.ToInt32 accepts only whole
-            ' numbers, and it runs before the Try.
-            laCantidad2 = Convert.ToInt32(TextBoxSKACant.Text)
+            ' The price is stored in SKEPRECIO through @param1. Text that is not a number is
+            ' refused.
+            If Not Decimal.TryParse(TextBoxSKACant.Text, laCantidad2) Then
+                MsgBox("Precio no válido")
+                Exit Sub
+            End If
 
             Dim PetMat2 As New SqlCommand("insert into PRIVAVIA.dbo.STOCKENTREGAS
         (SKEIDPRODUCTO,SKEFECHAENTREGA,SKEIDTRABAJADOR,SKEEMPRESA,SKEUSUARIOENTREGA,SKECANTIDAD,SKEPRECIO,SKEOBSERVACION,SKENUMSS)
@@ -440,7 +443,7 @@ Public Class AsignarStock
         End If
 
         Dim laCantidad2 As Decimal
-        laCantidad2 = Convert.ToInt32(TextBoxSKACant.Text)
+        Decimal.TryParse(TextBoxSKACant.Text, laCantidad2)
 
         ' The delete targets the SKEID of the one selected delivery row.
         Dim PetMat As New SqlCommand("delete from PRIVAVIA.dbo.STOCKENTREGAS where SKEID = @skeid", ConexionPrivavia)
@@ -574,9 +577,10 @@ Public Class AsignarStock
         End If
 
         ' DSK_IDDOC holds SKEPRECIO, DSKTALLASEPC holds PRENDA and DSK_IDDOCUMENTO holds TALLA.
-        ' Each selected row prints as one unit, whatever its SKECANTIDAD.
+        ' Each selected row prints with its SKECANTIDAD, which is -1 for a return.
         For Each row As DataGridViewRow In DataGridViewSKEtra.SelectedRows
             VariDSK_IDPRODUCTO = Trim(row.Cells("SKEIDPRODUCTO").Value)
+            Dsk_Cantidad = Trim(row.Cells("SKECANTIDAD").Value)
             DSK_IDDOC = Trim(row.Cells("SKEPRECIO").Value)
             DSKTALLASEPC = Trim(row.Cells("PRENDA").Value)
             DSK_IDDOCUMENTO = Trim(row.Cells("TALLA").Value)
@@ -585,7 +589,7 @@ Public Class AsignarStock
             PorraIDTrabajador = skidtrabador
             PorraNOMBRETRABAJADOR = sktrabador
 
-            VarPLUS = VarPLUS & "1 " & DSKTALLASEPC & " - Talla: " & DSK_IDDOCUMENTO & " - Precio: " & DSK_IDDOC & " €" & vbLf
+            VarPLUS = VarPLUS & Dsk_Cantidad & " " & DSKTALLASEPC & " - Talla: " & DSK_IDDOCUMENTO & " - Precio: " & DSK_IDDOC & " €" & vbLf
             ' The deposit is the sum of the selected prices. Rows of 12 and 8 give 20 €; a return
             ' row entered with a negative price lowers the total.
             CuantosProdFirmaR = CuantosProdFirmaR + DSK_IDDOC
@@ -657,7 +661,9 @@ Public Class AsignarStock
             ' FileMode.Create replaces any existing file with this name.
             Htmlwrite = PdfWriter.GetInstance(Porradocu, New FileStream(ArchivoWordINI, FileMode.Create, FileAccess.Write, FileShare.None))
         Catch ex As Exception
-
+            MsgBox("No se ha podido crear el documento" & vbLf & ex.Message)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         Porradocu.AddTitle("Entrega Uniformes")
         Porradocu.AddAuthor("GrupoPrivavia")
@@ -877,6 +883,7 @@ Public Class AsignarStock
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MsgBox("Error al insertr detalle del documento")
+            Exit Sub
         End Try
 
         MsgBox("Documento enviado con exito")
