@@ -197,8 +197,8 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             Next
 
 
-            ' Here Pagado is filled only when Estado is not null; the refreshes in Button2_Click
-            ' and ButtonPago_Click fill it on every row. "pagado" finds the "Pagado" column
+            ' Pagado is filled on every row, as in the refreshes in Button2_Click and
+            ' ButtonPago_Click. "pagado" finds the "Pagado" column
             ' because DataGridView column names are matched without regard to case.
             For Each fila As DataGridViewRow In DataGridViewformaAtrasos.Rows
                 If fila.Cells("Estado").Value IsNot DBNull.Value Then
@@ -208,13 +208,13 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
                     If Trim(fila.Cells("Estado").Value) = "F" Then
                         fila.Cells("Estado").Style.BackColor = Color.LightGreen
                     End If
-                    If Trim(fila.Cells("datpagado").Value) = "1" Then
-                        fila.Cells("pagado").Style.BackColor = Color.LightGreen
-                        fila.Cells("pagado").Value = "SI"
-                    Else
-                        fila.Cells("pagado").Style.BackColor = Color.IndianRed
-                        fila.Cells("pagado").Value = "NO"
-                    End If
+                End If
+                If Trim(fila.Cells("datpagado").Value) = "1" Then
+                    fila.Cells("pagado").Style.BackColor = Color.LightGreen
+                    fila.Cells("pagado").Value = "SI"
+                Else
+                    fila.Cells("pagado").Style.BackColor = Color.IndianRed
+                    fila.Cells("pagado").Value = "NO"
                 End If
 
 
@@ -231,6 +231,11 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
     ''' listing. It relies on a prior search having filled the grid.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+
+        If DataGridViewAtras.Rows.Count = 0 Then
+            MsgBox("No hay atrasos para ese DNI/NIE")
+            Exit Sub
+        End If
 
         ProgressBarAtrs.Visible = True
 
@@ -310,9 +315,9 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             End If
 
 
-            derogacion = CDbl(DataGridViewAtras.Rows(x).Cells("Concepto90943").Value)
-            dieta = CDbl(DataGridViewAtras.Rows(x).Cells("Concepto90952").Value)
-            pagoextra = CDbl(DataGridViewAtras.Rows(x).Cells("Concepto90950").Value)
+            derogacion = ImporteCelda(DataGridViewAtras.Rows(x).Cells("Concepto90943").Value)
+            dieta = ImporteCelda(DataGridViewAtras.Rows(x).Cells("Concepto90952").Value)
+            pagoextra = ImporteCelda(DataGridViewAtras.Rows(x).Cells("Concepto90950").Value)
 
             Dim ver As String = My.Application.Info.DirectoryPath.ToString
 
@@ -460,9 +465,9 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
                     End If
 
 
-                    derogacion = CDbl(DataGridViewAtras.Rows(x + 1).Cells("Concepto90943").Value)
-                    dieta = CDbl(DataGridViewAtras.Rows(x + 1).Cells("Concepto90952").Value)
-                    pagoextra = CDbl(DataGridViewAtras.Rows(x + 1).Cells("Concepto90950").Value)
+                    derogacion = ImporteCelda(DataGridViewAtras.Rows(x + 1).Cells("Concepto90943").Value)
+                    dieta = ImporteCelda(DataGridViewAtras.Rows(x + 1).Cells("Concepto90952").Value)
+                    pagoextra = ImporteCelda(DataGridViewAtras.Rows(x + 1).Cells("Concepto90950").Value)
 
                     textoCelda = ano20222023
                     Dim cell7a As PdfPCell = New PdfPCell(New Phrase(textoCelda, fontTable))
@@ -614,7 +619,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             'añadirmos el id del doc a documentos
 
 
-            Dim sql_commandOBID As New SqlClient.SqlCommand("SELECT DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc ", ConexionPrivavia)
+            Dim sql_commandOBID As New SqlClient.SqlCommand("SELECT TOP 1 DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc ORDER BY DSID DESC", ConexionPrivavia)
             ' The new DSID is found by document name only. That name is the sole link between this
             ' row, the uploaded file, the detail rows and the later listing.
             sql_commandOBID.Parameters.AddWithValue("@nombredoc", ELMailfinal)
@@ -704,7 +709,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             Cursor = Cursors.WaitCursor
 
             ' The next modification id is MAX + 1: a stored 41 gives 42.
-            Dim idmaximoSHERCOSQL As New SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+            Dim idmaximoSHERCOSQL As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
             Dim idmaximoadapter As New SqlClient.SqlDataAdapter(idmaximoSHERCOSQL)
             Dim idmaximodatatable As New DataTable
             idmaximoadapter.Fill(idmaximodatatable)
@@ -713,7 +718,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             idmodificacion = CInt(idmodificacion) + 1
 
             Dim slqmodificaciones = New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@idmodificacion,@usuario,@fechamod,@modificacion)", ConexionPrivavia)
+                    SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fechamod,@modificacion FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
             slqmodificaciones.Parameters.AddWithValue("@idmodificacion", idmodificacion)
             slqmodificaciones.Parameters.AddWithValue("@usuario", Trim(AsignacionVariables.NOMBREACCESO))
             ' The modification date is the local clock as text, not the server date used for the
@@ -919,6 +924,11 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
         'Preguntamos
 
+        If DataGridViewAtras.Rows.Count = 0 Then
+            MsgBox("No hay atrasos para ese DNI/NIE")
+            Exit Sub
+        End If
+
         Dim lapregunta = MsgBox("Vas a pagar a " & Trim(DataGridViewAtras.Rows(0).Cells("Nombre Trabajador").Value) & ". ¿Es correcto? ", MsgBoxStyle.YesNo, "Pago Trabajador")
 
         ' The name comes from the first row of the arrears grid, so a search must have run. The
@@ -1041,6 +1051,11 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
         Next
 
     End Sub
+
+    Private Function ImporteCelda(valor As Object) As Double
+        If IsDBNull(valor) Then Return 0
+        Return CDbl(valor)
+    End Function
 
     ''' <summary>
     ''' Right and left X bounds, in points, of the text column on the page.
