@@ -74,6 +74,7 @@ Public Class Auditoria
 
         If CheckBoxsintrab.Checked Then
             col1 = ""
+            col2 = ""
             col3 = ""
         End If
 
@@ -98,7 +99,7 @@ Public Class Auditoria
         year(FECHAINICIO) = @anio
         and TIPOCONTRATO = 'DIARIO DE CONTRATO'
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
-        group by CLIENTE ,CATEGORIA ,TRABAJADOR , MONTH(fechainicio) 
+        group by CLIENTE ,CATEGORIA " & col3 & " , MONTH(fechainicio) 
         having (SUM(N1) + SUM(N2)+ SUM(N3)) > 0
         order by CLIENTE ,CATEGORIA " & col3 & ", MONTH(fechainicio) "
         End If
@@ -170,6 +171,7 @@ Public Class Auditoria
         Catch ex As Exception
             MsgBox("Error al crear los Listados", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            conn.Close()
             Exit Sub
         End Try
 
