@@ -37,9 +37,9 @@ Public Class BaseContactos
                     sqq.Parameters.AddWithValue("@telefono", TextBox7bc.Text)
                     sqq.Parameters.AddWithValue("@cargo", TextBox8bc.Text)
                     sqq.Parameters.AddWithValue("@email", TextBox3bc.Text)
-                    ' CStr formats the time with the machine's regional settings, so the text sent
-                    ' for BCFECHA follows the current culture.
-                    sqq.Parameters.AddWithValue("@fecha", CStr(Date.Now))
+                    ' The time goes as a date value, so BCFECHA does not depend on the machine's
+                    ' regional settings.
+                    sqq.Parameters.AddWithValue("@fecha", Date.Now)
                     sqq.Parameters.AddWithValue("@observaciones", TextBox5bc.Text)
                     sqq.Parameters.AddWithValue("@telefonocontacto", TextBox9bc.Text)
 
