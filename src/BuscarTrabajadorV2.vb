@@ -73,7 +73,7 @@ Public Class BuscarTrabajadorV2
             strLibre = ""
         Else
             ' Workers with more than 5 daily shifts inside the rest window are left out.
-            strLibre = "  AND idtrabajador not IN (select idtrabajador from Restauracion where ( FECHAINICIO >= @libraDesde AND  FECHAINICIO <= @libraHasta )  and IDTRABAJADOR > 0 
+            strLibre = "  AND idtrabajador not IN (select idtrabajador from Restauracion where ( FECHAINICIO >= @libraDesde AND  FECHAINICIO < DATEADD(DAY, 1, @libraHasta) )  and IDTRABAJADOR > 0 
             AND (ESTADO NOT IN ('F', 'C', 'P') OR ESTADO IS NULL) and TIPOCONTRATO IN ('DIARIO DE CONTRATO', 'PRESENCIA SIN')
             group by idtrabajador
             HAVING COUNT (*)  > '5')"
@@ -89,8 +89,8 @@ Public Class BuscarTrabajadorV2
             Cadena1 = Cadena1 & " " & cadenaUbicaciones
         End If
 
+        Dim ConexionRe As New SqlConnection(CadenaConexionPrivavia)
         Try
-            Dim ConexionRe As New SqlConnection(CadenaConexionPrivavia)
             ConexionRe.Open()
 
             If ConexionRe.State = ConnectionState.Open Then
@@ -99,10 +99,10 @@ Public Class BuscarTrabajadorV2
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
 
-            Dim normalYpromo As Object
+            Dim normalYpromo As Object = ""
             If CheckBox1fd.Checked Then
+                normalYpromo = " and trfijodiscontinuo = 'S'"
             End If
-            normalYpromo = " and trfijodiscontinuo = 'S'"
             Dim s120 As String = Mid(DateAdd("d", -120, fini), 1, 10)
             ' Counts each worker's daily shifts from the start of last year up to @ffin and keeps
             ' those with at least @turnos. It drops anyone with a daily shift between @fini and
@@ -206,9 +206,10 @@ Public Class BuscarTrabajadorV2
             ConexionRe.Close()
         Catch ex As Exception
             Throw ex
+        Finally
+            ConexionRe.Close()
+            Me.Cursor = Cursors.Default
         End Try
-
-        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub PictureBoxasignar_Click(sender As Object, e As EventArgs) Handles PictureBoxasignar.Click
