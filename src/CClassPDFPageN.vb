@@ -5,6 +5,18 @@ Imports Newtonsoft.Json
 Imports System.Net.Http
 Public Class CClassPDFPageN
     Inherits PdfPageEventHelper
+    Private totalPages As PdfTemplate
+
+    Public Overrides Sub OnCloseDocument(writer As iTextSharp.text.pdf.PdfWriter, document As iTextSharp.text.Document)
+        If totalPages Is Nothing Then Return
+        totalPages.BeginText()
+        totalPages.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 8)
+        totalPages.SetColorFill(BaseColor.BLACK)
+        totalPages.SetTextMatrix(0, 0)
+        totalPages.ShowText("" & (writer.PageNumber - 1))
+        totalPages.EndText()
+        totalPages = Nothing
+    End Sub
     ''' <summary>
     ''' Runs at the start of every page, so everything drawn here repeats on each page. It reads and
     ''' changes shared state in AsignacionVariables.
@@ -77,9 +89,11 @@ Public Class CClassPDFPageN
 
         under.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 8)
         under.SetColorFill(BaseColor.BLACK)
-        ' The total is always printed as 1 in this layout.
-        under.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/" & "1", 550, 25, 0)
+        ' The total is filled in when the document closes.
+        If totalPages Is Nothing Then totalPages = writer.DirectContent.CreateTemplate(30, 16)
+        under.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Página: " & writer.PageNumber & "/", 550, 25, 0)
         under.EndText()
+        under.AddTemplate(totalPages, 550, 25)
         ' The number is cleared once the first page has drawn it. Later pages print an empty
         ' number unless the caller sets it again.
         AsignacionVariables.PDFPorra = ""
