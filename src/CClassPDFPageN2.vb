@@ -12,6 +12,12 @@ Imports System.Drawing.Printing
 Public Class CClassPDFPageN2
     Inherits PdfPageEventHelper
 
+    Private plantillaTotal As PdfTemplate
+
+    Public Overrides Sub OnOpenDocument(ByVal writer As PdfWriter, ByVal document As Document)
+        plantillaTotal = writer.DirectContent.CreateTemplate(30, 16)
+    End Sub
+
     Public Overrides Sub OnStartPage(ByVal writer As PdfWriter, ByVal document As Document)
 
         ' Any other company value leaves the name and CIF from the previous page or document, and
@@ -86,8 +92,9 @@ Public Class CClassPDFPageN2
 
         Contentbites.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 8)
         Contentbites.SetColorFill(BaseColor.BLACK)
-        Contentbites.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/1", 550, 25, 0)
+        Contentbites.ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Página: " & writer.PageNumber & "/", 550, 25, 0)
         Contentbites.EndText()
+        Contentbites.AddTemplate(plantillaTotal, 550, 25)
         ' Clearing the number after drawing it means only the first page started after it is set
         ' shows it; later pages print an empty document number.
         AsignacionVariables.PDFPorra = ""
@@ -130,6 +137,15 @@ Public Class CClassPDFPageN2
         img.ScalePercent(6)
         document.Add(img)
 
+    End Sub
+
+    Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, ByVal document As Document)
+        plantillaTotal.BeginText()
+        plantillaTotal.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 8)
+        plantillaTotal.SetColorFill(BaseColor.BLACK)
+        plantillaTotal.SetTextMatrix(0, 0)
+        plantillaTotal.ShowText(CStr(writer.PageNumber - 1))
+        plantillaTotal.EndText()
     End Sub
 
 End Class
