@@ -52,7 +52,7 @@ Public Class CClassPDFPagefda
         cb.SetColorFill(BaseColor.BLACK)
         cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Documento gestionado automáticamente por Privavia-Gestión(" & AsignacionVariables.VERSIONsgt & ")", 65, 45, 0)
         cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Número de documento: " & AsignacionVariables.PorraDoc, 65, 37, 0)
-        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, Trim(AsignacionVariables.VERSIONsgt), 65, 29, 0)
+        cb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, AsignacionVariables.PDFEmpresa & " / CIF: " & AsignacionVariables.PDFCIF, 65, 29, 0)
         cb.SetFontAndSize(iTextSharp.text.FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
         cb.SetColorFill(BaseColor.BLACK)
         ' Read at page start, so this is the number of the page being opened.
