@@ -50,7 +50,7 @@ Public Class CClassPDFPagesatr
         textoInferior.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, 2, ELinea).BaseFont, 6)
         textoInferior.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, 0).BaseFont, 10)
         textoInferior.SetColorFill(iTextSharp.text.BaseColor.BLACK)
-        textoInferior.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página 1 ", 550, 25, 0)
+        textoInferior.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página " & writer.PageNumber.ToString() & " ", 550, 25, 0)
         textoInferior.EndText()
 
         logo = ImagenPDF.GetInstance(My.Resources.logoETT, System.Drawing.Imaging.ImageFormat.Png)
