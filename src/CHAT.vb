@@ -44,6 +44,7 @@ Public Class Chat
     Sub LEER()
         Dim MENSAJE As Byte()
         Dim LONGITUD As Integer
+        Dim BYTESLEIDOS As Integer
         Dim VACIO As Boolean
 
         Try
@@ -51,8 +52,8 @@ Public Class Chat
             VACIO = True
 
             If NS.DataAvailable Then
-                NS.Read(MENSAJE, 0, MENSAJE.Length)
-                LONGITUD = MENSAJE.Length - 2
+                BYTESLEIDOS = NS.Read(MENSAJE, 0, MENSAJE.Length)
+                LONGITUD = BYTESLEIDOS - 1
                 For i As Integer = 0 To LONGITUD
                     If MENSAJE(i) <> 0 Then
                         VACIO = False
@@ -62,7 +63,7 @@ Public Class Chat
 
                 If VACIO = False Then
                     Dim RECIBIDO As String
-                    RECIBIDO = Encoding.UTF8.GetString(MENSAJE)
+                    RECIBIDO = Encoding.UTF8.GetString(MENSAJE, 0, BYTESLEIDOS)
 
                     Dim SEPARADO As New ArrayList(RECIBIDO.Split(":"))
 
@@ -95,6 +96,8 @@ Public Class Chat
 
 
                                             If miTextBOX.Name = "CHATPRIVADO" & COMPLEMENTO Then
+                                                MIdatagrid = miTextBOX
+                                                If TypeOf MIdatagrid.DataSource Is DataTable Then dt5h = CType(MIdatagrid.DataSource, DataTable) Else dt5h = dt5h.Clone()
                                                 If SEPARADO.Item(2).ToString.StartsWith("YO DIGO ") Then
                                                     Dim row5 As DataRow
                                                     row5 = dt5h.NewRow()
@@ -231,6 +234,8 @@ Public Class Chat
 
 
                                             If miTextBOX.Name = "CHATPRIVADO" & COMPLEMENTO Then
+                                                MIdatagrid = miTextBOX
+                                                If TypeOf MIdatagrid.DataSource Is DataTable Then dt5h = CType(MIdatagrid.DataSource, DataTable) Else dt5h = dt5h.Clone()
 
                                                 If SEPARADO.Item(2).ToString.StartsWith("YO DIGO ") Then
                                                     Dim row5 As DataRow
@@ -343,10 +348,10 @@ Public Class Chat
                         Dim LEIDO As ArrayList
                         LEIDO = New ArrayList(RECIBIDO.Split("/"))
                         Dim repasid As ArrayList
-                        repasid = New ArrayList(RECIBIDO.Split("/"))
+                        repasid = New ArrayList(RECIBIDO.Substring("Leido:".Length).Split("/"))
 
                         For i As Integer = 0 To MIdatagrid.RowCount - 1
-                            If MIdatagrid.Rows(i).Cells("MSID").Value = repasid.Item(0) Then
+                            If MIdatagrid.Rows(i).Cells("MSIDMENSAJE").Value = repasid.Item(0) Then
 
                                 Dim comm11 As New SqlCommand(" UPDATE [PrivaviaChat].[dbo].[MENSAJES] SET MSVISTO = 1 
                                 where MSID = @MSID ", ConexionPrivavia)
@@ -625,6 +630,7 @@ Public Class Chat
             da.Fill(dt)
         Catch ex As Exception
             MsgBox("ERROR AL BUSCAR EL ID DE USUARIO", MsgBoxStyle.Information)
+        Finally
             ConexionPrivavia.Close()
         End Try
         If dt.Rows.Count > 0 Then
@@ -679,6 +685,9 @@ Public Class Chat
 
         If CierreChat = 1 Then
             ENVIAR("Desconexion:" & Trim(NOMBREACCESO))
+            Timer1.Stop()
+            If NS IsNot Nothing Then NS.Close()
+            CLIENTE.Close()
         Else
 
             WindowState = FormWindowState.Minimized
