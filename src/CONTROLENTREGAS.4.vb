@@ -153,7 +153,11 @@ Partial Public Class ControlEntregas
         End If
         Dim conn As SqlConnection
         conn = New SqlConnection(CadenaConexionPrivavia)
-        conn.Open()
+        Try
+            conn.Open()
+        Catch ex As SqlException
+        End Try
+        Try
         If conn.State = ConnectionState.Open Then
             Dim strcommand As SqlCommand
             Dim adaptador As SqlDataAdapter
@@ -287,6 +291,9 @@ Partial Public Class ControlEntregas
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
         End If
+        Finally
+            conn.Dispose()
+        End Try
 
 
     End Sub
