@@ -44,6 +44,7 @@ Public Class Carteles
         Dim cn As SqlConnection
         cn = New SqlConnection(CadenaConexionPrivavia)
         cn.Open()
+        Try
         For i = 0 To DataGridView1.Rows.Count - 1
             Varobserva = Trim(DataGridView1.Rows(i).Cells("Compensación").Value)
             Dim tbtrabajocod As String = "xCARTEL"
@@ -100,7 +101,7 @@ Public Class Carteles
                 Dim da2 As New SqlDataAdapter(comand997)
                 Dim dt2 As New DataTable
                 comand997.Parameters.AddWithValue("@idpisos", UltimoID)
-                comand997.Parameters.AddWithValue("@fecha", CStr(Fechaactualiza))
+                comand997.Parameters.AddWithValue("@fecha", Fechaactualiza)
                 comand997.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                 comand997.Parameters.AddWithValue("@idlabor", idlabor)
                 comand997.Parameters.AddWithValue("@idpeticion", If(ResID, ""))
@@ -189,5 +190,8 @@ Public Class Carteles
         Me.Cursor = Cursors.Default
         PresenciasPisos.PictureBox3PREP.Enabled = True
         Me.Close()
+        Finally
+            cn.Close()
+        End Try
     End Sub
 End Class
