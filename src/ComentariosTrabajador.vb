@@ -156,39 +156,43 @@ Public Class ComentariosTrabajador
                     ' Fill runs the INSERT; the table stays empty because the statement returns no
                     ' rows.
                     objadapter.Fill(objtable)
-                    MsgBox("Comentario añadido con exito")
                 Catch ex As Exception
                     MsgBox("No se ha podido añadir el comentarios " & ex.Message, MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
 
-                Dim objcomand7 As New SqlCommand(" SELECT MAX(IDDETALLEEVALUA) IDDETALLEEVALUA FROM DETALLEEVALUA", ConexionPrivavia)
-                Dim objadapter7 As New Data.SqlClient.SqlDataAdapter(objcomand7)
-                Dim objtable7 As New Data.DataTable
-                objadapter7.Fill(objtable7)
-                ' The new detail id is one above the highest id in DETALLEEVALUA; with a highest
-                ' id of 41, the new row gets 42.
-                Dim Max As Integer = CInt(Convert.ToString(objtable7.Rows(0).Item("IDDETALLEEVALUA")))
-                Max = Max + 1
-
                 ' The listing inner-joins DETALLEEVALUA on company, worker and date, so a comment
                 ' only shows once this row exists with the same emp, CodigoSYDANIA and Fecha as the
-                ' evalua row inserted above.
-                Dim objcomand4 As New SqlCommand("INSERT INTO [PRIVAVIA].[dbo].[DETALLEEVALUA] ( [idempresa],[idtrabajador],[idfecha],[IDDETALLEEVALUA],[usuario])
+                ' evalua row inserted above. The new detail id is one above the highest id in
+                ' DETALLEEVALUA, worked out by the insert itself; with a highest id of 41, the new
+                ' row gets 42, and on an empty table 1.
+                Dim objcomand4 As New SqlCommand("INSERT INTO [PRIVAVIA" & ModoSG2 & "].[dbo].[DETALLEEVALUA] ( [idempresa],[idtrabajador],[idfecha],[IDDETALLEEVALUA],[usuario])
                                      VALUES(@emp,@CodigoSYDANIA,@fecha,
-                                    @id,@usuario)", ConexionSYDANIA)
+                                    ISNULL((SELECT MAX(IDDETALLEEVALUA) FROM [PRIVAVIA" & ModoSG2 & "].[dbo].[DETALLEEVALUA] WITH (UPDLOCK, HOLDLOCK)), 0) + 1,@usuario)", ConexionSYDANIA)
                 objcomand4.Parameters.AddWithValue("@emp", "" & emp)
                 objcomand4.Parameters.AddWithValue("@CodigoSYDANIA", "" & CodigoSYDANIA)
                 objcomand4.Parameters.AddWithValue("@fecha", "" & Fecha)
-                objcomand4.Parameters.AddWithValue("@id", "" & Max)
                 objcomand4.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                 Dim objadapter4 As New SqlDataAdapter(objcomand4)
                 Dim objtable4 As New DataTable()
-                ' If this insert fails, the grid is not reloaded.
+                ' If this insert fails, the evalua row added above is removed and the grid is not
+                ' reloaded.
                 Try
                     objadapter4.Fill(objtable4)
+                    MsgBox("Comentario añadido con exito")
                 Catch ex As Exception
+                    Try
+                        Dim objcomand8 As New SqlCommand("DELETE FROM [evalua] WHERE [evempresa] = @emp AND [evtrabajador] = @CodigoSYDANIA AND [evcodobsv] = @opcion AND [evfecha] = @fecha AND [evcodigo] = @CodigoCandidato", ConexionSYDANIA)
+                        objcomand8.Parameters.AddWithValue("@emp", "" & emp)
+                        objcomand8.Parameters.AddWithValue("@CodigoSYDANIA", "" & CodigoSYDANIA)
+                        objcomand8.Parameters.AddWithValue("@opcion", "" & opcionselect)
+                        objcomand8.Parameters.AddWithValue("@fecha", "" & Fecha)
+                        objcomand8.Parameters.AddWithValue("@CodigoCandidato", "" & CodigoCandidato)
+                        Dim objadapter8 As New SqlDataAdapter(objcomand8)
+                        objadapter8.Fill(New DataTable())
+                    Catch
+                    End Try
                     MsgBox("No se ha podido añadir el comentarios en detalles" & ex.Message, MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
@@ -294,7 +298,7 @@ Public Class ComentariosTrabajador
                         ' Finding a closed row ends the whole handler: rows closed earlier in this
                         ' loop stay closed, but the summary message and the grid reload are
                         ' skipped.
-                        If DataGridCom1.Rows(i).Cells("CERRADA").Value = "S" Then
+                        If "" & DataGridCom1.Rows(i).Cells("CERRADA").Value = "S" Then
                             MsgBox("Comentarío ya cerrado, no se puede volver a cerrar, haz uno nuevo ")
                             Cursor = Cursors.Default
                             Exit Sub
@@ -308,7 +312,7 @@ Public Class ComentariosTrabajador
 
                         Cursor = Cursors.WaitCursor
                         ' Only open rows ('N') are updated and counted.
-                        If DataGridCom1.Rows(i).Cells("CERRADA").Value = "N" Then
+                        If "" & DataGridCom1.Rows(i).Cells("CERRADA").Value = "N" Then
                             ' Closing marks CERRADA 'S' and records when, by whom and the note.
                             Dim objcomand As New SqlCommand("update DETALLEEVALUA set CERRADA = 'S', fecha = @fecha,usuario = @usuario,OBSERVACION = @observacion  
                         FROM [DETALLEEVALUA] WHERE IDDETALLEEVALUA = @id", ConexionPrivavia)
