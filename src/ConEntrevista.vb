@@ -80,10 +80,22 @@ Public Class ConEntrevista
             Button1.Visible = True
 
         End If
-        ' The read always looks up company "1", whatever EMPRESA holds. Button1_Click works emp
-        ' out from EMPRESA, so the row read here and the row updated there can differ.
-        emp = "1"
+        ' The read works emp out from EMPRESA the same way Button1_Click does, so the row read
+        ' here is the row updated there.
+        Select Case EMPRESA
+            Case "ETT"
+                emp = "1"
+            Case "OUT"
+                emp = "3"
+            Case "ALD"
+                emp = "5"
+            Case "RIA"
+                emp = "6"
+            Case Else
+                emp = "1"
+        End Select
         Dim dConex As New SqlConnection(CadenaConexionSYDANIA)
+        Try
         dConex.Open()
         If dConex.State = ConnectionState.Open Then
             ' Besides the flags, this reads both interview notes, both star ratings and the
@@ -347,6 +359,9 @@ Public Class ConEntrevista
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
+        Finally
+            dConex.Dispose()
+        End Try
         ' The cursor is reset here only on the success path. If the connection is not open, the
         ' method exits before reaching this line.
         Me.Cursor = Cursors.Default
@@ -363,31 +378,31 @@ Public Class ConEntrevista
     End Sub
 
     Private Sub CheckBox45_Click(sender As Object, e As EventArgs) Handles CheckBox45.Click
-        ' The Click handler sets VALORA1 whether the click checked or unchecked the box. Clicking
-        ' the checked star again clears the box but keeps the rating "1". The same holds for the
-        ' other three star boxes.
-        VALORA1 = "1"
+        ' The Click handler sets VALORA1 to "1" when the click checked the box. Clicking the
+        ' checked star again clears the box and the rating. The same holds for the other three
+        ' star boxes.
+        VALORA1 = If(CheckBox45.Checked, "1", Nothing)
         CheckBox46.Checked = False
         CheckBox47.Checked = False
         CheckBox48.Checked = False
     End Sub
 
     Private Sub CheckBox46_Click(sender As Object, e As EventArgs) Handles CheckBox46.Click
-        VALORA1 = "2"
+        VALORA1 = If(CheckBox46.Checked, "2", Nothing)
         CheckBox45.Checked = False
         CheckBox47.Checked = False
         CheckBox48.Checked = False
     End Sub
 
     Private Sub CheckBox47_Click(sender As Object, e As EventArgs) Handles CheckBox47.Click
-        VALORA1 = "3"
+        VALORA1 = If(CheckBox47.Checked, "3", Nothing)
         CheckBox46.Checked = False
         CheckBox45.Checked = False
         CheckBox48.Checked = False
     End Sub
 
     Private Sub CheckBox48_Click(sender As Object, e As EventArgs) Handles CheckBox48.Click
-        VALORA1 = "4"
+        VALORA1 = If(CheckBox48.Checked, "4", Nothing)
         CheckBox46.Checked = False
         CheckBox47.Checked = False
         CheckBox45.Checked = False
@@ -654,17 +669,16 @@ Public Class ConEntrevista
             PASTI = "OTR"
         End If
         Dim dConexion As New SqlConnection(CadenaConexionSYDANIA)
+        Try
         dConexion.Open()
         If dConexion.State = ConnectionState.Open Then
             ' Of the text boxes, only TextBox2 is written back. The interviewer name comes from
             ' NOMBREACCESO and the date from the current time, so edits made in TextBox1 and
-            ' TextBox3 to TextBox6 are not saved. FECHAMOD goes into the statement text as a
-            ' string in the client's current culture format. SQL Server then reads that string
-            ' using its own date settings.
+            ' TextBox3 to TextBox6 are not saved. FECHAMOD is passed as a date parameter.
             Dim dComma As New SqlCommand("UPDATE Trabajador 
                                         SET TRENTREVISTA = 'S',
                                         TRENTREVISTAPOR = @trentrevistapor, 
-                                        TRENTREVISTAFECHA = '" & FECHAMOD & "', 
+                                        TRENTREVISTAFECHA = @trentrevistafecha, 
                                         TRENTREVISTAINFORME = @trentrevistainforme,
                                         trmanana = '" + MANANAS + "', 
                                         trtarde = '" + TARDES + "', 
@@ -714,9 +728,10 @@ Public Class ConEntrevista
                                         ValoracionEstrellas = '" & VALORA1 & "'
                                         FROM TRABAJADOR
                                         WHERE trcodigo = @trcodigo and trempresa = @trempresa", dConexion)
-            ' These are the only four values passed as parameters; all the others are built into
+            ' These are the only five values passed as parameters; all the others are built into
             ' the SQL text above.
             dComma.Parameters.AddWithValue("@trentrevistapor", If(NOMBREACCESO, ""))
+            dComma.Parameters.AddWithValue("@trentrevistafecha", FECHAMOD)
             dComma.Parameters.AddWithValue("@trentrevistainforme", If(TextBox2.Text, ""))
             dComma.Parameters.AddWithValue("@trcodigo", If(CodigoCandidato, ""))
             dComma.Parameters.AddWithValue("@trempresa", If(emp, ""))
@@ -730,6 +745,10 @@ Public Class ConEntrevista
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
+        Finally
+            dConexion.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
         Me.Cursor = Cursors.Default
         Me.Close()
 
