@@ -252,9 +252,9 @@ Partial Public Class Conciliacion
                     Me.ActiveControl = PictureBox1
                 Else
 
-                    ' When checked, only the employee's own assigned clients are searched. When
-                    ' unchecked, the department-wide rule is used.
-                    If CheckBoxguardia.Checked = True Then
+                    ' When unchecked, only the employee's own assigned clients are searched. When
+                    ' checked, the department-wide rule is used.
+                    If CheckBoxguardia.Checked = False Then
 
                         Dim BuscarCLIENTECOMPLETOd As New SqlCommand("select clcodigo,clcentro, EMPRESA,centro from PRIVAVIA.dbo.DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo and clcentro = CENTRO 
                         where IDEMPLEADO = @idempleado ", ConexionPrivavia)
