@@ -42,7 +42,10 @@ Partial Public Class Conciliacion
         Dim conex As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
         Dim Orden As String
         Dim Orden2 As String
-        conex.Open()
+        Try
+            conex.Open()
+        Catch ex As Exception
+        End Try
         If conex.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
@@ -90,6 +93,7 @@ Partial Public Class Conciliacion
             adaptador.Fill(dt)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que empresas tienes acceso" & vbLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            conex.Close()
             Cursor = Cursors.Default
             Return
         End Try
@@ -157,6 +161,7 @@ Partial Public Class Conciliacion
         Next
         ListBoxempVCON.Select()
         ListBoxempVCON.DrawMode = DrawMode.OwnerDrawFixed
+        RemoveHandler ListBoxempVCON.DrawItem, AddressOf ListBoxempVCO_DrawItem
         AddHandler ListBoxempVCON.DrawItem, New DrawItemEventHandler(AddressOf ListBoxempVCO_DrawItem)
         '///////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////
 
@@ -197,12 +202,13 @@ Partial Public Class Conciliacion
             adaptador4.Fill(dt4)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            conex.Close()
             Cursor = Cursors.Default
             Return
         End Try
         ' Rows are filled from 1 upward. Column 1 holds the company and column 2 the centre, and
         ' row 0 and column 0 stay empty.
-        Dim vector(10, 10)
+        Dim vector(dt4.Rows.Count, 10)
         Dim puntero As Integer
         puntero = 0
         Dim clave As String
@@ -256,6 +262,7 @@ Partial Public Class Conciliacion
 
         ' Kept so the next guard log records this centre.
         valorcentrovcon = ComboBox2.SelectedValue
+        conex.Close()
         Cursor = Cursors.Default
     End Sub
 
@@ -340,10 +347,14 @@ Partial Public Class Conciliacion
 
 
         Dim conex As New SqlConnection(CadenaConexionPrivavia)
-        conex.Open()
+        Try
+            conex.Open()
+        Catch ex As Exception
+        End Try
         If conex.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            Cursor = Cursors.Default
             Return
         End If
 
@@ -357,10 +368,11 @@ Partial Public Class Conciliacion
             adaptador.Fill(dt1)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            conex.Close()
             Cursor = Cursors.Default
             Return
         End Try
-        Dim vector(10, 10)
+        Dim vector(dt1.Rows.Count, 10)
 
         Dim puntero As Integer
         puntero = 0
