@@ -8,6 +8,8 @@ Partial Public Class Conciliacion
 
     Partial Public Class CClassPDFPage
         Inherits PdfPageEventHelper
+
+        Private totalPaginas As PdfTemplate
         Dim HUELLA1 As String
 
         Public Overrides Sub OnStartPage(ByVal writer As PdfWriter, document As Document)
@@ -92,10 +94,14 @@ Partial Public Class Conciliacion
             cbb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Documento gestionado automáticamente por Privavia-Gestión (" & VERSIONsgt & ")", 170, 37, 0)
             cbb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, "Número de documento: " & PDFPorra & " / Huella: " & HUELLA1, 170, 30, 0)
             cbb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, PDFEmpresa & " / CIF: " & PDFCIF, 170, 23, 0)
-            cbb.SetFontAndSize(FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont, 8)
+            Dim bfPagina As BaseFont = FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont
+            cbb.SetFontAndSize(bfPagina, 8)
             cbb.SetColorFill(BaseColor.BLACK)
-            cbb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/1", 550, 25, 0)
+            Dim textoPagina As String = "Página: " & writer.PageNumber & "/"
+            cbb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, textoPagina, 550, 25, 0)
             cbb.EndText()
+            If totalPaginas Is Nothing Then totalPaginas = writer.DirectContent.CreateTemplate(30, 16)
+            cbb.AddTemplate(totalPaginas, 550 + bfPagina.GetWidthPoint(textoPagina, 8) / 2, 25)
 
             Dim pdfImage As iTextSharp.text.Image
 
@@ -151,6 +157,18 @@ Partial Public Class Conciliacion
 
         End Sub
 
+        Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, document As Document)
+            If totalPaginas Is Nothing Then Return
+            totalPaginas.BeginText()
+            totalPaginas.SetFontAndSize(FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont, 8)
+            totalPaginas.SetColorFill(BaseColor.BLACK)
+            totalPaginas.SetTextMatrix(0, 0)
+            ' Close starts one more page, which is never written, so the last page is one less.
+            totalPaginas.ShowText(CStr(writer.PageNumber - 1))
+            totalPaginas.EndText()
+            totalPaginas = Nothing
+        End Sub
+
     End Class
 
     ''' <summary>
@@ -159,6 +177,8 @@ Partial Public Class Conciliacion
     ''' </summary>
     Public Class CClassPDFPageh
         Inherits PdfPageEventHelper
+
+        Private totalPaginas As PdfTemplate
 
         Sub New()
             ' do nothing
@@ -231,14 +251,14 @@ Partial Public Class Conciliacion
 
             cbb.ShowTextAligned(PdfContentByte.ALIGN_LEFT, PDFEmpresa & " / CIF: " & PDFCIF, 65, 29, 0)
 
-            cbb.SetFontAndSize(FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont, 10)
+            Dim bfPagina As BaseFont = FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont
+            cbb.SetFontAndSize(bfPagina, 10)
             cbb.SetColorFill(BaseColor.BLACK)
-            cbb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/1", 800, 18, 0)
+            Dim textoPagina As String = "Página: " & writer.PageNumber & "/"
+            cbb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, textoPagina, 800, 18, 0)
             cbb.EndText()
-
-            ' PDFPorra is cleared after it is printed, so any later page started while it is still
-            ' empty shows a blank document number.
-            PDFPorra = ""
+            If totalPaginas Is Nothing Then totalPaginas = writer.DirectContent.CreateTemplate(30, 16)
+            cbb.AddTemplate(totalPaginas, 800 + bfPagina.GetWidthPoint(textoPagina, 10) / 2, 18)
 
             Select Case valorEmpresaVCOn
 
@@ -289,6 +309,20 @@ Partial Public Class Conciliacion
                 pdfImage.ScalePercent(6.0F)
                 document.Add(pdfImage)
             End If
+        End Sub
+
+        Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, document As Document)
+            ' PDFPorra is cleared once the document closes, so every page shows the document number.
+            PDFPorra = ""
+            If totalPaginas Is Nothing Then Return
+            totalPaginas.BeginText()
+            totalPaginas.SetFontAndSize(FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont, 10)
+            totalPaginas.SetColorFill(BaseColor.BLACK)
+            totalPaginas.SetTextMatrix(0, 0)
+            ' Close starts one more page, which is never written, so the last page is one less.
+            totalPaginas.ShowText(CStr(writer.PageNumber - 1))
+            totalPaginas.EndText()
+            totalPaginas = Nothing
         End Sub
 
     End Class
