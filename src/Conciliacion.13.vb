@@ -13,6 +13,8 @@ Partial Public Class Conciliacion
     Partial Public Class CClassPDFPagehrt
         Inherits PdfPageEventHelper
 
+        Private plantillaTotal As PdfTemplate
+
         ''' <summary>
         ''' Runs as each page starts, so everything here repeats on every page. Coordinates are PDF
         ''' points measured from the bottom-left corner of the page.
@@ -76,11 +78,13 @@ Partial Public Class Conciliacion
 
                 .SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
                 .SetColorFill(BaseColor.BLACK)
-                ' The total after the slash is always printed as 1.
-                .ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/1", 800, 18, 0.0)
+                ' The total after the slash comes from a template that is filled in when the document closes.
+                .ShowTextAligned(PdfContentByte.ALIGN_RIGHT, "Página: " & writer.PageNumber & "/", 800, 18, 0.0)
 
                 .EndText()
             End With
+            If plantillaTotal Is Nothing Then plantillaTotal = cb1.CreateTemplate(30, 12)
+            cb1.AddTemplate(plantillaTotal, 800, 18)
             ' Cleared after drawing, so only the first page started after PDFPorra is set shows
             ' the document number; later pages show it empty unless it is set again.
             PDFPorra = ""
@@ -134,6 +138,20 @@ Partial Public Class Conciliacion
             End Select
 
 
+        End Sub
+
+        Public Overrides Sub OnCloseDocument(writer As PdfWriter, document As Document)
+            If plantillaTotal Is Nothing Then Return
+            With plantillaTotal
+                .BeginText()
+                .SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
+                .SetColorFill(BaseColor.BLACK)
+                .SetTextMatrix(0, 0)
+                ' Close starts one more page, which is never written, so the last page is one less.
+                .ShowText(CStr(writer.PageNumber - 1))
+                .EndText()
+            End With
+            plantillaTotal = Nothing
         End Sub
     End Class
 
