@@ -46,14 +46,17 @@ Partial Public Class Conciliacion
                 Case Else
 
                     backbrush = Color.White
+                    forebrush = Color.Black
 
             End Select
 
             e.DrawBackground()
             ' This fill covers the default background just drawn, so the category colour is what
             ' shows.
-            e.Graphics.FillRectangle(New SolidBrush(backbrush), e.Bounds)
-            e.Graphics.DrawString(text, ListBoxempVCON.Font, Brushes.White, e.Bounds)
+            Using fondo As New SolidBrush(backbrush), letra As New SolidBrush(forebrush)
+                e.Graphics.FillRectangle(fondo, e.Bounds)
+                e.Graphics.DrawString(text, ListBoxempVCON.Font, letra, e.Bounds)
+            End Using
             ' Only the selected item gets the focus rectangle.
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
