@@ -52,6 +52,7 @@ Partial Public Class Conciliacion
             da.Fill(dtempresas)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que empresas tienes acceso" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            ConexionLocal.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -153,11 +154,13 @@ Partial Public Class Conciliacion
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
+        Finally
+            ConexionLocal.Close()
         End Try
 
-        ' Both indexes run from 0 to 10. Rows are stored from index 1, with column 1 holding the
-        ' company and column 2 the centre, so at most 10 centres fit.
-        Dim empresascentros(10, 10)
+        ' The first index runs from 0 to the number of centre rows, the second from 0 to 10. Rows
+        ' are stored from index 1, with column 1 holding the company and column 2 the centre.
+        Dim empresascentros(dt.Rows.Count, 10)
         Dim UbicacionCampoEmpresas As String = ""
         Dim A As Integer = 0
         Dim B As Integer = 0
