@@ -75,13 +75,16 @@ Partial Public Class Conciliacion
             Next
 
         Else
-            Dim varnadaquitar As Object = "idempleado = '" & IDEmpleado & "' and"
+            ' Out of guard mode only the user's own assignments count; in guard mode any employee's do.
+            Dim varnadaquitar As Object = ""
+            If CheckBoxguardia.Checked = False Then varnadaquitar = "idempleado = @idempleado and"
 
             ' The inner join on IDSUBCLIENTE returns only sub-centres that appear in
             ' DETALLEEMPLEADOS.
             Dim cmd1 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
-                where  idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
+                where  " & varnadaquitar & " idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
+            cmd1.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
             cmd1.Parameters.AddWithValue("@cli", If(Cli, ""))
             cmd1.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresaVCOn), ""))
             cmd1.Parameters.AddWithValue("@centro", If(CStr(valorcentrovcon), ""))
@@ -152,6 +155,7 @@ Partial Public Class Conciliacion
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            cadenitaA = ""
             Exit Sub
         End Try
 
