@@ -8,7 +8,8 @@ Module ConexionOpera
     ''' Async Sub cannot be awaited, so callers get no signal when the request finishes or fails.
     ''' </summary>
     Async Sub GetRoomStatus()
-        Dim client As New HttpClient()
+        Try
+        Using client As New HttpClient()
         Dim url As String = My.Settings.OperaUrl & "/ows/rest/RoomStatus"
         ' Reemplaza con tu URL de Oracle OPERA Cloud
         Dim authValue As String = Convert.ToBase64String(Encoding.UTF8.GetBytes("tu_usuario:tu_contraseña"))
@@ -19,10 +20,10 @@ Module ConexionOpera
         Dim request = New With {.BusinessDate = DateTime.Now.ToString("yyyy-MM-dd")}
         ' Ejemplo con la fecha actual
         Dim json As String = JsonConvert.SerializeObject(request)
-        Dim content As New StringContent(json, Encoding.UTF8, "application/json")
+        Using content As New StringContent(json, Encoding.UTF8, "application/json")
 
         ' Realiza la solicitud
-        Dim response As HttpResponseMessage = Await client.PostAsync(url, content)
+        Using response As HttpResponseMessage = Await client.PostAsync(url, content)
 
         If response.IsSuccessStatusCode Then
             Dim responseBody As String = Await response.Content.ReadAsStringAsync()
@@ -38,6 +39,14 @@ Module ConexionOpera
             ' On failure only the status code is printed; the response body is never read.
             Console.WriteLine($"Error: {response.StatusCode}")
         End If
+        End Using
+        End Using
+        End Using
+        Catch ex As HttpRequestException
+            Console.WriteLine($"Error: {ex.Message}")
+        Catch ex As System.Threading.Tasks.TaskCanceledException
+            Console.WriteLine($"Error: {ex.Message}")
+        End Try
     End Sub
 
 End Module
