@@ -18,7 +18,8 @@ Public Class ConfirmaClave
 
         If answer = MsgBoxResult.Yes Then
             Cursor = Cursors.WaitCursor
-            Dim conPRIVAVIA As New SqlClient.SqlConnection(CadenaConexionPrivavia)
+            Try
+            Using conPRIVAVIA As New SqlClient.SqlConnection(CadenaConexionPrivavia)
             conPRIVAVIA.Open()
             'busco el siguiente id del pedido
             Dim comando3 = New SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", conPRIVAVIA)
@@ -27,7 +28,7 @@ Public Class ConfirmaClave
             DataAdapterMODIF.Fill(DatosMODIF)
             Dim IDMODIFICACION As Integer
             ' The new log id is the current maximum plus one, so a MAX of 41 gives 42.
-            IDMODIFICACION = Convert.ToString(DatosMODIF.Rows(0)("IDMODIFICACION"))
+            IDMODIFICACION = If(IsDBNull(DatosMODIF.Rows(0)("IDMODIFICACION")), "0", Convert.ToString(DatosMODIF.Rows(0)("IDMODIFICACION")))
             IDMODIFICACION = IDMODIFICACION + 1
 
             ' The history row is written before the status change, on the same open connection.
@@ -52,8 +53,12 @@ Public Class ConfirmaClave
             dataAdapter.Fill(Datos)
 
             conPRIVAVIA.Close()
+            End Using
 
             MsgBox("Pedal eliminado correctamente", vbInformation)
+            Finally
+                Cursor = Cursors.Default
+            End Try
         End If
         ' Reached after either Yes or No, so the dialog closes in both cases.
         Cursor = Cursors.Default
