@@ -83,8 +83,8 @@ Public Class ConfirmarAlta
 
             End If
         End If
-        If Cadena1 = "" Then
-            Cadena1 = "where  empresa = @EMPRESA and centro = @CENTRO"
+        If TextBox11.Text = "" Then
+            Cadena1 = Cadena1 + " and empresa = @EMPRESA and centro = @CENTRO"
 
         End If
         dtLimpia2 = DataGridView1.DataSource
@@ -220,6 +220,7 @@ Public Class ConfirmarAlta
             Catch ex As Exception
                 MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                 Me.Cursor = Cursors.Default
+                CONSULTA.Close()
                 Exit Sub
             End Try
             Me.Cursor = Cursors.Default
@@ -836,7 +837,7 @@ Public Class ConfirmarAlta
                     client.Send(emails)
 
                 Catch ex As Exception
-
+                    MsgBox("No se ha podido enviar el correo de confirmación", MsgBoxStyle.Critical)
                 End Try
             End If
         Catch ex As Exception
@@ -914,5 +915,6 @@ Public Class ConfirmarAlta
         DataGridView1.RowsDefaultCellStyle.BackColor = Color.LightGray
         DataGridView1.AlternatingRowsDefaultCellStyle.BackColor = Color.White
         DataGridView1.DataSource = TABLA22
+        CONSULTA.Close()
     End Sub
 End Class
