@@ -6,7 +6,7 @@ Public Class ContratosALD
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::: APERTURA CONEXION CONTRATOS DEL TRABAJADOR ::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
-        Dim cnContratos As New SqlConnection(CadenaConexionSYDANIA)
+        Using cnContratos As New SqlConnection(CadenaConexionSYDANIA)
         cnContratos.Open()
         ' Contracts from every company are listed. The worker is joined to contract on both worker
         ' code and company, and no company is filtered. Column 1 (ctempresa) is therefore shown as
@@ -74,6 +74,7 @@ ORDER BY contra.ctfechaini DESC", cnContratos)
         ':::::: CIERRE CONEXION CONTRATOS DEL TRABAJADOR :::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
 
+        End Using
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs)
