@@ -7,7 +7,7 @@ Public Class ContratosETT1
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::: APERTURA CONEXION CONTRATOS DEL TRABAJADOR ::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
-        Dim cnContratos As New SqlConnection(CadenaConexionSYDANIA)
+        Using cnContratos As New SqlConnection(CadenaConexionSYDANIA)
         cnContratos.Open()
         ' Only company '1' is listed. The join from worker to contract matches the worker code
         ' alone, so the company comes from the WHERE clause. trempresa = '1' picks the worker
@@ -68,6 +68,7 @@ Public Class ContratosETT1
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::: CIERRE CONEXION CONTRATOS DEL TRABAJADOR :::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
+        End Using
 
     End Sub
     ''' <summary>
