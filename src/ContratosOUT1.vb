@@ -5,7 +5,7 @@ Public Class ContratosOUT1
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::: APERTURA CONEXION CONTRATOS DEL TRABAJADOR ::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
-        Dim cnContratos As New SqlConnection(CadenaConexionSYDANIA)
+        Using cnContratos As New SqlConnection(CadenaConexionSYDANIA)
         cnContratos.Open()
         ' Only company '3' is listed. The join from worker to contract matches the worker code
         ' alone, so the company comes from the WHERE clause. trempresa = '3' picks the worker
@@ -67,6 +67,7 @@ FROM            trabajador INNER JOIN
         ':::::: CIERRE CONEXION CONTRATOS DEL TRABAJADOR :::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
         ':::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::::
 
+        End Using
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs)
         Me.Close()
