@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 Public Class ContratosRIA
     Private Sub ContratosRIA_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
-        Dim Conexion As New SqlConnection(CadenaConexionSYDANIA)
+        Using Conexion As New SqlConnection(CadenaConexionSYDANIA)
         Conexion.Open()
         'Cargo la conexión con la tabla de condiciones laborales de GALVONOR mediante el numss del trabajador.
         Dim consulta As New SqlClient.SqlCommand _
@@ -31,6 +31,7 @@ Public Class ContratosRIA
         ' The grid builds its columns from the table in SELECT order, so the indexes below follow
         ' that list. Adding or reordering query fields shifts them.
         DataGridView1.DataSource = ds
+        End Using
         ' Worker code, planned end date, contract duration and social-security number (0, 3, 8, 9)
         ' are fetched but hidden.
         DataGridView1.Columns(0).Visible = False
