@@ -43,6 +43,7 @@ Public Class ControlCambioContrato
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Me.Cursor = Cursors.Default
+                ConexionSYDANIA.Close()
                 Exit Sub
             End Try
             ' The list shows the full name and keeps the worker id as its value, which
@@ -242,8 +243,15 @@ Public Class ControlCambioContrato
         Catch ex As Exception
             MsgBox("No se ha podido obtener los datos del trabajador", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ConexionSYDANIA.Close()
             Exit Sub
         End Try
+        If TablaSYDANIA.Rows.Count = 0 Then
+            MsgBox("Tabajador no encontrado", MsgBoxStyle.Information)
+            Me.Cursor = Cursors.Default
+            ConexionSYDANIA.Close()
+            Exit Sub
+        End If
         TextBoxcc2.Text = Convert.ToString(TablaSYDANIA.Rows(0)("TRNOMBRECOMPLETO"))
         TextBoxcc1.Text = Convert.ToString(TablaSYDANIA.Rows(0)("trtrabajador"))
         ListBoxcc1.Visible = False
@@ -275,6 +283,7 @@ Public Class ControlCambioContrato
                     Catch ex As Exception
                         MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
+                        ConexionSYDANIA.Close()
                         Exit Sub
                     End Try
                     ConexionSYDANIA.Close()
@@ -305,7 +314,7 @@ Public Class ControlCambioContrato
     ''' </summary>
     Private Sub DataGridcamcontra_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridcamcontra.RowHeaderMouseClick
         For Each row As DataGridViewRow In DataGridcamcontra.SelectedRows
-            TextBoxcccontrato.Text = row.Cells("contrato").Value
+            TextBoxcccontrato.Text = Convert.ToString(row.Cells("contrato").Value)
             TextBoxIdCat.Text = row.Cells("IDCATEGORIA").Value
             TextBoxcchoras.Text = row.Cells("HORAS").Value
             TextBoxNomCat.Text = row.Cells("CATEGORIA").Value
@@ -367,6 +376,7 @@ Public Class ControlCambioContrato
                 Catch ex As Exception
                     MsgBox("Error al actualizar" & vbLf & ex.Message, MsgBoxStyle.Information)
                     Me.Cursor = Cursors.Default
+                    ConexionPrivavia.Close()
                     Exit Sub
                 End Try
                 ' Applies the same values to every restauracion row of the worker from the
@@ -407,8 +417,10 @@ Public Class ControlCambioContrato
                     Me.Cursor = Cursors.Default
                     ' Both updates run on one connection with no transaction around them, so when
                     ' this one fails the single-row update above has already been applied.
+                    ConexionPrivavia.Close()
                     Exit Sub
                 End Try
+                ConexionPrivavia.Close()
 
                 MsgBox("Datos actualizados con exito.")
                 ' Reloads the grid so the colours reflect the saved values.
@@ -525,6 +537,7 @@ Public Class ControlCambioContrato
         Catch ex As Exception
             MsgBox("No se ha podido obtener los datos del trabajador", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ConexionSYDANIA.Close()
             Exit Function
         End Try
         ListBoxcc1.Visible = False
@@ -566,14 +579,14 @@ Public Class ControlCambioContrato
         DataGridcamcontra.Columns(13).Width = 80
         DataGridcamcontra.Columns(14).Visible = False
         DataGridcamcontra.Columns(15).Visible = False
-        DataGridcamcontra.Columns(16).HeaderText = "IDCliente SG"
-        DataGridcamcontra.Columns(16).Width = 80
-        DataGridcamcontra.Columns(17).HeaderText = "Cliente SG"
-        DataGridcamcontra.Columns(17).Width = 180
-        DataGridcamcontra.Columns(18).HeaderText = "IDSub SG"
-        DataGridcamcontra.Columns(18).Width = 80
-        DataGridcamcontra.Columns(19).HeaderText = "Subckliente SG"
-        DataGridcamcontra.Columns(19).Width = 180
+        DataGridcamcontra.Columns(17).HeaderText = "IDCliente SG"
+        DataGridcamcontra.Columns(17).Width = 80
+        DataGridcamcontra.Columns(18).HeaderText = "Cliente SG"
+        DataGridcamcontra.Columns(18).Width = 180
+        DataGridcamcontra.Columns(19).HeaderText = "IDSub SG"
+        DataGridcamcontra.Columns(19).Width = 80
+        DataGridcamcontra.Columns(20).HeaderText = "Subckliente SG"
+        DataGridcamcontra.Columns(20).Width = 180
         ' Needs at least 21 columns, since fewer would make Columns(x) raise.
         For x = 0 To 20
             DataGridcamcontra.Columns(x).HeaderCell.Style.BackColor = Color.Orange
@@ -632,8 +645,13 @@ Public Class ControlCambioContrato
                 rowc.Cells("IDCATEGORIA").Style.BackColor = Color.Red
             End If
             If rowc.Cells("cthorasdia").Value <> rowc.Cells("HORAS").Value Then
-                rowc.Cells("cthorasdia").Style.BackColor = Color.Red
-                rowc.Cells("HORAS").Style.BackColor = Color.Red
+                If rowc.Cells("doblete").Value Is DBNull.Value Then
+                    rowc.Cells("cthorasdia").Style.BackColor = Color.Red
+                    rowc.Cells("HORAS").Style.BackColor = Color.Red
+                Else
+                    rowc.Cells("cthorasdia").Style.BackColor = Color.Orange
+                    rowc.Cells("HORAS").Style.BackColor = Color.Orange
+                End If
             End If
         Next
     End Sub
