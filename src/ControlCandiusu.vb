@@ -97,6 +97,8 @@ WHERE t.trfechanac IS NOT NULL
             MsgBox("Error al buscar el trabajador", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
+        Finally
+            ConexionSYDANIA.Close()
         End Try
 
         DataGridCandi.DataSource = dt2c
