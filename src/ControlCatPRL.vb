@@ -62,6 +62,7 @@ Public Class ControlCatPRL
             dtLimpia2.Rows.Clear()
         End If
         consultaDat.Fill(dtBuscaNuevo)
+        ConexionPrivavia.Close()
 
         If dtBuscaNuevo.Rows.Count > 0 Then
 
@@ -79,9 +80,9 @@ Public Class ControlCatPRL
                 Dim dtCheck2Act As New DataTable
                 Try
                     insertSql.Parameters.AddWithValue("@Unit", updateUcen)
-                    ' The first ten characters of the current date-time text, so the format
-                    ' follows the machine's culture settings.
-                    insertSql.Parameters.AddWithValue("@Fecha", Mid(Date.Now(), 1, 10))
+                    ' The current date without the time of day, passed as a date value so the
+                    ' machine's culture settings play no part.
+                    insertSql.Parameters.AddWithValue("@Fecha", Date.Today)
                     insertSql.Parameters.AddWithValue("@Valor", ValueVal)
                     insertSql.Parameters.AddWithValue("@Tipo", ValueTipo)
                     insertSql.Parameters.AddWithValue("@dem", Valuedemonio)
@@ -152,6 +153,7 @@ Public Class ControlCatPRL
             dtLimpia2.Rows.Clear()
         End If
         consultaDat2.Fill(dtUnitariosBase2)
+        ConexionPrivavia.Close()
 
         DataGridViewunit.Columns.Clear()
         DataGridViewunit.DataSource = dtUnitariosBase2
