@@ -193,6 +193,7 @@ Public Class ControlClientesObligados
         If NSELECCIONA = 0 Then
             MsgBox("Nada que autorizar")
             Cursor = Cursors.Default
+            cxs.Close()
             Exit Sub
         End If
 
@@ -230,6 +231,7 @@ Public Class ControlClientesObligados
             Catch ex As Exception
                 MsgBox("No se ha podido añadir al cliente", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
+                cxs.Close()
                 Exit Sub
             End Try
 
@@ -427,6 +429,7 @@ Public Class ControlClientesObligados
         If NSELECCIONA = 0 Then
             MsgBox("Nada que eliminar")
             Cursor = Cursors.Default
+            cxs.Close()
             Exit Sub
         End If
 
@@ -454,6 +457,7 @@ Public Class ControlClientesObligados
                 Catch ex As Exception
                     MsgBox("No se ha podido eliminar al cliente", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
+                    cxs.Close()
                     Exit Sub
                 End Try
 
@@ -618,6 +622,8 @@ Public Class ControlClientesObligados
                     End If
                 End If
             Next
+        Else
+            cxs.Close()
         End If
         Cursor = Cursors.Default
     End Sub
