@@ -34,6 +34,7 @@ Public Class ControlCoordinadores
             daSql.Fill(dt52co)
         Catch ex As Exception
             MsgBox("No se ha podido obtener los coordinadores", 16)
+            sqlconection.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -107,16 +108,16 @@ Public Class ControlCoordinadores
 
         ' A client/sub-client pair counts as available only if no coordinator at all holds it,
         ' because the subquery does not filter on CACIDEMPLEADO. The match key joins the four
-        ' codes as text with no separator. For example, client 1234, sub-client 5, company 1 and
-        ' centre 2 give "1234512". The conditions on blocked flags, company, sub-client 0, centre
+        ' codes as text separated by '|'. For example, client 1234, sub-client 5, company 1 and
+        ' centre 2 give "1234|5|1|2". The conditions on blocked flags, company, sub-client 0, centre
         ' 99 and client 999999 are repeated in the subquery and in the assigned-list query. They
         ' must stay the same in all three, or a pair can show in both lists or in neither.
         Dim sqlcon As SqlCommand = New SqlCommand("SELECT CLCODIGO,cclcentrocliente,clempresa,clcentro,'' as empresa, '' as centro, cast(CLCODIGO as NVARCHAR) + ' ' + clnombre as Cliente       
         , cast(cclcentrocliente as NVARCHAR) + ' ' + cclnombre as Subcliente      
         FROM CLIENTES inner join cencli on clcodigo = cclcodigo and clempresa = cclempresa and clcentro = cclcentro    
         WHERE (CLBLOQUEADO = 'N'  and cCLBLOQUEADO = 'N') AND CLEMPRESA = @empresa and cclcentrocliente <> 0 and clcentro <> 99  and clcodigo <> 999999   
-        and cast(CLCODIGO as NVARCHAR) + cast(cclcentrocliente as NVARCHAR) + cast(clempresa as NVARCHAR) + cast(clcentro as NVARCHAR) 
-        not in (SELECT cast(CLCODIGO as NVARCHAR) + cast(cclcentrocliente as NVARCHAR) + cast(clempresa as NVARCHAR) + cast(clcentro as NVARCHAR)        
+        and cast(CLCODIGO as NVARCHAR) + '|' + cast(cclcentrocliente as NVARCHAR) + '|' + cast(clempresa as NVARCHAR) + '|' + cast(clcentro as NVARCHAR) 
+        not in (SELECT cast(CLCODIGO as NVARCHAR) + '|' + cast(cclcentrocliente as NVARCHAR) + '|' + cast(clempresa as NVARCHAR) + '|' + cast(clcentro as NVARCHAR)        
         FROM CLIENTES inner join cencli on clcodigo = cclcodigo and clempresa = cclempresa and clcentro = cclcentro 
         inner join PRIVAVIA.dbo.CLIASIGCOORDINADOR on CACEMPRESA = clempresa and CACCENTRO = clcentro and CACIDCLIENTE = clcodigo and CACIDSUBCLIENTE = cclcentrocliente   
         WHERE (CLBLOQUEADO = 'N'  and cCLBLOQUEADO = 'N') AND CLEMPRESA = @empresa and cclcentrocliente <> 0 and clcentro <> 99 and clcodigo <> 999999  )     
@@ -129,6 +130,7 @@ Public Class ControlCoordinadores
             daSql.Fill(dt52coc)
         Catch ex As Exception
             MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            sqlconection.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -154,6 +156,8 @@ Public Class ControlCoordinadores
 
         ' The short company and centre labels are written into the bound cells, so they also land
         ' in the DataTable rows. Codes not listed here leave the column empty.
+        Dim filtro As String = dt52coc.DefaultView.RowFilter
+        dt52coc.DefaultView.RowFilter = ""
         For Each fila As DataGridViewRow In DataGridViewcoocli.Rows
             Select Case fila.Cells("clempresa").Value
                 Case "1"
@@ -176,6 +180,7 @@ Public Class ControlCoordinadores
                     fila.Cells("centro").Value = "GUA"
             End Select
         Next
+        dt52coc.DefaultView.RowFilter = filtro
 
         ' This query also returns cacid, the assignment row id, as column 8. It is hidden in the
         ' grid and is the only key used when removing.
@@ -192,6 +197,7 @@ Public Class ControlCoordinadores
             daSqlg.Fill(dt52cocg)
         Catch ex As Exception
             MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            sqlconection.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -215,6 +221,8 @@ Public Class ControlCoordinadores
             DataGridViewccoag.Columns(i).HeaderCell.Style.BackColor = Color.Orange
         Next
 
+        Dim filtrog As String = dt52cocg.DefaultView.RowFilter
+        dt52cocg.DefaultView.RowFilter = ""
         For Each fila As DataGridViewRow In DataGridViewccoag.Rows
             Select Case fila.Cells("clempresa").Value
                 Case "1"
@@ -237,6 +245,7 @@ Public Class ControlCoordinadores
                     fila.Cells("centro").Value = "GUA"
             End Select
         Next
+        dt52cocg.DefaultView.RowFilter = filtrog
 
         ' Rows.Count ignores the DefaultView RowFilter, so these counts stay at the full totals
         ' while a search box is filtering.
@@ -253,6 +262,7 @@ Public Class ControlCoordinadores
     ''' and the reload goes through SYDANIA.
     ''' </summary>
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
+        If DataGridViewCoo.CurrentRow Is Nothing Then Exit Sub
         Dim coorsel As Integer = 0
         coorsel = Trim(Convert.ToString(DataGridViewCoo.CurrentRow.Cells("Id").Value))
 
@@ -304,6 +314,8 @@ Public Class ControlCoordinadores
                 daSqlv.Fill(dt)
             Catch ex As Exception
                 MsgBox("No se ha podido añadir a los clientes asignados" & vbLf & ex.Message, 16)
+                sqlconectionPrivavia.Close()
+                sqlconection.Close()
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -329,8 +341,8 @@ Public Class ControlCoordinadores
         , cast(cclcentrocliente as NVARCHAR) + ' ' + cclnombre as Subcliente      
         FROM CLIENTES inner join cencli on clcodigo = cclcodigo and clempresa = cclempresa and clcentro = cclcentro    
         WHERE (CLBLOQUEADO = 'N'  and cCLBLOQUEADO = 'N') AND CLEMPRESA = @empresa and cclcentrocliente <> 0 and clcentro <> 99  and clcodigo <> 999999   
-        and cast(CLCODIGO as NVARCHAR) + cast(cclcentrocliente as NVARCHAR) + cast(clempresa as NVARCHAR) + cast(clcentro as NVARCHAR) 
-        not in (SELECT cast(CLCODIGO as NVARCHAR) + cast(cclcentrocliente as NVARCHAR) + cast(clempresa as NVARCHAR) + cast(clcentro as NVARCHAR)        
+        and cast(CLCODIGO as NVARCHAR) + '|' + cast(cclcentrocliente as NVARCHAR) + '|' + cast(clempresa as NVARCHAR) + '|' + cast(clcentro as NVARCHAR) 
+        not in (SELECT cast(CLCODIGO as NVARCHAR) + '|' + cast(cclcentrocliente as NVARCHAR) + '|' + cast(clempresa as NVARCHAR) + '|' + cast(clcentro as NVARCHAR)        
         FROM CLIENTES inner join cencli on clcodigo = cclcodigo and clempresa = cclempresa and clcentro = cclcentro 
         inner join PRIVAVIA.dbo.CLIASIGCOORDINADOR on CACEMPRESA = clempresa and CACCENTRO = clcentro and CACIDCLIENTE = clcodigo and CACIDSUBCLIENTE = cclcentrocliente   
         WHERE (CLBLOQUEADO = 'N'  and cCLBLOQUEADO = 'N') AND CLEMPRESA = @empresa and cclcentrocliente <> 0 and clcentro <> 99 and clcodigo <> 999999  )     
@@ -361,6 +373,8 @@ Public Class ControlCoordinadores
             DataGridViewcoocli.Columns(i).HeaderCell.Style.BackColor = Color.Orange
         Next
 
+        Dim filtro As String = dt52coc.DefaultView.RowFilter
+        dt52coc.DefaultView.RowFilter = ""
         For Each fila As DataGridViewRow In DataGridViewcoocli.Rows
             Select Case fila.Cells("clempresa").Value
                 Case "1"
@@ -383,6 +397,7 @@ Public Class ControlCoordinadores
                     fila.Cells("centro").Value = "GUA"
             End Select
         Next
+        dt52coc.DefaultView.RowFilter = filtro
 
         Dim sqlcong As SqlCommand = New SqlCommand("SELECT CLCODIGO,cclcentrocliente,clempresa,clcentro,'' as empresa, '' as centro, cast(CLCODIGO as NVARCHAR) + ' ' + clnombre as Cliente    
         , cast(cclcentrocliente as NVARCHAR) + ' ' + cclnombre as Subcliente,cacid            
@@ -420,6 +435,8 @@ Public Class ControlCoordinadores
             DataGridViewccoag.Columns(i).HeaderCell.Style.BackColor = Color.Orange
         Next
 
+        Dim filtrog As String = dt52cocg.DefaultView.RowFilter
+        dt52cocg.DefaultView.RowFilter = ""
         For Each fila As DataGridViewRow In DataGridViewccoag.Rows
             Select Case fila.Cells("clempresa").Value
                 Case "1"
@@ -442,6 +459,7 @@ Public Class ControlCoordinadores
                     fila.Cells("centro").Value = "GUA"
             End Select
         Next
+        dt52cocg.DefaultView.RowFilter = filtrog
 
         Labelca.Text = dt52cocg.Rows.Count
         Labelcd.Text = dt52coc.Rows.Count
@@ -456,6 +474,7 @@ Public Class ControlCoordinadores
     ''' reloaded.
     ''' </summary>
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        If DataGridViewCoo.CurrentRow Is Nothing Then Exit Sub
         Dim coorsel As Integer = 0
         coorsel = Trim(Convert.ToString(DataGridViewCoo.CurrentRow.Cells("Id").Value))
 
@@ -494,6 +513,8 @@ Public Class ControlCoordinadores
                 daSqlv.Fill(dt)
             Catch ex As Exception
                 MsgBox("No se ha podido eliminar de los clientes asignados" & vbLf & ex.Message, 16)
+                sqlconectionPrivavia.Close()
+                sqlconection.Close()
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -515,8 +536,8 @@ Public Class ControlCoordinadores
         , cast(cclcentrocliente as NVARCHAR) + ' ' + cclnombre as Subcliente      
         FROM CLIENTES inner join cencli on clcodigo = cclcodigo and clempresa = cclempresa and clcentro = cclcentro    
         WHERE (CLBLOQUEADO = 'N'  and cCLBLOQUEADO = 'N') AND CLEMPRESA = @empresa and cclcentrocliente <> 0 and clcentro <> 99  and clcodigo <> 999999   
-        and cast(CLCODIGO as NVARCHAR) + cast(cclcentrocliente as NVARCHAR) + cast(clempresa as NVARCHAR) + cast(clcentro as NVARCHAR) 
-        not in (SELECT cast(CLCODIGO as NVARCHAR) + cast(cclcentrocliente as NVARCHAR) + cast(clempresa as NVARCHAR) + cast(clcentro as NVARCHAR)        
+        and cast(CLCODIGO as NVARCHAR) + '|' + cast(cclcentrocliente as NVARCHAR) + '|' + cast(clempresa as NVARCHAR) + '|' + cast(clcentro as NVARCHAR) 
+        not in (SELECT cast(CLCODIGO as NVARCHAR) + '|' + cast(cclcentrocliente as NVARCHAR) + '|' + cast(clempresa as NVARCHAR) + '|' + cast(clcentro as NVARCHAR)        
         FROM CLIENTES inner join cencli on clcodigo = cclcodigo and clempresa = cclempresa and clcentro = cclcentro 
         inner join PRIVAVIA.dbo.CLIASIGCOORDINADOR on CACEMPRESA = clempresa and CACCENTRO = clcentro and CACIDCLIENTE = clcodigo and CACIDSUBCLIENTE = cclcentrocliente   
         WHERE (CLBLOQUEADO = 'N'  and cCLBLOQUEADO = 'N') AND CLEMPRESA = @empresa and cclcentrocliente <> 0 and clcentro <> 99 and clcodigo <> 999999  )     
@@ -547,6 +568,8 @@ Public Class ControlCoordinadores
             DataGridViewcoocli.Columns(i).HeaderCell.Style.BackColor = Color.Orange
         Next
 
+        Dim filtro As String = dt52coc.DefaultView.RowFilter
+        dt52coc.DefaultView.RowFilter = ""
         For Each fila As DataGridViewRow In DataGridViewcoocli.Rows
             Select Case fila.Cells("clempresa").Value
                 Case "1"
@@ -569,6 +592,7 @@ Public Class ControlCoordinadores
                     fila.Cells("centro").Value = "GUA"
             End Select
         Next
+        dt52coc.DefaultView.RowFilter = filtro
 
         Dim sqlcong As SqlCommand = New SqlCommand("SELECT CLCODIGO,cclcentrocliente,clempresa,clcentro,'' as empresa, '' as centro, cast(CLCODIGO as NVARCHAR) + ' ' + clnombre as Cliente    
         , cast(cclcentrocliente as NVARCHAR) + ' ' + cclnombre as Subcliente, cacid            
@@ -606,6 +630,8 @@ Public Class ControlCoordinadores
             DataGridViewccoag.Columns(i).HeaderCell.Style.BackColor = Color.Orange
         Next
 
+        Dim filtrog As String = dt52cocg.DefaultView.RowFilter
+        dt52cocg.DefaultView.RowFilter = ""
         For Each fila As DataGridViewRow In DataGridViewccoag.Rows
             Select Case fila.Cells("clempresa").Value
                 Case "1"
@@ -628,6 +654,7 @@ Public Class ControlCoordinadores
                     fila.Cells("centro").Value = "GUA"
             End Select
         Next
+        dt52cocg.DefaultView.RowFilter = filtrog
 
         Labelca.Text = dt52cocg.Rows.Count
         Labelcd.Text = dt52coc.Rows.Count
