@@ -176,7 +176,7 @@ Partial Public Class ControlCursosPRL
 
         Dim vquerysCU = "CREATE TABLE #Criterios" & AsignacionVariables.IDEmpleado & " (CodigoTrabajador VARCHAR(12),CodigoEmpresa VARCHAR(2),Codfecha date,Codporcentaje VARCHAR(7),CodEstado VARCHAR(1),Codcurso VARCHAR(4),CodfechaEnvio date)
 
-        INSERT INTO #Criterios" & AsignacionVariables.IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & serViciosWedjsoncu & ";
+        " & If(mainobjectbloque = 0, "", "INSERT INTO #Criterios" & AsignacionVariables.IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & serViciosWedjsoncu & ";") & "
 
 
         Select c.CodigoEmpresa,t.trtrabajador,t.trcodigo, t.trnombrecompleto,p.TCPNOMBRE,c.CodfechaEnvio,p.TCPCADUCIDAD - DATEDIFF(day, c.CodfechaEnvio,'" & Mid(Date.Now, 1, 10) & "') as Cad, 
@@ -201,6 +201,10 @@ Partial Public Class ControlCursosPRL
             adapterCU.Fill(DTSQLCU)
         Catch ex As Exception
             MsgBox("No se ha podido encontrar los datos de los trabajadores", MsgBoxStyle.Critical)
+            Timer1.Enabled = False
+            ProgressBar1.Value = 0
+            ProgressBar1.Visible = False
+            Label1.Visible = False
             Cursor = Cursors.Default
             GoTo salir
         End Try
