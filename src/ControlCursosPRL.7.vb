@@ -130,7 +130,7 @@ Partial Public Class ControlCursosPRL
             Next
             Dim selzectmpostfechas As Object = "CREATE TABLE #Criterios" & IDEmpleado & " (CodigoTrabajador VARCHAR(12),CodigoEmpresa VARCHAR(2),Codfecha date,Codporcentaje VARCHAR(7),CodEstado VARCHAR(1),Codcurso VARCHAR(4),CodfechaEnvio date)
 
-        INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & fechafinalcopetin & ";
+        " & If(contar = 0, "", "INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & fechafinalcopetin & ";") & "
 
 
         Select c.CodigoEmpresa,t.trtrabajador,t.trcodigo, t.trnombrecompleto,p.TCPNOMBRE,c.CodfechaEnvio,p.TCPCADUCIDAD - DATEDIFF(day, c.CodfechaEnvio,'" & Mid(Date.Now, 1, 10) & "') as Cad,
@@ -153,6 +153,10 @@ Partial Public Class ControlCursosPRL
                 adapter.Fill(tabla)
             Catch ex As Exception
                 MsgBox("No se ha podido encontrar los datos de los trabajadores", MsgBoxStyle.Critical)
+                Timer1.Enabled = False
+                ProgressBar1.Value = 0
+                ProgressBar1.Visible = False
+                Label1.Visible = False
                 Me.Cursor = Cursors.Default
 
                 Exit Sub
