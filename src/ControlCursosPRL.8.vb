@@ -183,7 +183,7 @@ Partial Public Class ControlCursosPRL
             ' a course with TCPCADUCIDAD 365 sent 300 days ago gives 65.
             Dim DatosGrid = "CREATE TABLE #Criterios" & IDEmpleado & " (CodigoTrabajador VARCHAR(12),CodigoEmpresa VARCHAR(2),Codfecha date,Codporcentaje VARCHAR(7),CodEstado VARCHAR(1),Codcurso VARCHAR(4),CodfechaEnvio date)
 
-        INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & resulROW & ";
+        " & If(contador = 0, "", "INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & resulROW & ";") & "
 
 
         Select c.CodigoEmpresa,t.trtrabajador,t.trcodigo, t.trnombrecompleto,p.TCPNOMBRE,c.CodfechaEnvio,p.TCPCADUCIDAD - DATEDIFF(day, c.CodfechaEnvio,'" & Mid(CDate(DateTime.Now()), 1, 10) & "') as Cad, 
@@ -212,6 +212,10 @@ Partial Public Class ControlCursosPRL
             Catch ex As Exception
 
                 MsgBox("No se ha podido encontrar los datos de los trabajadores", MsgBoxStyle.Critical)
+                Timer1.Enabled = False
+                ProgressBar1.Value = 0
+                ProgressBar1.Visible = False
+                Label1.Visible = False
                 Me.Cursor = Cursors.Default
                 Exit Sub
 
