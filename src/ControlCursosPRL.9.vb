@@ -35,7 +35,7 @@ Partial Public Class ControlCursosPRL
             Else
                 PaginaActual = TextBoxpAGaCTUAL.Text
                 PaginaFinal = TextBoxPaginasTotales.Text
-                If PaginaActual < PaginaFinal And PaginaActual > 0 Then
+                If PaginaActual <= PaginaFinal And PaginaActual > 0 Then
                     idcursos = TextBoxpAGaCTUAL.Text
 
 
@@ -190,7 +190,7 @@ Partial Public Class ControlCursosPRL
                         Dim consultacreatetable As Object
 
                         consultacreatetable = "CREATE TABLE #Criterios" & IDEmpleado & " (CodigoTrabajador VARCHAR(12),CodigoEmpresa VARCHAR(2),Codfecha date,Codporcentaje VARCHAR(7),CodEstado VARCHAR(1),Codcurso VARCHAR(4),CodfechaEnvio date)" _
-                            & vbCrLf & vbCrLf & "        INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & consultainsert & ";" _
+                            & vbCrLf & vbCrLf & "        " & If(contadorinsert = 0, "", "INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & consultainsert & ";") _
                             & vbCrLf & vbCrLf & vbCrLf & "        Select c.CodigoEmpresa,t.trtrabajador,t.trcodigo, t.trnombrecompleto,p.TCPNOMBRE,c.CodfechaEnvio,p.TCPCADUCIDAD - DATEDIFF(day, c.CodfechaEnvio,'" & Mid(Date.Now, 1, 10) & "') as Cad," _
                             & vbCrLf & "        t.trnif,c.CodEstado,c.Codporcentaje,t.trtelefmovil, c.Codfecha" _
                             & vbCrLf & "        From no3001.dbo.Trabajador t" _
@@ -215,6 +215,10 @@ Partial Public Class ControlCursosPRL
 
                         Catch ex As Exception
                             MsgBox("No se ha podido encontrar los datos de los trabajadores", MsgBoxStyle.Critical)
+                            Timer1.Enabled = False
+                            ProgressBar1.Value = 0
+                            ProgressBar1.Visible = False
+                            Label1.Visible = False
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try
