@@ -345,7 +345,11 @@ Public Class ControlDeUniformes
         ' Text that breaks the filter expression, such as a quote, lands in the Catch and shows
         ' all rows.
         Try
-            dt5auf.DefaultView.RowFilter = "SKEIDTRABAJADOR = '" & TextBoxbttiu.Text & "'" & txtfraseicf
+            If TextBoxbttiu.Text <> "" Then
+                dt5auf.DefaultView.RowFilter = "SKEIDTRABAJADOR = '" & TextBoxbttiu.Text & "'" & txtfraseicf
+            Else
+                dt5auf.DefaultView.RowFilter = "trnombrecompleto LIKE '%" & TextBoxbtrau.Text & "%'"
+            End If
 
         Catch ex As Exception
             dt5auf.DefaultView.RowFilter = Nothing
@@ -586,12 +590,12 @@ Public Class ControlDeUniformes
                             Exit Sub
                         End Try
 
-                        Dim CantidadUnif As Integer = 0
+                        Dim CantidadUnif As Decimal = 0
 
                         ' Only the first matching row is read; its value plus this price becomes
                         ' the new amount.
                         If dtc602auf.Rows.Count > 0 Then
-                            CantidadUnif = Convert.ToInt32(dtc602auf.Rows(0)("vvvalor"))
+                            CantidadUnif = Convert.ToDecimal(dtc602auf.Rows(0)("vvvalor"))
                             MsgBox("Ya tiene uniformes el trabajador " & ctbactrab3auf & " de " & CantidadUnif, vbCritical)
                             Dim mensaposc As String
                             mensaposc = "¿Quieres sumarle este de " & ctivaAuf & "?"
@@ -608,13 +612,14 @@ Public Class ControlDeUniformes
                             concapo0 = Convert.ToString(dtc602auf.Rows(0)("vvcontrato"))
                             Dim feccapo0 As String
                             feccapo0 = Convert.ToString(dtc602auf.Rows(0)("vvfecha"))
-                            Dim canuppoorden As Integer
+                            Dim canuppoorden As Decimal
                             canuppoorden = CantidadUnif + ctivaAuf
                             ' Keyed on the existing row's company, centre, contract and date, so
                             ' the 112 and 113 entries there both receive the same new total.
-                            Dim com602ppauf As New SqlCommand("update no3001.dbo.varvar set vvvalor = " & canuppoorden & "
+                            Dim com602ppauf As New SqlCommand("update no3001.dbo.varvar set vvvalor = @valor
                                 where vvempresa = @empresa and vvcentro = @centro and vvcontrato = @contrato 
                                 and  vvfecha = @fecha and (vvcodigo = '112' or vvcodigo = '113')", ConexionPrivavia)
+                            com602ppauf.Parameters.AddWithValue("@valor", canuppoorden)
                             com602ppauf.Parameters.AddWithValue("@empresa", emppos0)
                             com602ppauf.Parameters.AddWithValue("@centro", cenapo0)
                             com602ppauf.Parameters.AddWithValue("@contrato", concapo0)
@@ -864,15 +869,15 @@ Public Class ControlDeUniformes
                 DataGridViewanticiposu.Columns(8).HeaderText = "Contrato"
                 DataGridViewanticiposu.Columns(8).Width = 90
 
-                ' Without trcentro, Contrato is the last fixed column at 8, and the optional
-                ' deliverer columns are 9 and 10.
+                ' Contrato is the last fixed column at 8. The optional deliverer columns are
+                ' found by name, since the reused table may still hold trcentro before them.
                 Dim anchocolum As Integer = 8
                 If CheckBoxquien.Checked Then
-                    DataGridViewanticiposu.Columns(9).HeaderText = "Entregado"
-                    DataGridViewanticiposu.Columns(9).Width = 120
-                    DataGridViewanticiposu.Columns(10).HeaderText = "Fecha"
-                    DataGridViewanticiposu.Columns(10).Width = 80
-                    anchocolum = 10
+                    DataGridViewanticiposu.Columns("nombre").HeaderText = "Entregado"
+                    DataGridViewanticiposu.Columns("nombre").Width = 120
+                    DataGridViewanticiposu.Columns("SKEFECHAENTREGA").HeaderText = "Fecha"
+                    DataGridViewanticiposu.Columns("SKEFECHAENTREGA").Width = 80
+                    anchocolum = DataGridViewanticiposu.Columns("SKEFECHAENTREGA").Index
                 End If
 
                 For C6 As Integer = 0 To anchocolum
@@ -901,6 +906,8 @@ Public Class ControlDeUniformes
                     End If
 
                 Next
+                ConexionPrivavia.Close()
+            Else
                 ConexionPrivavia.Close()
             End If
         End If
