@@ -432,7 +432,7 @@ Public Class ControlDetalleEmpleados
 				AdaptadorDuplicidad.Fill(TablaDuplicidad)
 
 				Dim VALORDUPLICIDAD As Integer
-				VALORDUPLICIDAD = Convert.ToString(TablaDuplicidad.Rows(0).Item("IDTETALLEEMPEADO"))
+				VALORDUPLICIDAD = If(IsDBNull(TablaDuplicidad.Rows(0).Item("IDTETALLEEMPEADO")), 0, Convert.ToInt32(TablaDuplicidad.Rows(0).Item("IDTETALLEEMPEADO")))
 				VALORDUPLICIDAD = VALORDUPLICIDAD + 1
 
 				Dim empresa = Trim(row.Cells("clempresa").Value)
@@ -458,7 +458,7 @@ Public Class ControlDetalleEmpleados
 				Catch ex As Exception
 					MsgBox("Ya has metido alguno de estos clientes" & vbCrLf & ex.Message)
 					Me.Cursor = Cursors.Default
-					Exit Sub
+					Exit For
 				End Try
 
 			End If
@@ -666,6 +666,25 @@ Public Class ControlDetalleEmpleados
 		Else
 			Grado = VarGrado + 1
 		End If
+
+		Select Case ComboBox5CDEM.SelectedItem
+			Case "Madrid"
+				valorcentro2 = "1"
+			Case "Guadalajara"
+				valorcentro2 = "19"
+			Case "Malaga"
+				valorcentro2 = "2"
+			Case "Sevilla"
+				valorcentro2 = "3"
+			Case "Barcelona"
+				valorcentro2 = "8"
+			Case "Bilbao"
+				valorcentro2 = "48"
+			Case "Valencia"
+				valorcentro2 = "46"
+			Case Else
+				valorcentro2 = "1"
+		End Select
 
 		Dim INSERTSQL = New SqlClient.SqlCommand("INSERT INTO EMPLEADO (ID, NOMBRE,PASS,NivelAcceso,correo,autorizado,idcliente,idsubcliente,empresa,centro,dpto,convenio, SYDANIA,grado ) 
         VALUES(@id,@nombre,@pass,@nivel,@correo,@autorizado,@cli,
@@ -922,7 +941,7 @@ Public Class ControlDetalleEmpleados
 		Dim Cadpass As String = ", PASS = @pass"
 
 		If VarAcceso <> "10" Then
-			If TextBox1CDEM.Text = "********************" Then
+			If TextBox1CDEM.Text = New String("*"c, TextBox1CDEM.Text.Length) Then
 				Cadpass = ""
 			End If
 		End If
