@@ -75,7 +75,7 @@ Public Class ControlEmbargos
             checkbuscaaset = " having (rttimporte - sum(isnull(rrimporte,0))) > 0"
         End If
 
-        Dim conbaspre As New SqlConnection(CadenaConexionSYDANIA)
+        Using conbaspre As New SqlConnection(CadenaConexionSYDANIA)
         conbaspre.Open()
         If conbaspre.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
@@ -139,7 +139,7 @@ Public Class ControlEmbargos
             DataGridViewembargos.Columns(j).HeaderCell.Style.BackColor = Color.Orange
         Next
 
-        conbaspre.Close()
+        End Using
     End Sub
 
     ''' <summary>
@@ -152,7 +152,7 @@ Public Class ControlEmbargos
         Dim rrtrabajador = Trim(Convert.ToString(DataGridViewembargos.CurrentRow.Cells("rtttrabajador").Value))
         Dim rrempresa = Trim(Convert.ToString(DataGridViewembargos.CurrentRow.Cells("rttempresa").Value))
 
-        Dim conbaspre As New SqlConnection(CadenaConexionSYDANIA)
+        Using conbaspre As New SqlConnection(CadenaConexionSYDANIA)
         conbaspre.Open()
         If conbaspre.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
@@ -184,16 +184,17 @@ Public Class ControlEmbargos
         For j As Integer = 0 To 2
             DataGridViewembdet.Columns(j).HeaderCell.Style.BackColor = Color.Orange
         Next
-        conbaspre.Close()
+        End Using
 
 
     End Sub
 
     ''' <summary>
     ''' Each box puts its own clause first and appends the other non-empty boxes. The four other
-    ''' handlers repeat this with a different leading clause. Text is placed into the RowFilter
-    ''' expression as typed. If the expression cannot be parsed, the exception is swallowed and the
-    ''' previous filter remains.
+    ''' handlers repeat this with a different leading clause; an empty company or worker box adds
+    ''' no clause. Text is placed into the RowFilter expression as typed, with apostrophes doubled
+    ''' in the name, organism and file boxes. If the expression cannot be parsed, the exception is
+    ''' swallowed and the previous filter remains.
     ''' </summary>
     Private Sub TextBoxemp_TextChanged(sender As Object, e As EventArgs) Handles TextBoxemp.TextChanged
         Dim vfter As String = ""
@@ -201,18 +202,22 @@ Public Class ControlEmbargos
             vfter = vfter & " and rtttrabajador = '" & Trim(TextBoxftti.Text) & "'"
         End If
         If TextBoxftra.Text <> "" Then
-            vfter = vfter & " And trnombrecompleto LIKE '%" & TextBoxftra.Text & "%'"
+            vfter = vfter & " And trnombrecompleto LIKE '%" & TextBoxftra.Text.Replace("'", "''") & "%'"
         End If
         If TextBoxforg.Text <> "" Then
-            vfter = vfter & " And rttnombretitular Like '%" & TextBoxforg.Text & "%'"
+            vfter = vfter & " And rttnombretitular Like '%" & TextBoxforg.Text.Replace("'", "''") & "%'"
         End If
         If TextBoxfexp.Text <> "" Then
-            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text & "%'"
+            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text.Replace("'", "''") & "%'"
         End If
         Try
-            ' When this box is empty, the first clause compares rttempresa with ''. For the LIKE
+            ' When this box is empty, only the other boxes' clauses apply. For the LIKE
             ' boxes, empty text gives '%%', which keeps every non-null value.
-            dt52emb1.DefaultView.RowFilter = "rttempresa = '" & Trim(TextBoxemp.Text) & "'" & vfter
+            If TextBoxemp.Text = "" Then
+                dt52emb1.DefaultView.RowFilter = Mid(vfter, 6)
+            Else
+                dt52emb1.DefaultView.RowFilter = "rttempresa = '" & Trim(TextBoxemp.Text) & "'" & vfter
+            End If
 
         Catch ex As Exception
 
@@ -226,16 +231,20 @@ Public Class ControlEmbargos
         End If
 
         If TextBoxftra.Text <> "" Then
-            vfter = vfter & " And trnombrecompleto LIKE '%" & TextBoxftra.Text & "%'"
+            vfter = vfter & " And trnombrecompleto LIKE '%" & TextBoxftra.Text.Replace("'", "''") & "%'"
         End If
         If TextBoxforg.Text <> "" Then
-            vfter = vfter & " And rttnombretitular Like '%" & TextBoxforg.Text & "%'"
+            vfter = vfter & " And rttnombretitular Like '%" & TextBoxforg.Text.Replace("'", "''") & "%'"
         End If
         If TextBoxfexp.Text <> "" Then
-            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text & "%'"
+            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text.Replace("'", "''") & "%'"
         End If
         Try
-            dt52emb1.DefaultView.RowFilter = "rtttrabajador = '" & Trim(TextBoxftti.Text) & "'" & vfter
+            If TextBoxftti.Text = "" Then
+                dt52emb1.DefaultView.RowFilter = Mid(vfter, 6)
+            Else
+                dt52emb1.DefaultView.RowFilter = "rtttrabajador = '" & Trim(TextBoxftti.Text) & "'" & vfter
+            End If
 
         Catch ex As Exception
 
@@ -253,13 +262,13 @@ Public Class ControlEmbargos
         End If
 
         If TextBoxforg.Text <> "" Then
-            vfter = vfter & " And rttnombretitular Like '%" & TextBoxforg.Text & "%'"
+            vfter = vfter & " And rttnombretitular Like '%" & TextBoxforg.Text.Replace("'", "''") & "%'"
         End If
         If TextBoxfexp.Text <> "" Then
-            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text & "%'"
+            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text.Replace("'", "''") & "%'"
         End If
         Try
-            dt52emb1.DefaultView.RowFilter = "trnombrecompleto LIKE '%" & TextBoxftra.Text & "%'" & vfter
+            dt52emb1.DefaultView.RowFilter = "trnombrecompleto LIKE '%" & TextBoxftra.Text.Replace("'", "''") & "%'" & vfter
 
         Catch ex As Exception
 
@@ -278,15 +287,15 @@ Public Class ControlEmbargos
         End If
 
         If TextBoxftra.Text <> "" Then
-            vfter = vfter & " And trnombrecompleto Like '%" & TextBoxftra.Text & "%'"
+            vfter = vfter & " And trnombrecompleto Like '%" & TextBoxftra.Text.Replace("'", "''") & "%'"
         End If
 
 
         If TextBoxfexp.Text <> "" Then
-            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text & "%'"
+            vfter = vfter & " and rttexpediente Like '%" & TextBoxfexp.Text.Replace("'", "''") & "%'"
         End If
         Try
-            dt52emb1.DefaultView.RowFilter = "rttnombretitular LIKE '%" & TextBoxforg.Text & "%'" & vfter
+            dt52emb1.DefaultView.RowFilter = "rttnombretitular LIKE '%" & TextBoxforg.Text.Replace("'", "''") & "%'" & vfter
 
         Catch ex As Exception
 
@@ -304,15 +313,15 @@ Public Class ControlEmbargos
         End If
 
         If TextBoxftra.Text <> "" Then
-            vfter = vfter & " And trnombrecompleto Like '%" & TextBoxftra.Text & "%'"
+            vfter = vfter & " And trnombrecompleto Like '%" & TextBoxftra.Text.Replace("'", "''") & "%'"
         End If
 
 
         If TextBoxforg.Text <> "" Then
-            vfter = vfter & " and rttnombretitular Like '%" & TextBoxforg.Text & "%'"
+            vfter = vfter & " and rttnombretitular Like '%" & TextBoxforg.Text.Replace("'", "''") & "%'"
         End If
         Try
-            dt52emb1.DefaultView.RowFilter = "rttexpediente LIKE '%" & TextBoxfexp.Text & "%'" & vfter
+            dt52emb1.DefaultView.RowFilter = "rttexpediente LIKE '%" & TextBoxfexp.Text.Replace("'", "''") & "%'" & vfter
 
         Catch ex As Exception
 
@@ -327,6 +336,7 @@ Public Class ControlEmbargos
         Me.Cursor = Cursors.WaitCursor
 
         Dim xlApp As New Excel.Application()
+        Try
         Dim xlBk As Excel.Workbook = xlApp.Workbooks.Add
         Dim xlSheet As Excel.Worksheet = xlBk.Worksheets.Add()
 
@@ -398,6 +408,12 @@ Public Class ControlEmbargos
         xlApp.Application.Visible = True
         xlSheet = Nothing
         xlBk = Nothing
+        Catch
+            xlApp.DisplayAlerts = False
+            xlApp.Quit()
+            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+            Throw
+        End Try
         xlApp = Nothing
         Me.Cursor = Cursors.Default
     End Sub
@@ -424,6 +440,7 @@ Public Class ControlEmbargos
             Case "OCTUBRE" : fchagaha1 = "10"
             Case "NOVIEMBRE" : fchagaha1 = "11"
             Case "DICIEMBRE" : fchagaha1 = "12"
+            Case Else : MsgBox("Seleccione un mes", vbExclamation) : Exit Sub
         End Select
         '''sacar ultimofecfinmes 
         Dim fecha As Date
@@ -433,7 +450,7 @@ Public Class ControlEmbargos
         ' Last day of the month, e.g. February 2024 gives 01/02/2024 to 29/02/2024.
         fecha2 = fecha.AddMonths(1).AddDays(-1)
 
-        Dim conbaspre As New SqlConnection(CadenaConexionSYDANIA)
+        Using conbaspre As New SqlConnection(CadenaConexionSYDANIA)
         conbaspre.Open()
         If conbaspre.State = ConnectionState.Open Then
             Me.Cursor = Cursors.WaitCursor
@@ -446,8 +463,8 @@ Public Class ControlEmbargos
             dtLimpia.Rows.Clear()
         End If
 
-        ' The EXISTS is tied to remret columns (rr.), so a garnishment with no deduction rows
-        ' cannot match. Its contract end is the real end date, or the expected end when there is
+        ' The EXISTS is tied to the garnishment's company and worker, so one with no deduction
+        ' rows can still match. Its contract end is the real end date, or the expected end when there is
         ' none. A contract that spans the whole month without starting or ending in it does not
         ' count. The pending-above-zero condition always applies here.
         Dim cmdaspre As New SqlCommand("SELECT  rttempresa,rtttrabajador,trnombrecompleto ,rttnombretitular,rttexpediente,rttfechaini,rttimporte     
@@ -457,7 +474,7 @@ Public Class ControlEmbargos
         inner join no3001.dbo.trabajador on trempresa = rttempresa and rtttrabajador = trtrabajador    
         WHERE  rttimporte is not null and rttimporte > 0 and rttfechafin is null   
         and EXISTS (select * from no3001.dbo.contra where ((ctfechaini BETWEEN @fiinm and @ffinm ) or (ISNULL( ctfechafinreal,ctfechafinprev) BETWEEN @fiinm and @ffinm))
-        and ctempresa = rr.rrempresa and cttrabajador = rr.rrtrabajador)
+        and ctempresa = rttempresa and cttrabajador = rtttrabajador)
 
         GROUP BY  rttempresa,rtttrabajador,trnombrecompleto,rttnombretitular,rttexpediente,rttimporte,rttfechaini,rttfechafin,rttnumret  
         having (rttimporte - sum(isnull(rrimporte,0))) > 0
@@ -500,7 +517,7 @@ Public Class ControlEmbargos
             DataGridViewembargos.Columns(j).HeaderCell.Style.BackColor = Color.Orange
         Next
 
-        conbaspre.Close()
+        End Using
         Me.Cursor = Cursors.Default
     End Sub
 
