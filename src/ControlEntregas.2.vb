@@ -5,8 +5,8 @@ Partial Public Class ControlEntregas
     Inherits System.Windows.Forms.Form
 
     Private Sub ControlEntregas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' One connection serves all four queries below. It is closed only at the end of the
-        ' method.
+        ' One connection serves all four queries below. It is closed at the end of the
+        ' method, or before leaving when a query fails.
         Dim cn As New SqlConnection(CadenaConexionPrivavia)
 
         cn.Open()
@@ -22,8 +22,7 @@ Partial Public Class ControlEntregas
         ' rows back into one. "dias" adds up the days of each contract that starts, or ends
         ' (planned end first, else real end), within the year before today. It is 0 when the
         ' worker has no contracts. "coste" is always empty and only fills the "Cobrar" column.
-        ' Mid(Date.Now(), 1, 10) keeps the first ten characters of today's date text, dropping the
-        ' time.
+        ' @hoy is today's date, without the time, sent as a date rather than as text.
         consulD = "SELECT  DISTINCT  AG2EMPRESA, AG2IDTRABAJADOR,trnombrecompleto,AG2PRENDA, 
         AG2SEXO, AG2TALLA, AG2CANTPRENDA, '' as coste,         CASE
         WHEN AG2SINCOSTE = 1 THEN 0   -- si no tiene coste, fuerza el precio a 0
@@ -31,7 +30,7 @@ Partial Public Class ControlEntregas
         END AS precio ,EMPLEADO.Nombre, AG2FECHA
         ,isnull((SELECT sum(DATEDIFF(day, ctfechaini, isnull(ctfechafinprev,ctfechafinreal))) from no3001.dbo.contra
         where cttrabajador = AG2IDTRABAJADOR and ctempresa = AG2EMPRESA 
-        and (ctfechaini >= DATEADD(year, -1, '" & (Mid(Date.Now(), 1, 10)) & "') or isnull(ctfechafinprev,ctfechafinreal) >= DATEADD(year, -1, '" & (Mid(Date.Now(), 1, 10)) & "'))),0) as dias,AG2ID, AG2CODALMACEN, AG2SINCOSTE
+        and (ctfechaini >= DATEADD(year, -1, @hoy) or isnull(ctfechafinprev,ctfechafinreal) >= DATEADD(year, -1, @hoy))),0) as dias,AG2ID, AG2CODALMACEN, AG2SINCOSTE
          ,[AG2IDPRENDA],[AG2IDTALLA],[AG2IDSEXO],AG2NUEVO,AG2ESCURSO,ag2centro,ag2idmarca
         FROM AGENDA2
         INNER JOIN EMPLEADO ON AG2IDEMPLEADO = EMPLEADO.ID
@@ -41,9 +40,15 @@ Partial Public Class ControlEntregas
         WHERE AG2IDTIPO = 14 AND AG2ENTREGADO = 0"
 
         Dim cmD As New SqlCommand(consulD, cn)
+        cmD.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim daD As New SqlDataAdapter(cmD)
         Dim dtD As New DataTable
-        daD.Fill(dtD)
+        Try
+            daD.Fill(dtD)
+        Catch
+            cn.Close()
+            Throw
+        End Try
 
         ' The column indexes below follow the SELECT order of consulD, so adding or reordering
         ' fields there shifts every header, width and hidden flag.
@@ -108,12 +113,12 @@ Partial Public Class ControlEntregas
 
         Dim consu As String
 
-        ' CEFECHA >= today's date text limits the list to records dated today or later, newest
-        ' first.
+        ' CEFECHA >= today's date limits the list to records dated today or later, newest first.
         consu = "SELECT CEEMPRESA,CETTI,CETRABAJADOR,CEFECHA,CEPRENDA,CESEXO,CETALLA,CEMARCA,CEPRECIO,CEENTREGADOA,CECANTIDAD,CEEMPLEADO,CECODIGOALMACEN,ceid
-        FROM PRIVAVIA.dbo.CONTROLUNIFORMES WHERE CEESTADO = 1 and CEFECHA >= '" & (Mid(Date.Now(), 1, 10)) & "' order by CEFECHA desc"
+        FROM PRIVAVIA.dbo.CONTROLUNIFORMES WHERE CEESTADO = 1 and CEFECHA >= @hoy order by CEFECHA desc"
 
         Dim cm As New SqlCommand(consu, cn)
+        cm.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim da As New SqlDataAdapter(cm)
         Dim dt As New DataTable
         ' The limit is 100 seconds. A failure here returns before the garment and size pickers are
@@ -124,6 +129,7 @@ Partial Public Class ControlEntregas
         Catch ex As Exception
             MsgBox("No se ha podido obtener los datos de tallas" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            cn.Close()
             Return
         End Try
 
@@ -176,6 +182,7 @@ Partial Public Class ControlEntregas
         Catch ex As Exception
             MsgBox("No se ha podido ENCONTRAR LAS PRENDASr")
             Me.Cursor = Cursors.Default
+            cn.Close()
             Return
         End Try
         With ComboBoxgtprenda
@@ -198,6 +205,7 @@ Partial Public Class ControlEntregas
         Catch ex As Exception
             MsgBox("No se ha podido ENCONTRAR LAS TALLAS")
             Me.Cursor = Cursors.Default
+            cn.Close()
             Return
         End Try
         With ComboBoxuftalla
