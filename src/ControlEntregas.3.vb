@@ -39,15 +39,17 @@ Partial Public Class ControlEntregas
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
+        Try
 
-        ' Each selected row goes through three separate statements with no transaction. If one
+        ' Each selected row goes through three statements in one transaction. If one
         ' fails, the method exits there: earlier rows stay changed and neither grid is reloaded.
         For Each fila In DataGridViewentu.SelectedRows 'Bucle por cada registro seleccionado en la tabla
 
             ' CEID is read by name. It comes from the hidden "ceid" column, so that column must
             ' stay in the reload query even though it is not shown.
             seleccionado = fila.Cells("CEID").Value
-            Dim Comando As New SqlCommand("update CONTROLUNIFORMES set CEESTADO = 3 WHERE CEID = " & seleccionado & "", conec)
+            Dim transaccion As SqlTransaction = conec.BeginTransaction()
+            Dim Comando As New SqlCommand("update CONTROLUNIFORMES set CEESTADO = 3 WHERE CEID = " & seleccionado & "", conec, transaccion)
             Dim Adaptador As New SqlDataAdapter(Comando)
             Dim Tabla As New DataTable
 
@@ -56,18 +58,18 @@ Partial Public Class ControlEntregas
                 ' Fill is used here only to run the UPDATE, so Tabla stays empty.
                 Adaptador.Fill(Tabla)
             Catch ex As Exception
+                transaccion.Rollback()
                 MsgBox("No se ha podido eliminar el registro" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
 
-            Dim Comandosexo As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", conec)
+            Dim Comandosexo As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION),0) IDMODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", conec, transaccion)
             Dim Adaptadorsexo As New SqlDataAdapter(Comandosexo)
             Dim Tablasexo As New DataTable
             Adaptadorsexo.Fill(Tablasexo)
             ' The new log id is MAX(IDMODIFICACION) + 1, so a highest id of 41 gives 42. On an
-            ' empty MODIFPETICIONES, MAX returns NULL, which becomes an empty string and does not
-            ' convert to Integer.
+            ' empty MODIFPETICIONES, the maximum is read as 0, so the first id is 1.
             Dim idModif As Integer = Convert.ToString(Tablasexo.Rows(0).Item("IDMODIFICACION"))
 
             idModif += 1
@@ -77,7 +79,7 @@ Partial Public Class ControlEntregas
             Dim FechaConcepto As Object = fila.Cells("CEFECHA").Value
             ' Entries logged from this screen always have IDPETICION 0.
             Dim Comand1 As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@idModif,0,@usuario,@fecha,@modificacion)", conec)
+                    VALUES(@idModif,0,@usuario,@fecha,@modificacion)", conec, transaccion)
             Comand1.Parameters.AddWithValue("@idModif", CStr(idModif))
             Comand1.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
             Comand1.Parameters.AddWithValue("@fecha", CStr(Date.Now))
@@ -88,16 +90,18 @@ Partial Public Class ControlEntregas
 
             ' Removes only the stock row linked to this handover. By the time this runs, the
             ' handover is already at state 3 and its log row is written.
-            Dim Comand3 As New SqlCommand("DELETE PRIVAVIA.dbo.STOCKENTREGAS WHERE SKCEID = " & seleccionado & " AND SKCEID IS NOT NULL", conec)
+            Dim Comand3 As New SqlCommand("DELETE PRIVAVIA.dbo.STOCKENTREGAS WHERE SKCEID = " & seleccionado & " AND SKCEID IS NOT NULL", conec, transaccion)
             Dim Adaptador3 As New SqlDataAdapter(Comand3)
             Dim Tabla3 As New DataTable
             Try
                 Adaptador3.Fill(Tabla3)
             Catch ex As Exception
+                transaccion.Rollback()
                 MsgBox("No se ha podido eliminar de stock entregado", MsgBoxStyle.OkOnly)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            transaccion.Commit()
 
         Next
 
@@ -106,10 +110,8 @@ Partial Public Class ControlEntregas
         Dim comando1T As String = "SELECT CEEMPRESA,CETTI,CETRABAJADOR,CEFECHA,CEPRENDA,CESEXO,CETALLA,CEMARCA,CEPRECIO,CEENTREGADOA,CECANTIDAD,CEEMPLEADO,CECODIGOALMACEN,ceid
         FROM PRIVAVIA.dbo.CONTROLUNIFORMES WHERE CEESTADO = 1 and CEFECHA >= @hoy order by CEFECHA desc"
         Dim Comando1 As New SqlCommand(comando1T, conec)
-        ' This is the first ten characters of the current date-time as text, which is the date
-        ' part only when day and month are written with two digits. The server must parse that
-        ' text as a date.
-        Comando1.Parameters.AddWithValue("@hoy", Mid(Date.Now, 1, 10))
+        ' Today's date, without the time, is sent as a date rather than as text.
+        Comando1.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim Adaptador2 As New SqlDataAdapter(Comando1)
         Dim Tabla2 As New DataTable
 
@@ -179,7 +181,7 @@ Partial Public Class ControlEntregas
         WHERE AG2IDTIPO = 14 AND AG2ENTREGADO = 0"
 
         Dim Comandounif As New SqlCommand(comandT, conec)
-        Comandounif.Parameters.AddWithValue("@hoy", Mid(Date.Now, 1, 10))
+        Comandounif.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim Adaptadorc As New SqlDataAdapter(Comandounif)
         Dim Tablac As New DataTable
 
@@ -230,7 +232,9 @@ Partial Public Class ControlEntregas
         DataGridViewLisUnfd.Columns(11).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         DataGridViewLisUnfd.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
-        conec.Close()
+        Finally
+            conec.Close()
+        End Try
 
     End Sub
 
