@@ -37,7 +37,14 @@ Partial Public Class ControlEntregas
         sqlCmd.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim sqlDat As New SqlDataAdapter(sqlCmd)
         Dim dtbAlm As New DataTable
-        sqlDat.Fill(dtbAlm)
+        Try
+            sqlDat.Fill(dtbAlm)
+        Catch ex As Exception
+            MsgBox("No se ha podido obtener los datos de uniformes" & vbLf & ex.Message, vbCritical)
+            Cursor = Cursors.Default
+            sc.Close()
+            Exit Sub
+        End Try
         DataGridViewLisUnfd.DataSource = dtbAlm
 
         ' Column indexes follow the SELECT order, so adding or moving a selected column shifts
@@ -97,7 +104,7 @@ Partial Public Class ControlEntregas
         Dim dtbDvo As New DataTable
         ' This allows 100 seconds instead of the default 30.
         sqlCmd.CommandTimeout = 100
-        ' Only this fill is guarded. On failure the first grid keeps its new data and the
+        ' This fill is guarded as well. On failure the first grid keeps its new data and the
         ' connection is closed before leaving.
         Try
             sqlDat.Fill(dtbDvo)
