@@ -35,6 +35,7 @@ Partial Public Class ControlEntregas
         End If
 
         Dim accesoSQLAccesoproductosCABECERA As New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Try
         accesoSQLAccesoproductosCABECERA.Open()
         If accesoSQLAccesoproductosCABECERA.State = ConnectionState.Open Then
 
@@ -63,9 +64,10 @@ Partial Public Class ControlEntregas
             End Try
 
             ' The next log id is MAX(IDMODIFICACION) + 1, so a maximum of 41 gives 42. On an empty
-            ' table MAX returns NULL, which Convert.ToString turns into an empty string that
-            ' cannot be assigned to an Integer, so the log table must already hold a row.
-            Dim consultaSELECTCABECERAC As New SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", accesoSQLAccesoproductosCABECERA)
+            ' table ISNULL turns the NULL maximum into 0, so the first id is 1.
+            Dim transaccionLog As SqlClient.SqlTransaction = accesoSQLAccesoproductosCABECERA.BeginTransaction()
+            Dim consultaSELECTCABECERAC As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", accesoSQLAccesoproductosCABECERA)
+            consultaSELECTCABECERAC.Transaction = transaccionLog
             Dim adaptadorSELECTCABECERAC As New SqlClient.SqlDataAdapter(consultaSELECTCABECERAC)
             Dim dataTableSELECTCABECERAC As New DataTable
             adaptadorSELECTCABECERAC.Fill(dataTableSELECTCABECERAC)
@@ -80,6 +82,7 @@ Partial Public Class ControlEntregas
             ' only inside the MODIFICACION text.
             Dim consultaSELECTCABECERA0011 As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
                     VALUES(@IDMODIFICACION,0,@USUARIO,@FECHAMOD,@MODIFICACION )", accesoSQLAccesoproductosCABECERA)
+            consultaSELECTCABECERA0011.Transaction = transaccionLog
             consultaSELECTCABECERA0011.Parameters.AddWithValue("@IDMODIFICACION", CStr(empresaq))
             consultaSELECTCABECERA0011.Parameters.AddWithValue("@USUARIO", Trim(NOMBREACCESO))
             ' FECHAMOD is sent as the current date and time formatted as text in the current
@@ -89,6 +92,7 @@ Partial Public Class ControlEntregas
             Dim adaptadorSELECTCABECERA001 As New SqlClient.SqlDataAdapter(consultaSELECTCABECERA0011)
             Dim dataTableSELECTCABECERA001 As New DataTable
             adaptadorSELECTCABECERA001.Fill(dataTableSELECTCABECERA001)
+            transaccionLog.Commit()
 
         Next
 
@@ -97,10 +101,10 @@ Partial Public Class ControlEntregas
 
         '----------------------------------------------Rellenar grid entregas
         VARIABLE = "SELECT CEEMPRESA,CETTI,CETRABAJADOR,CEFECHA,CEPRENDA,CESEXO,CETALLA,CEMARCA,CEPRECIO,CEENTREGADOA,CECANTIDAD,CEEMPLEADO,CECODIGOALMACEN,ceid
-        FROM PRIVAVIA.dbo.CONTROLUNIFORMES WHERE CEESTADO = 1 and CEFECHA >= '" & Mid(Date.Now, 1, 10) & "' order by CEFECHA desc"
-        ' Mid(Date.Now, 1, 10) keeps the first 10 characters of the date as text in the current
-        ' culture, e.g. dd/MM/yyyy. SQL Server has to read the date parts in that same order.
+        FROM PRIVAVIA.dbo.CONTROLUNIFORMES WHERE CEESTADO = 1 and CEFECHA >= @hoy order by CEFECHA desc"
+        ' @hoy is today's date, without the time, sent as a date rather than as text.
         Dim consultaSELECT As New SqlClient.SqlCommand(VARIABLE, accesoSQLAccesoproductosCABECERA)
+        consultaSELECT.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim adaptadorSELECT As New SqlClient.SqlDataAdapter(consultaSELECT)
         Dim dataTableSELECT As New DataTable
         consultaSELECT.CommandTimeout = 100
@@ -225,7 +229,7 @@ Partial Public Class ControlEntregas
         END AS precio ,EMPLEADO.Nombre, AG2FECHA
         ,isnull((SELECT sum(DATEDIFF(day, ctfechaini, isnull(ctfechafinprev,ctfechafinreal))) from no3001.dbo.contra
         where cttrabajador = AG2IDTRABAJADOR and ctempresa = AG2EMPRESA 
-        and (ctfechaini >= DATEADD(year, -1, '" & Mid(Date.Now, 1, 10) & "') or isnull(ctfechafinprev,ctfechafinreal) >= DATEADD(year, -1, '" & Mid(Date.Now, 1, 10) & "'))),0) as dias,AG2ID, AG2CODALMACEN, AG2SINCOSTE
+        and (ctfechaini >= DATEADD(year, -1, @hoy) or isnull(ctfechafinprev,ctfechafinreal) >= DATEADD(year, -1, @hoy))),0) as dias,AG2ID, AG2CODALMACEN, AG2SINCOSTE
          ,[AG2IDPRENDA],[AG2IDTALLA],[AG2IDSEXO],AG2NUEVO,AG2ESCURSO,ag2centro,ag2idmarca
         FROM AGENDA2
         INNER JOIN EMPLEADO ON AG2IDEMPLEADO = EMPLEADO.ID
@@ -236,6 +240,7 @@ Partial Public Class ControlEntregas
         ' Lists pending requests (AG2IDTIPO = 14, AG2ENTREGADO = 0). The LEFT JOIN on contra can
         ' repeat a request once per contract, and DISTINCT collapses identical rows. "dias" adds
         ' up the days of every contract that started or ended within the last year before today.
+        consultaSELECTCABECERA.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim adaptadorSELECTCABECERA01 As New SqlClient.SqlDataAdapter(consultaSELECTCABECERA)
         Dim dataTableSELECTCABECERA01 As New DataTable
         adaptadorSELECTCABECERA01.Fill(dataTableSELECTCABECERA01)
@@ -288,7 +293,9 @@ Partial Public Class ControlEntregas
         DataGridViewLisUnfd.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
 
+        Finally
         accesoSQLAccesoproductosCABECERA.Close()
+        End Try
     End Sub
 
     ''' <summary>
