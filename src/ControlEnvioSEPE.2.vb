@@ -138,6 +138,7 @@ Partial Public Class ControlEnvioSEPE
             If res = 0 Then
                 MsgBox("No hay un trabajador con ese número")
                 Cursor = Cursors.Default
+                Conexion.Close()
                 Exit Sub
             End If
 
@@ -383,7 +384,7 @@ Partial Public Class ControlEnvioSEPE
                     If DataGridViewsepe.Rows(i).Selected = True Then
                         ' Looking up a grid column by name ignores case, so "idsepe" finds IDSEPE.
                         Dim id = Trim(DataGridViewsepe.Rows(i).Cells("idsepe").Value)
-                        If DataGridViewsepe.Rows(i).Cells("bloqueado").Value = "N" Then
+                        If DataGridViewsepe.Rows(i).Cells("bloqueado").Value Is System.DBNull.Value OrElse DataGridViewsepe.Rows(i).Cells("bloqueado").Value = "N" Then
                             Dim coment2 As New SqlCommand("update ENVIOSEPE set bloqueado = 'S' FROM [ENVIOSEPE] WHERE idsepe = @id", ConexionPrivavia)
                             coment2.Parameters.AddWithValue("@id", id)
                             Dim DAcoment2 As New SqlDataAdapter(coment2)
