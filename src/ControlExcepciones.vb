@@ -48,8 +48,10 @@ Public Class ControlExcepciones
         Catch ex As Exception
             ' On failure the grid keeps whatever it showed before.
             MsgBox("No se ha podido obtener las excepciones", MsgBoxStyle.Critical)
+            conectar.Close()
             Exit Sub
         End Try
+        conectar.Close()
 
         Me.DataGridViewEx.DataSource = fuente
 
