@@ -31,6 +31,9 @@ Public Class ControlFestivos
     ''' </summary>
     Dim primero = 0
     Dim valorcentro2
+    ' True while a handler rebuilds the city list and sets the city, so ComboBox5_SelectedIndexChanged
+    ' returns at once instead of running inside it.
+    Dim cambiandoCiudad As Boolean = False
     ''' <summary>
     ''' Runs when the company changes. It sets the company code, rebuilds the city list, maps the
     ''' city to a centre code and, after the first call, reloads both grids.
@@ -38,12 +41,9 @@ Public Class ControlFestivos
     Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
 
         Me.Cursor = Cursors.WaitCursor
+        cambiandoCiudad = True
 
 
-
-        ' Setting SelectedItem can raise ComboBox5_SelectedIndexChanged, which repeats the same
-        ' mapping and reload.
-        ComboBox5.SelectedItem = "Madrid"
 
         ' There is no Case Else, so unlisted company text leaves valorEmpresa and the city list as
         ' they were. VarServicioOEtt is set to "S" for ALDETALLE and HORECA and is not reset by
@@ -65,6 +65,8 @@ Public Class ControlFestivos
                 valorEmpresa = "3"
                 Label9.Visible = False
                 ComboBox5.Visible = False
+                ComboBox5.Items.Clear()
+                ComboBox5.Text = ""
             Case "ALDETALLE"
                 valorEmpresa = "5"
                 Label9.Visible = True
@@ -80,6 +82,8 @@ Public Class ControlFestivos
                 valorEmpresa = "6"
                 Label9.Visible = False
                 ComboBox5.Visible = False
+                ComboBox5.Items.Clear()
+                ComboBox5.Text = ""
             Case "HORECA"
                 valorEmpresa = "9"
                 Label9.Visible = True
@@ -89,6 +93,12 @@ Public Class ControlFestivos
                 ComboBox5.Items.Add("Barcelona")
                 ComboBox5.Items.Add("Bilbao")
         End Select
+
+        ' Madrid, or the first city where the company has no Madrid. ComboBox5_SelectedIndexChanged
+        ' returns at once while cambiandoCiudad is set; the mapping and reload below do its work.
+        ComboBox5.SelectedItem = "Madrid"
+        If ComboBox5.SelectedIndex < 0 AndAlso ComboBox5.Items.Count > 0 Then ComboBox5.SelectedIndex = 0
+        cambiandoCiudad = False
 
         ' This runs after the company block, so it reads the rebuilt city list. Any text not
         ' listed here, including when the city box is hidden for OUTSOURCING and RIARYS, maps to
@@ -333,7 +343,7 @@ Public Class ControlFestivos
                 ' The right grid is emptied because it is rebuilt after the inserts. While primero
                 ' is still 0, it stays empty.
                 DataGridView2.Columns.Clear()
-                Dim COMANDO6 As New SqlCommand(" SELECT MAX(ID) ID FROM CLIFESTIVOS", ConexionPrivavia)
+                Dim COMANDO6 As New SqlCommand(" SELECT ISNULL(MAX(ID), 0) ID FROM CLIFESTIVOS", ConexionPrivavia)
                 Dim adaptador6 As New SqlDataAdapter(COMANDO6)
                 Dim dt6 As New DataTable
                 adaptador6.Fill(dt6)
@@ -645,11 +655,14 @@ Public Class ControlFestivos
     ''' whenever the city changes too. The two handlers must be edited together.
     ''' </summary>
     Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
+        If cambiandoCiudad Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
+        Dim ciudadElegida = ComboBox5.Text
+        cambiandoCiudad = True
 
 
 
-        ' This can raise this handler again when the selected index changes.
+        ' This can raise this handler again, which returns at once while cambiandoCiudad is set.
         ComboBox5.SelectedItem = "Madrid"
 
         Select Case ComboBox6.Text
@@ -693,6 +706,9 @@ Public Class ControlFestivos
                 ComboBox5.Items.Add("Barcelona")
                 ComboBox5.Items.Add("Bilbao")
         End Select
+
+        ComboBox5.SelectedItem = ciudadElegida
+        cambiandoCiudad = False
 
         Select Case ComboBox5.Text
 
