@@ -96,9 +96,9 @@ Public Class ControlHorasDobles
                 ConsultaSQL = "select ID, idtrabajador, trabajador,FECHAINICIO, HORAENTRADA as HORAENTRADA2,HORASALIDA as HORASALIDA2,CONTROLPARTE,cliente, 0.0 as HorasMas, horas2, 0.0 as total,
             categoria from RESTAURACION where 
             (((FECHAINICIO = '24/12/" & ANOcu & "'  or FECHAINICIO = '31/12/" & ANOcu & "' )
-        and ((HORASALIDA2 > '18:00') or ( HORASALIDA2 >= '00:00'AND HORASALIDA2 <= '08:00'))) OR
+        and ((HORASALIDA > '18:00') or ( HORASALIDA >= '00:00'AND HORASALIDA <= '08:00'))) OR
         ((FECHAINICIO = '25/12/" & ANOcu & "' )
-        and (((HORAENTRADA2 >= '00:00' AND HORAENTRADA2 < '18:00') ) ) ))
+        and (((HORAENTRADA >= '00:00' AND HORAENTRADA < '18:00') ) ) ))
 
 
 
@@ -209,7 +209,7 @@ Public Class ControlHorasDobles
                 ' gives "1750". Minutes not listed become 00.
                 Select Case i1
                     Case 15
-                        i1 = 15
+                        i1 = 25
                     Case 30
                         i1 = 50
                     Case 45
@@ -219,7 +219,7 @@ Public Class ControlHorasDobles
                         i1 = "00"
                 End Select
 
-                cat = ENTRADA & i1
+                cat = ENTRADA & Format(i1, "00")
 
                 Dim c1 As Double = IS1
                 Select Case c1
@@ -280,7 +280,7 @@ ss:
 
                 Select Case O
                     Case 15
-                        O = 15
+                        O = 25
                     Case 30
                         O = 50
                     Case 45
