@@ -11,7 +11,7 @@ Public Class ControlModificaciones
         Dim ignorarfecham, c
         ' At least one text filter is required. With the date check ignored, all-empty filters
         ' would leave the WHERE clause with no condition.
-        If TextBoxPet.Text = "" And Trim(TextBoxOberva.Text) = "" And Trim(TextBoxusu.Text) = "" Then
+        If Trim(TextBoxPet.Text) = "" And Trim(TextBoxOberva.Text) = "" And Trim(TextBoxusu.Text) = "" Then
             MsgBox("Falta el nº de petición o el texto en la obervación")
             Exit Sub
         End If
@@ -44,7 +44,7 @@ Public Class ControlModificaciones
             End If
         End If
 
-        Dim conexion As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Using conexion As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
 
         conexion.Open()
         ' Only fixed fragments are joined into the SQL text; user input goes in as parameters.
@@ -73,6 +73,7 @@ Public Class ControlModificaciones
         DataGridView1.Columns(3).HeaderText = "Usuario"
         DataGridView1.Columns(3).Width = 100
         conexion.Close()
+        End Using
 
     End Sub
 
