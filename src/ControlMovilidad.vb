@@ -199,6 +199,8 @@ Public Class ControlMovilidad
 
         AsignacionVariables.Cli = ListBox3.SelectedValue
         Cursor = Cursors.WaitCursor
+        cadenitaA = ""
+        subclientesFiltro.Clear()
         Dim cadenarara As Object
 
 
@@ -247,6 +249,11 @@ Public Class ControlMovilidad
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dt11.Rows.Count = 0 Then
+                MsgBox("No tienes autorizacion para gestionar a este cliente", MsgBoxStyle.Critical)
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             Me.TextBox8.Text = Convert.ToString(dt11.Rows(0).Item("CLNOMBRE"))
             Me.TextBox11.Text = Convert.ToString(dt11.Rows(0).Item("CLCODIGO"))
             ListBox3.Visible = False
@@ -286,6 +293,8 @@ Public Class ControlMovilidad
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
+            cadenitaA = ""
+            subclientesFiltro.Clear()
             Exit Sub
         End Try
 
@@ -657,7 +666,7 @@ Public Class ControlMovilidad
 
         If DateTimePicker3.Value > "1/6/2021" Then
             MsgBox("La fecha no puede ser mayor del dia 1/6/2021")
-            DateTimePicker3.Value = Date.Now
+            DateTimePicker3.Value = CDate("1/6/2021")
             Exit Sub
         End If
         Dim cogerdiad As String = Mid(DateTimePicker3.Value, 1, 2)
@@ -683,7 +692,7 @@ Public Class ControlMovilidad
 
         If DateTimePicker4.Value > "1/6/2021" Then
             MsgBox("La fecha no puede ser mayor del dia 1/6/2021")
-            DateTimePicker4.Value = Date.Now
+            DateTimePicker4.Value = CDate("1/6/2021")
             Exit Sub
         End If
         Dim cogerdiad As String = Mid(DateTimePicker3.Value, 1, 2)
@@ -739,6 +748,7 @@ Public Class ControlMovilidad
         Fechainiparte = cogerdiad & "/" & cogermesd & "/" & coggeranod
 
         Dim cantidadmarcadas As Integer = 0
+        Dim hayErrores As Boolean = False
         For i As Integer = 0 To DataGridViewmov.Rows.Count - 1
             If DataGridViewmov.Rows(i).Selected = True Then
                 cantidadmarcadas = cantidadmarcadas + 1
@@ -942,7 +952,7 @@ Public Class ControlMovilidad
                         .Port = My.Settings.SmtpPort
                         .Host = My.Settings.MailEmpresa
                         .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "<SMTP_PASSWORD>")
-                        .EnableSsl = False
+                        .EnableSsl = True
                     End With
 
                     With correo
@@ -962,13 +972,19 @@ Public Class ControlMovilidad
                         .Attachments.Add(adjunto)
                     End With
 
+                    Dim enviado As Boolean = True
                     Try
                         smtp.Send(correo)
                     Catch ex As Exception
+                        enviado = False
+                        hayErrores = True
+                        MsgBox("No se ha podido enviar el correo a " & traby & " (" & ex.Message & ")", MsgBoxStyle.Critical)
 
                     End Try
 
 
+                    correo.Dispose()
+                    If enviado Then
                     ' Aqui actualizamos en el contrato o en las tardes el enviado del parte de desplazamiento
                     '******************************************************************************************
 
@@ -1024,6 +1040,7 @@ Public Class ControlMovilidad
                         End If
 
 
+                    End If
                     End If
                 End If
                 ProgressBar1.Value = ProgressBar1.Value + 1
@@ -1130,7 +1147,11 @@ Public Class ControlMovilidad
 
         End With
         Cursor = Cursors.Default
-        MsgBox("Partes enviados con exito")
+        If hayErrores Then
+            MsgBox("Algunos partes no se han podido enviar", MsgBoxStyle.Exclamation)
+        Else
+            MsgBox("Partes enviados con exito")
+        End If
         Label8.Visible = False
         ProgressBar1.Visible = False
     End Sub
