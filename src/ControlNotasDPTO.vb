@@ -31,6 +31,7 @@ Public Class ControlNotasDPTO
         FechaSalida2 = Dia & "/" & Mes & "/" & Ano
         FechaSalida3 = FechaSalida2p & "/" & FechaSalida3p & "/" & FechaSalida1
         Dim con4 As New SqlConnection(CadenaConexionPrivavia)
+        Try
         con4.Open()
         dt8 = DataGridView1.DataSource
         ' On the first click the grid has no data source yet, so there are no rows to clear.
@@ -202,7 +203,7 @@ Public Class ControlNotasDPTO
         ' column set below.
         Dim comando4 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,
         rtrim(asunto) as asunto,[NOTA],usuario,id,descartada,GUARDIA,departamento, resolucion FROM [NOTASDPTO] 
-                                      " & Cadena1 & " " & CadenaDpto & " order by FECHANOTA desc", con4)
+                                      " & Cadena1 & " " & CadenaDpto & " order by [NOTASDPTO].FECHANOTA desc", con4)
         ' Both parameters are always added, even when the condition using them is absent. The
         ' search text never enters the SQL string; the % wildcards are joined on the server.
         comando4.Parameters.AddWithValue("@nota", TextBox2.Text)
@@ -245,7 +246,10 @@ Public Class ControlNotasDPTO
                 c.Value = True
             End If
         Next
-        Cursor = Cursors.Default
+        Finally
+            con4.Dispose()
+            Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
