@@ -342,6 +342,11 @@ Public Class ControlPedales
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If TablaAP.Rows.Count = 0 Then
+                MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8ncul.Text = Convert.ToString(TablaAP.Rows(0)("CLNOMBRE"))
             TextBox1ncul.Text = Convert.ToString(TablaAP.Rows(0)("CLCODIGO"))
             Me.ListBox1nculp.Visible = False
@@ -379,6 +384,11 @@ Public Class ControlPedales
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If tablaRC.Rows.Count = 0 Then
+                MsgBox("No tienes autorizacion para gestionar a este cliente", MsgBoxStyle.Critical)
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8ncul.Text = Convert.ToString(tablaRC.Rows(0)("CLNOMBRE"))
             TextBox1ncul.Text = Convert.ToString(tablaRC.Rows(0)("CLCODIGO"))
             Me.ListBox1nculp.Visible = False
