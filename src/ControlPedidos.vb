@@ -203,6 +203,7 @@ Public Class ControlPedidos
             ' before 'Activas', which is not valid SQL.
             If cadenaselect = "" Then
                 MsgBox("Seleccion algo para ver")
+                ConnectionDB.Close()
                 Exit Sub
             End If
 
@@ -370,7 +371,7 @@ Public Class ControlPedidos
                 ' NULL from the PIVOT.
                 cadenaCP3 = "SELECT  " & cadenaselect & ",'Activas' as Activas,'0' as total,  [01] as Dia1,[02] as Dia2,[03] as Dia3,
         [04] as Dia4,[05] as Dia5,[06] as Dia6,[07] as Dia7,[08] as Dia8,[09] as Dia9,[10] as Dia10,  [11] as Dia11,[12] as Dia12,
-        [13] as Dia13,  [14] as Dia14,[15] as Dia1,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
+        [13] as Dia13,  [14] as Dia14,[15] as Dia15,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
         [21] as Dia21,[22] as Dia22,[23] as Dia23,  [24] as Dia24,[25] as Dia25,[26] as Dia26,[27] as Dia27,[28] as Dia28,[29] as Dia29,
         [30] as Dia30, [31] as Dia31 " & EMPRESA & " " & DELEGACIONCOMA & " " & USUARIO2 & " " & CATEGORIA & " " & USUARIOCOMA & " " & SUBCLIENTECOMA & " " & clientecoma & " " & DPTOCOMA & "
         from (select datepart(day,FECHAINICIO) as dia,1 as cuenta
@@ -385,7 +386,7 @@ Public Class ControlPedidos
 		union all
 		SELECT  " & cadenaselect & ",'Canceladas' as Activas,'0' as total,  [01] as Dia1,[02] as Dia2,[03] as Dia3,
         [04] as Dia4,[05] as Dia5,[06] as Dia6,[07] as Dia7,[08] as Dia8,[09] as Dia9,[10] as Dia10,  [11] as Dia11,[12] as Dia12,
-        [13] as Dia13,  [14] as Dia14,[15] as Dia1,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
+        [13] as Dia13,  [14] as Dia14,[15] as Dia15,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
         [21] as Dia21,[22] as Dia22,[23] as Dia23,  [24] as Dia24,[25] as Dia25,[26] as Dia26,[27] as Dia27,[28] as Dia28,[29] as Dia29,
         [30] as Dia30, [31] as Dia31 " & EMPRESA & " " & DELEGACIONCOMA & " " & USUARIO2 & " " & CATEGORIA & " " & USUARIOCOMA & " " & SUBCLIENTECOMA & " " & clientecoma & " " & DPTOCOMA & "
 
@@ -407,7 +408,7 @@ Public Class ControlPedidos
                 ' list or filters change, keep all three branches in step.
                 cadenaCP3 = "SELECT  " & cadenaselect & ",'Activas' as Activas,'0' as total,  [01] as Dia1,[02] as Dia2,[03] as Dia3,
         [04] as Dia4,[05] as Dia5,[06] as Dia6,[07] as Dia7,[08] as Dia8,[09] as Dia9,[10] as Dia10,  [11] as Dia11,[12] as Dia12,
-        [13] as Dia13,  [14] as Dia14,[15] as Dia1,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
+        [13] as Dia13,  [14] as Dia14,[15] as Dia15,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
         [21] as Dia21,[22] as Dia22,[23] as Dia23,  [24] as Dia24,[25] as Dia25,[26] as Dia26,[27] as Dia27,[28] as Dia28,[29] as Dia29,
         [30] as Dia30, [31] as Dia31 " & EMPRESA & " " & DELEGACIONCOMA & " " & USUARIO2 & " " & CATEGORIA & " " & USUARIOCOMA & " " & SUBCLIENTECOMA & " " & clientecoma & " " & DPTOCOMA & "
         from (select datepart(day,FECHAINICIO) as dia,1 as cuenta
@@ -425,7 +426,7 @@ Public Class ControlPedidos
             If CheckBoxAceptadas.Checked = False And CheckBoxCanceladas.Checked = True Then
                 cadenaCP3 = "SELECT  " & cadenaselect & ",'Canceladas' as Activas,'0' as total,  [01] as Dia1,[02] as Dia2,[03] as Dia3,
         [04] as Dia4,[05] as Dia5,[06] as Dia6,[07] as Dia7,[08] as Dia8,[09] as Dia9,[10] as Dia10,  [11] as Dia11,[12] as Dia12,
-        [13] as Dia13,  [14] as Dia14,[15] as Dia1,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
+        [13] as Dia13,  [14] as Dia14,[15] as Dia15,[16] as Dia16,[17] as Dia17,[18] as Dia18,[19] as Dia19,[20] as Dia20, 
         [21] as Dia21,[22] as Dia22,[23] as Dia23,  [24] as Dia24,[25] as Dia25,[26] as Dia26,[27] as Dia27,[28] as Dia28,[29] as Dia29,
         [30] as Dia30, [31] as Dia31 " & EMPRESA & " " & DELEGACIONCOMA & " " & USUARIO2 & " " & CATEGORIA & " " & USUARIOCOMA & " " & SUBCLIENTECOMA & " " & clientecoma & " " & DPTOCOMA & "
 
@@ -480,6 +481,7 @@ Public Class ControlPedidos
                 DELEGACION2 = ""
                 DPTO2 = ""
 
+                ConnectionDB.Close()
                 Exit Sub
             End Try
             Dim indexCP As Integer = -1
@@ -807,8 +809,8 @@ Public Class ControlPedidos
     End Sub
 
     ''' <summary>
-    ''' The year box shows the current year as its text, but only the previous and next years are
-    ''' added to its list. The month box is set to the current month's name, which is one of the
+    ''' The year box shows the current year as its text, and the previous, current and next years
+    ''' are added to its list. The month box is set to the current month's name, which is one of the
     ''' names the query code matches.
     ''' </summary>
     Private Sub ControlPedidos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -819,6 +821,7 @@ Public Class ControlPedidos
 
         ComboBoxaño.Text = Anoactual
         ComboBoxaño.Items.Add(Anoactual - 1)
+        ComboBoxaño.Items.Add(Anoactual)
         ComboBoxaño.Items.Add(Anoactual + 1)
 
 
@@ -877,7 +880,7 @@ Public Class ControlPedidos
             Labelcptot.Text = des.ToString
 
         Catch ex As Exception
-
+            Labelcptot.Text = ""
         End Try
     End Sub
 
