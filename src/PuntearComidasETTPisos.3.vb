@@ -391,14 +391,13 @@ Partial Public Class PuntearComidasETTPisos
                             CadenaTodosClientesPTTI = ""
                         End If
 
-                        ' The outer condition is only prcpd IN (...), so this counts every presen
-                        ' row whose prcpd appears in the subquery. The concept 814/816, punched
-                        ' flag and period filters apply only inside the subquery.
-                        Dim sqlErasePresen814 As SqlCommand = New SqlCommand("select count(*) as cantidad FROM presen WHERE prcpd IN (SELECT presen.prcpd FROM presen INNER JOIN
+                        ' Counts the client's presen rows of concept 814/816, punched, in the
+                        ' period.
+                        Dim sqlErasePresen814 As SqlCommand = New SqlCommand("select count(*) as cantidad FROM presen INNER JOIN
                       cpd ON presen.prempresa = cpd.cpdempresa AND presen.prcentro = cpd.cpdcentro AND presen.prcpd = cpd.cpdcodigo INNER JOIN
                       clientes ON cpd.cpdcliente = clientes.clcodigo and cpd.cpdempresa = clientes.clempresa and cpd.cpdcentro =clientes.clcentro
                       WHERE clientes.clcodigo = @cli " + CadenaTodosClientesPTTI + "  and clientes.clempresa = @empresa and prconcepto in (814,816) AND
-                      clientes.clcentro = @centro AND prpunteada = 'S' " & Cadena814COMIDAS & ") ", ConexionSYDANIA)
+                      clientes.clcentro = @centro AND prpunteada = 'S' " & Cadena814COMIDAS & " ", ConexionSYDANIA)
                         ' If(..., "") replaces Nothing with an empty string. AddWithValue with
                         ' Nothing leaves the parameter without a value, and the command then fails
                         ' with a missing-parameter error.
@@ -419,17 +418,17 @@ Partial Public Class PuntearComidasETTPisos
                             ' confirm the deletion.
                             Dim msgbox823 As MsgBoxResult = MsgBox("Se han detectado " & cantidadARestar & " presencias en este cliente ¿Seguro que quieres eliminarlas y volver a puntear", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2, "CONFIRMACION")
                             If msgbox823 = MsgBoxResult.Ok Then
-                                ' This has the same outer shape as the count, but the subquery
-                                ' also requires company '1', no invoice number, not transferred
+                                ' This has the same joins as the count, but it also
+                                ' requires company '1', no invoice number, not transferred
                                 ' and prfacturada 'N'. The number shown in the prompt can
                                 ' therefore be higher than the rows this removes, and invoiced or
                                 ' transferred entries stay.
-                                Dim sqlErasePresen814B As SqlCommand = New SqlCommand("DELETE FROM presen WHERE prcpd IN (SELECT presen.prcpd FROM presen INNER JOIN
+                                Dim sqlErasePresen814B As SqlCommand = New SqlCommand("DELETE presen FROM presen INNER JOIN
                       cpd ON presen.prempresa = cpd.cpdempresa AND presen.prcentro = cpd.cpdcentro AND presen.prcpd = cpd.cpdcodigo INNER JOIN
                       clientes ON cpd.cpdcliente = clientes.clcodigo and cpd.cpdempresa = clientes.clempresa and cpd.cpdcentro =clientes.clcentro
                       WHERE clientes.clcodigo = @cli " + CadenaTodosClientesPTTI + "   and clientes.clempresa = @empresa and [clempresa] = '1' and
                       clientes.clcentro = @valorcentro AND (prnumerofac IS NULL ) and (prtraspasada is null or prtraspasada = 'N') and prconcepto in (814,816) and 
-                      [prfacturada] ='N' " & Cadena814COMIDAS & ")", ConexionSYDANIA)
+                      [prfacturada] ='N' " & Cadena814COMIDAS, ConexionSYDANIA)
                                 sqlErasePresen814B.Parameters.AddWithValue("@cli", If(Cli, ""))
                                 sqlErasePresen814B.Parameters.AddWithValue("@cli2", If(CLI2, ""))
                                 sqlErasePresen814B.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresptti), ""))

@@ -358,11 +358,11 @@ Partial Public Class PuntearComidasETTPisos
                         ' This count covers concepts 814 and 816 in records marked prpunteada 'S'
                         ' for the chosen month and year. Its result drives the confirmation
                         ' prompt.
-                        Dim montamelocon2 As New SqlCommand("select count(*) as cantidad FROM presen WHERE prcpd IN (SELECT presen.prcpd FROM presen INNER JOIN
+                        Dim montamelocon2 As New SqlCommand("select count(*) as cantidad FROM presen INNER JOIN
                       cpd ON presen.prempresa = cpd.cpdempresa AND presen.prcentro = cpd.cpdcentro AND presen.prcpd = cpd.cpdcodigo INNER JOIN
                       clientes ON cpd.cpdcliente = clientes.clcodigo and cpd.cpdempresa = clientes.clempresa and cpd.cpdcentro =clientes.clcentro
                       WHERE clientes.clcodigo = @cli " & quecliente & "  and clientes.clempresa = @empresa and prconcepto in (814,816) AND
-                      clientes.clcentro = @centro AND prpunteada = 'S' " & wherepres & ") ", ConexionSYDANIA)
+                      clientes.clcentro = @centro AND prpunteada = 'S' " & wherepres & " ", ConexionSYDANIA)
                         ' Appending "" turns the value into a string, and Nothing into an empty
                         ' string. A Nothing value passed to AddWithValue would otherwise be
                         ' reported by SQL Server as a parameter that was not supplied.
@@ -389,12 +389,12 @@ Partial Public Class PuntearComidasETTPisos
                                 ' Only records with no invoice number, not transferred (null or
                                 ' 'N'), prfacturada 'N' and company '1' are removed. Billed or
                                 ' transferred records of the same month stay in place.
-                                Dim montamelocon11 As New SqlCommand("DELETE FROM presen WHERE prcpd IN (SELECT presen.prcpd FROM presen INNER JOIN
+                                Dim montamelocon11 As New SqlCommand("DELETE presen FROM presen INNER JOIN
                       cpd ON presen.prempresa = cpd.cpdempresa AND presen.prcentro = cpd.cpdcentro AND presen.prcpd = cpd.cpdcodigo INNER JOIN
                       clientes ON cpd.cpdcliente = clientes.clcodigo and cpd.cpdempresa = clientes.clempresa and cpd.cpdcentro =clientes.clcentro
                       WHERE clientes.clcodigo = @cli " & quecliente & "   and clientes.clempresa = @empresa and [clempresa] = '1' and
                       clientes.clcentro = @centro AND (prnumerofac IS NULL ) and (prtraspasada is null or prtraspasada = 'N') and prconcepto in (814,816) and 
-                      [prfacturada] ='N' " & wherepres & ")", ConexionSYDANIA)
+                      [prfacturada] ='N' " & wherepres, ConexionSYDANIA)
                                 montamelocon11.Parameters.AddWithValue("@cli", Cli & "")
                                 montamelocon11.Parameters.AddWithValue("@cli2", CLI2 & "")
                                 montamelocon11.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
