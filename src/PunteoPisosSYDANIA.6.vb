@@ -344,7 +344,7 @@ Partial Class PunteoPisosSYDANIA
                         WHERE  ((PRIVAVIA.DBO.PISOS.IDLABOR >= '600' AND PRIVAVIA.DBO.PISOS.IDLABOR < '800') OR ((PRIVAVIA.DBO.PISOS.IDLABOR = '804' or PRIVAVIA.DBO.PISOS.IDLABOR = '800' or PRIVAVIA.DBO.PISOS.IDLABOR = '814') AND PRIVAVIA.DBO.PISOS.HABITACIONES >= 1)) AND PRIVAVIA.DBO.pisos.CONCILIADO = 'S' 
                         --and PRIVAVIA.DBO.PISOS.IDLABOR <> '611'
                         and PRIVAVIA.DBO.RESTAURACION.EMPRESA = '" & valorEmpresptti & "' AND (PRIVAVIA.DBO.RESTAURACION.CENTRO = '" & valorCentrptt & "') AND PRIVAVIA.DBO.RESTAURACION.IDCLIENTE = @cli AND PRIVAVIA.DBO.RESTAURACION.IDSUBCLIENTE = @cli2 
-                        AND PRIVAVIA.DBO.RESTAURACION.CONTRATO IS NOT NULL and ([utffinal] is null  or (MONTH([utffinal]) >= MONTH(fechainicio) and YEAR([utffinal]) >= YEAR(fechainicio) ))
+                        AND PRIVAVIA.DBO.RESTAURACION.CONTRATO IS NOT NULL and ([utffinal] is null  or YEAR([utffinal]) > YEAR(fechainicio) or (MONTH([utffinal]) >= MONTH(fechainicio) and YEAR([utffinal]) = YEAR(fechainicio) ))
                         " & Cadena1 & "
                         GROUP BY PRIVAVIA.DBO.RESTAURACION.FECHAINICIO, PRIVAVIA.DBO.RESTAURACION.IDTRABAJADOR, PRIVAVIA.DBO.RESTAURACION.CONTRATO, PRIVAVIA.DBO.RESTAURACION.IDCLIENTE, PRIVAVIA.DBO.RESTAURACION.IDSUBCLIENTE, 
                          PRIVAVIA.DBO.RESTAURACION.EMPRESA, PRIVAVIA.DBO.RESTAURACION.CENTRO, ucentr.utconcfact, ucentr.utunitario, PRIVAVIA.DBO.PISOS.IDLABOR, ucentr.utvalor, PRIVAVIA.DBO.pisos.PLINEA, 
@@ -378,7 +378,7 @@ Partial Class PunteoPisosSYDANIA
                          PRIVAVIA.DBO.RESTAURACION.IDCLIENTE = ucentr.utcliente AND PRIVAVIA.DBO.RESTAURACION.IDSUBCLIENTE = ucentr.utcencli and  IDCATEGORIA = utcategoria
                         WHERE  (PRIVAVIA.DBO.PISOS.IDLABOR >= '600' AND PRIVAVIA.DBO.PISOS.IDLABOR < '800') AND PRIVAVIA.DBO.pisos.CONCILIADO = 'S'  
                         and PRIVAVIA.DBO.RESTAURACION.EMPRESA = '" & valorEmpresptti & "' AND (PRIVAVIA.DBO.RESTAURACION.CENTRO = '" & valorCentrptt & "') AND PRIVAVIA.DBO.RESTAURACION.IDCLIENTE = @cli AND PRIVAVIA.DBO.RESTAURACION.IDSUBCLIENTE = @cli2 
-                        AND PRIVAVIA.DBO.RESTAURACION.CONTRATO IS NOT NULL and ([utffinal] is null  or (MONTH([utffinal]) >= MONTH(fechainicio) and YEAR([utffinal]) >= YEAR(fechainicio) ))
+                        AND PRIVAVIA.DBO.RESTAURACION.CONTRATO IS NOT NULL and ([utffinal] is null  or YEAR([utffinal]) > YEAR(fechainicio) or (MONTH([utffinal]) >= MONTH(fechainicio) and YEAR([utffinal]) = YEAR(fechainicio) ))
                         " & Cadena1 & "
                         GROUP BY PRIVAVIA.DBO.RESTAURACION.FECHAINICIO, PRIVAVIA.DBO.RESTAURACION.IDTRABAJADOR, PRIVAVIA.DBO.RESTAURACION.CONTRATO, PRIVAVIA.DBO.RESTAURACION.IDCLIENTE, PRIVAVIA.DBO.RESTAURACION.IDSUBCLIENTE, 
                          PRIVAVIA.DBO.RESTAURACION.EMPRESA, PRIVAVIA.DBO.RESTAURACION.CENTRO, 
