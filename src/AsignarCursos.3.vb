@@ -293,7 +293,7 @@ Partial Public Class AsignarCursos
                                 Dim respuestaCurso As String = Await Mandacurso2(Trim(DNIemp), Trim(doscurs), Trim(nombctr3), Trim(APEemp), Trim(mailtrab), Trim(poblctr3), TTIacurso, EMPRESA, codigocand, TipoAccion, valorCentroacu)
                                 Dim cursosMatriculados() As EnrolClass = JsonConvert.DeserializeObject(Of EnrolClass())(respuestaCurso)
                                 Dim AccessDegrees() As EnrolClass = cursosMatriculados
-                                For i As Integer = 0 To cursosMatriculados.Length - 1
+                                For i As Integer = 0 To If(cursosMatriculados Is Nothing, 0, cursosMatriculados.Length) - 1
                                     Dim errorno, error_mensaje As String
                                     errorno = AccessDegrees.ElementAt(i).errorno
                                     error_mensaje = AccessDegrees.ElementAt(i).error_mensaje
