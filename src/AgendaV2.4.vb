@@ -147,7 +147,7 @@ Partial Public Class AgendaV2
         Try
             ' The origen text is used untrimmed, so trailing spaces become part of the pattern and
             ' must appear in the data.
-            dtag.DefaultView.RowFilter = "origen LIKE '%" & TextBoxorg.Text & "%'" & filtroadd
+            dtag.DefaultView.RowFilter = "IsNull(origen, '') LIKE '%" & TextBoxorg.Text & "%'" & filtroadd
         Catch ex As Exception
 
         End Try
@@ -236,7 +236,7 @@ Partial Public Class AgendaV2
         End If
         Try
             ' The act text is used untrimmed, unlike the usu box in the clauses above.
-            dtag.DefaultView.RowFilter = " AG2PNOMBRE Like '%" & TextBoxact.Text & "%'" & filtroadd
+            dtag.DefaultView.RowFilter = " IsNull(AG2PNOMBRE, '') Like '%" & TextBoxact.Text & "%'" & filtroadd
         Catch ex As Exception
 
         End Try

@@ -305,7 +305,7 @@ Partial Public Class AgendaV2
 
             Dim strSql2 As New SqlCommand("SELECT AG2ID,
         ISNULL( (SELECT Nombre FROM EMPLEADO WHERE Id = AG2IDEMPLEADO),'' ) AS Nombre,
-        (SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID) AS ORIGEN,AG2PNOMBRE ,AG2OBSERVACION,'' as Empresa,AG2EMPRESA,
+        ISNULL( (SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID),'' ) AS ORIGEN,AG2PNOMBRE ,AG2OBSERVACION,'' as Empresa,AG2EMPRESA,
         ISNULL( (SELECT trtrabajador FROM no3001.dbo.trabajador WHERE AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA AND trcentro = AG2centro),'' ) AS SYDANIA,
         ISNULL( (SELECT trnombrecompleto FROM no3001.dbo.trabajador WHERE AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA AND trcentro = AG2centro),'' ) AS TRABAJADOR,
         ISNULL( (SELECT trcodigo FROM no3001.dbo.trabajador WHERE AGIDCANDIDATO = trcodigo AND trempresa = AG2EMPRESA AND trcentro = AG2centro),'' ) AS CAN,

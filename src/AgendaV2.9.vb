@@ -274,9 +274,9 @@ Partial Public Class AgendaV2
 	Private Sub TextBoxcanditti_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxcanditti.KeyPress
 		' ChrW(13) is the Enter key. Any other key is left to the text box.
 		If e.KeyChar = ChrW(13) Then
-			' The bounds are compared as strings, character by character, not as numbers: "10" and
-			' "1a" pass, while an empty box or text starting with a letter gets "Solo numeros".
-			If TextBoxcanditti.Text > "0" And TextBoxcanditti.Text < "999999999" Then
+			' The bounds are compared as strings, character by character, not as numbers: numeric
+			' text such as "10" passes, while an empty box or any non-numeric text gets "Solo numeros".
+			If IsNumeric(TextBoxcanditti.Text) AndAlso TextBoxcanditti.Text > "0" And TextBoxcanditti.Text < "999999999" Then
 				ListBoxcandi.Visible = False
 				Dim conn As New SqlConnection(CadenaConexionSYDANIA)
 				conn.Open()
