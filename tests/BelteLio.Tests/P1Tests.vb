@@ -767,7 +767,7 @@ Public Class P1Tests
         End Using
     End Sub
     ''' <summary>Answers the InputBoxes the job shows next, one text each in turn, as the user types it and presses OK.</summary>
-    Private Shared Function ResponderInputBox(ParamArray textos() As String) As Timer
+    Friend Shared Function ResponderInputBox(ParamArray textos() As String) As Timer
         Dim pendientes As New Queue(Of String)(textos)
         Dim reloj As New Timer With {.Interval = 100}
         AddHandler reloj.Tick, Sub()

@@ -504,6 +504,21 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub AccionesEspecialesBorraSoloLasPresenciasSinFacturarDelClienteDesdeLaFecha()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clempresa, clcentro, CLNOMBRE) VALUES (7307, '1', '1', 'PRESENCIAS P2')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cpd (cpdcodigo, cpdempresa, cpdcentro, cpdcliente) VALUES ('7307', '1', '1', '7307')")
+        Entorno.Ejecutar("no3001", "INSERT INTO presen (prcpd, prempresa, prcentro, prfecha, prnumerofac, prtrabajador) VALUES ('7307', '1', '1', '2031-05-10', NULL, 'BORRAR'), ('7307', '1', '1', '2030-12-01', NULL, 'ANTES'), ('7307', '1', '1', '2031-05-11', 'F7307', 'FACTURADA'), ('7307', '3', '1', '2031-05-12', NULL, 'OTRA EMPRESA')")
+        Using f As New AccionesEspeciales, m As New Mensajes
+            f.Show()
+            Using P1Tests.ResponderInputBox("7307", "1", "1", "01/05/2031")
+                f.Button2.PerformClick()
+            End Using
+            Assert.Equal({"Presencias eliminadas"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"ANTES", "FACTURADA", "OTRA EMPRESA"}, Entorno.Ejecutar("no3001", "SELECT prtrabajador FROM presen WHERE prcpd = '7307' ORDER BY prtrabajador").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub EspecialHKImportaLasPeticionesDelExcelDeJulio()
         ' Mono reads the job's C:\Dallaren\JULIO.xlsx as the relative path C:/Dallaren/JULIO.xlsx.
         Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-hk-" & Entorno.Puerto)

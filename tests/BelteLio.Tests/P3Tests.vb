@@ -255,6 +255,32 @@ Public Class P3Tests
     End Sub
 
     <Fact>
+    Public Sub AnexoFDNumeraTrasElMayorYDejaLosCentrosDeOtraDelegacion()
+        EmpresaConTrabajador()
+        HayModificaciones()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombre, trnombrecompleto, trfijodiscontinuo, trtelefmovil) VALUES ('9312', '1', '1', '00009312B', 'EVA', 'EVA ANEXO P3', 'S', '600000001')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9312, 'HOTEL MADRID P3', 'N'), ('1', '8', 9313, 'HOTEL BARCELONA P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '9312', 1, 'SALA MADRID P3'), (1, '8', '9313', 1, 'SALA BARCELONA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES ('93127', '1', '1', 9312, '9312', '2024-01-01')")
+        ' Annexes II and III already sent, and an unsigned link in Barcelona beside the one in Madrid.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO anexos (AXIDDOC, axempresa, axidtrabajador, axnumero) VALUES ('P3A', 1, '9312', '2'), ('P3B', 1, '9312', '3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CLIENTESASOCIADOSTRA (cdidcliente, CDIDSUBCLIENTE, CDIDTRABAJADOR, CDCENTRO) VALUES ('9313', '1', '9312', '8'), ('9312', '1', '9312', '1')")
+        Entorno.EntrarSinEmpresa()
+        Using f As New AnexoFD, m As New Mensajes
+            f.Show()
+            f.ComboBox2del.Text = "Madrid"
+            f.TextBox16NPIfd.Text = "9312"
+            Tecla(f.TextBox16NPIfd, ChrW(13))
+            Clic(f.PictureBox1fd1)
+            Assert.Equal(1, f.DataGridView1facd.Rows.Count)
+            Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox1ax1))
+            Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+        End Using
+        Assert.Equal("4", Entorno.Ejecutar("PRIVAVIA", "SELECT axnumero FROM anexos WHERE axidtrabajador = '9312' AND AXIDDOC NOT IN ('P3A', 'P3B')").Rows(0)(0))
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM CLIENTESASOCIADOSTRA WHERE CDIDTRABAJADOR = '9312' AND cdidcliente = '9313'").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub AtrasosPDFEnviaLosAtrasosYLosPaga()
         EmpresaConTrabajador()
         HayModificaciones()

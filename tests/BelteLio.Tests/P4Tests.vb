@@ -97,6 +97,27 @@ Public Class P4Tests
         Assert.Equal("N", d.Rows(0)(1))
     End Sub
     <Fact>
+    Public Sub ActualizarConvenioDejaLasLineasDelContratoSiNoPuedeRehacerlas()
+        ' The agreement's rate line has no indemnity percentage, so its new line cannot be made.
+        Entorno.Ejecutar("no3001", "INSERT INTO uconve (ucconvenio, uccategoria, uctiposal, ucunitario, ucfinicio, ucffinal, ucvalor, ucporinc, ucporindemn) VALUES (712, 94007, 1, 9407, '2022-01-01', NULL, 12.5, 0, NULL)")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatesalario, ctfechaini, ctfechafinprev) VALUES (940007, 1, 1, 9407, 1, 94007, '2022-05-01', '2022-06-30')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, cclconvenio, cclconveniolaboral) VALUES (1, 1, 9407, 1, 712, 1)")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utunitario, utcategoria) VALUES (1, 1, 9407, 1, 9407, 94007)")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucontra (uoempresa, uocentro, uocontrato, uounitario, uovalor) VALUES (1, 1, 940007, 9407, 9)")
+        Try
+            Using f As New ActualizarConvenio, m As New Mensajes
+                f.Show()
+                f.Button1.PerformClick()
+                f.Button2.PerformClick()
+                Assert.StartsWith("No se ha podido insertar", m.Textos.Single())
+            End Using
+            Assert.Equal(9D, CDec(Entorno.Ejecutar("no3001", "SELECT uovalor FROM ucontra WHERE uocontrato = 940007").Rows.Cast(Of DataRow).Single()(0)))
+        Finally
+            ' The contract leaves the list, so the other run of Button2 does not stop at it.
+            Entorno.Ejecutar("no3001", "DELETE FROM cencli WHERE cclcodigo = 9407")
+        End Try
+    End Sub
+    <Fact>
     Public Sub UnirTramosSiltraMarcaTodosMenosElPrimero()
         Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttipcon, ctfechaini, ctfechafinprev) VALUES (940010, 1, 1, 502, '2023-03-01', '2023-03-31'), (940011, 1, 1, 502, '2023-04-01', '2023-04-30')")
         For Each d In {"2023-03-01", "2023-03-08", "2023-03-15", "2023-03-22", "2023-04-03", "2023-04-10", "2023-04-17", "2023-04-24"}
@@ -687,6 +708,19 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub AnticiposXyNListaAQuienSigueConContratoHastaElAnoSiguiente()
+        Trabajador(940370, "ANTICIPO XN P4 940370")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinreal) VALUES (940370, 1, 1, 94370, 940370, '2031-01-05', '2032-02-10')")
+        Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hnempresa, hncentro, hncontrato, hntiponom, hnconcepto, hnimporte) VALUES (1, '1', 940370, 'X', 1, 50)")
+        Using f As New AnticiposXyN
+            f.Show()
+            f.DateTimePickerantxn.Value = New Date(2031, 3, 15)
+            Pulsar(f.PictureBox2CCF)
+            Assert.Contains("940370", f.DataGridCCF.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HorasRestantesDiceCuantoFaltaParaOchoHoras()
         For Each r In {({"940340", "2.5"}), ({"940340", "3"}), ({"940341", "8"})}
             Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, CATEGORIA, CLIENTE, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, DEPARTAMENTO, HORAS2) VALUES (@id, 'RESTO P4 ' + @id, 'CAMARERO', 'CLI RESTO P4', '94340', '1', '1', '2031-06-10', '2031-06-10', 'DIARIO DE CONTRATO', 'Restauracion', @h)",
@@ -880,6 +914,17 @@ Public Class P4Tests
         End Using
         Assert.Equal("S|R", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT bloqueado, ACEPTADA FROM ACCESOHOTELES WHERE idacceso = '94400'").Rows(0).ItemArray))
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT IDMODIFICACION FROM MODIFPETICIONES WHERE modificacion = 'BLOQUEADO USUARIO anep4 DE SGM'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmarAltaSinClienteListaSoloLaDelegacionElegida()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ACCESOHOTELES (idacceso, Nombre, USUARIO, ACEPTADA, idcliente, centro, empresa, bloqueado) VALUES ('94401', 'MADRID P4', 'madp4', 'N', 94401, '1', '1', 'N'), ('94402', 'MALAGA P4', 'malp4', 'N', 94402, '2', '1', 'N')")
+        Using f As New ConfirmarAlta
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.Button4.PerformClick()
+            Assert.Equal({"94401"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(13).Value)).Where(Function(s) s = "94401" OrElse s = "94402").ToArray())
+        End Using
     End Sub
 
     <Fact>

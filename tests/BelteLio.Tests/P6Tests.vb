@@ -66,6 +66,20 @@ Public Class P6Tests
     End Sub
 
     <Fact>
+    Public Sub AsignarStockGuardaElPrecioConCentimos()
+        SembrarStock("P6SK3", 60003, "SS60003")
+        Using f As New AsignarStock, m As New Mensajes
+            f.Show()
+            f.DataGridSKASig.ClearSelection()
+            f.DataGridSKASig.Rows(Fila(f.DataGridSKASig, "prenda", "CAMISA P6SK3")).Selected = True
+            f.TextBoxSKACant.Text = "12,5"
+            Pulsar(f.PictureBox3PREP)
+            Assert.Empty(m.Textos)
+            Assert.Equal(12.5D, CDec(Entorno.Ejecutar("PRIVAVIA", "SELECT SKePRECIO FROM STOCKENTREGAS WHERE SKENUMSS = 'SS60003'").Rows(0)(0)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PrendasAltaConElSiguienteNumeroYPideNombreYPrecio()
         Using f As New PRENDAS, m As New Mensajes
             f.Show()

@@ -123,6 +123,71 @@ Public Class P7Tests
     End Sub
 
     <Fact>
+    Public Sub AgendaEmpresaElegidaCargaSusCentros()
+        Ejecutar("PRIVAVIA", "INSERT INTO no3001.dbo.empres (epempresa, epnombre) VALUES ('75', 'EMPRESA A P7'), ('76', 'EMPRESA B P7');
+            INSERT INTO centro (ctrid, ctrcentro) VALUES ('755', 'CENTRO A P7'), ('756', 'CENTRO B P7');
+            INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('755', '75'), ('756', '76')")
+        Using f As New AgendaV2, m As New Mensajes, d As New Dialogos("PasandoTrabajadores")
+            f.Show()
+            Dim lista = f.ListBoxempguvGCnt
+            lista.SelectedItem = lista.Items.Cast(Of AgendaV2.listavvr).Single(Function(i) i.CampoOculto = "75")
+            Application.DoEvents()
+            Lanzar(lista, "OnClick", EventArgs.Empty)
+            Dim centros = CType(f.ComboBoxDelSel.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ctrcentro"))).ToArray()
+            Assert.Equal({"CENTRO A P7"}, centros)
+            Assert.Empty(d.Vistos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AgendaFiltroVacioNoOcultaTareasSinDetalle()
+        Dim id = CInt(Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDEMPLEADO, AG2IDPARAQUIEN, AG2IDTIPO, AG2IDRECEPCION, AG2IDORIGEN, AG2FECHA, AG2EMPRESA)
+            VALUES ('1', 701, 701, 701, 701, GETDATE(), 3); SELECT SCOPE_IDENTITY() AS id").Rows(0)(0))
+        Using f As New AgendaV2, m As New Mensajes
+            f.Show()
+            f.TextBoxdet.Text = "P7"
+            f.TextBoxdet.Text = ""
+            Assert.Contains(f.DataGridViewAG2.Rows.Cast(Of DataGridViewRow), Function(r) CInt(r.Cells("AG2ID").Value) = id)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AgendaListaUnaTareaSinDepartamentoDeOrigen()
+        Dim id = CInt(Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDEMPLEADO, AG2IDPARAQUIEN, AG2IDTIPO, AG2IDRECEPCION, AG2OBSERVACION, AG2FECHA, AG2EMPRESA)
+            VALUES ('1', 701, 701, 701, 'Sin origen P7', GETDATE(), 3); SELECT SCOPE_IDENTITY() AS id").Rows(0)(0))
+        Try
+            Using f As New AgendaV2, m As New Mensajes
+                f.Show()
+                Assert.Contains("Dpto origen: " & vbLf, CStr(Fila(f, id).Cells("Nombre").Value))
+                Assert.Empty(m.Textos)
+            End Using
+        Finally
+            Ejecutar("PRIVAVIA", "DELETE FROM AGENDA2 WHERE AG2ID = @id", "@id", id)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AgendaAnticipoEntraEnNominaYAvisaAlTrabajador()
+        Dim hoy = Date.Today
+        Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM AG2TIPOS WHERE AG2TID = '703') INSERT INTO AG2TIPOS (AG2TID, AG2TNOMBRE) VALUES ('703', 'Anticipo');
+            INSERT INTO no3001.dbo.trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, tremail) VALUES (70720, '75', '1', 'Ana Anticipo P7', 'ana.p7@example.com'), (70721, '75', '1', 'Sin contrato P7', 'luis.p7@example.com');
+            INSERT INTO no3001.dbo.contra (ctcontrato, cttrabajador, ctempresa, ctcentro, ctfechaini, ctfechafinprev) VALUES ('70720', '70720', '75', '1', @i, @f)",
+            "@i", hoy.AddYears(-2), "@f", hoy.AddYears(1))
+        Dim ids = {"70720", "70721"}.Select(Function(t) CInt(Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDEMPLEADO, AG2IDPARAQUIEN, AG2IDTIPO, AG2IDRECEPCION, AG2OBSERVACION, AG2IDORIGEN, AG2FECHA, AG2EMPRESA, AG2centro, AG2IDTRABAJADOR, AG2CANTIDAD)
+            VALUES ('1', 701, 703, 701, 'Anticipo P7', 701, GETDATE(), 75, '1', @t, 150); SELECT SCOPE_IDENTITY() AS id", "@t", t).Rows(0)(0))).ToArray()
+        Using f As New AgendaV2, m As New Mensajes With {.Respuesta = DialogResult.Yes}, servicios As New Servicios
+            f.Show()
+            f.DataGridViewAG2.ClearSelection()
+            For Each id In ids
+                Fila(f, id).Selected = True
+            Next
+            Lanzar(f.PictureBoxaanticipo, "OnClick", EventArgs.Empty)
+            Assert.Equal(1, CInt(Ejecutar("PRIVAVIA", "SELECT AGNET4 FROM AGENDA2 WHERE AG2ID = @id", "@id", ids(0)).Rows(0)(0)))
+            Assert.Contains("To: ana.p7@example.com", servicios.Recibidos("mail").Single())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ContactosGuardaUnContactoYLoLista()
         Using f As New BaseContactos, m As New Mensajes
             f.Show()
@@ -293,6 +358,28 @@ Public Class P7Tests
             f.Buttonncgua.PerformClick()
             Assert.Equal({"La hora tiene que ir en franjas de 15 minutos", "Cita añadida con éxito", "La hora NO esta disponible", "La hora NO esta disponible"}, m.Textos.ToArray())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub CitasNoSeSolapaConLaQueQuedaDentroYAceptaLaHoraLibreSiguiente()
+        Dim dia = Date.Today.AddDays(31)
+        Ejecutar("PRIVAVIA", "INSERT INTO DISPONIBILIDADCITAS (DCTFECHAINICIO, DCTFECHAFIN, DCTHORAINICIO, DCTHORAFIN) VALUES (@a, @b, '09:00', '14:00')", "@a", dia.AddDays(-1), "@b", dia.AddDays(1))
+        Ejecutar("PRIVAVIA", "INSERT INTO CITASAGENDA (CTFECHA, CTHORAINICIO, CTHORAFIN, CTIDTRABAJADOR) VALUES (@d, '10:15', '10:30', '70713'), (@d, '12:30', '13:00', '70713')", "@d", dia)
+        Using f As New AgendaCitas, m As New Mensajes
+            f.Show()
+            f.ComboBoxempnc.SelectedItem = "OUTSOURCING"
+            f.DateTimePickerfcitanueva.Value = dia
+            f.TextBoxncasunt.Text = "Cita larga P7"
+            f.TextBoxnctra.Text = "70714"
+            f.MaskedTextBoxnchora.Text = "10:00"
+            f.MaskedTextBoxnchoraf.Text = "11:00"
+            f.Buttonncgua.PerformClick()
+            f.MaskedTextBoxnchora.Text = "11:30"
+            f.MaskedTextBoxnchoraf.Text = "12:00"
+            f.Buttonncgua.PerformClick()
+            Assert.Equal({"La hora NO esta disponible", "Cita añadida con éxito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"11:30:00"}, Ejecutar("PRIVAVIA", "SELECT CTHORAINICIO FROM CITASAGENDA WHERE CTIDTRABAJADOR = '70714'").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray())
     End Sub
 
     <Fact>
@@ -518,6 +605,23 @@ Public Class P7Tests
             Using c As New ControlPresenciasComparavb : c.Show() : End Using
             Using c As New controlComparacion : c.Show() : Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty) : End Using
             Assert.Equal({"Falta el nº de petición o el texto en la obervación"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AuditoriaSinTrabajadorSumaPorClienteYCategoria()
+        Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CLIENTE, CATEGORIA, TRABAJADOR, FECHAINICIO, TIPOCONTRATO, HORAS2, N1, N2, N3) VALUES (7096, '1', 'AUDITORIA P7', 'CAMARERO', 'UNO P7', '2029-03-02', 'DIARIO DE CONTRATO', 6, 2, 0, 0), (7097, '1', 'AUDITORIA P7', 'CAMARERO', 'DOS P7', '2029-03-09', 'DIARIO DE CONTRATO', 6, 1, 0, 0)")
+        Using f As New Auditoria, m As New Mensajes
+            f.Show()
+            f.ComboBoxañolis.Text = "2029"
+            f.CheckBoxsintrab.Checked = True
+            f.CheckBoxlistcli.Checked = True
+            f.Button1.PerformClick()
+            Dim filas = CType(f.DataGridViewListotl.DataSource, DataTable).Rows.Cast(Of DataRow).Where(Function(r) r("Cliente").ToString() = "AUDITORIA P7")
+            Assert.Equal({"Complemento Horas nocturnas 3", "Horas normales 12"}, filas.Select(Function(r) r("concepto").ToString() & " " & CDec(r("Horas")).ToString("0.##")).OrderBy(Function(s) s).ToArray())
+            f.CheckBoxlisthab.Checked = True
+            f.Button1.PerformClick()
+            Assert.Empty(m.Textos)
         End Using
     End Sub
 
