@@ -324,10 +324,12 @@ Partial Public Class AgendaV2
             filtroadd &= " and AG2RNOMBRE LIKE '%" & Trim(TextBoxrec.Text) & "%'"
         End If
         Try
-            ' An empty sydania box gives SYDANIA = '', which matches only rows whose SYDANIA equals an empty
-            ' value. Clearing this box therefore does not fall back to "no SYDANIA filter" the way the
-            ' other handlers skip it.
-            dtag.DefaultView.RowFilter = "SYDANIA = '" & TextBoxtti.Text & "'" & filtroadd
+            ' An empty sydania box adds no SYDANIA clause, as the other handlers skip it.
+            If TextBoxtti.Text = "" Then
+                dtag.DefaultView.RowFilter = Mid(filtroadd, 6)
+            Else
+                dtag.DefaultView.RowFilter = "SYDANIA = '" & TextBoxtti.Text & "'" & filtroadd
+            End If
         Catch ex As Exception
 
         End Try

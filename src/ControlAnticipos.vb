@@ -466,7 +466,11 @@ Public Class ControlAnticipos
             trab = trab & " and trnombrecompleto LIKE '%" & TextBoxbtra.Text & "%'"
         End If
         Try
-            dt5a.DefaultView.RowFilter = "AG2IDTRABAJADOR = '" & TextBoxbtti.Text & "'" & trab
+            If TextBoxbtti.Text = "" Then
+                dt5a.DefaultView.RowFilter = Mid(trab, 6)
+            Else
+                dt5a.DefaultView.RowFilter = "AG2IDTRABAJADOR = '" & TextBoxbtti.Text & "'" & trab
+            End If
         Catch ex As Exception
         End Try
 

@@ -146,7 +146,11 @@ Public Class DiasTrabajados
         Try
             ' If the typed text makes the filter invalid, the error is ignored and the previous
             ' filter stays.
-            dtm6cd.DefaultView.RowFilter = "idtrabajador = '" & TextBoxttid.Text & "'" & FF
+            If TextBoxttid.Text = "" Then
+                dtm6cd.DefaultView.RowFilter = Mid(FF, 6)
+            Else
+                dtm6cd.DefaultView.RowFilter = "idtrabajador = '" & TextBoxttid.Text & "'" & FF
+            End If
         Catch ex As Exception
 
         End Try

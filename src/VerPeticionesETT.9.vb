@@ -25,7 +25,11 @@ Partial Public Class VerPeticionesETT
             ' Each filter piece starts with " and", so it appends to the worker match. Quotes are
             ' doubled so a typed apostrophe stays inside the literal. Any exception from a bad
             ' expression is swallowed and the previous RowFilter stays in effect.
-            dt8p4.DefaultView.RowFilter = "idtrabajador = '" & Replace(TextBox5.Text, "'", "''") & "'" & filtro
+            If TextBox5.Text = "" Then
+                dt8p4.DefaultView.RowFilter = Mid(filtro, 6)
+            Else
+                dt8p4.DefaultView.RowFilter = "idtrabajador = '" & Replace(TextBox5.Text, "'", "''") & "'" & filtro
+            End If
         Catch ex As Exception
 
         End Try

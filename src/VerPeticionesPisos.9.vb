@@ -36,7 +36,11 @@ Partial Public Class VerPeticionesPisos
             ' The worker id must match exactly. Each filled search box narrows the result further
             ' with a contains match. If the expression is rejected, the previous filter stays and
             ' the rows are still recoloured.
-            dt8p4.DefaultView.RowFilter = "idtrabajador = '" & TextBox5.Text & "'" + buscarfiltro
+            If TextBox5.Text = "" Then
+                dt8p4.DefaultView.RowFilter = Mid(buscarfiltro, 6)
+            Else
+                dt8p4.DefaultView.RowFilter = "idtrabajador = '" & TextBox5.Text & "'" + buscarfiltro
+            End If
 
         Catch ex As Exception
 
