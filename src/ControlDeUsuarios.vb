@@ -433,7 +433,7 @@ Public Class ControlDeUsuarios
                 Catch ex As Exception
                     MsgBox("Ya has metido alguno de estos clientes" & vbNewLine & ex.Message)
                     Me.Cursor = Cursors.Default
-                    Exit Sub
+                    Exit For
                 End Try
             End If
         Next
@@ -621,6 +621,25 @@ Public Class ControlDeUsuarios
         Else
             xix = VarGrado + 1
         End If
+
+        Select Case ComboBox5CDEM.Text
+            Case "Madrid"
+                valorcentro2 = "1"
+            Case "Guadalajara"
+                valorcentro2 = "19"
+            Case "Malaga"
+                valorcentro2 = "2"
+            Case "Sevilla"
+                valorcentro2 = "3"
+            Case "Barcelona"
+                valorcentro2 = "8"
+            Case "Bilbao"
+                valorcentro2 = "48"
+            Case "Valencia"
+                valorcentro2 = "46"
+            Case Else
+                valorcentro2 = "1"
+        End Select
 
         Dim cmd11 As New SqlCommand("INSERT INTO EMPLEADO (ID, NOMBRE,PASS,NivelAcceso,correo,autorizado,idcliente,idsubcliente,empresa,centro,dpto,convenio, SYDANIA,grado ) 
         VALUES(@id,@nombre,@pass,@nivel,@correo,@autorizado,@cliente,
@@ -853,7 +872,7 @@ Public Class ControlDeUsuarios
         End Select
         Dim SCH = ", PASS = @pass"
         If VarAcceso <> "10" Then
-            If TextBox1CDEM.Text = "********************" Then
+            If TextBox1CDEM.Text = New String("*"c, TextBox1CDEM.Text.Length) Then
                 SCH = ""
             End If
 

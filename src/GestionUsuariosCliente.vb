@@ -467,7 +467,7 @@ Public Class GestionUsuariosCliente
                     MsgBox("Ya has metido alguno de estos clientes" & vbCrLf & ex.Message)
                     Me.Cursor = Cursors.Default
 
-                    Exit Sub
+                    Exit For
                 End Try
             End If
         Next
