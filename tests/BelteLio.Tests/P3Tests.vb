@@ -743,6 +743,24 @@ Public Class P3Tests
     End Sub
 
     <Fact>
+    Public Sub ControlCambioContratoRotulaLosClientesYTomaUnaPresenciaSinContrato()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9386, 'CAMARERO P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcatepuesto, cthorasdia, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES ('93867', '5', '1', 9386, '9386', '8', '9386', 1, @ini, @fin)", "@ini", Date.Today.AddDays(-30), "@fin", Date.Today.AddDays(30))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, CONTRATO, IDCATEGORIA, CATEGORIA, horas, HORAS2, IDTRABAJADOR, TRABAJADOR, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, CLIENTE) VALUES (93860, NULL, 9386, 'CAMARERO P3', 8, 8, 9386, 'ROSA SIN CONTRATO P3', '5', '1', 'EVENTUAL', @dia, 9386, 'HOTEL P3')", "@dia", Date.Today)
+        Using f As New ControlCambioContrato
+            f.Show()
+            f.TextBoxcc1.Text = "9386"
+            f.DateTimeDesCont.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1bs)
+            Dim g = f.DataGridcamcontra
+            Assert.Equal({"IDCliente SG", "Cliente SG", "IDSub SG", "Subckliente SG"}, {g.Columns("IDCLIENTE").HeaderText, g.Columns("CLIENTE").HeaderText, g.Columns("IDSUBCLIENTE").HeaderText, g.Columns("SUBCLIENTE").HeaderText})
+            g.Rows(0).Selected = True
+            GetType(DataGridView).GetMethod("OnRowHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Assert.Equal({"", "9386", "CAMARERO P3"}, {f.TextBoxcccontrato.Text, f.TextBoxIdCat.Text, f.TextBoxNomCat.Text})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ControlContratosCruzaLosContratosDeSGYDeNet4()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, CPD, CONTRATO, cliente, IDTRABAJADOR, TRABAJADOR, empresa, centro, TIPOCONTRATO, fechainicio, FECHAFIN) VALUES (93880, '93880', 93887, 'HOTEL CONTROL P3', 9388, 'JUAN SOLO SG P3', '1', '1', 'EVENTUAL', @ini, @fin)", "@ini", Date.Today.AddDays(-1), "@fin", Date.Today.AddDays(1))
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9389, 'BARMAN P3')")

@@ -159,6 +159,26 @@ Public Class P4Tests
         Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT bloqueado FROM ENVIOSEPE WHERE IDSEPE = '94020'").Rows(0)(0))
     End Sub
     <Fact>
+    Public Sub EnvioSepeBloqueaElEnvioSinMarcaDeBloqueo()
+        Trabajador(940021, "LEIZAOLA P4 SEPE", nif:="94002100S")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO ENVIOSEPE (IDSEPE, DNI, empresa, MESENVIO, ANOENVIO, bloqueado, ENVIADO) VALUES ('94021', '94002100S', '1', '03', '2024', NULL, 'N')")
+        Using f As New ControlEnvioSEPE, m As New Mensajes
+            m.Respuesta = DialogResult.Yes
+            f.Show()
+            f.ComboBox1.SelectedItem = "ETT"
+            f.ComboBox5.SelectedItem = "2024"
+            f.ComboBox7.SelectedItem = "MARZO"
+            f.TextBox1.Text = "94002100S"
+            f.CheckBox1.Checked = False
+            f.Button4.PerformClick()
+            f.DataGridViewsepe.Rows(0).Selected = True
+            f.Button1.PerformClick()
+            Assert.Equal({"Se van a bloquear 1 registros", "Se han bloqueado 1 registros"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("S", Entorno.Ejecutar("PRIVAVIA", "SELECT bloqueado FROM ENVIOSEPE WHERE IDSEPE = '94021'").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub DiasTrabajadosCuentaFechasDistintasDeContratosDiarios()
         Trabajador(940030, "BERASATEGI P4 DIAS")
         For Each r In {({"2031-01-05", ""}), ({"2031-01-05", ""}), ({"2031-01-06", ""}), ({"2031-01-07", "F"})}
@@ -196,6 +216,28 @@ Public Class P4Tests
             Assert.Equal({"EXP94B:100:0"}, filas())
         End Using
     End Sub
+    <Fact>
+    Public Sub EmbargosDelMesListanLosQueNoTienenRetencionesYElFiltroVaciadoNoOcultaNada()
+        Trabajador(940041, "ARRIETA P4 EMBARGO MES")
+        Entorno.Ejecutar("no3001", "INSERT INTO retjudtrab (rttempresa, rtttrabajador, rttnumret, rttimporte, rttfechaini, rttnombretitular, rttexpediente) VALUES ('1', '940041', '1', 800, '2031-01-15', 'AEAT', 'EXP94C')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttrabajador, ctfechaini, ctfechafinprev) VALUES (940041, '1', '1', '940041', '2031-04-07', '2031-06-30')")
+        Using f As New ControlEmbargos, m As New Mensajes
+            f.Show()
+            f.ComboBoxanoemb.Text = "2031"
+            f.ComboBoxmesemb.Text = ""
+            f.Button1.PerformClick()
+            Assert.Equal({"Seleccione un mes"}, m.Textos.ToArray())
+            f.ComboBoxmesemb.Text = "ABRIL"
+            f.Button1.PerformClick()
+            Dim filas = Function() f.DataGridViewembargos.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("rtttrabajador").Value) = "940041").
+                Select(Function(r) r.Cells("rttexpediente").Value & ":" & CInt(r.Cells("pendiente").Value)).ToArray()
+            Assert.Equal({"EXP94C:800"}, filas())
+            f.TextBoxemp.Text = "1"
+            f.TextBoxemp.Text = ""
+            Assert.Equal({"EXP94C:800"}, filas())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AnticiposDelPeriodoConSuTotalOcultandoCanceladosYSoloPendientes()
         Trabajador(940050, "ETXEBERRIA P4 ANTICIPO")

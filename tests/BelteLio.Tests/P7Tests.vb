@@ -486,6 +486,38 @@ Public Class P7Tests
     End Sub
 
     <Fact>
+    Public Sub DetalleEmpleadosGuardaElCentroDelNuevoYNoCambiaLaClaveOculta()
+        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, correo, Autorizado, SYDANIA, GRADO) VALUES (7093, 'responsable p7', 'secreta7', '7', 'r@p7.test', 'S', '7093', '3')")
+        Dim acceso = AsignacionVariables.VarAcceso
+        Try
+            AsignacionVariables.VarAcceso = "7"
+            Using f As New ControlDetalleEmpleados, m As New Mensajes
+                f.Show()
+                f.ComboBox6CDEM.SelectedItem = "ETT"
+                f.ComboBox5CDEM.SelectedItem = "Malaga"
+                f.ComboBox1CDEM.SelectedIndex = 0
+                f.TextBox3CDEM.Text = "7094"
+                f.TextBox11CDEM.Text = "nuevo p7"
+                f.TextBox1CDEM.Text = "clave94"
+                f.TextBox2CDEM.Text = "n@p7.test"
+                Lanzar(f.PictureBox1CDEM, "OnClick", EventArgs.Empty)
+                Assert.Equal("2", Ejecutar("PRIVAVIA", "SELECT centro FROM EMPLEADO WHERE Nombre = 'nuevo p7'").Rows(0)(0).ToString())
+                Dim c = f.DataGridView3CDEM.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("NOMBRE").Value.ToString() = "responsable p7")
+                f.DataGridView3CDEM.CurrentCell = c.Cells(1)
+                Lanzar(f.DataGridView3CDEM, "OnCellContentClick", New DataGridViewCellEventArgs(1, c.Index))
+                f.ComboBox1CDEM.SelectedIndex = 0
+                f.TextBox2CDEM.Text = "otro@p7.test"
+                Lanzar(f.PictureBox2CDEM, "OnClick", EventArgs.Empty)
+                Assert.Equal({"Usuario añadido con exito"}, m.Textos.ToArray())
+            End Using
+        Finally
+            AsignacionVariables.VarAcceso = acceso
+        End Try
+        Dim u = Ejecutar("PRIVAVIA", "SELECT Pass, correo FROM EMPLEADO WHERE Id = 7093")
+        Assert.Equal({"secreta7", "otro@p7.test"}, {CStr(u.Rows(0)(0)), CStr(u.Rows(0)(1))})
+    End Sub
+
+    <Fact>
     Public Sub CoordinadoresAsignaUnClienteAlCoordinador()
         Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado) VALUES (7701, 'Coord P7', 'x', '2', 'PISOS', 'S');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7079, '1', 'Cliente coord P7', 'N');
