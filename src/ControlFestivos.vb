@@ -381,10 +381,10 @@ Public Class ControlFestivos
 
                 Catch ex As Exception
                     ' If one insert fails, the rows inserted earlier in this loop stay in
-                    ' CLIFESTIVOS, and the method leaves before either grid is reloaded.
+                    ' CLIFESTIVOS, the rest are not inserted, and both grids are reloaded.
                     MsgBox("Ya has metido alguno de estos clientes" & vbCrLf & ex.Message)
                     Me.Cursor = Cursors.Default
-                    Exit Sub
+                    Exit For
                 End Try
             End If
         Next
