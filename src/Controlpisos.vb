@@ -142,7 +142,7 @@ Public Class Controlpisos
 
         Dim sqlnotas As SqlCommand = New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA,departamento FROM [NOTASDPTO] 
                                       where (FECHANOTA >= '" & FechaSalida2 & "' AND 
-                                        FECHANOTA <= '" & FechaSalida3 & "') " & Cadena1 & " " & CadenaDpto & " order by fechanota", cn)
+                                        FECHANOTA <= '" & FechaSalida3 & "') " & Cadena1 & " " & CadenaDpto & " order by [NOTASDPTO].fechanota", cn)
         If TextBox2.Text <> "" Then
             sqlnotas.Parameters.AddWithValue("@nota", "%" & TextBox2.Text & "%")
         End If

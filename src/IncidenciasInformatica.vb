@@ -102,7 +102,7 @@ Public Class IncidenciasInformatica
         Dim cmdNOTAS As SqlCommand = New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,
         CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA, pantallazo
         FROM [NOTASDPTO] where DEPARTAMENTO = 'Informatica' and descartada = 'N' and 
-        usuario = @usuario order by fechanota", cn)
+        usuario = @usuario order by [NOTASDPTO].fechanota", cn)
         cmdNOTAS.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
 
         Dim daII As SqlDataAdapter = New SqlDataAdapter(cmdNOTAS)
@@ -175,7 +175,7 @@ Public Class IncidenciasInformatica
         Dim cmdNOTAS As SqlCommand = New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,
         CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA, pantallazo
         FROM [NOTASDPTO] where DEPARTAMENTO = 'Informatica' and descartada = 'N' and 
-        usuario = @usuario order by fechanota", cnII)
+        usuario = @usuario order by [NOTASDPTO].fechanota", cnII)
         cmdNOTAS.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
 
         Dim daII As SqlDataAdapter = New SqlDataAdapter(cmdNOTAS)

@@ -62,7 +62,7 @@ Public Class Notas
         ' Style 105 returns dd-mm-yyyy text, so the grid shows and sorts these columns as strings,
         ' not dates.
         Dim sqlcommand3 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
-                                      where idusuario = @idusuario and descartada = 'N' order by fechanota", cnx)
+                                      where idusuario = @idusuario and descartada = 'N' order by [NOTAS].fechanota", cnx)
         sqlcommand3.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
         Dim sqladapter As New SqlDataAdapter(sqlcommand3)
         Dim dt As New DataTable
@@ -176,7 +176,7 @@ Public Class Notas
         ' strings, so the server converts them according to its own date format settings.
         Dim sqlcommand3 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario  AND (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) " & Cadena1 & " order by fechanota", cnx)
+                                        FECHANOTA <= @hasta) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
         sqlcommand3.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
         sqlcommand3.Parameters.AddWithValue("@desde", FechaSalida2)
         sqlcommand3.Parameters.AddWithValue("@hasta", FechaSalida3)
@@ -280,7 +280,7 @@ Public Class Notas
 
         Dim sqlcommand5 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario and descartada = 'N' and (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) " & Cadena1 & " order by fechanota", cnx)
+                                        FECHANOTA <= @hasta) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
         sqlcommand5.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
         sqlcommand5.Parameters.AddWithValue("@desde", FechaSalida2)
         sqlcommand5.Parameters.AddWithValue("@hasta", FechaSalida3)
@@ -376,7 +376,7 @@ Public Class Notas
                 ' boxes say, so a note just marked as finished drops out of the list.
                 Dim sqlcommand2 As New SqlCommand("SELECT CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario and descartada = 'N' and (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) order by fechanota", cnx)
+                                        FECHANOTA <= @hasta) order by [NOTAS].fechanota", cnx)
                 sqlcommand2.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
                 sqlcommand2.Parameters.AddWithValue("@desde", FechaSalida2)
                 sqlcommand2.Parameters.AddWithValue("@hasta", FechaSalida3)

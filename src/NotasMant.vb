@@ -78,7 +78,7 @@ Public Class NotasMant
         celda2.Width = 40
         'columna
         Dim commandd As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA FROM [NOTASDPTO] 
-                                      where DEPARTAMENTO = @departamento and descartada = 'N' order by fechanota", connexio)
+                                      where DEPARTAMENTO = @departamento and descartada = 'N' order by [NOTASDPTO].fechanota", connexio)
         commandd.Parameters.AddWithValue("@departamento", Trim(VarIDDPTOUsuario))
 
         Dim adapter As New SqlDataAdapter(commandd)
@@ -198,7 +198,7 @@ Public Class NotasMant
         FechaSalida3 = DiaSalida2 & "/" & MesSalida2 & "/" & AñoSalida2
 
         Dim command As New SqlClient.SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA FROM [NOTASDPTO] 
-                                      where DEPARTAMENTO = @departamento " & Cadena1 & " order by fechanota", connexio)
+                                      where DEPARTAMENTO = @departamento " & Cadena1 & " order by [NOTASDPTO].fechanota", connexio)
         command.Parameters.AddWithValue("@departamento", Trim(VarIDDPTOUsuario))
         ' All five parameters are always sent. The ones whose clause is missing from Cadena1 are
         ' simply not referenced by the query.
@@ -327,7 +327,7 @@ Public Class NotasMant
         ' After a save, the grid shows the department's pending notes whatever the filter boxes
         ' hold.
         Dim command As New SqlClient.SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA FROM [NOTASDPTO] 
-                                      where DEPARTAMENTO = @departamento and descartada = 'N'  order by fechanota", connexio)
+                                      where DEPARTAMENTO = @departamento and descartada = 'N'  order by [NOTASDPTO].fechanota", connexio)
         command.Parameters.AddWithValue("@departamento", Trim(VarIDDPTOUsuario))
 
         Dim adapter As New SqlDataAdapter(command)
@@ -429,7 +429,7 @@ Public Class NotasMant
             ' fecha" is checked. The hidden pickers keep their values.
             Dim command1 As New SqlClient.SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA FROM [NOTASDPTO] 
                                       where DEPARTAMENTO = @departamento and descartada = 'N' and (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) order by fechanota", connexio)
+                                        FECHANOTA <= @hasta) order by [NOTASDPTO].fechanota", connexio)
             command1.Parameters.AddWithValue("@departamento", Trim(VarIDDPTOUsuario))
             command1.Parameters.AddWithValue("@desde", FechaSalida2)
             command1.Parameters.AddWithValue("@hasta", FechaSalida3)
