@@ -7,10 +7,11 @@ Public Class ControlHorasDobles
 
     Private Sub ControlHorasDobles_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        ' The year box starts on the current year and offers the two years before it.
+        ' The year box starts on the current year and offers it and the two years before it.
         ANOcu = Year(Date.Now)
 
         ComboBoxañohd.Text = ANOcu
+        ComboBoxañohd.Items.Add(ANOcu)
         ComboBoxañohd.Items.Add(ANOcu - 1)
         ComboBoxañohd.Items.Add(ANOcu - 2)
 

@@ -66,10 +66,11 @@ Public Class gridlibre
         Dim valormesactual As Integer = ppturmesc
         Dim valoraño = ppturañoc
 
-        ' The current year is set as text only; the list offers the years either side.
+        ' The current year is set as text; the list offers it and the years either side.
         ComboBoxañocu.Text = valoraño
 
         ComboBoxañocu.Items.Add(valoraño - 1)
+        ComboBoxañocu.Items.Add(valoraño)
         ComboBoxañocu.Items.Add(valoraño + 1)
 
         Labelempcu.Text = ppturnomclic
