@@ -435,6 +435,23 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub HorasDoblesDePisosCuentaLosCuartosYLasHorasEnPunto()
+        For Each r In {({"94183", "24/12/2032", "17:15", "23:00", "8"}), ({"94184", "24/12/2032", "17:10", "23:00", "8"}), ({"94185", "25/12/2032", "10:15", "20:00", "9.75"})}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, HORAENTRADA, HORASALIDA, HORAS2, TIPOCONTRATO, IDDPTO, IDCLIENTE) VALUES (@id, @id, '1', '1', CONVERT(datetime, @f, 103), @e, @s, @h, 'DIARIO DE CONTRATO', 3, 94183)",
+                             "@id", r(0), "@f", r(1), "@e", r(2), "@s", r(3), "@h", Decimal.Parse(r(4), Globalization.CultureInfo.InvariantCulture))
+        Next
+        Using f As New ControlHorasDobles
+            f.Show()
+            f.ComboBoxañohd.Text = "2032"
+            f.TextBoxsolo.Text = "94183"
+            f.CheckBoxpisos.Checked = True
+            f.Button1.PerformClick()
+            Assert.Equal("94183:7.25:15.25,94184:7:15,94185:7.75:17.5", String.Join(",", f.DataGridViewhd.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) CInt(r.Cells("ID").Value)).
+                Select(Function(r) r.Cells("ID").Value & ":" & CDec(r.Cells("HorasMas").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & ":" & CDec(r.Cells("total").Value).ToString("0.##", Globalization.CultureInfo.InvariantCulture))))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ModificarHorasCargaLaHojaYCorrigeLasFirmasDeSalida()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, EMPRESA, CENTRO, FECHAINICIO) VALUES (94190, 940190, '1', '1', '2031-10-05')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (IDPEDIDO, tipo, FECHA, HORAREAL) VALUES ('94190', 'Salida', '2031-10-05 18:00', '2031-10-05 18:03:27'), ('94190', 'Entrada', '2031-10-05 09:00', '2031-10-05 09:01:10')")
@@ -514,8 +531,8 @@ Public Class P4Tests
 
     <Fact>
     Public Sub ControlFestivosPasaElSubclienteAFestivosYLoDevuelve()
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94240, 'CLI FESTIVO P4', 'N')")
-        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES (1, 1, 94240, 2, 'SALON P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 2, 94240, 'CLI FESTIVO P4', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES (1, 2, 94240, 2, 'SALON P4', 'N')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CLIFESTIVOS (Id, empresa, centro, idcliente, idsubcliente, TIPOFESTIVO) VALUES (94240, '1', '19', 94241, '1', 'F')")
         Dim fila = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).SingleOrDefault(Function(r) CStr(r.Cells("clcodigo").Value) = "94240")
         Using f As New ControlFestivos

@@ -265,10 +265,34 @@ Public Class P6Tests
             Entorno.Ejecutar("PRIVAVIA", entrega, "@p", 10D)
             cargar()
             Assert.Equal({"No has seleccionado ningun registro", "¿Estas seguro que quieres meter los uniformes en Net4 de los registros seleccionados?", "Uniformes añadidos con exito",
-                          "¿Estas seguro que quieres meter los uniformes en Net4 de los registros seleccionados?", "Ya tiene uniformes el trabajador 60110 de 15", "¿Quieres sumarle este de 10,0000?", "Uniformes añadidos con exito"}, m.Textos.ToArray())
+                          "¿Estas seguro que quieres meter los uniformes en Net4 de los registros seleccionados?", "Ya tiene uniformes el trabajador 60110 de 15,0000", "¿Quieres sumarle este de 10,0000?", "Uniformes añadidos con exito"}, m.Textos.ToArray())
             Assert.Equal({25D, 25D}, Entorno.Ejecutar("no3001", "SELECT vvvalor FROM varvar WHERE vvtrabajador = '60110' ORDER BY vvcodigo").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray())
             Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM STOCKENTREGAS WHERE SKEIDTRABAJADOR = '60110' AND SKECONTRATO IS NULL").Rows.Count)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlDeUniformesSumaConCentimosTrasLimpiarElFiltro()
+        SembrarModificacion()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto, trcentro) VALUES ('3', 60111, 'P6 CENTIMOS', '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, cttrabajador, ctcentro, ctcliente, ctfechaini) VALUES ('C6111', '3', '60111', '7', 1, @f)", "@f", Today.AddMonths(-3))
+        Entorno.Ejecutar("no3001", "INSERT INTO varvar (vvempresa, vvcentro, vvcontrato, vvfecha, vvtipo, vvcodigo, vvvalor, vvtrabajador) VALUES ('3', '7', 'C6111', @f, 'U', 112, 12.5, '60111'), ('3', '7', 'C6111', @f, 'U', 113, 12.5, '60111')", "@f", New Date(Today.Year, Today.Month, 1))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PRENDAS (IDPRENDA, PRENDA, PRECIO) VALUES (60111, 'CHALECO P6', 10.25)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO STOCKENTREGAS (SKEIDPRODUCTO, SKEIDTRABAJADOR, SKEEMPRESA, SKEFECHAENTREGA, skecantidad, SKePRECIO, SKEUSUARIOENTREGA, SKEESTADO) VALUES ('60111', '60111', '3', GETDATE(), 1, 10.25, '1', '0')")
+        NOMBREACCESO = "admin"
+        Using f As New ControlDeUniformes, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.DateTimePicker1VPETTSCau.Value = Today : f.DateTimePicker2VPETTSCau.Value = Today
+            f.CheckBoxquien.Checked = True
+            f.Button1u.PerformClick()
+            f.TextBoxbttiu.Text = "60111"
+            f.Button2u.PerformClick()
+            f.DataGridViewanticiposu.ClearSelection()
+            f.DataGridViewanticiposu.Rows(Fila(f.DataGridViewanticiposu, "SKEIDTRABAJADOR", "60111")).Selected = True
+            Pulsar(f.PictureBoxaanticipou)
+            Assert.Equal("Entregado", f.DataGridViewanticiposu.Columns("nombre").HeaderText)
+        End Using
+        Assert.Equal({22.75D, 22.75D}, Entorno.Ejecutar("no3001", "SELECT vvvalor FROM varvar WHERE vvtrabajador = '60111' ORDER BY vvcodigo").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray())
     End Sub
 
     <Fact>
@@ -463,6 +487,18 @@ Public Class P6Tests
     End Sub
 
     <Fact>
+    Public Sub ControlNotasDPTOPoneLaNotaMasRecientePrimero()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (6163, 'P6 orden enero', 'Cocina', 'N', '2031-01-05'), (6164, 'P6 orden diciembre', 'Cocina', 'N', '2030-12-20')")
+        Using f As New ControlNotasDPTO
+            f.Show()
+            f.CheckBox16.Checked = True
+            f.TextBox2.Text = "P6 orden"
+            f.Button1.PerformClick()
+            Assert.Equal({"6163", "6164"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("id").Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EnviarSMSMandaElMensajeAlServidorQueEscribeElUsuario()
         Using f As New EnviarSMS, m As New Mensajes
             f.Show()
@@ -536,6 +572,18 @@ Public Class P6Tests
             Assert.Equal(Drawing.Color.IndianRed, f.DataGridView2ncul.Rows(i).Cells("PARTEOK").Style.BackColor)
             Assert.Equal(-1, Fila(f.DataGridView2ncul, "TRABAJADOR", "P6 CERRADO"))
             Assert.Equal(CStr(f.DataGridView2ncul.Rows.Count), f.Label2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlPedalesAvisaDelClienteSinSubclientes()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 6192, 'P6 SIN SALONES', 'N')")
+        Using f As New ControlPedales, m As New Mensajes
+            f.Show()
+            f.TextBox8ncul.Text = "P6 SIN SALONES"
+            f.ListBox1nculp.SelectedValue = 6192
+            Pulsar(f.ListBox1nculp)
+            Assert.Equal({"Cliente bloqueado o no existe"}, m.Textos.ToArray())
         End Using
     End Sub
 
