@@ -315,6 +315,44 @@ Public Class P3Tests
     End Sub
 
     <Fact>
+    Public Sub AtrasosPDFSinUnConceptoReenviaElDocumentoYMuestraSiEstaPagado()
+        EmpresaConTrabajador()
+        HayModificaciones()
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "fotos", "Atrasos"))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSDOCUMENTOS (TIID, TINOMBRE, TIACTIVO, TIINTERNO) SELECT '7', 'ATRASOS', 0, 1 WHERE NOT EXISTS (SELECT * FROM TIPOSDOCUMENTOS WHERE TIID = '7')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnumss, trnombre, trnombrecompleto) VALUES ('9322', '1', '1', '00009322C', '280000009322', 'EVA', 'EVA ATRASOS P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9322, 'HOTEL REENVIO P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9322, 'COCINERA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinreal, ctcatepuesto) VALUES ('93227', '1', '1', 9322, '9322', '2022-06-01', '2022-11-30', '9322')")
+        ' No concept 90951 in the worker's payroll.
+        For Each c In {90952, 90900}
+            Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hncontrato, hnempresa, hncentro, hntiponom, hnconcepto, hnimporte) VALUES ('93227', 1, '1', 'R', @c, 20)", "@c", c)
+        Next
+        ' The same document sent and paid before.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DOCUMENTOS (DSFECHAINI, DSTIPODOC, dsIDTRABAJADOR, DSIDEMPLEADO, DSNOMBREDOC, DSEMPRESA, DSFECHAFIN, DSFECHAACC, DSIDCLIENTE) VALUES ('2023-01-10', 7, 9322, '1', 'Atrasos_9322_9322_2022.pdf', 1, '2022-12-31', '2023-01-10', '9322')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEATRASOS (DATIDCLIENTE, datiddocumento, DATIDTRABAJADOR, datpagado) SELECT '9322', DSID, 9322, 1 FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9322")
+        Using f As New AtrasosPDF, m As New Mensajes
+            f.Show()
+            ' Nothing searched yet: nothing to send or pay.
+            f.Button2.PerformClick()
+            f.ButtonPago.PerformClick()
+            f.TextBoxNIFabuscar.Text = "00009322C"
+            f.Button1.PerformClick()
+            f.Button2.PerformClick()
+            f.Button1.PerformClick()
+            Assert.Equal({"SI", "NO"}, f.DataGridViewformaAtrasos.Rows.Cast(Of DataGridViewRow).OrderBy(Function(r) CInt(r.Cells("DSID").Value)).Select(Function(r) CStr(r.Cells("Pagado").Value)).ToArray())
+            Assert.Equal({"No hay atrasos para ese DNI/NIE", "No hay atrasos para ese DNI/NIE", "Documento enviado a Shercontrol"}, m.Textos.ToArray())
+        End Using
+        ' The new document holds the PDF and its own arrears row.
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, DSDOCUMENTO FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9322 ORDER BY DSID")
+        Assert.Equal(2, d.Rows.Count)
+        Assert.Equal("%PDF", Text.Encoding.ASCII.GetString(CType(d.Rows(1)("DSDOCUMENTO"), Byte()), 0, 4))
+        For Each r As DataRow In d.Rows
+            Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DETALLEATRASOS WHERE datiddocumento = @id", "@id", CStr(r("DSID"))).Rows.Count)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub CraepdfPartidoGuardaLasNominasElegidas()
         Dim completo = Path.Combine(Entorno.Compartida, "datos", "Documentos para enviar", "Documentos Privavia PDF", "Documentos completo")
         If Directory.Exists(completo) Then Directory.Delete(completo, True)

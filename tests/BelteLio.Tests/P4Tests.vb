@@ -1431,6 +1431,36 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub BuscarLibresSinSoloFijosDiscontinuosListaTambienLosDemas()
+        Dim dia = Date.Today.AddDays(14)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES ('1', '1', 94580, 'CLI FIJOS P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9458, 'AYUDANTE FIJOS P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (9458, 3)")
+        ' 940580 is fijo discontinuo, 940581 is not; both have two past shifts for the client and category.
+        For Each t In {({"940580", "S"}), ({"940581", "N"})}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trnumss) VALUES (@id, 'FIJOS P4', '1', '1', @fd, @id)", "@id", t(0), "@fd", t(1))
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, cttrabajador, ctfechaini, ctfechafinprev) VALUES (@id, 1, 1, @id, @d, @d)", "@id", t(0), "@d", dia.AddDays(-60))
+            For Each n In {-40, -39}
+                Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDCLIENTE, IDCATEGORIA, IDDPTO) VALUES (@id, 'FIJOS P4', '1', '1', @d, @d, 'DIARIO DE CONTRATO', 94580, 9458, 3)",
+                                 "@id", t(0), "@d", dia.AddDays(n))
+            Next
+        Next
+        AsignacionVariables.finiTraMensual = ""
+        AsignacionVariables.CliTraMensual = ""
+        AsignacionVariables.CatTraMensual = ""
+        Using f As New BuscarTrabajadorV2
+            f.Show()
+            f.DateTimePicker1BTLIB.Value = dia
+            f.DateTimePicker2BTLIB.Value = dia
+            f.ComboBoxClienteBTLIB.SelectedIndex = f.ComboBoxClienteBTLIB.FindStringExact("CLI FIJOS P4")
+            f.ComboBoxCategoriaBTLIB.SelectedIndex = f.ComboBoxCategoriaBTLIB.FindStringExact("AYUDANTE FIJOS P4")
+            f.CheckBox1fd.Checked = False
+            Pulsar(f.PictureBox2BTLIB)
+            Assert.Equal({"940580", "940581"}, f.DataGridView1BTLIB.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).OrderBy(Function(x) x).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ComentarioSinTrabajadorNoSeEscribe()
         Entorno.Ejecutar("no3001", "INSERT INTO parametros (parcodigo, parvalor, parnombre) VALUES ('TOBS', '8', 'TRATO P4')")
         AsignacionVariables.CodigoSYDANIA = ""
