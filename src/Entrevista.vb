@@ -263,7 +263,7 @@ Public Class Entrevista
                 Dim comando19 = New SqlCommand("UPDATE Trabajador 
                                         SET TRENTREVISTA = 'S',
                                         TRENTREVISTAPOR = @por, 
-                                        TRENTREVISTAFECHA = '" & FECHAMOD & "', 
+                                        TRENTREVISTAFECHA = @fecha, 
                                         TRENTREVISTAINFORME = @informe,
                                         trmanana = '" & MANANAS & "', 
                                         trtarde = '" & TARDES & "', 
@@ -313,6 +313,7 @@ Public Class Entrevista
                                         FROM TRABAJADOR
                                         WHERE trcodigo = @codigo", conexServer2)
                 comando19.Parameters.AddWithValue("@por", If(NOMBREACCESO, ""))
+                comando19.Parameters.AddWithValue("@fecha", FECHAMOD)
                 comando19.Parameters.AddWithValue("@informe", TextBox2.Text)
                 comando19.Parameters.AddWithValue("@codigo", If(CodigoCandidato, ""))
 

@@ -54,7 +54,7 @@ Public Class EntrevistaPro
                                         FROM TRABAJADOR
                                         WHERE trcodigo = @codigo", cnn)
                 sqlcommand.Parameters.AddWithValue("@quien", If(AsignacionVariables.NOMBREACCESO, ""))
-                sqlcommand.Parameters.AddWithValue("@fecha", CStr(FECHAMOD))
+                sqlcommand.Parameters.AddWithValue("@fecha", FECHAMOD)
                 sqlcommand.Parameters.AddWithValue("@observa", TextBox2.Text)
                 sqlcommand.Parameters.AddWithValue("@valor", If(VALORA1, ""))
                 sqlcommand.Parameters.AddWithValue("@codigo", If(AsignacionVariables.CodigoCandidato, ""))

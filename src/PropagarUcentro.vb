@@ -193,11 +193,9 @@ Public Class PropagarUcentro
 
 
                 ' The new row gets zero value, zero increase and zero indemnity, 'T' as tiposal
-                ' and 'S' as propio. utfinicio is the first ten characters of the current
-                ' culture's date-time text, which is the date part when dates are written as
-                ' dd/MM/yyyy.
+                ' and 'S' as propio. utfinicio is the current date without the time of day.
                 Dim consulta = "insert into [privavia].[dbo].[UCENTROBASE2] ([uttiposal],[utunitario],[utfinicio],[utvalor],[utconcfact],[utporinc],[utimpcpd],[utimplab],[utpropio],[utporindemn])
-                        values ('T',@unitario ,'" & Mid(DateTime.Now(), 1, 10) & "',@Valor,'0',@tipo,'N','N','S',@dem)"
+                        values ('T',@unitario ,@Fecha,@Valor,'0',@tipo,'N','N','S',@dem)"
 
 
                 Dim Commando As New SqlCommand(consulta, ConexionSYDANIA)
@@ -206,6 +204,7 @@ Public Class PropagarUcentro
 
                 Try
                     Commando.Parameters.AddWithValue("@unitario", unitario)
+                    Commando.Parameters.AddWithValue("@Fecha", Date.Today)
                     Commando.Parameters.AddWithValue("@Valor", valor)
                     Commando.Parameters.AddWithValue("@Tipo", tipo)
                     Commando.Parameters.AddWithValue("@dem", dem)
