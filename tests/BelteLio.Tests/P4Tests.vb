@@ -1461,6 +1461,26 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub ComentarioSeAnadeAunqueNoHayaDetallesPrevios()
+        Trabajador(940004, "ARANA P4 PRIMER COMENTARIO", numss:="289999000004")
+        Entorno.Ejecutar("no3001", "INSERT INTO parametros (parcodigo, parvalor, parnombre) VALUES ('TOBS', '9', 'ACTITUD P4')")
+        Entorno.Ejecutar("PRIVAVIA", "DELETE FROM DETALLEEVALUA")
+        AsignacionVariables.NumSS = "289999000004"
+        AsignacionVariables.emp = "1"
+        AsignacionVariables.CodigoSYDANIA = "940004"
+        Using f As New ComentariosTrabajador, m As New Mensajes
+            f.Show()
+            f.TextBox8.Text = "Primer comentario P4"
+            f.ComboBox1.SelectedIndex = -1
+            f.ComboBox1.SelectedIndex = 0
+            f.Button2.PerformClick()
+            Assert.Equal({"Comentario añadido con exito"}, m.Textos.ToArray())
+            Assert.Equal("Primer comentario P4", f.DataGridCom1.Rows.Cast(Of DataGridViewRow).Single().Cells(4).Value)
+        End Using
+        Assert.Equal(1, CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT IDDETALLEEVALUA FROM DETALLEEVALUA WHERE IDTRABAJADOR = 940004").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub ComentarioSinTrabajadorNoSeEscribe()
         Entorno.Ejecutar("no3001", "INSERT INTO parametros (parcodigo, parvalor, parnombre) VALUES ('TOBS', '8', 'TRATO P4')")
         AsignacionVariables.CodigoSYDANIA = ""

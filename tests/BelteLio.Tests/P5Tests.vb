@@ -313,6 +313,53 @@ Public Class P5Tests
     End Sub
 
     <Fact>
+    Public Sub ConEntrevistaMuestraYGuardaLaFichaDeLaEmpresaDelCandidato()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trcodigo, trnombrecompleto, TRENTREVISTAINFORME) VALUES ('1', '1', '79720', 'Gil P5, Eva', 'Informe ETT P5'), ('3', '1', '79720', 'Gil P5, Eva', 'Informe OUT P5')")
+        ' The candidate's interview in OUTSOURCING.
+        AsignacionVariables.CodigoCandidato = "79720"
+        AsignacionVariables.EMPRESA = "OUT"
+        Using f As New ConEntrevista
+            f.Show()
+            Assert.Equal("Informe OUT P5", f.TextBox2.Text)
+            f.TextBox2.Text = "Informe revisado P5"
+            f.Button1.PerformClick()
+        End Using
+        Dim filas = Entorno.Ejecutar("no3001", "SELECT TRENTREVISTAINFORME FROM trabajador WHERE trcodigo = '79720' ORDER BY trempresa")
+        Assert.Equal({"Informe ETT P5", "Informe revisado P5"}, filas.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ControlCursosPRLPasaLasPaginasDeUnCursoSinInscritosSinError()
+        ' Assigned to the course here, but nobody enrolled in it on the platform.
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7903, '79030', 'Paz P5, Leo', '79030000P')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSCURSOSSHERCO (TCPIDCURSO, TCPNOMBRE, TCPENUSO, TCPCADUCIDAD) VALUES ('7903', 'PRL sin inscritos P5', 0, 365)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO) VALUES ('79030', @hoy, 'PRL sin inscritos P5', '7903', '1', 'N', '1')", "@hoy", CStr(Date.Now))
+        Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
+        f.ComboBox4empcu.Text = "ETT"
+        f.ComboBoxcentcu.Text = "Madrid"
+        f.CheckBoxigcatcu.Checked = True
+        f.CheckBIgnorafecha.Checked = True
+        f.TextBox1VPETTact.Text = "79030"
+        f.DataGridViewcntcurc.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TCPIDCURSO").Value) = "7903").Cells("Selcucc").Value = True
+        Using m As New Mensajes
+            f.Button1VPETT.PerformClick()
+            Esperar(Function() f.Cursor Is Cursors.Default AndAlso Not f.ProgressBar1.Visible)
+            Assert.Equal("1", f.TextBoxPaginasTotales.Text)
+            ' First, previous, next and last page, then page 1 typed: each shows the empty page.
+            For Each paso As Action In {Sub() f.Button3.PerformClick(), Sub() f.Button4.PerformClick(), Sub() f.Button6.PerformClick(), Sub() f.Button5.PerformClick(),
+                                        Sub()
+                                            f.TextBoxpAGaCTUAL.Text = "1"
+                                            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBoxpAGaCTUAL, {New KeyPressEventArgs(Chr(13))})
+                                        End Sub}
+                paso()
+                Esperar(Function() Not f.ProgressBar1.Visible OrElse m.Textos.Count > 0)
+                Assert.Empty(m.Textos)
+                Assert.Equal(0, f.DataGridViewCONTCUR.Rows.Count)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ControlCursosPRLMuestraElEstadoQueDaLaPlataformaDeCadaInscrito()
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7901, '79010', 'Soto P5, Luis', '79010000L'), ('1', '1', 7902, '79020', 'Vera P5, Ana', '79020000M')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSCURSOSSHERCO (TCPIDCURSO, TCPNOMBRE, TCPENUSO, TCPCADUCIDAD) VALUES ('7901', 'PRL hosteleria P5', 0, 365)")

@@ -518,6 +518,33 @@ Public Class P7Tests
     End Sub
 
     <Fact>
+    Public Sub CoordinadoresListaLosClientesLibresConSuEmpresaAunqueSeFiltren()
+        ' Client 7123 sub-client 4 is taken; 712 sub-client 34 is free (their codes run together the same).
+        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado) VALUES (7702, 'Coord libres P7', 'x', '2', 'PISOS', 'S');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7123, '1', 'Cliente largo P7', 'N'), ('3', 712, '1', 'Cliente corto P7', 'N'), ('3', 7124, '1', 'Cliente otro P7', 'N');
+            INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '7123', 4, '1', 'Sub cuatro P7', 'N'), (3, '712', 34, '1', 'Sub treinta P7', 'N'), (3, '7124', 1, '1', 'Sub uno P7', 'N');
+            INSERT INTO CLIASIGCOORDINADOR (CACIDEMPLEADO, CACIDCLIENTE, CACIDSUBCLIENTE, CACEMPRESA, CACCENTRO) VALUES ('7702', '7123', '4', '3', '1')")
+        Using f As New ControlCoordinadores, m As New Mensajes
+            f.Show()
+            f.ComboBoxEmpCoo.SelectedItem = "OUTSOURCING"
+            Dim c = f.DataGridViewCoo.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Nombre").Value.ToString() = "Coord libres P7")
+            f.DataGridViewCoo.CurrentCell = c.Cells(1)
+            Lanzar(f.DataGridViewCoo, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, c.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+            ' The coordinator's lists loaded again while the free clients are searched.
+            f.TextBoxclid.Text = "Cliente corto P7"
+            Lanzar(f.DataGridViewCoo, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, c.Index, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+            Assert.Equal({"712"}, f.DataGridViewcoocli.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("CLCODIGO").Value.ToString()).ToArray())
+            f.TextBoxclid.Text = ""
+            Assert.All(CType(f.DataGridViewcoocli.DataSource, DataTable).Rows.Cast(Of DataRow), Sub(r) Assert.Equal("OUT", r("empresa")))
+            ' With no coordinator left in the list, adding does nothing.
+            f.TextBoxusu.Text = "Nadie P7"
+            Lanzar(f.PictureBox2, "OnClick", EventArgs.Empty)
+            Assert.Equal(1, Ejecutar("PRIVAVIA", "SELECT cacid FROM CLIASIGCOORDINADOR WHERE CACIDEMPLEADO = '7702'").Rows.Count)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CoordinadoresAsignaUnClienteAlCoordinador()
         Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado) VALUES (7701, 'Coord P7', 'x', '2', 'PISOS', 'S');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('3', 7079, '1', 'Cliente coord P7', 'N');
