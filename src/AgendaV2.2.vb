@@ -43,7 +43,7 @@ Partial Public Class AgendaV2
             Using pincelFondo As New SolidBrush(backColor)
                 e.Graphics.FillRectangle(pincelFondo, e.Bounds)
             End Using
-            e.Graphics.DrawString(textoListaguv, ListBoxempguvGCnt.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(textoListaguv, ListBoxempguvGCnt.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
             ' The focus rectangle is only drawn on the selected row, because the custom fill
             ' covers the default highlight.
@@ -86,7 +86,7 @@ Partial Public Class AgendaV2
             Using pincelFondo As New SolidBrush(backColor)
                 e.Graphics.FillRectangle(pincelFondo, e.Bounds)
             End Using
-            e.Graphics.DrawString(textoListaguv, ListBox1.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(textoListaguv, ListBox1.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()

@@ -43,7 +43,7 @@ Partial Public Class ControlRatios
             ' This fill covers the highlight that DrawBackground painted, so a selected item is
             ' shown only by its focus rectangle.
             e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
-            e.Graphics.DrawString(item, ListBoxempguvvr.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(item, ListBoxempguvvr.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
             End If

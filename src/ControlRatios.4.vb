@@ -158,7 +158,7 @@ Partial Public Class ControlRatios
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        Dim Array_Centro(10, 10)
+        Dim Array_Centro(DT_centro.Rows.Count, 10)
         Dim conceptopago As String = ""
         Dim contadorcentro As Integer = 0
         Dim contadorcentro2 As Integer = 0

@@ -366,7 +366,7 @@ Partial Public Class ControlRatios
 
         ' Indexes start at 1, so this array holds at most 10 result rows; row 0 and column 0 are
         ' never used.
-        Dim vectorcentros(10, 10)
+        Dim vectorcentros(dt.Rows.Count, 10)
         Dim cambioid As String
         cambioid = ""
         Dim peranterioranterior As Integer = 0

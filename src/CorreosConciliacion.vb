@@ -64,7 +64,7 @@ Public Class CorreosConciliacion
             End Select
             e.DrawBackground()
             e.Graphics.FillRectangle(New SolidBrush(c), e.Bounds)
-            e.Graphics.DrawString(message, ListBoxempguvGC.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(message, ListBoxempguvGC.Font, If(c = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
@@ -225,7 +225,7 @@ Public Class CorreosConciliacion
         ' Rows are stored from index 1, so at most ten centres fit; an eleventh raises
         ' IndexOutOfRangeException. Here the array is filled only when more than one centre comes
         ' back.
-        Dim ceatx(10, 10) As Object
+        Dim ceatx(dtCentros.Rows.Count, 10) As Object
         Dim cad2 As String = ""
         Dim i7 As Integer = 0
         Dim j7 As Integer = 0
@@ -1016,7 +1016,7 @@ Public Class CorreosConciliacion
         End Try
         ' Same ten-centre limit as in Load, but here it is filled when at least one centre comes
         ' back.
-        Dim ceatx(10, 10) As Object
+        Dim ceatx(dtCentros.Rows.Count, 10) As Object
         Dim cad2 As String = ""
         Dim i7 As Integer = 0
         Dim j7 As Integer = 0

@@ -112,7 +112,7 @@ Public Class CuadranteAnual
             e.Graphics.FillRectangle(New SolidBrush(backgroundColor), e.Bounds)
 
             ' Dibujar el texto del elemento
-            e.Graphics.DrawString(text, ListBoxempguvCA.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(text, ListBoxempguvCA.Font, If(backgroundColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
             ' Dibujar el foco si es necesario
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
@@ -295,7 +295,7 @@ Public Class CuadranteAnual
         ' Rows are stored from index 1, with column 1 holding the company and column 2 the centre.
         ' The bounds leave room for at most 10 centres. In Load the array is only filled when more
         ' than one centre is returned.
-        Dim IntArray(10, 10)
+        Dim IntArray(DATATABLEC.Rows.Count, 10)
         Dim idc As String = ""
         Dim Fla As Integer = 0
         Dim col As Integer = 0
@@ -925,7 +925,7 @@ union all
             Exit Sub
         End Try
 
-        Dim IntArray(10, 10)
+        Dim IntArray(DATATABLEC.Rows.Count, 10)
         Dim idc As String = ""
         Dim Fla As Integer = 0
         Dim col As Integer = 0

@@ -255,7 +255,7 @@ Partial Public Class DocumentoLibre
 
     ''' <summary>
     ''' Paints each company on its own colour, the same colours as the company lists of the other
-    ''' screens; the text is always white.
+    ''' screens; the text is white, black on the white of a company without a colour.
     ''' </summary>
     Private Sub ListBoxempguvpp_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ListBoxempguvpp.DrawItem
         If e.Index >= 0 AndAlso e.Index < ListBoxempguvpp.Items.Count Then
@@ -281,7 +281,7 @@ Partial Public Class DocumentoLibre
             End Select
             e.DrawBackground()
             e.Graphics.FillRectangle(New SolidBrush(colorfondo), e.Bounds)
-            e.Graphics.DrawString(empresa.ToString(), ListBoxempguvpp.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(empresa.ToString(), ListBoxempguvpp.Font, If(colorfondo = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
             End If

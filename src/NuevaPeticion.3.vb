@@ -42,7 +42,7 @@ Partial Public Class NuevaPeticion
             End Select
             e.DrawBackground()
             e.Graphics.FillRectangle(New SolidBrush(backgroundColor), e.Bounds)
-            e.Graphics.DrawString(Textotmp, ListBoxempguvGC.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(Textotmp, ListBoxempguvGC.Font, If(backgroundColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             ' The focus rectangle is drawn only for the selected item.
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()

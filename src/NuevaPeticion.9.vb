@@ -204,7 +204,7 @@ Partial Public Class NuevaPeticion
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        Dim MatrizDatos(10, 10)
+        Dim MatrizDatos(DTDatos.Rows.Count, 10)
         Dim CadenaDatos = ""
         Dim contfilas = 0
         Dim contcolumnas = 0

@@ -108,7 +108,7 @@ Public Class ParteNaranja
             End Select
             e.DrawBackground()
             e.Graphics.FillRectangle(New SolidBrush(c), e.Bounds)
-            e.Graphics.DrawString(t, ListBoxempguvGC.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(t, ListBoxempguvGC.Font, If(c = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
             End If

@@ -117,7 +117,7 @@ Partial Public Class RecepcionNuevaPeticion
             pantalla.Cursor = Cursors.Default
             Exit Sub
         End Try
-        Dim consultatrazazona(10, 10)
+        Dim consultatrazazona(result2.Rows.Count, 10)
         Dim listazona As String = ""
         Dim contfilazona As Integer = 0
         Dim contcolumnazona As Integer = 0

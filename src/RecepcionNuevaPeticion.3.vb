@@ -54,7 +54,7 @@ Partial Public Class RecepcionNuevaPeticion
             e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
 
             ' Dibujar texto
-            e.Graphics.DrawString(item, ListBoxempguvGC.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(item, ListBoxempguvGC.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
             ' Manejar enfoque de elemento
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then

@@ -184,7 +184,7 @@ Partial Public Class RecepcionNuevaPeticion
 
             Exit Sub
         End Try
-        Dim centrosdisp(10, 10)
+        Dim centrosdisp(Dt2.Rows.Count, 10)
 
         Dim CadenadeCentros As String = ""
 

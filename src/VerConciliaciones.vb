@@ -48,7 +48,7 @@ Public Class VerConciliaciones
             End Select
             e.DrawBackground()
             e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
-            e.Graphics.DrawString(text, ListBoxempVCO.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString(text, ListBoxempVCO.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
             End If
@@ -176,7 +176,7 @@ Public Class VerConciliaciones
             Exit Sub
         End Try
 
-        Dim matrizEC(10, 10)
+        Dim matrizEC(DTcentros.Rows.Count, 10)
         Dim cadenaEC = ""
         Dim f = 0
         Dim c = 0
@@ -440,7 +440,7 @@ Public Class VerConciliaciones
                     Exit Sub
                 End Try
 
-                Dim matrizEC(10, 10)
+                Dim matrizEC(DTcentros.Rows.Count, 10)
                 Dim cadenaEC = ""
                 Dim f = 0
                 Dim c = 0
@@ -823,7 +823,7 @@ Public Class VerConciliaciones
             Exit Sub
         End Try
 
-        Dim matrizEC(10, 10)
+        Dim matrizEC(DTcentros.Rows.Count, 10)
         Dim cadenaEC = ""
         Dim f = 0
         Dim c = 0

@@ -197,7 +197,7 @@ Partial Public Class VerPeticionesPisos
         End Try
         ' Rows and columns are used from index 1; column 1 holds the company and column 2 the
         ' centre, and index 0 stays empty.
-        Dim CombinacionesEmpleadovsCentro(10, 10) As Object
+        Dim CombinacionesEmpleadovsCentro(dttablacentros.Rows.Count, 10) As Object
         Dim MiCombinacionEmpleadVsCentro As String = ""
         Dim ContadorMatriz_Filas As Integer = 0
         Dim ContadorMatriz_Columnas As Integer = 0

@@ -66,7 +66,7 @@ Partial Public Class VerPeticionesPisos
 
             ' Row 0 and column 0 are never used. Pair i goes in row i, with empresa in column 1
             ' and centro in column 2, so at most 10 pairs fit.
-            Dim MatrizMaterial(10, 10)
+            Dim MatrizMaterial(tablemat3.Rows.Count, 10)
             Dim textomaterial2 As String = ""
             Dim EncontrMaterial3 = 0
             Dim color3 = 0
@@ -404,7 +404,7 @@ Partial Public Class VerPeticionesPisos
 
         ' Same layout as the search: pairs from row 1, empresa in column 1, centro in column 2, at
         ' most 10 pairs.
-        Dim MatrizMaterial2(10, 10)
+        Dim MatrizMaterial2(tablemat32.Rows.Count, 10)
         Dim textomaterial22 As String = ""
         Dim EncontrMaterial32 = 0
         Dim color32 = 0

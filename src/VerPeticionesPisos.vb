@@ -152,7 +152,7 @@ Partial Public Class VerPeticionesPisos
             ' white.
             e.DrawBackground()
             e.Graphics.FillRectangle(New SolidBrush(colorfondo), e.Bounds)
-            e.Graphics.DrawString([string], ListBoxempguvpp.Font, Brushes.White, e.Bounds)
+            e.Graphics.DrawString([string], ListBoxempguvpp.Font, If(colorfondo = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
             End If

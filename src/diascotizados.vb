@@ -594,7 +594,7 @@ ORDER BY Nombre"
             End Try
 
 
-            Dim Vende001(10, 10)
+            Dim Vende001(Datatable001.Rows.Count, 10)
             Dim vendedoresVP8 As String = ""
 
             Dim contarzvpp = 0

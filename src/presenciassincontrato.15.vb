@@ -179,7 +179,7 @@ Partial Public Class presenciassincontrato
             Exit Sub
         End Try
         'cargamos la variable que luego usamos en la busqueda de trabajadores 
-        Dim matrizcentros(10, 10)
+        Dim matrizcentros(dba.Rows.Count, 10)
         Dim jls As String = ""
         Dim fil As Integer = 0
         Dim col As Integer = 0
@@ -317,7 +317,7 @@ Partial Public Class presenciassincontrato
             Exit Sub
         End Try
         'cargamos la variable que luego usamos en la busqueda de trabajadores 
-        Dim matrizcentros(10, 10)
+        Dim matrizcentros(dba.Rows.Count, 10)
         Dim jls As String = ""
         Dim fil As Integer = 0
         Dim col As Integer = 0

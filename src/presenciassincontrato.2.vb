@@ -47,7 +47,7 @@ Partial Public Class presenciassincontrato
         ' Fills over the default background, so the selection highlight is hidden. A selected row
         ' shows only through the focus rectangle.
         e.Graphics.FillRectangle(New SolidBrush(varcolorcla), e.Bounds)
-        e.Graphics.DrawString(itemText, ListBoxempguvPS.Font, Brushes.White, e.Bounds)
+        e.Graphics.DrawString(itemText, ListBoxempguvPS.Font, If(varcolorcla = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
         ' Dibujar borde de selección si corresponde
         If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
@@ -278,7 +278,7 @@ Partial Public Class presenciassincontrato
         End Try
 
 
-        Dim vEmpresaSel(10, 10)
+        Dim vEmpresaSel(dt2.Rows.Count, 10)
         Dim varEmpresaSel = ""
         Dim contEmpresas As Integer = 0
         Dim contCampo As Integer = 0

@@ -130,6 +130,8 @@ Partial Public Class verfirmavb
     Public Class CClassPDFPage
         Inherits PdfPageEventHelper
 
+        Private totalPaginas As PdfTemplate
+
         Public Overrides Sub OnStartPage(ByVal writer As PdfWriter, ByVal document As Document)
             ' Any code other than 1, 3, 5 or 6 leaves PDFEmpresa and PDFCIF with whatever they
             ' held before.
@@ -195,8 +197,11 @@ Partial Public Class verfirmavb
             'numero pagina
             cb.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
             cb.SetColorFill(BaseColor.BLACK)
-            cb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/1", 800, 18, 0)
+            Dim textoPagina As String = "Página: " & writer.PageNumber & "/"
+            cb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, textoPagina, 800, 18, 0)
             cb.EndText()
+            If totalPaginas Is Nothing Then totalPaginas = writer.DirectContent.CreateTemplate(30, 16)
+            cb.AddTemplate(totalPaginas, 800 + FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont.GetWidthPoint(textoPagina, 10) / 2, 18)
 
             ' Cleared after stamping, so only the first page started after PDFPorra is set shows
             ' the document number. Later pages print it empty.
@@ -251,6 +256,18 @@ Partial Public Class verfirmavb
                     imagenosgm2.ScalePercent(6)
                     document.Add(imagenosgm2)
             End Select
+        End Sub
+
+        Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, ByVal document As Document)
+            If totalPaginas Is Nothing Then Return
+            totalPaginas.BeginText()
+            totalPaginas.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
+            totalPaginas.SetColorFill(BaseColor.BLACK)
+            totalPaginas.SetTextMatrix(0, 0)
+            ' Close starts one more page, which is never written, so the last page is one less.
+            totalPaginas.ShowText(CStr(writer.PageNumber - 1))
+            totalPaginas.EndText()
+            totalPaginas = Nothing
         End Sub
 
     End Class
