@@ -717,6 +717,70 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub ControlMovilidadDelCoordinadorEligeSoloSusClientesYSusSubclientes()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO, empresa, centro) VALUES (7610, 'movilidad p2', 'clave', 5, 'DPTO P2', 'N', 'S', 1, 1, 1)")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7610, '1', '1', 'CLIENTE P2 MOVILIDAD SUYO', 'N'), (7611, '1', '1', 'CLIENTE P2 MOVILIDAD AJENO', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('7610', '1', 1, 1, 'SUB P2 SUYO'), ('7611', '1', 1, 1, 'SUB P2 AJENO')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, centro, idcliente, idsubcliente) VALUES ('7610', '1', '1', 7610, '1')")
+        Entorno.Entrar("movilidad p2", "clave")
+        Dim f = Abrir(Of ControlMovilidad)("PartesMovilidadToolStripMenuItem")
+        Using m As New Mensajes
+            f.ComboBox4.SelectedItem = "ETT"
+            f.ComboBox2.SelectedItem = "Madrid"
+            f.TextBox8.Text = "CLIENTE P2 MOVILIDAD"
+            f.ListBox3.SelectedValue = 7611
+            Clic(f.ListBox3)
+            Assert.Equal({"No tienes autorizacion para gestionar a este cliente"}, m.Textos.ToArray())
+            ' His client by its code and Enter, then picked in the list.
+            f.TextBox11.Text = "7610"
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11, {New KeyPressEventArgs(ChrW(13))})
+            f.ListBox3.SelectedValue = 7610
+            Clic(f.ListBox3)
+            Assert.Equal({"SUB P2 SUYO"}, CType(f.ComboBox3.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("cclnombre"))).ToArray())
+            Assert.Single(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlMovilidadNoDaPorEnviadoElCertificadoQueElCorreoNoLleva()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto, trnombre, trnif, tremail) VALUES ('1', 7620, 'LUIS MOVIL P2', 'LUIS', '07620000L', 'luis@p2.example')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7620, '1', '1', 'CLIENTE P2 SIN CORREO', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, ccldirec) VALUES ('7620', '1', 1, 1, 'SUB SIN CORREO', 'CALLE MENOR 2')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxempresa, cxcontrato, cxtrabajador, cxfechaini, cxfechafinprev) VALUES (1, '76200', '7620', @i, @f)", "@i", New Date(2021, 5, 1), "@f", New Date(2021, 5, 31))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDTRABAJADOR, CONTRATO, TIPOCONTRATO, FECHAINICIO, NEXO, LETRACONTRATO, ENVIADOCERTI) VALUES (7620, '1', '1', 7620, '1', 'CLIENTE P2 SIN CORREO', 'SUB SIN CORREO', 7620, 76200, 'DIARIO DE CONTRATO', @f, 7620, 'D', 'N')", "@f", New Date(2021, 5, 12))
+        Dim f = Abrir(Of ControlMovilidad)("PartesMovilidadToolStripMenuItem")
+        Dim puerto = BelteLio.My.MySettings.Default.SmtpPort
+        Using m As New Mensajes
+            f.ComboBox4.SelectedItem = "ETT"
+            f.ComboBox2.SelectedItem = "Madrid"
+            f.DateTimePicker2.Value = New Date(2021, 5, 31)
+            f.DateTimePicker1.Value = New Date(2021, 5, 1)
+            f.TextBox1.Text = "7620"
+            Clic(f.PictureBox8)
+            ' A day after the last one the parte allows goes back to that day.
+            f.DateTimePicker3.Value = New Date(2021, 6, 2)
+            Assert.Equal(New Date(2021, 6, 1), f.DateTimePicker3.Value)
+            f.DateTimePicker3.Value = New Date(2021, 5, 12)
+            f.DateTimePicker4.Value = New Date(2021, 5, 12)
+            f.DataGridViewmov.ClearSelection()
+            Assert.Single(f.DataGridViewmov.Rows.Cast(Of DataGridViewRow)).Selected = True
+            ' The mail server does not answer: nothing listens on the port.
+            Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            l.Start()
+            BelteLio.My.MySettings.Default.SmtpPort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+            l.Stop()
+            Try
+                Clic(f.PictureBox2)
+            Finally
+                BelteLio.My.MySettings.Default.SmtpPort = puerto
+            End Try
+            Assert.Equal("La fecha no puede ser mayor del dia 1/6/2021", m.Textos.First())
+            Assert.Equal("Algunos partes no se han podido enviar", m.Textos.Last())
+        End Using
+        Assert.Equal("N", Valor("PRIVAVIA", "SELECT ENVIADOCERTI FROM RESTAURACION WHERE Id = 7620"))
+    End Sub
+
+    <Fact>
     Public Sub DetalleRatio2GuardaLaObservacionDelResponsable()
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM MODIFPETICIONES) INSERT INTO MODIFPETICIONES (IDMODIFICACION) VALUES (1)")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, OBSERVARATIO1) VALUES (7701, 'NOTA PREVIA')")
@@ -822,6 +886,47 @@ Public Class P2Tests
     Private Shared Sub Empresa3Centro71()
         Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM empres WHERE epempresa = '3') INSERT INTO empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING')")
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM centro WHERE ctrid = '71') INSERT INTO centro (ctrid, ctrcentro) VALUES ('71', 'CENTRO P2'); IF NOT EXISTS (SELECT 1 FROM DETALLECENTROS WHERE DETCCENTRO = '71') INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('71', '3')")
+    End Sub
+
+    <Fact>
+    Public Sub ConciliacionDelCoordinadorListaSusOnceCentrosYSusPropiosClientes()
+        ' A coordinator of company 97 (not authorised) with eleven centres and subclient 1 of client 7270; a colleague of his department holds its subclient 2 and client 7271.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO, empresa, centro) VALUES (7270, 'coordinador p2', 'clave', 5, 'DPTO P2', 'N', 'S', 1, 97, 7270), (7271, 'colega p2', 'clave', 5, 'DPTO P2', 'N', 'S', 1, 97, 7270)")
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('97', 'EMPRESA P2 COORD')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7270, '7270', '97', 'CLIENTE P2 COORD', 'N'), (7271, '7270', '97', 'CLIENTE P2 COLEGA', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('7270', '7270', 97, 1, 'SUB P2 COORD'), ('7270', '7270', 97, 2, 'SUB P2 COLEGA'), ('7271', '7270', 97, 1, 'SUB P2 DEL COLEGA')")
+        For c = 7270 To 7280
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES (@c, @n); INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, centro, idcliente, idsubcliente) VALUES ('7270', '97', @c, @k, '1')", "@c", CStr(c), "@n", "CENTRO P2 " & c, "@k", If(c = 7270, 7270, 0))
+        Next
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, centro, idcliente, idsubcliente) VALUES ('7271', '97', '7270', 7270, '2'), ('7271', '97', '7270', 7271, '1')")
+        Entorno.Entrar("coordinador p2", "clave")
+        Using m As New Mensajes
+            Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
+            Assert.Equal(11, CType(f.ComboBox2.DataSource, DataTable).Rows.Count)
+            ElegirEmpresa(f, f.ListBoxempVCON, "elidVCOn", "97")
+            Assert.Equal(11, CType(f.ComboBox2.DataSource, DataTable).Rows.Count)
+            f.ComboBox2.SelectedValue = "7270"
+            f.TextBox8con.Text = "CLIENTE P2 COORD"
+            f.ListBox3con.SelectedValue = 7270
+            Clic(f.ListBox3con)
+            Assert.Equal({"SUB P2 COORD"}, CType(f.ComboBox1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("cclnombre"))).ToArray())
+            ' Out of guard mode the client code finds his own clients only, as the name does.
+            f.TextBox11con.Text = "7271"
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11con, {New KeyPressEventArgs(ChrW(13))})
+            Assert.Empty(CType(f.ListBox3con.DataSource, DataTable).Rows)
+            Assert.Empty(m.Textos)
+            ' In guard mode he reaches his department's centres and the colleague's client with its subclient.
+            m.Respuesta = DialogResult.Yes
+            Using P1Tests.ResponderInputBox("guardia de fin de semana")
+                f.CheckBoxguardia.Checked = True
+            End Using
+            Assert.Equal(11, CType(f.ComboBox2.DataSource, DataTable).Rows.Count)
+            f.ComboBox2.SelectedValue = "7270"
+            f.TextBox8con.Text = "CLIENTE P2 COLEGA"
+            f.ListBox3con.SelectedValue = 7271
+            Clic(f.ListBox3con)
+            Assert.Equal({"SUB P2 DEL COLEGA"}, CType(f.ComboBox1.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("cclnombre"))).ToArray())
+        End Using
     End Sub
 
     <Fact>
