@@ -80,20 +80,7 @@ Public Class ConEntrevista
             Button1.Visible = True
 
         End If
-        ' The read works emp out from EMPRESA the same way Button1_Click does, so the row read
-        ' here is the row updated there.
-        Select Case EMPRESA
-            Case "ETT"
-                emp = "1"
-            Case "OUT"
-                emp = "3"
-            Case "ALD"
-                emp = "5"
-            Case "RIA"
-                emp = "6"
-            Case Else
-                emp = "1"
-        End Select
+        emp = EmpresaDelCandidato()
         Dim dConex As New SqlConnection(CadenaConexionSYDANIA)
         Try
         dConex.Open()
@@ -487,26 +474,33 @@ Public Class ConEntrevista
     End Sub
 
     ''' <summary>
+    ''' The trempresa value of the company code in EMPRESA, for example "OUT" becomes "3". Any
+    ''' unlisted code, including an empty one, falls back to "1". Load reads and Button1_Click
+    ''' updates the row of this company.
+    ''' </summary>
+    Private Function EmpresaDelCandidato() As String
+        Select Case EMPRESA
+            Case "ETT"
+                Return "1"
+            Case "OUT"
+                Return "3"
+            Case "ALD"
+                Return "5"
+            Case "RIA"
+                Return "6"
+            Case Else
+                Return "1"
+        End Select
+    End Function
+
+    ''' <summary>
     ''' A save overwrites every listed column with the form's current state and marks TRENTREVISTA
     ''' as 'S'. After a successful save the form closes.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Me.Cursor = Cursors.WaitCursor
         FECHAMOD = Date.Now
-        ' This maps the company code to the trempresa value, for example "OUT" becomes "3". Any
-        ' unlisted code, including an empty one, falls back to "1".
-        Select Case EMPRESA
-            Case "ETT"
-                emp = "1"
-            Case "OUT"
-                emp = "3"
-            Case "ALD"
-                emp = "5"
-            Case "RIA"
-                emp = "6"
-            Case Else
-                emp = "1"
-        End Select
+        emp = EmpresaDelCandidato()
 
         ' Each flag is only ever set to "S" and is never cleared. An unchecked box leaves it
         ' Nothing, and the string concatenation below writes that as ''. This handler closes the

@@ -622,24 +622,7 @@ Public Class ControlDeUsuarios
             xix = VarGrado + 1
         End If
 
-        Select Case ComboBox5CDEM.Text
-            Case "Madrid"
-                valorcentro2 = "1"
-            Case "Guadalajara"
-                valorcentro2 = "19"
-            Case "Malaga"
-                valorcentro2 = "2"
-            Case "Sevilla"
-                valorcentro2 = "3"
-            Case "Barcelona"
-                valorcentro2 = "8"
-            Case "Bilbao"
-                valorcentro2 = "48"
-            Case "Valencia"
-                valorcentro2 = "46"
-            Case Else
-                valorcentro2 = "1"
-        End Select
+        valorcentro2 = CentroElegido()
 
         Dim cmd11 As New SqlCommand("INSERT INTO EMPLEADO (ID, NOMBRE,PASS,NivelAcceso,correo,autorizado,idcliente,idsubcliente,empresa,centro,dpto,convenio, SYDANIA,grado ) 
         VALUES(@id,@nombre,@pass,@nivel,@correo,@autorizado,@cliente,
@@ -877,24 +860,7 @@ Public Class ControlDeUsuarios
             End If
 
         End If
-        Select Case ComboBox5CDEM.Text
-            Case "Madrid"
-                valorcentro2 = "1"
-            Case "Guadalajara"
-                valorcentro2 = "19"
-            Case "Malaga"
-                valorcentro2 = "2"
-            Case "Sevilla"
-                valorcentro2 = "3"
-            Case "Barcelona"
-                valorcentro2 = "8"
-            Case "Bilbao"
-                valorcentro2 = "48"
-            Case "Valencia"
-                valorcentro2 = "46"
-            Case Else
-                valorcentro2 = "1"
-        End Select
+        valorcentro2 = CentroElegido()
 
         Dim cmd11 As New SqlCommand("UPDATE EMPLEADO SET NOMBRE =@nombre, NivelAcceso = @nivel, correo = @correo,
         IDCLIENTE = @cliente,IDSUBCLIENTE = @subcliente, EMPRESA = '1', CENTRO = @centro, AUTORIZADO = @autorizado,DPTO = @dpto,convenio = @convenio, SYDANIA = @sydania  " & SCH & "
@@ -1033,6 +999,28 @@ Public Class ControlDeUsuarios
     End Sub
     Dim primero = 0
     Dim valorcentro2
+
+    ''' <summary>The centre code of the city chosen in ComboBox5CDEM; any other city is centre 1.</summary>
+    Private Function CentroElegido() As String
+        Select Case ComboBox5CDEM.Text
+            Case "Madrid"
+                Return "1"
+            Case "Guadalajara"
+                Return "19"
+            Case "Malaga"
+                Return "2"
+            Case "Sevilla"
+                Return "3"
+            Case "Barcelona"
+                Return "8"
+            Case "Bilbao"
+                Return "48"
+            Case "Valencia"
+                Return "46"
+            Case Else
+                Return "1"
+        End Select
+    End Function
 
     Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2CDEM.CheckedChanged
         If CheckBox2CDEM.Checked Then
