@@ -503,7 +503,7 @@ Public Class ControlPedidosAño
                     fldp.Cells("dpto").Value = "Mantenimiento"
                 End If
 
-                If fldp.Cells("iddpto").Value > 5 Then
+                If fldp.Cells("iddpto").Value > 6 Then
 
                     fldp.Cells("dpto").Value = "Otros"
                 End If
@@ -639,7 +639,7 @@ Public Class ControlPedidosAño
         Try
             Dim Sumcellscs As Double
             For Each cell As DataGridViewCell In DataGridViewCPETA.SelectedCells
-                If Not cell.Value Is DBNull.Value Then
+                If Not cell.Value Is DBNull.Value AndAlso IsNumeric(cell.Value) Then
                     Sumcellscs = Sumcellscs + Convert.ToDouble(cell.Value)
                 End If
 
