@@ -36,6 +36,7 @@ Public Class ControlPlantillas
             Try
                 adaptador.Fill(tabladatos)
             Catch ex As Exception
+                conn.Close()
                 MsgBox("No se ha podido obtener los datos del trabajador. Operación cancelada", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -71,18 +72,23 @@ Public Class ControlPlantillas
             cmd.Parameters.AddWithValue("@tiid", If(TipoDocSelec2, DBNull.Value))
             Dim adaptador As New SqlDataAdapter(cmd)
             Dim tabladatos As New DataTable
+            Dim filasAfectadas As Integer = 0
             Try
-                ' Fill runs the UPDATE. It returns no result set, so the table stays empty and the
-                ' count of changed rows is never read; the success message shows even when no row
-                ' matched.
-                adaptador.Fill(tabladatos)
+                ' ExecuteNonQuery runs the UPDATE and returns the count of changed rows, which
+                ' decides whether the success message is shown.
+                filasAfectadas = cmd.ExecuteNonQuery()
             Catch ex As Exception
+                conn.Close()
                 MsgBox("No se ha podido actualizar la plantill. Operación cancelada", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
             conn.Close()
-            MsgBox("Plantilla actualizada con exito")
+            If filasAfectadas = 0 Then
+                MsgBox("No se ha actualizado ninguna plantilla. Selecciona un tipo de documento valido", MsgBoxStyle.Exclamation)
+            Else
+                MsgBox("Plantilla actualizada con exito")
+            End If
         End If
 
     End Sub
@@ -103,10 +109,12 @@ Public Class ControlPlantillas
         Try
             adaptador.Fill(tabladatos)
         Catch ex As Exception
+            conn.Close()
             MsgBox("No se ha podido OBTENER LOS TIPOS DE DOCUMENTOS", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        conn.Close()
         ' Establecer el flag de inicialización antes de llenar el ComboBox
         isInitializing = True
         With ComboBoxTipoDoc2
