@@ -194,6 +194,7 @@ Public Class ControlPresenciasComparavb
         ' At least one grouping must be chosen, or the final SELECT list would begin with a comma.
         If cadenaselect = "" Then
             MsgBox("Seleccion algo para ver")
+            conexion.Close()
             Cursor = Cursors.Default
         Else
 
@@ -205,6 +206,7 @@ Public Class ControlPresenciasComparavb
             ' column.
             If ANNOCP >= ANNOCPH Then
                 MsgBox("Años no válidos")
+                conexion.Close()
                 Cursor = Cursors.Default
             Else
                 Dim AN1 As Object
@@ -305,6 +307,7 @@ Public Class ControlPresenciasComparavb
                 Catch ex As Exception
 
                     MsgBox("ERROR AL EJECUTAR LA CONSULTA" + vbNewLine + ex.Message)
+                    conexion.Close()
                     Cursor = Cursors.Default
                     cadenaselect = ""
                     cadena1CPED = ""
@@ -402,6 +405,7 @@ Public Class ControlPresenciasComparavb
                     ' Asegúrate de que la columna "dpto" exista antes de intentar acceder a ella
                     If Not DataGridViewCPETAC.Columns.Contains("dpto") Then
                         MessageBox.Show("La columna 'dpto' no existe en el DataGridView.")
+                        conexion.Close()
                         Exit Sub
                     End If
 
@@ -423,6 +427,8 @@ Public Class ControlPresenciasComparavb
                                     row.Cells("dpto").Value = "Mantenimiento"
                                 Case 6
                                     row.Cells("dpto").Value = "Azafata"
+                                Case 8
+                                    row.Cells("dpto").Value = "Aux. Admin"
                                 Case Else
                                     row.Cells("dpto").Value = "Otros"
                             End Select
@@ -514,10 +520,9 @@ Public Class ControlPresenciasComparavb
             Dim cantidad As Double
 
             For Each cell As DataGridViewCell In DataGridViewCPETAC.SelectedCells
-                ' DBNull cells, such as empty year counts or variations, are skipped. Selecting
-                ' any text cell, such as a month name or a label, makes the conversion throw, and
-                ' the catch then leaves the previous total on screen.
-                If cell.Value IsNot Convert.DBNull Then
+                ' DBNull cells, such as empty year counts or variations, are skipped. Text cells,
+                ' such as a month name or a label, are skipped as well.
+                If cell.Value IsNot Convert.DBNull AndAlso IsNumeric(cell.Value) Then
                     cantidad += Convert.ToDouble(cell.Value)
                 End If
             Next
