@@ -74,7 +74,10 @@ Partial Public Class ControlRatios
 
 
             Dim connec As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-            connec.Open()
+            Try
+                connec.Open()
+            Catch ex As Exception
+            End Try
             If connec.State = ConnectionState.Open Then
             Else
                 MsgBox("No se ha podido conectar al servidor", vbCritical + vbOKOnly)
@@ -186,6 +189,7 @@ END AS DifTiempo
                 Catch ex As Exception
                     MsgBox("No se ha podido obtener los datos disponibles" & vbLf & ex.Message, vbCritical + vbOKOnly)
                     Me.Cursor = Cursors.Default
+                    connec.Close()
                     Exit Sub
                 End Try
 
@@ -308,11 +312,13 @@ END AS DifTiempo
 
                     ' The cell turns red when contracted hours exceed the rounded hours and green
                     ' when they are below. Equal values keep the default colour.
-                    If horcontra > row.Cells("HORASTOTAL").Value Then
-                        row.Cells("HORASTOTAL").Style.BackColor = Color.Red
-                    End If
-                    If horcontra < row.Cells("HORASTOTAL").Value Then
-                        row.Cells("HORASTOTAL").Style.BackColor = Color.Green
+                    If Not IsDBNull(row.Cells("HORASTOTAL").Value) Then
+                        If horcontra > row.Cells("HORASTOTAL").Value Then
+                            row.Cells("HORASTOTAL").Style.BackColor = Color.Red
+                        End If
+                        If horcontra < row.Cells("HORASTOTAL").Value Then
+                            row.Cells("HORASTOTAL").Style.BackColor = Color.Green
+                        End If
                     End If
 
                 Next
@@ -340,9 +346,9 @@ END AS DifTiempo
         and  ((RESTAURACION. ESTADO <> 'C' and ESTADO <> 'F')  OR RESTAURACION.ESTADO IS NULL) 
 		AND TIPOCONTRATO = 'DIARIO DE CONTRATO' AND (RESTAURACION.TRABAJADOR IS NOT NULL) 
 		and (PISOS.idlabor > '599' and PISOS.idlabor < '800' ) AND TIPOCONTRATO = 'DIARIO DE CONTRATO' and pisos.HABITACIONES > 0 " & extraTr & "
-        And ((" & valiz & "   SUBSTRING(ZONA,1,1) = @empant) or (RESTAURACION.EMPRESA = @empant AND RESTAURACION.CENTRO = @centro
+        And ((" & valiz & "   SUBSTRING(ZONA,1,1) = @empant and RESTAURACION.EMPRESA = 1 AND RESTAURACION.CENTRO = @centro) or (RESTAURACION.EMPRESA = @empant AND RESTAURACION.CENTRO = @centro
 		" & valder & " )) and IDTRABAJADOR = rr.IDTRABAJADOR and FECHAINICIO = rr.FECHAINICIO
-		group by IDTRABAJADOR,TRABAJADOR, IDCLIENTE,clnombre,cclnombre,FECHAINICIO,categoria) as total,OBSERVARATIO1,OBSERVARATIO2,id,max(pisos.CONCILIADO)
+		group by IDTRABAJADOR,FECHAINICIO) as total,OBSERVARATIO1,OBSERVARATIO2,id,max(pisos.CONCILIADO)
         FROM RESTAURACION rr
 		INNER JOIN PISOS ON rr.ID = PISOS.IDPETICION 
 		INNER JOIN no3001.dbo.valuni ON pisos.IDLABOR = valuni.vucodigo  
@@ -353,7 +359,7 @@ END AS DifTiempo
         and  ((rr. ESTADO <> 'C' and ESTADO <> 'F')  OR rr.ESTADO IS NULL) 
 		AND TIPOCONTRATO = 'DIARIO DE CONTRATO' AND (rr.TRABAJADOR IS NOT NULL) 
 		and (PISOS.idlabor > '599' and PISOS.idlabor < '800' ) AND TIPOCONTRATO = 'DIARIO DE CONTRATO' and pisos.HABITACIONES > 0 " & extraTr & "
-        And ((" & valiz & "   SUBSTRING(ZONA,1,1) = @empant) or (rr.EMPRESA = @empant AND rr.CENTRO = @centro
+        And ((" & valiz & "   SUBSTRING(ZONA,1,1) = @empant and rr.EMPRESA = 1 AND rr.CENTRO = @centro) or (rr.EMPRESA = @empant AND rr.CENTRO = @centro
 		" & valder & " )) 
 								
 
@@ -374,9 +380,9 @@ END AS DifTiempo
         and  ((RESTAURACION. ESTADO <> 'C' and ESTADO <> 'F')  OR RESTAURACION.ESTADO IS NULL) 
 		AND TIPOCONTRATO = 'DIARIO DE CONTRATO' AND (RESTAURACION.TRABAJADOR IS NOT NULL) 
 		and (PISOS.idlabor > '599' and PISOS.idlabor < '800' ) AND TIPOCONTRATO = 'DIARIO DE CONTRATO' and pisos.HABITACIONES = 0 " & extraTr & "
-        And ((" & valiz & "  SUBSTRING(ZONA,1,1) = @empant) or (RESTAURACION.EMPRESA = @empant AND RESTAURACION.CENTRO = @centro
+        And ((" & valiz & "  SUBSTRING(ZONA,1,1) = @empant and RESTAURACION.EMPRESA = 1 AND RESTAURACION.CENTRO = @centro) or (RESTAURACION.EMPRESA = @empant AND RESTAURACION.CENTRO = @centro
 		" & valder & " )) and IDTRABAJADOR = rr.IDTRABAJADOR and FECHAINICIO = rr.FECHAINICIO
-		group by IDTRABAJADOR,TRABAJADOR, IDCLIENTE,clnombre,cclnombre,FECHAINICIO,categoria) as total ,OBSERVARATIO1,OBSERVARATIO2,id,max(pisos.CONCILIADO)
+		group by IDTRABAJADOR,FECHAINICIO) as total ,OBSERVARATIO1,OBSERVARATIO2,id,max(pisos.CONCILIADO)
         FROM RESTAURACION rr
 		INNER JOIN PISOS ON rr.ID = PISOS.IDPETICION 
 		INNER JOIN no3001.dbo.valuni ON pisos.IDLABOR = valuni.vucodigo  
@@ -387,7 +393,7 @@ END AS DifTiempo
         and  ((rr. ESTADO <> 'C' and ESTADO <> 'F')  OR rr.ESTADO IS NULL) 
 		AND TIPOCONTRATO = 'DIARIO DE CONTRATO' AND (rr.TRABAJADOR IS NOT NULL) 
 		and (PISOS.idlabor > '599' and PISOS.idlabor < '800' ) AND TIPOCONTRATO = 'DIARIO DE CONTRATO'  and pisos.HABITACIONES = 0 " & extraTr & "
-        And ((" & valiz & " SUBSTRING(ZONA,1,1) = @empant) or (rr.EMPRESA = @empant AND rr.CENTRO = @centro
+        And ((" & valiz & " SUBSTRING(ZONA,1,1) = @empant and rr.EMPRESA = 1 AND rr.CENTRO = @centro) or (rr.EMPRESA = @empant AND rr.CENTRO = @centro
 		" & valder & " ))
 								
 
@@ -412,6 +418,7 @@ END AS DifTiempo
                 Catch ex As Exception
                     MsgBox("No se ha podido obtener los datos disponibles" & vbLf & ex.Message, vbCritical + vbOKOnly)
                     Me.Cursor = Cursors.Default
+                    connec.Close()
                     Exit Sub
                 End Try
 
@@ -488,6 +495,7 @@ END AS DifTiempo
                 Dim horcontra As String = "0"
                 Dim valmax1 As Decimal = 0
                 Dim valmax2 As Decimal = 0
+                Dim pedidosContados As New HashSet(Of String)
                 For Each row As DataGridViewRow In DataGridViewratios.Rows
 
                     Try
@@ -519,14 +527,18 @@ END AS DifTiempo
                         row.Cells("HORASTOTAL").Value = cadenaunica
 
                         valmax1 = valmax1 + cadenaunica
-                        valmax2 = valmax2 + horcontra
+                        If pedidosContados.Add(Convert.ToString(row.Cells("id").Value)) Then
+                            valmax2 = valmax2 + horcontra
+                        End If
                     End If
 
-                    If horcontra > row.Cells("HORASTOTAL").Value Then
-                        row.Cells("HORASTOTAL").Style.BackColor = Color.Red
-                    End If
-                    If horcontra < row.Cells("HORASTOTAL").Value Then
-                        row.Cells("HORASTOTAL").Style.BackColor = Color.Green
+                    If Not IsDBNull(row.Cells("HORASTOTAL").Value) Then
+                        If horcontra > row.Cells("HORASTOTAL").Value Then
+                            row.Cells("HORASTOTAL").Style.BackColor = Color.Red
+                        End If
+                        If horcontra < row.Cells("HORASTOTAL").Value Then
+                            row.Cells("HORASTOTAL").Style.BackColor = Color.Green
+                        End If
                     End If
 
                 Next
