@@ -17,7 +17,10 @@ Partial Public Class ControlRatios
 
         cn = New SqlConnection(CadenaConexionPrivavia)
 
-        cn.Open()
+        Try
+            cn.Open()
+        Catch ex As Exception
+        End Try
 
         Dim TestStr As String = "NO"
 
@@ -49,6 +52,7 @@ Partial Public Class ControlRatios
             Catch ex As Exception
                 MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
+                cn.Close()
                 Exit Sub
             End Try
 
@@ -93,11 +97,17 @@ Partial Public Class ControlRatios
             Catch ex As Exception
                 MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
+                cn.Close()
                 Exit Sub
             End Try
+            If dt.Rows.Count = 0 Then
+                Cursor = Cursors.Default
+                cn.Close()
+                Exit Sub
+            End If
 
-            ' This branch expects at least one row; Rows(0) on an empty result throws here,
-            ' whereas the authorised branch ignores that error.
+            ' An empty result ends the click above and, as in the authorised branch, leaves the
+            ' text boxes as they were.
             TextBox8VPETTr.Text = Convert.ToString(dt.Rows(0).Item("CLNOMBRE"))
             TextBox11VPETTr.Text = Convert.ToString(dt.Rows(0).Item("CLCODIGO"))
 
@@ -143,7 +153,10 @@ Partial Public Class ControlRatios
 
             cn = New SqlConnection(CadenaConexionPrivavia)
 
-            cn.Open()
+            Try
+                cn.Open()
+            Catch ex As Exception
+            End Try
 
             Dim TestStr As String = "NO"
 
@@ -178,6 +191,7 @@ Partial Public Class ControlRatios
                 Catch ex As Exception
                     MsgBox("Error al buscar el cliente", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
+                    cn.Close()
                     Exit Sub
                 End Try
 
@@ -213,11 +227,13 @@ Partial Public Class ControlRatios
                     Catch ex As Exception
                         MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
+                        cn.Close()
                         Exit Sub
                     End Try
                     If dt.Rows.Count = 0 Then
                         MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
+                        cn.Close()
                         Exit Sub
                     End If
 
@@ -237,6 +253,7 @@ Partial Public Class ControlRatios
                     Catch ex As Exception
                         MsgBox("No tienes autorizacion para gestionar a este cliente", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
+                        cn.Close()
                         Exit Sub
                     End Try
 
@@ -273,12 +290,14 @@ Partial Public Class ControlRatios
                     Catch ex As Exception
                         MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
+                        cn.Close()
                         Exit Sub
                     End Try
                     Dim empleados
                     If dt2.Rows.Count = 0 Then
                         MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
+                        cn.Close()
                         Exit Sub
                     End If
 
@@ -301,6 +320,7 @@ Partial Public Class ControlRatios
                     Catch ex As Exception
                         MsgBox("No tienes autorizacion para gestionar a este cliente", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
+                        cn.Close()
                         Exit Sub
                     End Try
 
@@ -408,12 +428,14 @@ Partial Public Class ControlRatios
 
             ' The cell turns red when the contract exceeds the rounded hours and green when the
             ' hours exceed the contract. An exact match keeps whatever colour the cell already
-            ' had. Rows with no hours are compared as well.
-            If totcontra > row.Cells("HORASTOTAL").Value Then
-                row.Cells("HORASTOTAL").Style.BackColor = Color.Red
-            End If
-            If totcontra < row.Cells("HORASTOTAL").Value Then
-                row.Cells("HORASTOTAL").Style.BackColor = Color.Green
+            ' had. Rows with zero hours are compared as well; a null cell is left as it is.
+            If Not IsDBNull(row.Cells("HORASTOTAL").Value) Then
+                If totcontra > row.Cells("HORASTOTAL").Value Then
+                    row.Cells("HORASTOTAL").Style.BackColor = Color.Red
+                End If
+                If totcontra < row.Cells("HORASTOTAL").Value Then
+                    row.Cells("HORASTOTAL").Style.BackColor = Color.Green
+                End If
             End If
         Next
 
