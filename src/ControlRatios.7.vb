@@ -29,7 +29,10 @@ Partial Public Class ControlRatios
 
         'Conectamos con la base de datos
         Dim cnsw As New SqlClient.SqlConnection(CadenaConexionPrivavia)
-        cnsw.Open() 'Abrimos la conexion
+        Try
+            cnsw.Open() 'Abrimos la conexion
+        Catch ex As Exception
+        End Try
         '-----------------------------
         'COMPROBAMOS QUE LA CONEXION NO ES NULA
         '--------------------------------------
@@ -37,6 +40,7 @@ Partial Public Class ControlRatios
 
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+            cnsw.Dispose()
             Cursor = Cursors.Default
             Exit Sub
         End If
@@ -80,6 +84,7 @@ Partial Public Class ControlRatios
             MsgBox("No se ha podido ver a que empresas tienes acceso" & vbLf & ex.Message, MsgBoxStyle.Critical)
             ' The wait cursor has to be reset on every early exit, or it stays on after the
             ' message.
+            cnsw.Dispose()
             Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -151,6 +156,7 @@ Partial Public Class ControlRatios
 
         ListBoxempguvvr.Select()
         ListBoxempguvvr.DrawMode = DrawMode.OwnerDrawFixed
+        RemoveHandler ListBoxempguvvr.DrawItem, AddressOf ListBoxempguvvr_DrawItem
         AddHandler ListBoxempguvvr.DrawItem, AddressOf ListBoxempguvvr_DrawItem
 
         Dim valortabla = empant
@@ -189,6 +195,7 @@ Partial Public Class ControlRatios
             da3.Fill(dt3)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
+            cnsw.Dispose()
             Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -241,6 +248,7 @@ Partial Public Class ControlRatios
         ' This takes the first centre in descending name order. If no centres came back,
         ' SelectedValue is Nothing.
         valorCentror = ComboBoxcentrat.SelectedValue
+        cnsw.Dispose()
 
         Cursor = Cursors.Default
 
