@@ -235,8 +235,8 @@ Public Class ControlUsuariosSGM
         cmdR3.Parameters.AddWithValue("@nombre", "%" & TextBox11CUSGM.Text & "%")
         cmdR3.Parameters.AddWithValue("@correo", "%" & TextBox2CUSGM.Text & "%")
         cmdR3.Parameters.AddWithValue("@idCliente", TextBox4CUSGM.Text)
-        cmdR3.Parameters.AddWithValue("@empresaCriterio", empresaCriterio)
-        cmdR3.Parameters.AddWithValue("@centroCriterio", centroCriterio)
+        cmdR3.Parameters.AddWithValue("@empresaCriterio", valorEmpresa & "")
+        cmdR3.Parameters.AddWithValue("@centroCriterio", valorCentro & "")
 
         Dim dtR3 As New DataTable
         Dim saR3 As New SqlDataAdapter(cmdR3)
@@ -322,6 +322,7 @@ Public Class ControlUsuariosSGM
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                     Cursor = Cursors.Default
+                    ConexionPrivavia.Close()
                     Exit Sub
                 End Try
                 Cursor = Cursors.Default
@@ -406,6 +407,11 @@ Public Class ControlUsuariosSGM
         Dim dt As New DataTable
         sa.Fill(dt)
 
+        If dt.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            ConexionPrivavia.Close()
+            Exit Sub
+        End If
         TextBox8CUSGM.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
         TextBox4CUSGM.Text = Convert.ToString(dt.Rows(0)("CLCODIGO"))
 
