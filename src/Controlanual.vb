@@ -317,6 +317,7 @@ Public Class Controlanual
             Catch ex As Exception
                 MsgBox("No se ha podido obtener los datos disponibles" & Chr(10) & ex.Message, vbCritical)
                 Me.Cursor = Cursors.Default
+                cn.Close()
                 Exit Sub
             End Try
 
@@ -413,7 +414,7 @@ Public Class Controlanual
 
             , (select  sum(pisos.HORASTOTAL) as diastrabajados from RESTAURACION 
             inner join pisos on IDPETICION = ID
-            where ((RESTAURACION. ESTADO <> 'C' and ESTADO <> 'F')  OR RESTAURACION.ESTADO IS NULL) AND IDTRABAJADOR = rts.IDTRABAJADOR " & Añorat & " and empresa = '" & empantc & "'
+            where ((RESTAURACION. ESTADO <> 'C' and ESTADO <> 'F')  OR RESTAURACION.ESTADO IS NULL) AND IDTRABAJADOR = rts.IDTRABAJADOR " & Añorat & " and empresa = '" & empantc & "' and centro  = @centror
             and (PISOS.IDLABOR >= 600 and PISOS.IDLABOR < 800) and PISOS.IDLABOR not in (611) ) as Horas_trabajadas
 
 			, (select  count(DISTINCT fechainicio) as diastrabajados from RESTAURACION 
@@ -501,6 +502,7 @@ Public Class Controlanual
             Dim cmdB As New SqlClient.SqlCommand(SuperCadenaC, cn)
             cmdB.Parameters.AddWithValue("@anio", ComboBox5PETT.Text)
             cmdB.Parameters.AddWithValue("@sydania", TextBoxTTIrta.Text.Trim)
+            cmdB.Parameters.AddWithValue("@centror", valorCentror & "")
             Dim db As New SqlClient.SqlDataAdapter(cmdB)
             Dim dt1 As New DataTable
             cmdB.CommandTimeout = 100
@@ -509,6 +511,7 @@ Public Class Controlanual
             Catch ex As Exception
                 MsgBox("No se ha podido obtener los datos disponibles" & Chr(10) & ex.Message, vbCritical)
                 Me.Cursor = Cursors.Default
+                cn.Close()
                 Exit Sub
 
             End Try
@@ -595,7 +598,7 @@ Public Class Controlanual
     Private Sub DataGridViewratios_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewratiosa.CellClick
         ' Column 0 is the image column inserted on the first search. IDRatio2, the row's last
         ' request (id), is assigned before DetalleRatio opens modally with its ratio note.
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             IDRatio2 = Trim(Convert.ToString(DataGridViewratiosa.CurrentRow.Cells("id").Value))
             DetalleRatio.ShowDialog()
             DetalleRatio.Dispose()
@@ -660,6 +663,7 @@ Public Class Controlanual
         Dim HORASTOTAS As String = "0"
 
         Dim contrato As String = "0"
+        If Not DataGridViewratiosa.Columns.Contains("HORASTOTAL") OrElse Not DataGridViewratiosa.Columns.Contains("contrato") Then Exit Sub
         For Each row As DataGridViewRow In Me.DataGridViewratiosa.Rows
             ' A missing or unreadable HORASTOTAL counts as 0, which skips the rounding.
             Try
@@ -787,6 +791,7 @@ Public Class Controlanual
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Me.Cursor = Cursors.Default
+                cn.Close()
                 Exit Sub
             End Try
             With Me.ListBoxrata
@@ -861,10 +866,13 @@ Public Class Controlanual
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", vbCritical)
             Me.Cursor = Cursors.Default
+            cn.Close()
             Exit Sub
         End Try
 
-        TextBoxtrabrta.Text = Convert.ToString(dt3.Rows(0).Item("TRNOMBRECOMPLETO"))
+        If dt3.Rows.Count > 0 Then
+            TextBoxtrabrta.Text = Convert.ToString(dt3.Rows(0).Item("TRNOMBRECOMPLETO"))
+        End If
 
         ListBoxrata.Visible = False
         Me.Cursor = Cursors.Default
@@ -938,6 +946,7 @@ Public Class Controlanual
                 If contar = 0 Then
                     MsgBox("No hay un trabajador con ese número")
                     Me.Cursor = Cursors.Default
+                    cnt.Close()
                     Exit Sub
                 End If
                 TextBoxtrabrta.Text = Convert.ToString(dte.Rows(0).Item("TRNOMBRECOMPLETO"))
