@@ -62,10 +62,10 @@ Public Class Controlhabitaciones
     Private Sub ControlPresencias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ComboBox3.SelectedItem = Year(Date.Now)
         ' The month name comes from the current culture, so it only matches the items in ComboBox2
-        ' when that gives the same spelling and case.
-        ComboBox2.SelectedItem = Format(Date.Now, "MMMMMMMMMM")
+        ' when that gives the same spelling.
+        ComboBox2.SelectedItem = Format(Date.Now, "MMMMMMMMMM").ToUpper()
         ComboBox3.Text = Year(Date.Now)
-        ComboBox2.Text = Format(Date.Now, "MMMMMMMMMM")
+        ComboBox2.Text = Format(Date.Now, "MMMMMMMMMM").ToUpper()
         Dim mesp As Integer = 0
         ' If the text matches none of the twelve names, mesp stays 0, which MONTH() never returns,
         ' so the client list comes back empty.
@@ -271,6 +271,7 @@ Public Class Controlhabitaciones
     Private Sub PuntearCeldasSeleccionadasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntearCeldasSeleccionadasToolStripMenuItem.Click
         Cursor = Cursors.WaitCursor
         Dim oC110 As New SqlConnection(CadenaConexionPrivavia)
+        Try
         oC110.Open()
         If oC110.State = ConnectionState.Open Then
         Else
@@ -626,6 +627,10 @@ order by trnombrecompleto, CP DESC", oC110)
         MatrizGUARDAR = Nothing
         ReDim MatrizGUARDAR(100, 4)
         Cursor = Cursors.Default
+        Finally
+            oC110.Dispose()
+            Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
