@@ -28,6 +28,7 @@ Public Class Controlpisos
 
         Dim cn As New SqlConnection(CadenaConexionPrivavia)
         cn.Open()
+        Try
 
         ' Clears the rows of the table bound by the previous search. On the first search nothing
         ' is bound yet.
@@ -194,7 +195,9 @@ Public Class Controlpisos
         DataGridView1.Columns(9).Width = 90
 
 
-        cn.Close()
+        Finally
+            cn.Close()
+        End Try
 
 
         ' Rows are rebuilt on each bind, so the "YA" ticks are set again from descartada after
