@@ -140,6 +140,7 @@ Public Class Copiarunitarios
 
         Dim ConexionPrivaviaDatosCentro As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
             ConexionPrivaviaDatosCentro.Open()
+        Try
             Dim CentrodatosPrivavia As Object = "SELECT [utcategoria] as Cat,[uttiposal] as Tip,[utunitario] as unitario,vunombre as Nombre,[utfinicio],[utffinal] as Fin,[utvalor] as val
         ,[utconcfact] as fac,[utporinc],[utpropio],[utporindemn],[utimpcpd],[utimplab]
         FROM [no3001].[dbo].[ucentr]
@@ -162,7 +163,9 @@ Public Class Copiarunitarios
         DataGridViewBase.Columns.Insert(0, celda)
         LabelBase.Text = dtUnitariosBase.Rows.Count()
 
+        Finally
         ConexionPrivaviaDatosCentro.Close()
+        End Try
         Cursor = Cursors.Default
     End Function
     Private Function RellenaDatagridETT()
@@ -188,6 +191,7 @@ Public Class Copiarunitarios
 
         Dim ConexionPrivaviaDatosCentro As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
         ConexionPrivaviaDatosCentro.Open()
+        Try
         Dim CentrodatosPrivavia As Object = "SELECT [utcategoria] as Cat,[uttiposal] as Tip,[utunitario] as unitario,vunombre as Nombre,[utfinicio],[utffinal] as Fin,[utvalor] as val
         ,[utconcfact] as fac,[utporinc],[utpropio],[utporindemn],[utimpcpd],[utimplab]
         FROM [no3001].[dbo].[ucentr]
@@ -210,7 +214,9 @@ Public Class Copiarunitarios
         DataGridViewunit.Columns.Insert(0, celda2)
         LabelETT.Text = DataGridViewunit.Rows.Count()
 
+        Finally
         ConexionPrivaviaDatosCentro.Close()
+        End Try
         Cursor = Cursors.Default
     End Function
 
@@ -580,7 +586,9 @@ Public Class Copiarunitarios
                             .Text = ""
                         End With
 
-                        ComboBox3VPETT.Text = Convert.ToString(dtsubcli2.Rows(0)("CCLNOMBRE"))
+                        If dtsubcli2.Rows.Count > 0 Then
+                            ComboBox3VPETT.Text = Convert.ToString(dtsubcli2.Rows(0)("CCLNOMBRE"))
+                        End If
                     End If
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", vbInformation)
@@ -654,7 +662,9 @@ Public Class Copiarunitarios
                             .Text = ""
                         End With
 
-                        ComboBox1.Text = Convert.ToString(dtsubcli2.Rows(0)("CCLNOMBRE"))
+                        If dtsubcli2.Rows.Count > 0 Then
+                            ComboBox1.Text = Convert.ToString(dtsubcli2.Rows(0)("CCLNOMBRE"))
+                        End If
                     End If
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", vbInformation)
@@ -810,7 +820,10 @@ Public Class Copiarunitarios
         Dim vv5 As String = "delete FROM [no3001].[dbo].[ucentr] " &
                 " where [utempresa] = @empresa and [utcentro] = @centro and [utcliente] = @cliente and [utcencli] = @cencli 
                  and (utffinal is null) and (utunitario >= 600 and utunitario <= 950) "
-        Dim STT5 As New SqlCommand(vv5, ConexionSYDANIA)
+        Using ConexionCopia As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+        ConexionCopia.Open()
+        Dim trCopia As SqlTransaction = ConexionCopia.BeginTransaction()
+        Dim STT5 As New SqlCommand(vv5, ConexionCopia, trCopia)
         STT5.Parameters.AddWithValue("@empresa", Convert.ToString(PempE))
         STT5.Parameters.AddWithValue("@centro", Convert.ToString(PcenE))
         STT5.Parameters.AddWithValue("@cliente", Convert.ToString(PcliE))
@@ -840,7 +853,7 @@ Public Class Copiarunitarios
                 HAVING MAX(utffinal) IS NOT NULL;"
 
 
-                Dim STT6 As New SqlCommand(v1, ConexionSYDANIA)
+                Dim STT6 As New SqlCommand(v1, ConexionCopia, trCopia)
                 STT6.Parameters.AddWithValue("@empresa", Convert.ToString(PempE))
                 STT6.Parameters.AddWithValue("@centro", Convert.ToString(PcenE))
                 STT6.Parameters.AddWithValue("@cliente", Convert.ToString(PcliE))
@@ -866,7 +879,7 @@ Public Class Copiarunitarios
                         @unitario
                         ,@finicio,@Valor,@fac,@tipo,@impcpd
                         ,@implab,@propio,@dem)"
-                Dim STT7 As New SqlCommand(query2, ConexionSYDANIA)
+                Dim STT7 As New SqlCommand(query2, ConexionCopia, trCopia)
                 Dim SDT7 As New SqlDataAdapter(STT7)
                 Dim dtr7 As New DataTable
                 Try
@@ -877,7 +890,7 @@ Public Class Copiarunitarios
                     STT7.Parameters.AddWithValue("@categoria", Convert.ToString(row.Cells("Cat").Value))
                     STT7.Parameters.AddWithValue("@tiposal", Convert.ToString(row.Cells("Tip").Value))
                     STT7.Parameters.AddWithValue("@unitario", Convert.ToString(row.Cells("unitario").Value))
-                    STT7.Parameters.AddWithValue("@finicio", Convert.ToString(Mid(prox, 1, 10)))
+                    STT7.Parameters.AddWithValue("@finicio", prox.Date)
                     STT7.Parameters.AddWithValue("@fac", Convert.ToString(row.Cells("fac").Value))
                     STT7.Parameters.AddWithValue("@impcpd", Convert.ToString(row.Cells("utimpcpd").Value))
                     STT7.Parameters.AddWithValue("@implab", Convert.ToString(row.Cells("utimplab").Value))
@@ -887,11 +900,15 @@ Public Class Copiarunitarios
                     STT7.Parameters.AddWithValue("@dem", ddd)
                     SDT7.Fill(dtr7)
                 Catch ex As Exception
+                    trCopia.Rollback()
                     MsgBox("No se ha podido insertar, codigo: " & row.Cells("Cat").Value & " - " & row.Cells("unitario").Value & "" & vbLf & ex.Message, vbCritical)
                     Cursor = Cursors.Default
+                    Exit Sub
                 End Try
             End If
         Next
+        trCopia.Commit()
+        End Using
 
         RellenaDatagridETT()
         TextBoxBUnit.Text = ""
@@ -955,16 +972,18 @@ Public Class Copiarunitarios
     End Sub
 
     Private Sub ComboBox3VPETT_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3VPETT.SelectedIndexChanged
-        If ComboBox3VPETT.SelectedIndex > 0 Then
-            PSubC = ComboBox3VPETT.SelectedValue
+        If ComboBox3VPETT.SelectedIndex >= 0 Then
+            ' Read from the row itself: the list is bound before ValueMember is set, so
+            ' SelectedValue can still be the whole row when the first item gets selected.
+            PSubC = ComboBox3VPETT.SelectedItem("cclCENTROCLIENTE")
         Else
             PSubC = 1
         End If
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
-        If ComboBox1.SelectedIndex > 0 Then
-            PSubCe = ComboBox1.SelectedValue
+        If ComboBox1.SelectedIndex >= 0 Then
+            PSubCe = ComboBox1.SelectedItem("cclCENTROCLIENTE")
         Else
             PSubCe = 1
         End If
