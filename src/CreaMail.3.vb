@@ -32,8 +32,9 @@ Partial Public Class CreaMail
         Dim fuente9 As Font
         ' Each page opens its own connection and reruns the query, because the handler is raised
         ' once per page.
-        Dim cx As New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Using cx As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         cx.Open()
+        Try
 
         ' Mode 1 lists every 'DIARIO DE CONTRATO' row of the selected petition (NEXO), across all
         ' its dates.
@@ -105,25 +106,27 @@ Partial Public Class CreaMail
             e.Graphics.DrawString("Ubicación/Grupo", fuente1, Brushes.Black, z + 560, 130)
             e.Graphics.DrawImage(PictureBox1.Image, 10, 10, 150, 75)
 
-            Dim cvx3 As String = Mid(tb.Rows(i)("fechainicio"), 1, 2)
-            Dim mex3 As String = Mid(tb.Rows(i)("fechainicio"), 4, 2)
-            Dim anx3 As String = Mid(tb.Rows(i)("fechainicio"), 7, 4)
+            If tb.Rows.Count > 0 Then
+            Dim cvx3 As String = Mid(tb.Rows(0)("fechainicio"), 1, 2)
+            Dim mex3 As String = Mid(tb.Rows(0)("fechainicio"), 4, 2)
+            Dim anx3 As String = Mid(tb.Rows(0)("fechainicio"), 7, 4)
             USUARIOTXT = cvx3 & "/" & mex3 & "/" & anx3
-            Dim dni2 As String = Mid(tb.Rows(i)("fechafin"), 1, 2)
-            Dim doc2 As String = Mid(tb.Rows(i)("fechafin"), 4, 2)
-            Dim emp2 As String = Mid(tb.Rows(i)("fechafin"), 7, 4)
+            Dim dni2 As String = Mid(tb.Rows(0)("fechafin"), 1, 2)
+            Dim doc2 As String = Mid(tb.Rows(0)("fechafin"), 4, 2)
+            Dim emp2 As String = Mid(tb.Rows(0)("fechafin"), 7, 4)
             USUARIOTXT2 = dni2 & "/" & doc2 & "/" & emp2
 
             ' DiasSemanal is the number of day boundaries from USUARIOTXT to USUARIOTXT2. For
             ' example, the 1st to the 3rd of the same month gives 2.
             DiasSemanal = DateDiff("d", USUARIOTXT, USUARIOTXT2)
+            End If
             ' Rows are drawn at y - 20, so the first row sits at 155, just under the rule at 150.
             ' Each row then adds 20.
             y = 175
             e.Graphics.DrawLine(Pens.Black, 15, 150, 760, 150)
             ' MEDIO CON GRUPO
             For i = posi1 To tb.Rows.Count - 1
-                ' When GRUPO is null, sal and ht keep the values from the previous row.
+                ' When GRUPO is null, sal and ht take the salon alone.
                 If Not tb.Rows(i)("grupo") Is DBNull.Value Then
                     Dim grv2 As String = (Trim(tb.Rows(i)("grupo")))
                     If grv2 = "" Then
@@ -133,6 +136,9 @@ Partial Public Class CreaMail
                         sal = Trim(tb.Rows(i)("Salon")) & " - " & Trim(tb.Rows(i)("Grupo"))
                         ht = Trim(tb.Rows(i)("Salon")) & " - " & Trim(tb.Rows(i)("Grupo"))
                     End If
+                Else
+                    sal = Trim(tb.Rows(i)("Salon"))
+                    ht = Trim(tb.Rows(i)("Salon"))
                 End If
                 ' A new page starts when the row count passes 12 or the venue/group text changes,
                 ' but never on a page's first row. After a break, maspag is 1, so the next page
@@ -196,7 +202,7 @@ Partial Public Class CreaMail
             ' Notes longer than 130 characters are split over further lines spaced 20 units apart.
             If Len(TextBox2CREM.Text) > 130 Then
                 e.Graphics.DrawString("Observaciones: " + Mid(TextBox2CREM.Text, 1, 130), fuente7, Brushes.Black, 40, y + 30)
-                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 271), fuente7, Brushes.Black, 40, y + 50)
+                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente7, Brushes.Black, 40, y + 50)
                 e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 400), fuente7, Brushes.Black, 40, y + 70)
             Else
                 e.Graphics.DrawString("Observaciones: " + TextBox2CREM.Text, fuente7, Brushes.Black, 40, y + 30)
@@ -283,6 +289,9 @@ Partial Public Class CreaMail
                             sal = Trim(tb22.Rows(i)("Salon")) & " - " & Trim(tb22.Rows(i)("Grupo"))
                             ht = Trim(tb22.Rows(i)("Salon")) & " - " & Trim(tb22.Rows(i)("Grupo"))
                         End If
+                    Else
+                        sal = Trim(tb22.Rows(i)("Salon"))
+                        ht = Trim(tb22.Rows(i)("Salon"))
                     End If
                     ' This uses the same break rule as mode 1: more than 12 rows, or a change of
                     ' venue/group.
@@ -321,7 +330,7 @@ Partial Public Class CreaMail
                 e.Graphics.DrawString(inicial2, fuente4, Brushes.Black, 40, y + 20)
                 If Len(TextBox2CREM.Text) > 130 Then
                     e.Graphics.DrawString("Observaciones: " + Mid(TextBox2CREM.Text, 1, 130), fuente7, Brushes.Black, 40, y + 30)
-                    e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 271), fuente7, Brushes.Black, 40, y + 50)
+                    e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente7, Brushes.Black, 40, y + 50)
                     e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 400), fuente7, Brushes.Black, 40, y + 70)
                 Else
                     e.Graphics.DrawString("Observaciones: " + TextBox2CREM.Text, fuente7, Brushes.Black, 40, y + 30)
@@ -402,6 +411,9 @@ Partial Public Class CreaMail
                             sal = Trim(tb233.Rows(i)("Salon")) & " - " & Trim(tb233.Rows(i)("Grupo"))
                             ht = Trim(tb233.Rows(i)("Salon")) & " - " & Trim(tb233.Rows(i)("Grupo"))
                         End If
+                    Else
+                        sal = Trim(tb233.Rows(i)("Salon"))
+                        ht = Trim(tb233.Rows(i)("Salon"))
                     End If
 
                     ' Mode 3 breaks pages on row count only, so rows of different venues can share
@@ -443,7 +455,7 @@ Partial Public Class CreaMail
                 e.Graphics.DrawString(inicial4, fuente4, Brushes.Black, 40, y + 20)
                 If Len(TextBox2CREM.Text) > 130 Then
                     e.Graphics.DrawString("Observaciones: " + Mid(TextBox2CREM.Text, 1, 130), fuente7, Brushes.Black, 40, y + 30)
-                    e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 271), fuente7, Brushes.Black, 40, y + 50)
+                    e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente7, Brushes.Black, 40, y + 50)
                     e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 400), fuente7, Brushes.Black, 40, y + 70)
                 Else
                     e.Graphics.DrawString("Observaciones: " + TextBox2CREM.Text, fuente7, Brushes.Black, 40, y + 30)
@@ -457,6 +469,10 @@ Partial Public Class CreaMail
             ' same run sees it empty.
             cadenaUbicaciones = ""
         End If
+        Finally
+            LiberarFuentes(fuente1, fuente3, fuente4, fuente5, fuente6, fuente7, fuente8, fuente9)
+        End Try
+        End Using
     End Sub
 
 End Class
