@@ -76,6 +76,7 @@ Partial Public Class CreaMail
         Dim Tablaaaaaa As New DataTable()
         dataApaaaa.Fill(Tablaaaaaa)
         dataApaaaa.Dispose()
+        miConexion.Dispose()
         ' z is the left edge that all column positions are offset from.
         x = 30
         z = 30
@@ -113,7 +114,7 @@ Partial Public Class CreaMail
             anosalt = Mid(Convert.ToString(TablaCPD.Rows(i)("fechainicio")), 7, 4)
             AsignacionVariables.USUARIOTXT = diasalt + "/" + messalt + "/" + anosalt
             Dim b As DateTime
-            ' When GRUPO is NULL, sal and grupo keep the previous row's values.
+            ' When GRUPO is NULL, sal and grupo take the salon alone.
             If TablaCPD.Rows(i)("grupo") Is DBNull.Value = False Then
                 Dim sal2folio As String = Trim(TablaCPD.Rows(i)("grupo"))
                 If sal2folio = "" Then
@@ -123,6 +124,9 @@ Partial Public Class CreaMail
                     sal = Trim(Convert.ToString(TablaCPD.Rows(i)("Salon"))) & " - " & Trim(Convert.ToString(TablaCPD.Rows(i)("Grupo")))
                     grupo = Trim(Convert.ToString(TablaCPD.Rows(i)("Salon"))) & " - " & Trim(Convert.ToString(TablaCPD.Rows(i)("Grupo")))
                 End If
+            Else
+                sal = Trim(Convert.ToString(TablaCPD.Rows(i)("Salon")))
+                grupo = sal
             End If
             If CheckBox2CREM.Checked = True Then
                 ' cadinaumero = "1" blocks a break on the first row of each call, so every page
@@ -142,6 +146,7 @@ Partial Public Class CreaMail
                     ' Storing the new group here stops the next page from breaking again on the
                     ' same change.
                     grupoAnterior = grupo
+                    LiberarFuentes(fuente8, fuente10, fuente12, fuente14, fuente16, fuente18, fuente20, fuente22)
                     Return
                 Else
                     ' Reset on each row so the job ends when the loop runs out of rows.
@@ -158,6 +163,7 @@ Partial Public Class CreaMail
                     y = 200
                     e.HasMorePages = True
                     maspag = maspag + 1
+                    LiberarFuentes(fuente8, fuente10, fuente12, fuente14, fuente16, fuente18, fuente20, fuente22)
                     Return
                 Else
                     e.HasMorePages = False
@@ -191,7 +197,7 @@ Partial Public Class CreaMail
         ' then from 131, then from 272.
         If Len(TextBox2CREM.Text) > 130 Then
             e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), fuente18, Brushes.Black, 40, (y + 30))
-            e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 271), fuente18, Brushes.Black, 40, (y + 50))
+            e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente18, Brushes.Black, 40, (y + 50))
             e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 400), fuente18, Brushes.Black, 40, (y + 70))
             e.Graphics.DrawString("CPD/Cont: " & sal2, fuente12, Brushes.Black, 40, (y + 90))
         Else
@@ -202,6 +208,13 @@ Partial Public Class CreaMail
         ' Reached only when the loop finishes, which means on the last page. Earlier pages return
         ' before this line and so still filter by location.
         AsignacionVariables.cadenaUbicaciones = ""
+        LiberarFuentes(fuente8, fuente10, fuente12, fuente14, fuente16, fuente18, fuente20, fuente22)
+    End Sub
+
+    Private Sub LiberarFuentes(ParamArray fuentes() As System.Drawing.Font)
+        For Each f As System.Drawing.Font In fuentes
+            If f IsNot Nothing Then f.Dispose()
+        Next
     End Sub
 
 End Class
