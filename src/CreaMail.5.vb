@@ -42,6 +42,7 @@ Partial Public Class CreaMail
         ' between pages, or posi1 would point at a different row.
         Dim con2Imp As New SqlConnection(CadenaConexionPrivavia)
         con2Imp.Open()
+        Try
 
         ' Order mode prints every daily-contract row tied to NEXO and ignores the picked date.
         If CheckBox4CREM.Checked = True Then
@@ -71,6 +72,7 @@ Partial Public Class CreaMail
             dtpImp.Dispose()
 
             Dim FilasImp As Integer = dtsImp.Rows.Count
+            If FilasImp = 0 Then Exit Sub
 
             ' Marks the rows as printed on every page call and before any drawing, including rows
             ' that land on later pages. Setting the same value again leaves already marked rows
@@ -126,7 +128,7 @@ Partial Public Class CreaMail
             e.Graphics.DrawImage(PictureBox1.Image, 10, 10, 150, 75)
 
             ' Same positional cut as the picker, applied to the text of fechainicio.
-            Dim dia1 As String = Convert.ToString(dtsImp.Rows(i).Item("fechainicio"))
+            Dim dia1 As String = Convert.ToString(dtsImp.Rows(posi1).Item("fechainicio"))
             Dim dia11 As String = Mid(dia1, 1, 2)
             Dim mes11 As String = Mid(dia1, 4, 2)
             Dim ano11 As String = Mid(dia1, 7, 4)
@@ -134,7 +136,7 @@ Partial Public Class CreaMail
             USUARIOTXT = dia11 & "/" & mes11 & "/" & ano11
 
 
-            Dim dia2 As String = Convert.ToString(dtsImp.Rows(i).Item("fechafin"))
+            Dim dia2 As String = Convert.ToString(dtsImp.Rows(posi1).Item("fechafin"))
             Dim dia22 As String = Mid(dia2, 1, 2)
             Dim mes22 As String = Mid(dia2, 4, 2)
             Dim ano22 As String = Mid(dia2, 7, 4)
@@ -155,7 +157,7 @@ Partial Public Class CreaMail
             e.Graphics.DrawLine(Pens.Black, 15, 150, 1145, 150)
             For i = posi1 To dtsImp.Rows.Count - 1
 
-                ' When grupo is null, sal and UBICACIONMAIL keep the values of the previous row.
+                ' When grupo is null, sal and UBICACIONMAIL take the salon alone.
                 If dtsImp.Rows(i).Item("grupo") Is DBNull.Value = False Then
 
                     Dim dato2 As String = Convert.ToString(dtsImp.Rows(i).Item("grupo"))
@@ -169,6 +171,9 @@ Partial Public Class CreaMail
 
                     End If
 
+                Else
+                    sal = Trim(Convert.ToString(dtsImp.Rows(i).Item("Salon")))
+                    UBICACIONMAIL = sal
                 End If
 
                 ' A page keeps taking rows while maspag stays at 12 or below and the location
@@ -384,6 +389,9 @@ Partial Public Class CreaMail
 
                     End If
 
+                Else
+                    sal = Trim(Convert.ToString(dtsImp.Rows(i).Item("Salon")))
+                    UBICACIONMAIL = sal
                 End If
 
                 If (maspag <= 12 And UBICACIONMAIL = UBICACIONMAIL1) Or maspag1 = "1" Then
@@ -556,6 +564,9 @@ Partial Public Class CreaMail
 
                     End If
 
+                Else
+                    sal = Trim(Convert.ToString(dtsImp12.Rows(i).Item("Salon")))
+                    UBICACIONMAIL = sal
                 End If
 
                 ' Breaks on count only; a location change starts no new page here.
@@ -643,6 +654,10 @@ Partial Public Class CreaMail
         ' stays in place, so each call rebuilds the same query.
         cadenaUbicaciones = ""
 
+        Finally
+            con2Imp.Dispose()
+            LiberarFuentes(txt1, txt2, txt0, txt3, txt4, txt5, txt6)
+        End Try
     End Sub
 
 End Class
