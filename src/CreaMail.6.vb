@@ -27,9 +27,11 @@ Partial Public Class CreaMail
             Dim dtT1 As New DataTable
             Dim dapT1 As New SqlDataAdapter(cmdT1)
             dapT1.Fill(dtT1)
-            ' Throws if no unblocked client matches the code, centre and company, because Rows(0)
-            ' requires at least one row.
-            AsignacionVariables.CliE = Convert.ToString(dtT1.Rows(0).Item("CLNOMBRE"))
+            CONn.Close()
+            ' Rows(0) is read only when an unblocked client matches the code, centre and company.
+            If dtT1.Rows.Count > 0 Then
+                AsignacionVariables.CliE = Convert.ToString(dtT1.Rows(0).Item("CLNOMBRE"))
+            End If
             Me.Cursor = Cursors.Default
         End If
 
@@ -87,8 +89,8 @@ Partial Public Class CreaMail
                 AsignacionVariables.valorCentro = "3"
                 AsignacionVariables.valorEmpresa = "1"
         End Select
+        Dim CONn As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
         Try
-            Dim CONn As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
             CONn.Open()
             If CONn.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -114,10 +116,12 @@ Partial Public Class CreaMail
             CONn.Close()
 
         Catch ex As Exception
-            Throw ex
+            Throw
 
+        Finally
+            CONn.Close()
+            Me.Cursor = Cursors.Default
         End Try
-        Me.Cursor = Cursors.Default
 
     End Sub
 
@@ -145,6 +149,7 @@ Partial Public Class CreaMail
             Dim dtsg As New DataTable
             Dim dapsg As New SqlDataAdapter(cmdsg)
             dapsg.Fill(dtsg)
+            CONsg.Close()
 
 
             Dim TotReg As Integer = dtsg.Rows.Count
@@ -167,7 +172,7 @@ Partial Public Class CreaMail
                             ClienteASacar = Trim(AsignacionVariables.CliE) & " / " & Trim(AsignacionVariables.CLIE2)
                         End If
 
-                        PrintDialog1.ShowDialog()
+                        If PrintDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
                         'si el nombre de la impresora es cute pdf, lo sacaremos en pdf
                         If PrintDialog1.PrinterSettings.PrinterName = "CutePDF Writer" Then
                             Dim PrinterSettings = New PrinterSettings
@@ -186,9 +191,9 @@ Partial Public Class CreaMail
                     End If
                 Else
                     AsignacionVariables.Cli = ComboBox4CREM.SelectedValue.ToString
-                    ' In this branch the empty-selection check applies when the count is exactly
-                    ' 1, not greater than 1.
-                    If (AsignacionVariables.Cli = "" Or AsignacionVariables.Cli = "System.Data.DataRowView") And cuenta = 1 Then
+                    ' In this branch the empty-selection check is the same as in the other
+                    ' branches.
+                    If (AsignacionVariables.Cli = "" Or AsignacionVariables.Cli = "System.Data.DataRowView") And cuenta > 1 Then
                         MsgBox("Selecciona un cliente")
                     Else
                         If CheckBox1CREM.Checked Then
@@ -196,7 +201,7 @@ Partial Public Class CreaMail
                         Else
                             ClienteASacar = Trim(AsignacionVariables.CliE) & " / " & Trim(AsignacionVariables.CLIE2)
                         End If
-                        PrintDialog1.ShowDialog()
+                        If PrintDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
                         If PrintDialog1.PrinterSettings.PrinterName = "CutePDF Writer" Then
                             Dim PrinterSettings = New PrinterSettings
                             PrinterSettings.PrinterName = "CutePDF Writer"
@@ -223,7 +228,7 @@ Partial Public Class CreaMail
                             ClienteASacar = Trim(AsignacionVariables.CliE) & " / " & Trim(AsignacionVariables.CLIE2)
                         End If
 
-                        PrintDialog1.ShowDialog()
+                        If PrintDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
                         If PrintDialog1.PrinterSettings.PrinterName = "CutePDF Writer" Then
                             Dim PrinterSettings = New PrinterSettings
                             PrinterSettings.PrinterName = "CutePDF Writer"
@@ -243,7 +248,7 @@ Partial Public Class CreaMail
                     ' The client code is re-read from the combo box, as in the other branches,
                     ' before the layout for the newer system is printed.
                     AsignacionVariables.Cli = ComboBox4CREM.SelectedValue.ToString
-                    If (AsignacionVariables.Cli = "" Or AsignacionVariables.Cli = "System.Data.DataRowView") And cuenta = 1 Then
+                    If (AsignacionVariables.Cli = "" Or AsignacionVariables.Cli = "System.Data.DataRowView") And cuenta > 1 Then
                         MsgBox("Selecciona un cliente")
                     Else
                         If CheckBox1CREM.Checked Then
@@ -251,7 +256,7 @@ Partial Public Class CreaMail
                         Else
                             ClienteASacar = Trim(AsignacionVariables.CliE) & " / " & Trim(AsignacionVariables.CLIE2)
                         End If
-                        PrintDialog1.ShowDialog()
+                        If PrintDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
                         If PrintDialog1.PrinterSettings.PrinterName = "CutePDF Writer" Then
                             Dim PrinterSettings = New PrinterSettings
                             PrinterSettings.PrinterName = "CutePDF Writer"

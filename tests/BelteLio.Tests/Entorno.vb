@@ -92,12 +92,12 @@ Public Module Entorno
         End Using
     End Function
 
-    ''' <summary>Closes the print dialog as soon as it shows: the job prints on whatever it gives back.</summary>
-    Public Function CerrarDialogos() As Timer
+    ''' <summary>Answers the print dialog as soon as it shows: by default as its print button does.</summary>
+    Public Function CerrarDialogos(Optional respuesta As DialogResult = DialogResult.OK) As Timer
         Dim reloj As New Timer With {.Interval = 100}
         AddHandler reloj.Tick, Sub()
                                    For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
-                                       d.Close()
+                                       d.DialogResult = respuesta
                                    Next
                                End Sub
         reloj.Start()
