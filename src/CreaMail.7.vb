@@ -101,6 +101,7 @@ Partial Public Class CreaMail
         Dim DA3 As New SqlDataAdapter(OBTIENE3)
         DA3.Fill(DT3)
         DA3.Dispose()
+        CONN.Close()
 
 
         x = 30
@@ -176,8 +177,7 @@ Partial Public Class CreaMail
 
             USUARIOTXT = diasalt + "/" + messalt + "/" + anosalt
 
-            ' When GRUPO is NULL, sal and salon are not updated and keep the previous row's
-            ' location.
+            ' When GRUPO is NULL, sal and salon take the salon alone.
             If Not DT2.Rows(i)("grupo") Is DBNull.Value Then
                 Dim valunp As String
 
@@ -193,6 +193,9 @@ Partial Public Class CreaMail
 
                 End If
 
+            Else
+                sal = Trim(Convert.ToString(DT2.Rows(i)("Salon")))
+                salon = sal
             End If
 
             If CheckBox2CREM.Checked = True Then
@@ -207,6 +210,7 @@ Partial Public Class CreaMail
                     e.HasMorePages = True
                     maspag = maspag + 1
                     salon2 = salon
+                    LiberarFuentes(fuente1, fuente2, fuente3, fuente4, fuente5, fuente6, fuente7, fuente8)
                     Exit Sub
                 Else
                     e.HasMorePages = False
@@ -222,6 +226,7 @@ Partial Public Class CreaMail
                     y = 200
                     e.HasMorePages = True
                     maspag = maspag + 1
+                    LiberarFuentes(fuente1, fuente2, fuente3, fuente4, fuente5, fuente6, fuente7, fuente8)
                     Exit Sub
                 Else
                     e.HasMorePages = False
@@ -308,7 +313,7 @@ Partial Public Class CreaMail
             ' Remarks longer than 130 characters are split over lines starting at characters 1,
             ' 131 and 272.
             e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), fuente6, Brushes.Black, 40, y + 30)
-            e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 271), fuente6, Brushes.Black, 40, y + 50)
+            e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente6, Brushes.Black, 40, y + 50)
             e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 400), fuente6, Brushes.Black, 40, y + 70)
             e.Graphics.DrawString("CPD/Cont: " & sal2, fuente3, Brushes.Black, 40, y + 90)
 
@@ -323,6 +328,8 @@ Partial Public Class CreaMail
         ' This is reached only after the last row, never on a page break's Exit Sub, so the
         ' location filter stays in force for every page of the job.
         cadenaUbicaciones = ""
+
+        LiberarFuentes(fuente1, fuente2, fuente3, fuente4, fuente5, fuente6, fuente7, fuente8)
 
     End Sub
 
