@@ -72,6 +72,7 @@ Public Class CrearCuadranteLibre
             adaptadorbusqueda.Fill(tablamandar)
         Catch ex As Exception
             MsgBox("Error al mostrar los cuadrantes")
+            connection2.Close()
             Return
         End Try
         connection2.Close()
@@ -115,8 +116,8 @@ Public Class CrearCuadranteLibre
     End Sub
 
     ''' <summary>
-    ''' Saves a new schedule from the typed counts, reloads the list and closes the form. The list
-    ''' is reloaded even when the insert failed.
+    ''' Saves a new schedule from the typed counts, reloads the list and closes the form. A failed
+    ''' insert leaves the form open.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim connection As New SqlClient.SqlConnection(CadenaConexionPrivavia)
@@ -153,6 +154,8 @@ Public Class CrearCuadranteLibre
             MsgBox("Creado con exito")
         Catch ex As Exception
             MsgBox("Error al crear el cuadrante")
+            connection.Close()
+            Return
         End Try
 
         'select de nuevo puestos
@@ -169,6 +172,7 @@ Public Class CrearCuadranteLibre
             adaptadorbusqueda.Fill(tablamandar)
         Catch ex As Exception
             MsgBox("Error al mostrar los cuadrantes")
+            connection.Close()
             Return
         End Try
         connection.Close()
@@ -231,6 +235,7 @@ Public Class CrearCuadranteLibre
             adaptadorbusqueda.Fill(tablamandar)
         Catch ex As Exception
             MsgBox("Error al mostrar los cuadrantes")
+            connection.Close()
             Return
         End Try
         connection.Close()
@@ -339,6 +344,7 @@ Public Class CrearCuadranteLibre
             adaptadorcuadantiguo.Fill(tablacuadantiguo)
         Catch ex As Exception
             MsgBox("No se ha podido encontrar el cuadrante" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
+            connection.Close()
             Me.Cursor = Cursors.Default
             Return
         End Try
@@ -360,6 +366,11 @@ Public Class CrearCuadranteLibre
             ' CUID of last month's schedule, used below to find its cells.
             idcuadantiguo = Convert.ToString(tablacuadantiguo.Rows(0).Item("CUID"))
             'fin cuadrante viejo
+        Else
+            MsgBox("No se ha podido encontrar el cuadrante anterior")
+            connection.Close()
+            Me.Cursor = Cursors.Default
+            Return
         End If
 
         'insert cuadrante nuevo
@@ -390,12 +401,14 @@ Public Class CrearCuadranteLibre
         'fin insert cuadrante nuevo
         Dim adaptadorinsert As New SqlClient.SqlDataAdapter(commandinsert)
         Dim tablainsert As New DataTable
-        ' A failed insert shows a message, but the method carries on and looks up the current
-        ' month anyway.
+        ' A failed insert shows a message and stops the copy.
         Try
             adaptadorinsert.Fill(tablainsert)
         Catch ex As Exception
             MsgBox("Error al crear el cuadrante")
+            connection.Close()
+            Me.Cursor = Cursors.Default
+            Return
         End Try
 
         Dim commandbusquedacuadantiguoact As New SqlClient.SqlCommand("SELECT CUIDCLIENTE,CUEMPRESA,CUGOBER,CUPISOS,CUZONAS,CUVALET,CUMES,CUANO,CUCENTRO
@@ -418,6 +431,7 @@ Public Class CrearCuadranteLibre
 
         Catch ex As Exception
             MsgBox("No se ha podido encontrar el nuevo cuadrante" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
+            connection.Close()
             Me.Cursor = Cursors.Default
             Return
         End Try
@@ -428,6 +442,7 @@ Public Class CrearCuadranteLibre
             idcuantnuevo = Convert.ToString(tablacuadantiguoact.Rows(0).Item("CUID"))
         Else
             MsgBox("No se ha podido encontrar el ID del nuevo cuadrante")
+            connection.Close()
             Me.Cursor = Cursors.Default
             Return
         End If
@@ -446,6 +461,7 @@ Public Class CrearCuadranteLibre
             adaptadorbusdetcuan.Fill(tablebusdetcuan)
         Catch ex As Exception
             MsgBox("No se ha podido buscar el dtalle del nuevo cuadrante" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
+            connection.Close()
             Me.Cursor = Cursors.Default
             Return
         End Try
@@ -454,6 +470,7 @@ Public Class CrearCuadranteLibre
         'comprobar que hay detalle
         If tablebusdetcuan.Rows.Count = 0 Then
             MsgBox("No se ha podido encontrar el ID del cuadrante anterior")
+            connection.Close()
             Me.Cursor = Cursors.Default
             Return
         End If
@@ -485,17 +502,20 @@ Public Class CrearCuadranteLibre
                 'fin insert cuadrante nuevo
                 Dim adaptadorinsertex As New SqlClient.SqlDataAdapter(commandinsertex)
                 Dim tablainsertex As New DataTable
-                ' A failed cell insert only shows a message and the loop goes on. The new schedule
+                ' A failed cell insert shows a message and stops the copy. The new schedule
                 ' can end up with only some of the cells.
                 Try
                     adaptadorinsertex.Fill(tablainsertex)
                 Catch ex As Exception
                     MsgBox("Error al crear el cuadrante del antiguo")
+                    connection.Close()
+                    Me.Cursor = Cursors.Default
+                    Return
                 End Try
             End If
 
         Next
-        ' This is shown once the loop ends, whether or not single cell inserts failed.
+        ' This is shown once the loop ends with every cell inserted.
         MsgBox("Cuadrante crado con exito")
 
         'mostrar cuadrante
@@ -512,6 +532,7 @@ Public Class CrearCuadranteLibre
             adaptadorcuadantiguoactenr.Fill(tablacuadantiguoactenr)
         Catch ex As Exception
             MsgBox("Error al mostrar los cuadrantes")
+            connection.Close()
             Return
         End Try
         connection.Close()
