@@ -21,7 +21,7 @@ Public Class CrearPartes200
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         ' For "CutePDF Writer" a new PrinterSettings replaces PrintDocument1's own, so only the
         ' printer name and PrintToFile are set for that job.
@@ -64,6 +64,7 @@ Public Class CrearPartes200
         ' job because HasMorePages stays False.
         If AsignacionVariables.NEXO = "System.Data.DataRowView" Then
             MsgBox("Selecciona una peticion")
+            CONECCLIENTE.Dispose()
             Exit Sub
         End If
         ' Rows come sorted by fechainicio, HORAENTRADA, TRABAJADOR, and that is the order in which
@@ -77,13 +78,15 @@ Public Class CrearPartes200
         Dim dtpedido As New DataTable
         DTEANDRES.Fill(dtpedido)
         DTEANDRES.Dispose()
+        CONECCLIENTE.Dispose()
+        If dtpedido.Rows.Count = 0 Then Exit Sub
         Dim peo As Integer = dtpedido.Rows.Count
         x = 30
         z = 30
         j = 170
         ' i is a field: it is 0 on the first page and, on later pages, the row where the previous
         ' page stopped, so each page header uses the salon and group of its first row. An empty
-        ' result has no row i and throws here.
+        ' result ends the job before this point.
         Dim gruposalon As String = Trim(dtpedido.Rows(i)("grupo"))
         sal = Trim(Convert.ToString(dtpedido.Rows(i)("Salon")))
 
@@ -106,10 +109,10 @@ Public Class CrearPartes200
         e.Graphics.DrawString("Fecha: " & FechaMail2, Fuente2, Brushes.Black, 10, 145)
 
         e.Graphics.DrawString("DEPARTAMENTO: " & ClienteASacar, Fuente5, Brushes.Black, 100, 170)
-        e.Graphics.DrawString("SALON " & sal & "GRUPO " & gruposalon, Fuente5, Brushes.Black, 100, 170)
+        e.Graphics.DrawString("SALON " & sal & "GRUPO " & gruposalon, Fuente5, Brushes.Black, 100, 195)
 
-        ' peo is the total row count, not a page number.
-        e.Graphics.DrawString("HOJA: " & peo, Fuente5, Brushes.Black, 350, 140)
+        ' pag counts the pages already finished, so this sheet is pag + 1.
+        e.Graphics.DrawString("HOJA: " & (pag + 1), Fuente5, Brushes.Black, 350, 140)
 
         e.Graphics.DrawString("Nº", Fuente1, Brushes.Black, z - 5, 250)
         e.Graphics.DrawString("TRABAJADOR", Fuente1, Brushes.Black, z + 100, 250)
@@ -148,6 +151,15 @@ Public Class CrearPartes200
         ' The loop resumes at posi1, which counts rows already drawn on earlier pages.
         For i = posi1 To dtpedido.Rows.Count - 1
 
+            Dim grupoFila As String = Trim(Convert.ToString(dtpedido.Rows(i)("Grupo")))
+            If dtpedido.Rows(i)("grupo") Is DBNull.Value Then
+                Grupo2 = ""
+            ElseIf grupoFila = "" Then
+                Grupo2 = Trim(Convert.ToString(dtpedido.Rows(i)("Salon")))
+            Else
+                Grupo2 = Trim(Convert.ToString(dtpedido.Rows(i)("Salon"))) & " - " & grupoFila
+            End If
+
             ' muestro is reset to "1" on every call, so the first row of a page is always drawn.
             ' maspag starts at 1 and reaches 13 after twelve rows, so a page holds twelve rows;
             ' for example, 30 rows print as 12, 12 and 6.
@@ -161,6 +173,7 @@ Public Class CrearPartes200
                 e.HasMorePages = True
                 maspag = maspag + 1
                 Grupo3 = Grupo2
+                Fuente1.Dispose() : Fuente.Dispose() : Fuente2.Dispose() : Fuente4.Dispose() : Fuente5.Dispose() : Fuente6.Dispose() : Fuente7.Dispose()
                 Exit Sub
             End If
 
@@ -215,5 +228,6 @@ Public Class CrearPartes200
         e.Graphics.DrawString("FIRMA DEL RESPONSABLE: ", Fuente2, Brushes.Black, 40, y + 50)
 
         e.Graphics.DrawString("Pagina: " & pag, Fuente6, Brushes.Black, 100, 810)
+        Fuente1.Dispose() : Fuente.Dispose() : Fuente2.Dispose() : Fuente4.Dispose() : Fuente5.Dispose() : Fuente6.Dispose() : Fuente7.Dispose()
     End Sub
 End Class
