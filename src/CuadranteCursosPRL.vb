@@ -111,7 +111,12 @@ Public Class CuadranteCursosPRL
             TextBox11VPETTt.Text = Convert.ToString(tb1VPETTy.Rows(0)("CLCODIGO"))
 
         Catch ex As Exception
-
+            MsgBox("Error al seleccionar cliente", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            TextBox11VPETTt.Text = ""
+            TextBox8VPETTt.Text = ""
+            ListBox3VPETTt.Visible = False
+            Exit Sub
         End Try
 
         Dim vartext As String = ""
@@ -130,7 +135,7 @@ Public Class CuadranteCursosPRL
         End If
         Dim varclientetrb As String = ""
         If TextBox11VPETTt.Text > "0" And TextBox11VPETTt.Text <= "999999" Then
-            varcliente = " and (trtrabajador = @idcliente and trempresa = @empresa)"
+            varclientetrb = " and (trtrabajador = @idcliente and trempresa = @empresa)"
         End If
         Dim varcentro As String = " and centro = @centro"
 
@@ -254,6 +259,10 @@ Public Class CuadranteCursosPRL
                     valorCentroacut = "99"
                 Case "Barcelona"
                     valorCentroacut = "8"
+                Case "Bilbao"
+                    valorCentroacut = "48"
+                Case "Valencia"
+                    valorCentroacut = "46"
                 Case Else
                     valorCentroacut = "1"
             End Select
@@ -380,6 +389,8 @@ Public Class CuadranteCursosPRL
                 ComboBoxcentcu.Items.Add("Malaga")
                 ComboBoxcentcu.Items.Add("Sevilla")
                 ComboBoxcentcu.Items.Add("Barcelona")
+                ComboBoxcentcu.Items.Add("Valencia")
+                ComboBoxcentcu.Items.Add("Bilbao")
             Case "OUTSOURCING"
                 ComboBoxcentcu.Items.Clear()
                 ComboBoxcentcu.Items.Add("Madrid")
@@ -389,10 +400,12 @@ Public Class CuadranteCursosPRL
             Case "HORECA"
                 ComboBoxcentcu.Items.Clear()
                 ComboBoxcentcu.Items.Add("Barcelona")
+                ComboBoxcentcu.Items.Add("Bilbao")
             Case "ALDETALLE"
                 ComboBoxcentcu.Items.Clear()
                 ComboBoxcentcu.Items.Add("Malaga")
                 ComboBoxcentcu.Items.Add("Sevilla")
+                ComboBoxcentcu.Items.Add("Valencia")
         End Select
     End Sub
 
@@ -458,6 +471,10 @@ Public Class CuadranteCursosPRL
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If tb1VPEtT.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         TextBox2VPETTact.Text = Convert.ToString(tb1VPEtT.Rows(0)("TRNOMBRECOMPLETO"))
         TextBox1VPETTact.Text = Convert.ToString(tb1VPEtT.Rows(0)("trtrabajador"))
@@ -646,7 +663,8 @@ Public Class CuadranteCursosPRL
             da.Fill(tb)
 
         Catch ex As Exception
-
+            MsgBox("Error al buscar los cursos de los trabajadores", MsgBoxStyle.Critical)
+            Exit Sub
         End Try
         DataGridViewCONTCUR.RowsDefaultCellStyle.BackColor = Color.LightGray
         DataGridViewCONTCUR.AlternatingRowsDefaultCellStyle.BackColor = Color.White
@@ -719,7 +737,7 @@ Public Class CuadranteCursosPRL
                             End If
                         End If
 
-                        If EstadoPuPRL = 2 Or DataGridViewCONTCUR.Rows(ir).Cells("CFPRESENCIAL").Value = "S" Then
+                        If EstadoPuPRL = 2 Or Convert.ToString(DataGridViewCONTCUR.Rows(ir).Cells("CFPRESENCIAL").Value) = "S" Then
                             DataGridViewCONTCUR.Rows(ir).Cells("estado").Value = "Finalizado"
                             DataGridViewCONTCUR.Rows(ir).Cells("estado").Style.BackColor = Color.Green
                             DataGridViewCONTCUR.Rows(ir).Cells("estado").Style.ForeColor = Color.White
