@@ -23,9 +23,9 @@ Partial Public Class Cuadrantecliente
             Dim nombrecarpeta As String = ""
             FolderBrowserDialog1.RootFolder = Environment.SpecialFolder.MyComputer
             FolderBrowserDialog1.ShowNewFolderButton = True
-            FolderBrowserDialog1.ShowDialog()
+            If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
             nombrecarpeta = FolderBrowserDialog1.SelectedPath
-            ' An empty path means the folder dialog was cancelled, so nothing is created.
+            ' If the folder dialog is cancelled or no path is chosen, nothing is created.
             If nombrecarpeta = "" Then
                 Exit Sub
             Else
@@ -40,19 +40,21 @@ Partial Public Class Cuadrantecliente
                 Dim Bk As Excel.Workbook
                 Dim Sht As Excel.Worksheet
 
-                ' If the workbook cannot be created, the export stops here and only the cursor is
-                ' reset.
+                ' If the workbook cannot be created, the export stops here, the hidden instance is
+                ' closed and the cursor is reset.
                 Try
                     Bk = XApp.Workbooks.Add
                     Sht = Bk.ActiveSheet
                 Catch ex As Exception
                     MsgBox("CIERRA LOS EXCEL QUE TENGAS ABIERTOS")
+                    CerrarExcelSinGuardar(XApp, Bk, Sht)
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
 
                 Dim Rango As Excel.Range
 
+                Try
                 ProgressBar1CCLI.Maximum = cuantoslineasexecl2
 
                 'CABECERA
@@ -331,6 +333,7 @@ Partial Public Class Cuadrantecliente
                         File.Delete(CrearPDF)
                     Catch ex As Exception
                         MsgBox("Ya esta abierto el el archivo, cierrelo primero")
+                        CerrarExcelSinGuardar(XApp, Bk, Sht)
                         Exit Sub
                     End Try
                 End If
@@ -357,6 +360,10 @@ Partial Public Class Cuadrantecliente
 
                 ' The workbook is saved as .xlsx, under the name built from the file code above.
                 Bk.SaveAs(CrearPDF)
+                Catch ex As Exception
+                    CerrarExcelSinGuardar(XApp, Bk, Sht)
+                    Throw
+                End Try
 
                 'Cerrar la instancia de application
                 XApp.DisplayAlerts = False
@@ -381,6 +388,17 @@ Partial Public Class Cuadrantecliente
             End If
         End If
 
+    End Sub
+
+    Private Sub CerrarExcelSinGuardar(XApp As Excel.Application, Bk As Excel.Workbook, Sht As Excel.Worksheet)
+        XApp.DisplayAlerts = False
+        If Bk IsNot Nothing Then Bk.Close(False)
+        XApp.Quit()
+        If Sht IsNot Nothing Then Runtime.InteropServices.Marshal.ReleaseComObject(Sht)
+        If Bk IsNot Nothing Then Runtime.InteropServices.Marshal.ReleaseComObject(Bk)
+        Runtime.InteropServices.Marshal.ReleaseComObject(XApp)
+        ProgressBar1CCLI.Visible = False
+        Me.Cursor = Cursors.Default
     End Sub
 
 End Class

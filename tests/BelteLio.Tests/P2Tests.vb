@@ -213,7 +213,7 @@ Public Class P2Tests
         End Using
     End Sub
 
-    ''' <summary>Closes the folder dialog a job opens (its SelectedPath set beforehand), as the user's OK leaves it.</summary>
+    ''' <summary>Answers OK to the folder dialog a job opens (its SelectedPath set beforehand).</summary>
     Private Class Carpeta
         Implements IDisposable
         Private WithEvents reloj As New Timer With {.Interval = 50}
@@ -222,7 +222,7 @@ Public Class P2Tests
         End Sub
         Private Sub Mirar(sender As Object, e As EventArgs) Handles reloj.Tick
             For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                If f.GetType().Namespace = "System.Windows.Forms" AndAlso f.GetType().Name <> "MessageBoxForm" Then f.Close()
+                If f.GetType().Namespace = "System.Windows.Forms" AndAlso f.GetType().Name <> "MessageBoxForm" Then f.DialogResult = DialogResult.OK
             Next
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
