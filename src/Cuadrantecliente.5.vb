@@ -29,6 +29,7 @@ Partial Public Class Cuadrantecliente
     ''' </summary>
     Private Sub DataGridVPCUA_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridVPCUA.ColumnHeaderMouseClick
         Label12.Text = ""
+        totalverifi = 0 : totalsinverifi = 0
         If CheckBox10CCLI.Checked Then
             seis = 7 : siete = 8 : cinco = 6 : treintaysiete = 38 : treintayseis = 37
         Else
@@ -62,9 +63,8 @@ Partial Public Class Cuadrantecliente
                         If row.Cells("PARTEOK").Value = "N" And Not row.Cells(DiasMes(lineas)).Value Is System.DBNull.Value Then
                             row.Cells(DiasMes(lineas)).Style.BackColor = Color.Orange : row.Cells(DiasMes(lineas)).Style.ForeColor = Color.Black
                             row.Cells("TOTAL").Style.BackColor = Color.Orange : row.Cells("TOTAL").Style.ForeColor = Color.Black
-                            ' The totals are Object fields starting as Nothing, which adds as
-                            ' zero, and this handler never clears them, so each header click adds
-                            ' onto the previous sums.
+                            ' The totals are Object fields that this handler clears at the start
+                            ' of each header click, so each click sums the grid afresh.
                             totalsinverifi += row.Cells(i).Value
                         End If
 
@@ -81,7 +81,7 @@ Partial Public Class Cuadrantecliente
                     lineas = 1
                 Next
 
-                ' Only this branch writes the running totals to the labels.
+                ' Both branches write the running totals to the labels.
                 Label8.Text = totalverifi : Label10.Text = totalsinverifi
             Else
                 ' With CheckBox2CCLI checked the day columns sit one further right, 7..37 or
@@ -118,6 +118,7 @@ Partial Public Class Cuadrantecliente
                     Next
                     lineas = 1
                 Next
+                Label8.Text = totalverifi : Label10.Text = totalsinverifi
             End If
         Catch ex As Exception
             ' Any exception ends the pass quietly; rows already handled keep their colours and
