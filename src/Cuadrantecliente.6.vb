@@ -38,7 +38,7 @@ Partial Public Class Cuadrantecliente
         Catch ex As Exception
             ' An empty result does not throw, so this message appears only when the query itself
             ' fails.
-            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido obtener la lista de clientes: " & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -55,7 +55,7 @@ Partial Public Class Cuadrantecliente
         Try
             dtacli.Fill(dtcli)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido obtener la lista de clientes: " & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -182,5 +182,6 @@ Partial Public Class Cuadrantecliente
             .ValueMember = "cacodigo"
             .Select()
         End With
+        Me.Cursor = Cursors.Default
     End Sub
 End Class
