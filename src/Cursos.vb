@@ -270,8 +270,7 @@ Public Class Cursos
     Dim colfechatp As New DataGridViewTextBoxColumn
     Dim colObservatpo As New DataGridViewTextBoxColumn
     ''' <summary>
-    ''' LaID2 holds the dcid of the enrolment whose payments are shown in grid 4. New payments are
-    ''' attached to it.
+    ''' LaID2 holds the dcid of the enrolment whose payments are shown in grid 4.
     ''' </summary>
     Dim LaID2 As Object
     Dim verfotopago As New DataGridViewImageColumn
@@ -302,12 +301,12 @@ Public Class Cursos
                     DescuentoCursos.ShowDialog()
                     ' The new DCID is MAX(DCID) + 1, read again for each selected course so it
                     ' sees the previous insert. A max of 41 gives 42, then 43. An empty
-                    ' DETALLECURSOS makes MAX return NULL, which fails the Integer conversion.
+                    ' DETALLECURSOS makes MAX return NULL, which Val reads as 0, so the first DCID is 1.
                     Dim comando As New SqlCommand(" SELECT MAX(DCID) DCID FROM DETALLECURSOS", Conexion)
                     Dim adaptadorx As New SqlDataAdapter(comando)
                     Dim Tablax As New DataTable
                     adaptadorx.Fill(Tablax)
-                    Dim valor As Integer = Convert.ToString(Tablax.Rows(0)("DCID"))
+                    Dim valor As Integer = Val(Convert.ToString(Tablax.Rows(0)("DCID")))
                     valor = valor + 1
 
                     Dim Laid As String = Trim(Row.Cells("CUID").Value)
@@ -376,6 +375,7 @@ Public Class Cursos
             Catch ex As Exception
                 MsgBox("No se ha podido encontrar los cursos de este trabajador", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
+                Conexion.Close()
                 Exit Sub
             End Try
             DataGridView2ASCU.DataSource = Tabla
@@ -517,6 +517,7 @@ Public Class Cursos
             Catch ex As Exception
                 MsgBox("No se ha podido encontrar los cursos de este trabajador", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
+                Conexion.Close()
                 Exit Sub
             End Try
             DataGridView2ASCU.DataSource = Tabla
@@ -625,6 +626,7 @@ Public Class Cursos
                 End If
             Next
 
+            Conexion.Close()
             Dim comando As New SqlCommand("SELECT [TCUID],[TCUIDDC],replicate ('0',(4 - len(DCIDCURSO))) + convert(varchar, DCIDCURSO) as DCIDCURSO
         ,TPNOMBRE,[TCUFECHA],[TCUPAGO],[TCUOBSERVACION],[TCUIMAGEN]
         FROM [PRIVAVIA].[dbo].[CURSOSPAGO] inner join FORMASDEPAGO on tpid = [TCUTIPOPAGO]
@@ -766,14 +768,16 @@ Public Class Cursos
 
     End Sub
     ''' <summary>
-    ''' Saves one payment per grid 3 row with an amount, all to enrolment LaID2, and optionally
+    ''' Saves one payment per grid 3 row with an amount, all to the selected enrolment, and optionally
     ''' attaches a photo to each.
     ''' </summary>
     Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
         Dim contador As Integer = 0
+        Dim iddcsel As String = ""
         For Each row As DataGridViewRow In DataGridView2ASCU.Rows
             If row.Cells("Seldc").Selected Then
                 contador = contador + 1
+                iddcsel = Trim(Convert.ToString(row.Cells("dcid").Value))
             End If
         Next
         If contador = 0 Then
@@ -850,13 +854,13 @@ Public Class Cursos
 
                 ' The new id is MAX(TCUID) + 1, read again for each amount row on the same
                 ' connection. With a max of 120, two rows get 121 and 122. On an empty CURSOSPAGO,
-                ' MAX returns NULL, which converts to "" and fails the Integer conversion, so the
-                ' table needs at least one row.
+                ' MAX returns NULL, which converts to "" and Val reads as 0, so the first id
+                ' is 1.
                 Dim comandoy As New SqlCommand(" SELECT MAX(TCUID) TCUID FROM CURSOSPAGO", Conexion)
                 Dim adaptadory As New SqlDataAdapter(comandoy)
                 Dim Tablay As New DataTable
                 adaptadory.Fill(Tablay)
-                Dim valor4 As Integer = Convert.ToString(Tablay.Rows(0)("TCUID"))
+                Dim valor4 As Integer = Val(Convert.ToString(Tablay.Rows(0)("TCUID")))
                 valor4 = valor4 + 1
 
                 Dim comandod As New SqlCommand("insert into CURSOSPAGO
@@ -864,10 +868,9 @@ Public Class Cursos
                     values(@tcuid,@iddc,@tipopago,@observacion,@fecha,@pago,
                     @usuario,@alta)", Conexion)
                 comandod.Parameters.AddWithValue("@tcuid", "" & valor4)
-                ' LaID2 is the dcid of the last grid2 row whose cell content or row header was
-                ' clicked, not of the Seldc selection checked above. If no such click has happened
-                ' it is Nothing, and "" is sent.
-                comandod.Parameters.AddWithValue("@iddc", "" & LaID2)
+                ' The dcid comes from the last grid2 row whose Seldc cell is selected, as checked
+                ' above.
+                comandod.Parameters.AddWithValue("@iddc", "" & iddcsel)
                 comandod.Parameters.AddWithValue("@tipopago", "" & tpid)
                 comandod.Parameters.AddWithValue("@observacion", "" & obs)
                 ' The date goes as the typed text. The server converts it to TCUFECHA's type, so
@@ -894,16 +897,16 @@ Public Class Cursos
                 If select1 = vbYes Then
                     OpenFileDialog1.InitialDirectory = "\\" & rutacapIP & "\datos\fotos\"
                     Dim pic As Stream = Nothing
-                    Dim foto As Object
+                    Dim foto As Object = Nothing
                     If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
                         foto = OpenFileDialog1.FileName
                     End If
                     ' Cancelling the dialog leaves foto as Nothing, which compares equal to ""
-                    ' here, so the handler stops. The payment just inserted stays, later amount
-                    ' rows are not inserted, and neither grid is refreshed.
+                    ' here, so the payment just inserted stays without a photo and the next
+                    ' amount row follows.
                     If foto = "" Or foto = Nothing Then
                         Me.Cursor = Cursors.Default
-                        Exit Sub
+                        Continue For
                     End If
                     ' Abrimos la conexion a la base de datos
                     Dim ConexionPrivavia2 As New SqlConnection(CadenaConexionPrivavia)
@@ -919,8 +922,12 @@ Public Class Cursos
                                         where TCUID = '" & valor4 & "'", ConexionPrivavia2)
                         Dim AdaptadorF As New SqlDataAdapter(comandof)
                         Dim TablaF As New DataTable
-                        AdaptadorF.Fill(TablaF)
-                        MsgBox("Imagen añadida correctamente",, )
+                        Try
+                            AdaptadorF.Fill(TablaF)
+                            MsgBox("Imagen añadida correctamente",, )
+                        Catch ex As Exception
+                            MsgBox("No se ha podido añadir la imagen" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+                        End Try
                     Else 'No se ha podido conectar con el servidor
                         MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
@@ -940,6 +947,7 @@ Public Class Cursos
         Catch ex As Exception
             MsgBox("No se ha podido encontrar promociones", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            Conexion.Close()
             Exit Sub
         End Try
         ' Rebinding gives fresh rows, so the amounts, dates and notes just typed are cleared.
@@ -1048,7 +1056,7 @@ Public Class Cursos
     End Sub
 
     ''' <summary>
-    ''' Clicking a cell's content in an enrolment row makes it the target for new payments (LaID2)
+    ''' Clicking a cell's content in an enrolment row sets LaID2
     ''' and lists its payments in grid 4. The row comes from CurrentRow rather than e.RowIndex.
     ''' </summary>
     Private Sub DataGridView2ASCU_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2ASCU.CellContentClick
@@ -1207,9 +1215,8 @@ Public Class Cursos
         AsignarStock.ShowDialog()
     End Sub
 
-    Private Sub Cursos_Closing(sender As Object, e As CancelEventArgs) Handles MyBase.Closing
+    Private Sub Cursos_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         MyBase.Dispose()
-        Me.Close()
     End Sub
     ''' <summary>
     ''' The payment image column (TCUIMAGEN) that Mono's DataGridView leaves out, put back.
