@@ -54,7 +54,7 @@ Partial Public Class DatosContrato
         End If
         ' comprobamos que no ponga mas de 8 horas
 
-        If TextBox2DC.Text > "8,00" And CliDC <> "531" Then
+        If CDbl(TextBox2DC.Text) > 8 And CliDC <> "531" Then
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -88,7 +88,7 @@ Partial Public Class DatosContrato
             Exit Sub
         End If
 
-        Dim varhorastotales As Integer
+        Dim varhorastotales As Double
         ' Hours are worked out only when both masks are full. Otherwise varhorastotales stays 0.
         If MaskedTextBox2DC.MaskFull = True And MaskedTextBox1DC.MaskFull = True Then
             Dim horaentrada As String
@@ -102,7 +102,7 @@ Partial Public Class DatosContrato
             Dim minutoentrada As Date = Format(MaskedTextBox1DC.Text, "Short Time")
             Dim minutosalida As Date = Format(MaskedTextBox2DC.Text, "Short Time")
             ' Same-day shift. For example 08:00 to 14:30 is 390 min / 60 = 6.5, shown as 6.5. The
-            ' Integer copy rounds to even and gets 6.
+            ' copy in varhorastotales keeps 6.5.
             If minutosalida > minutoentrada Then
                 TextBox2DC.Text = DateDiff(DateInterval.Minute, minutoentrada, minutosalida) / 60
                 varhorastotales = DateDiff(DateInterval.Minute, minutoentrada, minutosalida) / 60
@@ -129,17 +129,17 @@ Partial Public Class DatosContrato
                     TextBox2DC.Text = DateDiff(DateInterval.Minute, minutoentrada, minutosalida) / 60 + diferencia
                     varhorastotales = DateDiff(DateInterval.Minute, minutoentrada, minutosalida) / 60 + diferencia
                 Else
-                    ' Only the displayed hours are set here; varhorastotales keeps 0 in this
-                    ' branch.
-                    TextBox2DC.Text = DateDiff(DateInterval.Minute, minutosalida, minutoentrada) / 60
+                    ' Entry at 12 or earlier and exit not after it: the shift crosses midnight,
+                    ' and varhorastotales takes the same hours, so the cap below applies.
+                    TextBox2DC.Text = 24 - DateDiff(DateInterval.Minute, minutosalida, minutoentrada) / 60
+                    varhorastotales = 24 - DateDiff(DateInterval.Minute, minutosalida, minutoentrada) / 60
 
                 End If
 
             End If
         End If
 
-        ' Eight-hour cap on the rounded whole hours. Client "531" is exempt. With round-to-even,
-        ' 8.5 becomes 8 and passes this check.
+        ' Eight-hour cap on the worked hours, fractions included. Client "531" is exempt.
         If varhorastotales > 8 And CliDC <> "531" Then
             TextBox2DC.BackColor = Color.Coral
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
@@ -212,11 +212,10 @@ Partial Public Class DatosContrato
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        ' Only the first client row is weighed. Hours the same day at a second client are not
-        ' added to horasdiaexiste.
+        ' The hours of every client row that day are added into horasdiaexiste.
         If dtf8DC.Rows.Count > 0 Then
             Dim horasdiaexiste As Double
-            horasdiaexiste = Convert.ToDouble(dtf8DC.Rows(0).Item("totalhoras"))
+            horasdiaexiste = Convert.ToDouble(dtf8DC.Compute("SUM(totalhoras)", ""))
             Dim varpreexiste As MsgBoxResult = MsgBox("EL TRABAJADOR " & (ResTrabajadorDC) & " YA TIENE UNA PETICION ASIGNADA EL MISMO DIA EN " & Trim(Convert.ToString(dtf8DC.Rows(0).Item("CLIENTE"))) & " CON " & horasdiaexiste & " HORAS", MsgBoxStyle.YesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
             If varpreexiste = MsgBoxResult.No Then
                 Me.Cursor = Cursors.Default
@@ -372,7 +371,10 @@ Partial Public Class DatosContrato
             Exit Sub
         End Try
         ' If the subclient row is missing, the exception is swallowed. VarZona, varzona2 and
-        ' Varzonafax then keep their previous values.
+        ' Varzonafax then stay empty.
+        VarZona = ""
+        varzona2 = ""
+        Varzonafax = ""
         Try
             VarZona = Convert.ToString(dtsub2DC.Rows(0).Item("cclzona"))
             varzona2 = Convert.ToString(dtsub2DC.Rows(0).Item("cclzona"))
@@ -512,8 +514,8 @@ Partial Public Class DatosContrato
 
         order by sliempresa, slicliente", ConexionPrivavia)
             ' The contract line must be active on the date: starting on or before it, with a
-            ' planned end that is empty or on or after it. Only the first row in sort order is
-            ' used.
+            ' planned end that is empty or on or after it. The row of the chosen line (VarLineaDC)
+            ' gives the contract service; without it, the first row in sort order does.
             cmddatos.Parameters.AddWithValue("@zonaempresa", zonaempresa)
             cmddatos.Parameters.AddWithValue("@zonacliente", zonacliente)
             cmddatos.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
@@ -524,6 +526,9 @@ Partial Public Class DatosContrato
                 dtdatoslinea.Fill(datoslinea)
                 If datoslinea.Rows.Count > 0 Then
                     VarContraServDC = Convert.ToString(datoslinea.Rows(0).Item("sliservcontra"))
+                    For Each filaLinea As DataRow In datoslinea.Rows
+                        If Convert.ToString(filaLinea("slilinea")) = Convert.ToString(VarLineaDC) Then VarContraServDC = Convert.ToString(filaLinea("sliservcontra"))
+                    Next
                 Else
                     MsgBox("No encuentro la linea de contratación, selecciona una y si no hay, habla con Tomás o Informatica para que incluya la zona", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
@@ -569,7 +574,10 @@ Partial Public Class DatosContrato
             AND ( CONVERT(DATETIME, @cif) + CONVERT(DATETIME, @horasal) ) ) OR  
             (dateadd(MINUTE, -1, ( CONVERT(DATETIME, @fechainicio) + CONVERT(DATETIME, @horafin) )) 
             BETWEEN (CONVERT(DATETIME, @cpd) + CONVERT(DATETIME, @cvs) )
-            AND ( CONVERT(DATETIME, @cif) + CONVERT(DATETIME, @horasal) )))
+            AND ( CONVERT(DATETIME, @cif) + CONVERT(DATETIME, @horasal) )) OR
+            ((CONVERT(DATETIME, @cpd) + CONVERT(DATETIME, @cvs))
+            BETWEEN dateadd(MINUTE, +1, (CONVERT(DATETIME, @fechainicio) + CONVERT(DATETIME, @horaini)))
+            AND dateadd(MINUTE, -1, (CONVERT(DATETIME, @fechainicio) + CONVERT(DATETIME, @horafin)))))
             and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO = @fechainicio AND IDTRABAJADOR = @idtrabajador
             AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
                 ' The start moves +1 min and the end −1 min so that back-to-back shifts may touch.
@@ -664,7 +672,7 @@ Partial Public Class DatosContrato
             MODIFICADA, CONTABILIZADA, IDPADRE,TIPOCONTRATO, horas, EMPRESA, CENTRO, HORASCONTRATO,departamento, IDTRABAJADOR, TRABAJADOR, CPD, NEXO,HORAENTRADA2, 
             HORASALIDA2,horas2, LETRACONTRATO,NOVOFACTURAR,NOVOFUNCIONES,NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO, 
             DNI, IDDPTO, PROYECTO,SERVICIOOETT,HABITAOHORAS,PARCIALIDAD,estado, linea,contraserv,zona,version,contrato,zona2) 
-            VALUES(@id,@fechainicio,@fechainicio,@fecharecepcion,@horaentrada,
+            VALUES((SELECT MAX(ID) + 1 FROM Restauracion WITH (UPDLOCK, HOLDLOCK)),@fechainicio,@fechainicio,@fecharecepcion,@horaentrada,
             @horasalida,@recibidopor,
             @idcliente,@idsubcliente,@idcategoria,@cliente,@subcliente,@categoria,@salon,@grupo,
             @pedidopor,@observaciones,'S' ,'S','N','S',@idpadre,'DIARIO DE CONTRATO',
@@ -879,7 +887,7 @@ Partial Public Class DatosContrato
             DataGridView1DC.Columns(7).HeaderCell.Style.BackColor = Color.Orange
             DataGridView1DC.Columns(8).HeaderCell.Style.BackColor = Color.Orange
             ' *************************************************************
-            Dim cmdconDC As SqlCommand = New SqlCommand("Select (SELECT sum(horas) FROM Restauracion WHERE NEXO = @nexo and TIPOCONTRATO = 'DIARIO DE CONTRATO') as TotalHoras,
+            Dim cmdconDC As SqlCommand = New SqlCommand("Select (SELECT sum(horas) FROM Restauracion WHERE NEXO = @nexo and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)) as TotalHoras,
                                     TRABAJADOR, cliente, HorasContrato, contrato,HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, salon, grupo, horas,idpadre
                                     FROM RESTAURACION WHERE NEXO = @nexo AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
             cmdconDC.Parameters.AddWithValue("@nexo", Convert.ToString(NEXODC))
