@@ -38,6 +38,10 @@ Partial Public Class DatosContrato
         ' The first three characters of cclzona drive the line lookup: character 1 is the company
         ' and characters 2 to 4 are the client. For example, "7123" gives company "7" and client
         ' "123".
+        If tablaTTIc.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         VarZona = Convert.ToString(tablaTTIc.Rows(0)("cclzona"))
 
         Dim Cadena As String = ""
@@ -97,8 +101,8 @@ Partial Public Class DatosContrato
                     End With
 
                     VarLineaDC = ComboBox1DC.SelectedValue
-                    ' VarContraServDC always comes from the first row. Picking another line in
-                    ' ComboBox1DC changes VarLineaDC only.
+                    ' VarContraServDC starts from the first row, the line shown first. Picking
+                    ' another line in ComboBox1DC updates both VarLineaDC and VarContraServDC.
                     VarContraServDC = Convert.ToString(tablaPres.Rows(0)("sliservcontra"))
 
 
@@ -447,6 +451,10 @@ Partial Public Class DatosContrato
     ''' </summary>
     Private Sub ComboBox1DC_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1DC.SelectedIndexChanged
         VarLineaDC = ComboBox1DC.SelectedValue
+        Dim filaLinea As DataRowView = TryCast(ComboBox1DC.SelectedItem, DataRowView)
+        If filaLinea IsNot Nothing Then
+            VarContraServDC = Convert.ToString(filaLinea("sliservcontra"))
+        End If
     End Sub
 
 
