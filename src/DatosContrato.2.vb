@@ -42,8 +42,10 @@ Partial Public Class DatosContrato
         Conexion.Open()
         If Conexion.State = ConnectionState.Open Then
             Me.Cursor = Cursors.WaitCursor
+            Conexion.Close()
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+            Conexion.Close()
             Exit Sub
         End If
 
@@ -243,10 +245,10 @@ Partial Public Class DatosContrato
             fechs2 = Convert.ToString(dt4.Rows(0)("fechafin"))
         End If
 
-        ' The TotalHoras subquery ignores ESTADO, so cancelled or finished daily rows still count
-        ' towards the total. It binds the trimmed @nexo, while the outer filter binds the
+        ' The TotalHoras subquery skips finished and cancelled daily rows, as the grid does.
+        ' It binds the trimmed @nexo, while the outer filter binds the
         ' untrimmed @nexo2.
-        Dim dtt As New SqlCommand("Select (SELECT sum(horas) FROM Restauracion WHERE NEXO = @nexo and (TIPOCONTRATO = 'DIARIO DE CONTRATO')) as TotalHoras,
+        Dim dtt As New SqlCommand("Select (SELECT sum(horas) FROM Restauracion WHERE NEXO = @nexo and (TIPOCONTRATO = 'DIARIO DE CONTRATO') AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)) as TotalHoras,
                                     TRABAJADOR, cliente, HorasContrato, contrato,HORAENTRADA, HORASALIDA, fechafin, HORASALIDA2, salon, grupo, horas, fechainicio, NEXO,NOVOFACTURAR,NOVOFUNCIONES,
                                     NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO,DNI,idpadre,SERVICIOOETT,HABITAOHORAS, linea,contraserv,zona,zona2
                                     FROM RESTAURACION WHERE ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and NEXO = @nexo2 ", ConexionPrivavia)
@@ -262,8 +264,12 @@ Partial Public Class DatosContrato
             Exit Sub
         End Try
 
-        ' These reads assume dt5 has at least one row; an empty result makes Rows(0) throw. With
+        ' An empty result ends the load here. With
         ' no ORDER BY, the values come from whichever row SQL Server returns first.
+        If dt5.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         NOVOFACTURAR = Trim(Convert.ToString(dt5.Rows(0)("NOVOFACTURAR")))
         NOVOFUNCIONES = Trim(Convert.ToString(dt5.Rows(0)("NOVOFUNCIONES")))
         NOVOSERVICIO = Trim(Convert.ToString(dt5.Rows(0)("NOVOSERVICIO")))
@@ -325,9 +331,11 @@ Partial Public Class DatosContrato
             Exit Sub
         End Try
 
-        ' This assumes at least one non-daily row exists, otherwise Rows(0) throws.
-        Label11.Text = Convert.ToString(dt7.Rows(0)("cliente"))
-        Label7DC.Text = Convert.ToString(dt7.Rows(0)("cliente"))
+        ' The labels are set only when at least one non-daily row exists.
+        If dt7.Rows.Count > 0 Then
+            Label11.Text = Convert.ToString(dt7.Rows(0)("cliente"))
+            Label7DC.Text = Convert.ToString(dt7.Rows(0)("cliente"))
+        End If
 
 
         DataGridView1DC.ClearSelection()
