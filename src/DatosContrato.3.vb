@@ -6,7 +6,7 @@ Partial Public Class DatosContrato
     ''' box), and keeps HorasDia at eight or fewer.
     ''' </summary>
     Private Sub MaskedTextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MaskedTextBox2DC.KeyPress
-        Dim resultado As Integer
+        Dim resultado As Double
         If (e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Return)) Then
             ' Setting Handled stops the control from processing the Enter key further.
             e.Handled = True
@@ -40,8 +40,8 @@ Partial Public Class DatosContrato
 
                     Dim q As Double
                     If (horaS > horaJ) Then
-                        ' resultado is an Integer, so 6.5 hours (08:00 to 14:30) is stored rounded
-                        ' while the box shows 6.5.
+                        ' resultado keeps the fractional hours, so 6.5 hours (08:00 to 14:30) is
+                        ' stored as the box shows 6.5.
                         TextBox2DC.Text = (DateDiff(DateInterval.Minute, horaJ, horaS) / 60)
                         resultado = (DateDiff(DateInterval.Minute, horaJ, horaS) / 60)
                     Else
@@ -50,7 +50,7 @@ Partial Public Class DatosContrato
                         ' = 5.5, total 7.5.
                         If (hjor > "12") Then
                             q = 24 - hjor
-                            ' Only quarter-hour minutes are remapped.
+                            ' Quarter-hour minutes are listed; any other minute is remapped the same way.
                             Select Case t
                                 Case "00"
 
@@ -64,6 +64,8 @@ Partial Public Class DatosContrato
                                 Case "45"
 
                                     horaJ = "00:45"
+                                Case Else
+                                    horaJ = "00:" & t
 
                             End Select
 
@@ -72,8 +74,10 @@ Partial Public Class DatosContrato
 
                         Else
 
-                            ' This path fills only the box; resultado is not set here.
-                            TextBox2DC.Text = (DateDiff(DateInterval.Minute, horaS, horaJ) / 60)
+                            ' Start at or before 12 and end not after it: the shift crosses
+                            ' midnight, and resultado takes the same hours as the box.
+                            TextBox2DC.Text = 24 - (DateDiff(DateInterval.Minute, horaS, horaJ) / 60)
+                            resultado = 24 - (DateDiff(DateInterval.Minute, horaS, horaJ) / 60)
 
 
                         End If
