@@ -15,6 +15,7 @@ Partial Public Class DatosContrato
         Next
 
         Dim dupli As Integer = 0
+        Dim horaseliminadas As Double = 0
 
         ' With nothing selected, the method stops before asking for confirmation.
         If itemselseccionados = 0 Then
@@ -48,6 +49,7 @@ Partial Public Class DatosContrato
             For Each Row2 As DataGridViewRow In DataGridView1DC.SelectedRows
 
                 Dim LID As String = Trim(Row2.Cells("id").Value)
+                dt5.Clear()
                 lApETICION = Trim(Row2.Cells("idpadre").Value)
                 Dim fechatexto As String = Trim(Row2.Cells("fechainicio").Value)
                 Dim contraserv As Integer = 0
@@ -66,11 +68,11 @@ Partial Public Class DatosContrato
                 Dim dt As New DataTable
                 Dim da As New SqlDataAdapter(CmdBuscaPeticionPadre)
                 da.Fill(dt)
-                ' Compares counts only: when the number of rows selected equals the number of open
-                ' daily rows of this parent, the selection is treated as the whole contract. This
+                ' When the selected rows are exactly the open daily rows of this parent, the
+                ' selection is treated as the whole contract. This
                 ' branch runs on the first selected row, before the verification, reconciliation
                 ' and invoicing checks below, so none of them apply to a whole-contract cancel.
-                If dt.Rows.Count = itemselseccionados Then
+                If dt.Rows.Count = itemselseccionados AndAlso SeleccionEsContrato(dt) Then
                     ' todo ok esta seleccionado ya puedo borrar. este case es que se van a borra todas las que hay
                     Dim ycontrato As String = Convert.ToString(dt.Rows(0).Item("contrato"))
                     Dim ycliente As String = Convert.ToString(dt.Rows(0).Item("empresa"))
@@ -101,9 +103,9 @@ Partial Public Class DatosContrato
                         Exit Sub
                     End Try
 
-                    ' Cancels every row sharing this idpadre, whatever its type or current state,
+                    ' Cancels every row sharing this idpadre that is not finished, whatever its type,
                     ' not only the daily presences.
-                    Dim cmd22 As New SqlCommand("update restauracion set estado = 'C'  where idpadre = @idpadre", ConexionPrivavia)
+                    Dim cmd22 As New SqlCommand("update restauracion set estado = 'C'  where idpadre = @idpadre and (estado <> 'F' or estado is null)", ConexionPrivavia)
                     cmd22.Parameters.AddWithValue("@idpadre", Convert.ToString(lApETICION))
                     Dim adap22 As New SqlDataAdapter(cmd22)
                     Dim dt22 As New DataTable
@@ -284,6 +286,8 @@ Partial Public Class DatosContrato
                 End If
 
 
+                If Not IsDBNull(Row2.Cells("horas").Value) Then horaseliminadas += CDbl(Row2.Cells("horas").Value)
+
                 If dt5.Rows.Count > 0 Then
 
                     Dim elditrabajador As String = Convert.ToString(dt5.Rows(0).Item("CONTRASERV"))
@@ -348,7 +352,7 @@ Partial Public Class DatosContrato
 
             Next
         End If
-        ' Any exception in this block is swallowed by the empty Catch at its end. Cadena1 is
+        ' Any exception in this block is reported by the Catch at its end. Cadena1 is
         ' emptied first, so the year filter always starts it.
         Try
             Cadena1 = ""
@@ -453,7 +457,7 @@ Partial Public Class DatosContrato
             ' Rows are still read by name in the loop, through "id", "idpadre", "contrato" and
             ' "fechainicio".
             Dim CmdBuscaPeticiones As New SqlCommand("Select cliente, subcliente,FECHAINICIO, HORAENTRADA, HORASALIDA, horas, salon, grupo,proyecto,id, nexo,NOVOFACTURAR,NOVOFUNCIONES,
-                                    NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO, idpadre, contrato
+                                    NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO, idpadre, contrato,observaciones
                                     FROM RESTAURACION WHERE NEXO = @nexo and (TIPOCONTRATO = 'DIARIO DE CONTRATO') 
                                     AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)" & Cadena1 & " 
                                     order by FECHAINICIO", ConexionPrivavia)
@@ -512,18 +516,30 @@ Partial Public Class DatosContrato
             DataGridView1DC.Columns(8).HeaderCell.Style.BackColor = Color.Orange
 
 
-            ' HorasDia is subtracted once per reload, not once per removed presence, and also when
-            ' nothing was confirmed.
-            todoaslashoras = todoaslashoras - HorasDia
+            ' The hours of the removed presences are subtracted.
+            todoaslashoras = todoaslashoras - horaseliminadas
 
             Label6.Text = todoaslashoras
 
             Me.Cursor = Cursors.Default
-        Catch
+        Catch ex As Exception
+            MsgBox("No se han podido recargar las presencias" & vbLf & ex.Message, vbCritical)
+            Me.Cursor = Cursors.Default
         End Try
 
         DateTimePicker1DC.Select()
 
     End Sub
+
+    Private Function SeleccionEsContrato(dt As DataTable) As Boolean
+        Dim ids As New HashSet(Of String)
+        For Each fila As DataRow In dt.Rows
+            ids.Add(Trim(Convert.ToString(fila.Item("id"))))
+        Next
+        For Each sel As DataGridViewRow In DataGridView1DC.SelectedRows
+            If Not ids.Contains(Trim(Convert.ToString(sel.Cells("id").Value))) Then Return False
+        Next
+        Return True
+    End Function
 
 End Class
