@@ -44,10 +44,11 @@ Partial Public Class DatosContrato
         Dim horainicio As Integer = Label6.Text
         Dim horafinal As Integer = TextBox2DC.Text
 
-        If TextBox2DC.Text > "8,00" And CliDC <> "531" Then
+        If CDbl(TextBox2DC.Text) > 8 And CliDC <> "531" Then
             ' Client "531" is exempt from this cap, here and at 115 and 196. Everything that saves
             ' sits in the Else branch, so this warning alone stops the save.
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
+            Cursor = Cursors.Default
         Else
 
             Dim Var1 As Integer
@@ -65,11 +66,13 @@ Partial Public Class DatosContrato
                 ' in.
                 MsgBox("LA HORA DEBE TENER 4 CIFRAS")
                 ActiveControl = MaskedTextBox1DC
+                Cursor = Cursors.Default
                 Exit Sub
             Else
                 If Var2 < "5" Then
                     MsgBox("LA HORA DEBE TENER 4 CIFRAS")
                     ActiveControl = MaskedTextBox2DC
+                    Cursor = Cursors.Default
                     Exit Sub
 
                 End If
@@ -78,7 +81,7 @@ Partial Public Class DatosContrato
 
             Dim VarHoraEntrada2 As DateTime
             Dim VarHoraSalida2 As DateTime
-            Dim a As Integer
+            Dim a As Double
 
 
             ' Hours are only recalculated when both times are complete. Otherwise a stays 0 and
@@ -99,9 +102,8 @@ Partial Public Class DatosContrato
                     ' Same-day shift. For example, 08:00 to 14:30 is 390 minutes / 60 = 6.5 in
                     ' TextBox2DC.
                     TextBox2DC.Text = DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60
-                    ' Assigning to an Integer rounds half to even, so 6.5 becomes 6 and 8.5
-                    ' becomes 8. The check at 115 therefore works on whole hours, while TextBox2DC
-                    ' keeps the fraction.
+                    ' a keeps the fraction too, so the check at 115 sees the same hours as
+                    ' TextBox2DC.
                     a = DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60
 
                 Else
@@ -115,11 +117,12 @@ Partial Public Class DatosContrato
                         ' kept by moving entry to 00:30, and 00:30 to 06:00 adds 5.5, for a total
                         ' of 7.5.
                         iVariable = 24 - Horas
-                        'NO CALCULO LO QUE FALTA SI LOS MINUTOS NO SON EXACTOS EN HORA
+                        'SE CONSERVAN LOS MINUTOS DE LA ENTRADA, SEAN LOS QUE SEAN
                         If Minutos = "00" Then VarHoraEntrada2 = CDate("00:00")
                         If Minutos = "15" Then VarHoraEntrada2 = CDate("00:15")
                         If Minutos = "30" Then VarHoraEntrada2 = CDate("00:30")
                         If Minutos = "45" Then VarHoraEntrada2 = CDate("00:45")
+                        VarHoraEntrada2 = CDate("00:" & Minutos)
 
 
                         TextBox2DC.Text = (DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60) + iVariable
@@ -127,9 +130,10 @@ Partial Public Class DatosContrato
                         a = DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60 + iVariable
 
                     Else
-                        ' Entry at or before 12 and exit earlier than entry. This branch does not
-                        ' set a, so the check at 115 sees 0.
-                        TextBox2DC.Text = DateDiff(DateInterval.Minute, VarHoraSalida2, VarHoraEntrada2) / 60
+                        ' Entry at or before 12 and exit earlier than entry, so the shift crosses
+                        ' midnight. a takes the same hours, so the check at 115 applies.
+                        TextBox2DC.Text = 24 - DateDiff(DateInterval.Minute, VarHoraSalida2, VarHoraEntrada2) / 60
+                        a = 24 - DateDiff(DateInterval.Minute, VarHoraSalida2, VarHoraEntrada2) / 60
 
 
                     End If
@@ -143,6 +147,7 @@ Partial Public Class DatosContrato
                 TextBox2DC.BackColor = Color.Coral
                 MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
                 MaskedTextBox1DC.Select()
+                Cursor = Cursors.Default
 
             Else
                 ' This value is replaced at 143 by the text in TextBox2DC, so the saved hours keep
@@ -174,12 +179,14 @@ Partial Public Class DatosContrato
                 HorasDia = TextBox2DC.Text
                 Try
                     ' Share of the contract's hours. For example, HorasDia 4 with Varinicial 100
-                    ' and Canthoras 40 gives 10.00. Any exception is ignored, porcentaje1 keeps
-                    ' its earlier value, and it is still saved as PARCIALIDAD at 529.
+                    ' and Canthoras 40 gives 10.00. If it cannot be worked out, a message is
+                    ' shown and the entry is not saved.
                     porcentaje1 = (HorasDia * Varinicial) / Canthoras
                     porcentaje1 = Format(porcentaje1, "0.00")
                 Catch ex As Exception
-
+                    MsgBox("No se ha podido calcular la parcialidad", vbCritical)
+                    Cursor = Cursors.Default
+                    Exit Sub
                 End Try
 
 
@@ -236,7 +243,10 @@ Partial Public Class DatosContrato
                     End If
                     ' Adds the new entry's hours to the day's existing total. For example, 5 + 4 =
                     ' 9 is blocked unless the client is "531" or VarAcceso is "5" or "10".
-                    houro2 = houro2 + Convert.ToDouble(TextBox2DC.Text)
+                    houro2 = Convert.ToDouble(TextBox2DC.Text)
+                    For Each filaDia As DataRow In tabla18.Rows
+                        houro2 = houro2 + Convert.ToDouble(filaDia("totalhoras"))
+                    Next
                     If houro2 > "8" And CliDC <> "531" And (VarAcceso <> "5" And VarAcceso <> "10") Then
                         MsgBox("NO TIENES AUTORIZACION PARA METER ESTA PRESENCIA (supera las 8 horas)", vbCritical)
                         Cursor = Cursors.Default : Exit Sub
@@ -494,7 +504,8 @@ Partial Public Class DatosContrato
             AND ( CONVERT(DATETIME, @fechaexfin) + CONVERT(DATETIME, @horaexsal) ) ) OR  
             (dateadd(MINUTE, -1, ( CONVERT(DATETIME, @fechainicio) + CONVERT(DATETIME, @horafin) )) 
             BETWEEN (CONVERT(DATETIME, @fechaexini) + CONVERT(DATETIME, @horaexent) )
-            AND ( CONVERT(DATETIME, @fechaexfin) + CONVERT(DATETIME, @horaexsal) )))
+            AND ( CONVERT(DATETIME, @fechaexfin) + CONVERT(DATETIME, @horaexsal) )) OR
+            ((CONVERT(DATETIME, @fechaexini) + CONVERT(DATETIME, @horaexent)) BETWEEN dateadd(MINUTE, +1, (CONVERT(DATETIME, @fechainicio) + CONVERT(DATETIME, @horaini))) AND dateadd(MINUTE, -1, (CONVERT(DATETIME, @fechainicio) + CONVERT(DATETIME, @horafin)))))
             and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO = @fechainicio AND IDTRABAJADOR = @idtrabajador and centro = @centro and EMPRESA = @empresa
             AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
                     ' The new entry's start is moved 1 minute later and its end 1 minute earlier
@@ -589,7 +600,7 @@ Partial Public Class DatosContrato
             MODIFICADA, CONTABILIZADA, IDPADRE,TIPOCONTRATO, horas, EMPRESA, CENTRO, HORASCONTRATO,departamento, IDTRABAJADOR, TRABAJADOR, CPD, NEXO,HORAENTRADA2, 
             HORASALIDA2,horas2, LETRACONTRATO,NOVOFACTURAR,NOVOFUNCIONES,NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO, 
             DNI, IDDPTO, PROYECTO,SERVICIOOETT,HABITAOHORAS,PARCIALIDAD, linea,contraserv,zona,IDMULTIPLE,version,zona2,contrato) 
-            VALUES(@id,@fechainicio,@fechainicio,@fecharecepcion,@horaentrada,
+            SELECT ISNULL(MAX(ID), 0) + 1,@fechainicio,@fechainicio,@fecharecepcion,@horaentrada,
             @horasalida,@recibidopor,
             @idcliente,@idsubcliente,@idcategoria,@cliente,@subcliente,@categoria,@salon,@grupo,
             @pedidopor,@observaciones,'S' ,'S','N','S',@idpadre,'DIARIO DE CONTRATO',
@@ -597,7 +608,7 @@ Partial Public Class DatosContrato
             ,@trabajador,@cpd,@nexo,@horaentrada,
             @horasalida, @param1, @letra,@novofacturar,@novofunciones,@novoservicio,@novodimension,
             @novosalon,@novoevento,@dni,@iddpto,@proyecto,@servicioett,
-            @habitaohoras,@param2,@linea,@contraserv,@zona,@idmultiple,@version,@zona2,@contrato)", ConexionPrivavia)
+            @habitaohoras,@param2,@linea,@contraserv,@zona,@idmultiple,@version,@zona2,@contrato FROM Restauracion WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
                 ' The INSERT is run through adapter.Fill. It returns no rows, so tabla6 stays
                 ' empty.
                 Dim adapter6 As New SqlDataAdapter(cmd6)
@@ -724,10 +735,9 @@ Partial Public Class DatosContrato
                 DataGridView1DC.Columns(8).HeaderCell.Style.BackColor = Color.Orange
 
 
-                ' The TotalHoras subquery sums every daily entry for the contract regardless of
-                ' ESTADO, while the outer rows leave out 'F' and 'C'. The new row makes sure
-                ' Rows(0) exists.
-                Dim cmd5 As New SqlCommand("Select (SELECT sum(horas) FROM Restauracion WHERE NEXO = @nexo and TIPOCONTRATO = 'DIARIO DE CONTRATO') as TotalHoras,
+                ' The TotalHoras subquery, like the outer rows, leaves out 'F' and 'C'. The new
+                ' row makes sure Rows(0) exists.
+                Dim cmd5 As New SqlCommand("Select (SELECT sum(horas) FROM Restauracion WHERE NEXO = @nexo and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)) as TotalHoras,
                                     TRABAJADOR, cliente, HorasContrato, contrato,HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, salon, grupo, horas,idpadre
                                     FROM RESTAURACION WHERE NEXO = @nexo AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) ", ConexionPrivavia)
                 cmd5.Parameters.AddWithValue("@nexo", NEXODC)
