@@ -21,21 +21,16 @@ Partial Public Class DatosContrato
             Cursor = Cursors.Default
             Exit Sub
         End If
-        ' ResTipoContrato and DiasSemanal also come from before this click, because they are only
-        ' reassigned further down. After a loop that runs to the end, DiasSemanal is left at 0.
-        If ResTipoContrato = "FIN DE OBRA" Or (ResTipoContrato = "INDEFINIDO" And DiasSemanal > "31") Then
-            MsgBox("Este contrato hay que rellenarlo mes a mes", MsgBoxStyle.Critical)
-            Cursor = Cursors.Default
-            Exit Sub
-        End If
         Cursor = Cursors.WaitCursor
         Dim FECHADESDE As DateTime = DateTimePicker1DC.Value
         Dim FECHAHASTA As DateTime = DateTime.Now
         Dim numperiodos As Integer = 1
         Can = 1
-        ' HorasDia is read from TextBox2DC only further down, so this uses its earlier value.
+        todoaslashoras = 0
+        ' HorasDia is read from TextBox2DC here, so this uses the hours currently entered.
         ' Example: 6 * 100 / 40 = 15, stored as "15.00" and written to PARCIALIDAD on every
         ' generated day.
+        HorasDia = TextBox2DC.Text
         porcentaje1 = (HorasDia * Varinicial) / Canthoras
         porcentaje1 = Format((porcentaje1), "0.00")
         Dim siguiente1 As New SqlClient.SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", ConexionPrivavia)
@@ -246,6 +241,13 @@ Partial Public Class DatosContrato
         ' The same hour count goes into horas and horas2 on every generated day.
         HorasDia = TextBox2DC.Text
 
+        ' ResTipoContrato and DiasSemanal have just been set from the contract read above.
+        If ResTipoContrato = "FIN DE OBRA" Or (ResTipoContrato = "INDEFINIDO" And DiasSemanal > "31") Then
+            MsgBox("Este contrato hay que rellenarlo mes a mes", MsgBoxStyle.Critical)
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
+
         If DiasSemanal > 40 Then
             MsgBox("No se puede tantos dias")
             Cursor = Cursors.Default
@@ -262,8 +264,8 @@ Partial Public Class DatosContrato
                                          ((FECHAINICIO = @fecha))
                                         group by idtrabajador, FECHAINICIO,cliente", ConexionPrivavia)
             ' The query sums hours per client for the worker's daily records that day, ignoring
-            ' states C, F and P. Only the first group is checked, so with two clients on the same
-            ' day only one total is shown.
+            ' states C, F and P. The prompt shows the first group; the cap below adds the hours of
+            ' every group.
             siguiente.Parameters.AddWithValue("@idtrabajador", TextoSql(ResTrabajadorTTIDC))
             siguiente.Parameters.AddWithValue("@empresa", TextoSql(valorEmpresaDC))
             siguiente.Parameters.AddWithValue("@fecha", TextoSql(FechainicioDC))
@@ -286,7 +288,7 @@ Partial Public Class DatosContrato
                 Else
                     ' Example: 5 existing hours plus 4 requested gives 9, which is above the
                     ' 8-hour cap.
-                    contadorhorasdeldia = contadorhorasdeldia + Convert.ToDouble(TextBox2DC.Text)
+                    contadorhorasdeldia = Convert.ToDouble(tabla2.Compute("SUM(totalhoras)", "")) + Convert.ToDouble(TextBox2DC.Text)
 
                     ' The cap does not apply when Cli is "531" or VarAcceso is "5" or "10". This
                     ' tests Cli, not CliDC.
@@ -356,20 +358,21 @@ Partial Public Class DatosContrato
                 ' A clash is found when the new start plus one minute, or the new end minus one
                 ' minute, falls inside an existing shift. The minute lets shifts that only touch
                 ' pass. With 08:00–12:00 stored, 12:00–16:00 passes because 12:01 and 15:59 fall
-                ' outside, while 11:00–15:00 is caught because 11:01 falls inside. The new shift's
-                ' times come from Reshoraini and Reshorafin.
+                ' outside, while 11:00–15:00 is caught because 11:01 falls inside, and so is a new
+                ' shift holding the stored one. The new shift's times are the typed ones it stores.
                 Dim todahora As New SqlClient.SqlCommand("select * from RESTAURACION where 
             ((dateadd(MINUTE, +1,  (CONVERT(DATETIME, @fecha) + CONVERT(DATETIME, @horaini))) 
             BETWEEN (CONVERT(DATETIME, @fechaini3) + CONVERT(DATETIME, @horaentrada3) )
             AND ( CONVERT(DATETIME, @fechafin3) + CONVERT(DATETIME, @horasalida3) ) ) OR  
             (dateadd(MINUTE, -1, ( CONVERT(DATETIME, @fecha) + CONVERT(DATETIME, @horafin) )) 
             BETWEEN (CONVERT(DATETIME, @fechaini3) + CONVERT(DATETIME, @horaentrada3) )
-            AND ( CONVERT(DATETIME, @fechafin3) + CONVERT(DATETIME, @horasalida3) )))
+            AND ( CONVERT(DATETIME, @fechafin3) + CONVERT(DATETIME, @horasalida3) )) OR
+            ((CONVERT(DATETIME, @fechaini3) + CONVERT(DATETIME, @horaentrada3)) BETWEEN dateadd(MINUTE, +1, (CONVERT(DATETIME, @fecha) + CONVERT(DATETIME, @horaini))) AND dateadd(MINUTE, -1, (CONVERT(DATETIME, @fecha) + CONVERT(DATETIME, @horafin)))))
             and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO = @fecha AND IDTRABAJADOR = @idtrabajador
             AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
                 todahora.Parameters.AddWithValue("@fecha", TextoSql(FechainicioDC))
-                todahora.Parameters.AddWithValue("@horaini", TextoSql(Reshoraini))
-                todahora.Parameters.AddWithValue("@horafin", TextoSql(Reshorafin))
+                todahora.Parameters.AddWithValue("@horaini", TextoSql(MaskedTextBox1DC.Text))
+                todahora.Parameters.AddWithValue("@horafin", TextoSql(MaskedTextBox2DC.Text))
                 todahora.Parameters.AddWithValue("@fechaini3", TextoSql(FECHAFIN3))
                 todahora.Parameters.AddWithValue("@horaentrada3", TextoSql(HORAPRUEBA3))
                 todahora.Parameters.AddWithValue("@fechafin3", TextoSql(FECHAIN3))
@@ -395,13 +398,13 @@ Partial Public Class DatosContrato
             Next
 
             ' Checks CLIENTESCERRADOS to see whether the client and subclient are closed for that
-            ' month. The month and year come from DateTimePicker1DC, not from the day being
-            ' inserted, so every pass tests the same month. VarAcceso "10" skips this check.
+            ' month. The month and year come from the day being inserted, so each pass tests
+            ' that day's month. VarAcceso "10" skips this check.
             If VarAcceso <> "10" Then
                 Dim mesessssss As Integer
                 Dim annossssss As Integer
-                mesessssss = Month(DateTimePicker1DC.Value)
-                annossssss = Year(DateTimePicker1DC.Value)
+                mesessssss = Month(Date.Parse(FechainicioDC))
+                annossssss = Year(Date.Parse(FechainicioDC))
 
                 Dim orderyanoestaenlafactura As New SqlCommand("SELECT DISTINCT  ccIDCLIENTE  FROM CLIENTESCERRADOS
                         where  ccEMPRESA = @empresa AND ccCENTRO = @centro and 
@@ -429,8 +432,8 @@ Partial Public Class DatosContrato
                 End Try
             End If
 
-            ' The ID is read again before each insert, so it accounts for the rows added in
-            ' earlier passes.
+            ' The insert takes MAX(ID) + 1 itself under lock, so it accounts for the rows added in
+            ' earlier passes and by other users.
             Dim siguiente11 As New SqlClient.SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", ConexionPrivavia)
             Dim adaptador11 As New SqlDataAdapter(siguiente11)
             Dim tabla11 As New DataTable()
@@ -452,7 +455,7 @@ Partial Public Class DatosContrato
                 MODIFICADA, CONTABILIZADA, IDPADRE,TIPOCONTRATO, horas, EMPRESA, CENTRO, HORASCONTRATO,departamento, IDTRABAJADOR, TRABAJADOR, CPD, NEXO, HORAENTRADA2, 
                 HORASALIDA2,horas2,LETRACONTRATO,NOVOFACTURAR,NOVOFUNCIONES,NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO,DNI, IDDPTO, PROYECTO,
                 SERVICIOOETT,HABITAOHORAS,PARCIALIDAD,linea,contraserv,zona,version,zona2,contrato) 
-                VALUES(@id,@fecha,@fecha,@fecharecepcion,@entrada,
+                SELECT ISNULL(MAX(ID), 0) + 1,@fecha,@fecha,@fecharecepcion,@entrada,
                 @salida,@recibidopor,
                 @idcliente,@idsubcliente,@idcategoria,@cliente,@subcliente,@categoria,@salon,@grupo,
                 @pedidopor,@observaciones,'S' ,'S','N','S',@idpadre,'DIARIO DE CONTRATO',
@@ -460,7 +463,7 @@ Partial Public Class DatosContrato
                 ,@trabajador,@cpd,@nexo,@entrada,
                 @salida, @param1, @letra,@novofacturar,@novofunciones,@novoservicio,@novodimension,
                 @novosalon,@novoevento,@dni,@iddpto,@proyecto,@servicioett,
-                @habitaohoras,@param2,@linea,@contraserv,@zona,@version,@zona2,@contrato )", ConexionPrivavia)
+                @habitaohoras,@param2,@linea,@contraserv,@zona,@version,@zona2,@contrato FROM Restauracion WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
             Dim adaptador3 As New SqlDataAdapter(Insert11)
             Dim tabla3 As New DataTable()
             Insert11.Parameters.AddWithValue("@id", Codigo1)
@@ -518,6 +521,7 @@ Partial Public Class DatosContrato
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            todoaslashoras = todoaslashoras + TextBox2DC.Text
 salto:
 
             'FECHAS+=========================
@@ -527,7 +531,6 @@ salto:
             fecha2FECHA = Date.Parse(FechainicioDC)
             FechainicioDC = fecha2FECHA.AddDays(1).ToString("dd/MM/yyyy")
             Codigo = Codigo + 1
-            todoaslashoras = todoaslashoras + TextBox2DC.Text
             ' Counts the days left, inclusively. With the cursor on the 2nd and the contract
             ' ending on the 5th this gives 4; after the last day it gives 0.
             DiasSemanal = DateDiff("d", FechainicioDC, FechainicioDC2) + 1
