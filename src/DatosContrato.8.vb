@@ -70,7 +70,7 @@ Partial Public Class DatosContrato
         'el dia 1 no se si is es dia 1 o 7 o cual  y chekeamos si las fechas coinciden con el contrato
         Dim variadomessalto As Integer = 1
         ' Only this first day of the picker's month is tested against fechi2 and fechs2. The other
-        ' days inserted are not compared with the contract dates.
+        ' days are compared only with fechs2, inside the loop.
         If AsignacionVariables.FechainicioDC < fechi2 Or AsignacionVariables.FechainicioDC > fechs2 Then
             MsgBox("Fecha no incluida en al contrato")
             Cursor = Cursors.Default
@@ -90,7 +90,7 @@ Partial Public Class DatosContrato
         End Try
 
 
-        ' New IDs start at MAX(ID)+1 and go up by one per day, skipped days included.
+        ' Each insert takes MAX(ID)+1 itself under lock; result only counts the days.
         Dim cmsi As New SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", ConexionPrivavia)
         Dim dasi As New SqlDataAdapter(cmsi)
         Dim dtsi As New DataTable
@@ -255,8 +255,8 @@ Partial Public Class DatosContrato
         AsignacionVariables.VarContraServDC = Convert.ToString(dtsdias.Rows(0).Item("contraserv"))
 
         AsignacionVariables.NEXODC = Convert.ToString(dtsdias.Rows(0).Item("NEXO"))
-        ' These contract-row dates and times, not the MaskedTextBox times that the insert stores,
-        ' are the new shift in the overlap test. Mid keeps the first ten characters of the date
+        ' These contract-row dates and times are read here; the overlap test uses the day and the
+        ' MaskedTextBox times that the insert stores. Mid keeps the first ten characters of the date
         ' text, which is "29/02/2024" when the culture puts the day first.
         Dim FECHAaFIN As String = Mid(Convert.ToString(dtsdias.Rows(0).Item("FECHAFIN")), 1, 10)
         Dim FECHAaINICIO As String = Mid(Convert.ToString(dtsdias.Rows(0).Item("fechainicio")), 1, 10)
@@ -289,10 +289,12 @@ Partial Public Class DatosContrato
 
         'recorremos el mes entero haciendo una presencia por dia
         AsignacionVariables.FechainicioDC = "1/" & MES & "/" & ANNO
-        ' The day count came from MES and ANNO as they were on entry. The start date set just
-        ' above uses the values the combo boxes wrote into them. Each pass either inserts one day
+        AsignacionVariables.DiasSemanal = Date.DaysInMonth(CInt(ANNO), CInt(MES))
+        ' The day count and the start date set just above both use the values the combo boxes
+        ' wrote into MES and ANNO. Each pass either inserts one day
         ' or jumps to saltar, and both paths advance the date, the ID and the hours total.
         For j = 1 To AsignacionVariables.DiasSemanal
+            If CDate(AsignacionVariables.FechainicioDC) > fechs2 Then Exit For
             'chekeamos que no tenga mas presencias ese dia 
             Dim cmscheck As New SqlCommand("SELECT  idtrabajador, FECHAINICIO, sum(horas) as totalhoras,cliente FROM Restauracion WHERE 
                                         idtrabajador = @idtrabajador AND (ESTADO IS NULL OR ( ESTADO <> 'C' and ESTADO <> 'F' AND ESTADO <> 'P' )) AND
@@ -317,14 +319,14 @@ Partial Public Class DatosContrato
             ' Hours are summed per client for the worker's daily records on that day, leaving out
             ' states C, F and P. Answering No skips the day without inserting.
             If dtscheck.Rows.Count > 0 Then
-                resultadoMasPresencias = Convert.ToDouble(dtscheck.Rows(0).Item("totalhoras"))
+                resultadoMasPresencias = Convert.ToDouble(dtscheck.Compute("SUM(totalhoras)", ""))
                 cajita = MsgBox("EL TRABAJADOR " & AsignacionVariables.ResTrabajadorDC & " YA TIENE UNA PETICION ASIGNADA EL DIA " & Mid(Convert.ToString(dtscheck.Rows(0).Item("FECHAINICIO")), 1, 10) & " EN " & Trim(Convert.ToString(dtscheck.Rows(0).Item("CLIENTE"))) & " CON " & resultadoMasPresencias & " HORAS", MsgBoxStyle.YesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
                 If cajita = MsgBoxResult.No Then GoTo saltar
                 resultadoMasPresencias = resultadoMasPresencias + Convert.ToDouble(TextBox2DC.Text)
                 ' The comparison with "8" is numeric because VB converts the string to Double.
                 ' Example: 6 hours already booked plus 4 typed gives 10, which is refused unless
-                ' the client ID is "531" or access is "5" or "10". Only the first client group's
-                ' hours for that day are counted.
+                ' the client ID is "531" or access is "5" or "10". The hours of every client group
+                ' for that day are counted.
                 If resultadoMasPresencias > "8" And AsignacionVariables.CliDC <> "531" And (AsignacionVariables.VarAcceso <> "5" And AsignacionVariables.VarAcceso <> "10") Then MsgBox("NO TIENES AUTORIZACION PARA METER ESTA PRESENCIA (supera las 8 horas)", MsgBoxStyle.Critical) : GoTo saltar
             End If
 
@@ -369,17 +371,20 @@ Partial Public Class DatosContrato
             AND ( CONVERT(DATETIME, @finexistente) + CONVERT(DATETIME, @salidaexistente) ) ) OR  
             (dateadd(MINUTE, -1, ( CONVERT(DATETIME, @fechafin) + CONVERT(DATETIME, @horasalida) )) 
             BETWEEN (CONVERT(DATETIME, @inicioexistente) + CONVERT(DATETIME, @entradaexistente) )
-            AND ( CONVERT(DATETIME, @finexistente) + CONVERT(DATETIME, @salidaexistente) )))
+            AND ( CONVERT(DATETIME, @finexistente) + CONVERT(DATETIME, @salidaexistente) )) OR
+            (dateadd(MINUTE, +1, ( CONVERT(DATETIME, @inicioexistente) + CONVERT(DATETIME, @entradaexistente) ))
+            BETWEEN (CONVERT(DATETIME, @fechainicio) + CONVERT(DATETIME, @horaentrada) )
+            AND ( CONVERT(DATETIME, @fechafin) + CONVERT(DATETIME, @horasalida) )))
             and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO = @fechainicio AND IDTRABAJADOR = @idtrabajador
             AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
                 cmscheck4.Parameters.AddWithValue("@fechainicio", TextoParametro(AsignacionVariables.FechainicioDC))
-                cmscheck4.Parameters.AddWithValue("@horaentrada", TextoParametro(HORAaENTRADA))
+                cmscheck4.Parameters.AddWithValue("@horaentrada", TextoParametro(MaskedTextBox1DC.Text))
                 cmscheck4.Parameters.AddWithValue("@inicioexistente", TextoParametro(FECHAbINICIO))
                 cmscheck4.Parameters.AddWithValue("@entradaexistente", TextoParametro(HORAbENTRADA))
                 cmscheck4.Parameters.AddWithValue("@finexistente", TextoParametro(FECHAbFIN))
                 cmscheck4.Parameters.AddWithValue("@salidaexistente", TextoParametro(HORAbSALIDA))
-                cmscheck4.Parameters.AddWithValue("@fechafin", TextoParametro(FECHAaFIN))
-                cmscheck4.Parameters.AddWithValue("@horasalida", TextoParametro(HORAaSALIDA))
+                cmscheck4.Parameters.AddWithValue("@fechafin", TextoParametro(AsignacionVariables.FechainicioDC))
+                cmscheck4.Parameters.AddWithValue("@horasalida", TextoParametro(MaskedTextBox2DC.Text))
                 cmscheck4.Parameters.AddWithValue("@idtrabajador", TextoParametro(AsignacionVariables.ResTrabajadorTTIDC))
                 Dim dascheck4 As New SqlDataAdapter(cmscheck4)
                 Dim dtscheck4 As New DataTable
@@ -399,12 +404,12 @@ Partial Public Class DatosContrato
                     Cursor = Cursors.Default : Exit Sub
                 End If
             Next
-            ' Access "10" skips the invoiced-period check. Its month and year come from the
-            ' picker, not from the day being inserted, so every pass sends the same query.
+            ' Access "10" skips the invoiced-period check. Its month and year come from the day
+            ' being inserted.
             If AsignacionVariables.VarAcceso <> "10" Then
                 'CONTROL DE CLIENTES CERRADOS (periodos ya facturados)
-                Dim mesC As Integer = Month(DateTimePicker1DC.Value)
-                Dim yearC As Integer = Year(DateTimePicker1DC.Value)
+                Dim mesC As Integer = Month(CDate(AsignacionVariables.FechainicioDC))
+                Dim yearC As Integer = Year(CDate(AsignacionVariables.FechainicioDC))
                 Dim cmsanno3 As New SqlCommand("SELECT DISTINCT  ccIDCLIENTE  FROM CLIENTESCERRADOS
                         where  ccEMPRESA = @empresa AND ccCENTRO = @centro and 
                         ccidcliente = @idcliente and ccidsubcliente = @idsubcliente 
@@ -437,7 +442,7 @@ Partial Public Class DatosContrato
                 MODIFICADA, CONTABILIZADA, IDPADRE,TIPOCONTRATO, horas, EMPRESA, CENTRO, HORASCONTRATO,departamento, IDTRABAJADOR, TRABAJADOR, CPD, NEXO, HORAENTRADA2, 
                 HORASALIDA2,horas2,LETRACONTRATO,NOVOFACTURAR,NOVOFUNCIONES,NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO,DNI, IDDPTO, 
                 PROYECTO,SERVICIOOETT,HABITAOHORAS,PARCIALIDAD,linea,contraserv,zona,version,zona2,contrato) 
-                VALUES(@id,@fechainicio,@fechainicio,@fecharecepcion,@horaentrada,
+                SELECT ISNULL(MAX(ID), 0) + 1,@fechainicio,@fechainicio,@fecharecepcion,@horaentrada,
                 @horasalida,@recibidopor,
                 @idcliente,@idsubcliente,@idcategoria,@cliente,@subcliente,@categoria,@salon,@grupo,
                 @pedidopor,@observaciones,'S' ,'S','N','S',@idpadre,'DIARIO DE CONTRATO',
@@ -445,7 +450,7 @@ Partial Public Class DatosContrato
                 ,@trabajador,@cpd,@nexo,@horaentrada,
                 @horasalida, @param1, @letra,@novofacturar,@novofunciones,@novoservicio,@novodimension,
                 @novosalon,@novoevento,@dni,@iddpto,@proyecto,@servicioott,
-                @habitaohoras,@param2,@linea,@contraserv,@zona,@version,@zona2,@contrato )", ConexionPrivavia)
+                @habitaohoras,@param2,@linea,@contraserv,@zona,@version,@zona2,@contrato FROM Restauracion WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
             cms.Parameters.AddWithValue("@id", TextoParametro(result))
             cms.Parameters.AddWithValue("@fechainicio", TextoParametro(AsignacionVariables.FechainicioDC))
             cms.Parameters.AddWithValue("@fecharecepcion", TextoParametro(ahora))
@@ -503,14 +508,14 @@ Partial Public Class DatosContrato
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            ' The typed hours are added only for days that were inserted.
+            todoaslashoras = todoaslashoras + (TextBox2DC.Text)
 saltar:
             ' DateTime.Parse uses the current culture, so "1/2/2024" means 1 February only when
             ' the day comes first. The next day is written back as "02/02/2024".
             Dim fechaC As DateTime = DateTime.Parse(AsignacionVariables.FechainicioDC)
             AsignacionVariables.FechainicioDC = fechaC.AddDays(1).ToString("dd/MM/yyyy")
             result = result + 1
-            ' The typed hours are added for every day of the loop, skipped days included.
-            todoaslashoras = todoaslashoras + (TextBox2DC.Text)
         Next
         Label6.Text = todoaslashoras
 
