@@ -16,7 +16,7 @@ Partial Public Class DatosContrato2
     ''' On success it moves the picker one day forward for the next entry.
     ''' </summary>
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1DC.Click
-        Dim horasdifs As Integer
+        Dim horasdifs As Double
         Me.Cursor = Cursors.WaitCursor
         ' Mid on the picker value relies on its text form being two-digit day, two-digit month,
         ' four-digit year in positions 1, 4 and 7.
@@ -54,8 +54,10 @@ Partial Public Class DatosContrato2
 
         'COMPROBACION SI QUIERE PASARSE HABER SI LE DICE QUE NO
         '00000000000000000000000000000000000000000000000000000000000000000000000000000000000000000
-        If TextBox2DC.Text > "8,00" And Cli <> "531" Then
+        Dim horasTecleadas As Double
+        If Double.TryParse(TextBox2DC.Text, horasTecleadas) AndAlso horasTecleadas > 8 AndAlso Cli <> "531" Then
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
         '00000000000000000000000000000000000000000000000000000000000000000000000000000000000000000
@@ -64,7 +66,7 @@ Partial Public Class DatosContrato2
         Dim horasant As Integer
         Dim horasact As Integer
         horasant = (Label6.Text)
-        horasact = (TextBox2DC.Text)
+        If TextBox2DC.Text <> "" Then horasact = (TextBox2DC.Text)
 
         ' COMPROBACION DE HORAS INCOMPLETAS
 
@@ -81,12 +83,14 @@ Partial Public Class DatosContrato2
         If largo1 < "5" Then
             MsgBox("LA HORA DEBE TENER 4 CIFRAS")
             Me.ActiveControl = Me.MaskedTextBox1DC
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
         If largo2 < "5" Then
             MsgBox("LA HORA DEBE TENER 4 CIFRAS")
             Me.ActiveControl = Me.MaskedTextBox2DC
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -108,8 +112,7 @@ Partial Public Class DatosContrato2
             If dt2 > dt Then
                 ' Same-day shift: 08:00 to 14:30 is 390 minutes, shown as 6.5.
                 TextBox2DC.Text = DateDiff(DateInterval.Minute, dt, dt2) / 60
-                ' horasdifs is an Integer, so the quotient is rounded to even. 6.5 becomes 6 and
-                ' 7.5 becomes 8, while the textbox keeps the fraction.
+                ' horasdifs is a Double, so it keeps the fraction, as the textbox does.
                 horasdifs = DateDiff(DateInterval.Minute, dt, dt2) / 60
             Else
                 ' Exit not after entry with an entry hour past 12 is treated as a shift that
@@ -127,14 +130,17 @@ Partial Public Class DatosContrato2
                         dt = CDate("00:30")
                     ElseIf xxi2 = "45" Then
                         dt = CDate("00:45")
+                    Else
+                        dt = CDate("00:" & xxi2)
                     End If
 
                     TextBox2DC.Text = DateDiff(DateInterval.Minute, dt, dt2) / 60 + iii
                     horasdifs = DateDiff(DateInterval.Minute, dt, dt2) / 60 + iii
                 Else
-                    ' Entry at 12 or earlier with exit not after it, including equal times, shows
-                    ' entry minus exit.
-                    TextBox2DC.Text = DateDiff(DateInterval.Minute, dt2, dt) / 60
+                    ' Entry at 12 or earlier with exit not after it, including equal times, is
+                    ' also a shift past midnight: 24 hours are added to exit minus entry.
+                    TextBox2DC.Text = (DateDiff(DateInterval.Minute, dt, dt2) + 1440) / 60
+                    horasdifs = (DateDiff(DateInterval.Minute, dt, dt2) + 1440) / 60
 
                 End If
 
@@ -143,11 +149,12 @@ Partial Public Class DatosContrato2
         '"00000000000000000000000000000000000000000000000000000000000000000000000000000000000000000
 
         If horasdifs > 8 And Cli <> "531" Then
-            ' Tests the rounded whole hours from the calculation above. Client 531 is exempt, as
+            ' Tests the hours from the calculation above. Client 531 is exempt, as
             ' in the text check earlier.
             TextBox2DC.BackColor = Color.Coral
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
             MaskedTextBox1DC.Select()
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -403,7 +410,10 @@ Partial Public Class DatosContrato2
             Exit Sub
         End Try
 
-        ' With no matching centre row, the zone and fax keep their previous values.
+        ' With no matching centre row, the zone and fax are left empty.
+        VarZona = ""
+        varzona2 = ""
+        Varzonafax = ""
         Try
             VarZona = Convert.ToString(dtC6.Rows(0)("cclzona"))
             varzona2 = Convert.ToString(dtC6.Rows(0)("cclzona"))
@@ -546,8 +556,8 @@ Partial Public Class DatosContrato2
 
         order by sliempresa, slicliente", ConexionPrivavia)
         ' A line is valid on the day when it started on or before it and its planned end is empty
-        ' or not earlier. Only the first row, in sliempresa and slicliente order, supplies
-        ' VarContraServ.
+        ' or not earlier. The row of the chosen line (VarLinea) supplies VarContraServ, else the
+        ' first row in sliempresa and slicliente order.
         cmC13.Parameters.AddWithValue("@sliempresa", LineaEmpresa)
         cmC13.Parameters.AddWithValue("@slicliente", LineaCliente)
         cmC13.Parameters.AddWithValue("@centro", valorCentro)
@@ -561,6 +571,9 @@ Partial Public Class DatosContrato2
             adaptador13.Fill(dt13)
             If dt13.Rows.Count > 0 Then
                 VarContraServ = Convert.ToString(dt13.Rows(0)("sliservcontra"))
+                For Each FilaLinea As DataRow In dt13.Rows
+                    If Convert.ToString(FilaLinea("slilinea")) = Convert.ToString(VarLinea) Then VarContraServ = Convert.ToString(FilaLinea("sliservcontra"))
+                Next
             Else
                 MsgBox("No encuentro la linea de contratación, selecciona una y si no hay, habla con Tomás o Informatica para que incluya la zona", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
