@@ -136,6 +136,10 @@ Partial Public Class DatosContrato2
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If tabla2.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8DC.Text = Convert.ToString(tabla2.Rows(0).Item("CLNOMBRE"))
             TextBox11DC.Text = Convert.ToString(tabla2.Rows(0).Item("CLCODIGO"))
             ListBox3DC.Visible = False
@@ -175,6 +179,10 @@ Partial Public Class DatosContrato2
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If tabla2.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8DC.Text = Convert.ToString(tabla2.Rows(0).Item("CLNOMBRE"))
             TextBox11DC.Text = Convert.ToString(tabla2.Rows(0).Item("CLCODIGO"))
             ListBox3DC.Visible = False
