@@ -102,8 +102,8 @@ Partial Public Class DatosContrato2
                     ' Binding the DataSource selects the first row, so VarLinea starts as that
                     ' row's slilinea.
                     VarLinea = ComboBox1DC.SelectedValue
-                    ' VarContraServ always comes from the first row. Picking another line later
-                    ' updates only VarLinea.
+                    ' VarContraServ also starts from the first row. Picking another line later
+                    ' updates both values.
                     VarContraServ = Convert.ToString(dt2.Rows(0).Item("sliservcontra"))
 
                 Else
@@ -428,6 +428,11 @@ Partial Public Class DatosContrato2
 
         ' Company, centre and contract are taken from the first row only, the earliest by
         ' FECHAINICIO and HORAENTRADA. Every listed entry is written into that one contract.
+        If dbDataSet.Rows.Count = 0 Then
+            MsgBox("No se ha podido localizar las presencias", MsgBoxStyle.Critical)
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         Dim EsaEmpresa = Convert.ToString(dbDataSet.Rows(0).Item("empresa"))
         Dim EsCentro = Convert.ToString(dbDataSet.Rows(0).Item("centro"))
 
@@ -513,12 +518,16 @@ Partial Public Class DatosContrato2
     End Function
 
     ''' <summary>
-    ''' Keeps VarLinea in step with the user's choice of contract line.
+    ''' Keeps VarLinea and VarContraServ in step with the user's choice of contract line.
     ''' </summary>
     Private Sub ComboBox1DC_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1DC.SelectedIndexChanged
 
 
         VarLinea = ComboBox1DC.SelectedValue
+        Dim FilaLinea = TryCast(ComboBox1DC.SelectedItem, DataRowView)
+        If FilaLinea IsNot Nothing Then
+            VarContraServ = Convert.ToString(FilaLinea.Item("sliservcontra"))
+        End If
 
     End Sub
 

@@ -105,7 +105,7 @@ Partial Public Class DatosContrato2
                         .Select()
                     End With
                     VarLinea = ComboBox1DC.SelectedValue
-                    ' This always takes the first row, not the line chosen later in the list.
+                    ' This starts from the first row; choosing another line in the list updates it.
                     VarContraServ = Convert.ToString(DataTableLinCon.Rows(0)("sliservcontra"))
                 Else
                     MsgBox("No tiene linea de contratación, no se puede crear esta presencia", vbCritical)
