@@ -62,6 +62,7 @@ Partial Public Class DatosContrato2
         '----------------------------------------
         '--------------- LOCAL ADENDA ---------------#
         '----------------------------------------
+        Try
 
         Dim BusResDiarioAd As New SqlCommand("UPDATE Restauracion
         SET estado = null 
@@ -96,8 +97,10 @@ Partial Public Class DatosContrato2
         Dim RegResDiarioAd2Y As New DataTable
         FacResDiarioAd2Y.Fill(RegResDiarioAd2Y)
 
-        ' Every query from here on uses ConexionPrivavia rather than this connection.
-        conex.Close()
+        Finally
+            ' Every query from here on uses ConexionPrivavia rather than this connection.
+            conex.Close()
+        End Try
 
         'SOLO SI HA SUSPENSION POR VACACIONES
         DiasSemanal = DateDiff("d", AsignacionVariables.Resfechaini, AsignacionVariables.Resfechafin, , FirstWeekOfYear.Jan1) + 1
