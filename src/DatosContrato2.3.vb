@@ -20,7 +20,7 @@ Partial Public Class DatosContrato2
     End Sub
 
     Private Sub MaskedTextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox2DC.KeyPress
-        Dim horas As Integer
+        Dim horas As Double
 
         If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
@@ -48,8 +48,7 @@ Partial Public Class DatosContrato2
                         ' The end is later than the start, so hours are minutes / 60: 08:00 to
                         ' 12:30 is 270 minutes, shown as 4.5.
                         TextBox2DC.Text = DateDiff(DateInterval.Minute, t1, t2) / 60
-                        ' Assigning a Double to an Integer rounds half to even, so 4.5 is stored
-                        ' as 4 and 5.5 as 6.
+                        ' horas is a Double, so 4.5 is kept as 4.5 and 5.5 as 5.5.
                         horas = DateDiff(DateInterval.Minute, t1, t2) / 60
                     Else
 
@@ -60,7 +59,7 @@ Partial Public Class DatosContrato2
                             ' This counts the whole hours from the start hour up to midnight.
                             numero = 24 - hora1
                             ' Moving t1 to 00:MM keeps the start minutes, so 22:30 to 02:30 gives
-                            ' 2 + 2 = 4. Any other minute value leaves t1 at the start time.
+                            ' 2 + 2 = 4. Any other minute value is moved to 00:MM the same way.
                             Select Case minuto
                                 Case "00"
                                     t1 = "00:00"
@@ -70,6 +69,8 @@ Partial Public Class DatosContrato2
                                     t1 = "00:30"
                                 Case "45"
                                     t1 = "00:45"
+                                Case Else
+                                    t1 = "00:" & minuto
                             End Select
 
                             TextBox2DC.Text = (DateDiff(DateInterval.Minute, t1, t2) / 60) + numero
@@ -77,9 +78,10 @@ Partial Public Class DatosContrato2
                             horas = (DateDiff(DateInterval.Minute, t1, t2) / 60) + numero
 
                         Else
-                            ' In this branch horas stays 0, so the check below passes and HorasDia
-                            ' becomes 0.
-                            TextBox2DC.Text = DateDiff(DateInterval.Minute, t2, t1) / 60
+                            ' A morning start with an end not after it is a shift past midnight too:
+                            ' 24 hours are added to end minus start.
+                            TextBox2DC.Text = (DateDiff(DateInterval.Minute, t1, t2) + 1440) / 60
+                            horas = (DateDiff(DateInterval.Minute, t1, t2) + 1440) / 60
 
                         End If
                     End If
