@@ -54,7 +54,8 @@ Partial Public Class DatosContrato2
 
         ' Client 531 is exempt from the eight-hour limit, both here and after the hours are
         ' calculated.
-        If TextBox2DC.Text > "8,00" And CLI <> "531" Then
+        Dim horasTecleadas As Double
+        If Double.TryParse(TextBox2DC.Text, horasTecleadas) AndAlso horasTecleadas > 8 AndAlso CLI <> "531" Then
 
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
             Me.Cursor = Cursors.Default
@@ -68,7 +69,7 @@ Partial Public Class DatosContrato2
         ' CInt rounds to an integer and throws on empty or non-numeric text, which is why the
         ' totals label is reset to "0" after each save.
         VARHORAS2 = CInt(Label6.text)
-        VARHORAS3 = CInt(TextBox2DC.Text)
+        If TextBox2DC.Text <> "" Then VARHORAS3 = CInt(TextBox2DC.Text)
         Dim horacorta1 As String
         horacorta1 = MaskedTextBox1DC.Text
         Dim longitud1 As Integer = horacorta1.Length
@@ -92,7 +93,7 @@ Partial Public Class DatosContrato2
         Else
         End If
 
-        Dim mihora2 As Integer
+        Dim mihora2 As Double
 
         ' If either mask is incomplete, no hours are computed, mihora2 stays 0 and the hours typed
         ' in TextBox2DC are saved as they are.
@@ -120,9 +121,7 @@ Partial Public Class DatosContrato2
 
 
                 TextBox2DC.Text = DateDiff(DateInterval.Minute, horaentrada3, horasalida3, vbSunday, vbFirstJan1) / 60
-                ' mihora2 is an Integer, so the fractional hours are rounded on assignment, and .5
-                ' goes to the even number. 6.5 becomes 6 and 7.5 becomes 8. The text box keeps the
-                ' exact value.
+                ' mihora2 keeps the fractional hours, the same value shown in the text box.
                 mihora2 = DateDiff(DateInterval.Minute, horaentrada3, horasalida3, vbSunday, vbFirstJan1) / 60
 
             Else
@@ -136,7 +135,7 @@ Partial Public Class DatosContrato2
                     ' are added back below by moving the entry to 00:mm of the same day.
                     quedahoras = 24 - horaentrada2
 
-                    ' Only quarter-hour entry minutes are mapped. With entry 22:30 the entry
+                    ' The entry minutes are kept. With entry 22:30 the entry
                     ' becomes 00:30, so the difference to the exit counts from half past midnight.
                     If horaentrada4 <> "00" Then
                         If horaentrada4 = "15" Then
@@ -145,6 +144,8 @@ Partial Public Class DatosContrato2
                             horaentrada3 = "00:30"
                         ElseIf horaentrada4 = "45" Then
                             horaentrada3 = "00:45"
+                        Else
+                            horaentrada3 = "00:" & horaentrada4
                         End If
 
                     Else
@@ -158,15 +159,15 @@ Partial Public Class DatosContrato2
                     mihora2 = DateDiff(DateInterval.Minute, horaentrada3, horasalida3, vbSunday, vbFirstJan1) / 60 + quedahoras
                 Else
                     ' ABRIL 2023
-                    TextBox2DC.Text = DateDiff(DateInterval.Minute, horasalida3, horaentrada3, vbSunday, vbFirstJan1) / 60
+                    TextBox2DC.Text = (DateDiff(DateInterval.Minute, horaentrada3, horasalida3, vbSunday, vbFirstJan1) + 1440) / 60
+                    mihora2 = (DateDiff(DateInterval.Minute, horaentrada3, horasalida3, vbSunday, vbFirstJan1) + 1440) / 60
 
                 End If
             End If
 
         End If
 
-        ' This check uses the rounded mihora2. In the branch where the entry hour is 12 or earlier
-        ' and the exit is earlier than the entry, only the text box is set and mihora2 stays 0.
+        ' This check uses mihora2, which holds the computed hours in every branch.
         If mihora2 > 8 And CLI <> "531" Then
 
             TextBox2DC.BackColor = Color.Coral
@@ -206,8 +207,7 @@ Partial Public Class DatosContrato2
 
         Reshoraini = MaskedTextBox1DC.Text
         Reshorafin = MaskedTextBox2DC.Text
-        ' The stored hours come from the text box, which holds the fractional value and not the
-        ' rounded mihora2, so HorasDia set earlier is replaced here.
+        ' The stored hours come from the text box, so HorasDia set earlier is replaced here.
         HorasDia = TextBox2DC.Text
         Try
             ' Share of the contract hours: 4 hours with Varinicial 100 and Canthoras 40 gives 10.
@@ -437,6 +437,11 @@ Partial Public Class DatosContrato2
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If DatosANTE.Rows.Count = 0 Then
+            MsgBox("No se ha encontrado el contrato", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         ResIDPadre = Convert.ToString(DatosANTE.Rows(0).Item("IDPADRE"))
         ' Cli and the company are replaced only here, after the project and hour checks above have
