@@ -155,7 +155,7 @@ Partial Public Class DatosContrato2
 
         Dim SQL7 As SqlCommand
         ' Only the first row is used. If no row with this NEXO passes the TIPOCONTRATO filter,
-        ' Rows(0) throws.
+        ' the handler stops without inserting anything.
         SQL7 = New SqlCommand("select ID, FECHAINICIO, FECHAFIN, FECHARECEPCION, HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, RECIBIDOPOR, 
              IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CLIENTE, SUBCLIENTE, CATEGORIA, SALON, GRUPO, pedidopor, observaciones,CONFIRMADO,RESUELTA,
              MODIFICADA, CONTABILIZADA, IDPADRE,TIPOCONTRATO, horas, EMPRESA, CENTRO, HORASCONTRATO, departamento, IDTRABAJADOR, TRABAJADOR, CPD, NEXO,LETRACONTRATO
@@ -173,6 +173,11 @@ Partial Public Class DatosContrato2
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If DT7.Rows.Count = 0 Then
+            MsgBox("No se ha encontrado el contrato", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         ResIDPadre = Convert.ToString(DT7.Rows(0)("IDPADRE"))
         Cli = Convert.ToString(DT7.Rows(0)("IDCLIENTE"))
         CLI2 = Convert.ToString(DT7.Rows(0)("IDSUBCLIENTE"))
