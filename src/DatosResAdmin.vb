@@ -182,6 +182,7 @@ Public Class DatosResAdmin
 
         cnn = New SqlConnection(CadenaConexionPrivavia)
         cnn.Open()
+        Try
 
         ' If either date changed, every payroll check is skipped and the code jumps straight to
         ' the updates. The stored dates are compared by their first 10 characters.
@@ -206,11 +207,12 @@ Public Class DatosResAdmin
             Dim dar3 As New SqlDataAdapter(cmr)
             Dim dtr3 As New DataTable
             Me.Cursor = Cursors.WaitCursor
+            HayCPD = ""
             Try
                 dar3.Fill(dtr3)
                 ' Only the first row's contract type is read. An empty result throws here and the
-                ' catch swallows it. HayCPD is a field, so it then keeps the value from an earlier
-                ' click and decides which of the CPD/CSE checks below runs.
+                ' catch swallows it. HayCPD is cleared beforehand, so it then stays empty and
+                ' neither of the CPD/CSE checks below runs.
                 HayCPD = Convert.ToString(dtr3.Rows(0)("cxtipoxcontra"))
             Catch ex As Exception
 
@@ -364,7 +366,7 @@ modcontpd:
 
         ' The log row is written before the request itself is updated, with a fixed action text.
         Dim comm2 = New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
-            VALUES('" & maxid & "',@idpeticion,@usuario,'" & Date.Now & "','CPD Y CONTRATO PETICION')", cnn)
+            SELECT MAX(IDMODIFICACION) + 1,@idpeticion,@usuario,'" & Date.Now & "','CPD Y CONTRATO PETICION' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", cnn)
         comm2.Parameters.AddWithValue("@idpeticion", If(ResID, ""))
         comm2.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
         Dim dar2 = New SqlDataAdapter(comm2)
@@ -422,7 +424,9 @@ modcontpd:
         Dim dt6 = New DataTable
         dar6.Fill(dt6)
 
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
 
         Me.Close()
     End Sub
@@ -493,6 +497,7 @@ modcontpd:
             Dim darb As New SqlDataAdapter(comb)
             Dim dtb As New DataTable
             darb.Fill(dtb)
+            cnnb.Close()
             If dtb.Rows.Count > 0 Then
                 ' These are Integer variables. A NULL IDPETICIONN4, empresa or centro becomes ""
                 ' and the assignment throws.
