@@ -246,7 +246,9 @@ Public Class Descansos
             Try
                 reader = PdfWriter.GetInstance(WriteToPdfDoc, New FileStream(rutacapturas, FileMode.Create, FileAccess.Write, FileShare.None))
             Catch ex As Exception
-
+                MsgBox("No se ha podido crear el documento PDF" & vbLf & ex.Message, 16)
+                Me.Cursor = Cursors.Default
+                Exit Sub
             End Try
 
             WriteToPdfDoc.AddTitle("Inactividad")
@@ -376,10 +378,10 @@ Public Class Descansos
             Dim iddoc As String
 
             ' The new row is found again by its name. Saving the same worker, employee and period
-            ' twice produces the same name, so more than one row can match and Rows(0) takes the
-            ' first one returned. If no row matches, Rows(0) throws.
-            sasa2 = New SqlCommand("SELECT DSID FROM DOCUMENTOS
-        WHERE DSNOMBREDOC = @nombredoc ", ConexionPrivavia)
+            ' twice produces the same name, so more than one row can match and the one with the
+            ' highest DSID, the newest, is taken. If no row matches, Rows(0) throws.
+            sasa2 = New SqlCommand("SELECT TOP 1 DSID FROM DOCUMENTOS
+        WHERE DSNOMBREDOC = @nombredoc ORDER BY DSID DESC", ConexionPrivavia)
             sasa2.Parameters.AddWithValue("@nombredoc", AsignacionVariables.PorraDoc & ".pdf")
             sda2 = New SqlClient.SqlDataAdapter(sasa2)
             dbDataSet2 = New DataTable
@@ -474,9 +476,8 @@ Public Class Descansos
             Dim idmod As Integer = 0
 
             ' The next log id is the current maximum plus one, e.g. 41 becomes 42. An empty
-            ' MODIFPETICIONES yields NULL, which the conversion on the next line cannot turn into
-            ' a number.
-            sasa18 = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+            ' MODIFPETICIONES counts as 0, so the first id is 1.
+            sasa18 = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
             sda18 = New SqlClient.SqlDataAdapter(sasa18)
             dbDataSet18 = New DataTable
             sda18.Fill(dbDataSet18)
