@@ -1,6 +1,11 @@
 Public Class DescuentoCursos
     Private Sub PictureBox7GCGSH_Click(sender As Object, e As EventArgs) Handles PictureBox7dtocur.Click
 
+        If Not IsNumeric(TextBox1dtocur.Text) Then
+            MsgBox("El descuento debe ser un número", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+
         ' Only a positive discount requires a reason.
         If CDbl(TextBox1dtocur.Text) > 0 And Trim(TextBox4dtocur.Text) = "" Then
             MsgBox("Si se pone algun tipo de descuento hay que poner el porqué en observaciones", MsgBoxStyle.Critical)
@@ -22,6 +27,10 @@ Public Class DescuentoCursos
     End Sub
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        If Not IsNumeric(TextBox1dtocur.Text) Then
+            MsgBox("El descuento debe ser un número", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         TextBox3dtocur.Text = CStr(CDbl(TextBox2dtocur.Text) - (CDbl(TextBox1dtocur.Text) * CDbl(TextBox2dtocur.Text) / 100))
     End Sub
 End Class
