@@ -44,6 +44,7 @@ Public Class DetalleRatio
         Catch ex As Exception
             MsgBox("No se ha podido guardar la observación" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Cursor = Cursors.Default
+            con.Close()
             Exit Sub
         End Try
         sqlquery1 = " SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES"
@@ -101,6 +102,7 @@ Public Class DetalleRatio
         Catch ex As Exception
             MsgBox("No se ha podido guardar la observación" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Cursor = Cursors.Default
+            con.Close()
             Exit Sub
         End Try
         ' A NULL note shows as an empty box.
