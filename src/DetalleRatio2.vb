@@ -45,6 +45,7 @@ Public Class DetalleRatio2
             Catch ex As Exception
                 MsgBox("No se ha podido guardar la observación" + vbLf + ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
+                conexion.Close()
                 Exit Sub
             End Try
 
@@ -109,6 +110,7 @@ Public Class DetalleRatio2
         Catch ex As Exception
             MsgBox("No se ha podido guardar la observación" + vbLf + ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            conexion.Close()
             Exit Sub
         End Try
         ' A NULL note in the database shows as an empty box.
