@@ -46,7 +46,7 @@ Public Class DevolverUniforme
         BotConfirma.Image = My.Resources.Resources.OK2
 
         ''CARGAMOS DATAGRID1
-        Dim sqlcon As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
+        Using sqlcon As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
         sqlcon.Open()
         Dim sqlcmd1 As SqlCommand = New SqlCommand("SELECT IDENTREGA, PRENDA, FECHAENTREGA, EMPLEADO, CONTRATO, HOTEL, TALLA, PRECIO, NOMINA, OBSEVACIONES 
                                    FROM uniformes where numss = @numss and empresa = @empresa And DEVOLUCIONTRAJE IS NULL and 
@@ -91,6 +91,7 @@ Public Class DevolverUniforme
         DataGridView1.Columns(10).Width = 250
 
         sqlcon.Close()
+        End Using
 
     End Sub
 
@@ -130,7 +131,7 @@ Public Class DevolverUniforme
                 End If
 
 
-                Dim sqlcon As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
+                Using sqlcon As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
                 sqlcon.Open()
                 Dim sqlcmd1 As SqlCommand = New SqlCommand("update UNIFORMES
                                     set DEVOLUCIONTRAJE = 'S', DEVUELTOA = @devueltoa, FECHADEVOLUCION = @fechadevolucion
@@ -146,6 +147,7 @@ Public Class DevolverUniforme
                 sqlda1.Fill(dt33)
 
                 sqlcon.Close()
+                End Using
 
                 MsgBox("Uniforme devuelto", MsgBoxStyle.OkOnly)
             End If
@@ -164,10 +166,10 @@ Public Class DevolverUniforme
         Fechaent = Date.Now
 
 
-        Dim fuentetexto As New Font("arial", 10)
-        Dim fuentebarras As New Font("a39n", 30)
-        Dim fuentetextoBold As New Font("arial", 10, FontStyle.Bold)
-        Dim fuentetextoBold1 As New Font("arial", 15)
+        Using fuentetexto As New Font("arial", 10),
+            fuentebarras As New Font("a39n", 30),
+            fuentetextoBold As New Font("arial", 10, FontStyle.Bold),
+            fuentetextoBold1 As New Font("arial", 15)
         ' Every line is drawn twice, about 580 points apart, giving two copies side by side on the
         ' landscape page.
         e.Graphics.DrawString(NumSS, fuentebarras, Brushes.Black, 20, 35)
@@ -197,6 +199,7 @@ Public Class DevolverUniforme
         ' PictureBox2 is hidden on the form and only serves as the logo source for the receipt.
         e.Graphics.DrawImage(PictureBox2.Image, 400, 20, 100, 50)
         e.Graphics.DrawImage(PictureBox2.Image, 1000, 20, 100, 50)
+        End Using
     End Sub
 
 End Class
