@@ -59,7 +59,7 @@ Public Class DiasCotizadosDesdeHasta
     Private Sub ListBox1VPETTcz_Click(sender As Object, e As EventArgs) Handles ListBox1VPETTcz.Click
         TextBox1VPETTcz.Text = ListBox1VPETTcz.SelectedValue
         Me.Cursor = Cursors.WaitCursor
-        ' Relies on the selected id returning a row; Rows(0) is read without checking the count.
+        ' When the selected id returns no row the click stops before Rows(0) is read.
         Dim sqlc05onz As New SqlCommand("SELECT TRNUMSS,trtrabajador,TRNOMBRECOMPLETO FROM dbo.Trabajador WHERE TRTRABAJADOR = @trabajador 
         and trEMPRESA = '1'", ConexionSYDANIA)
         sqlc05onz.Parameters.AddWithValue("@trabajador", TextBox1VPETTcz.Text.Trim)
@@ -72,6 +72,10 @@ Public Class DiasCotizadosDesdeHasta
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dtc05onz.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Setting this text raises TextChanged, which can run the search again and show the list;
         ' hiding the list at 625 must come after it.
         TextBox2VPETTcz.Text = Convert.ToString(dtc05onz.Rows(0).Item("TRNOMBRECOMPLETO"))
@@ -153,9 +157,9 @@ Public Class DiasCotizadosDesdeHasta
             ' The dates go into the SQL as text: Mid(Value, 1, 10) takes the first ten characters
             ' of the current-culture date string. SQL Server parses them with its own date
             ' settings. A contract is kept when its start, or its end (real, else planned), lies
-            ' in the range; one that starts before desde and ends after hasta is not matched.
+            ' in the range, or when it starts before desde and ends after hasta.
             fechas = " AND ((ctfechaini between '" & Mid(DateTimePickerfechaD.Value, 1, 10) & "' and '" & Mid(DateTimePickerfechah.Value, 1, 10) & "') 
-            or ((ISNULL(ctfechafinreal,ctfechafinprev)) between '" & Mid(DateTimePickerfechaD.Value, 1, 10) & "' and '" & Mid(DateTimePickerfechah.Value, 1, 10) & "'))"
+            or ((ISNULL(ctfechafinreal,ctfechafinprev)) between '" & Mid(DateTimePickerfechaD.Value, 1, 10) & "' and '" & Mid(DateTimePickerfechah.Value, 1, 10) & "') or (ctfechaini < @desde and ISNULL(ctfechafinreal,ctfechafinprev) > @hasta))"
 
             Me.Cursor = Cursors.WaitCursor
             '************* Reviso contratos  ************************************************************
@@ -184,6 +188,8 @@ Public Class DiasCotizadosDesdeHasta
 
             Dim cx0 As New SqlCommand(todosdatostriz, ConexionTTIx)
             cx0.Parameters.AddWithValue("@trabajador", TextBox1VPETTcz.Text.Trim)
+            cx0.Parameters.AddWithValue("@desde", DateTimePickerfechaD.Value.Date)
+            cx0.Parameters.AddWithValue("@hasta", DateTimePickerfechah.Value.Date)
             For t As Integer = 0 To tiposContrato.Length - 1
                 cx0.Parameters.AddWithValue("@tipo" & t, tiposContrato(t).Trim)
             Next
@@ -195,6 +201,8 @@ Public Class DiasCotizadosDesdeHasta
                 MsgBox("Error al buscar los dias de los trabajadores" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
+            Finally
+                ConexionTTIx.Close()
             End Try
             DataGridViewdiastra.DataSource = dtc5x
             DataGridViewdiastra.Columns(0).HeaderText = "SYDANIA"
@@ -405,11 +413,11 @@ Public Class DiasCotizadosDesdeHasta
                             End If
                         Else
 
-                            If DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value > DateAdd("yyyy", 1, DataGridViewdiastra.Rows(i).Cells("fecha_origen").Value) Then
+                            If DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value >= DateAdd("yyyy", 1, DataGridViewdiastra.Rows(i).Cells("fecha_origen").Value) Then
                                 a2 = a2 + DateDiff(DateInterval.Day, CDate(DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value), CDate(DataGridViewdiastra.Rows(i).Cells("fechafin").Value)) + 1
                             Else
-                                ' A contract whose start equals the boundary matches neither this
-                                ' test nor the one at 910, so it adds no days.
+                                ' Here the contract starts before the boundary; a start on the
+                                ' boundary is counted in a2 above.
                                 If DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value < DateAdd("yyyy", 1, DataGridViewdiastra.Rows(i).Cells("fecha_origen").Value) Then
                                     If DataGridViewdiastra.Rows(i).Cells("fechafin").Value > DateAdd("yyyy", 1, DataGridViewdiastra.Rows(i).Cells("fecha_origen").Value) Then
                                         ' The boundary day is counted once, in a2. With the
@@ -444,7 +452,7 @@ Public Class DiasCotizadosDesdeHasta
                     End If
 
                     If a1 = 0 And a2 = 0 Then
-                        a1 = a1 + DataGridViewdiastra.Rows(i).Cells("dias").Value
+                        a1 = a1 + DataGridViewdiastra.Rows(i - 1).Cells("dias").Value
                     End If
                     '**************************************************************************************************************************************
                     DataGridViewctfinal.Rows.Add()
@@ -505,9 +513,9 @@ Public Class DiasCotizadosDesdeHasta
                 DataGridViewctfinal.Rows(ict).Cells(3).Value = DataGridViewdiastra.Rows(tventro - 1).Cells("cttrabajador").Value
                 DataGridViewctfinal.Rows(ict).Cells(4).Value = DataGridViewdiastra.Rows(tventro - 1).Cells("trnombrecompleto").Value
                 ' a1 is an Integer, so "0" is compared as a number. A last worker with no
-                ' first-year days is written as 1.
-                If a1 = "0" Then
-                    a1 = "1"
+                ' days in either year takes the days of their last row, as at a worker change.
+                If a1 = "0" And a2 = 0 Then
+                    a1 = DataGridViewdiastra.Rows(tventro - 1).Cells("dias").Value
                 End If
                 DataGridViewctfinal.Rows(ict).Cells(5).Value = DataGridViewdiastra.Rows(tventro - 1).Cells("fecha_origen").Value
                 DataGridViewctfinal.Rows(ict).Cells(6).Value = a1
@@ -662,6 +670,8 @@ Public Class DiasCotizadosDesdeHasta
                     MsgBox("Error al buscar los dias de los trabajadores" & vbLf & ex.Message, MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
                     Exit Sub
+                Finally
+                    ConexionTTIx.Close()
                 End Try
                 DataGridViewdiastra.DataSource = dtc5x
                 DataGridViewdiastra.Columns(0).HeaderText = "SYDANIA"
@@ -725,10 +735,9 @@ Public Class DiasCotizadosDesdeHasta
                     ' It compares the row with the last row kept (entrod1 to entrod2). On the
                     ' first row those hold the default Date, so nothing matches.
                     For i = 0 To DataGridViewdiastra.Rows.Count - 1
-                        ' And binds tighter than Or. A start inside the previous kept range marks
-                        ' the row whatever its valido or worker; the valido and worker tests apply
-                        ' only to the end-date half.
-                        If CDate(Mid(dgvr.Cells("ctfechaini").Value, 1, 10)) >= entrod1 And CDate(Mid(dgvr.Cells("ctfechaini").Value, 1, 10)) <= entrod2 Or CDate(Mid(dgvr.Cells("fechafin").Value, 1, 10)) >= entrod1 And CDate(Mid(dgvr.Cells("fechafin").Value, 1, 10)) <= entrod2 And dgvr.Cells("valido").Value = "S" And entrot = dgvr.Cells("cttrabajador").Value Then
+                        ' A start or an end inside the previous kept range marks the row when it
+                        ' is still valid and belongs to the same worker as that kept row (tra).
+                        If (CDate(Mid(dgvr.Cells("ctfechaini").Value, 1, 10)) >= entrod1 And CDate(Mid(dgvr.Cells("ctfechaini").Value, 1, 10)) <= entrod2 Or CDate(Mid(dgvr.Cells("fechafin").Value, 1, 10)) >= entrod1 And CDate(Mid(dgvr.Cells("fechafin").Value, 1, 10)) <= entrod2) And dgvr.Cells("valido").Value = "S" And Convert.ToString(entrot) = tra Then
                             dias += 0
                             dgvr.Cells("dias").Style.BackColor = Color.Red
                             dgvr.Cells("ctfechaini").Style.BackColor = Color.Red
@@ -799,9 +808,9 @@ Public Class DiasCotizadosDesdeHasta
                 DataGridViewctfinal.Columns.Add("columfecha", "Fecha")
                 Dim tventro As Integer = DataGridViewdiastra.Rows.Count
                 Dim fechatinical As Object = Nothing
-                ' Same year split as the totals branch. Here i is not stepped back on a worker
-                ' change, so row i's own days are not added to the new worker's totals; a1/a2 are
-                ' only seeded from row i - 1 when still zero.
+                ' Same year split as the totals branch. On a worker change i is stepped back, so
+                ' row i is read again for the new worker; the finished worker's a1/a2 are only
+                ' seeded from row i - 1 when still zero.
                 For i = 0 To DataGridViewdiastra.Rows.Count - 1
                     If DataGridViewdiastra.Rows(i).Cells("valido").Value = "N" Then
                         Continue For
@@ -824,7 +833,12 @@ Public Class DiasCotizadosDesdeHasta
                                     a1 = a1 + DateDiff(DateInterval.Day, CDate(DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value), DateTimePickerfechah.Value) + 1
                                 End If
                             Else
-                                a1 = a1 + DateDiff(DateInterval.Day, CDate(DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value), CDate(DataGridViewdiastra.Rows(i).Cells("fechafin").Value)) + 1
+                                If DataGridViewdiastra.Rows(i).Cells("fechafin").Value > DateAdd("yyyy", 1, DataGridViewdiastra.Rows(i).Cells("fecha_origen").Value) Then
+                                    a1 = a1 + DateDiff(DateInterval.Day, CDate(DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value), DateAdd("yyyy", 1, DataGridViewdiastra.Rows(i).Cells("fecha_origen").Value))
+                                    a2 = a2 + DateDiff(DateInterval.Day, DateAdd("yyyy", 1, DataGridViewdiastra.Rows(i).Cells("fecha_origen").Value), CDate(DataGridViewdiastra.Rows(i).Cells("fechafin").Value)) + 1
+                                Else
+                                    a1 = a1 + DateDiff(DateInterval.Day, CDate(DataGridViewdiastra.Rows(i).Cells("ctfechaini").Value), CDate(DataGridViewdiastra.Rows(i).Cells("fechafin").Value)) + 1
+                                End If
                             End If
                         End If
                     Else
@@ -876,6 +890,7 @@ Public Class DiasCotizadosDesdeHasta
                         a2 = 0
                         tra1 = DataGridViewdiastra.Rows(i).Cells("cttrabajador").Value
                         cli1 = DataGridViewdiastra.Rows(i).Cells("clcodigo").Value
+                        i = i - 1
                     End If
                 Next
                 If tventro = DataGridViewdiastra.Rows.Count Then
@@ -885,8 +900,8 @@ Public Class DiasCotizadosDesdeHasta
                     DataGridViewctfinal.Rows(ict).Cells(2).Value = ""
                     DataGridViewctfinal.Rows(ict).Cells(3).Value = DataGridViewdiastra.Rows(tventro - 1).Cells("cttrabajador").Value
                     DataGridViewctfinal.Rows(ict).Cells(4).Value = DataGridViewdiastra.Rows(tventro - 1).Cells("trnombrecompleto").Value
-                    If a1 = "0" Then
-                        a1 = "1"
+                    If a1 = "0" And a2 = 0 Then
+                        a1 = DataGridViewdiastra.Rows(tventro - 1).Cells("dias").Value
                     End If
                     DataGridViewctfinal.Rows(ict).Cells(5).Value = DataGridViewdiastra.Rows(tventro - 1).Cells("fecha_origen").Value
                     DataGridViewctfinal.Rows(ict).Cells(6).Value = a1
@@ -971,7 +986,7 @@ Public Class DiasCotizadosDesdeHasta
             .Font.Size = 24
             .WrapText = False
         End With
-        exHoja.Cells(4, 4).value = "Días cotizados"
+        exHoja.Cells(3, 4).value = "Días cotizados"
 
 
         '************************ LOGO EMPRESA *************************************************************
