@@ -43,22 +43,11 @@ Public Class DiasPreguntas
     End Sub
 
     Private Sub PictureBoxadia_Click(sender As Object, e As EventArgs) Handles PictureBoxadia.Click
-        Dim dia As String
-        Dim dia1 As String
-        Dim año As String
-        Dim mes As String
-        ' These fixed positions assume the picker's value converts to text with a two-digit day
-        ' first, the month at position 4 and a four-digit year at position 7.
-        dia = Mid(CStr(DateTimePickerDpreg.Value), 1, 2)
-        mes = Mid(CStr(DateTimePickerDpreg.Value), 4, 2)
-        año = Mid(CStr(DateTimePickerDpreg.Value), 7, 4)
-        dia1 = año & mes & dia
-        dia1 = dia & "/" & mes & "/" & año
         Dim SqlConnection25 As New SqlConnection(CadenaConexionPrivavia)
         SqlConnection25.Open()
         Dim SqlCommand25 As New SqlCommand("SELECT dpregfecha,dpregid FROM PRIVAVIA.dbo.FECHASPREGUNTAS
         where dpregfecha = @dia1 ", SqlConnection25)
-        SqlCommand25.Parameters.AddWithValue("@dia1", dia1)
+        SqlCommand25.Parameters.AddWithValue("@dia1", DateTimePickerDpreg.Value.Date)
         Dim DataAdapter25 As New SqlDataAdapter(SqlCommand25)
         Dim DataTable25 As New DataTable
         Try
@@ -78,7 +67,7 @@ Public Class DiasPreguntas
         Else
             Dim SqlCommand251 As New SqlCommand("INSERT INTO PRIVAVIA.dbo.FECHASPREGUNTAS (dpregfecha)
         VALUES (@dia1)", SqlConnection25)
-            SqlCommand251.Parameters.AddWithValue("@dia1", dia1)
+            SqlCommand251.Parameters.AddWithValue("@dia1", DateTimePickerDpreg.Value.Date)
 
             Dim DataAdapter251 As New SqlDataAdapter(SqlCommand251)
             Dim DataTable251 As New DataTable
