@@ -58,10 +58,10 @@ Public Class DiasTrabajados
     Private Sub Buttonbusdias_Click(sender As Object, e As EventArgs) Handles Buttonbusdias.Click
 
         USUARIOTXTd = ""
-        ' Only the first 10 characters, the date without the time, are sent.
-        USUARIOTXTd = Mid(DateTimePicker1VPETTd.Value, 1, 10)
+        ' Only the date, without the time, is sent.
+        USUARIOTXTd = DateTimePicker1VPETTd.Value.Date
         USUARIOTXT2d = ""
-        USUARIOTXT2d = Mid(DateTimePicker2VPETTd.Value, 1, 10)
+        USUARIOTXT2d = DateTimePicker2VPETTd.Value.Date
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -96,6 +96,10 @@ Public Class DiasTrabajados
             MsgBox("Error al buscar los dias de los trabajadores", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
+        Finally
+            da2.Dispose()
+            CONSULTA.Dispose()
+            CONEXIONN.Close()
         End Try
 
         DataGridViewdiastra.DataSource = dtm6cd
