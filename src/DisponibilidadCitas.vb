@@ -91,19 +91,12 @@ Public Class DisponibilidadCitas
     ''' reload. Every exit after the connection opens closes it.
     ''' </summary>
     Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
-        Dim diaDesde, diaHasta, mesDesde, mesHasta, anioDesde, anioHasta, disde, dhasta, hdesde, hhasta As String
-        diaDesde = Mid(DateTimePickerDCTDESDE.Value, 1, 2)
-        diaHasta = Mid(DateTimePickerDCTHASTA.Value, 1, 2)
-        mesDesde = Mid(DateTimePickerDCTDESDE.Value, 4, 2)
-        mesHasta = Mid(DateTimePickerDCTHASTA.Value, 4, 2)
-        anioDesde = Mid(DateTimePickerDCTDESDE.Value, 7, 4)
-        anioHasta = Mid(DateTimePickerDCTHASTA.Value, 7, 4)
-        disde = anioDesde & mesDesde & diaDesde
-        dhasta = anioHasta & mesHasta & diaHasta
-        disde = diaDesde & "/" & mesDesde & "/" & anioDesde
-        dhasta = diaHasta & "/" & mesHasta & "/" & anioHasta
+        Dim disde, dhasta As Date
+        Dim hdesde, hhasta As String
+        disde = DateTimePickerDCTDESDE.Value.Date
+        dhasta = DateTimePickerDCTHASTA.Value.Date
         'COMPROBAMOS QUE LA FECHA NO SEA INFERIOR AL DIA DE HOY
-        If CDate(disde) < Date.Today Then
+        If disde < Date.Today Then
             MsgBox("La fecha no puede ser inferior al dia de hoy")
             Exit Sub
         End If
@@ -128,14 +121,12 @@ Public Class DisponibilidadCitas
         'COMPRUEBO QUE LA NUEVA DISPONIBILIDAD NO MACHAQUE LAS OTRAS Y QUE LOS RANGOS DE HORAS NO SE CRUCEN
         Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
         ConexionPrivavia.Open()
-        ' A slot interferes if the new start date and start time both fall inside an existing row,
-        ' or if the new end date and end time do. BETWEEN is inclusive, so on the same dates a new
+        ' A slot interferes if its date range and its hour range both overlap those of an existing
+        ' row. The comparisons are inclusive, so on the same dates a new
         ' 13:00-15:00 is rejected against an existing 09:00-13:00.
         Dim ComandoLEER As New SqlCommand("SELECT * FROM PRIVAVIA.dbo.DISPONIBILIDADCITAS
-        where (@desde between DCTFECHAINICIO and DCTFECHAFIN and @horainicio between DCTHORAINICIO and DCTHORAFIN)
-        or (@hasta between DCTFECHAINICIO and DCTFECHAFIN and @horafin between DCTHORAINICIO and DCTHORAFIN)", ConexionPrivavia)
-        ' The dates are sent as dd/mm/yyyy text, so the server's date format setting decides how
-        ' they are read, both here and in the insert.
+        where (@desde <= DCTFECHAFIN and @hasta >= DCTFECHAINICIO)
+        and (@horainicio <= DCTHORAFIN and @horafin >= DCTHORAINICIO)", ConexionPrivavia)
         ComandoLEER.Parameters.AddWithValue("@desde", disde)
         ComandoLEER.Parameters.AddWithValue("@horainicio", MaskedTextBoxdcthi.Text)
         ComandoLEER.Parameters.AddWithValue("@hasta", dhasta)
