@@ -125,6 +125,8 @@ Partial Public Class DocumentoLibre
             MsgBox("No se ha podido obtener los datos del trabajador. Operación cancelada", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
+        Finally
+            connection11.Close()
         End Try
 
         ' Only the first row is used further on, even if the query returns more than one.
@@ -242,11 +244,13 @@ FREGRESO:
         pdfDoc = New iTextSharp.text.Document(iTextSharp.text.PageSize.A4)
 
         ' With FileShare.None this throws if the PDF is already open in a viewer. The error is
-        ' swallowed here, so pdfWrite stays Nothing and the failure surfaces at the PageEvent
-        ' assignment below.
+        ' shown here and the preview stops.
         Try
             pdfWrite = PdfWriter.GetInstance(pdfDoc, New FileStream(rutica, FileMode.Create, FileAccess.Write, FileShare.None))
         Catch ex As Exception
+            MsgBox("No se ha podido crear el documento de visualización" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         'Titulo, autor , fecha y tema del PDF
         pdfDoc.AddTitle("DOCUMENTO")
@@ -267,8 +271,7 @@ FREGRESO:
         Dim dni As Object() = New Object(10) {}
 
         doc = New CClassPDFPageuf
-        ' A Nothing writer from the file step lands here. That is why the message asks the user to
-        ' close the open preview.
+        ' A failure while attaching the page event ends the preview here.
         Try
             ' The page event is attached before pdfDoc.Open so it also runs for the first page.
             pdfWrite.PageEvent = doc
@@ -412,7 +415,7 @@ FREGRESO:
         Dim textoSeleccionado As String = ""
 
         For i As Integer = startLine To endLine
-            textoSeleccionado &= sourceRichTextBox.Lines(i) & vbCrLf
+            textoSeleccionado &= sourceRichTextBox.Lines(i - 1) & vbCrLf
         Next
 
         destinationRichTextBox.AppendText(textoSeleccionado)
