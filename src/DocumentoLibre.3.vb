@@ -30,9 +30,11 @@ Partial Public Class DocumentoLibre
             Exit Sub
         End Try
 
-        ' If no row matches, the name box keeps whatever it held before.
+        ' If no row matches, the name box is cleared.
         If dt.Rows.Count > 0 Then
             TextBoxdocnomtra.Text = Convert.ToString(dt.Rows(0).Item("TRNOMBRECOMPLETO"))
+        Else
+            TextBoxdocnomtra.Text = ""
         End If
 
         ListBoxtradoc.Visible = False
