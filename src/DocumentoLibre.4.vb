@@ -61,11 +61,13 @@ Partial Public Class DocumentoLibre
         End If
         Dim myconn As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         myconn.Open()
+        Try
 
         Dim dt As New DataTable
         Dim dtTra As New DataTable
 
         ' esmasivo = 1 selects bulk mode. An unmatched ComboBox1VFCI text leaves idsql Nothing.
+        Dim empresaregistro As String = Convert.ToString(empandt)
         If esmasivo = 1 Then
             Dim empresedoc As Object
             Dim idsql As Object
@@ -89,6 +91,7 @@ Partial Public Class DocumentoLibre
                     empresedoc = "GESTION HOSTELERA INTEGRAL"
                     idsql = 9
             End Select
+            empresaregistro = Convert.ToString(idsql)
             Dim nombreempresa2 As String
             Select Case idsql
                 Case "1"
@@ -157,9 +160,9 @@ Partial Public Class DocumentoLibre
                 Else
                     Dim cdca As String = ""
                     ' The category filter applies only when the text compares above "0" as a
-                    ' string and has two or more characters. "12" filters, "5" does not.
+                    ' string and is not empty. "12" and "5" both filter.
                     ' @idcategoria is added either way and is unused when cdca is empty.
-                    If TexIDCategoria.Text.Trim > "0" And Len(TexIDCategoria.Text.Trim) > 1 Then cdca = " and idcategoria = @idcategoria"
+                    If TexIDCategoria.Text.Trim > "0" And Len(TexIDCategoria.Text.Trim) > 0 Then cdca = " and idcategoria = @idcategoria"
                     ' Only workers whose FECHAINICIO falls in the range and whose ESTADO is null
                     ' or neither F nor C are returned.
                     Dim instruccion As Object = "   SELECT distinct trnif,trtrabajador,trnombre,trnombrecompleto,cliente
@@ -208,6 +211,11 @@ Partial Public Class DocumentoLibre
         If CheckBoxDesInc.Checked = True Then dtTra = dt
         ProgressBar1.Maximum = (dtTra.Rows.Count)
         ProgressBar1.Value = 0
+        If dtTra.Rows.Count = 0 Then
+            MsgBox("Trabajador no valido. Operación cancelada", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Function
+        End If
         For i = 0 To dtTra.Rows.Count - 1
             ProgressBar1.Value = ProgressBar1.Value + 1
             Label4.Text = ProgressBar1.Value
@@ -312,10 +320,10 @@ Partial Public Class DocumentoLibre
                 End If
             End If
 
-            ' File name is idtraba-empandtDocIDEmpleado + ddMMyyyy + three random digits. For
-            ' example "125-1Doc40" + date + "007". It uses empandt even in bulk mode, where the
-            ' workers were chosen by idsql.
-            PorraDoc = Trim(idtraba) + "-" & empandt & "Doc" & Trim(IDEmpleado) & Trim(dia) & Trim(mes) & Trim(ano) & contaddoc
+            ' File name is idtraba-empresaDocIDEmpleado + ddMMyyyy + three random digits. For
+            ' example "125-1Doc40" + date + "007". In bulk mode the company is the one chosen
+            ' in ComboBox1VFCI (idsql), otherwise empandt.
+            PorraDoc = Trim(idtraba) + "-" & empresaregistro & "Doc" & Trim(IDEmpleado) & Trim(dia) & Trim(mes) & Trim(ano) & contaddoc
             tituloDL = RichTextBoxtitulo.Text
             Application.DoEvents()
             Dim empresa As Integer = Convert.ToInt32(empandt)
@@ -331,13 +339,13 @@ Partial Public Class DocumentoLibre
             Dim rgbcolor1 As New BaseColor(0, 74, 75)
             Dim rgbcolor2 As New BaseColor(139, 18, 2)
             Dim doc As New iTextSharp.text.Document(iTextSharp.text.PageSize.A4)
-            ' A failure here leaves myWriter as Nothing. Setting PageEvent below then throws and
-            ' is reported there as the viewer file being open.
+            ' A failure here is shown with its cause and ends the send.
             Try
                 myWriter = PdfWriter.GetInstance(doc, New FileStream(vF, FileMode.Create, FileAccess.Write, FileShare.None))
             Catch ex As Exception
-
-
+                MsgBox("No se ha podido crear el documento" & vbLf & ex.Message, MsgBoxStyle.Critical)
+                Me.Cursor = Cursors.Default
+                Exit Function
             End Try
 
 
@@ -470,9 +478,9 @@ Partial Public Class DocumentoLibre
             Try
 
                 ' DSDOCUMENTO is null for every row between its insert and the blob update below.
-                ' This therefore clears all such rows in the table, not only this worker's, plus
-                ' any earlier row with the same file name.
-                Dim cmd11 As New SqlClient.SqlCommand("DELETE FROM DOCUMENTOS WHERE DSDOCUMENTO IS NULL or DSNOMBREDOC = @nombredoc", myconn)
+                ' Only an earlier row with the same file name is cleared here; rows of other runs
+                ' still waiting for their blob update are left in place.
+                Dim cmd11 As New SqlClient.SqlCommand("DELETE FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc", myconn)
                 cmd11.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
                 ' Fill is used only to run the statement. A DELETE, INSERT or UPDATE returns no
                 ' result set, so the table stays empty.
@@ -533,7 +541,7 @@ Partial Public Class DocumentoLibre
                 cmd311.Parameters.AddWithValue("@trabajador", Convert.ToString(idtraba))
                 cmd311.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
                 cmd311.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
-                cmd311.Parameters.AddWithValue("@empresa", Convert.ToString(empandt))
+                cmd311.Parameters.AddWithValue("@empresa", empresaregistro)
                 cmd311.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDL))
                 cmd311.Parameters.AddWithValue("@fechafin", fechad)
                 cmd311.Parameters.AddWithValue("@fechaacc", fechaserver)
@@ -605,10 +613,13 @@ Partial Public Class DocumentoLibre
         Next
         MsgBox("Documento enviado con exito")
         Me.Cursor = Cursors.Default
-        ' The connection is closed only on this path.
+        ' The connection is closed here, and the Finally below also closes it on every other exit.
         myconn.Close()
         Buttonmesant.Visible = False
         BtnMasivo.Visible = True
+        Finally
+            myconn.Close()
+        End Try
 
     End Function
 
