@@ -52,6 +52,7 @@ Partial Public Class DocumentoLibre
 
         Catch ex As Exception
             MsgBox("No se ha podido obtener los datos del trabajador. Operación cancelada", MsgBoxStyle.Critical)
+            cn3.Close()
 
             Me.Cursor = Cursors.Default
             Exit Sub
