@@ -19,7 +19,10 @@ Public Class ERTE
     Private Conexion3 As SqlConnection = New SqlConnection(CadenaConexionSYDANIA)
 
     Private Sub ERTE_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Conexion3.Open()
+        Try
+            Conexion3.Open()
+        Catch ex As SqlException
+        End Try
         Dim mes As String
         Dim mes2 As String
         Dim dia As String
