@@ -205,6 +205,12 @@ Public Class EntrevistaPro
                     Exit Sub
                 End Try
                 'SI HAY REGISTROS ES QUE EXISTE 
+                If Tabla6.Rows.Count = 0 Then
+                    MsgBox("No se ha encontrado el trabajador", MsgBoxStyle.Critical)
+                    Me.Cursor = Cursors.Default
+                    ConexionCursos.Close()
+                    Exit Sub
+                End If
                 Dim FechaNacTexto As String = Convert.ToString(Tabla6.Rows(0).Item("trfechanac"))
 
                 Dim FECHANAC As String = Mid(FechaNacTexto, 1, 2) + Mid(FechaNacTexto, 4, 2) + Mid(FechaNacTexto, 7, 4)
@@ -219,27 +225,36 @@ Public Class EntrevistaPro
                 Dim codigo As String = Trim(Convert.ToString(Tabla6.Rows(0).Item("trcodigo")))
 
 
+                Dim enrolOk As Boolean = True
                 Try
                     Dim JSONSTRING As String = Await Mandacurso2(Trim(NIF), Trim(contrase), Trim(nombrecompletocu), Trim(Apecu), Trim(correocu), Trim(LOCALUTRA), CStr(IDCURSO))
                     Dim objects As EnrolClass() = JsonConvert.DeserializeObject(Of EnrolClass())(JSONSTRING)
+                    If objects Is Nothing Then
+                        enrolOk = False
+                        objects = New EnrolClass() {}
+                    End If
                     For Each ENROLAMIENTOS As EnrolClass In objects
                         Dim vm = ENROLAMIENTOS.errorno
                         Dim vn = ENROLAMIENTOS.error_mensaje
 
                         If vm <> 1 Then
                             MsgBox($"Error {vm}: {vn}", MsgBoxStyle.Critical, "Error en respuesta")
+                            enrolOk = False
                             Exit For
                         End If
                     Next
                 Catch ex As JsonException
                     MsgBox($"Error al procesar la respuesta JSON: {ex.Message}", MsgBoxStyle.Critical, "Error de Deserialización")
                     Me.Cursor = Cursors.Default
+                    ConexionCursos.Close()
                     Exit Sub
                 Catch ex As Exception
                     MsgBox($"Ocurrió un error: {ex.Message}", MsgBoxStyle.Critical, "Error")
                     Me.Cursor = Cursors.Default
+                    ConexionCursos.Close()
                     Exit Sub
                 End Try
+                If Not enrolOk Then Continue For
 
 
                 '28/10/2022 ÑAPA PARA QUE NO MANDE MAIL EN CASO DE QUE YA TENGA EL CURSO
@@ -360,6 +375,7 @@ Public Class EntrevistaPro
                     Try
                         .To.Add(correo)
                     Catch ex As Exception
+                        MsgBox("Dirección de correo no válida: " & correo & vbLf & ex.Message, MsgBoxStyle.Exclamation)
                     End Try
                     .Bcc.Add("comunicaciones@empresa.example")
                     .Bcc.Add("rrhh@empresa.example")
@@ -398,13 +414,16 @@ Public Class EntrevistaPro
                     If TABCUR <> "" Then
                         SmtpMail.Send(MmeMail)
                     End If
-                    CORREOSCU = ""
-                    TABCUR = ""
-                    contador = 0
                 Catch ex As Exception
-
+                    MsgBox("ERROR AL ENVIAR EL CORREO CON LOS ACCESOS" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 End Try
+                CORREOSCU = ""
+                TABCUR = ""
+                contador = 0
+                MmeMail.Dispose()
+                SmtpMail.Dispose()
             Next
+            ConexionCursos.Close()
             'ACTUALIZAR PLACUR CON NUEVOS CURSOS, A VECES SE NECESITA ACTUALIZAR MANUALMENTE
             Dim CRACOURS As New SqlCommand("SELECT distinct TCPNOMBRE,TCPIDCURSO 
 		FROM PRIVAVIA.dbo.TIPOSCURSOSSHERCO 
