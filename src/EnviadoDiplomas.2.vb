@@ -37,6 +37,9 @@ Partial Public Class EnviadoDiplomas
         Try
             adaptador.Fill(tabla)
         Catch ex As Exception
+            MsgBox("No se han podido obtener los cursos" & vbNewLine & ex.Message, MsgBoxStyle.Critical)
+            Cursor = Cursors.Default
+            Exit Function
         End Try
 
         dtLimpia = DataGridEnvDip.DataSource
@@ -75,7 +78,7 @@ Partial Public Class EnviadoDiplomas
                 Dim IDCURSO As String = objeto.IDCURSO
                 Dim FECHA As String = objeto.FECHA
                 For x = 0 To tabla.Rows.Count - 1
-                    ProgressBar1.Value += 1
+                    If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value += 1
                     ' Only the table side is trimmed, so the NIF and IDCURSO returned by the API
                     ' must come back without padding to match.
                     If Convert.ToString(tabla.Rows(x).Item("CFIDCURSO")).Trim = IDCURSO And Convert.ToString(tabla.Rows(x).Item("TRNIF")).Trim = NIF Then
@@ -101,7 +104,7 @@ Partial Public Class EnviadoDiplomas
 
         For p = 0 To tabla.Rows.Count - 1
 
-            ProgressBar1.Value += 1
+            If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value += 1
 
             ' Only Finalizado rows are certified. Every other row keeps CFENVIADOCERTIFICADO = 0
             ' and is read again on the next run.
@@ -178,6 +181,7 @@ Partial Public Class EnviadoDiplomas
                     writer.PageEvent = ClassPDF
                 Catch ex As Exception
                     MsgBox("No has puesto la VPN o no hay conexion a internet", MsgBoxStyle.Critical)
+                    Cursor = Cursors.Default
                     Exit Function
                 End Try
 
@@ -461,9 +465,9 @@ Partial Public Class EnviadoDiplomas
                     Exit Function
                 End Try
 
-                ' The next id is MAX + 1, so 41 gives 42. If MODIFPETICIONES is empty, MAX returns
-                ' NULL, which converts to an empty string and cannot become an Integer.
-                Dim comandoMO As New SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                ' The next id is MAX + 1, so 41 gives 42. If MODIFPETICIONES is empty, ISNULL turns
+                ' the NULL from MAX into 0, so the first id is 1.
+                Dim comandoMO As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                 Dim adaptadorMO As New SqlClient.SqlDataAdapter(comandoMO)
                 Dim tablaMO As New DataTable
                 adaptadorMO.Fill(tablaMO)
@@ -471,7 +475,7 @@ Partial Public Class EnviadoDiplomas
                 IdModi = IdModi + 1
 
                 Dim cadenaMO As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@id,@usuario,@fecha,'Añadido diploma curso restauracón')", ConexionPrivavia)
+                    SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1, @usuario, @fecha, 'Añadido diploma curso restauracón' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
                 cadenaMO.Parameters.AddWithValue("@id", CStr(IdModi))
                 cadenaMO.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                 ' This log date comes from the client clock, unlike the document dates, which use
