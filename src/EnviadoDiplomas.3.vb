@@ -56,7 +56,8 @@ Partial Public Class EnviadoDiplomas
         Catch ex As Exception
             Dim salir14 As Exception
             salir14 = ex
-
+            MsgBox("No se han podido cargar los cursos" & vbLf & salir14.Message, MsgBoxStyle.Critical)
+            Exit Function
         End Try
 
         ' Clears the previous results before the new table is bound.
@@ -130,7 +131,6 @@ Partial Public Class EnviadoDiplomas
 
                     End If
 
-                End If
 
 
                 ' Any value strictly between 0 and 2, or above 2, counts as in progress. For
@@ -147,7 +147,7 @@ Partial Public Class EnviadoDiplomas
                 ' Progress exactly 2 means finished. An in-person course (CFPRESENCIAL = "S") also
                 ' counts as finished whatever its progress value. This check runs after the
                 ' in-progress one, so "Finalizado" wins when both apply.
-                If hhf = 2 Or DataGridEnvDip.Rows(i1).Cells("CFPRESENCIAL").Value = "S" Then
+                If hhf = 2 Or Convert.ToString(DataGridEnvDip.Rows(i1).Cells("CFPRESENCIAL").Value) = "S" Then
                     DataGridEnvDip.Rows(i1).Cells("estado").Value = "Finalizado"
                     DataGridEnvDip.Rows(i1).Cells("estado").Style.BackColor = Color.Green
                     DataGridEnvDip.Rows(i1).Cells("estado").Style.ForeColor = Color.White
@@ -156,6 +156,7 @@ Partial Public Class EnviadoDiplomas
                     ' to Date.
                     DataGridEnvDip.Rows(i1).Cells("CFFECHAENVIO").Value = FechaCurso.Trim()
 
+                End If
                 End If
 
 
@@ -255,6 +256,7 @@ Partial Public Class EnviadoDiplomas
                     Dim salirv1 As Exception
                     salirv1 = ex1
                     MsgBox("No has puesto la VPN o no hay conexion a internet", MsgBoxStyle.Critical)
+                    Cursor = Cursors.Default
                     GoTo salir12
                 End Try
 
@@ -316,7 +318,7 @@ Partial Public Class EnviadoDiplomas
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
-                MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("RIESGOS Y MEDIDAS PREVENTIVAS PARA EL PERSONAL DE OFICINAS Y DESPACHOS", FontFactory.GetFont("Helvetica", 20, font.Bold, iTextSharp.text.BaseColor.BLACK)))
+                MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("RIESGOS Y MEDIDAS PREVENTIVAS PARA EL PERSONAL DE OFICINAS Y DESPACHOS", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.Font.BOLD, iTextSharp.text.BaseColor.BLACK)))
                 MyCelltt1.HorizontalAlignment = 1
                 MyCelltt1.VerticalAlignment = 4
                 MyCelltt1.BorderWidth = 0
@@ -581,19 +583,18 @@ Partial Public Class EnviadoDiplomas
                 ' Modificacion en base de datos
                 ' modificar id de modificar peticiones.
 
-                Dim Coman113 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                Dim Coman113 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                 Dim SDA113 As New SqlDataAdapter(Coman113)
                 Dim dt113 As New DataTable
                 SDA113.Fill(dt113)
                 Dim IDMOD As Integer
-                ' MAX+1 numbering runs outside any Try. On an empty MODIFPETICIONES, MAX returns
-                ' NULL, Convert.ToString gives "", and assigning "" to an Integer throws out of
-                ' the method.
+                ' MAX+1 numbering runs outside any Try. On an empty MODIFPETICIONES, ISNULL turns
+                ' the NULL from MAX into 0, and the insert takes MAX plus one under a range lock.
                 IDMOD = Convert.ToString(dt113.Rows(0).Item("IDMODIFICACION"))
                 IDMOD = IDMOD + 1
 
                 Dim Coma6 As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@IDMOD,@USUARIO,@FECHAMOD,'Añadido diploma curso oficinas')", ConexionPrivavia)
+                    SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@USUARIO,@FECHAMOD,'Añadido diploma curso oficinas' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
                 Coma6.Parameters.AddWithValue("@IDMOD", CStr(IDMOD))
                 Coma6.Parameters.AddWithValue("@USUARIO", Trim(NOMBREACCESO))
                 ' The log date comes from the workstation clock, unlike the document dates, which
