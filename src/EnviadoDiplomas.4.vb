@@ -39,7 +39,9 @@ Partial Public Class EnviadoDiplomas
         Try
             da.Fill(dt)
         Catch ex As Exception
-
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            MsgBox("No se han podido cargar los cursos" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            Exit Function
         End Try
 
         dtLimpia = DataGridEnvDip.DataSource
@@ -52,6 +54,7 @@ Partial Public Class EnviadoDiplomas
 
         ProgressBarevsip.Value = 0
         ProgressBarevsip.Visible = True
+        Dim filasFinalizadas As New HashSet(Of Integer)
 
         ' There is one service call per row, each sending single-item NIF and IDCurso lists.
         For i = 0 To dt.Rows.Count - 1
@@ -68,7 +71,7 @@ Partial Public Class EnviadoDiplomas
             ' The await resumes on the UI thread, so the grid and progress bar can be updated
             ' directly after it.
             Dim RespuestaApi As String = Await Buscarcurso2B(jsondata)
-            ' The bar takes one step per match in the first pass plus one per row in the second
+            ' The bar takes one step per match in the first pass, capped at the row count, plus one per row in the second
             ' pass, so 5 rows give a maximum of 10.
             ProgressBarevsip.Maximum = rows * 2
 
@@ -98,7 +101,7 @@ Partial Public Class EnviadoDiplomas
 
 
                     If DataGridEnvDip.Rows(j).Cells("TRNIF").Value = buscarCursos.ElementAt(CONTC).NIF And DataGridEnvDip.Rows(j).Cells("CFIDCURSO").Value = buscarCursos.ElementAt(CONTC).IDCURSO Then
-                        ProgressBarevsip.Value += 1
+                        ProgressBarevsip.Value = Math.Min(ProgressBarevsip.Value + 1, rows)
 
                         If NumeroREplace = 0 Then
                             DataGridEnvDip.Rows(j).Cells("estado").Value = "Sin iniciar"
@@ -112,10 +115,10 @@ Partial Public Class EnviadoDiplomas
 
                         ' This check runs last, so it overrides the two states above. A value of
                         ' exactly 2, or CFPRESENCIAL = "S" on a matched row, always ends as
-                        ' Finalizado. DplomasCrados counts matches, not distinct rows.
-                        If NumeroREplace = 2 Or DataGridEnvDip.Rows(j).Cells("CFPRESENCIAL").Value = "S" Then
+                        ' Finalizado. DplomasCrados counts distinct rows, not matches.
+                        If NumeroREplace = 2 Or Convert.ToString(DataGridEnvDip.Rows(j).Cells("CFPRESENCIAL").Value) = "S" Then
                             DataGridEnvDip.Rows(j).Cells("estado").Value = "Finalizado"
-                            DplomasCrados += 1
+                            If filasFinalizadas.Add(j) Then DplomasCrados += 1
                         End If
                     End If
 
@@ -232,6 +235,7 @@ Partial Public Class EnviadoDiplomas
                     oWrite.PageEvent = datoscuerpo
                 Catch ex As Exception
                     MsgBox("No has puesto la VPN o no hay conexion a internet", MsgBoxStyle.Critical)
+                    Me.Cursor = System.Windows.Forms.Cursors.Default
                     Exit Function
                 End Try
 
@@ -530,18 +534,16 @@ Partial Public Class EnviadoDiplomas
                     Exit Function
                 End Try
 
-                ' The next IDMODIFICACION is MAX plus one, worked out on the client. On an empty
-                ' table MAX is NULL, which converts to an empty string and fails the Integer
-                ' conversion. Neither query here is wrapped in Try, so an error surfaces from the
-                ' awaited Task after the course is already marked as sent.
-                Dim sqlFecha As New SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                ' The insert takes the next IDMODIFICACION as MAX plus one under a range lock. On an empty
+                ' table ISNULL turns the NULL from MAX into 0, so the first id is 1.
+                Dim sqlFecha As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                 Dim daFech As New SqlClient.SqlDataAdapter(sqlFecha)
                 Dim dtFech As New DataTable
                 daFech.Fill(dtFech)
                 Dim Fecha2 As Integer = Convert.ToString(dtFech.Rows(0).Item("IDMODIFICACION"))
                 Fecha2 = Fecha2 + 1
                 Dim SQlIngMov As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@id,@usuario,@fecha,'Añadido diploma curso oficinas')", ConexionPrivavia)
+                    SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fecha,'Añadido diploma curso oficinas' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
                 SQlIngMov.Parameters.AddWithValue("@id", CStr(Fecha2))
                 SQlIngMov.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                 ' Unlike the document rows, this log time comes from the client clock.
