@@ -95,6 +95,7 @@ Public Class EnviarDocumentoWord
     ''' Each call starts and quits its own Word instance.
     ''' </summary>
     Private Sub DisplayDocxInWebBrowser(filePath As String)
+        Dim wordApp As Microsoft.Office.Interop.Word.Application = Nothing
         Try
             If Not File.Exists(filePath) Then
                 MessageBox.Show($"El archivo no existe: {filePath}", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -106,7 +107,7 @@ Public Class EnviarDocumentoWord
             File.Copy(filePath, tempDocxPath, True)
             ' Every preview writes to this one HTML name, overwriting the previous one.
             Dim tempHtmlPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Temp", "tempDoc.html")
-            Dim wordApp As Microsoft.Office.Interop.Word.Application = New Microsoft.Office.Interop.Word.Application()
+            wordApp = New Microsoft.Office.Interop.Word.Application()
             With wordApp.Documents
                 Dim doc As Microsoft.Office.Interop.Word.Document = .Open(tempDocxPath, False, False, Format:=WdOpenFormat.wdOpenFormatXMLDocument, Visible:=False, OpenAndRepair:=True, NoEncodingDialog:=True)
                 ' The preview uses whatever worker is loaded at this moment. If no worker is
@@ -117,8 +118,15 @@ Public Class EnviarDocumentoWord
                 doc.Close(SaveChanges:=False)
             End With
             wordApp.Quit()
+            wordApp = Nothing
             WebBrowserDW.Navigate(New Uri(tempHtmlPath).AbsoluteUri)
         Catch ex As Exception
+            If wordApp IsNot Nothing Then
+                Try
+                    wordApp.Quit(SaveChanges:=False)
+                Catch
+                End Try
+            End If
             MessageBox.Show($"Error al mostrar/converter el documento: {ex.Message}", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -274,6 +282,7 @@ Public Class EnviarDocumentoWord
 
             TextBoxTraDW.Text = NombrecompDW
             TextBoxTTIDW.Text = TTIDW.ToString
+            ListBoxDW.Visible = False
 
         Else
             MessageBox.Show("No se encontró un trabajador con ese ID.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -307,8 +316,9 @@ Public Class EnviarDocumentoWord
             MessageBox.Show("No se encontró la plantilla: " & plantillaPath, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return ""
         End If
+        Dim wordApp As Microsoft.Office.Interop.Word.Application = Nothing
         Try
-            Dim wordApp As New Microsoft.Office.Interop.Word.Application()
+            wordApp = New Microsoft.Office.Interop.Word.Application()
             With wordApp.Documents
                 Dim doc As Microsoft.Office.Interop.Word.Document = .Open(plantillaPath)
                 Dim reemplazos As New Dictionary(Of String, String) From {
@@ -352,10 +362,17 @@ Public Class EnviarDocumentoWord
                 doc.Close(SaveChanges:=False)
             End With
             wordApp.Quit()
+            wordApp = Nothing
             ' An existing PDF with the same name on the share is overwritten.
             File.Copy(tempPdfPath, rutaGuardado, True)
             Return rutaGuardado
         Catch ex As Exception
+            If wordApp IsNot Nothing Then
+                Try
+                    wordApp.Quit(SaveChanges:=False)
+                Catch
+                End Try
+            End If
             MessageBox.Show("Error al generar el PDF: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return ""
         End Try
@@ -382,11 +399,12 @@ Public Class EnviarDocumentoWord
             Dim cmdFecha As New SqlCommand("SELECT GETDATE() AS FECHASERVER", ConexionDB)
             Dim readerFecha As SqlDataReader = cmdFecha.ExecuteReader()
             If readerFecha.Read() Then
-                FechaActual = readerFecha("FECHASERVER").ToString()
+                FechaActual = Convert.ToDateTime(readerFecha("FECHASERVER")).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture)
             End If
             readerFecha.Close()
         Catch ex As Exception
             MessageBox.Show("Error obteniendo fecha del servidor: " & ex.Message)
+            ConexionDB.Close()
             Return
         End Try
 
