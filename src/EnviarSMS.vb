@@ -53,6 +53,8 @@ Public Class EnviarSMS
             End If
         Catch ex As Exception
             MessageBox.Show("Error: " + ex.Message)
+        Finally
+            client.Dispose()
         End Try
     End Sub
 
