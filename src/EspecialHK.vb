@@ -78,6 +78,7 @@ Public Class EspecialHK
                     If AsignacionVariables.Reshoraini = "2400" Then
                         AsignacionVariables.Reshoraini = "0000"
                     End If
+                    AsignacionVariables.NOVOENTRADA = AsignacionVariables.Reshoraini
 
                     salida1 = Mid(AsignacionVariables.Reshoraini, 1, 2) & ":" & Mid(AsignacionVariables.Reshoraini, 3, 2)
                     entrada = Mid(AsignacionVariables.NOVOENTRADA, 1, 2) & ":" & Mid(AsignacionVariables.NOVOENTRADA, 3, 2)
@@ -89,7 +90,7 @@ Public Class EspecialHK
                     ' A time-only DateTime turns into text without a leading zero on one-digit
                     ' hours, so a three-digit cell such as 930 gives "9:30" and needs a "0" in
                     ' front; four-digit cells give "14:30" directly.
-                    If Len(AsignacionVariables.NOVOENTRADA2) = 3 Then
+                    If Hour(entrada) < 10 Then
                         HoraBien = "0" & Mid(entrada, 1, 4)
                     Else
                         HoraBien = Mid(entrada, 1, 5)
@@ -128,6 +129,9 @@ Public Class EspecialHK
                             IDCATEGORIA = "61"
                         Case Else
                             MsgBox("CATEGORIA NO DEFINIDA, PONTE EN CONTACTO CON EL DEPARTAMENTO DE INFORMATICA")
+                            CONEXIONn.Close()
+                            excelApp.Quit()
+                            Cursor = Cursors.Default
                             Exit Sub
 
                     End Select
@@ -138,6 +142,8 @@ Public Class EspecialHK
                 ' Any error while reading the row, not only a wrong sheet name, shows this message
                 ' and ends the import.
                 MsgBox("El nombre de la hoja del excel no DATOS, cambialo y vuelve a intentarlo")
+                CONEXIONn.Close()
+                excelApp.Quit()
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -208,13 +214,14 @@ Public Class EspecialHK
             igi3.Parameters.AddWithValue("@nexo", NEXO & "")
             igi3.Parameters.AddWithValue("@trabajador", AsignacionVariables.ResTrabajador & "")
             igi3.Parameters.AddWithValue("@idtrabajador", AsignacionVariables.ResTrabajadorSYDANIA & "")
-            ' A failed insert is reported, but the loop goes on and the row is still counted in
+            ' A failed insert is reported, the loop goes on and the row is not counted in
             ' peticiones.
             Try
                 ' Fill runs the INSERT; it returns no rows.
                 sdaigi3.Fill(tablaigi3)
             Catch ex As Exception
-                MsgBox("Error importadas")
+                MsgBox("Error importadas" & " " & ex.Message)
+                Continue For
             End Try
 
 
