@@ -89,10 +89,10 @@ Public Class EstudiantesDisp
 		order by CUFECHAINICIO desc, trnombrecompleto"
 
         Dim mycmd As New SqlCommand(sqlalumnos, ConexionPrivavia)
-        mycmd.Parameters.AddWithValue("@desde", CStr(FechaSalida2l))
-        ' Both dates go as string parameters, so SQL Server parses them with its own date format
-        ' setting; the first 10 characters leave out any time part.
-        mycmd.Parameters.AddWithValue("@hasta", Mid(DateTimeHastaAlumn.Value, 1, 10))
+        mycmd.Parameters.Add("@desde", SqlDbType.DateTime).Value = DateTimePicker1ncul.Value.Date
+        ' Both dates go as typed date parameters, so SQL Server does not parse any text;
+        ' .Date leaves out any time part.
+        mycmd.Parameters.Add("@hasta", SqlDbType.DateTime).Value = DateTimeHastaAlumn.Value.Date
         If CheckBox2ncul.Checked = False Then
             mycmd.Parameters.AddWithValue("@tipocurso", Trim(ComboBox2ncul.SelectedValue))
         End If
