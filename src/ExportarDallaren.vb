@@ -125,6 +125,8 @@ Public Class ExportarDallaren
         Cadena1 = " AND (" & Cadena1 & ")"
 
         Dim conn As New SqlConnection(CadenaConexionPrivavia)
+        Dim NOVOXcelApp As Excel.Application = Nothing
+        Try
         conn.Open()
         ' The SELECT column order must match the sheet headers by position. The trailing TRABAJO
         ' copies fill columns 13-15, and the 16th column is never copied. ORDER BY sets the row
@@ -142,18 +144,6 @@ Public Class ExportarDallaren
         Dim dt1 As New DataTable()
         da1.Fill(dt1)
         da1.Dispose()
-        'ponemos un arroba en la columna impreso de las peticiones para que no se impriman 2 veces
-        Dim cmdA As New SqlCommand("update restauracion 
-                                    set impreso = '@' FROM restauracion
-                                    WHERE DEPARTAMENTO = @Dpto and (FECHAINICIO = @Fecha) AND (CONFIRMADO = 'S') AND (ESTADO IS NULL OR ESTADO = '' OR ESTADO = 'L') AND 
-                                    (IDCLIENTE = '267' " & Cadena1 & ") AND (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO')", conn)
-        cmdA.Parameters.AddWithValue("@Dpto", If(Dpto, ""))
-        cmdA.Parameters.AddWithValue("@Fecha", FECHAMAIL)
-        Dim daA As New SqlDataAdapter(cmdA)
-        Dim dtA As New DataTable()
-        ' Fill on an UPDATE runs the statement; dtA stays empty.
-        daA.Fill(dtA)
-        daA.Dispose()
 
         Dim vacio1 As Integer
         vacio1 = dt1.Rows.Count
@@ -167,8 +157,9 @@ Public Class ExportarDallaren
 
         ' Excel runs hidden in its own instance, so the Quit call below is the only thing that
         ' ends it on the normal path.
-        Dim NOVOXcelApp As Excel.Application = CreateObject("Excel.Application", "")
+        NOVOXcelApp = CreateObject("Excel.Application", "")
         NOVOXcelApp.Visible = False
+        NOVOXcelApp.DisplayAlerts = False
         ' The hidden grid only feeds the copy loop, which reads it by column index.
         DataGridView3.DataSource = dt1
         Dim NOVODP = Convert.ToString(dt1.Rows.Item(0).Item("FUNCIONES"))
@@ -316,6 +307,18 @@ Public Class ExportarDallaren
 
 
         NOVOlibro.SaveAs("\\" & rutacapIP & "\datos\shercocap\restauracion\@\" & "PETICION PRIVAVIA " & NOVO & " " & NOVOFECHA1 & ".xlsx")
+        'ponemos un arroba en la columna impreso de las peticiones para que no se impriman 2 veces
+        Dim cmdA As New SqlCommand("update restauracion 
+                                    set impreso = '@' FROM restauracion
+                                    WHERE DEPARTAMENTO = @Dpto and (FECHAINICIO = @Fecha) AND (CONFIRMADO = 'S') AND (ESTADO IS NULL OR ESTADO = '' OR ESTADO = 'L') AND 
+                                    (IDCLIENTE = '267' " & Cadena1 & ") AND (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO')", conn)
+        cmdA.Parameters.AddWithValue("@Dpto", If(Dpto, ""))
+        cmdA.Parameters.AddWithValue("@Fecha", FECHAMAIL)
+        Dim daA As New SqlDataAdapter(cmdA)
+        Dim dtA As New DataTable()
+        ' Fill on an UPDATE runs the statement; dtA stays empty.
+        daA.Fill(dtA)
+        daA.Dispose()
         conn.Close()
 
         'liberamos el libro , la hoja y la area rango
@@ -333,6 +336,10 @@ Public Class ExportarDallaren
 
         'FIN FIN FIN FIN FIN FIN FIN----------------------------------------------------------------
         Me.Close()
+        Finally
+            conn.Close()
+            If NOVOXcelApp IsNot Nothing Then NOVOXcelApp.Quit()
+        End Try
     End Sub
 
     ''' <summary>
