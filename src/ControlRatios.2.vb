@@ -42,7 +42,9 @@ Partial Public Class ControlRatios
             e.DrawBackground()
             ' This fill covers the highlight that DrawBackground painted, so a selected item is
             ' shown only by its focus rectangle.
-            e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
+            Using backBrush As New SolidBrush(backColor)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
             e.Graphics.DrawString(item, ListBoxempguvvr.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
