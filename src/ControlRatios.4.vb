@@ -14,8 +14,11 @@ Partial Public Class ControlRatios
             CheckBoxSinCli.Visible = True
         End If
 
-        Dim sqlconexionr As New SqlConnection(CadenaConexionPrivavia)
-        sqlconexionr.Open()
+        Using sqlconexionr As New SqlConnection(CadenaConexionPrivavia)
+        Try
+            sqlconexionr.Open()
+        Catch ex As Exception
+        End Try
         If sqlconexionr.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -112,6 +115,7 @@ Partial Public Class ControlRatios
         Next
         ListBoxempguvvr.Select()
         ListBoxempguvvr.DrawMode = DrawMode.OwnerDrawFixed
+        RemoveHandler ListBoxempguvvr.DrawItem, AddressOf ListBoxempguvvr_DrawItem
         AddHandler ListBoxempguvvr.DrawItem, AddressOf ListBoxempguvvr_DrawItem
         ' The client lookups pass empant as @empresa, so they use the company chosen here and not
         ' a later listbox selection.
@@ -200,11 +204,12 @@ Partial Public Class ControlRatios
         ComboBoxcentrat.DropDownStyle = ComboBoxStyle.DropDownList
         primercentro = 1
         valorCentror = ComboBoxcentrat.SelectedValue
+        End Using
     End Sub
 
     Private Sub DataGridViewratios_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewratios.CellClick
         ' Column 0 is the edit column; clicks on other columns do nothing.
-        If e.ColumnIndex = 0 Then 'Edit 
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then 'Edit 
 
             ' IDRatio2 is set before the dialog opens, so it must be assigned first for the dialog
             ' to read the clicked ratio's id.
@@ -229,8 +234,11 @@ Partial Public Class ControlRatios
                 valorCentror = ComboBoxcentrat.SelectedValue
                 Dim noesta As Integer = 0 ' indicador provisional para saber si el cliente tiene filas en la tabla pagos
                 cadenitaA = ""
-                Dim sqlconeA As New SqlConnection(CadenaConexionPrivavia)
-                sqlconeA.Open()
+                Using sqlconeA As New SqlConnection(CadenaConexionPrivavia)
+                Try
+                    sqlconeA.Open()
+                Catch ex As Exception
+                End Try
                 If sqlconeA.State = ConnectionState.Open Then
                 Else
                     MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -374,6 +382,7 @@ Partial Public Class ControlRatios
                     Me.ActiveControl = ListBox3VPETTr
                 End If
                 sqlconeA.Close()
+                End Using
             End If
         End If
         ' Every path that reaches the end resets the wait cursor set at the start.
