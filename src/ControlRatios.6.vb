@@ -43,7 +43,10 @@ Partial Public Class ControlRatios
         Cursor = Cursors.WaitCursor
 
         Dim cn As New SqlConnection(CadenaConexionPrivavia) 'Privavia
-        cn.Open()
+        Try
+            cn.Open()
+        Catch ex As Exception
+        End Try
         If cn.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -64,6 +67,7 @@ Partial Public Class ControlRatios
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
+            cn.Close()
             Exit Sub
         End Try
 
@@ -84,7 +88,10 @@ Partial Public Class ControlRatios
         Cursor = Cursors.WaitCursor
 
         Dim cn As New SqlConnection(CadenaConexionPrivavia) 'Privavia
-        cn.Open()
+        Try
+            cn.Open()
+        Catch ex As Exception
+        End Try
         If cn.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -102,8 +109,15 @@ Partial Public Class ControlRatios
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Cursor = Cursors.Default
+            cn.Close()
             Exit Sub
         End Try
+
+        If dt.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            cn.Close()
+            Exit Sub
+        End If
 
         TextBoxtrabrt.Text = Convert.ToString((dt.Rows(0)("TRNOMBRECOMPLETO")))
         ListBoxrat.Visible = False
@@ -141,6 +155,7 @@ Partial Public Class ControlRatios
                 If x = 0 Then
                     MsgBox("No hay un trabajador con ese número")
                     Cursor = Cursors.Default
+                    cntti.Close()
                     Exit Sub
                 End If
 
@@ -346,7 +361,10 @@ Partial Public Class ControlRatios
         End If
 
         Dim cn As New SqlConnection(CadenaConexionPrivavia) 'Privavia
-        cn.Open()
+        Try
+            cn.Open()
+        Catch ex As Exception
+        End Try
         If cn.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -361,10 +379,11 @@ Partial Public Class ControlRatios
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
+            cn.Close()
             Exit Sub
         End Try
 
-        ' Indexes start at 1, so this array holds at most 10 result rows; row 0 and column 0 are
+        ' Indexes start at 1, so this array holds one row per result row; row 0 and column 0 are
         ' never used.
         Dim vectorcentros(dt.Rows.Count, 10)
         Dim cambioid As String
