@@ -33,8 +33,8 @@ Public Class CorreosConciliacion
             ' Read before CampoVisible is rewritten below, so this paint uses the text the item
             ' held on entry.
             Dim message As String = ListBoxempguvGC.Items(e.Index).ToString
-            ' The Click handler for this list reads this field as the chosen company instead of
-            ' SelectedItem. The field is left pointing at the last item painted.
+            ' The Click handler for this list sets this field from SelectedItem before reading
+            ' it. The field is left pointing at the last item painted.
             elidGC = TryCast(ListBoxempguvGC.Items(e.Index), listavvr)
             Dim c As Color
             Dim c2 As Color = Color.White
@@ -119,6 +119,7 @@ Public Class CorreosConciliacion
         Catch ex As Exception
             MsgBox("No se ha podido ver a que empresas tienes acceso" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            conc.Close()
             Exit Sub
         End Try
         If varAutorizado = "N" Then
@@ -219,12 +220,13 @@ Public Class CorreosConciliacion
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            conc.Close()
             Exit Sub
         End Try
+        conc.Close()
 
-        ' Rows are stored from index 1, so at most ten centres fit; an eleventh raises
-        ' IndexOutOfRangeException. Here the array is filled only when more than one centre comes
-        ' back.
+        ' Rows are stored from index 1, one per centre returned. Here the array is filled only
+        ' when more than one centre comes back.
         Dim ceatx(dtCentros.Rows.Count, 10) As Object
         Dim cad2 As String = ""
         Dim i7 As Integer = 0
@@ -487,8 +489,12 @@ Public Class CorreosConciliacion
             Exit Sub
         End Try
 
-        ' This runs outside a Try. If no unblocked client matches the picked code in this company
-        ' and centre, Rows(0) throws here.
+        ' If no unblocked client matches the picked code in this company and centre, nothing is
+        ' loaded.
+        If dt.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox8gc.Text = Convert.ToString(dt.Rows(0).Item("CLNOMBRE"))
         TextBox11gc.Text = Convert.ToString(dt.Rows(0).Item("CLCODIGO"))
         ' esto es para que solo se vea una tabla desplegable
@@ -533,7 +539,7 @@ Public Class CorreosConciliacion
     End Sub
     ''' <summary>
     ''' Lists the contacts for the chosen company, centre and client, narrowed to one subclient when
-    ''' a subclient past the first is selected.
+    ''' a subclient is selected.
     ''' </summary>
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
 
@@ -549,9 +555,9 @@ Public Class CorreosConciliacion
             Exit Sub
         End If
 
-        ' Index 0 counts as no choice. Picking the first subclient in the list adds no filter, and
-        ' every subclient of the client is listed.
-        If ComboBoxsubGC.SelectedIndex > 0 Then
+        ' With no subclient shown in the box, no filter is added and every subclient of the
+        ' client is listed.
+        If ComboBoxsubGC.SelectedIndex >= 0 AndAlso ComboBoxsubGC.Text <> "" Then
             CLI2 = ComboBoxsubGC.SelectedValue.ToString
             If Cadena1 = "" Then
                 Cadena1 = " AND IDSUBCLIENTE = @idsubcliente"
@@ -663,7 +669,7 @@ Public Class CorreosConciliacion
 
         ' Some subclient text is required, but SelectedValue is what gets stored, so the text
         ' alone does not decide the subclient.
-        If ComboBoxsubGC.Text <> "" Then
+        If ComboBoxsubGC.Text <> "" AndAlso ComboBoxsubGC.SelectedValue IsNot Nothing Then
             CLI2 = ComboBoxsubGC.SelectedValue.ToString
             If Cadena1 = "" Then
                 Cadena1 = " AND IDSUBCLIENTE = @idsubcliente"
@@ -695,7 +701,7 @@ Public Class CorreosConciliacion
         End If
 
         ' para vbuscar el ultimo conciliaid
-        Dim rdo80 As New SqlCommand(" SELECT MAX(IDCORREO) IDCORREO FROM CORRCONCILIA", ConexionPrivavia)
+        Dim rdo80 As New SqlCommand(" SELECT ISNULL(MAX(IDCORREO), 0) IDCORREO FROM CORRCONCILIA", ConexionPrivavia)
 
         Dim da80 As New SqlDataAdapter(rdo80)
         Dim dt80 As New DataTable
@@ -710,8 +716,8 @@ Public Class CorreosConciliacion
         nuevaID = nuevaID + 1
 
         Dim acu As New SqlCommand("insert into [CORRCONCILIA] ([IDCORREO] ,[IDCLIENTE] ,[IDSUBCLIENTE],[EMPRESA],[CENTRO],[NOMBRE] ,[CARGO] ,[CORREO],[TIPO],[TIPONOMBRE],fijo,movil) 
-        values (@idcorreo,@idcliente,@idsubcliente,@empresa,@centro,@nombre,@cargo,
-        @correo,@tipo,@tiponombre,@fijo,@movil)", ConexionPrivavia)
+        select ISNULL(MAX(IDCORREO), 0) + 1,@idcliente,@idsubcliente,@empresa,@centro,@nombre,@cargo,
+        @correo,@tipo,@tiponombre,@fijo,@movil FROM [CORRCONCILIA] WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
         acu.Parameters.AddWithValue("@idcorreo", Convert.ToString(nuevaID))
         acu.Parameters.AddWithValue("@idcliente", TextBox11gc.Text)
         acu.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
@@ -833,10 +839,10 @@ Public Class CorreosConciliacion
     Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
         Cadena1 = ""
         For Each row As DataGridViewRow In DataGridView1.Rows
-            ' A row is deleted when its Eliminar cell is selected (highlighted). The checkbox
-            ' value itself is not read. Column names are matched case-insensitively, so "des"
+            ' A row is deleted when its Eliminar box is ticked, including a tick still being
+            ' edited. Column names are matched case-insensitively, so "des"
             ' finds "Des" and "idcorreo" finds the bound column.
-            If row.Cells("des").Selected = True Then
+            If Convert.ToBoolean(row.Cells("des").EditedFormattedValue) = True Then
                 Dim idcorr As String = Trim(row.Cells("idcorreo").Value)
                 Dim coment As String = Trim(row.Cells("correo").Value)
 
@@ -872,8 +878,8 @@ Public Class CorreosConciliacion
             Exit Sub
         End If
 
-        ' As in PictureBox1_Click, the first subclient in the list adds no filter.
-        If ComboBoxsubGC.SelectedIndex > 0 Then
+        ' As in PictureBox1_Click, a subclient adds a filter only when one is shown in the box.
+        If ComboBoxsubGC.SelectedIndex >= 0 AndAlso ComboBoxsubGC.Text <> "" Then
             CLI2 = ComboBoxsubGC.SelectedValue.ToString
             If Cadena1 = "" Then
                 Cadena1 = " AND IDSUBCLIENTE = @idsubcliente"
@@ -936,10 +942,16 @@ Public Class CorreosConciliacion
 
     Private Sub ListBoxempguvGC_Click(sender As System.Object, e As System.EventArgs) Handles ListBoxempguvGC.Click
         Cursor = Cursors.WaitCursor
+        elidGC = TryCast(ListBoxempguvGC.SelectedItem, listavvr)
+        If elidGC Is Nothing Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Company "1" first opens PasandoTrabajadores modally. The centres below load after it
         ' closes.
         If elidGC.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elidGC = TryCast(ListBoxempguvGC.SelectedItem, listavvr)
         End If
         valorEmpresaGC = elidGC.CampoOculto
         Dim empresaText As String = elidGC.CampoOculto
@@ -1012,10 +1024,11 @@ Public Class CorreosConciliacion
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            conc.Close()
             Exit Sub
         End Try
-        ' Same ten-centre limit as in Load, but here it is filled when at least one centre comes
-        ' back.
+        ' Sized to the centres returned, as in Load, but here it is filled when at least one
+        ' centre comes back.
         Dim ceatx(dtCentros.Rows.Count, 10) As Object
         Dim cad2 As String = ""
         Dim i7 As Integer = 0

@@ -979,8 +979,7 @@ Public Class P2Tests
             Assert.Empty(m.Textos)
             Assert.Equal("2 3 71 Conciliación 1", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT idsubcliente, empresa, centro, TIPONOMBRE, TIPO FROM CORRCONCILIA WHERE idcliente = 7207 AND Correo = 'gobernanta@p2.example'").Rows(0).ItemArray))
             Dim fila = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("correo").Value) = "gobernanta@p2.example")
-            f.DataGridView1.ClearSelection()
-            fila.Cells("des").Selected = True
+            fila.Cells("des").Value = True
             Clic(f.PictureBox3)
             ' The add clears the client, so the list is not refreshed after the deletion.
             Assert.Equal({"Falta el cliente"}, m.Textos.ToArray())
