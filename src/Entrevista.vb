@@ -95,6 +95,14 @@ Public Class Entrevista
             Exit Sub
         End If
         FECHAMOD = System.DateTime.Now
+        PAJARITA = Nothing : PNEGRO = Nothing : ZNEGRO = Nothing : CHABLA = Nothing : CAMBLA = Nothing : CHANEGRO = Nothing
+        CAMNEGRO = Nothing : GUA = Nothing : PANCOCI = Nothing : GORCOCI = Nothing : BATA = Nothing : CHACOCI = Nothing
+        LUNES = Nothing : MARTES = Nothing : MIERCOLES = Nothing : JUEVES = Nothing : VIERNES = Nothing : SABADO = Nothing
+        DOMINGO = Nothing : TODOS = Nothing : MANANAS = Nothing : TARDES = Nothing : NOCHES = Nothing
+        HOTEL = Nothing : RESI = Nothing : HOSP = Nothing : CATER = Nothing : REST = Nothing : COLE = Nothing
+        FRIO = Nothing : ENTER = Nothing : SALSA = Nothing : PASTEL = Nothing : MENU = Nothing : CARTA = Nothing
+        PINCEO = Nothing : CAMMAN = Nothing : CAMTAR = Nothing : COBE = Nothing : LENCE = Nothing : NOBLE = Nothing
+        OFFICE = Nothing : MARMI = Nothing : PLATA = Nothing
         If CheckBox9.CheckState = CheckState.Checked Then
             PAJARITA = "S"
         End If
@@ -256,7 +264,7 @@ Public Class Entrevista
             If CheckBox55.Checked = True Then
                 pasadootti = "OTR"
             End If
-            Dim conexServer2 As New SqlConnection(CadenaConexionSYDANIA)
+            Using conexServer2 As New SqlConnection(CadenaConexionSYDANIA)
             conexServer2.Open()
             If conexServer2.State = ConnectionState.Open Then
 
@@ -325,6 +333,7 @@ Public Class Entrevista
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Exit Sub
             End If
+            End Using
 
 
             Me.Cursor = Cursors.Default
@@ -406,7 +415,7 @@ Public Class Entrevista
         DataGridViewaccursosE.Columns(0).Width = 230
         DataGridViewaccursosE.Columns(1).Visible = False
 
-        Dim tbl2 As String = "SELECT distinct trcodigo,cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
+        Dim tbl2 As String = "SELECT distinct trcodigo,cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Date.Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "') AS CAD,CFIDCURSO
         FROM PRIVAVIA.dbo.CURSOSPRL cr 
 		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO
 		where  CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where  CFCANDIDATO = trcodigo and CFEMPRESA = trempresa )
@@ -555,6 +564,12 @@ Public Class Entrevista
                 End Try
 
 
+                If dbDataSet93.Rows.Count = 0 Then
+                    MsgBox("No se ha encontrado el trabajador", MsgBoxStyle.Critical, Title:=Nothing)
+                    Me.Cursor = Cursors.Default
+                    conexServer2.Close()
+                    Exit Sub
+                End If
                 Dim vartrfechanac As String = Convert.ToString(dbDataSet93.Rows(0)("trfechanac"))
                 Dim vartrfechanac2 = Mid(vartrfechanac, 1, 2) & Mid(vartrfechanac, 4, 2) & Mid(vartrfechanac, 7, 4)
                 Dim infoDNI2 As String = Trim(Convert.ToString(dbDataSet93.Rows(0)("trnif")))
@@ -568,6 +583,7 @@ Public Class Entrevista
                     NTTI = "0"
                 End If
                 Dim CandSYDANIA As String = Trim(Convert.ToString(dbDataSet93.Rows(0)("trcodigo")))
+                Dim enrolOK As Boolean = True
                 Try
                     Dim json As String = Await Mandacurso2(Trim(infoDNI2), Trim(passFECHANAC), Trim(mailenv), Trim(apellidocu), Trim(emailcu), Trim(Localidadcu), TCPID, EmpCur, CandSYDANIA, TipoAccion, CentroEntv)
 
@@ -581,22 +597,26 @@ Public Class Entrevista
                         If errorno <> 1 Then
                             ' Mostrar el error y detener la ejecución
                             MsgBox($"Error {errorno}: {error_mensaje}", MsgBoxStyle.Critical, "Error en respuesta")
+                            enrolOK = False
                             Exit For ' Salir del bucle si ocurre un error
                         End If
                     Next
 
                 Catch ex As JsonException
                     MsgBox($"Error al procesar la respuesta JSON: {ex.Message}", MsgBoxStyle.Critical, "Error de Deserialización")
+                    enrolOK = False
                 Catch ex As Exception
                     MsgBox($"Ocurrió un error: {ex.Message}", MsgBoxStyle.Critical, "Error")
+                    enrolOK = False
                 End Try
+                If Not enrolOK Then Continue For
 
                 Dim comando13 = New SqlCommand("SELECT isnull(trtrabajador,0) as SYDANIA, trnombrecompleto,CFCANDIDATO,CFEMPRESA,CFFECHAENVIO,CFEMPLEADO,CFCURSO,CFESTADO,CFCADUCIDAD,CFIDCURSO
-                            ,(CFCADUCIDAD - (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "'))) as caducidad
+                            ,(CFCADUCIDAD - (DATEDIFF(day, CFFECHAENVIO, '" & Date.Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "'))) as caducidad
                             FROM PRIVAVIA.dbo.CURSOSPRL
                             left join no3001.dbo.trabajador on trempresa = CFEMPRESA and trcodigo = CFCANDIDATO
                             left join TIPOSCURSOSSHERCO on CFIDCURSO = TCPIDCURSO
-                            where (CFCADUCIDAD - (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "'))) > 1
+                            where (CFCADUCIDAD - (DATEDIFF(day, CFFECHAENVIO, '" & Date.Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "'))) > 1
                             and CFCANDIDATO = @cand and CFEMPRESA = '" & EmpCur & "' and CFIDCURSO = @idcurso
                             order by trtrabajador", conexServer2)
                 comando13.Parameters.AddWithValue("@cand", CandSYDANIA)
@@ -701,7 +721,7 @@ Public Class Entrevista
                     Try
                         .To.Add(vartt6) 'DESTINATARIO
                     Catch ex As Exception
-
+                        MsgBox("Dirección de correo no válida: " & vartt6 & vbLf & ex.Message, MsgBoxStyle.Exclamation)
                     End Try
 
                     .Bcc.Add("comunicaciones@empresa.example")
@@ -738,12 +758,14 @@ Public Class Entrevista
                         Smtp_Server.Send(E_mail)
 
                     End If
-                    curso = ""
-                    tit = ""
-                    contnocu = 0
                 Catch ex As Exception
-
+                    MsgBox("No se ha podido enviar el correo" & vbLf & ex.Message, MsgBoxStyle.Critical, Title:=Nothing)
                 End Try
+                curso = ""
+                tit = ""
+                contnocu = 0
+                E_mail.Dispose()
+                Smtp_Server.Dispose()
             Next
             Dim comando17 = New SqlCommand("SELECT distinct TCPNOMBRE,TCPIDCURSO 
 		FROM PRIVAVIA.dbo.TIPOSCURSOSSHERCO 
@@ -761,7 +783,7 @@ Public Class Entrevista
             DataGridViewaccursosE.Columns(0).Width = 230
             DataGridViewaccursosE.Columns(1).Visible = False
 
-            Dim tbl4 As String = "SELECT distinct trcodigo,cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
+            Dim tbl4 As String = "SELECT distinct trcodigo,cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Date.Now.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & "') AS CAD,CFIDCURSO
         FROM PRIVAVIA.dbo.CURSOSPRL cr 
 		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO
 		where  CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where  CFCANDIDATO = trcodigo and CFEMPRESA = trempresa )
