@@ -658,6 +658,60 @@ Public Class P1Tests
         Assert.Equal(1, impresora.Paginas)
         Assert.Equal({9991}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 9991 AND IMPRESO = '@'").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
     End Sub
+    ''' <summary>Two confirmed daily rows of client CLIENTE on DIA, in SALA A and SALA B, with no group.</summary>
+    Private Shared Sub DiariosSinGrupo(cliente As Integer, dia As Date)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', @c, '1', 'MAIL G3', 'N')", "@c", cliente)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO, CONFIRMADO, TIPOCONTRATO, TRABAJADOR, IDTRABAJADOR, CATEGORIA, HORAENTRADA, HORASALIDA, SALON) VALUES " &
+                         "(@c, @c, @c, '1', '1', @c, @d, 'S', 'DIARIO DE CONTRATO', 'ANA G3', 1, 'CAMARERO', '09:00', '15:00', 'SALA A'), " &
+                         "(@c + 1, @c + 1, @c + 1, '1', '1', @c, @d, 'S', 'DIARIO DE CONTRATO', 'BEA G3', 2, 'CAMARERO', '10:00', '16:00', 'SALA B')", "@c", cliente, "@d", dia)
+        AsignacionVariables.CadenaSublientes = "" : AsignacionVariables.cadenaUbicaciones = ""
+    End Sub
+
+    ''' <summary>Prints client CLIENTE's sheet by location on DIA, answering the print dialog with RESPUESTA; returns the form and the pages printed.</summary>
+    Private Shared Function ImprimirPorUbicacion(cliente As Integer, dia As Date, respuesta As DialogResult, ByRef f As CreaMail) As Integer
+        Dim impresora As New Impresora
+        Using m As New Mensajes
+            f = Abrir(Of CreaMail)("NormalToolStripMenuItem")
+            Dim reloj = CerrarDialogos(respuesta)
+            Try
+                f.ComboBox5CREM.SelectedItem = "Madrid"
+                f.ComboBox4CREM.SelectedIndex = -1
+                f.ComboBox4CREM.SelectedValue = cliente
+                f.DateTimePicker1CREM.Value = dia
+                f.CheckBox1CREM.Checked = True
+                f.CheckBox2CREM.Checked = True
+                f.PrintDocument1.PrintController = impresora
+                f.Button1CREM.PerformClick()
+            Finally
+                reloj.Stop()
+            End Try
+        End Using
+        Return impresora.Paginas
+    End Function
+
+    <Fact>
+    Public Sub CreaMailCanceladaLaImpresoraNoImprimeNiMarcaNada()
+        DiariosSinGrupo(36310, New Date(2031, 11, 6))
+        Dim f As CreaMail = Nothing
+        Try
+            Assert.Equal(0, ImprimirPorUbicacion(36310, New Date(2031, 11, 6), DialogResult.Cancel, f))
+            Assert.False(f.IsDisposed)
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 36310 AND IMPRESO = '@'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CreaMailSinGrupoSacaUnaHojaPorSalon()
+        DiariosSinGrupo(36320, New Date(2031, 11, 7))
+        Dim f As CreaMail = Nothing
+        Try
+            Assert.Equal(2, ImprimirPorUbicacion(36320, New Date(2031, 11, 7), DialogResult.OK, f))
+        Finally
+            f.Close()
+        End Try
+    End Sub
     ''' <summary>Picks a company in a screen's owner-drawn company list as a click does: the item is drawn (the list reads the company from the item it draws), then clicked.</summary>
     Private Shared Sub ElegirEmpresa(lista As ListBox, empresa As String)
         Dim i = Enumerable.Range(0, lista.Items.Count).First(Function(n) CStr(CallByName(lista.Items(n), "CampoOculto", CallType.Get)) = empresa)
@@ -946,5 +1000,24 @@ Public Class P1Tests
         Finally
             If m20 IsNot Nothing Then m20.Dispose()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportarDallarenNoMarcaImpresasLasPeticionesSiLaHojaNoSeGuarda()
+        Dim dia = New Date(2031, 3, 17)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, DEPARTAMENTO, FECHAINICIO, CONFIRMADO, IDCLIENTE, IDCATEGORIA, TIPOCONTRATO, TRABAJADOR, HORAENTRADA, horas, NOVOSALON) VALUES " &
+                         "(36830, 36830, 36830, 'Restauracion', @d, 'S', '267', '12', 'DIARIO DE CONTRATO', 'PEREZ G8', '09:00', 8, 'SALON G8')", "@d", dia)
+        ' A folder stands where the sheet goes, so it cannot be saved.
+        IO.Directory.CreateDirectory(IO.Path.Combine(Entorno.Compartida, "datos", "shercocap", "restauracion", "@", "PETICION PRIVAVIA RESTAURACION 17 03 2031.xlsx"))
+        Dim f = Abrir(Of ExportarDallaren)("DallarenToolStripMenuItem1")
+        Try
+            f.ComboBox6.SelectedItem = "Restauracion"
+            f.DateTimePicker1.Value = dia
+            f.CheckBox1.Checked = True
+            Assert.ThrowsAny(Of Exception)(Sub() f.Button1.PerformClick())
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@' AND ID = 36830").Rows.Count)
     End Sub
 End Class
