@@ -988,6 +988,26 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub CorreosConciliacionBorraSoloLosCorreosMarcados()
+        Empresa3Centro71()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (36330, '71', '3', 'CLIENTE G3 CORREOS', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CORRCONCILIA (idcorreo, idcliente, idsubcliente, empresa, centro, Nombre, Correo) VALUES ('36331', 36330, '2', '3', '71', 'UNO', 'uno@g3.example'), ('36332', 36330, '2', '3', '71', 'DOS', 'dos@g3.example'), ('36333', 36330, '2', '3', '71', 'TRES', 'tres@g3.example')")
+        Dim f = Abrir(Of CorreosConciliacion)("GestiónCorreosToolStripMenuItem1")
+        Using m As New Mensajes
+            ElegirEmpresa(f, f.ListBoxempguvGC, "elidGC", "3")
+            f.ComboBoxdrelGC.SelectedValue = "71"
+            f.TextBox11gc.Text = "36330"
+            Clic(f.PictureBox1)
+            For Each fila In f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("correo").Value) <> "uno@g3.example")
+                fila.Cells("des").Value = True
+            Next
+            Clic(f.PictureBox3)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal("uno@g3.example", Valor("PRIVAVIA", "SELECT STRING_AGG(Correo, ',') FROM CORRCONCILIA WHERE idcliente = 36330"))
+    End Sub
+
+    <Fact>
     Public Sub ResumenParteNaranjaSumaPorTrabajadorYLaborYLoExporta()
         Sembrar99()
         Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-resumen-" & Entorno.Puerto)
@@ -1320,5 +1340,95 @@ Public Class P2Tests
             Assert.Empty(m.Textos)
             g.Close()
         End Using
+    End Sub
+
+    ''' <summary>Order 36200 of ANA P2 (client 7302) on 20/02/2036 with two tasks of 4 hours; order 36201 on 21/02/2036 whose hours are null.</summary>
+    Private Shared Sub Sembrar362()
+        Sembrar99()
+        If CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM RESTAURACION WHERE Id = 36200")) > 0 Then Exit Sub
+        For Each p In {36200, 36201}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, idcliente, idsubcliente, cliente, IDTRABAJADOR, TRABAJADOR, CATEGORIA, fechainicio, TIPOCONTRATO, HORAS, IDPADRE) VALUES (@id, '99', '73', 7302, '1', 'CLIENTE P2 PISOS', 7302, 'ANA P2', 'CAMARERA', @f, 'DIARIO DE CONTRATO', 8, 1)", "@id", p, "@f", New Date(2036, 2, p - 36180))
+        Next
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, HORASPISOS, HORASTOTAL) VALUES (36200, 730, 12, 0, 4), (36200, 730, 6, 0, 4), (36201, 730, 5, 0, NULL)")
+    End Sub
+
+    ''' <summary>Opens ControlRatios on client 7302 for one day of February 2036, by task or not.</summary>
+    Private Function Ratios362(dia As Integer, porTarea As Boolean) As ControlRatios
+        Sembrar362()
+        Dim f = Abrir(Of ControlRatios)("ControlRatiosToolStripMenuItem")
+        f.ComboBoxcentrat.SelectedValue = "73"
+        f.TextBox11VPETTr.Text = "7302"
+        f.DateTimePickerratios.Value = New Date(2036, 2, dia)
+        f.DateTimePickerratios2.Value = New Date(2036, 2, dia)
+        f.CheckBoxdesagup.Checked = porTarea
+        Using m As New Mensajes
+            Clic(f.Button1u)
+            Assert.Empty(m.Textos)
+        End Using
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ControlRatiosPorTareaCuentaElContratoUnaVezPorPedido()
+        Dim f = Ratios362(20, True)
+        Assert.Equal(2, f.DataGridViewratios.Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
+        Assert.Equal({"8", "8"}, {f.Labeltotprod.Text, f.Labeltotcontra.Text})
+    End Sub
+
+    <Fact>
+    Public Sub ControlRatiosListaUnDiaSinHoras()
+        For Each porTarea In {False, True}
+            Dim f = Ratios362(21, porTarea)
+            Assert.Equal("36201", CStr(f.DataGridViewratios.Rows(0).Cells("id").Value))
+            Assert.Equal({"0", "0"}, {f.Labeltotprod.Text, f.Labeltotcontra.Text})
+            ' A header click rounds and colours the grid again.
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridViewratios, {New DataGridViewCellMouseEventArgs(1, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Assert.Equal("0", f.Labeltotcontra.Text)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ControlRatiosClicEnLaListaDeTrabajadoresSinElegirNinguno()
+        Dim f = Abrir(Of ControlRatios)("ControlRatiosToolStripMenuItem")
+        Clic(f.ListBoxrat)
+        Assert.Equal("", f.TextBoxtrabrt.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CuadranteLibreNoCopiaSinCuadranteDelMesAnterior()
+        ppturempc = "3" : ppturcentc = "1" : ppturclic = "36401" : ppturañoc = "2036" : ppturmesc = "08" : ppturnomclic = "CLIENTE G4"
+        Using m As New Mensajes, d As New AlAbrir(Of CrearCuadranteLibre)(
+                Sub(c)
+                    c.CheckBox7.Checked = True
+                    c.Buttonmesant.PerformClick()
+                    c.Close()
+                End Sub)
+            BelteLio.My.MyProject.Forms.CrearCuadranteLibre.ShowDialog()
+            Assert.Equal({"No se ha podido encontrar el cuadrante anterior"}, m.Textos.ToArray())
+        End Using
+        Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT CUID FROM CUADRANTESLIBRES WHERE CUIDCLIENTE = '36401'").Rows)
+    End Sub
+
+    <Fact>
+    Public Sub EspecialHKImportaUnaEntradaDeUnaCifra()
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-g8-hk-" & Entorno.Puerto)
+        Directory.CreateDirectory(Path.Combine(carpeta, "C:", "Dallaren"))
+        File.WriteAllText(Path.Combine(carpeta, "C:", "Dallaren", "JULIO.xlsx"), "#DATOS" & vbCrLf &
+            ";NOMBRE;;CATEGORIA;;ENTRADA;HORAS;SALIDA;SALON;SYDANIA" & vbCrLf &
+            ";TRABAJADOR HK G8;;CAMARERO;;9;8;1700;SALA HK;36810" & vbCrLf)
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM RESTAURACION WHERE NEXO IS NOT NULL AND IDPADRE IS NOT NULL AND Id IS NOT NULL) INSERT INTO RESTAURACION (Id, IDPADRE, NEXO) VALUES (36810, 36810, 36810)")
+        Dim antes = Environment.CurrentDirectory
+        Environment.CurrentDirectory = carpeta
+        Try
+            Using m As New Mensajes, f As New EspecialHK
+                f.Show()
+                f.Button1.PerformClick()
+                Assert.Equal({"1 Peticiones importadas"}, m.Textos.ToArray())
+            End Using
+        Finally
+            Environment.CurrentDirectory = antes
+        End Try
+        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA FROM RESTAURACION WHERE TRABAJADOR = 'TRABAJADOR HK G8'").Rows(0)
+        Assert.Equal("09:00 17:00", $"{r(0)} {r(1)}")
     End Sub
 End Class
