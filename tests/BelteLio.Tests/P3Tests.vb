@@ -1205,4 +1205,94 @@ Public Class P3Tests
         Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO FROM RESTAURACION WHERE NEXO = 9399800 AND Id <> 9399800 ORDER BY fechainicio")
         Assert.Equal({"DIARIO DE CONTRATO", "PRESENCIA SIN"}, dias.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DatosContratoNoGuardaUnDiaDeOchoHorasYVeinteMinutos()
+        ' The request's id is above every fixed id of the tests, so no save that numbers its row as the highest id plus one has taken it.
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (36500, 'CAMARERO VEINTE P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO, CONFIRMADO, MODIFICADA, CONTABILIZADA) VALUES (36500000, 36500, 36500000, 'EVENTUAL', 36501, 36500, 'HOTEL VEINTE P3', '1', 'SALA VEINTE P3', 36500, 'CAMARERO VEINTE P3', 'ANA VEINTE P3', 36500, '1', '1', '2032-07-01', '2032-07-31', '08:00', '16:00', 8, '40', 1, 'S', 'N', 'N')")
+        Using v As New VerPeticionesETT, m As New Mensajes
+            Dim f = DatosContratoDeLaPeticion(v, 36500000, New Date(2032, 7, 1))
+            ' 08:00-16:20 is 8,33 h, over the cap, though the hours box still shows the contract's 8.
+            f.DateTimePicker1DC.Value = New Date(2032, 7, 12)
+            f.MaskedTextBox2DC.Text = "16:20"
+            Clic(f.PictureBox3DC)
+            Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS"}, m.Textos.ToArray())
+            f.Close()
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT Id FROM RESTAURACION WHERE NEXO = 36500 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DatosContratoRellenaElMesSoloHastaElFinDelContrato()
+        ' The request's id is above every fixed id of the tests, so the days it numbers as the highest id plus one take no test's fixed id.
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (36510, 'CAMARERO MES P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, CONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO, CONFIRMADO, MODIFICADA, CONTABILIZADA) VALUES (36510000, 36510, 36510000, 'INDEFINIDO', 36511, 36510, 'HOTEL MES P3', '1', 'SALA MES P3', 36510, 'CAMARERO MES P3', 'EVA MES P3', 36510, '1', '1', '2028-03-01', '2028-03-10', '08:00', '12:00', 4, '20', 1, 'S', 'N', 'N')")
+        Using v As New VerPeticionesETT, m As New Mensajes
+            Dim f = DatosContratoDeLaPeticion(v, 36510000, New Date(2028, 3, 1))
+            ' The month button fills March 2028, but the contract ends on the 10th.
+            f.ComboBox5DC.SelectedItem = "2028" : f.ComboBox7DC.SelectedItem = "MARZO"
+            f.DateTimePicker1DC.Value = New Date(2028, 3, 1)
+            Assert.True(f.PictureBox4DC.Visible)
+            Clic(f.PictureBox4DC)
+            Assert.Empty(m.Textos)
+            f.Close()
+        End Using
+        Dim dias = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio FROM RESTAURACION WHERE NEXO = 36510 AND TIPOCONTRATO = 'DIARIO DE CONTRATO' ORDER BY fechainicio")
+        Assert.Equal(Enumerable.Range(1, 10).Select(Function(d) New Date(2028, 3, d)).ToArray(), dias.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DatosContrato2NoGuardaOchoHorasYMediaYCuentaLaNocheDesdeSuMinuto()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (36600, 'AYUDANTE HORAS G6')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDPADRE, TIPOCONTRATO, IDCLIENTE, cliente, IDSUBCLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TRABAJADOR, IDTRABAJADOR, empresa, centro, fechainicio, FECHAFIN, HORAENTRADA, HORASALIDA, horas, HORASCONTRATO, IDDPTO) VALUES (366000, '36600', 366000, 'EVENTUAL', 36600, 'HOTEL HORAS G6', '1', 'SALA HORAS G6', 36600, 'AYUDANTE HORAS G6', 'EVA HORAS G6', 36600, '1', '1', '2025-03-01', '2025-03-31', '08:00', '12:00', 4, '40', 1)")
+        AsignacionVariables.NEXO = "36600"
+        AsignacionVariables.ResTrabajadorSYDANIA = "36600"
+        AsignacionVariables.ResTrabajador = "EVA HORAS G6"
+        AsignacionVariables.Cli = "36600"
+        AsignacionVariables.CAT = "36600"
+        AsignacionVariables.HorasDia = 4
+        AsignacionVariables.Resfechaini = "01/03/2025"
+        AsignacionVariables.Resfechafin = "31/03/2025"
+        Using f As New DatosContrato2, m As New Mensajes
+            f.Show()
+            f.ComboBox5DC.SelectedItem = "2025"
+            f.ComboBox7DC.SelectedItem = "MARZO"
+            ' 08:00 to 16:30 is eight and a half hours: over the limit.
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 10)
+            f.MaskedTextBox1DC.Text = "08:00"
+            f.MaskedTextBox2DC.Text = "16:30"
+            f.TextBox2DC.Text = "8"
+            Clic(f.PictureBox3DC)
+            Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS"}, m.Textos.ToArray())
+            ' 22:10 to 04:00 is five hours and fifty minutes.
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 11)
+            f.MaskedTextBox1DC.Text = "22:10"
+            f.MaskedTextBox2DC.Text = "04:00"
+            f.TextBox2DC.Text = "4"
+            Clic(f.PictureBox3DC)
+            Assert.Single(m.Textos)
+        End Using
+        Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT fechainicio, horas FROM RESTAURACION WHERE NEXO = '36600' AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
+        Assert.Equal(New Date(2025, 3, 11), CDate(d.Rows.Cast(Of DataRow).Single()("fechainicio")))
+        Assert.Equal(5.83, Math.Round(CDbl(d.Rows(0)("horas")), 2))
+    End Sub
+
+    <Fact>
+    Public Sub DocumentoLibreNoDaPorEnviadoUnTrabajadorQueNoExisteYRespetaLosDocumentosPendientes()
+        EmpresaConTrabajador()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnombre, trnombrecompleto) VALUES ('36801', '93', '931', '36801000G', 'OLGA', 'OLGA G8 OCHO')")
+        ' Another send's row, still waiting for its PDF.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DOCUMENTOS (DSNOMBREDOC, DSIDTRABAJADOR, DSEMPRESA) VALUES ('36800-93Doc.pdf', 36800, 93)")
+        Using f = DocumentoLibreElegido(), m As New Mensajes
+            f.Buttonmesant.Visible = True
+            f.TextBoxdocttitra.Text = "36899"
+            f.Buttonmesant.PerformClick()
+            f.TextBoxdocttitra.Text = "36801"
+            f.Buttonmesant.PerformClick()
+            Assert.Equal({"Trabajador no valido. Operación cancelada", "Documento enviado con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DOCUMENTOS WHERE DSIDTRABAJADOR = 36801 AND DSEMPRESA = 93").Rows.Count)
+        Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DOCUMENTOS WHERE DSNOMBREDOC = '36800-93Doc.pdf'").Rows.Count)
+    End Sub
 End Class
