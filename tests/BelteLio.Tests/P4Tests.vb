@@ -1527,4 +1527,63 @@ Public Class P4Tests
             lista.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CopiarUnitariosUsaElPrimerSubclienteDeCadaLista()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (936, 'SUITE G1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (6, 1, 36100, 'CLI ORIGEN G1', 'N'), (1, 1, 36101, 'CLI ETT G1', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (6, 1, 36100, 2, 'SUB ORIGEN G1'), (1, 1, 36101, 3, 'SUB ETT G1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, uttiposal, utunitario, utfinicio, utvalor, utporinc, utporindemn) VALUES (6, 1, 36100, 2, 3610, 1, 936, '2031-01-01', 10, 1, 1)")
+        Using f As New Copiarunitarios, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.TextBox11VERF.Text = "36100"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            Pulsar(f.PictureBox2CCF)
+            Assert.Equal("1", f.LabelBase.Text)
+            f.DataGridViewBase.Rows(0).Cells("Sel").Value = True
+            f.TextBox2.Text = "36101"
+            Tecla(f.TextBox2, ChrW(13))
+            Pulsar(f.PictureBox4)
+        End Using
+        Assert.Equal({"3"}, Entorno.Ejecutar("no3001", "SELECT utcencli FROM ucentr WHERE utcliente = '36101'").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDesdeHastaCuentaElContratoQueCubreTodoElRango()
+        ' The contract starts before desde and ends after hasta.
+        Trabajador(36700, "COTIZA G7 TODO EL RANGO")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES (36700, 1, 1, 36700, 36700, 300, @ini, @fin)", "@ini", New Date(2024, 12, 1), "@fin", New Date(2026, 1, 31))
+        Using f As New DiasCotizadosDesdeHasta, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox1VPETTcz.Text = "36700"
+            f.CheckBoxvtotz.Checked = True
+            f.TextBoxdctipcont.Text = "300"
+            f.DateTimePickerfechah.Value = New Date(2025, 12, 15)
+            f.DateTimePickerfechaD.Value = New Date(2025, 1, 1)
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            Dim r = f.DataGridViewctfinal.Rows(0)
+            Assert.Equal("36700|349|0", r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiasCotizadosDesdeHastaCuentaATodosLosFijosDiscontinuosSusDias()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (36701, 'FIJA G7 UNO', '1', '1', 'S', 36701), (36702, 'FIJA G7 DOS', '1', '1', 'S', 36702)")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 36701, 'CLI FIJA G7')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclnumss) VALUES (1, 1, 36701, 1, 'SUB FIJA G7', '28367')")
+        ' The second worker's first contract starts inside the first worker's last one.
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, ctfechaini, ctfechafinprev) VALUES (36701, 1, 1, 999999, 36701, 300, '2025-01-01', NULL), (36702, 1, 1, 36701, 36701, 300, '2025-02-01', '2025-02-10'), (36703, 1, 1, 999999, 36702, 300, '2025-01-01', NULL), (36704, 1, 1, 36701, 36702, 300, '2025-02-05', '2025-02-08'), (36705, 1, 1, 36701, 36702, 399, '2025-03-01', '2025-03-05')")
+        Using f As New DiasCotizadosDesdeHasta, m As New Mensajes
+            f.Show()
+            f.CheckBoxvtotz.Checked = False
+            f.CheckBoxtodostra.Checked = True
+            f.DateTimePickerfechah.Value = New Date(2025, 12, 31)
+            f.DateTimePickerfechaD.Value = New Date(2025, 1, 1)
+            f.Buttonbusdias.PerformClick()
+            Dim filas = f.DataGridViewctfinal.Rows.Cast(Of DataGridViewRow).Where(Function(r) {"36701", "36702"}.Contains(CStr(r.Cells(3).Value)))
+            Assert.Equal({"36701|10|0", "36702|9|0"}, filas.Select(Function(r) r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value).ToArray())
+        End Using
+    End Sub
 End Class
