@@ -593,4 +593,60 @@ Public Class P5Tests
         End Using
         Assert.Equal({"Luz P5, Ana"}, f.DataGridView2ncul.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("trnombrecompleto").Value)).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub CursosGuardaElPagoEnLaInscripcionSeleccionada()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 36401, '364010', 'Gil G4, Eva')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (36401, 'Sala G4'); INSERT INTO PROMOCIONES (PROID, PRONOMBRE) VALUES (36401, 'Promo G4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO, CUPRECIO, CUIDPROF, CUIDTIPOCURSO, CUIDPROMO) VALUES (3641, 'Barra G4', 100, '3', 36401, '36401'), (3642, 'Vinos G4', 100, '3', 36401, '36401')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FORMASDEPAGO (TPID, TPNOMBRE) VALUES ('364', 'Efectivo G4'); INSERT INTO CURSOSPAGO (TCUID, TCUIDDC) VALUES (36400, 'otro'); INSERT INTO DETALLECURSOS (DCID, DCIDCURSO, DCCODTRA, DCEMPRESA, DCPRECIO) VALUES (36401, 3641, '364010', '1', 100), (36402, 3642, '364010', '1', 100)")
+        AsignacionVariables.CodigoCandidato = "364010" : AsignacionVariables.emp = "1"
+        Using f As New Cursos, m As New Mensajes
+            f.Show()
+            Dim filas = f.DataGridView2ASCU.Rows.Cast(Of DataGridViewRow).ToList()
+            ' The user clicks the first enrolment, then picks the second one's Sel cell and pays.
+            Dim primera = filas.Single(Function(r) CStr(r.Cells("dcid").Value) = "36401")
+            f.DataGridView2ASCU.CurrentCell = primera.Cells("CUNOMBRECURSO")
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView2ASCU, {New DataGridViewCellEventArgs(primera.Cells("CUNOMBRECURSO").ColumnIndex, primera.Index)})
+            f.DataGridView2ASCU.ClearSelection()
+            filas.Single(Function(r) CStr(r.Cells("dcid").Value) = "36402").Cells("Seldc").Selected = True
+            Dim efectivo = f.DataGridView3ASCU.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("tpid").Value) = "364")
+            efectivo.Cells("cant").Value = "40" : efectivo.Cells("fech").Value = "01/03/2025" : efectivo.Cells("obs").Value = "Pago G4"
+            m.Respuesta = DialogResult.No
+            Pulsar(f.PictureBox3PREP)
+        End Using
+        Assert.Equal("36402", CStr(Valor("PRIVAVIA", "SELECT TCUIDDC FROM CURSOSPAGO WHERE TCUOBSERVACION = 'Pago G4'")))
+    End Sub
+
+    <Fact>
+    Public Sub EnviadoDiplomasCertificaCadaFilaConElNifRepetidoYVariasDeRestauracion()
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "DiplomasPRL"))
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 36710, '36710', 'Gil G7, Ana', '36710000A'), ('3', '1', 36711, '36711', 'Gil G7, Ana', '36710000A'), ('1', '1', 36712, '36712', 'Paz G7, Luis', '36712000L'), ('1', '1', 36713, '36713', 'Rua G7, Eva', '36713000E')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM RESTAURACION) INSERT INTO RESTAURACION (IDTRABAJADOR, EMPRESA, CENTRO) VALUES (36710, 1, 1)")
+        ' One NIF in two companies for the floors course (348), two workers for the restaurant one (93).
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO, CFENVIADOCERTIFICADO) VALUES ('36710', @hoy, 'Pisos', '348', '1', 'S', '1', '0'), ('36711', @hoy, 'Pisos', '348', '3', 'S', '1', '0'), ('36712', @hoy, 'Restauracion', '93', '1', 'S', '1', '0'), ('36713', @hoy, 'Restauracion', '93', '1', 'S', '1', '0')", "@hoy", Date.Now)
+        Using m As New Mensajes
+            Abrir(Of EnviadoDiplomas)("CrearDiplomasToolStripMenuItem")
+            Esperar(Function() Entorno.Ejecutar("PRIVAVIA", "SELECT CFCANDIDATO FROM CURSOSPRL WHERE CFCANDIDATO IN ('36710', '36711', '36712', '36713') AND CFENVIADOCERTIFICADO = '1'").Rows.Count = 4)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EntrevistaNoGuardaLoDesmarcadoTrasUnGuardadoRechazado()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', '36820', 'Paz G8, Ana', '36820000A')")
+        AsignacionVariables.CodigoCandidato = "36820" : AsignacionVariables.emp = "1" : AsignacionVariables.EMPRESA = "ETT"
+        Using m As New Mensajes, en As New Entrevista
+            en.Show()
+            en.TextBox2.Text = "Presencia G8"
+            Pulsar(en.CheckBox47)
+            en.CheckBox9.Checked = True
+            en.Button1.PerformClick()
+            en.CheckBox9.Checked = False
+            en.CheckBox51.Checked = True
+            en.Button1.PerformClick()
+            Assert.Equal({"Te falta poner a quien se pasa este candidato"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({"S", "", "ETT"}, Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, vespaj, PASADOTTI FROM trabajador WHERE trcodigo = '36820'").Rows(0).ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
+    End Sub
 End Class
