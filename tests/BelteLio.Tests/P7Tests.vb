@@ -699,6 +699,35 @@ Public Class P7Tests
             Assert.Equal({"Debe indicar un numero valido"}, m.Textos.ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub DisponibilidadNoAñadeLaQueEnvuelveAOtra()
+        Dim dia = Date.Today.AddDays(420)
+        Ejecutar("PRIVAVIA", "INSERT INTO DISPONIBILIDADCITAS (DCTFECHAINICIO, DCTFECHAFIN, DCTHORAINICIO, DCTHORAFIN) VALUES (@a, @a, '10:00', '11:00')", "@a", dia)
+        Using f As New DisponibilidadCitas, m As New Mensajes
+            f.Show()
+            f.DateTimePickerDCTHASTA.Value = dia.AddDays(1)
+            f.DateTimePickerDCTDESDE.Value = dia.AddDays(-1)
+            f.MaskedTextBoxdcthi.Text = "09:00"
+            f.MaskedTextBoxdcthf.Text = "12:00"
+            Lanzar(f.PictureBox3PREP, "OnClick", EventArgs.Empty)
+            Assert.Equal({"Esta disponibilidad interfiere con otra ya puesta o esta repetida"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, Ejecutar("PRIVAVIA", "SELECT * FROM DISPONIBILIDADCITAS WHERE DCTHORAINICIO = '09:00' AND DCTHORAFIN = '12:00'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ControlAnualPorMesSumaSoloLasHorasDelCentroElegido()
+        Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, TRABAJADOR, empresa, centro, fechainicio) VALUES (36110, 36110, 'Anual G1', '1', '1', '2024-01-16'), (36111, 36110, 'Anual G1', '1', '2', '2024-01-17');
+            INSERT INTO pisos (IDPETICION, IDLABOR, HORASTOTAL) VALUES (36110, 600, 8), (36111, 600, 5)")
+        Using a As New Controlanual, m As New Mensajes
+            a.Show()
+            a.CheckBoxañocompleto.Checked = False
+            a.Button1u.PerformClick()
+            Dim fila = a.DataGridViewratiosa.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("trabajador").Value.ToString() = "Anual G1")
+            Assert.Equal(8D, CDec(fila.Cells("Horas_trabajadas").Value))
+        End Using
+    End Sub
 End Class
 
 ''' <summary>Closes the program's own dialogs named when they open (as a user would) and keeps their names.</summary>
