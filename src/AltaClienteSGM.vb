@@ -129,6 +129,7 @@ Public Class AltaClienteSGM
             Catch ex As Exception
                 MsgBox("Cliente bloqueado o no existe", vbInformation)
                 Me.Cursor = Cursors.Default
+                conexion.Close()
                 Exit Sub
             End Try
             Dim clicod = Convert.ToString(dtCLIENTESm.Rows(0).Item("CLCODIGO"))
@@ -401,6 +402,11 @@ Public Class AltaClienteSGM
         Dim adaptadorCLIENTESm As New SqlDataAdapter(consultaCLIENTESm)
         Dim dtCLIENTESm As New DataTable
         adaptadorCLIENTESm.Fill(dtCLIENTESm)
+        If dtCLIENTESm.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            conexion.Close()
+            Exit Sub
+        End If
         TextBox8.Text = Convert.ToString(dtCLIENTESm.Rows(0).Item("CLNOMBRE"))
         TextBox11.Text = Convert.ToString(dtCLIENTESm.Rows(0).Item("CLCODIGO"))
         ' This must run after TextBox8.Text is set. Setting that text fires TextChanged, which

@@ -1221,10 +1221,10 @@ Public Class PropagarUcentro
 
 
     Private Sub ComboBox3VPETT_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3VPETT.SelectedIndexChanged
-        ' Index 0 is handled the same as no selection. The first sub-centre in the list therefore
-        ' always maps to PSubC 1, and only later entries pass their own cclCENTROCLIENTE.
-        If ComboBox3VPETT.SelectedIndex > 0 Then
-            PSubC = ComboBox3VPETT.SelectedValue
+        If ComboBox3VPETT.SelectedIndex >= 0 Then
+            ' Read from the row itself: the list is bound before ValueMember is set, so
+            ' SelectedValue can still be the whole row when the first item gets selected.
+            PSubC = ComboBox3VPETT.SelectedItem("cclCENTROCLIENTE")
         Else
             PSubC = 1
         End If
