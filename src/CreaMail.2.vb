@@ -51,9 +51,9 @@ Partial Public Class CreaMail
 
         End Select
 
+        Dim sqlConn As New SqlConnection(CadenaConexionSYDANIA)
         Try
 
-            Dim sqlConn As New SqlConnection(CadenaConexionSYDANIA)
             sqlConn.Open()
             If sqlConn.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -83,9 +83,11 @@ Partial Public Class CreaMail
 
             sqlConn.Close()
         Catch ex As Exception
-            Throw ex
+            Throw
+        Finally
+            sqlConn.Close()
+            Me.Cursor = Cursors.Default
         End Try
-        Me.Cursor = Cursors.Default
     End Sub
     Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6CREM.SelectedIndexChanged
 
@@ -155,6 +157,7 @@ Partial Public Class CreaMail
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 MsgBox("Selecciona un cliente o subcliente")
+                sqlConndel.Close()
                 Exit Sub
             End Try
 

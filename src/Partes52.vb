@@ -1020,7 +1020,7 @@ Public Class Partes52
                 End If
 
 
-                PrintDialog1.ShowDialog()
+                If PrintDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
                 ' Only for this printer name does the document get new PrinterSettings with
                 ' PrintToFile set. Otherwise the document keeps its own settings.
@@ -1067,7 +1067,7 @@ Public Class Partes52
                 End If
 
 
-                PrintDialog1.ShowDialog()
+                If PrintDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
                 If PrintDialog1.PrinterSettings.PrinterName = "CutePDF Writer" Then
                     Dim prtdefault As Printing.PrinterSettings

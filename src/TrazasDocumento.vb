@@ -77,7 +77,7 @@ Public Class TrazasDocumento
                         Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.BackColor = Color.Orange
                         Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.ForeColor = Color.Black
                     End If
-                    If EstadoObtenido = 2 Or Me.DataGridViewTZDoc.Rows.Item(Z).Cells("CFPRESENCIAL").Value = "S" Then
+                    If EstadoObtenido = 2 Or Convert.ToString(Me.DataGridViewTZDoc.Rows.Item(Z).Cells("CFPRESENCIAL").Value) = "S" Then
                         Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Value = "Finalizado"
                         Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.BackColor = Color.Green
                         Me.DataGridViewTZDoc.Rows.Item(Z).Cells("estado").Style.ForeColor = Color.White
