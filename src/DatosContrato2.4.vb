@@ -19,6 +19,7 @@ Partial Public Class DatosContrato2
         Next
 
         Dim avisar As Integer = 0
+        Dim horaseliminadas As Double = 0
         If filasSeleccionadas = 0 Then
             MsgBox("No hay peticiones seleccionadas para eliminar", vbCritical)
             Me.Cursor = Cursors.Default
@@ -160,6 +161,8 @@ Partial Public Class DatosContrato2
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
+
+                If Not IsDBNull(fila.Cells("horas").Value) Then horaseliminadas += CDbl(fila.Cells("horas").Value)
 
                 ' Assignment cleanup depends on dt5 having a row, which the verified and
                 ' reconciled checks fill with this row's record.
@@ -341,7 +344,7 @@ Partial Public Class DatosContrato2
             ' The column order of this SELECT fixes the grid indexes set below. id, idpadre,
             ' contrato and fechainicio must stay in it because the delete loop reads them by name.
             Dim cnn6 As New SqlCommand("Select cliente, subcliente,FECHAINICIO, HORAENTRADA, HORASALIDA, horas, salon, grupo,proyecto,id, nexo,NOVOFACTURAR,NOVOFUNCIONES,
-                                    NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO, idpadre, contrato
+                                    NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO, idpadre, contrato,observaciones
                                     FROM RESTAURACION WHERE NEXO = @nexo and (TIPOCONTRATO = 'DIARIO DE CONTRATO')" & Cadena1 & " 
                                     order by FECHAINICIO", ConexionPrivavia)
             cnn6.Parameters.AddWithValue("@nexo", Trim(NEXO))
@@ -404,14 +407,14 @@ Partial Public Class DatosContrato2
             DataGridView1DC.Columns(8).HeaderCell.Style.BackColor = Color.Orange
 
             'Calculo horas sobrantes
-            todoaslashoras = todoaslashoras - HorasDia
-            ' HorasDia is subtracted once per click, whatever the number of rows. For example, 40
-            ' less 8 shows 32.
+            ' The hours of the removed presences are subtracted.
+            todoaslashoras = todoaslashoras - horaseliminadas
             Label6.Text = todoaslashoras
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
-
+            MsgBox("No se han podido recargar las presencias" & vbLf & ex.Message, vbCritical)
+            Me.Cursor = Cursors.Default
         End Try
 
         ' Returns focus to the date picker for the next entry.

@@ -226,6 +226,11 @@ Partial Public Class DatosContrato2
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt1.Rows.Count = 0 Then
+            MsgBox("No se ha encontrado el contrato", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         ' Only the first returned parent row is used, even if several match.
         ResIDPadre = Convert.ToString(dt1.Rows(0)("IDPADRE"))

@@ -388,8 +388,8 @@ Public Class Inactividad
         End Try
 
         'RECUPERAMOS EL ID DE DOCUMENTO
-        Dim comando2 As New SqlCommand("SELECT DSID FROM DOCUMENTOS
-        WHERE DSNOMBREDOC = @nombredoc ", ConexionPrivavia)
+        Dim comando2 As New SqlCommand("SELECT TOP 1 DSID FROM DOCUMENTOS
+        WHERE DSNOMBREDOC = @nombredoc ORDER BY DSID DESC", ConexionPrivavia)
         comando2.Parameters.AddWithValue("@nombredoc", CStr(PorraDoc & ".pdf"))
         Dim sdp2 As New SqlDataAdapter(comando2)
         Dim dt5 As New DataTable
@@ -401,8 +401,7 @@ Public Class Inactividad
             Exit Sub
         End Try
 
-        ' Only the first row matching the name is used. Since a repeated save reuses the name, the
-        ' ID may belong to an earlier row with that name.
+        ' A repeated save reuses the name, so the newest row with that name (highest DSID) is used.
         IDDOC = Convert.ToString(dt5.Rows(0)("DSID"))
 
         Dim nuevaFecha
@@ -465,10 +464,9 @@ Public Class Inactividad
         'RECUPERAMOS EL ULTIMO ID DE MODIFICACION CON EL EXISTE
         Dim sqlbuscanummodif As String
 
-        ' The new ID is the current maximum plus one. On an empty table MAX is NULL, and
-        ' converting the resulting empty string to Integer throws. This Fill and the one for the
-        ' log insert are not inside Try.
-        sqlbuscanummodif = " SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES"
+        ' The new ID is the current maximum plus one; an empty table counts as 0. This Fill and
+        ' the one for the log insert are not inside Try.
+        sqlbuscanummodif = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
 
         Dim comandonummodif As New SqlCommand(sqlbuscanummodif, ConexionPrivavia)
         Dim adaptadornummodif As New SqlDataAdapter(comandonummodif)
