@@ -709,7 +709,7 @@ ORDER BY
             .WrapText = False
         End With
 
-        hoja.Cells(4, 4).value = "Días cotizados"
+        hoja.Cells(3, 4).value = "Días cotizados"
 
         Dim imagePath As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
         ' AddPicture takes a file path, so on each export the logo resource is written to a file

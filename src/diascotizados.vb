@@ -327,7 +327,7 @@ ORDER BY Nombre"
             .WrapText = False
         End With
 
-        oSheet.Cells(4, 4).value = "Días cotizados"
+        oSheet.Cells(3, 4).value = "Días cotizados"
 
 
 
