@@ -1586,4 +1586,20 @@ Public Class P4Tests
             Assert.Equal({"36701|10|0", "36702|9|0"}, filas.Select(Function(r) r.Cells(3).Value & "|" & r.Cells(6).Value & "|" & r.Cells(8).Value).ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PropagarUcentroListaLosUnitariosDelPrimerSubcliente()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (938, 'SUITE HO')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (36190, 'PROPAGA HO CAT')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 36190, 'CLI PROPAGA HO', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 36190, 2, 'SUB DOS HO'), (1, 1, 36190, 3, 'SUB TRES HO')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, uttiposal, utunitario, utfinicio, utvalor, utporinc, utporindemn) VALUES (1, 1, 36190, 2, 36190, 1, 938, '2031-01-01', 10, 1, 1)")
+        Using f As New PropagarUcentro, m As New Mensajes
+            f.Show()
+            f.TextBox11VERF.Text = "36190"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            Pulsar(f.PictureBox2CCF)
+            Assert.Equal("1", f.LabelAsig2.Text)
+        End Using
+    End Sub
 End Class

@@ -728,6 +728,17 @@ Public Class P7Tests
             Assert.Equal(8D, CDec(fila.Cells("Horas_trabajadas").Value))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AltaClienteSGMClicEnLaListaDeClientesSinElegirNinguno()
+        Using f As New AltaClienteSGM, m As New Mensajes
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            Lanzar(f.ListBox3, "OnClick", EventArgs.Empty)
+            Assert.Equal("", f.TextBox8.Text)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
 End Class
 
 ''' <summary>Closes the program's own dialogs named when they open (as a user would) and keeps their names.</summary>
