@@ -273,11 +273,17 @@ Partial Public Class Conciliacion
     ''' </summary>
     Private Sub ListBoxempVCO_Click(sender As Object, e As EventArgs) Handles ListBoxempVCON.Click
         Cursor = Cursors.WaitCursor
+        elidVCOn = TryCast(ListBoxempVCON.SelectedItem, listavvr)
+        If elidVCOn Is Nothing Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         ' Company "1" first opens PasandoTrabajadores modally. The centre reload waits until that
         ' dialog closes.
         If elidVCOn.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elidVCOn = TryCast(ListBoxempVCON.SelectedItem, listavvr)
         End If
 
         valorEmpresaVCOn = elidVCOn.CampoOculto

@@ -283,10 +283,16 @@ Partial Public Class ControlRatios
 
     Private Sub ListBoxempguvvr_Click(sender As Object, e As EventArgs) Handles ListBoxempguvvr.Click
         Cursor = Cursors.WaitCursor
+        elidvp = TryCast(ListBoxempguvvr.SelectedItem, listavvr)
+        If elidvp Is Nothing Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Company "1" first shows the worker-transfer dialog modally, before the rest of the
         ' selection is applied.
         If elidvp.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elidvp = TryCast(ListBoxempguvvr.SelectedItem, listavvr)
         End If
 
 

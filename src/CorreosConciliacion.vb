@@ -63,7 +63,9 @@ Public Class CorreosConciliacion
                     c = Color.White
             End Select
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(c), e.Bounds)
+            Using backBrush As New SolidBrush(c)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
             e.Graphics.DrawString(message, ListBoxempguvGC.Font, If(c = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then

@@ -78,8 +78,8 @@ Public Class CuadranteAnual
             ' Definir el color de fondo según el texto
             Dim backgroundColor As Color
             Dim backgroundColor2 As Color = Color.White
-            ' elidca is the form-level item read by the Click handler, so it always holds
-            ' whichever item was painted last.
+            ' elidca is a form-level field, left holding whichever item was painted last. The
+            ' Click handler sets it from SelectedItem before reading it.
             elidca = TryCast(ListBoxempguvCA.Items(e.Index), listavvr)
             Select Case elidca.CampoOculto
                 Case 1
@@ -109,7 +109,9 @@ Public Class CuadranteAnual
             e.DrawBackground()
             ' This fill covers the highlight drawn by DrawBackground, so a selected item is marked
             ' only by the focus rectangle.
-            e.Graphics.FillRectangle(New SolidBrush(backgroundColor), e.Bounds)
+            Using backBrush As New SolidBrush(backgroundColor)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
 
             ' Dibujar el texto del elemento
             e.Graphics.DrawString(text, ListBoxempguvCA.Font, If(backgroundColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
@@ -249,6 +251,7 @@ Public Class CuadranteAnual
         Next
         ListBoxempguvCA.Select()
         ListBoxempguvCA.DrawMode = DrawMode.OwnerDrawFixed
+        RemoveHandler ListBoxempguvCA.DrawItem, AddressOf ListBoxempguvCP_DrawItem
         AddHandler ListBoxempguvCA.DrawItem, AddressOf ListBoxempguvCP_DrawItem
 
         Dim Empresa = valorEmpresaCA
@@ -844,10 +847,16 @@ union all
 
     Private Sub ListBoxempguvCP_Click(sender As Object, e As EventArgs) Handles ListBoxempguvCA.Click
         Me.Cursor = Cursors.WaitCursor
+        elidca = TryCast(ListBoxempguvCA.SelectedItem, listavvr)
+        If elidca Is Nothing Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Company code "1" first opens PasandoTrabajadores modally; the centre reload below runs
         ' only after it closes.
         If elidca.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elidca = TryCast(ListBoxempguvCA.SelectedItem, listavvr)
         End If
 
         valorEmpresaCA = elidca.CampoOculto
@@ -1103,6 +1112,7 @@ union all
         Next
         ListBoxempguvCA.Select()
         ListBoxempguvCA.DrawMode = DrawMode.OwnerDrawFixed
+        RemoveHandler ListBoxempguvCA.DrawItem, AddressOf ListBoxempguvCP_DrawItem
         AddHandler ListBoxempguvCA.DrawItem, AddressOf ListBoxempguvCP_DrawItem
 
     End Sub

@@ -281,7 +281,9 @@ Partial Public Class DocumentoLibre
                     colorfondo = Color.DarkTurquoise
             End Select
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(colorfondo), e.Bounds)
+            Using backBrush As New SolidBrush(colorfondo)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
             e.Graphics.DrawString(empresa.ToString(), ListBoxempguvpp.Font, If(colorfondo = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()

@@ -41,7 +41,9 @@ Partial Public Class NuevaPeticion
                     backgroundColor = Color.White
             End Select
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(backgroundColor), e.Bounds)
+            Using backBrush As New SolidBrush(backgroundColor)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
             e.Graphics.DrawString(Textotmp, ListBoxempguvGC.Font, If(backgroundColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             ' The focus rectangle is drawn only for the selected item.
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then

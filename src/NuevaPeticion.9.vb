@@ -161,6 +161,7 @@ Partial Public Class NuevaPeticion
         '--- DrawMode --- solamente soporte variables cuando el
         'ListBox is OWNERDRAW
         ListBoxempguvGC.DrawMode = DrawMode.OwnerDrawFixed
+        RemoveHandler ListBoxempguvGC.DrawItem, AddressOf ListBoxempguvGC_DrawItem
         AddHandler ListBoxempguvGC.DrawItem, AddressOf ListBoxempguvGC_DrawItem
 
 
@@ -280,8 +281,8 @@ Partial Public Class NuevaPeticion
         End Function
     End Class
     Private Sub ListBoxempguvGC_Click(sender As Object, e As EventArgs) Handles ListBoxempguvGC.Click
-        RecepcionNuevaPeticion.ElegirEmpresa(Me, elidNP, ValorEmpresaNP, ComboBox2NPIb, Panel2, Panel3,
-            Panel5, TextBox8NPI, TextBox11NPI)
+        RecepcionNuevaPeticion.ElegirEmpresa(Me, ListBoxempguvGC.SelectedItem, ValorEmpresaNP, ComboBox2NPIb,
+            Panel2, Panel3, Panel5, TextBox8NPI, TextBox11NPI)
     End Sub
 
     Private Sub ComboBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ComboBox3NPI.KeyPress

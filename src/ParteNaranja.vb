@@ -66,8 +66,9 @@ Public Class ParteNaranja
     Dim valorCentropNA
     Dim ValorEmpresaPNA
     ''' <summary>
-    ''' Paints each company entry in its own colour. elidNP is a form field that
-    ''' ListBoxempguvGC_Click reads, so after each paint it holds the item drawn most recently here.
+    ''' Paints each company entry in its own colour. elidNP is a form field, so after each paint it
+    ''' holds the item drawn most recently here. ListBoxempguvGC_Click sets it from SelectedItem
+    ''' before reading it.
     ''' </summary>
     Private Sub ListBoxempguvGC_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ListBoxempguvGC.DrawItem
         If e.Index < 0 OrElse e.Index >= ListBoxempguvGC.Items.Count Then
@@ -107,7 +108,9 @@ Public Class ParteNaranja
                     c = Color.White
             End Select
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(c), e.Bounds)
+            Using backBrush As New SolidBrush(c)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
             e.Graphics.DrawString(t, ListBoxempguvGC.Font, If(c = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
@@ -122,10 +125,16 @@ Public Class ParteNaranja
     ''' </summary>
     Private Sub ListBoxempguvGC_Click(sender As Object, e As EventArgs) Handles ListBoxempguvGC.Click
         Cursor = Cursors.WaitCursor
+        elidNP = TryCast(ListBoxempguvGC.SelectedItem, listavvr)
+        If elidNP Is Nothing Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Company code "1" opens PasandoTrabajadores modally. The rest of this handler waits until
         ' that dialog closes, with the wait cursor still shown.
         If elidNP.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elidNP = TryCast(ListBoxempguvGC.SelectedItem, listavvr)
         End If
         ' ValorEmpresaPNA is the company sent as @empresa by every later lookup and search in this
         ' form.

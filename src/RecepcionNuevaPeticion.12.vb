@@ -16,18 +16,19 @@ Partial Public Class RecepcionNuevaPeticion
     End Class
 
     Private Sub ListBoxempguvGC_Click(sender As Object, e As EventArgs) Handles ListBoxempguvGC.Click
-        ElegirEmpresa(Me, elidNPC, valorEmpresacpcl, ComboBox2RNPEx, Panel2, Panel3, Panel5, TextBox8RNPE,
-            TextBox11RNPE)
+        ElegirEmpresa(Me, ListBoxempguvGC.SelectedItem, valorEmpresacpcl, ComboBox2RNPEx, Panel2, Panel3,
+            Panel5, TextBox8RNPE, TextBox11RNPE)
     End Sub
 
     ''' <summary>
-    ''' The company picked in ListBoxempguvGC, here and in NuevaPeticion (each screen hands over its own
-    ''' list item, company value and controls): colours the panels and lists the centres of the company
-    ''' that the user may see. TEmpresa is the type of the screen's company value, written in place.
+    ''' The company picked in ListBoxempguvGC, here and in NuevaPeticion (each screen hands over its
+    ''' selected list item, company value and controls): colours the panels and lists the centres of
+    ''' the company that the user may see. TEmpresa is the type of the screen's company value, written in place.
     ''' </summary>
     Friend Shared Sub ElegirEmpresa(Of TEmpresa)(pantalla As Form, elidNPC As Object,
             ByRef valorEmpresacpcl As TEmpresa, ComboBox2RNPEx As ComboBox, Panel2 As Panel, Panel3 As Panel,
             Panel5 As Panel, TextBox8RNPE As TextBox, TextBox11RNPE As TextBox)
+        If elidNPC Is Nothing Then Exit Sub
         pantalla.Cursor = Cursors.WaitCursor
         ' Company "1" opens PasandoTrabajadores modally. The rest of this handler runs only after
         ' that dialog closes.

@@ -13,8 +13,8 @@ Partial Public Class RecepcionNuevaPeticion
         If e.Index >= 0 AndAlso e.Index < ListBoxempguvGC.Items.Count Then
             ' The text is read before CampoVisible is reassigned below.
             Dim item As String = ListBoxempguvGC.Items(e.Index).ToString()
-            ' elidNPC is not a local, so after each repaint it refers to the last item drawn, not
-            ' to the selected one.
+            ' elidNPC is not a local, so after each repaint it refers to the last item drawn. The
+            ' Click handler hands over the selected item instead.
             elidNPC = TryCast(ListBoxempguvGC.Items(e.Index), listavvr)
             ' Establecer colores de fondo
             Dim backColor As Color
@@ -51,7 +51,9 @@ Partial Public Class RecepcionNuevaPeticion
             e.DrawBackground()
             ' This fill covers the background just drawn, including the selection highlight, so a
             ' selected item keeps its type colour.
-            e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
+            Using backBrush As New SolidBrush(backColor)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
 
             ' Dibujar texto
             e.Graphics.DrawString(item, ListBoxempguvGC.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)

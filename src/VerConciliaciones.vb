@@ -47,7 +47,9 @@ Public Class VerConciliaciones
                     backColor = Color.White
             End Select
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(backColor), e.Bounds)
+            Using backBrush As New SolidBrush(backColor)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
             e.Graphics.DrawString(text, ListBoxempVCO.Font, If(backColor = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()
@@ -752,9 +754,15 @@ Public Class VerConciliaciones
     End Sub
     Private Sub ListBoxempVCO_Click(sender As Object, e As EventArgs) Handles ListBoxempVCO.Click
         Me.Cursor = Cursors.WaitCursor
+        elidVCO = TryCast(ListBoxempVCO.SelectedItem, listavvr)
+        If elidVCO Is Nothing Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         If elidVCO.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elidVCO = TryCast(ListBoxempVCO.SelectedItem, listavvr)
         End If
         valorEmpresaVCO = elidVCO.CampoOculto
         Dim empresas As String = elidVCO.CampoOculto

@@ -106,9 +106,15 @@ Partial Public Class VerPeticionesPisos
 
     Private Sub ListBoxempguvpp_Click(sender As Object, e As EventArgs) Handles ListBoxempguvpp.Click
         Me.Cursor = Cursors.WaitCursor
+        elid = TryCast(ListBoxempguvpp.SelectedItem, listavpp)
+        If elid Is Nothing Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Company "1" opens this dialog before the centres are loaded.
         If elid.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elid = TryCast(ListBoxempguvpp.SelectedItem, listavpp)
         End If
         empseleccionadaguvpp = elid.CampoOculto
         Dim empresas = elid.CampoOculto

@@ -359,6 +359,7 @@ Partial Public Class VerPeticionesPisos
 
         ' Owner drawing makes ListBox1_DrawItem paint each row.
         ListBoxempguvpp.DrawMode = DrawMode.OwnerDrawFixed
+        RemoveHandler ListBoxempguvpp.DrawItem, AddressOf ListBox1_DrawItem
         AddHandler ListBoxempguvpp.DrawItem, AddressOf ListBox1_DrawItem
 
         ' cargar centros en combos de cada peticion segun EMPRESA que he visto

@@ -151,7 +151,9 @@ Partial Public Class VerPeticionesPisos
             ' so the focus rectangle is the only sign of selection. The text is always drawn in
             ' white.
             e.DrawBackground()
-            e.Graphics.FillRectangle(New SolidBrush(colorfondo), e.Bounds)
+            Using backBrush As New SolidBrush(colorfondo)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
             e.Graphics.DrawString([string], ListBoxempguvpp.Font, If(colorfondo = Color.White, Brushes.Black, Brushes.White), e.Bounds)
             If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 e.DrawFocusRectangle()

@@ -138,7 +138,7 @@ Partial Public Class presenciassincontrato
         Next
         ListBoxempguvPS.Select()
         ListBoxempguvPS.DrawMode = DrawMode.OwnerDrawFixed
-        ' Each run of this method adds one more DrawItem subscription to the list box.
+        RemoveHandler ListBoxempguvPS.DrawItem, AddressOf ListBoxempguvGC_DrawItem
         AddHandler ListBoxempguvPS.DrawItem, AddressOf ListBoxempguvGC_DrawItem
 
         'llamamos a los centros
@@ -228,11 +228,16 @@ Partial Public Class presenciassincontrato
 
     Private Sub ListBoxempguvPS_Click(sender As Object, e As EventArgs) Handles ListBoxempguvPS.Click
         Me.Cursor = Cursors.WaitCursor
-        ' elidPS must already hold the entry that was clicked, because this handler reads it
-        ' rather than the list box selection. For company 1, PasandoTrabajadores opens modally
-        ' first and the reload waits until it closes.
+        elidPS = TryCast(ListBoxempguvPS.SelectedItem, listavvr)
+        If elidPS Is Nothing Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+        ' For company 1, PasandoTrabajadores opens modally first and the reload waits until it
+        ' closes.
         If elidPS.CampoOculto = "1" Then
             PasandoTrabajadores.ShowDialog()
+            elidPS = TryCast(ListBoxempguvPS.SelectedItem, listavvr)
         End If
         valorEmpresaPS = elidPS.CampoOculto
 

@@ -46,7 +46,9 @@ Partial Public Class presenciassincontrato
         e.DrawBackground()
         ' Fills over the default background, so the selection highlight is hidden. A selected row
         ' shows only through the focus rectangle.
-        e.Graphics.FillRectangle(New SolidBrush(varcolorcla), e.Bounds)
+        Using backBrush As New SolidBrush(varcolorcla)
+            e.Graphics.FillRectangle(backBrush, e.Bounds)
+        End Using
         e.Graphics.DrawString(itemText, ListBoxempguvPS.Font, If(varcolorcla = Color.White, Brushes.Black, Brushes.White), e.Bounds)
 
         ' Dibujar borde de selección si corresponde
