@@ -712,7 +712,7 @@ Public Class P1Tests
             f.Close()
         End Try
     End Sub
-    ''' <summary>Picks a company in a screen's owner-drawn company list as a click does: the item is drawn (the list reads the company from the item it draws), then clicked.</summary>
+    ''' <summary>Picks a company in a screen's owner-drawn company list as a click does: the item is selected, drawn, then clicked.</summary>
     Private Shared Sub ElegirEmpresa(lista As ListBox, empresa As String)
         Dim i = Enumerable.Range(0, lista.Items.Count).First(Function(n) CStr(CallByName(lista.Items(n), "CampoOculto", CallType.Get)) = empresa)
         lista.SelectedIndex = i
@@ -720,6 +720,42 @@ Public Class P1Tests
             GetType(ListBox).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {New DrawItemEventArgs(g, lista.Font, lista.GetItemRectangle(i), i, DrawItemState.Selected)})
         End Using
         Pulsar(lista)
+    End Sub
+
+    ''' <summary>Draws another company last, then clicks company 3, selected in the list: the screen colours its panel for company 3. A click with nothing selected does nothing.</summary>
+    Friend Shared Sub ClicEnLaEmpresaSeleccionada(lista As ListBox, panel As Control)
+        Dim tres = Enumerable.Range(0, lista.Items.Count).First(Function(n) CStr(CallByName(lista.Items(n), "CampoOculto", CallType.Get)) = "3")
+        Dim otra = Enumerable.Range(0, lista.Items.Count).First(Function(n) CStr(CallByName(lista.Items(n), "CampoOculto", CallType.Get)) <> "3")
+        lista.SelectedIndex = tres
+        Using g = lista.CreateGraphics()
+            GetType(ListBox).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {New DrawItemEventArgs(g, lista.Font, lista.GetItemRectangle(otra), otra, DrawItemState.None)})
+        End Using
+        Pulsar(lista)
+        Assert.Equal(Drawing.Color.DimGray, panel.BackColor)
+        lista.ClearSelected()
+        Pulsar(lista)
+        Assert.Equal(Drawing.Color.DimGray, panel.BackColor)
+    End Sub
+
+    <Fact>
+    Public Sub ListasDeEmpresasTomanLaEmpresaSeleccionada()
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM empres WHERE epempresa = '3') INSERT INTO empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING')")
+        ' Before the mend a click read the item drawn last, company 1, which opens PasandoTrabajadores.
+        Using m As New Mensajes, d = AlAbrirse(Of PasandoTrabajadores)(Sub(x) x.Close())
+            Dim n = Abrir(Of NuevaPeticion)("NuevaPeticionToolStripMenuItem")
+            ClicEnLaEmpresaSeleccionada(n.ListBoxempguvGC, n.Panel2)
+            n.Close()
+            Dim r = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
+            ClicEnLaEmpresaSeleccionada(r.ListBoxempguvGC, r.Panel2)
+            r.Close()
+            Dim v = Abrir(Of VerPeticionesPisos)("PeticionesToolStripMenuItem")
+            ClicEnLaEmpresaSeleccionada(v.ListBoxempguvpp, v.Panelbudvpp)
+            v.Close()
+            Dim p = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            ClicEnLaEmpresaSeleccionada(p.ListBoxempguvPS, p.Panel1)
+            p.Close()
+            Assert.Empty(m.Textos)
+        End Using
     End Sub
 
     <Fact>

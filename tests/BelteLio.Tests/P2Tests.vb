@@ -147,11 +147,7 @@ Public Class P2Tests
         Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (72, 'LABOR P2')")
         Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
         Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
-            ' The user clicks company 3 in the list (the screen keeps the item its DrawItem drew last).
-            Dim empresa = f.ListBoxempVCON.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = "3")
-            f.ListBoxempVCON.SelectedItem = empresa
-            GetType(Conciliacion).GetField("elidVCOn", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, empresa)
-            Clic(f.ListBoxempVCON)
+            ElegirEmpresa(f.ListBoxempVCON, "3")
             f.ComboBox2.SelectedValue = "71"
             f.DateTimePickerconcilia.Value = New Date(2030, 4, 9)
             f.TextBox11con.Text = "712"
@@ -845,10 +841,7 @@ Public Class P2Tests
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM CONCILIACIONES) INSERT INTO CONCILIACIONES (IDCONCILIACION) VALUES (1); IF NOT EXISTS (SELECT 1 FROM DETALLECONCILIACION) INSERT INTO DETALLECONCILIACION (IDDETCONCILIACION) VALUES (1)")
         Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
         Using m As New Mensajes
-            Dim empresa = f.ListBoxempVCON.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = "3")
-            f.ListBoxempVCON.SelectedItem = empresa
-            GetType(Conciliacion).GetField("elidVCOn", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, empresa)
-            Clic(f.ListBoxempVCON)
+            ElegirEmpresa(f.ListBoxempVCON, "3")
             f.ComboBox2.SelectedValue = "71"
             f.DateTimePickerconcilia.Value = New Date(2030, 4, 12)
             f.TextBox8con.Text = "CLIENTE P2 CONCILIA"
@@ -875,12 +868,30 @@ Public Class P2Tests
         Assert.Contains("HABITACIONES P2", texto)
     End Sub
 
-    ''' <summary>Picks a company in a screen's owner-drawn company list, as the user's click does (the screen keeps the item its DrawItem drew last).</summary>
-    Private Shared Sub ElegirEmpresa(f As Form, lista As ListBox, campo As String, codigo As String)
-        Dim empresa = lista.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = codigo)
-        lista.SelectedItem = empresa
-        f.GetType().GetField(campo, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, empresa)
+    ''' <summary>Picks a company in a screen's owner-drawn company list, as the user's click does.</summary>
+    Private Shared Sub ElegirEmpresa(lista As ListBox, codigo As String)
+        lista.SelectedItem = lista.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = codigo)
         Clic(lista)
+    End Sub
+
+    <Fact>
+    Public Sub ListasDeEmpresasTomanLaEmpresaSeleccionada()
+        Sembrar99()
+        Empresa3Centro71()
+        ' Before the mend a click read the item drawn last; for company 1 that opens PasandoTrabajadores.
+        Using m As New Mensajes, d As New AlAbrir(Of PasandoTrabajadores)(Sub(x) x.Close())
+            Dim c = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
+            P1Tests.ClicEnLaEmpresaSeleccionada(c.ListBoxempVCON, c.Panel1)
+            Dim v = Abrir(Of VerConciliaciones)("CuadrantesToolStripMenuItem")
+            P1Tests.ClicEnLaEmpresaSeleccionada(v.ListBoxempVCO, v.Panel1)
+            Dim r = Abrir(Of ControlRatios)("ControlRatiosToolStripMenuItem")
+            P1Tests.ClicEnLaEmpresaSeleccionada(r.ListBoxempguvvr, r.Panel1)
+            Dim p = Abrir(Of ParteNaranja)("ControlPorTrabajadoresToolStripMenuItem1")
+            P1Tests.ClicEnLaEmpresaSeleccionada(p.ListBoxempguvGC, p.Panel2)
+            Dim a = Abrir(Of CuadranteAnual)("CuadranteAnualToolStripMenuItem")
+            P1Tests.ClicEnLaEmpresaSeleccionada(a.ListBoxempguvCA, a.Panel1)
+            Assert.Empty(m.Textos)
+        End Using
     End Sub
 
     Private Shared Sub Empresa3Centro71()
@@ -903,7 +914,7 @@ Public Class P2Tests
         Using m As New Mensajes
             Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
             Assert.Equal(11, CType(f.ComboBox2.DataSource, DataTable).Rows.Count)
-            ElegirEmpresa(f, f.ListBoxempVCON, "elidVCOn", "97")
+            ElegirEmpresa(f.ListBoxempVCON, "97")
             Assert.Equal(11, CType(f.ComboBox2.DataSource, DataTable).Rows.Count)
             f.ComboBox2.SelectedValue = "7270"
             f.TextBox8con.Text = "CLIENTE P2 COORD"
@@ -940,7 +951,7 @@ Public Class P2Tests
         Directory.CreateDirectory(carpeta)
         Dim antes = Directory.GetCurrentDirectory()
         Using m As New Mensajes
-            ElegirEmpresa(f, f.ListBoxempVCO, "elidVCO", "3")
+            ElegirEmpresa(f.ListBoxempVCO, "3")
             f.ComboBox2NPIll.SelectedValue = "71"
             f.DateTimePicker2.Value = New Date(2030, 5, 31)
             f.DateTimePicker1.Value = New Date(2030, 5, 1)
@@ -968,7 +979,7 @@ Public Class P2Tests
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM CORRCONCILIA WHERE idcorreo IS NOT NULL) INSERT INTO CORRCONCILIA (idcorreo) VALUES ('7000')")
         Dim f = Abrir(Of CorreosConciliacion)("GestiónCorreosToolStripMenuItem1")
         Using m As New Mensajes
-            ElegirEmpresa(f, f.ListBoxempguvGC, "elidGC", "3")
+            ElegirEmpresa(f.ListBoxempguvGC, "3")
             f.ComboBoxdrelGC.SelectedValue = "71"
             f.TextBox8gc.Text = "CLIENTE P2 CORREOS"
             f.ListBox3gc.SelectedValue = 7207
@@ -994,7 +1005,7 @@ Public Class P2Tests
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CORRCONCILIA (idcorreo, idcliente, idsubcliente, empresa, centro, Nombre, Correo) VALUES ('36331', 36330, '2', '3', '71', 'UNO', 'uno@g3.example'), ('36332', 36330, '2', '3', '71', 'DOS', 'dos@g3.example'), ('36333', 36330, '2', '3', '71', 'TRES', 'tres@g3.example')")
         Dim f = Abrir(Of CorreosConciliacion)("GestiónCorreosToolStripMenuItem1")
         Using m As New Mensajes
-            ElegirEmpresa(f, f.ListBoxempguvGC, "elidGC", "3")
+            ElegirEmpresa(f.ListBoxempguvGC, "3")
             f.ComboBoxdrelGC.SelectedValue = "71"
             f.TextBox11gc.Text = "36330"
             Clic(f.PictureBox1)
