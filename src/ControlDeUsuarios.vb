@@ -136,24 +136,7 @@ Public Class ControlDeUsuarios
                 ComboBox1CDEM.Text = "Nivel 20 (Clientes)"
 
         End Select
-        Select Case ComboBox5CDEM.Text
-            Case "Madrid"
-                valorCentro = "1"
-            Case "Guadalajara"
-                valorCentro = "19"
-            Case "Malaga"
-                valorCentro = "2"
-            Case "Sevilla"
-                valorCentro = "3"
-            Case "Barcelona"
-                valorCentro = "8"
-            Case "Bilbao"
-                valorCentro = "48"
-            Case "Valencia"
-                valorCentro = "46"
-            Case Else
-                valorCentro = "1"
-        End Select
+        valorCentro = CentroDeCiudad(ComboBox5CDEM.Text)
         ComboBox6CDEM.SelectedText = ""
 
         Select Case ComboBox6CDEM.Text
@@ -334,24 +317,7 @@ Public Class ControlDeUsuarios
                 ComboBox4CDEM.Text = "PisosETT"
         End Select
 
-        Select Case ComboBox5CDEM.Text
-            Case "Madrid"
-                valorCentro = "1"
-            Case "Guadalajara"
-                valorCentro = "19"
-            Case "Malaga"
-                valorCentro = "2"
-            Case "Sevilla"
-                valorCentro = "3"
-            Case "Barcelona"
-                valorCentro = "8"
-            Case "Bilbao"
-                valorCentro = "48"
-            Case "Valencia"
-                valorCentro = "46"
-            Case Else
-                valorCentro = "1"
-        End Select
+        valorCentro = CentroDeCiudad(ComboBox5CDEM.Text)
         If primero <> 0 Then
 
             dtLimpia3 = DataGridView1CDEM.DataSource
@@ -622,7 +588,7 @@ Public Class ControlDeUsuarios
             xix = VarGrado + 1
         End If
 
-        valorcentro2 = CentroElegido()
+        valorcentro2 = CentroDeCiudad(ComboBox5CDEM.Text)
 
         Dim cmd11 As New SqlCommand("INSERT INTO EMPLEADO (ID, NOMBRE,PASS,NivelAcceso,correo,autorizado,idcliente,idsubcliente,empresa,centro,dpto,convenio, SYDANIA,grado ) 
         VALUES(@id,@nombre,@pass,@nivel,@correo,@autorizado,@cliente,
@@ -860,7 +826,7 @@ Public Class ControlDeUsuarios
             End If
 
         End If
-        valorcentro2 = CentroElegido()
+        valorcentro2 = CentroDeCiudad(ComboBox5CDEM.Text)
 
         Dim cmd11 As New SqlCommand("UPDATE EMPLEADO SET NOMBRE =@nombre, NivelAcceso = @nivel, correo = @correo,
         IDCLIENTE = @cliente,IDSUBCLIENTE = @subcliente, EMPRESA = '1', CENTRO = @centro, AUTORIZADO = @autorizado,DPTO = @dpto,convenio = @convenio, SYDANIA = @sydania  " & SCH & "
@@ -933,24 +899,7 @@ Public Class ControlDeUsuarios
     End Sub
 
     Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5CDEM.SelectedIndexChanged
-        Select Case ComboBox5CDEM.Text
-            Case "Madrid"
-                valorCentro = "1"
-            Case "Guadalajara"
-                valorCentro = "19"
-            Case "Malaga"
-                valorCentro = "2"
-            Case "Sevilla"
-                valorCentro = "3"
-            Case "Barcelona"
-                valorCentro = "8"
-            Case "Bilbao"
-                valorCentro = "48"
-            Case "Valencia"
-                valorCentro = "46"
-            Case Else
-                valorCentro = "1"
-        End Select
+        valorCentro = CentroDeCiudad(ComboBox5CDEM.Text)
 
         If primero <> 0 Then
             dtLimpia3 = DataGridView1CDEM.DataSource
@@ -1000,9 +949,9 @@ Public Class ControlDeUsuarios
     Dim primero = 0
     Dim valorcentro2
 
-    ''' <summary>The centre code of the city chosen in ComboBox5CDEM; any other city is centre 1.</summary>
-    Private Function CentroElegido() As String
-        Select Case ComboBox5CDEM.Text
+    ''' <summary>The centre code of a city of the centre lists (ComboBox5CDEM here and in ControlDetalleEmpleados); any other city is centre 1.</summary>
+    Friend Shared Function CentroDeCiudad(ciudad As String) As String
+        Select Case ciudad
             Case "Madrid"
                 Return "1"
             Case "Guadalajara"

@@ -77,28 +77,6 @@ Public Class ControlDetalleEmpleados
 	Dim primero = 0
 	Dim valorcentro2
 
-	''' <summary>The centre code of the city chosen in ComboBox5CDEM; any other city is centre 1.</summary>
-	Private Function CentroElegido() As String
-		Select Case ComboBox5CDEM.SelectedItem
-			Case "Madrid"
-				Return "1"
-			Case "Guadalajara"
-				Return "19"
-			Case "Malaga"
-				Return "2"
-			Case "Sevilla"
-				Return "3"
-			Case "Barcelona"
-				Return "8"
-			Case "Bilbao"
-				Return "48"
-			Case "Valencia"
-				Return "46"
-			Case Else
-				Return "1"
-		End Select
-	End Function
-
 	Private Sub DataGridView3_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3CDEM.CellContentClick
 		Me.Cursor = Cursors.WaitCursor
 		TextBox11CDEM.Text = Trim(Convert.ToString(DataGridView3CDEM.CurrentRow.Cells(1).Value))
@@ -689,7 +667,7 @@ Public Class ControlDetalleEmpleados
 			Grado = VarGrado + 1
 		End If
 
-		valorcentro2 = CentroElegido()
+		valorcentro2 = ControlDeUsuarios.CentroDeCiudad(ComboBox5CDEM.SelectedItem)
 
 		Dim INSERTSQL = New SqlClient.SqlCommand("INSERT INTO EMPLEADO (ID, NOMBRE,PASS,NivelAcceso,correo,autorizado,idcliente,idsubcliente,empresa,centro,dpto,convenio, SYDANIA,grado ) 
         VALUES(@id,@nombre,@pass,@nivel,@correo,@autorizado,@cli,
@@ -950,7 +928,7 @@ Public Class ControlDetalleEmpleados
 				Cadpass = ""
 			End If
 		End If
-		valorcentro2 = CentroElegido()
+		valorcentro2 = ControlDeUsuarios.CentroDeCiudad(ComboBox5CDEM.SelectedItem)
 
 		Dim Sqlduplicidad = New SqlClient.SqlCommand("UPDATE EMPLEADO SET NOMBRE =@nombre, NivelAcceso = @nivel, correo = @correo,
         IDCLIENTE = @cli,IDSUBCLIENTE = @cli2, EMPRESA = '1', CENTRO = @centro, AUTORIZADO = @autorizado,DPTO = @dpto,convenio = @convenio, SYDANIA = @sydania  " & Cadpass & "
