@@ -9,13 +9,22 @@ Public Class CClassPDFPageN
 
     Public Overrides Sub OnCloseDocument(writer As iTextSharp.text.pdf.PdfWriter, document As iTextSharp.text.Document)
         If totalPages Is Nothing Then Return
-        totalPages.BeginText()
-        totalPages.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 8)
-        totalPages.SetColorFill(BaseColor.BLACK)
-        totalPages.SetTextMatrix(0, 0)
-        totalPages.ShowText("" & (writer.PageNumber - 1))
-        totalPages.EndText()
+        EscribirTotalPaginas(totalPages, writer, 8)
         totalPages = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Writes the page count into the template that each page's footer placed after "n/" (here and in
+    ''' the page events of CClassPDFPageN2, Conciliacion and verfirmavb). Close starts one more page,
+    ''' which is never written, so the last page is one less.
+    ''' </summary>
+    Friend Shared Sub EscribirTotalPaginas(plantilla As PdfTemplate, writer As PdfWriter, tamaño As Single)
+        plantilla.BeginText()
+        plantilla.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, tamaño)
+        plantilla.SetColorFill(BaseColor.BLACK)
+        plantilla.SetTextMatrix(0, 0)
+        plantilla.ShowText(CStr(writer.PageNumber - 1))
+        plantilla.EndText()
     End Sub
     ''' <summary>
     ''' Runs at the start of every page, so everything drawn here repeats on each page. It reads and

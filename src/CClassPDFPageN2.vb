@@ -140,12 +140,7 @@ Public Class CClassPDFPageN2
     End Sub
 
     Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, ByVal document As Document)
-        plantillaTotal.BeginText()
-        plantillaTotal.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont, 8)
-        plantillaTotal.SetColorFill(BaseColor.BLACK)
-        plantillaTotal.SetTextMatrix(0, 0)
-        plantillaTotal.ShowText(CStr(writer.PageNumber - 1))
-        plantillaTotal.EndText()
+        CClassPDFPageN.EscribirTotalPaginas(plantillaTotal, writer, 8)
     End Sub
 
 End Class

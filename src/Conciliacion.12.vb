@@ -159,13 +159,7 @@ Partial Public Class Conciliacion
 
         Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, document As Document)
             If totalPaginas Is Nothing Then Return
-            totalPaginas.BeginText()
-            totalPaginas.SetFontAndSize(FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont, 8)
-            totalPaginas.SetColorFill(BaseColor.BLACK)
-            totalPaginas.SetTextMatrix(0, 0)
-            ' Close starts one more page, which is never written, so the last page is one less.
-            totalPaginas.ShowText(CStr(writer.PageNumber - 1))
-            totalPaginas.EndText()
+            CClassPDFPageN.EscribirTotalPaginas(totalPaginas, writer, 8)
             totalPaginas = Nothing
         End Sub
 
@@ -315,13 +309,7 @@ Partial Public Class Conciliacion
             ' PDFPorra is cleared once the document closes, so every page shows the document number.
             PDFPorra = ""
             If totalPaginas Is Nothing Then Return
-            totalPaginas.BeginText()
-            totalPaginas.SetFontAndSize(FontFactory.GetFont(FontFactory.HELVETICA, 12, 0).BaseFont, 10)
-            totalPaginas.SetColorFill(BaseColor.BLACK)
-            totalPaginas.SetTextMatrix(0, 0)
-            ' Close starts one more page, which is never written, so the last page is one less.
-            totalPaginas.ShowText(CStr(writer.PageNumber - 1))
-            totalPaginas.EndText()
+            CClassPDFPageN.EscribirTotalPaginas(totalPaginas, writer, 10)
             totalPaginas = Nothing
         End Sub
 

@@ -142,15 +142,7 @@ Partial Public Class Conciliacion
 
         Public Overrides Sub OnCloseDocument(writer As PdfWriter, document As Document)
             If plantillaTotal Is Nothing Then Return
-            With plantillaTotal
-                .BeginText()
-                .SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
-                .SetColorFill(BaseColor.BLACK)
-                .SetTextMatrix(0, 0)
-                ' Close starts one more page, which is never written, so the last page is one less.
-                .ShowText(CStr(writer.PageNumber - 1))
-                .EndText()
-            End With
+            CClassPDFPageN.EscribirTotalPaginas(plantillaTotal, writer, 10)
             plantillaTotal = Nothing
         End Sub
     End Class

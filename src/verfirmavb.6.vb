@@ -260,13 +260,7 @@ Partial Public Class verfirmavb
 
         Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, ByVal document As Document)
             If totalPaginas Is Nothing Then Return
-            totalPaginas.BeginText()
-            totalPaginas.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
-            totalPaginas.SetColorFill(BaseColor.BLACK)
-            totalPaginas.SetTextMatrix(0, 0)
-            ' Close starts one more page, which is never written, so the last page is one less.
-            totalPaginas.ShowText(CStr(writer.PageNumber - 1))
-            totalPaginas.EndText()
+            CClassPDFPageN.EscribirTotalPaginas(totalPaginas, writer, 10)
             totalPaginas = Nothing
         End Sub
 
