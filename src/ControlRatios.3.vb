@@ -312,14 +312,7 @@ END AS DifTiempo
 
                     ' The cell turns red when contracted hours exceed the rounded hours and green
                     ' when they are below. Equal values keep the default colour.
-                    If Not IsDBNull(row.Cells("HORASTOTAL").Value) Then
-                        If horcontra > row.Cells("HORASTOTAL").Value Then
-                            row.Cells("HORASTOTAL").Style.BackColor = Color.Red
-                        End If
-                        If horcontra < row.Cells("HORASTOTAL").Value Then
-                            row.Cells("HORASTOTAL").Style.BackColor = Color.Green
-                        End If
-                    End If
+                    ColorearHoras(row.Cells("HORASTOTAL"), horcontra)
 
                 Next
 
@@ -532,14 +525,7 @@ END AS DifTiempo
                         End If
                     End If
 
-                    If Not IsDBNull(row.Cells("HORASTOTAL").Value) Then
-                        If horcontra > row.Cells("HORASTOTAL").Value Then
-                            row.Cells("HORASTOTAL").Style.BackColor = Color.Red
-                        End If
-                        If horcontra < row.Cells("HORASTOTAL").Value Then
-                            row.Cells("HORASTOTAL").Style.BackColor = Color.Green
-                        End If
-                    End If
+                    ColorearHoras(row.Cells("HORASTOTAL"), horcontra)
 
                 Next
 
@@ -554,5 +540,16 @@ END AS DifTiempo
 
     End Sub
 
+
+    ''' <summary>
+    ''' Colours a row's HORASTOTAL cell against its contracted hours (both views here and the header
+    ''' click in ControlRatios.5): red when the contract exceeds the hours, green when the hours exceed
+    ''' the contract. An equal value keeps the cell's colour, and a null cell is left as it is.
+    ''' </summary>
+    Private Shared Sub ColorearHoras(celda As DataGridViewCell, contratadas As String)
+        If IsDBNull(celda.Value) Then Return
+        If contratadas > celda.Value Then celda.Style.BackColor = Color.Red
+        If contratadas < celda.Value Then celda.Style.BackColor = Color.Green
+    End Sub
 
 End Class

@@ -429,14 +429,7 @@ Partial Public Class ControlRatios
             ' The cell turns red when the contract exceeds the rounded hours and green when the
             ' hours exceed the contract. An exact match keeps whatever colour the cell already
             ' had. Rows with zero hours are compared as well; a null cell is left as it is.
-            If Not IsDBNull(row.Cells("HORASTOTAL").Value) Then
-                If totcontra > row.Cells("HORASTOTAL").Value Then
-                    row.Cells("HORASTOTAL").Style.BackColor = Color.Red
-                End If
-                If totcontra < row.Cells("HORASTOTAL").Value Then
-                    row.Cells("HORASTOTAL").Style.BackColor = Color.Green
-                End If
-            End If
+            ColorearHoras(row.Cells("HORASTOTAL"), totcontra)
         Next
 
         Labeltotprod.Text = horasrow
