@@ -514,20 +514,17 @@ Public Class P2Tests
         Assert.Equal({"ANTES", "FACTURADA", "OTRA EMPRESA"}, Entorno.Ejecutar("no3001", "SELECT prtrabajador FROM presen WHERE prcpd = '7307' ORDER BY prtrabajador").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
-    <Fact>
-    Public Sub EspecialHKImportaLasPeticionesDelExcelDeJulio()
-        ' Mono reads the job's C:\Dallaren\JULIO.xlsx as the relative path C:/Dallaren/JULIO.xlsx.
+    ''' <summary>Imports July's sheet holding the one request row FILA through EspecialHK. Mono reads the job's C:\Dallaren\JULIO.xlsx as the relative path C:/Dallaren/JULIO.xlsx; nothing in the program opens this screen: it is shown as a form of its own.</summary>
+    Private Shared Sub ImportarEspecialHK(fila As String)
         Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-hk-" & Entorno.Puerto)
         Directory.CreateDirectory(Path.Combine(carpeta, "C:", "Dallaren"))
         File.WriteAllText(Path.Combine(carpeta, "C:", "Dallaren", "JULIO.xlsx"), "#DATOS" & vbCrLf &
-            ";NOMBRE;;CATEGORIA;;ENTRADA;HORAS;SALIDA;SALON;SYDANIA" & vbCrLf &
-            ";TRABAJADOR HK P2;;CAMARERO;;930;8;1730;SALA HK;7411" & vbCrLf)
+            ";NOMBRE;;CATEGORIA;;ENTRADA;HORAS;SALIDA;SALON;SYDANIA" & vbCrLf & fila & vbCrLf)
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM RESTAURACION WHERE NEXO IS NOT NULL AND IDPADRE IS NOT NULL AND Id IS NOT NULL) INSERT INTO RESTAURACION (Id, IDPADRE, NEXO) VALUES (7410, 7410, 7410)")
         Dim antes = Environment.CurrentDirectory
         Environment.CurrentDirectory = carpeta
         Try
             Using m As New Mensajes
-                ' Nothing in the program opens this screen: it is shown as a form of its own.
                 Dim f As New EspecialHK
                 f.Show()
                 f.Button1.PerformClick()
@@ -536,6 +533,11 @@ Public Class P2Tests
         Finally
             Environment.CurrentDirectory = antes
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub EspecialHKImportaLasPeticionesDelExcelDeJulio()
+        ImportarEspecialHK(";TRABAJADOR HK P2;;CAMARERO;;930;8;1730;SALA HK;7411")
         Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHAINICIO, HORAENTRADA, HORASALIDA, IDCATEGORIA, IDCLIENTE, SALON, IDTRABAJADOR, CONFIRMADO FROM RESTAURACION WHERE TRABAJADOR = 'TRABAJADOR HK P2' AND pedidopor = 'ESPECIAL'").Rows(0)
         Assert.Equal("28/11/2019 09:30 17:30 19 264 SALA HK 7411 S", $"{r(0):dd/MM/yyyy} {r(1)} {r(2)} {r(3)} {r(4)} {r(5)} {r(6)} {r(7)}")
     End Sub
@@ -1422,23 +1424,7 @@ Public Class P2Tests
 
     <Fact>
     Public Sub EspecialHKImportaUnaEntradaDeUnaCifra()
-        Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-g8-hk-" & Entorno.Puerto)
-        Directory.CreateDirectory(Path.Combine(carpeta, "C:", "Dallaren"))
-        File.WriteAllText(Path.Combine(carpeta, "C:", "Dallaren", "JULIO.xlsx"), "#DATOS" & vbCrLf &
-            ";NOMBRE;;CATEGORIA;;ENTRADA;HORAS;SALIDA;SALON;SYDANIA" & vbCrLf &
-            ";TRABAJADOR HK G8;;CAMARERO;;9;8;1700;SALA HK;36810" & vbCrLf)
-        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM RESTAURACION WHERE NEXO IS NOT NULL AND IDPADRE IS NOT NULL AND Id IS NOT NULL) INSERT INTO RESTAURACION (Id, IDPADRE, NEXO) VALUES (36810, 36810, 36810)")
-        Dim antes = Environment.CurrentDirectory
-        Environment.CurrentDirectory = carpeta
-        Try
-            Using m As New Mensajes, f As New EspecialHK
-                f.Show()
-                f.Button1.PerformClick()
-                Assert.Equal({"1 Peticiones importadas"}, m.Textos.ToArray())
-            End Using
-        Finally
-            Environment.CurrentDirectory = antes
-        End Try
+        ImportarEspecialHK(";TRABAJADOR HK G8;;CAMARERO;;9;8;1700;SALA HK;36810")
         Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA FROM RESTAURACION WHERE TRABAJADOR = 'TRABAJADOR HK G8'").Rows(0)
         Assert.Equal("09:00 17:00", $"{r(0)} {r(1)}")
     End Sub

@@ -328,22 +328,28 @@ Public Class P5Tests
         Assert.Equal({"Informe ETT P5", "Informe revisado P5"}, filas.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
+    ''' <summary>Opens ControlCursosPRL on ETT Madrid, any category and date, for the candidate CANDIDATO and the ticked course CURSO, and searches.</summary>
+    Private Function BuscarCursoPRL(candidato As String, curso As String) As ControlCursosPRL
+        Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
+        f.ComboBox4empcu.Text = "ETT"
+        f.ComboBoxcentcu.Text = "Madrid"
+        f.CheckBoxigcatcu.Checked = True
+        f.CheckBIgnorafecha.Checked = True
+        f.TextBox1VPETTact.Text = candidato
+        f.DataGridViewcntcurc.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TCPIDCURSO").Value) = curso).Cells("Selcucc").Value = True
+        f.Button1VPETT.PerformClick()
+        Esperar(Function() f.Cursor Is Cursors.Default AndAlso Not f.ProgressBar1.Visible)
+        Return f
+    End Function
+
     <Fact>
     Public Sub ControlCursosPRLPasaLasPaginasDeUnCursoSinInscritosSinError()
         ' Assigned to the course here, but nobody enrolled in it on the platform.
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto, trnif) VALUES ('1', '1', 7903, '79030', 'Paz P5, Leo', '79030000P')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSCURSOSSHERCO (TCPIDCURSO, TCPNOMBRE, TCPENUSO, TCPCADUCIDAD) VALUES ('7903', 'PRL sin inscritos P5', 0, 365)")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFCANDIDATO, CFFECHAENVIO, CFCURSO, CFIDCURSO, CFEMPRESA, CFPRESENCIAL, CFCENTRO) VALUES ('79030', @hoy, 'PRL sin inscritos P5', '7903', '1', 'N', '1')", "@hoy", CStr(Date.Now))
-        Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
-        f.ComboBox4empcu.Text = "ETT"
-        f.ComboBoxcentcu.Text = "Madrid"
-        f.CheckBoxigcatcu.Checked = True
-        f.CheckBIgnorafecha.Checked = True
-        f.TextBox1VPETTact.Text = "79030"
-        f.DataGridViewcntcurc.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TCPIDCURSO").Value) = "7903").Cells("Selcucc").Value = True
         Using m As New Mensajes
-            f.Button1VPETT.PerformClick()
-            Esperar(Function() f.Cursor Is Cursors.Default AndAlso Not f.ProgressBar1.Visible)
+            Dim f = BuscarCursoPRL("79030", "7903")
             Assert.Equal("1", f.TextBoxPaginasTotales.Text)
             ' First, previous, next and last page, then page 1 typed: each shows the empty page.
             For Each paso As Action In {Sub() f.Button3.PerformClick(), Sub() f.Button4.PerformClick(), Sub() f.Button6.PerformClick(), Sub() f.Button5.PerformClick(),
@@ -370,16 +376,9 @@ Public Class P5Tests
                 a.Mandacurso2(nif, "", "", "", "", "", "7901", "1", "", "I", "1").Wait()
             Next
         End Using
-        Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
-        f.ComboBox4empcu.Text = "ETT"
-        f.ComboBoxcentcu.Text = "Madrid"
-        f.CheckBoxigcatcu.Checked = True
-        f.CheckBIgnorafecha.Checked = True
-        f.TextBox1VPETTact.Text = "79010"
-        f.DataGridViewcntcurc.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TCPIDCURSO").Value) = "7901").Cells("Selcucc").Value = True
+        Dim f As ControlCursosPRL
         Using m As New Mensajes
-            f.Button1VPETT.PerformClick()
-            Esperar(Function() f.Cursor Is Cursors.Default AndAlso Not f.ProgressBar1.Visible)
+            f = BuscarCursoPRL("79010", "7901")
             Assert.Empty(m.Textos)
         End Using
         Dim fila = f.DataGridViewCONTCUR.Rows.Cast(Of DataGridViewRow).Single()
