@@ -256,6 +256,7 @@ Public Class ExportarParteNorvivia
         If myRow = 0 Then
 
             MsgBox("No hay peticiones de ese dia")
+            cn.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
 
@@ -292,9 +293,13 @@ Public Class ExportarParteNorvivia
 
         Catch ex As Exception
             MsgBox("CIERRA LOS EXCEL QUE TENGAS ABIERTOS")
+            App.Quit()
+            cn.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+
+        Try
 
         ' App.Range and App.Cells act on the active sheet, which is the one just added, so these
         ' writes land on NuevLibroHoja.
@@ -477,6 +482,11 @@ Public Class ExportarParteNorvivia
         ' The file name takes SUBCLIENTE from the first row. Every row shares the one idsubcliente
         ' filter.
         NuevLibro.SaveAs("\\" & AsignacionVariables.rutacapIP & "\datos\shercocap\restauracion\@\" & "PETICION NORVIVIA " & SUBCLIENTE & " " & FECHAMAIL2 & ".xlsx")
+        Catch ex As Exception
+            App.Quit()
+            cn.Close()
+            Throw
+        End Try
         cn.Close()
 
         NuevLibroHoja = Nothing
@@ -489,14 +499,15 @@ Public Class ExportarParteNorvivia
         ProgressBar1CPRIU.Visible = False
         Label4.Visible = False
 
-        ' Marks the shifts as printed with impreso = '@'. Its filter is not the export's: it has
-        ' no subclient condition, and ESTADO must be null, empty or 'L' rather than just not '3'.
+        ' Marks the shifts as printed with impreso = '@'. Its filter is the export's, including
+        ' the subclient condition and ESTADO not '3'.
         cmd = New SqlCommand("update restauracion 
                                     set impreso = '@' FROM restauracion
-                                    WHERE DEPARTAMENTO = @dpto and (FECHAINICIO = @fecha) AND (CONFIRMADO = 'S') AND (ESTADO IS NULL OR ESTADO = '' OR ESTADO = 'L') AND 
-                                    (IDCLIENTE = '658' " & AsignacionVariables.Cadena1 & ") AND (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO')", cn)
+                                    WHERE DEPARTAMENTO = @dpto and (FECHAINICIO = @fecha) AND (CONFIRMADO = 'S') AND (ESTADO <> '3') AND 
+                                    (IDCLIENTE = '658' and idsubcliente = @idsubcliente " & AsignacionVariables.Cadena1 & ") AND (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO')", cn)
         cmd.Parameters.AddWithValue("@dpto", AsignacionVariables.Dpto & "")
         cmd.Parameters.AddWithValue("@fecha", AsignacionVariables.FECHAMAIL & "")
+        cmd.Parameters.AddWithValue("@idsubcliente", AsignacionVariables.residsubcliente & "")
 
         ' cn was closed above. SqlDataAdapter.Fill opens a closed connection for the call and
         ' closes it afterwards.
@@ -554,11 +565,13 @@ Public Class ExportarParteNorvivia
 
     Private Sub ExportarParteNorvivia_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+        Dim connection As SqlConnection = Nothing
+
         Try
 
             ' The subclient list comes from the CadenaConexionSYDANIA database, while the shifts come
             ' from CadenaConexionPrivavia.
-            Dim connection As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+            connection = New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
             connection.Open()
 
             If connection.State = ConnectionState.Open Then
@@ -598,6 +611,8 @@ Public Class ExportarParteNorvivia
 
         Catch ex As Exception
             MsgBox("Error al buscar el subcliente", MsgBoxStyle.Critical)
+            If connection IsNot Nothing Then connection.Close()
+            Me.Cursor = Cursors.Default
             Exit Sub
         End Try
 
