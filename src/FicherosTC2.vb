@@ -107,7 +107,13 @@ Public Class FicherosTC2
 
         Dim sdW As New SqlDataAdapter(conulta22)
         Dim dtW As New DataTable
-        sdW.Fill(dtW)
+        Try
+            sdW.Fill(dtW)
+        Catch
+            ssadeW.Close()
+            Cursor = Cursors.Default
+            Throw
+        End Try
         DataGridView1.DataSource = dtW
 
         ' Only the header text changes. Cells are still looked up by the query's column names, so
@@ -412,7 +418,13 @@ and hnconcepto in (90900, 90951,90952) order by clcodigo,cclcentrocliente", ssad
 
         Dim sdW As New SqlDataAdapter(conulta22)
         Dim dtW As New DataTable
-        sdW.Fill(dtW)
+        Try
+            sdW.Fill(dtW)
+        Catch
+            ssadeW.Close()
+            Cursor = Cursors.Default
+            Throw
+        End Try
         DataGridView1.DataSource = dtW
 
         DataGridView1.Columns(0).HeaderText = "CLI"
