@@ -29,6 +29,7 @@ Public Class Funciones
             da.Fill(dt)
         Catch ex As Exception
             MsgBox("No se ha podido obtener las funciones de la categoria", MsgBoxStyle.Critical)
+            ConexionPrivavia.Close()
             Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -93,6 +94,7 @@ Public Class Funciones
                 da.Fill(dt)
             Catch ex As Exception
                 MsgBox("No se ha podido actualizar las funciones de la categoria", MsgBoxStyle.Critical)
+                ConexionPrivavia.Close()
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -112,6 +114,7 @@ Public Class Funciones
             da2.Fill(dt2)
         Catch ex As Exception
             MsgBox("No se ha podido obtener las funciones de la categoria", MsgBoxStyle.Critical)
+            ConexionPrivavia.Close()
             Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -161,6 +164,7 @@ Public Class Funciones
             da.Fill(dt)
         Catch ex As Exception
             MsgBox("No se ha podido Añadir las funciones de la categoria nueva: " & TextBoxCodCat.Text.Trim, MsgBoxStyle.Critical)
+            ConexionPrivavia.Close()
             Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -183,6 +187,7 @@ Public Class Funciones
             da2.Fill(dt2)
         Catch ex As Exception
             MsgBox("No se ha podido obtener las funciones de la categoria", MsgBoxStyle.Critical)
+            ConexionPrivavia.Close()
             Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -225,6 +230,7 @@ Public Class Funciones
             da.Fill(dt)
         Catch ex As Exception
             MsgBox("No se ha podido encontrar las categorias", MsgBoxStyle.Critical)
+            ConexionPrivavia.Close()
             Cursor = Cursors.Default
             Exit Sub
         End Try
