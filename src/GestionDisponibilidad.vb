@@ -5,7 +5,7 @@ Public Class GestionDisponibilidad
 
     End Sub
     Private Sub HighlightDates()
-        Dim clndr = MonthCalendar1.CreateGraphics()
+        Using clndr As Graphics = MonthCalendar1.CreateGraphics(), pn As New Pen(Brushes.Blue, 2)
         Dim hti As MonthCalendar.HitTestInfo
         Dim AL As New ArrayList
         ' Every pixel is hit-tested, and the list keeps each date once, so each box is drawn at
@@ -17,11 +17,12 @@ Public Class GestionDisponibilidad
                 If (hti.HitArea = MonthCalendar.HitArea.Date) Then
                     If (AL.Contains(hti.Time) = False) Then
                         AL.Add(hti.Time)
-                        clndr.DrawRectangle(New Pen(Brushes.Blue, 2), i, j, 24, 15)
+                        clndr.DrawRectangle(pn, i, j, 24, 15)
                     End If
                 End If
             Next j
         Next i
+        End Using
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Label1.Text = MonthCalendar1.SelectionStart()
