@@ -287,8 +287,8 @@ VALUES (1,@centro,@numpeticion,@codTrab,@idtrabajador,NULL,'A' ,NULL,'MAN' ,'31/
     ''' Builds its rows from trabajadoresFD. centro '1', idcliente '3', the start time, the hours
     ''' and horas2 are constants written into the SELECT, so the loop reads them like columns.
     ''' Categories 18, 818, 14, 32, 82 and 732 map to idsubcliente '2', and all other categories map
-    ''' to '3'. The two halves are joined with UNION ALL, so a worker matching both halves comes
-    ''' back twice and gets two requests. Only the second half leaves out workers already in
+    ''' to '3'. The two halves are joined with UNION, so a worker matching both halves comes
+    ''' back once and gets one request. Both halves leave out workers already in
     ''' asignaciones.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -305,7 +305,9 @@ end as idsubcliente, ifcategoria, '31/3/2022' AS FECHAINICIO,'08.00' AS HORAENTR
 '09.00' AS HORASALIDA2,cacno,[fdcodigoriesgo] AS dccgrutar,'1' AS horas2,[fdnivelsalarial],[fdcodigoriesgo],fdocupacion,pasados
 from   trabajadoresFD 
 INNER JOIN no3" & ModoSG & ".dbo. catego ON ifcategoria = cacodigo
-where  pasados = 0 and fdIDTRABAJADOR not in (select distinct  idtrabajador
+where  pasados = 0 and fdidtrabajador not in (select asgtrabajador from no3" & ModoSG & ".dbo.asignaciones)
+and fdidtrabajador in (select trtrabajador from no3" & ModoSG & ".dbo.trabajador where trempresa = '1')
+and fdIDTRABAJADOR not in (select distinct  idtrabajador
 from RESTAURACION
 INNER JOIN no3" & ModoSG & ".dbo. catego ON IDCATEGORIA = cacodigo
 inner join [no3" & ModoSG & "].[dbo].[datcatcon] on IDCATEGORIA = dcccategoria
@@ -328,7 +330,7 @@ inner join  trabajadoresFD on fdidtrabajador = IDTRABAJADOR
 where FECHAINICIO = '31/3/2022' and pasados = 0
 and TIPOCONTRATO = 'DIARIO DE CONTRATO' 
 AND EMPRESA = '1' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL))
-union all
+union
 select distinct  fdidtrabajador,'1' as centro, '3' as idcliente, case ifcategoria 
 when '18' then '2' 
 when '818' then '2'
@@ -341,7 +343,8 @@ end as idsubcliente, ifcategoria, '31/3/2022' AS FECHAINICIO,'08.00' AS HORAENTR
 '09.00' AS HORASALIDA2,cacno,[fdcodigoriesgo] AS dccgrutar,'1' AS horas2,[fdnivelsalarial],[fdcodigoriesgo],fdocupacion,pasados
 from   trabajadoresFD 
 INNER JOIN no3" & ModoSG & ".dbo. catego ON ifcategoria = cacodigo
-where fdidtrabajador not in (select asgtrabajador from no3" & ModoSG & ".dbo.asignaciones) and pasados = 0", ConexionPrivavia)
+where fdidtrabajador not in (select asgtrabajador from no3" & ModoSG & ".dbo.asignaciones) and pasados = 0
+and fdidtrabajador in (select trtrabajador from no3" & ModoSG & ".dbo.trabajador where trempresa = '1')", ConexionPrivavia)
         Dim da As New SqlClient.SqlDataAdapter(sSql)
         Dim ds As New DataTable
         Try
@@ -545,7 +548,7 @@ NULL,NULL ,NULL,'H')", ConexionSYDANIA)
             Try
                 ' This button's source query does not check trfijodiscontinuo, so setting it here
                 ' does not keep the worker out of a later run. Only the asignaciones check in the
-                ' second half does that.
+                ' source query does that.
                 datT2.Fill(dstT2)
             Catch ex As Exception
                 MsgBox("No se ha podido obtener el ID del TRABAJAJOR", MsgBoxStyle.Critical)
@@ -555,8 +558,8 @@ NULL,NULL ,NULL,'H')", ConexionSYDANIA)
             End Try
 
 
-            ' Rows(0) needs a trabajador row with trempresa '1'. Without one this line throws
-            ' after the request and the flag are already saved.
+            ' Rows(0) needs a trabajador row with trempresa '1'. The source query keeps only
+            ' workers that have one.
             Dim codTrab As String = Convert.ToString(dsT.Rows(0)("trcodigo"))
             'asignamos
             Dim sSqlA As New SqlClient.SqlCommand(
