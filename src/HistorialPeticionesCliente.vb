@@ -235,9 +235,13 @@ Public Class HistorialPeticionesCliente
                 cadenacliysub = cadenacliysub & " OR PCIDSUBCLIENTE = '" & CentCli1 & "'"
             End If
         Next
-        ' Wrapped only when non-empty. With no departments both fragments stay empty, and the
-        ' search is not limited by client or department.
-        If cadenacliysub <> "" Then cadenacliysub = " AND (" & cadenacliysub & ")"
+        ' Wrapped only when non-empty. With no departments the search is limited by the client,
+        ' company and centre alone.
+        If cadenacliysub <> "" Then
+            cadenacliysub = " AND (" & cadenacliysub & ")"
+        Else
+            cadenacliysub2 = " and PCIDCLIENTE = @pcidcliente and PCEMPRESA = @pcempresa and PCCENTRO = @pccentro"
+        End If
         With ComboBox2HPECL
             .DataSource = dt2
             .DisplayMember = "CCLNOMBRE"
@@ -401,6 +405,9 @@ Public Class HistorialPeticionesCliente
         cmd4R.Parameters.AddWithValue("@proyecto", TextBoxproyHPECL.Text)
         cmd4R.Parameters.AddWithValue("@subcliente", ValorParametro(ComboBox2HPECL.SelectedValue))
         cmd4R.Parameters.AddWithValue("@categoria", ValorParametro(ComboBox3HPECL.SelectedValue))
+        cmd4R.Parameters.AddWithValue("@pcidcliente", ValorParametro(Cli))
+        cmd4R.Parameters.AddWithValue("@pcempresa", ValorParametro(valorEmpresa))
+        cmd4R.Parameters.AddWithValue("@pccentro", ValorParametro(valorCentro))
 
         Dim da4R As New SqlDataAdapter(cmd4R)
 
@@ -712,7 +719,7 @@ Public Class HistorialPeticionesCliente
 
     ''' <summary>
     ''' Reloads the departments for the new client and rebuilds the search fragments. Company and
-    ''' centre are still the values picked in Load, not looked up for this client.
+    ''' centre are looked up for this client among the employee's assignments.
     ''' </summary>
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1HPECL.SelectedIndexChanged
         Try
@@ -728,13 +735,26 @@ Public Class HistorialPeticionesCliente
 
                 Cli = ComboBox1HPECL.SelectedValue
                 CliE = ComboBox1HPECL.Text
+                Dim CmdEmpCen As New SqlCommand("select distinct EMPRESA, centro from DETALLEEMPLEADOS where idempleado = @idempleado and IDCLIENTE = @cli", ConexionPrivavia)
+                CmdEmpCen.Parameters.AddWithValue("@idempleado", ValorParametro(IDEmpleado))
+                CmdEmpCen.Parameters.AddWithValue("@cli", ValorParametro(Cli))
+                Dim daEmpCen As New SqlDataAdapter(CmdEmpCen)
+                Dim dtEmpCen As New DataTable
+                Try
+                    daEmpCen.Fill(dtEmpCen)
+                Catch ex As Exception
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End Try
+                For i As Integer = 0 To dtEmpCen.Rows.Count - 1 Step 1
+                    valorEmpresa = Convert.ToString(dtEmpCen.Rows(i).Item("EMPRESA"))
+                    valorCentro = Convert.ToString(dtEmpCen.Rows(i).Item("centro"))
+                Next
                 cadenitaAVP2 = ""
 
                 cadenitaAVP2 = " ( clientes.clcodigo = @cli
                             and clempresa = @empresa and cclcentro = @centro)"
-
-                cadenacliysub = ""
-                cadenacliysub2 = ""
 
 
                 Dim Comando2 As New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
@@ -757,6 +777,9 @@ Public Class HistorialPeticionesCliente
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
+
+                cadenacliysub = ""
+                cadenacliysub2 = ""
 
                 With ComboBox2HPECL
                     .DataSource = dt2
@@ -786,7 +809,11 @@ Public Class HistorialPeticionesCliente
 
 
                 Next
-                If cadenacliysub <> "" Then cadenacliysub = " AND (" & cadenacliysub & ")"
+                If cadenacliysub <> "" Then
+                    cadenacliysub = " AND (" & cadenacliysub & ")"
+                Else
+                    cadenacliysub2 = " and PCIDCLIENTE = @pcidcliente and PCEMPRESA = @pcempresa and PCCENTRO = @pccentro"
+                End If
             End If
         Catch ex As Exception
             Dim va1 = 1
