@@ -69,12 +69,12 @@ Public Class HorasRestantes
         Else
             Cadena1 = Cadena1 + " " + cadenaUbicaciones
         End If
+        Dim ConexionAbierta3 As New SqlConnection(CadenaConexionPrivavia)
         Try
             USUARIOTXT = ""
-            ' This replaces the yyyymmdd value built in DateTimePicker1_ValueChanged with the
-            ' first 10 characters of the date's culture-formatted string, dropping the time.
-            USUARIOTXT = Mid(DateTimePicker1.Value, 1, 10)
-            Dim ConexionAbierta3 As New SqlConnection(CadenaConexionPrivavia)
+            ' This rebuilds the yyyymmdd value of DateTimePicker1_ValueChanged directly from the
+            ' date, independent of the culture, dropping the time.
+            USUARIOTXT = DateTimePicker1.Value.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
             ConexionAbierta3.Open()
             If ConexionAbierta3.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -129,6 +129,9 @@ Public Class HorasRestantes
 
         Catch ex As Exception
             Throw ex
+        Finally
+            ConexionAbierta3.Close()
+            Me.Cursor = Cursors.Default
         End Try
         Me.Cursor = Cursors.Default
     End Sub
@@ -159,6 +162,11 @@ Public Class HorasRestantes
         Dim SDA2 As New SqlDataAdapter(ADADCMS)
         Dim dt As New DataTable
         SDA2.Fill(dt)
+        If dt.Rows.Count = 0 Then
+            ConexionAbierta2.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Setting TextBox8 fires TextChanged, which can show and rebind ListBox3 again, so the
         ' list must be hidden after this line, not before.
         TextBox8.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
@@ -179,6 +187,7 @@ Public Class HorasRestantes
 
         If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
+            If ListBox3.SelectedValue IsNot Nothing Then TextBox11.Text = Convert.ToString(ListBox3.SelectedValue)
             ' Focus moves to the search button, so the next Enter runs the search.
             Me.ActiveControl = Button1
         End If
@@ -235,6 +244,8 @@ Public Class HorasRestantes
 
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                    ConexionAbierta2.Close()
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
                 Me.Cursor = Cursors.Default
@@ -353,8 +364,7 @@ Public Class HorasRestantes
         dia = Mid(DateTimePicker1.Value, 1, 2)
         mes = Mid(DateTimePicker1.Value, 4, 2)
         anio = Mid(DateTimePicker1.Value, 7, 4)
-        ' USUARIOTXT is rebuilt as year, month, day here, unlike Button1, which stores the
-        ' 10-character form.
+        ' USUARIOTXT is rebuilt as year, month, day here, as Button1 also does.
         USUARIOTXT = anio & mes & dia
         ' SeleccionarCategoria lists the categories of that day's daily contracts: from the day to
         ' the next one, with at least one shift.
