@@ -128,9 +128,9 @@ Partial Public Class INFORMACION
                 Cursor = Cursors.Default
             Catch ex As Exception
 
-                ' Every failure lands here, including a lost connection or a bad query, and the
-                ' user sees it as "no matches".
-                MsgBox("No se puede encontrar a nadie por este criterio")
+                ' Every failure lands here, including a lost connection or a bad query.
+                Cursor = Cursors.Default
+                MsgBox("Error al buscar trabajadores: " & ex.Message, MsgBoxStyle.Critical)
                 ActiveControl = TextBox1
                 Exit Sub
 
@@ -143,12 +143,12 @@ Partial Public Class INFORMACION
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
 
-        ' The town and e-mail boxes are not cleared here. A leftover e-mail still takes over the
-        ' next search.
+        ' The town box is not cleared here.
         TextBox3.Text = ""
         TextBox2.Text = ""
         TextBox1.Text = ""
         TextBox5.Text = ""
+        TextBox8.Text = ""
 
     End Sub
 
@@ -319,6 +319,7 @@ Partial Public Class INFORMACION
         Dim ConexionPrivavia As SqlConnection
         ConexionPrivavia = New SqlConnection(CadenaConexionPrivavia)
 
+        Try
         ConexionSYDANIA2.Open()
         ConexionPrivavia.Open()
         If ConexionSYDANIA2.State = ConnectionState.Open Then
@@ -432,14 +433,14 @@ Partial Public Class INFORMACION
                 Dim ccontrato1 As New SqlCommand("SELECT  trtrabajador 
             FROM no3001.dbo.trabajador     
             INNER JOIN contra ON trempresa=ctempresa and trtrabajador=cttrabajador
-            WHERE (ctfechafinreal is null or ctfechafinreal >= '" & Mid(DateTime.Now, 1, 10) & "') and ctcliente <> 999999     
+            WHERE (ctfechafinreal is null or ctfechafinreal >= @hoy) and ctcliente <> 999999     
             and trnumss = @numss", ConexionSYDANIA)
                 ' Unlike the sick-leave query, this one has no company filter. A current contract
                 ' in any company under the same social-security number shows "Con contrato".
-                ' Contracts for client 999999 do not count. The cutoff is the first ten characters
-                ' of DateTime.Now as text, formatted in the machine's culture, and the server
-                ' parses that text as a date.
+                ' Contracts for client 999999 do not count. The cutoff is today's date, passed
+                ' as a date parameter.
                 ccontrato1.Parameters.AddWithValue("@numss", NumSS)
+                ccontrato1.Parameters.AddWithValue("@hoy", DateTime.Today)
 
                 Dim AdaptadorContrato1 As SqlDataAdapter = New SqlDataAdapter(ccontrato1)
                 Dim TablaContrato1 As DataTable = New DataTable
@@ -470,6 +471,10 @@ Partial Public Class INFORMACION
             Exit Sub
 
         End If
+        Finally
+            ConexionSYDANIA2.Close()
+            ConexionPrivavia.Close()
+        End Try
 
         Cursor = Cursors.Default
 
