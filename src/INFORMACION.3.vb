@@ -28,6 +28,7 @@ Partial Public Class INFORMACION
         End If
         Cursor = Cursors.WaitCursor
         cn = New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+        Try
         cn.Open()
 
 
@@ -64,9 +65,9 @@ Partial Public Class INFORMACION
                 Dim da98 = New SqlDataAdapter(cmd98)
                 Dim dt98 As DataTable = New DataTable()
                 da98.Fill(dt98)
-                Dim Numero As Integer = Convert.ToString(dt98.Rows(0)("trtrabajador3"))
+                Dim Numero As Integer = If(IsDBNull(dt98.Rows(0)("trtrabajador3")), "0", Convert.ToString(dt98.Rows(0)("trtrabajador3")))
                 Numero = Numero + 1
-                Dim Numero2 As Integer = Convert.ToString(dt98.Rows(0)("trcodigo3"))
+                Dim Numero2 As Integer = If(IsDBNull(dt98.Rows(0)("trcodigo3")), "0", Convert.ToString(dt98.Rows(0)("trcodigo3")))
                 Numero2 = Numero2 + 1
                 MsgBox("Se va pasar el trabajar, este proceso va a tardar entre 10 y 15 minutos. Espera por favor.")
                 ' Copies the company '1' row that has this social security number into the same
@@ -552,16 +553,20 @@ select '3'
                 ' 1000 seconds is longer than the 15 minutes (900 seconds) promised in the message
                 ' above, so the copy is not cut off by the default timeout.
                 sqcoman.CommandTimeout = 1000
-                ' Fill is used only to run the insert. The statement returns no rows, so tabla37
+                ' ExecuteNonQuery runs the insert and returns how many rows were copied; tabla37
                 ' stays empty.
-                sddco.Fill(tabla37)
+                Dim filas As Integer = sqcoman.ExecuteNonQuery()
                 ' The connection is closed again after the If block. Calling Close on a connection
                 ' that is already closed is allowed.
                 cn.Close()
 
                 ' Numero is the value computed from the maximum before the insert, not one read
-                ' back from the new row.
-                MsgBox("A " & AsignacionVariables.TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE OUTSOURCING: " & Numero)
+                ' back from the new row. It is shown only when a row was copied.
+                If filas = 0 Then
+                    MsgBox("No se ha podido copiar a " & AsignacionVariables.TRABAJADOR, MsgBoxStyle.Critical)
+                Else
+                    MsgBox("A " & AsignacionVariables.TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE OUTSOURCING: " & Numero)
+                End If
             End If
         Else
             ' Reached when the duplicate check found a company '3' row, so no confirmation is
@@ -569,8 +574,10 @@ select '3'
             MsgBox("Este trabajador ya esta en la base de datos y no puede estar 2 veces")
         End If
 
+        Finally
         cn.Close()
 
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 End Class
