@@ -10,8 +10,9 @@ Partial Public Class INFORMACION
         Else
             Cursor = Cursors.WaitCursor
             Dim c1 As New SqlConnection(CadenaConexionSYDANIA)
-            c1.Open()
             Dim c2 As New SqlConnection(CadenaConexionSYDANIA)
+            Try
+            c1.Open()
             c2.Open()
 
             ' Looks up the social security number under company '5' first. A match ends in the
@@ -45,14 +46,14 @@ Partial Public Class INFORMACION
                     Dim recor As New DataTable
                     da.Fill(recor)
                     ' MAX always returns exactly one row, so Rows(0) exists. If company '5' has no
-                    ' workers yet, MAX is NULL, Convert.ToString gives an empty string, and CInt
-                    ' throws. Example: a highest trtrabajador of 250 gives 251 for the new worker.
-                    Dim tr5 As Integer = CInt(Convert.ToString(recor.Rows(0).Item("trtrabajador5")))
+                    ' workers yet, MAX is NULL and the count starts from 0. Example: a highest
+                    ' trtrabajador of 250 gives 251 for the new worker.
+                    Dim tr5 As Integer = If(IsDBNull(recor.Rows(0).Item("trtrabajador5")), 0, CInt(Convert.ToString(recor.Rows(0).Item("trtrabajador5"))))
                     tr5 = tr5 + 1
 
                     ' trcodigo is numbered apart from trtrabajador. Its own maximum is taken, so a
                     ' highest code of 1200 gives 1201 even when the worker number is 251.
-                    Dim cod5 As Integer = CInt(Convert.ToString(recor.Rows(0).Item("trcodigo5")))
+                    Dim cod5 As Integer = If(IsDBNull(recor.Rows(0).Item("trcodigo5")), 0, CInt(Convert.ToString(recor.Rows(0).Item("trcodigo5"))))
                     cod5 = cod5 + 1
 
                     Dim sql1 As String
@@ -62,8 +63,8 @@ Partial Public Class INFORMACION
                     ' values (trfijodiscontinuo is forced to 'N'); every other column is carried
                     ' over as it is. The NOT EXISTS repeats the duplicate check inside the
                     ' statement itself, so a copy made after the check at the top inserts nothing.
-                    ' If no company '1' row matches, no row is inserted, and the number is still
-                    ' reported below. If several company '1' rows share the number, each is
+                    ' If no company '1' row matches, no row is inserted, and this is reported
+                    ' below. If several company '1' rows share the number, each is
                     ' inserted with the same tr5 and cod5.
                     sql1 = "INSERT INTO [no3001].[dbo].[trabajador] ([trempresa]
       ,[trtrabajador]
@@ -536,7 +537,8 @@ select '5'
          from [no3001].[dbo].[trabajador] t where t.trnumss = @numss and t.trempresa = '1'
          AND NOT EXISTS (
     SELECT 1 FROM [no3001].[dbo].[trabajador] d
-    WHERE d.trnumss = t.trnumss AND d.trempresa = 5)"
+    WHERE d.trnumss = t.trnumss AND d.trempresa = 5)
+         SELECT @@ROWCOUNT AS filas"
 
                     ' The insert runs on c2, the same connection used for the duplicate check and
                     ' the MAX query.
@@ -547,14 +549,17 @@ select '5'
                     ' The timeout is in seconds. 1000 s is about 16.7 minutes, which covers the 10
                     ' to 15 minutes announced to the user.
                     cm1.CommandTimeout = 1000
-                    ' Fill is only used to run the INSERT. It returns no rows, so recor1 stays
-                    ' empty and the inserted row count is not checked.
+                    ' Fill runs the INSERT and reads back the inserted row count into recor1.
                     da1.Fill(recor1)
                     c2.Close()
                     c1.Close()
 
-                    ' tr5 is shown whether or not a row was actually inserted.
+                    ' tr5 is shown only when a row was actually inserted.
+                    If CInt(recor1.Rows(0).Item("filas")) = 0 Then
+                        MsgBox("No se ha podido copiar a " & TRABAJADOR, MsgBoxStyle.Critical)
+                    Else
                     MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE AL DETALLE: " & tr5)
+                    End If
                 End If
 
             Else
@@ -562,11 +567,13 @@ select '5'
             End If
 
 
+            Finally
             ' These repeat the closes done after a copy, so both connections are closed on every
-            ' path that gets here. Closing an already closed SqlConnection has no effect.
+            ' path, including an early exit or an error. Closing an already closed SqlConnection has no effect.
             c1.Close()
             c2.Close()
             Cursor = Cursors.Default
+            End Try
         End If
     End Sub
 
