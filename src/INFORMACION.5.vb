@@ -20,6 +20,7 @@ Partial Public Class INFORMACION
         ' cnSYDANIA is only opened and checked.
         Dim cnComp As New SqlConnection(CadenaConexionSYDANIA)
         cnComp.Open()
+        Try
         ' Duplicates are detected by trnumss alone, so a worker already in company 6 under another
         ' number still blocks the copy.
         Dim CefeConEmpresa6 As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @NumSS and trempresa = '6'", cnComp)
@@ -45,7 +46,7 @@ Partial Public Class INFORMACION
 
                 ' The new numbers are the current maxima in company 6 plus one. For example,
                 ' trtrabajador 120 and trcodigo 4500 give 121 and 4501.
-                Dim obt_codigo_NO3001 As New SqlCommand("SELECT MAX(trtrabajador) AS trtrabajador6,MAX(trcodigo) AS trcodigo6 FROM trabajador where trempresa = '6' ", cnComp)
+                Dim obt_codigo_NO3001 As New SqlCommand("SELECT ISNULL(MAX(trtrabajador),0) AS trtrabajador6,ISNULL(MAX(trcodigo),0) AS trcodigo6 FROM trabajador where trempresa = '6' ", cnComp)
                 Dim adaptercod As New SqlDataAdapter(obt_codigo_NO3001)
                 Dim dtcod As New DataTable
                 ' The adapter wraps this same command object, so the timeout set after creating
@@ -54,7 +55,7 @@ Partial Public Class INFORMACION
                 adaptercod.Fill(dtcod)
 
                 ' The maximum passes through a string before becoming an Integer. If company 6 has
-                ' no workers, MAX returns NULL, the string is empty, and the conversion throws.
+                ' no workers, ISNULL turns the NULL maximum into 0.
                 Dim codigo As Integer = Convert.ToString(dtcod.Rows(0).Item("trtrabajador6"))
                 codigo = codigo + 1
                 Dim cont_big As Integer = Convert.ToString(dtcod.Rows(0).Item("trcodigo6"))
@@ -541,30 +542,32 @@ select '6'
                 Cod_Desde_No3002.Parameters.AddWithValue("@NumSS", If(NumSS, ""))
 
 
-                ' Fill is used only to run the INSERT. dt1 stays empty because the statement
-                ' returns no rows.
+                ' ExecuteNonQuery runs the INSERT and returns the number of rows it added. dt1 is
+                ' not filled.
                 Dim Adaptervinpre As New SqlDataAdapter(Cod_Desde_No3002)
                 Dim dt1 As New DataTable
                 ' 1000 seconds allows for the 10 to 15 minute run announced to the user. Any lower
                 ' value risks a timeout partway through.
                 Cod_Desde_No3002.CommandTimeout = 1000
-                Adaptervinpre.Fill(dt1)
+                Dim filas As Integer = Cod_Desde_No3002.ExecuteNonQuery()
                 cnComp.Close()
 
                 cnSYDANIA.Close()
-                ' This shows codigo even when the INSERT added no row, for example when the worker
-                ' does not exist in company '1'.
-                MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE GALVONOR: " & codigo)
+                ' codigo is shown only when the INSERT added a row; otherwise, for example when the
+                ' worker does not exist in company '1', the user is told nothing was copied.
+                If filas = 0 Then MsgBox("No se ha copiado el trabajador", MsgBoxStyle.Exclamation) Else MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE GALVONOR: " & codigo)
 
             End If
         Else
             MsgBox("Este trabajador ya esta en la base de datos y no puede estar 2 veces")
         End If
+        Finally
         ' These also close the connections on the "No" and "already exists" paths. Closing an
         ' already closed SqlConnection is harmless.
         cnSYDANIA.Close()
         cnComp.Close()
         Cursor = Cursors.Default
+        End Try
     End Sub
     ''' <summary>
     ''' Switches the active company to file "6", named "RIA". It marks Button14 green and resets the
