@@ -86,9 +86,10 @@ Partial Public Class INFORMACION
             Exit Sub
         End Try
 
-        ' Finds the new row's DSID by name, worker and company. If the same name was sent before,
-        ' Rows(0) takes whichever match comes back first.
-        Dim IDCOMANDO As New SqlCommand("SELECT DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @NOMBREDOC and DSIDTRABAJADOR = @IDTRABAJADOR and DSEMPRESA = @EMPRESA", ConexionPrivavia)
+        ' Finds the new row's DSID by name, worker, company and the server timestamp written above,
+        ' so an earlier document with the same name is not taken.
+        Dim IDCOMANDO As New SqlCommand("SELECT DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @NOMBREDOC and DSIDTRABAJADOR = @IDTRABAJADOR and DSEMPRESA = @EMPRESA and DSFECHAACC = @FECHA", ConexionPrivavia)
+        IDCOMANDO.Parameters.AddWithValue("@FECHA", FECHAACC)
         IDCOMANDO.Parameters.AddWithValue("@NOMBREDOC", NOMBREDOC)
         IDCOMANDO.Parameters.AddWithValue("@IDTRABAJADOR", CodigoSYDANIA)
         IDCOMANDO.Parameters.AddWithValue("@EMPRESA", emp)
@@ -112,7 +113,14 @@ Partial Public Class INFORMACION
         Try
             FacDocumenAdaptador.Fill(Facdocumentabla)
         Catch ex As Exception
-            ' When this step fails, the DOCUMENTOS row inserted above stays without DSDOCUMENTO.
+            ' When this step fails, the DOCUMENTOS row inserted above is removed.
+            Dim BorraComando As New SqlCommand("DELETE FROM DOCUMENTOS WHERE DSID = @ID", ConexionPrivavia)
+            BorraComando.Parameters.AddWithValue("@ID", ID)
+            Dim BorraAdaptador As New SqlDataAdapter(BorraComando)
+            Try
+                BorraAdaptador.Fill(New DataTable)
+            Catch ex2 As Exception
+            End Try
             MsgBox("No se ha podido añadir el DOCUMENTO. la ruta no es correcta" & vbCrLf & ex.Message)
 
             Me.Cursor = Cursors.Default
@@ -135,9 +143,9 @@ Partial Public Class INFORMACION
             Exit Sub
         End Try
 
-        ' The log key is the current maximum plus one. On an empty table MAX gives NULL, which
-        ' becomes an empty string and fails the conversion to Integer.
-        Dim COMANDOINC As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+        ' The log key is the current maximum plus one; an empty table counts as 0. The insert
+        ' takes it again under lock, so two sends at once cannot store the same key.
+        Dim COMANDOINC As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
         Dim ADAPTADORINC As New SqlDataAdapter(COMANDOINC)
         Dim TABLAINC As New DataTable
         ADAPTADORINC.Fill(TABLAINC)
@@ -146,7 +154,7 @@ Partial Public Class INFORMACION
 
         ' save
         Dim COMANDOADD As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@INC,@USUARIO,@FECHAMOD,@MODIFICACION)", ConexionPrivavia)
+                    SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@USUARIO,@FECHAMOD,@MODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
         COMANDOADD.Parameters.AddWithValue("@INC", CStr(Inc))
         COMANDOADD.Parameters.AddWithValue("@USUARIO", Trim(NOMBREACCESO))
         ' Uses the local clock, not the server date read above.
@@ -193,6 +201,7 @@ Partial Public Class INFORMACION
         End If
         Me.Cursor = Cursors.WaitCursor
         Dim cn As New SqlConnection(CadenaConexionSYDANIA)
+        Try
         cn.Open()
 
         Dim cmd1 As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @numss and trempresa = '3'", cn)
@@ -207,9 +216,9 @@ Partial Public Class INFORMACION
                 Dim da2 As New SqlDataAdapter(cmd2)
                 Dim dt2 As New DataTable
                 da2.Fill(dt2)
-                Dim Numero As Integer = Convert.ToString(dt2.Rows(0)("trtrabajador3"))
+                Dim Numero As Integer = If(IsDBNull(dt2.Rows(0)("trtrabajador3")), "0", Convert.ToString(dt2.Rows(0)("trtrabajador3")))
                 Numero = Numero + 1
-                Dim Numero2 As Integer = Convert.ToString(dt2.Rows(0)("trcodigo3"))
+                Dim Numero2 As Integer = If(IsDBNull(dt2.Rows(0)("trcodigo3")), "0", Convert.ToString(dt2.Rows(0)("trcodigo3")))
                 Numero2 = Numero2 + 1
                 MsgBox("Se va pasar el trabajar, este proceso va a tardar entre 10 y 15 minutos. Espera por favor.")
                 ' Copies the selected worker's row of the active company into company '3', centre 8
@@ -229,8 +238,10 @@ Partial Public Class INFORMACION
         Else
             MsgBox("Este trabajador ya esta en la base de datos y no puede estar 2 veces")
         End If
+        Finally
         cn.Close()
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
 End Class
