@@ -12,8 +12,9 @@ Partial Public Class INFORMACION
         End If
         Me.Cursor = Cursors.WaitCursor
         Dim cn As New SqlConnection(CadenaConexionSYDANIA)
-        cn.Open()
         Dim cn8 As New SqlConnection(CadenaConexionSYDANIA)
+        Try
+        cn.Open()
         cn8.Open()
 
         Dim cms As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @numss and trempresa = '9'", cn8)
@@ -33,8 +34,8 @@ Partial Public Class INFORMACION
                 End If
                 ' Both maxima come from company '9' only and are taken separately, so worker
                 ' number and code each grow on their own. For example, maxima 120 and 340 give 121
-                ' and 341. This assumes company '9' already has rows, since MAX over no rows gives
-                ' NULL.
+                ' and 341. While company '9' has no rows MAX gives NULL, and the count starts
+                ' from 0.
                 Dim cms1 As New SqlCommand("SELECT MAX(trtrabajador) AS trtrabajador6,MAX(trcodigo) AS trcodigo6 FROM trabajador where trempresa = '9' ", cn8)
                 Dim das1 As New SqlDataAdapter(cms1)
                 Dim dts1 As New DataTable
@@ -43,11 +44,11 @@ Partial Public Class INFORMACION
                 Dim traba As Integer
                 ' The max is read as a string and converted to Integer on assignment before the
                 ' increment.
-                traba = Convert.ToString(dts1.Rows(0)("trtrabajador6"))
+                traba = If(IsDBNull(dts1.Rows(0)("trtrabajador6")), "0", Convert.ToString(dts1.Rows(0)("trtrabajador6")))
                 traba = traba + 1
 
                 Dim codi As Integer
-                codi = Convert.ToString(dts1.Rows(0)("trcodigo6"))
+                codi = If(IsDBNull(dts1.Rows(0)("trcodigo6")), "0", Convert.ToString(dts1.Rows(0)("trcodigo6")))
                 codi = codi + 1
                 ' This message blocks until the user closes it, so the copy starts only after
                 ' that.
@@ -531,23 +532,29 @@ select '9'
                 Dim dts2 As New DataTable
                 ' The copy gets the same 1000-second limit as the MAX query.
                 cms2.CommandTimeout = 1000
-                ' Fill is used only to run the INSERT; it returns no result set, so dts2 stays
+                ' ExecuteNonQuery runs the INSERT and returns how many rows were copied; dts2 stays
                 ' empty.
-                das2.Fill(dts2)
+                Dim filas As Integer = cms2.ExecuteNonQuery()
                 cn8.Close()
                 cn.Close()
                 ' Only the new worker number is reported; the new code in codi is not shown.
-                MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE HORECA: " & traba)
+                If filas = 0 Then
+                    MsgBox("No se ha podido copiar a " & TRABAJADOR, MsgBoxStyle.Critical)
+                Else
+                    MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE HORECA: " & traba)
+                End If
             End If
 
         Else
             MsgBox("Este trabajador ya esta en la base de datos y no puede estar 2 veces")
         End If
-        ' Every path that reaches here closes both connections again, including the "No" answer
+        Finally
+        ' Every path closes both connections again, including the "No" answer, an error
         ' and the duplicate case. Closing an already closed SqlConnection has no effect.
         cn.Close()
         cn8.Close()
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
