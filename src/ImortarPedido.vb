@@ -29,6 +29,7 @@ Public Class ImortarPedido
             MsgBox("Falta el responsable")
         Else
             Me.Cursor = Cursors.WaitCursor
+            peticiones = 0
             Dim ruta As String
             Dim xlApp As Excel.Application
             Dim xlhojatrabajo As Excel.Workbook
@@ -41,6 +42,7 @@ Public Class ImortarPedido
             For fila As Integer = 2 To 5000
                 If xlApp.Worksheets("DATOS").cells(fila, 7).value > "8" Then
                     MsgBox("Hay peticiones de mas de 8 horas, cambialo y vuelve a importarlo")
+                    Me.Cursor = Cursors.Default
                     xlhojatrabajo = Nothing
                     xlApp.Quit()
                     xlApp = Nothing
@@ -73,6 +75,8 @@ Public Class ImortarPedido
             ProgressBar1.Maximum = cantidad
             Dim conexion As New SqlConnection(CadenaConexionPrivavia)
             conexion.Open()
+            Dim transaccion As SqlTransaction = conexion.BeginTransaction()
+            Try
             For filas As Integer = 2 To 5000
                 NOVOFECHA = xlApp.Worksheets("DATOS").cells(filas, 1).value
                 If NOVOFECHA Is Nothing And vuelta > 3 Then
@@ -126,7 +130,7 @@ Public Class ImortarPedido
                     If NOVOSALON <> "" And NOVOEVENTO = "" Then
                         todo = NOVOSERVICIO & "/" & NOVOSALON
                     End If
-                    If NOVOSALON = "" And NOVOEVENTO = "" Then
+                    If NOVOSALON = "" Then
                         todo = NOVOSERVICIO
                     End If
 
@@ -185,6 +189,10 @@ Public Class ImortarPedido
                             IDSUBCLIENTE = "4"
                         Case Else
                             MsgBox("CATEGORIA NO DEFINIDA, PONTE EN CONTACTO CON EL DEPARTAMENTO DE INFORMATICA")
+                            xlhojatrabajo = Nothing
+                            xlApp.Quit()
+                            xlApp = Nothing
+                            Me.Cursor = Cursors.Default
                             Exit Sub
                     End Select
 
@@ -205,11 +213,11 @@ Public Class ImortarPedido
                     Dim Fecha_Hoy = CStr(Mid(DateTime.Now, 1, 10))
                     TextBox5.Text = TextBox5.Text.ToUpper
                     For ccc As Object = 1 To NOVOCANTIDAD Step 1
-                        Dim buscadorNUEVA As New SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", conexion)
+                        Dim buscadorNUEVA As New SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", conexion, transaccion)
                         Dim AdaptadorNUEVA As New SqlDataAdapter(buscadorNUEVA)
                         Dim dtNUEVA As New DataTable
                         AdaptadorNUEVA.Fill(dtNUEVA)
-                        Dim buscadorPADRE As New SqlCommand(" SELECT MAX(IDPADRE) IDPADRE FROM Restauracion", conexion)
+                        Dim buscadorPADRE As New SqlCommand(" SELECT MAX(IDPADRE) IDPADRE FROM Restauracion", conexion, transaccion)
                         Dim AdaptadorPADRE As New SqlDataAdapter(buscadorPADRE)
                         Dim dtPADRE As New DataTable
                         AdaptadorPADRE.Fill(dtPADRE)
@@ -218,7 +226,7 @@ Public Class ImortarPedido
                         nuevaID = Convert.ToString(dtNUEVA.Rows(0)("ID"))
                         nuevaID = nuevaID + 1
 
-                        Dim buscadorNEXO As New SqlCommand(" SELECT MAX(NEXO) NEXO FROM Restauracion", conexion)
+                        Dim buscadorNEXO As New SqlCommand(" SELECT MAX(NEXO) NEXO FROM Restauracion", conexion, transaccion)
                         Dim AdaptadorNEXO As New SqlDataAdapter(buscadorNEXO)
                         Dim dtNEXO As New DataTable
                         AdaptadorNEXO.Fill(dtNEXO)
@@ -234,7 +242,7 @@ Public Class ImortarPedido
                                             '" & IDCLIENTE & "','" & IDSUBCLIENTE & "','" & IDCATEGORIA & "','" & CLIENTE & "','" & SUBCLIENTE & "','" & CATEGORIA & "',@salon,@evento,
                                             @pedidopor,'N' ,'N','N','N','" & nuevaIDP & "','DIARIO',
                                             @param1,'1','1','" & NOVOESTIMADAS2 & "','" & Dpto & "','" & nuevoNEXO & "', 'D','Email',@servicio,@dimension
-                                            ,@facturar,'" & NOVOFUNCIONES & "',@novosalon,@evento, '1','" & HoraBien & "', '" & NOVOSALIDA & "',@param1)", conexion)
+                                            ,@facturar,'" & NOVOFUNCIONES & "',@novosalon,@evento, '1','" & HoraBien & "', '" & NOVOSALIDA & "',@param1)", conexion, transaccion)
                         Dim AdapatadorSQ As New SqlDataAdapter(ordenSQ)
                         Dim dtSQ As New DataTable
                         ordenSQ.Parameters.AddWithValue("@param1", NOVOESTIMADAS2)
@@ -254,10 +262,13 @@ Public Class ImortarPedido
                     Next
                 End If
             Next
+            transaccion.Commit()
+            Finally
+                conexion.Close()
+            End Try
             MsgBox(peticiones & " Peticiones importadas")
             ProgressBar1.Visible = False
             Label4.Visible = False
-            conexion.Close()
             xlhojatrabajo = Nothing
             xlApp.Quit()
             xlApp = Nothing
@@ -307,8 +318,9 @@ Public Class ImortarPedido
             End With
             conexionPrivavia2.Close()
             Me.Cursor = Cursors.Default
+        Else
+            ListBox6.Visible = False
         End If
-        ListBox6.Visible = False
     End Sub
 
     Private Sub ListBox6_Click(sender As Object, e As EventArgs) Handles ListBox6.Click
@@ -327,13 +339,15 @@ Public Class ImortarPedido
         Dim AdaptadorPrivavia As New SqlDataAdapter(buscadorPrivavia)
         Dim dtPrivavia As New DataTable
         AdaptadorPrivavia.Fill(dtPrivavia)
-        If Convert.ToString(dtPrivavia.Rows(0)("RESPONSABLE")) IsNot System.DBNull.Value Then
+        If dtPrivavia.Rows.Count > 0 Then
             PedidoPor = Trim(Convert.ToString(dtPrivavia.Rows(0)("RESPONSABLE")))
             TextBox5.Text = Trim(Convert.ToString(dtPrivavia.Rows(0)("RESPONSABLE")))
             conexionPrivavia.Close()
         Else
             MsgBox("Este cliente no tiene responsables")
             ListBox6.Visible = False
+            conexionPrivavia.Close()
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
         Me.Cursor = Cursors.Default
