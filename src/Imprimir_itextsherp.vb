@@ -142,7 +142,7 @@ Public Class Imprimir_itextsherp
     Dim pepe3 As String = Mid(DateTimePicker1.Value, 7, 4)
     FechaSalida2 = pepe1 & "/" & pepe2 & "/" & pepe3
 
-    Dim CON As New SqlConnection(CadenaConexionPrivavia)
+    Using CON As New SqlConnection(CadenaConexionPrivavia)
     CON.Open()
 
     ' ModoSG is spliced into the database name, so it selects which no3 database is joined. Only
@@ -152,12 +152,12 @@ Public Class Imprimir_itextsherp
     Dim DAT As New SqlDataAdapter(CMD)
     Dim dt As New DataTable
     DAT.Fill(dt)
-    ' Each row overwrites mailcliente, mailempresa and mailcentro, so only the last row's values
-    ' reach CMD2 below.
-    For i As Integer = 0 To dt.Rows.Count - 1
-      mailcliente = Convert.ToString(dt.Rows(i).Item("idcliente"))
-      mailempresa = Convert.ToString(dt.Rows(i).Item("empresa"))
-      mailcentro = Convert.ToString(dt.Rows(i).Item("centro"))
+    ' Each row sets mailcliente, mailempresa and mailcentro, and that client's mail is built and
+    ' sent within the same pass.
+    For k As Integer = 0 To dt.Rows.Count - 1
+      mailcliente = Convert.ToString(dt.Rows(k).Item("idcliente"))
+      mailempresa = Convert.ToString(dt.Rows(k).Item("empresa"))
+      mailcentro = Convert.ToString(dt.Rows(k).Item("centro"))
 
       Dim CMD3 As New SqlCommand("SELECT coclemail FROM no3" & ModoSG & ".dbo.contacencli WHERE coclcliente = @cliente and coclcempresa = @empresa and coclccentro = @centro and coclnombre = 'RESPONSABLE SGM'", CON)
       CMD3.Parameters.AddWithValue("@cliente", mailcliente)
@@ -167,16 +167,14 @@ Public Class Imprimir_itextsherp
       Dim DT3 As New DataTable
       DAT3.Fill(DT3)
 
-      ' A single client without a 'RESPONSABLE SGM' contact ends the whole handler, and no mail is
-      ' sent.
+      ' A client without a 'RESPONSABLE SGM' contact is skipped, and no mail is sent for that
+      ' client.
       If DT3.Rows.Count = 0 Then
-        Return
+        Continue For
       End If
 
       mailenvio = Convert.ToString(DT3.Rows(0).Item("coclemail"))
 
-
-    Next
 
     Dim IMAGEN As String = "https://www.empresa.example/wp-content/uploads/2019/11/conreloj.png"
     Dim IMAGEN2 As String = "https://www.empresa.example/wp-content/uploads/2019/11/faldon.jpg"
@@ -191,10 +189,9 @@ Public Class Imprimir_itextsherp
 
     Dim CUERPO As String = ""
     Dim asunto As String = ""
-    Dim SMTP As New SmtpClient()
-    Dim correo As New MailMessage()
+    Using SMTP As New SmtpClient(), correo As New MailMessage()
     Dim adjunto As Attachment
-    Dim CON2 As New SqlConnection(CadenaConexionPrivavia)
+    Using CON2 As New SqlConnection(CadenaConexionPrivavia)
     CON2.Open()
 
 
@@ -214,7 +211,7 @@ Public Class Imprimir_itextsherp
     DAT2.Fill(DT2)
     ' With no workers for that client and date, no mail is sent.
     If DT2.Rows.Count = 0 Then
-      Return
+      Continue For
     End If
 
     DAT2.Dispose()
@@ -262,11 +259,16 @@ Public Class Imprimir_itextsherp
     End With
 
 
-    ' Send errors are swallowed, so a failed send shows nothing to the user.
+    ' Send errors are traced and not shown to the user; the next client is still processed.
     Try
       SMTP.Send(correo)
 
     Catch ex As Exception
+      System.Diagnostics.Trace.TraceError(ex.ToString())
     End Try
+    End Using
+    End Using
+    Next
+    End Using
   End Sub
 End Class
