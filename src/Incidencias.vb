@@ -223,6 +223,7 @@ Public Class Incidencias
                         Dim cnnEmpSYDANIA As New SqlConnection(CadenaConexionSYDANIA)
                         Dim cnnEmp As New SqlConnection(CadenaConexionPrivavia)
 
+                        Try
                         cnnEmpSYDANIA.Open()
                         If cnnEmpSYDANIA.State = ConnectionState.Open Then
 
@@ -280,6 +281,12 @@ Public Class Incidencias
                             MsgBox("No se podido añadir la incidencia nueva", MsgBoxStyle.Critical)
                             Exit Sub
                         End If
+                        Catch ex As Exception
+                            MsgBox("No se podido añadir la incidencia nueva", MsgBoxStyle.Critical)
+                            Me.Cursor = Cursors.Default ' reestablece el cursor
+                            cnnEmpSYDANIA.Close()
+                            Exit Sub
+                        End Try
 
 
                         '------------------------------------------------------------------------
@@ -596,11 +603,17 @@ Public Class Incidencias
         Catch ex As Exception
             MsgBox("Error al asignar el cliente", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default ' eestablecer el cursor
+            cnnEmp.Close()
             Exit Sub
         End Try
 
-        ' Row 0 is read without a count check. The code picked from the list must still match the
-        ' current company and branch.
+        ' Row 0 is read only when the lookup returns a row. The code picked from the list must
+        ' still match the current company and branch.
+        If dt7.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default ' eestablecer el cursor
+            cnnEmp.Close()
+            Exit Sub
+        End If
         TextBox8NPII.Text = Convert.ToString(dt7.Rows(0)("CLNOMBRE"))
         TextBox11NPII.Text = Convert.ToString(dt7.Rows(0)("CLCODIGO"))
         ' This must run after the name is set. Setting TextBox8NPII.Text re-runs the name search,
@@ -641,6 +654,7 @@ Public Class Incidencias
                     Catch ex As Exception
                         MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
+                        cnnEmp.Close()
                         Exit Sub
 
                     End Try
@@ -653,11 +667,13 @@ Public Class Incidencias
                         Else
                             MsgBox("error al buscar el cliente", MsgBoxStyle.Information)
                             Me.Cursor = Cursors.Default ' reestablecer el cursor
+                            cnnEmp.Close()
                             Exit Sub
                         End If
                     Catch ex As Exception
                         MsgBox("error al buscar el cliente", MsgBoxStyle.Information)
                         Me.Cursor = Cursors.Default ' reestablecer el cursor
+                        cnnEmp.Close()
                         Exit Sub
                     End Try
 
@@ -705,6 +721,7 @@ Public Class Incidencias
                 Catch ex As Exception
                     MsgBox("Error al buscar el cliente", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default ' reestablecer el cursor
+                    cnnEmp.Close()
                     Exit Sub
                 End Try
 
@@ -721,11 +738,13 @@ Public Class Incidencias
                     Else
                         MsgBox("Cliente no encontrado", MsgBoxStyle.Information)
                         Me.Cursor = Cursors.Default ' reestablecer el cursor
+                        cnnEmp.Close()
                         Exit Sub
                     End If
                 Catch ex As Exception
                     MsgBox("error al buscar el cliente", MsgBoxStyle.Information)
                     Me.Cursor = Cursors.Default ' reestablecer el cursor
+                    cnnEmp.Close()
                     Exit Sub
                 End Try
 
@@ -740,7 +759,7 @@ Public Class Incidencias
 
             Me.Cursor = Cursors.Default ' reestablecer el cursor
 
-            Me.ActiveControl = ButtonGuaI
+            If Not TextBox8NPII.Focused Then Me.ActiveControl = ButtonGuaI
         End If
     End Sub
 
