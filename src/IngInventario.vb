@@ -102,10 +102,9 @@ Public Class IngInventario
 
 
         Dim SQLconect As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        ' Open sits outside the Try, so a connection failure leaves the handler without reaching
-        ' the message box.
-        SQLconect.Open()
+        ' Open sits inside the Try, so a connection failure reaches the message box.
         Try
+            SQLconect.Open()
             If SQLconect.State = ConnectionState.Open Then
                 Dim sqlcomm As New SqlClient.SqlCommand("SELECT INVMODID,INVMODNOMBRE FROM PRIVAVIA.dbo.INVMODELO", SQLconect)
                 Dim acc As New SqlClient.SqlDataAdapter(sqlcomm)
@@ -135,8 +134,8 @@ Public Class IngInventario
     Private Sub IngInventario_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim SQLconect As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        SQLconect.Open()
         Try
+            SQLconect.Open()
             If SQLconect.State = ConnectionState.Open Then
                 ' INVTSISOPER is read but not bound to the combo; only INVTNOMBRE and INVTID are
                 ' used.
@@ -170,8 +169,8 @@ Public Class IngInventario
         CBMarca.Visible = True
 
         Dim SQLconect As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        SQLconect.Open()
         Try
+            SQLconect.Open()
 
             If SQLconect.State = ConnectionState.Open Then
                 Dim sqlcomm As New SqlClient.SqlCommand("SELECT  INVMID, INVMNOMBRE FROM PRIVAVIA.dbo.INVMARCA 
@@ -211,8 +210,8 @@ Public Class IngInventario
 
 
         Dim SQLconect As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        SQLconect.Open()
         Try
+            SQLconect.Open()
             If SQLconect.State = ConnectionState.Open Then
                 ' INVTID is selected, but the query has no filter, so every operating system is
                 ' listed for every accessory type.
@@ -244,8 +243,8 @@ Public Class IngInventario
 
 
         Dim SQLconect As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        SQLconect.Open()
         Try
+            SQLconect.Open()
             If SQLconect.State = ConnectionState.Open Then
 
                 ' All versions are listed whatever operating system was chosen.
@@ -273,8 +272,8 @@ Public Class IngInventario
         CBCapacidad.Visible = True
 
         Dim SQLconect As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        SQLconect.Open()
         Try
+            SQLconect.Open()
             If SQLconect.State = ConnectionState.Open Then
                 ' All capacities are listed whatever version was chosen.
                 Dim sqlcomm As New SqlClient.SqlCommand("SELECT INVCAPID,INVCAPNOMBRE FROM PRIVAVIA.dbo.INVCAPACIDAD", SQLconect)
@@ -332,9 +331,13 @@ Public Class IngInventario
                 Dim SQLconect As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
                 ' Abrir conexión
                 SQLconect.Open()
+                connection = SQLconect
                 Dim dataAdapter As New SqlClient.SqlDataAdapter(Nothing)
                 Dim dataTable As New DataTable()
-                dataAdapter.Fill(dataTable)
+                If dataAdapter.SelectCommand IsNot Nothing Then
+                    dataAdapter.Fill(dataTable)
+                End If
+                Return SQLconect
             Catch ex As Exception
                 ' Lanzar excepción en caso de error
                 Throw New Exception("Error al abrir la conexión: " + ex.Message)
