@@ -35,7 +35,7 @@ Public Class IngresarChecklist
             Case "ETT"
                 AsignacionVariables.valorEmpresaVPE = "1"
                 AsignacionVariables.VarBBDD = "1"
-                LblIEmpresa.Visible = True
+                LblICentro.Visible = True
                 CBICentro.Visible = True
                 ' The list is cleared before refilling so switching company does not accumulate
                 ' centres. The previous centre choice is dropped with it.
@@ -105,7 +105,7 @@ Public Class IngresarChecklist
                                     ' Company and centre names are turned into their numeric codes
                                     ' before the insert.
                                     CambiarValorNumerico()
-                                    InsertarDatos(empresaacc, centroacc, clienteacc, nombreacc, cantidadacc)
+                                    InsertarDatos(CStr(numempresaacc), CStr(numcentroacc), clienteacc, CBIAccesorio.Text, cantidad)
                                     ' The form is reset after each entry so the next one starts
                                     ' empty.
                                     LimpiarCampos()
@@ -191,11 +191,13 @@ Public Class IngresarChecklist
                     Catch ex As Exception
                         MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
+                        objconection.Close()
                         Exit Sub
                     End Try
                     If objTABLAA.Rows.Count = 0 Then
                         MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
+                        objconection.Close()
                         Exit Sub
                     End If
                     ' Each row whose client code, company and centre match the current choice
@@ -203,7 +205,7 @@ Public Class IngresarChecklist
                     ' comparison is textual: the typed code must equal the column's string form
                     ' exactly.
                     For I = 0 To objTABLAA.Rows.Count - 1
-                        If TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(I).Item("clcodigo")) And AsignacionVariables.valorEmpresaVPP = Convert.ToString(objTABLAA.Rows(I).Item("EMPRESA")) And AsignacionVariables.valorCentroVPP = Convert.ToString(objTABLAA.Rows(I).Item("centro")) Then
+                        If TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(I).Item("clcodigo")) And AsignacionVariables.valorEmpresaVPE = Convert.ToString(objTABLAA.Rows(I).Item("EMPRESA")) And AsignacionVariables.valorCentroVPP = Convert.ToString(objTABLAA.Rows(I).Item("centro")) Then
                             permitir2 = permitir2 + 1
                             If cadenitaA = "" Then
                                 cadenitaA = " cclCENTROCLIENTE = '" & Convert.ToString(objTABLAA.Rows(I).Item("cclcentrocliente")) & "' "
@@ -217,6 +219,7 @@ Public Class IngresarChecklist
                     If permitir2 = 0 Then
                         MsgBox("No tienes autorizacion para gestionar a este cliente", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
+                        objconection.Close()
                         Exit Sub
                     Else
                         If cadenitaA <> "" Then
@@ -241,6 +244,7 @@ Public Class IngresarChecklist
                         Catch ex As Exception
                             MsgBox("No se ha podido conectar al servidor" & vbLf & ex.Message, MsgBoxStyle.Critical)
                             Me.Cursor = Cursors.Default
+                            objconection.Close()
                             Exit Sub
                         End Try
                         ' An empty result makes Rows(0) throw. The outer Catch reports that as
@@ -251,6 +255,7 @@ Public Class IngresarChecklist
                     Catch ex As Exception
                         MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                         Me.Cursor = Cursors.Default
+                        objconection.Close()
                         Exit Sub
                     End Try
                     Me.Cursor = Cursors.Default
@@ -297,8 +302,15 @@ Public Class IngresarChecklist
             Catch ex As Exception
                 MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
+                objconection.Close()
                 Exit Sub
             End Try
+            If objTABLAA.Rows.Count = 0 Then
+                MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                Me.Cursor = Cursors.Default
+                objconection.Close()
+                Exit Sub
+            End If
             TextBox8PP.Text = Convert.ToString(objTABLAA.Rows(0).Item("CLNOMBRE"))
             TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(0).Item("CLCODIGO"))
 
@@ -307,7 +319,7 @@ Public Class IngresarChecklist
             ' the list is hidden only after both boxes are written.
             ListBox3.Visible = False
             For I = 0 To objTABLAA.Rows.Count - 1
-                If TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(I).Item("clcodigo")) And AsignacionVariables.valorEmpresaVPP = Convert.ToString(objTABLAA.Rows(I).Item("CLEMPRESA")) And AsignacionVariables.valorCentroVPP = Convert.ToString(objTABLAA.Rows(I).Item("CLCENTRO")) Then
+                If TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(I).Item("clcodigo")) And AsignacionVariables.valorEmpresaVPE = Convert.ToString(objTABLAA.Rows(I).Item("CLEMPRESA")) And AsignacionVariables.valorCentroVPP = Convert.ToString(objTABLAA.Rows(I).Item("CLCENTRO")) Then
                     If cadenitaA = "" Then
                         cadenitaA = " cclCENTROCLIENTE = '" & Convert.ToString(objTABLAA.Rows(I).Item("cclcentrocliente")) & "' "
                     Else
@@ -323,7 +335,7 @@ Public Class IngresarChecklist
                 where " & varIdempleado1 & " idcliente = @Cliente and CLEMPRESA = @Empresa AND CLCENTRO = @Centro", objconection)
             objCOMMANDD.Parameters.AddWithValue("@IdEmpleado", Convert.ToString(AsignacionVariables.IDEmpleado))
             objCOMMANDD.Parameters.AddWithValue("@Cliente", Convert.ToString(AsignacionVariables.CLIVPP))
-            objCOMMANDD.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPP))
+            objCOMMANDD.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
             objCOMMANDD.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
             objADAPTERR = New SqlDataAdapter(objCOMMANDD)
             objTABLAA = New DataTable
@@ -333,8 +345,15 @@ Public Class IngresarChecklist
             Catch ex As Exception
                 MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
+                objconection.Close()
                 Exit Sub
             End Try
+            If objTABLAA.Rows.Count = 0 Then
+                MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                Me.Cursor = Cursors.Default
+                objconection.Close()
+                Exit Sub
+            End If
             TextBox8PP.Text = Convert.ToString(objTABLAA.Rows(0).Item("CLNOMBRE"))
             TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(0).Item("CLCODIGO"))
 
@@ -343,7 +362,7 @@ Public Class IngresarChecklist
             ListBox3.Visible = False
 
             For I = 0 To objTABLAA.Rows.Count - 1
-                If TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(I).Item("clcodigo")) And AsignacionVariables.valorEmpresaVPP = Convert.ToString(objTABLAA.Rows(I).Item("EMPRESA")) And AsignacionVariables.valorCentroVPP = Convert.ToString(objTABLAA.Rows(I).Item("centro")) Then
+                If TextBox11PP.Text = Convert.ToString(objTABLAA.Rows(I).Item("clcodigo")) And AsignacionVariables.valorEmpresaVPE = Convert.ToString(objTABLAA.Rows(I).Item("EMPRESA")) And AsignacionVariables.valorCentroVPP = Convert.ToString(objTABLAA.Rows(I).Item("centro")) Then
                     If cadenitaA = "" Then
                         cadenitaA = " cclCENTROCLIENTE = '" & Convert.ToString(objTABLAA.Rows(I).Item("cclcentrocliente")) & "' "
                     Else
@@ -377,6 +396,7 @@ Public Class IngresarChecklist
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            objconection.Close()
             Exit Sub
         End Try
         Me.Cursor = Cursors.Default
@@ -438,6 +458,7 @@ Public Class IngresarChecklist
                 Catch ex As Exception
                     MsgBox("Error al buscar el cliente", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
+                    objconection.Close()
                     Exit Sub
                 End Try
                 With ListBox3
@@ -468,6 +489,7 @@ Public Class IngresarChecklist
                 Catch ex As Exception
                     MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
+                    objconection.Close()
                     Exit Sub
                 End Try
 
@@ -475,6 +497,7 @@ Public Class IngresarChecklist
                 If objTABLAA.Rows.Count = 0 Then
                     MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
+                    objconection.Close()
                     Exit Sub
                 End If
 
@@ -488,7 +511,7 @@ Public Class IngresarChecklist
                 objcommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & AsignacionVariables.ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @Empresa AND CLCENTRO = @Centro 
                                     AND CLNOMBRE  LIKE @Nombre and IDEMPLEADO = @IdEmpleado ORDER BY CLNOMBRE", objconection)
-                objcommand.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPP))
+                objcommand.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
                 objcommand.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
                 objcommand.Parameters.AddWithValue("@Nombre", "%" & TextBox8PP.Text & "%")
                 objcommand.Parameters.AddWithValue("@IdEmpleado", Convert.ToString(AsignacionVariables.IDEmpleado))
@@ -501,6 +524,7 @@ Public Class IngresarChecklist
                 Catch ex As Exception
                     MsgBox("No tienes autorizacion para gestionar a este cliente", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
+                    objconection.Close()
                     Exit Sub
                 End Try
                 With ListBox3
@@ -548,9 +572,13 @@ Public Class IngresarChecklist
         Dim connection As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
         Dim command As New SqlCommand(query, connection)
         Dim empresaacc As String = CBIEmpresa.Text
-        ' The client code must be numeric text. CInt throws otherwise, before the connection
-        ' opens.
-        Dim clienteacc As Integer = CInt(TextBox11PP.Text)
+        ' The client code must be numeric text. Otherwise nothing is saved and the connection
+        ' is not opened.
+        Dim clienteacc As Integer
+        If Not Integer.TryParse(TextBox11PP.Text, clienteacc) Then
+            MsgBox("Debe Ingresar el Cliente", MsgBoxStyle.Information)
+            Exit Sub
+        End If
 
         ' Abre la conexión con la base de datos
         connection.Open()
