@@ -81,7 +81,9 @@ Public Class Labores
         Dim sqlConnection1 As New SqlConnection(CadenaConexionPrivavia)
 
         sqlConnection1.Open()
-        Dim comando As New SqlCommand(" SELECT MAX(IDLABOR) IDLABOR FROM LABORES", sqlConnection1)
+        Try
+        Dim trans As SqlTransaction = sqlConnection1.BeginTransaction()
+        Dim comando As New SqlCommand(" SELECT ISNULL(MAX(IDLABOR), 0) IDLABOR FROM LABORES WITH (UPDLOCK, HOLDLOCK)", sqlConnection1, trans)
         Dim adaptador0 As New SqlDataAdapter(comando)
         Dim dt0 As New DataTable
         adaptador0.Fill(dt0)
@@ -94,7 +96,7 @@ Public Class Labores
         ' horas, TextBox3).
         Dim cmd As New SqlClient.SqlCommand("INSERT INTO LABORES (IDLABOR,IDCLIENTE, CLIENTE, IDSUBCLIENTE,SUBCLIENTE, LABOR,HORASRATIO, RATIO,VALOR, EMPRESA, CENTRO) 
                                             VALUES(@idlabor, @idcliente, @cliente, @idsubcliente, @subcliente, @labor, @param3, @param2, @param1,
-                                            @empresa, @centro)", sqlConnection1)
+                                            @empresa, @centro)", sqlConnection1, trans)
         Dim adaptador As New SqlDataAdapter(cmd)
         Dim table As New DataTable
         cmd.Parameters.AddWithValue("@idlabor", nuevaID)
@@ -114,6 +116,7 @@ Public Class Labores
         cmd.Parameters.AddWithValue("@param3", Convert.ToDecimal(TextBox3.Text))
         ' Fill is what executes the INSERT; the table itself receives no rows.
         adaptador.Fill(table)
+        trans.Commit()
 
         ' The table bound to the grid is emptied, then replaced by a fresh query, so the grid
         ' shows the new row in LABOR order.
@@ -128,7 +131,9 @@ Public Class Labores
         adaptador2.Fill(dataTable)
         DataGridView1.DataSource = dataTable
 
-        sqlConnection1.Close()
+        Finally
+            sqlConnection1.Close()
+        End Try
 
     End Sub
 
@@ -231,8 +236,9 @@ Public Class Labores
         ' without a message. Values assigned before the failing line keep their new contents.
         Try
             TextBox9.Text = Convert.ToString(dt1.Rows(0).Item("cCLNOMBRE"))
+            ListBox4.Visible = False
             CLIE2 = Convert.ToString(dt1.Rows(0).Item("CCLNOMBRE"))
-            CLI2 = Convert.ToString(dt1.Rows(0).Item("CCLCODIGO"))
+            CLI2 = Convert.ToString(dt1.Rows(0).Item("CCLCENTROCLIENTE"))
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -292,7 +298,12 @@ Public Class Labores
         Dim dt1 As New DataTable
         adaptador.Fill(dt1)
 
-        ' An empty result throws here, because this handler has no Try block.
+        ' A click with no client selected, or a code not found, finds no row and changes nothing.
+        If dt1.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            connection.Close()
+            Exit Sub
+        End If
         TextBox8.Text = Convert.ToString(dt1.Rows(0).Item("CLNOMBRE"))
         TextBox11.Text = Convert.ToString(dt1.Rows(0).Item("CLCODIGO"))
         CliE = Convert.ToString(dt1.Rows(0).Item("CLNOMBRE"))
@@ -397,6 +408,8 @@ Public Class Labores
             Catch ex As Exception
 
                 MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                Me.Cursor = Cursors.Default
+                connection.Close()
                 Exit Sub
 
             End Try
@@ -462,22 +475,20 @@ Public Class Labores
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        ' Cli, valorEmpresa and valorCentro are overwritten from the current grid row. They keep
-        ' these values until a later lookup or office change sets them again. With an empty grid,
-        ' CurrentRow is Nothing and this line throws.
-        Cli = Convert.ToString(DataGridView1.CurrentRow.Cells(0).Value)
-        valorEmpresa = Convert.ToString(DataGridView1.CurrentRow.Cells(3).Value)
-        valorCentro = Convert.ToString(DataGridView1.CurrentRow.Cells(4).Value)
+        ' The current row's IDLABOR is read into a local variable, so the shared client and
+        ' office values are left as they are. With an empty grid, CurrentRow is Nothing and this
+        ' line throws.
+        Dim idLabor As String = Convert.ToString(DataGridView1.CurrentRow.Cells(0).Value)
 
         ' Only Yes deletes; any other answer leaves the table and the grid as they are.
-        Dim msg1 = MsgBox("VA A ELIMINAR EL REGISTRO: " & Cli & "", MsgBoxStyle.YesNo, "¿ESTA SEGURO ?")
+        Dim msg1 = MsgBox("VA A ELIMINAR EL REGISTRO: " & idLabor & "", MsgBoxStyle.YesNo, "¿ESTA SEGURO ?")
         Select Case msg1
             Case MsgBoxResult.Yes
 
                 Dim Con As New SqlConnection(CadenaConexionPrivavia)
                 Con.Open()
                 Dim comando As New SqlCommand("delete from LABORES  where IDLABOR = @idlabor", Con)
-                comando.Parameters.AddWithValue("@idlabor", If(Cli, ""))
+                comando.Parameters.AddWithValue("@idlabor", If(idLabor, ""))
                 Dim adaptador As New SqlDataAdapter(comando)
                 Dim dt As New DataTable
                 ' Fill executes the DELETE. A missing IDLABOR simply deletes nothing.
@@ -533,6 +544,11 @@ Public Class Labores
             Dim adaptador As New SqlDataAdapter(comando)
             Dim dt1 As New DataTable
             adaptador.Fill(dt1)
+            If dt1.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                connection.Close()
+                Exit Sub
+            End If
 
             TextBox8.Text = Convert.ToString(dt1.Rows(0).Item("CLNOMBRE"))
             TextBox11.Text = Convert.ToString(dt1.Rows(0).Item("CLCODIGO"))
