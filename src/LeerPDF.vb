@@ -31,12 +31,13 @@ Public Class LeerPDF
     Dim cadenaTexto As String
 
     Dim texto As String
+    RichTextBox1.Clear()
+    TextBox1.Clear()
     For pageCont = 1 To numeroPaginas
       texto = PdfTextExtractor.GetTextFromPage(lectorPdf, pageCont)
-      ' The round trip through Encoding.Default turns characters missing from the ANSI code page
-      ' into '?'.
+      ' The round trip through UTF-8 keeps every character of the extracted text.
       texto = Encoding.UTF8.GetString(
-      Encoding.Convert(Encoding.Default, Encoding.UTF8, Encoding.Default.GetBytes(texto)))
+      Encoding.Convert(Encoding.UTF8, Encoding.UTF8, Encoding.UTF8.GetBytes(texto)))
 
 
       ' All pages are joined into one text, so the offsets below count from the start of the
@@ -46,27 +47,28 @@ Public Class LeerPDF
 
 
     Next
+    lectorPdf.Close()
 
 0:
-    ' Paginaestoy starts at 1, so a one-page file is never scanned.
-    Do Until numeroPaginas <= Paginaestoy
+    ' Paginaestoy starts at 1, so a file with at least one page is scanned.
+    Do Until numeroPaginas < Paginaestoy
       cadenaTexto = RichTextBox1.Text
-      For j = 1 To 100000
-        ' Mid returns an empty string past the end of the text, so the fixed limit of 100000
-        ' cannot overrun it.
+      For j = 1 To Len(cadenaTexto)
+        ' The scan runs up to the last character of the text.
         If Mid(cadenaTexto, j, 9) = "DIAS COT." Then
           SSPDF = Mid(cadenaTexto, j + 10, 2)
           SSPDF2 = Mid(cadenaTexto, j + 13, 10)
 
           SSPDF3 = SSPDF + SSPDF2
           primera = 1
+          Dim v As Integer
           For v = 1 To 500
             If (Mid(cadenaTexto, j + v, 4) = "ALTA" Or Mid(cadenaTexto, j + v, 4) = "BAJA") Then
-              ' The code is read from txtFichero at this offset, not from the PDF text.
-              Dim NAVISION3 As String = Mid(txtFichero.Text, j + 5, 10)
+              ' The code is read from the PDF text just after the status word.
+              Dim NAVISION3 As String = Mid(cadenaTexto, j + v + 5, 10)
 
-              ' The text is replaced, not appended, so only the latest pair stays visible.
-              TextBox1.Text = SSPDF3 + " " + NAVISION3 & vbNewLine
+              ' The text is appended, so every pair stays visible.
+              TextBox1.Text += SSPDF3 + " " + NAVISION3 & vbNewLine
 
 
               Exit For
@@ -80,20 +82,22 @@ Public Class LeerPDF
 
 
           For jj = 1 To 500
-            If Mid(cadenaTexto, j + jj, 8) = vbLf Then
-              SSPDF = Mid(cadenaTexto, jj + 10, 2)
+            If Mid(cadenaTexto, j + jj, 1) = vbLf Then
+              SSPDF = Mid(cadenaTexto, j + jj + 10, 2)
 
-              SSPDF2 = Mid(cadenaTexto, jj + 13, 10)
+              SSPDF2 = Mid(cadenaTexto, j + jj + 13, 10)
 
               SSPDF3 = SSPDF + SSPDF2
             End If
           Next
           'PASA LOS NAVISION Y SSPDF A PARTIR DE LA PRIMERA VEX YA QUE SI LOS SSPDF EMPIEZAN DESDE EL PRIMER ULTIMO
-          For z = 1 To 500000
-
+          ' Starts after the pair written above and stops at the next "DIAS COT.", so each pair is
+          ' written once.
+          For z = If(v > 500, 501, v + 1) To 500000
+            If Mid(cadenaTexto, j + z, 9) = "DIAS COT." Then Exit For
 
             If (Mid(cadenaTexto, j + z, 4) = "ALTA" Or Mid(cadenaTexto, j + z, 4) = "BAJA") Then
-              Dim NAVISION2 As String = Mid(txtFichero.Text, j + z + 5, 10)
+              Dim NAVISION2 As String = Mid(cadenaTexto, j + z + 5, 10)
               If primera = 0 Then
                 SSPDF = Mid(cadenaTexto, j + 10, 2)
                 SSPDF2 = Mid(cadenaTexto, j + 13, 10)
@@ -101,12 +105,12 @@ Public Class LeerPDF
                 SSPDF3 = SSPDF + SSPDF2
               End If
 
-              TextBox1.Text = SSPDF3 + " " + NAVISION2 & vbNewLine
+              TextBox1.Text += SSPDF3 + " " + NAVISION2 & vbNewLine
 
               If Mid(cadenaTexto, j + z, 14) = "CODIFICACIONES" Then
                 Paginaestoy = Paginaestoy + 1
                 ' Restarts the scan from the beginning of the text with the page counter
-                ' increased. The loop ends once the counter reaches the page count.
+                ' increased. The loop ends once the counter passes the page count.
                 GoTo 0
               End If
 
