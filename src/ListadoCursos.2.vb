@@ -257,7 +257,7 @@ Partial Public Class ListadoCursos
                     row.Cells("Resto").Style.BackColor = Color.LightCoral
                 End If
                 ' Only "S" counts as diploma sent; any other value, empty included, is red.
-                If row.Cells("DCENVIADODIPLOMA").Value = "S" Then
+                If Convert.ToString(row.Cells("DCENVIADODIPLOMA").Value) = "S" Then
                     row.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightSeaGreen
                 Else
                     row.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightCoral
@@ -323,6 +323,7 @@ Partial Public Class ListadoCursos
     Private Sub ListBox1VPETT_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1VPETTl.Click
         ' Filling TextBox1VPETTl with the code makes the next list search filter by this worker
         ' and the current company.
+        If ListBox1VPETTl.SelectedValue Is Nothing Then Exit Sub
         codtra = ListBox1VPETTl.SelectedValue
         TextBox1VPETTl.Text = codtra
 
