@@ -14,13 +14,15 @@ Partial Public Class ListadoCursos
 
         For Each row As DataGridViewRow In DataGridView2ncul.SelectedRows
                 cont = cont + 1
-                If Trim(row.Cells("trtrabajador").Value) Is DBNull.Value Then
+                If row.Cells("trtrabajador").Value Is DBNull.Value Then
                 registrosnorepetidos = registrosnorepetidos + 1
-                comerepetido = comerepetido & Trim(row.Cells("trtrabajador").Value) & vbLf
+                comerepetido = comerepetido & Trim(row.Cells("trnombrecompleto").Value) & vbLf
                 End If
             Next
             If registrosnorepetidos > 0 Then
                 comerepetido = "Estos trabajadores son candidatos todavía, hay que pasarlos a trabajador antes de enviales el curso, habla con administración para que los pase" & vbLf & comerepetido
+                MsgBox(comerepetido, MsgBoxStyle.Critical)
+                Exit Sub
 
         End If
         If cont = 0 Then
@@ -115,6 +117,8 @@ Partial Public Class ListadoCursos
                     pdfWrite.PageEvent = PageNumber
                 Catch ex As Exception
                     MsgBox("No has puesto la VPN o no hay conexion a internet", MsgBoxStyle.Critical)
+                    Me.Cursor = Cursors.Default
+                    ProgressBarevcur.Visible = False
                     Exit Sub
                 End Try
 
@@ -547,7 +551,7 @@ Partial Public Class ListadoCursos
                     Else
                         roww.Cells("Resto").Style.BackColor = Color.LightCoral
                     End If
-                    If roww.Cells("DCENVIADODIPLOMA").Value = "S" Then
+                    If Convert.ToString(roww.Cells("DCENVIADODIPLOMA").Value) = "S" Then
                         roww.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightSeaGreen
                     Else
                         roww.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightCoral
