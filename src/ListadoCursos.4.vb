@@ -12,7 +12,7 @@ Partial Public Class ListadoCursos
                     row.Cells("Resto").Style.BackColor = Color.LightCoral
                 End If
                 ' Only "S" marks the diploma as sent; any other value turns red.
-                If row.Cells("DCENVIADODIPLOMA").Value = "S" Then
+                If row.Cells("DCENVIADODIPLOMA").Value IsNot DBNull.Value AndAlso row.Cells("DCENVIADODIPLOMA").Value = "S" Then
                     row.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightSeaGreen
                 Else
                     row.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightCoral
