@@ -3,6 +3,8 @@ Imports System.Data.SqlClient
 Partial Public Class ListadoCursos
     Inherits System.Windows.Forms.Form
 
+    Private enProcesoPictureBox4 As Boolean = False
+
 
     ''' <summary>
     ''' Two passes over the rows already loaded in DataGridView2ncul, then a reload of the list. The
@@ -12,6 +14,9 @@ Partial Public Class ListadoCursos
     ''' earlier steps, and by earlier grid rows, in place.
     ''' </summary>
     Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
+        If enProcesoPictureBox4 Then Exit Sub
+        enProcesoPictureBox4 = True
+        Try
 
         Dim contadorpend As Integer = 0
         Dim contadorproces As Integer = 0
@@ -69,15 +74,17 @@ Partial Public Class ListadoCursos
         ' DoEvents repaints the labels during the long loop. It also handles any other pending
         ' window messages, clicks included, before the loop continues.
         My.Application.DoEvents()
-        Dim ConexionPeticion As SqlConnection
+        Dim ConexionPeticion As SqlConnection = Nothing
         For Each row As DataGridViewRow In DataGridView2ncul.Rows
+            Try
             ' Same filter as the counting pass, so both passes visit the same rows.
             Dim date1 As Date = Mid(row.Cells("CUFECHAINICIO").Value, 1, 10)
             If date1 >= "1/1/2024" And row.Cells("DCEIDPETICION").Value = "0" And row.Cells("CUPRACTICA").Value = "S" Then
                 Dim trabajador As Object = row.Cells("trnumss").Value
-                ' An empty trnumss skips only the copy. The progress count and the request
-                ' creation below still run for every row that passed the date and flag filter.
+                ' An empty trnumss skips the whole row: no copy, no progress count and no
+                ' request creation.
                 If trabajador = "" Then
+                    Continue For
                 Else
                     Cursor = Cursors.WaitCursor
                     ConexionPeticion = New SqlConnection(CadenaConexionSYDANIA)
@@ -602,6 +609,13 @@ select '4'
                         ' Fill is used only to run the INSERT. No rows come back, so dt7 stays
                         ' empty.
                         da7.Fill(dt7)
+                        dt6.Clear()
+                        da6.Fill(dt6)
+                        If dt6.Rows.Count = 0 Then
+                            MsgBox("No se ha encontrado el trabajador en la empresa 1", 16)
+                            Cursor = Cursors.Default
+                            Exit Sub
+                        End If
 
 
                     End If
@@ -1051,6 +1065,9 @@ select '4'
 
                 End If
             End If
+            Finally
+                If ConexionPeticion IsNot Nothing Then ConexionPeticion.Close()
+            End Try
         Next
         ' The picker value is turned into text with the current culture, and fixed positions are
         ' read from it. Characters 1–2 must be the day, 4–5 the month and 7–10 the year.
@@ -1297,7 +1314,7 @@ select '4'
                 End If
 
 
-                If row.Cells("DCENVIADODIPLOMA").Value = "S" Then
+                If Convert.ToString(row.Cells("DCENVIADODIPLOMA").Value) = "S" Then
                     row.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightSeaGreen
                 Else
                     row.Cells("DCENVIADODIPLOMA").Style.BackColor = Color.LightCoral
@@ -1307,6 +1324,9 @@ select '4'
 
         Cursor = Cursors.Default
         MsgBox("Proceso finalizado con éxito")
+        Finally
+            enProcesoPictureBox4 = False
+        End Try
     End Sub
 
 End Class
