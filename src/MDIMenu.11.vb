@@ -360,7 +360,7 @@ Partial Public Class MDIMenu
     ''' </summary>
     Private Sub ToolStripStatusLabel20_Click(sender As Object, e As EventArgs) Handles ToolStripStatusLabel20.Click
         'Marcar todos los mensajes como visto
-        Dim CONSULTA_Codigo As New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Using CONSULTA_Codigo As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         CONSULTA_Codigo.Open()
         ' Only rows still at msvisto = 0 are touched, so running this twice changes nothing the
         ' second time.
@@ -373,6 +373,7 @@ Partial Public Class MDIMenu
         Dim ADAC As New SqlDataAdapter(COMANDOC)
         Dim DTC As New DataTable
         ADAC.Fill(DTC)
+        End Using
 
         ' Stopping the timer leaves the label in whichever colour the last tick set, which can be
         ' red.
