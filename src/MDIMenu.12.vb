@@ -234,19 +234,20 @@ Partial Public Class MDIMenu
                                 menuItem.Visible = True
                             ElseIf (IDEmpleado = "443" Or VarAcceso = "19") And menuItem.Text = PreguntasToolStripMenuItem2.Text Then
                                 menuItem.Visible = True
-                            ElseIf (VarAcceso = "10" Or VarAcceso = "3" Or VarAcceso = "12" Or VarAcceso = "1" Or IDEmpleado = "440" Or IDEmpleado = "5" Or NOMBREACCESO = "Marcos" Or VarAcceso = "77" Or VarAcceso = "19") And menuItem.Text = EDUCAToolStripMenuItem.Text Then
+                            ElseIf (VarAcceso = "10" Or VarAcceso = "3" Or VarAcceso = "12" Or VarAcceso = "1" Or IDEmpleado = "440" Or IDEmpleado = "5" Or NOMBREACCESO = "Marcos" Or VarAcceso = "77") And menuItem.Text = EDUCAToolStripMenuItem.Text Then
                                 menuItem.Visible = True
                             ElseIf (VarAcceso = "10" Or VarAcceso = "12" Or VarAcceso = "19") And menuItem.Text = RRHHToolStripMenuIregistro.Text Then
                                 menuItem.Visible = True
                             ElseIf VarAcceso = "6" And menuItem.Text = ComercialToolStripMenuItem.Text Then
                                 menuItem.Visible = True
-                            ElseIf (VarAcceso = "2" Or VarAcceso = "13" Or VarAcceso = "14" Or VarAcceso = "19") And (menuItem.Text = OutsourcingToolStripMenuItem.Text Or menuItem.Text = InformacionToolStripMenuItem.Text Or menuItem.Text = AgendaToolStripMenuItem.Text Or menuItem.Text = VariosToolStripMenuItem.Text Or menuItem.Text = SGMToolStripMenuItem1.Text) Then
+                            ElseIf (VarAcceso = "2" Or VarAcceso = "13" Or VarAcceso = "14") And (menuItem.Text = OutsourcingToolStripMenuItem.Text Or menuItem.Text = InformacionToolStripMenuItem.Text Or menuItem.Text = AgendaToolStripMenuItem.Text Or menuItem.Text = VariosToolStripMenuItem.Text Or menuItem.Text = SGMToolStripMenuItem1.Text) Then
                                 menuItem.Visible = True
                             Else
-                                If VarAcceso = "10" Then
+                                If menusPermitidos.Contains(menuItem) Then
                                     menuItem.Visible = True
+                                Else
+                                    menuItem.Visible = False
                                 End If
-                                menuItem.Visible = False
                                 menuItem.Select()
                             End If
 
@@ -308,15 +309,15 @@ Partial Public Class MDIMenu
             RRHHToolStripMenuIregistro.Visible = False
             PeticionesUsuarioToolStripMenuItem.Visible = False
 
-            ' This list and the next three conditions leave out level 19, unlike the block at the
-            ' top. When the box is emptied, level 19 gets Administración hidden, Outsourcing and
-            ' Preguntas left as the show-all loop set them, and SGM shown only through its own
-            ' block below. Keep both copies in step when changing levels.
+            ' This list and the Preguntas condition leave out level 19, unlike the block at the
+            ' top. When the box is emptied, level 19 gets Preguntas left as the show-all loop set
+            ' it, and SGM shown only through its own block below. Keep both copies in step when
+            ' changing levels.
             If VarAcceso = "10" Or VarAcceso = "5" Or VarAcceso = "77" Or VarAcceso = "8" Or VarAcceso = "4" Or VarAcceso = "2" Or VarAcceso = "13" Or VarAcceso = "14" Or VarAcceso = "15" Then
                 SGMToolStripMenuItem1.Visible = True
             End If
 
-            If VarAcceso = "8" Then
+            If VarAcceso = "8" Or VarAcceso = "19" Then
                 OutsourcingToolStripMenuItem.Visible = False
             End If
 
@@ -324,7 +325,7 @@ Partial Public Class MDIMenu
                 PreguntasToolStripMenuItem2.Visible = True
             End If
 
-            If VarAcceso = "10" Or VarAcceso = "5" Or VarAcceso = "77" Then
+            If VarAcceso = "10" Or VarAcceso = "5" Or VarAcceso = "77" Or VarAcceso = "19" Then
                 AdministraciónToolStripMenuItem.Visible = True
             End If
 
