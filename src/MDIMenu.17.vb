@@ -484,10 +484,7 @@ Partial Public Class MDIMenu
             cb.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página: " & writer.PageNumber & "/" & TotalPaginas, 800, 25, 0)
             cb.EndText()
 
-            ' Clearing the number after printing it means only the first page started after
-            ' PDFPorra is set shows it. Later pages print an empty number unless the caller sets
-            ' it again.
-            PDFPorra = ""
+            ' The number is kept for every page and cleared once the document is closed.
             ' Values other than "1", "3", "5" and "6" get no header logo. ScalePercent(4) draws
             ' the image at 4% of its size, so 1000 units wide becomes 40 points.
             Select Case valorEmpresa
@@ -533,6 +530,10 @@ Partial Public Class MDIMenu
                     document.Add(logo)
             End Select
 
+        End Sub
+
+        Public Overrides Sub OnCloseDocument(ByVal writer As PdfWriter, ByVal document As Document)
+            PDFPorra = ""
         End Sub
 
     End Class
