@@ -16,18 +16,26 @@ Partial Public Class MDIMenu
     End Sub
     Private Async Sub MandaSMS()
         Dim connection As SqlConnection = New SqlConnection(CadenaConexionSMS)
-        connection.Open()
-        ' Only bookings still marked unsent are read; setting RESENVIADOSMS to 1 below is what
-        ' keeps a booking out of later passes.
-        Dim query As String = "SELECT * FROM [BELTELIOHOTEL].[dbo].[RESERVASREST] WHERE RESENVIADOSMS = 0 and RESREMPLEADO = 31  and RESRTESTADO is null and RESRFECHARES >= GETDATE()"
-
-        Dim command As SqlCommand = New SqlCommand(query, connection)
-
-        Dim data As SqlDataAdapter = New SqlDataAdapter(command)
         Dim dt As DataTable = New DataTable()
-        ' All rows are loaded into memory so the connection can close before the HTTP posts start.
-        data.Fill(dt)
-        connection.Close()
+        Try
+            connection.Open()
+            ' Only bookings still marked unsent are read; setting RESENVIADOSMS to 1 below is what
+            ' keeps a booking out of later passes.
+            Dim query As String = "SELECT * FROM [BELTELIOHOTEL].[dbo].[RESERVASREST] WHERE RESENVIADOSMS = 0 and RESREMPLEADO = 31  and RESRTESTADO is null and RESRFECHARES >= GETDATE()"
+
+            Dim command As SqlCommand = New SqlCommand(query, connection)
+
+            Dim data As SqlDataAdapter = New SqlDataAdapter(command)
+            ' All rows are loaded into memory so the connection can close before the HTTP posts start.
+            data.Fill(dt)
+        Catch ex As Exception
+            Dim tipError As ToolTip
+            tipError = New ToolTip()
+            tipError.Show("Error: " & ex.Message, Me, 5000)
+            Return
+        Finally
+            connection.Close()
+        End Try
 
 
         Dim FECHARESERVA As String = ""
@@ -101,7 +109,7 @@ Partial Public Class MDIMenu
 
                         ' Only a success status marks the booking as sent. Any other status leaves
                         ' it for the next tick.
-                        Dim connectionsms As New SqlConnection(CadenaConexionSMS)
+                        Using connectionsms As New SqlConnection(CadenaConexionSMS)
                         connectionsms.Open()
                         Dim querysms As String = "update [BELTELIOHOTEL].[dbo].[RESERVASREST] set RESENVIADOSMS = 1 WHERE RESRID = @RESRID"
                         Dim commandsms As New SqlCommand(querysms, connectionsms)
@@ -111,7 +119,7 @@ Partial Public Class MDIMenu
                         Dim datasms As New SqlDataAdapter(commandsms)
                         Dim dtsms As New DataTable()
                         datasms.Fill(dtsms)
-                        connectionsms.Close()
+                        End Using
 
                     Else
                         Dim tipError As ToolTip
@@ -124,6 +132,7 @@ Partial Public Class MDIMenu
                     tipError = New ToolTip()
                     tipError.Show("Error: " & ex.Message, Me, 5000)
                 End Try
+                client.Dispose()
             Next
         End If
 
