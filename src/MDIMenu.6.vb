@@ -439,6 +439,10 @@ Partial Public Class MDIMenu
             If TypeOf Obj Is Button Then
                 If Obj.Name = menu.Name Then
                     FlowLayoutbotones.Controls.Remove(Obj)
+                    Obj.Dispose()
+                    ' The menu is still handling its own click here, so it is released once
+                    ' that message has finished.
+                    BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
                     ' Leaving at the first match removes exactly one button, even if two buttons
                     ' share the same Name.
                     Exit For
