@@ -29,17 +29,20 @@ Partial Public Class MDIMenu
                                                 "RTRIM(CLIENTE) AS CLIENTE, horas2 " &
                         "FROM restauracion
                         WHERE (IDCLIENTE = @IDCLIENTE) AND OKENTRADA = 'S' AND
-                        (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO') AND EMPRESA = @EMPRESA AND CENTRO = @CENTRO AND FECHAINICIO = '13/11/2019' 
+                        (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO') AND EMPRESA = @EMPRESA AND CENTRO = @CENTRO AND FECHAINICIO = @FECHAINICIO 
                         ORDER BY TRABAJADOR", DAOConexion)
         ' The mail fields are untyped, so they are converted to text before binding.
         daoComando.Parameters.AddWithValue("@IDCLIENTE", Convert.ToString(mailcliente))
         daoComando.Parameters.AddWithValue("@EMPRESA", Convert.ToString(mailempresa))
         daoComando.Parameters.AddWithValue("@CENTRO", Convert.ToString(mailcentro))
+        daoComando.Parameters.AddWithValue("@FECHAINICIO", FechaSalida2)
 
         Dim lector As SqlDataAdapter = New SqlDataAdapter(daoComando)
         Dim TABLA As DataTable = New DataTable
 
         lector.Fill(TABLA)
+        daoComando.Dispose()
+        DAOConexion.Dispose()
 
         If TABLA.Rows.Count = 0 Then
             Exit Sub
@@ -91,9 +94,7 @@ Partial Public Class MDIMenu
         ' and skips rows already printed.
         For i = posi1 To TABLA.Rows.Count - 1
 
-            ' When grupo is null, sal and SalonAsacarNOMBRE are not updated: sal keeps the
-            ' previous row's location, and SalonAsacarNOMBRE keeps the previous row's value, or
-            ' stays empty on a page's first row.
+            ' When grupo is null, sal and SalonAsacarNOMBRE take the salon alone.
             If Not (TABLA.Rows(i)("grupo") Is DBNull.Value) Then
                 'si el grupo tiene datos, se lo asignamos a la variable sal y es con el que se va a tratar
                 'de lo contrario le asignamos el salón
@@ -108,6 +109,9 @@ Partial Public Class MDIMenu
                     SalonAsacarNOMBRE = Trim(Convert.ToString(TABLA.Rows(i)("Salon"))) & " - " & Trim(Convert.ToString(TABLA.Rows(i)("Grupo")))
                 End If
 
+            Else
+                sal = Trim(Convert.ToString(TABLA.Rows(i)("Salon")))
+                SalonAsacarNOMBRE = Trim(Convert.ToString(TABLA.Rows(i)("Salon")))
             End If
 
             ' NUEVO is "1" only until the first row of this call is drawn, so every page prints at
@@ -127,6 +131,7 @@ Partial Public Class MDIMenu
                 maspag = maspag + 1
                 SalonAsacarNOMBRE2 = SalonAsacarNOMBRE
 
+                times.Dispose() : times2.Dispose() : times3.Dispose() : times5.Dispose() : times6.Dispose() : times7.Dispose() : times8.Dispose() : times9.Dispose()
                 Exit Sub
             Else
                 ' This is set on every drawn row, so the page that draws the last row ends the
@@ -169,7 +174,8 @@ Partial Public Class MDIMenu
         Next
 
         pag = pag + 1
-        e.Graphics.DrawString("Pagina: " & pag, times7, Brushes.Black, 700, 1100)
+        e.Graphics.DrawString("Pagina: " & pag, times7, Brushes.Black, 600, 810)
+        times.Dispose() : times2.Dispose() : times3.Dispose() : times5.Dispose() : times6.Dispose() : times7.Dispose() : times8.Dispose() : times9.Dispose()
 
     End Sub
 End Class
