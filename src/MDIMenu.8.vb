@@ -14,7 +14,7 @@ Partial Public Class MDIMenu
     ''' A Yes ends the process; a No sets e.Cancel so the window stays open.
     ''' </summary>
     Private Sub MDIMenu_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        Dim conexionBD As New SqlConnection(CadenaConexionPrivavia)
+        Using conexionBD As New SqlConnection(CadenaConexionPrivavia)
         ' Opened once so every Fill below runs on this connection; Fill leaves an already open
         ' connection open.
         conexionBD.Open()
@@ -226,7 +226,7 @@ Partial Public Class MDIMenu
 
 
             Dim SQLComando2 As New SqlCommand(SQLClix, conexionBD)
-            SQLComando2.Parameters.AddWithValue("@fecha", fechamas1)
+            SQLComando2.Parameters.AddWithValue("@fecha", fechahoy)
 
             Dim SDASql2 As New SqlDataAdapter(SQLComando2)
             Dim dataTable2 As New DataTable
@@ -241,7 +241,7 @@ Partial Public Class MDIMenu
 
 
             Dim SQLComando5 As New SqlCommand(SQLClix5, conexionBD)
-            SQLComando5.Parameters.AddWithValue("@fecha", fechahoy)
+            SQLComando5.Parameters.AddWithValue("@fecha", fechamas1)
 
             Dim SDASql5 As New SqlDataAdapter(SQLComando5)
             Dim dataTable5 As New DataTable
@@ -390,7 +390,7 @@ Partial Public Class MDIMenu
 
 
             Dim SQLComando5 As New SqlCommand(SQLClix5, conexionBD)
-            SQLComando5.Parameters.AddWithValue("@fecha", fechahoy)
+            SQLComando5.Parameters.AddWithValue("@fecha", fechamas1)
 
             Dim SDASql5 As New SqlDataAdapter(SQLComando5)
             Dim dataTable5 As New DataTable
@@ -690,7 +690,7 @@ Partial Public Class MDIMenu
 
         ' Restores the normal cursor before the general prompt.
         Me.Cursor = Cursors.Default
-        If VarAcceso <> "10" And VarAcceso <> "2" And VarAcceso <> "8" And VarAcceso <> "5" Or VarAcceso <> "13" Or VarAcceso <> "14" Then
+        If VarAcceso <> "10" And VarAcceso <> "5" And (Not e.Cancel Or (VarAcceso <> "2" And VarAcceso <> "8" And VarAcceso <> "13" And VarAcceso <> "14")) Then
             If MsgBox("¿Esta seguro de salir?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical) _
                 = MsgBoxResult.Yes Then
                 CierreChat = 1
@@ -710,5 +710,6 @@ Partial Public Class MDIMenu
         ' left the handler early.
         DesconectarCarpetaRed(rutaCompartida)
         Me.Cursor = Cursors.Default
+        End Using
     End Sub
 End Class
