@@ -238,8 +238,9 @@ Public Class MandarOS
                     iddpto = Trim(DataGridViewOS.Rows(g).Cells("iddpto").Value)
                     codcpt = Trim(DataGridViewOS.Rows(g).Cells("ctcatepuesto").Value)
                     ' If a contract has no ucontra row for the base or the transport value, the
-                    ' cell is DBNull and the conversion to text throws. That ends the run, and
-                    ' PDFs and inserts made for earlier rows stay in place.
+                    ' cell is DBNull. That row is passed over with no PDF and no insert, and the
+                    ' run goes on with the next selected row.
+                    If IsDBNull(DataGridViewOS.Rows(g).Cells("base").Value) OrElse IsDBNull(DataGridViewOS.Rows(g).Cells("transporte").Value) Then Continue For
                     base = Trim(DataGridViewOS.Rows(g).Cells("base").Value)
                     ' The value is converted to text and back with the current culture, then
                     ' printed with two decimals. For example, 9.6 becomes "9,60 €" under a Spanish
@@ -741,11 +742,12 @@ Public Class MandarOS
                     doc = Nothing
 
                     ' This runs only after doc.Close, so a contract is marked as sent only once
-                    ' its PDF has been written. It writes OSEMPRESA 1 and OSCENTRO 1, and the IN /
+                    ' its PDF has been written. It writes OSEMPRESA 1 and the row's own centre, and the IN /
                     ' NOT IN filter matches on those same two columns. Sending an already-sent
                     ' contract again adds another row and overwrites the same file.
                     Dim coma As New SqlCommand("insert into PRIVAVIA.dbo.OSENVIADAS ([OSEMPRESA], [OSCENTRO], [OSCLIENTE], [oscontrato], [OSEMPLEADO], [OSFECHA])
-                    values (1,1,200,@contrato,@empleado,@fecha)", ConexionSYDANIA)
+                    values (1,@centro,200,@contrato,@empleado,@fecha)", ConexionSYDANIA)
+                    coma.Parameters.AddWithValue("@centro", DataGridViewOS.Rows(g).Cells("ctcentro").Value)
                     coma.Parameters.AddWithValue("@contrato", contrato)
                     coma.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
                     coma.Parameters.AddWithValue("@fecha", CStr(DateTime.Now))
