@@ -25,7 +25,7 @@ Public Class ModificarCurso
         ' opens.
         Dim notaTeo As Decimal = Replace(TextBox2VPETTl.Text, ".", ",")
         Dim notaPrac As Decimal = Replace(TextBox1VPETTl.Text, ".", ",")
-        Dim cn As New SqlConnection(CadenaConexionPrivavia)
+        Using cn As New SqlConnection(CadenaConexionPrivavia)
         cn.Open()
         If cn.State = ConnectionState.Open Then
             Dim comando As New SqlCommand(" update DETALLECURSOS
@@ -51,6 +51,7 @@ Public Class ModificarCurso
             Exit Sub
         End If
         cn.Close()
+        End Using
         Me.Close()
     End Sub
 End Class
