@@ -124,7 +124,7 @@ SET f.HORAREAL = TIMEFROMPARTS(
                       DATEPART(HOUR, TRY_CAST(p.HORANUEVAS AS time)),    -- Nueva hora
                       DATEPART(MINUTE, TRY_CAST(p.HORANUEVAS AS time)),  -- Nuevo minuto
                       DATEPART(SECOND, f.HORAREAL),                      -- Conserva segundos
-                      DATEPART(MILLISECOND, f.HORAREAL),                 -- Conserva milisegundos
+                      DATEPART(MILLISECOND, f.HORAREAL) * 10000,         -- Conserva milisegundos
                       7                                                -- Precisión para el tipo time
                   )
 FROM PRIVAVIA.dbo.FIRMAS f
@@ -194,7 +194,7 @@ SET f.HORAREAL = TIMEFROMPARTS(
                       DATEPART(HOUR, TRY_CAST(p.HORANUEVAE AS time)),    -- Nueva hora
                       DATEPART(MINUTE, TRY_CAST(p.HORANUEVAE AS time)),  -- Nuevo minuto
                       DATEPART(SECOND, f.HORAREAL),                      -- Conserva segundos
-                      DATEPART(MILLISECOND, f.HORAREAL),                 -- Conserva milisegundos
+                      DATEPART(MILLISECOND, f.HORAREAL) * 10000,         -- Conserva milisegundos
                       7                                                -- Precisión para el tipo time
                   )
 FROM PRIVAVIA.dbo.FIRMAS f
