@@ -131,7 +131,7 @@ Public Class ModificarPeticion
             Exit Sub
         End If
 
-        Dim HORAS As Integer
+        Dim HORAS As Double
             If MaskedTextBox2.MaskFull = True And MaskedTextBox1.MaskFull = True Then
 
                 Dim dia4 As String
@@ -148,12 +148,12 @@ Public Class ModificarPeticion
 
                 If FechaSalida1 > Fechaentrad1 Then
                     TextBox2.Text = DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60
-                    ' HORAS is an Integer, so the fraction is rounded. Example: 08:00 to 14:30
-                    ' shows 6.5 in TextBox2 but stores 6.
+                    ' HORAS keeps the fraction for the limit check; CONTAA gets it rounded.
+                    ' Example: 08:00 to 14:30 shows 6.5 in TextBox2 but stores 6.
                     HORAS = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60)
                 Else
-                    ' Only an entry hour after 12 is treated as crossing midnight. Only minutes
-                    ' 00, 15, 30 and 45 are moved to just after midnight.
+                    ' An entry hour after 12 is moved to just after midnight, keeping its
+                    ' minutes. An earlier entry hour adds a full day.
                     If dia4 > "12" Then
                         Dim horasnueva2 As Double
                         horasnueva2 = 24 - dia4
@@ -176,6 +176,7 @@ Public Class ModificarPeticion
                             Fechaentrad1 = "00:45"
                             GoTo siguiente19c
                         End If
+                        Fechaentrad1 = "00:" & mes1
 
 siguiente19c:
                         ' Overnight shift: the entry hour is replaced by midnight plus its
@@ -184,9 +185,9 @@ siguiente19c:
                         TextBox2.Text = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60) + horasnueva2
                         HORAS = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60) + horasnueva2
                     Else
-                        ' In this branch HORAS stays 0, so the 8-hour limit below does not stop
-                        ' it.
-                        TextBox2.Text = DateDiff(DateInterval.Minute, FechaSalida1, Fechaentrad1) / 60
+                        ' The exit is on the next day, so a full day is added to the difference.
+                        TextBox2.Text = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) + 1440) / 60
+                        HORAS = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) + 1440) / 60
                     End If
                 End If
 
@@ -199,7 +200,7 @@ siguiente19c:
             Exit Sub
         Else
             ' Only hours within the limit reach AsignacionVariables.CONTAA.
-            AsignacionVariables.CONTAA = HORAS
+            AsignacionVariables.CONTAA = CInt(HORAS)
         End If
 
             MaskedTextBox4.Text = MaskedTextBox1.Text
@@ -270,6 +271,7 @@ siguiente19c:
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
         End If
+        Connection.Close()
 
         Dim Agenda2 As String = ""
 
@@ -315,9 +317,9 @@ siguiente19c:
         End Try
 
 
+        Dim Connection6 As New SqlConnection(CadenaConexionPrivavia)
         Try
 
-            Dim Connection6 As New SqlConnection(CadenaConexionPrivavia)
             Connection6.Open()
 
             Dim Command3 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", Connection6)
@@ -359,6 +361,8 @@ siguiente19c:
         Catch ex As Exception
             MsgBox("Algo falla al intentar alctualizar el registro")
             ConexionPrivavia.Close()
+            Connection6.Close()
+            Exit Sub
         End Try
 
         ConexionPrivavia.Close()
