@@ -42,8 +42,8 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=sqlserver.example\MSSQLSERVER2017;Initial Catalog=PRIVAVIA;Persist Security In"& _ 
-            "fo=True;User ID=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=sqlserver.example\MSSQLSERVER2017;Initial Catalog=PRIVAVIA;Integrated Secu"& _ 
+            "rity=True")>  _
         Public ReadOnly Property PRIVAVIAConnectionString() As String
             Get
                 Return CType(Me("PRIVAVIAConnectionString"),String)
