@@ -229,9 +229,9 @@ Public Class NotasDpto
         If CheckBox1ND.Checked = False Then
 
             If Cadena1 = "" Then
-                Cadena1 = "  AND (FECHANOTA >= @desde" & " AND FECHANOTA <= @hasta)"
+                Cadena1 = "  AND (FECHANOTA >= @desde" & " AND FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime)))"
             Else
-                Cadena1 = Cadena1 & " AND (FECHANOTA >= @desde" & " AND FECHANOTA <= @hasta)"
+                Cadena1 = Cadena1 & " AND (FECHANOTA >= @desde" & " AND FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime)))"
             End If
 
         End If
@@ -336,9 +336,9 @@ Public Class NotasDpto
         cn.Open()
 
 
-        ' The new id is MAX(id) + 1, read before the insert. For example, "41" from the query
-        ' becomes 42 through VB's implicit conversion.
-        Dim sqlCmpd1 = New SqlCommand(" SELECT MAX(id) id FROM NOTASDPTO", cn)
+        ' The stored id is MAX(id) + 1, worked out by the INSERT itself in the same statement, so
+        ' two saves at once cannot get the same id; the INSERT does not read @id (idmax).
+        Dim sqlCmpd1 = New SqlCommand(" SELECT ISNULL(MAX(id),0) id FROM NOTASDPTO", cn)
         Dim sqlDtpd1 = New SqlDataAdapter(sqlCmpd1)
         Dim dtpd1 = New DataTable
         sqlDtpd1.Fill(dtpd1)
@@ -348,10 +348,11 @@ Public Class NotasDpto
         idmax = idmax + 1
 
         Dim sqlCmpd = New SqlCommand("INSERT INTO NOTASDPTO ( [FECHANOTA] ,[NOTA] ,[IDUSUARIO],[asunto],[FECHAI],id,usuario,departamento,GUARDIA )" & vbCrLf _
-                                    & "                                     VALUES(@fechanota,@nota,@idusuario,@asunto," & vbCrLf _
-                                    & "                                    @fechai,@id,@usuario,@dpto,@guardia)", cn)
-        ' FECHANOTA comes from the hidden picker, which keeps the date and time it received when
-        ' the form was built unless code changes it.
+                                    & "                                     SELECT @fechanota,@nota,@idusuario,@asunto," & vbCrLf _
+                                    & "                                    @fechai,ISNULL(MAX(id),0)+1,@usuario,@dpto,@guardia FROM NOTASDPTO WITH (UPDLOCK, HOLDLOCK)", cn)
+        ' FECHANOTA comes from the hidden picker, which is set to the current date and time just
+        ' before each insert.
+        DateTimePicker3ND.Value = DateTime.Now
         sqlCmpd.Parameters.AddWithValue("@fechanota", CStr(DateTimePicker3ND.Value))
         sqlCmpd.Parameters.AddWithValue("@nota", TextBox1ND.Text)
         sqlCmpd.Parameters.AddWithValue("@idusuario", CStr(IDEmpleado))
@@ -471,8 +472,10 @@ Public Class NotasDpto
     End Sub
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1notas.CellClick
 
-        ' These shared values are filled on every click, before the column check, so they hold the
-        ' clicked row's id (cell 6) and resolucion (cell 9) whenever a dialog below opens.
+        If e.RowIndex < 0 Then Exit Sub
+
+        ' These shared values are filled on every click on a row, before the column check, so they
+        ' hold the clicked row's id (cell 6) and resolucion (cell 9) whenever a dialog below opens.
         tEXcOPTexto = ""
         tEXcOP = ""
         tEXcOP = Convert.ToString(DataGridView1notas.CurrentRow.Cells(6).Value)    'CAPTURAMOS EL ID DE LA NOTA PARA EDITAR
@@ -591,6 +594,11 @@ Public Class NotasDpto
 
             DataGridView1notas.Columns(8).HeaderText = "G"
             DataGridView1notas.Columns(8).Width = 25
+            DataGridView1notas.Columns(9).HeaderText = "Resolución"
+            DataGridView1notas.Columns(9).Width = 300
+            DataGridView1notas.Columns(10).HeaderText = "Imagen"
+            DataGridView1notas.Columns(10).Width = 50
+            DirectCast(DataGridView1notas.Columns("pantallazo"), DataGridViewImageColumn).ImageLayout = DataGridViewImageCellLayout.Stretch
 
             ' revisamos el checkbox cuando se carga el datagridview
             For Each row As DataGridViewRow In DataGridView1notas.Rows
