@@ -159,18 +159,18 @@ Public Class NotasMant
             End If
         End If
 
+        If CheckBox5.Checked = True Then
+            Cadena1 = ""
+        End If
         ' The date range is applied only when "Ignorar fecha" is unchecked, and both bounds are
         ' inclusive. The bounds are sent as dd/MM/yyyy text, so the server's date settings decide
         ' how they are read.
         If CheckBox1.Checked = False Then
             If Cadena1 = "" Then
-                Cadena1 = "  AND (FECHANOTA >= @desde AND FECHANOTA <= @hasta)"
+                Cadena1 = "  AND (FECHANOTA >= @desde AND FECHANOTA < DATEADD(day, 1, @hasta))"
             Else
-                Cadena1 = Cadena1 & " AND (FECHANOTA >= @desde AND FECHANOTA <= @hasta)"
+                Cadena1 = Cadena1 & " AND (FECHANOTA >= @desde AND FECHANOTA < DATEADD(day, 1, @hasta))"
             End If
-        End If
-        If CheckBox5.Checked = True Then
-            Cadena1 = ""
         End If
         If Not TextBox2.Text = "" Then
             If Cadena1 = "" Then
@@ -269,11 +269,12 @@ Public Class NotasMant
 
 
         Dim connexio As New SqlConnection(CadenaConexionPrivavia)
+        Try
         connexio.Open()
 
         ' The new id is the highest existing id plus one. Mi2 is a String, so "+" converts it to a
         ' number, e.g. "41" + 1 gives 42.
-        Dim commandMID2 As New SqlClient.SqlCommand(" SELECT MAX(id) id FROM NOTASDPTO", connexio)
+        Dim commandMID2 As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(id), 0) id FROM NOTASDPTO", connexio)
 
         Dim adapterMID2 As New SqlDataAdapter(commandMID2)
 
@@ -367,8 +368,10 @@ Public Class NotasMant
         Next
 
 
-        connexio.Close()
-        Me.Cursor = Cursors.Default
+        Finally
+            connexio.Close()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     ''' <summary>
@@ -376,6 +379,7 @@ Public Class NotasMant
     ''' other columns do nothing past computing the toggle.
     ''' </summary>
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.RowIndex < 0 OrElse DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
         Dim ID = System.Convert.ToString(DataGridView1.CurrentRow.Cells(6).Value)
         Dim descartada = System.Convert.ToString(DataGridView1.CurrentRow.Cells(7).Value)
