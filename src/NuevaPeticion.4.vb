@@ -10,8 +10,13 @@ Imports Newtonsoft.Json
 Partial Public Class NuevaPeticion
     Inherits System.Windows.Forms.Form
 
+    ' Centre filter of the client last chosen (clicked, or typed by its code), reused by the
+    ' sub-client search.
+    Private filtroSubclientesNP As String = " AND 1 = 0"
+
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3NPI.Click
         CliNP = ListBox3NPI.SelectedValue
+        filtroSubclientesNP = " AND 1 = 0"
         Cursor = Cursors.WaitCursor
 
         ' Authorised users ("S") get every centre the client has in the company tables. Everyone
@@ -30,9 +35,9 @@ Partial Public Class NuevaPeticion
             Try
                 ProgramacionAdaptador.Fill(ProgramacionTabla)
             Catch ex As Exception
-                ' Any query failure gets the same message as an empty result, so the user cannot
-                ' tell a database error from having no assigned clients.
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                ' A query failure gets its own message, so the user can tell a database error
+                ' from having no assigned clients.
+                MsgBox("No se han podido consultar los clientes: " & ex.Message, MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Return
             End Try
@@ -78,7 +83,7 @@ Partial Public Class NuevaPeticion
             Try
                 ProgramacionAdaptador.Fill(ProgramacionTabla)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se han podido consultar los clientes: " & ex.Message, MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Return
             End Try
@@ -107,6 +112,7 @@ Partial Public Class NuevaPeticion
         If cadenitaA <> "" Then
             cadenitaA = " AND (" & cadenitaA & ")"
         End If
+        filtroSubclientesNP = cadenitaA
 
 
         ' This runs on the SYDANIA connection with unqualified tables and also joins on the centre.
@@ -128,6 +134,7 @@ Partial Public Class NuevaPeticion
             subclienteAdaptador.Fill(subclienteTable)
         Catch ex As Exception
             MsgBox("No se ha podido encontrar al subcliente", MsgBoxStyle.Critical)
+            cadenitaA = ""
             Cursor = Cursors.Default
             Return
         End Try
@@ -178,12 +185,12 @@ Partial Public Class NuevaPeticion
                 Label25.Visible = False
             End If
 
-            ' This search ignores the centre filter built in the click handler, so it can list
-            ' sub-clients outside the user's assignments. It is a substring match, so % or _ typed
+            ' For non-authorised users this search applies the centre filter built in the click
+            ' handler. It is a substring match, so % or _ typed
             ' by the user act as LIKE wildcards.
             Dim subcliente As New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
                       cencli ON clientes.clempresa = cencli.cclempresa AND clientes.clcentro = cencli.cclcentro AND clientes.clcodigo = cencli.cclcodigo
-                        WHERE (clientes.clcodigo = @cliente) AND (CLEMPRESA = @empresa AND CLCENTRO = @centro) AND
+                        WHERE (clientes.clcodigo = @cliente) AND (CLEMPRESA = @empresa AND CLCENTRO = @centro) " & If(varAutorizado = "S", "", filtroSubclientesNP) & " AND
                         CCLNOMBRE <> '.' AND CCLNOMBRE <> ',' AND CCLNOMBRE <> '0'  AND CCLNOMBRE <> '1'    and (cencli.cclbloqueado = 'N' or cencli.cclbloqueado is null)
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
