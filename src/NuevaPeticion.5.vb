@@ -56,7 +56,7 @@ Partial Public Class NuevaPeticion
                     Try
                         AutorizadoAdp.Fill(Autorizadodh)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                        MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -96,6 +96,8 @@ Partial Public Class NuevaPeticion
                         If cadenitaA <> "" Then
                             cadenitaA = " AND (" & cadenitaA & ")"
                         End If
+                        ' The sub-client search of this client keeps the same filter.
+                        filtroSubclientesNP = cadenitaA
 
                     End If
 
@@ -175,7 +177,7 @@ Partial Public Class NuevaPeticion
                 Dim numerito As Integer
                 Dim numeritonuevo As String
                 Dim numerito2 As Integer
-                Dim CONTAB As Integer
+                Dim CONTAB As Double
                 ' The hour and minute substrings below need both masks filled in HH:MM form, with
                 ' the minutes at position 4.
                 If MaskedTextBox2NPI.MaskFull = True And MaskedTextBox1NPI.MaskFull = True Then
@@ -190,8 +192,8 @@ Partial Public Class NuevaPeticion
 
                     If F > I Then
                         TextBox2NPI.Text = DateDiff(DateInterval.Minute, I, F) / 60
-                        ' CONTAB is an Integer, so fractional hours are rounded on assignment. For
-                        ' example, 08:00 to 14:30 shows 6.5 in the text box but stores 6 here.
+                        ' CONTAB is a Double, so fractional hours are kept. For
+                        ' example, 08:00 to 14:30 gives 6.5 both in the text box and here.
                         CONTAB = DateDiff(DateInterval.Minute, I, F) / 60
                     Else
                         ' This compares strings, which matches numeric order only because the mask
@@ -206,12 +208,15 @@ Partial Public Class NuevaPeticion
                                 I = "00:30"
                             ElseIf miMinI = "45" Then
                                 I = "00:45"
+                            Else
+                                I = "00:" & miMinI
                             End If
 
                             TextBox2NPI.Text = DateDiff(DateInterval.Minute, I, F) / 60 + VUELTA
                             CONTAB = DateDiff(DateInterval.Minute, I, F) / 60 + VUELTA
                         Else
-                            TextBox2NPI.Text = DateDiff(DateInterval.Minute, F, I) / 60
+                            TextBox2NPI.Text = DateDiff(DateInterval.Minute, I, F.AddDays(1)) / 60
+                            CONTAB = DateDiff(DateInterval.Minute, I, F.AddDays(1)) / 60
                         End If
                     End If
                 End If
