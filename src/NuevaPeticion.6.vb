@@ -116,7 +116,7 @@ Partial Public Class NuevaPeticion
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        If Convert.ToString(dBTTI.Rows(0)("TRNUMSS")) Is DBNull.Value Then
+        If dBTTI.Rows.Count = 0 OrElse IsDBNull(dBTTI.Rows(0)("TRNUMSS")) Then
 
         Else
 
@@ -211,7 +211,13 @@ Partial Public Class NuevaPeticion
                 Dim VHORASN As Double = 0
                 VHORASN = Convert.ToDouble(DTCNP.Rows(0)("totalhoras"))
 
-                VHORASN = VHORASN + Convert.ToDouble(TextBox2NPI.Text)
+                Dim VHORASP As Double
+                If Not Double.TryParse(TextBox2NPI.Text, VHORASP) Then
+                    MsgBox("Introduce un numero de horas valido", MsgBoxStyle.Critical)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End If
+                VHORASN = VHORASN + VHORASP
                 ' The block applies only when the total is over eight, the client is not 531, and
                 ' VarAcceso is not 5, 8 or 10. Those cases go straight to the confirmation.
                 ' Example: 6 existing hours plus 3 requested gives 9, so VHORASF = 9 - 8 = 1.
@@ -370,8 +376,9 @@ Partial Public Class NuevaPeticion
                 .Text = "SELECCIONA RESPONSABLE"
             End With
             Me.Cursor = Cursors.Default
+        Else
+            ListBox6NPI.Visible = False
         End If
-        ListBox6NPI.Visible = False
     End Sub
     ''' <summary>
     ''' Re-reads the chosen location by exact name for the current client, company and centre before
@@ -397,7 +404,7 @@ Partial Public Class NuevaPeticion
             Exit Sub
         End Try
 
-        If Convert.ToString(dtDISHNP.Rows(0)("UBICACION")) Is DBNull.Value Then
+        If dtDISHNP.Rows.Count = 0 OrElse IsDBNull(dtDISHNP.Rows(0)("UBICACION")) Then
             MsgBox("ESte cliente no tiene ubicaciones")
             ListBox2NPI.Visible = False
             Me.Cursor = Cursors.Default
