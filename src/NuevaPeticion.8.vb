@@ -16,7 +16,7 @@ Partial Public Class NuevaPeticion
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Then
 
             e.Handled = True
-            Dim horas As Integer
+            Dim horas As Double
 
             'empezar
             ''COMPROBACION DE LA CANTIDAD DE CARACTERES
@@ -47,8 +47,7 @@ Partial Public Class NuevaPeticion
 
                 If Salida > Entrada Then
                     TextBox19.Text = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60)
-                    ' horas is an Integer, so the decimal hours are rounded to even: 6.5 stores 6,
-                    ' 7.5 stores 8, 8.5 stores 8. TextBox19 keeps the decimal value.
+                    ' horas keeps the decimal hours, as TextBox19 does: 6.5 stores 6.5.
                     horas = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
                 Else
 
@@ -60,8 +59,7 @@ Partial Public Class NuevaPeticion
                     ' total 7.5.
                     If SHORAENTRADA > "12" Then
                         Dim H24 As Double = 24 - CDbl(SHORAENTRADA)
-                        ' Only minutes 00, 15, 30 and 45 are moved to midnight; any other minute
-                        ' leaves Entrada at its original time.
+                        ' The entry minutes are moved to midnight as 00:mm.
                         If minutose = "00" Then
                             Entrada = "00:00"
                         ElseIf minutose = "15" Then
@@ -70,20 +68,22 @@ Partial Public Class NuevaPeticion
                             Entrada = "00:30"
                         ElseIf minutose = "45" Then
                             Entrada = "00:45"
+                        Else
+                            Entrada = "00:" & minutose
                         End If
                         TextBox19.Text = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60) + H24
                         horas = DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + H24
                     Else
-                        ' An entry at or before 12 with an exit not later than it shows entry
-                        ' minus exit, for example 10:00 to 08:00 shows 2. horas is not set in this
-                        ' branch, so it stays 0.
-                        TextBox19.Text = (DateDiff(DateInterval.Minute, Salida, Entrada) / 60)
+                        ' An entry at or before 12 with an exit not later than it counts the span
+                        ' across midnight, for example 10:00 to 08:00 gives 22.
+                        TextBox19.Text = 24 - (DateDiff(DateInterval.Minute, Salida, Entrada) / 60)
+                        horas = 24 - DateDiff(DateInterval.Minute, Salida, Entrada) / 60
                     End If
                 End If
 
             End If
 
-            ' The cap applies to the rounded whole hours, and client "531" skips it. On rejection
+            ' The cap applies to the decimal hours, and client "531" skips it. On rejection
             ' CONTAA3 keeps its previous value.
             If horas > 8 And AsignacionVariables.CliNP <> "531" Then
                 TextBox19.BackColor = Color.Coral
@@ -118,7 +118,7 @@ Partial Public Class NuevaPeticion
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Then
 
             e.Handled = True
-            Dim horas As Integer
+            Dim horas As Double
 
             'empezar
             ''COMPROBACION DE LA CANTIDAD DE CARACTERES
@@ -159,11 +159,14 @@ Partial Public Class NuevaPeticion
                             Entrada = "00:30"
                         ElseIf minutose = "45" Then
                             Entrada = "00:45"
+                        Else
+                            Entrada = "00:" & minutose
                         End If
                         TextBox20.Text = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60) + H24
                         horas = DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + H24
                     Else
-                        TextBox20.Text = (DateDiff(DateInterval.Minute, Salida, Entrada) / 60)
+                        TextBox20.Text = 24 - (DateDiff(DateInterval.Minute, Salida, Entrada) / 60)
+                        horas = 24 - DateDiff(DateInterval.Minute, Salida, Entrada) / 60
                     End If
                 End If
 
@@ -199,7 +202,7 @@ Partial Public Class NuevaPeticion
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Then
 
             e.Handled = True
-            Dim horas As Integer
+            Dim horas As Double
 
 
             'empezar
@@ -242,11 +245,14 @@ Partial Public Class NuevaPeticion
                             Entrada = "00:30"
                         ElseIf minutose = "45" Then
                             Entrada = "00:45"
+                        Else
+                            Entrada = "00:" & minutose
                         End If
                         TextBox21.Text = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60) + H24
                         horas = DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + H24
                     Else
-                        TextBox21.Text = (DateDiff(DateInterval.Minute, Salida, Entrada) / 60)
+                        TextBox21.Text = 24 - (DateDiff(DateInterval.Minute, Salida, Entrada) / 60)
+                        horas = 24 - DateDiff(DateInterval.Minute, Salida, Entrada) / 60
                     End If
                 End If
 
@@ -311,7 +317,7 @@ Partial Public Class NuevaPeticion
 Public Function MandaMensajeAdmin(ByVal ElCli As String, ByVal Lahora As String, ByVal Eldia As String)
     Dim TOKEN = "YOUR_ADMIN_BOT_TOKEN"
     Dim CHATID = "YOUR_ADMIN_CHAT_ID"
-    Dim mensaje = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
+    Dim mensaje = Uri.EscapeDataString("Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & "")
     Dim url As String
 
     url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
@@ -335,7 +341,7 @@ End Function
 Public Function MandaMensajeSupervision(ByVal ElCli As String, ByVal Lahora As String, ByVal Eldia As String)
     Dim TOKEN = "YOUR_SUPERVISION_BOT_TOKEN"
     Dim CHATID = "YOUR_SUPERVISION_CHAT_ID"
-    Dim mensaje = "Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
+    Dim mensaje = Uri.EscapeDataString("Contrato pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & "")
     Dim url As String
 
     url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
@@ -359,7 +365,7 @@ End Function
 Public Function MandaMensajeRestauracion(ByVal ElCli As String, ByVal Lahora As String, ByVal Eldia As String)
     Dim TOKEN = "YOUR_RESTAURACION_BOT_TOKEN"
     Dim CHATID = "YOUR_RESTAURACION_CHAT_ID"
-    Dim mensaje = "Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
+    Dim mensaje = Uri.EscapeDataString("Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & "")
     Dim url As String
 
     url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
@@ -383,7 +389,7 @@ End Function
 Public Function MandaMensajePisos(ByVal ElCli As String, ByVal Lahora As String, ByVal Eldia As String)
     Dim TOKEN = "YOUR_PISOS_BOT_TOKEN"
     Dim CHATID = "YOUR_PISOS_CHAT_ID"
-    Dim mensaje = "Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
+    Dim mensaje = Uri.EscapeDataString("Petición pendiente de " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & "")
     Dim url As String
 
     url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
@@ -407,7 +413,7 @@ End Function
 Public Function MandaMensajeRRHH(ByVal ElCli As String, ByVal Lahora As String, ByVal Eldia As String)
     Dim TOKEN = "YOUR_RRHH_BOT_TOKEN"
     Dim CHATID = "YOUR_RRHH_CHAT_ID"
-    Dim mensaje = "Contrato realizado en " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & ""
+    Dim mensaje = Uri.EscapeDataString("Contrato realizado en " & ElCli & " que comienza a las " & Lahora & " del dia " & Mid(Eldia, 1, 10) & "")
     Dim url As String
 
     url = My.Settings.TelegramApi & "/bot" + TOKEN + "/sendMessage?chat_id=" + CHATID + " &text=" + mensaje
