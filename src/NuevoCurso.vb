@@ -270,6 +270,7 @@ Public Class NuevoCurso
                                 ' gives 58. The string plus 1 is added as a number and stored back
                                 ' as text.
                                 Dim nuevonumero As String = Convert.ToString(TABLANUM.Rows(0)("CUID"))
+                                If nuevonumero = "" Then nuevonumero = "0"
                                 nuevonumero = nuevonumero + 1
                                 ' This is the TCID value, while the certificate texts below are
                                 ' chosen from the displayed name.
@@ -449,18 +450,22 @@ Public Class NuevoCurso
                 MaskedTextBox2NPIc.Select()
             Else
 
-                Dim TotalHoras As Integer
+                Dim TotalHoras As Double
                 ' Both masks must be full, otherwise the daily hours box keeps its previous value.
                 If (MaskedTextBox2NPIc.MaskFull = True) And (MaskedTextBox1NPIc.MaskFull = True) Then
                     Dim horainicio As String = Mid(MaskedTextBox1NPIc.Text, 1, 2)
                     Dim horafin As String = Mid(MaskedTextBox2NPIc.Text, 1, 2)
                     Dim minutosinicio As String = Mid(MaskedTextBox1NPIc.Text, 4, 2)
+                    If Not IsDate(MaskedTextBox1NPIc.Text) Or Not IsDate(MaskedTextBox2NPIc.Text) Then
+                        MsgBox("LA HORA NO ES CORRECTA", MsgBoxStyle.OkOnly)
+                        MaskedTextBox1NPIc.Select()
+                        Exit Sub
+                    End If
                     Dim inicio As DateTime = Format(MaskedTextBox1NPIc.Text, "Short Time")
                     Dim fin As DateTime = Format(MaskedTextBox2NPIc.Text, "Short Time")
                     If fin > inicio Then
                         ' Example: 08:00 to 12:30 is 270 minutes, so the box shows 4.5. TotalHoras
-                        ' is an Integer, so the Double is rounded to nearest with halves to even:
-                        ' 4.5 becomes 4 and 8.5 becomes 8.
+                        ' keeps the same fractional value, so 8.5 counts as more than 8.
                         TextBox2NPIc.Text = (DateDiff(DateInterval.Minute, inicio, fin)) / 60
                         TotalHoras = (DateDiff(DateInterval.Minute, inicio, fin)) / 60
                     Else
@@ -472,8 +477,8 @@ Public Class NuevoCurso
                             ' The hour string is converted to a number: the hours left until
                             ' midnight.
                             Dim suma1 As Double = 24 - horainicio
-                            ' Only minutes 00, 15, 30 and 45 reset the start; any other minute
-                            ' leaves inicio unchanged before the difference is taken.
+                            ' The start is reset to the same minute past midnight before the
+                            ' difference is taken.
                             Select Case minutosinicio
                                 Case = "00"
                                     inicio = "00:00"
@@ -483,11 +488,14 @@ Public Class NuevoCurso
                                     inicio = "00:30"
                                 Case = "45"
                                     inicio = "00:45"
+                                Case Else
+                                    inicio = "00:" & minutosinicio
                             End Select
                             TextBox2NPIc.Text = ((DateDiff(DateInterval.Minute, inicio, fin)) / 60) + suma1
                             TotalHoras = (DateDiff(DateInterval.Minute, inicio, fin) / 60) + suma1
                         Else
-                            TextBox2NPIc.Text = (DateDiff(DateInterval.Minute, fin, inicio)) / 60
+                            TextBox2NPIc.Text = ((DateDiff(DateInterval.Minute, inicio, fin)) / 60) + 24
+                            TotalHoras = (DateDiff(DateInterval.Minute, inicio, fin) / 60) + 24
                         End If
                     End If
 
