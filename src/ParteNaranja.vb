@@ -213,9 +213,8 @@ Public Class ParteNaranja
             Cursor = Cursors.Default
             Exit Sub
         End Try
-        ' Rows are stored from index 1, so this array holds at most 10 branches (indices 1 to 10).
-        ' An 11th row throws IndexOutOfRangeException.
-        Dim valor As Object(,) = New Object(10, 10) {}
+        ' Rows are stored from index 1, so this array is sized to hold every returned branch.
+        Dim valor As Object(,) = New Object(dt20.Rows.Count, 10) {}
         Dim nombres As String = ""
         Dim cont1 As Integer = 0
         Dim cont As Integer = 0
@@ -311,8 +310,9 @@ Public Class ParteNaranja
     ''' </summary>
     Private Sub ParteNaranja_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         valorCentropNA = ComboBox2.SelectedValue
+        Dim Conexion2 As SqlConnection = Nothing
         Try
-            Dim Conexion2 As New SqlConnection(CadenaConexionPrivavia)
+            Conexion2 = New SqlConnection(CadenaConexionPrivavia)
             Dim Comando2 As SqlCommand
             Conexion2.Open()
             If Conexion2.State = ConnectionState.Open Then
@@ -438,7 +438,7 @@ Public Class ParteNaranja
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
-            Dim valor As Object(,) = New Object(10, 10) {}
+            Dim valor As Object(,) = New Object(dt11.Rows.Count, 10) {}
             Dim nombres As String = ""
             Dim cont1 As Integer = 0
             Dim cont As Integer = 0
@@ -567,6 +567,8 @@ Public Class ParteNaranja
         Catch ex As Exception
             MsgBox("No hay cliente asignado a este usuario")
             Exit Sub
+        Finally
+            If Conexion2 IsNot Nothing Then Conexion2.Dispose()
         End Try
 
         ' Clears any worker code left in the shared ResTrabajadorSYDANIA before the user picks one
@@ -638,10 +640,10 @@ Public Class ParteNaranja
         End If
 
         ' The first half reports PISOS.HORASPISOS and the second PISOS.HABITACIONES, both as
-        ' cantidad, so a PISOS row with both above zero yields two lines. UNION drops identical
-        ' rows, which also absorbs repeats from the Guardia join when several employees share a
-        ' client. Status F and C is excluded, and a null status is kept.
-        Dim qFORC = "SELECT RESTAURACION.CLIENTE, RESTAURACION.SUBCLIENTE, RESTAURACION.CATEGORIA, RESTAURACION.IDTRABAJADOR, 
+        ' cantidad, so a PISOS row with both above zero yields two lines, even when both are equal.
+        ' DISTINCT absorbs repeats from the Guardia join when several employees share a client.
+        ' Status F and C is excluded, and a null status is kept.
+        Dim qFORC = "SELECT DISTINCT RESTAURACION.CLIENTE, RESTAURACION.SUBCLIENTE, RESTAURACION.CATEGORIA, RESTAURACION.IDTRABAJADOR, 
         RESTAURACION.TRABAJADOR, RESTAURACION.FECHAINICIO, RESTAURACION.HORAENTRADA, RESTAURACION.HORASALIDA, 
         vunombre,pisos.HORASPISOS as cantidad,pisos.observaciones
         FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join 
@@ -650,8 +652,8 @@ Public Class ParteNaranja
         WHERE        (RESTAURACION.FECHAINICIO >= @desde) AND (RESTAURACION.FECHAINICIO <= @hasta) AND RESTAURACION.empresa = @empresa AND RESTAURACION.centro = @centro and
                          (RESTAURACION.TIPOCONTRATO = 'DIARIO DE CONTRATO') AND (RESTAURACION.IDPADRE IS NOT NULL) AND 
 						 pisos.HORASPISOS > '0' " & Cadena1 & "  AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
-        union
-        SELECT        RESTAURACION.CLIENTE, RESTAURACION.SUBCLIENTE, RESTAURACION.CATEGORIA, RESTAURACION.IDTRABAJADOR, 
+        union all
+        SELECT DISTINCT RESTAURACION.CLIENTE, RESTAURACION.SUBCLIENTE, RESTAURACION.CATEGORIA, RESTAURACION.IDTRABAJADOR, 
         RESTAURACION.TRABAJADOR, RESTAURACION.FECHAINICIO, RESTAURACION.HORAENTRADA, RESTAURACION.HORASALIDA, 
         vunombre,pisos.HABITACIONES as cantidad,pisos.observaciones
         FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join 
@@ -727,12 +729,13 @@ Public Class ParteNaranja
         Cursor = Cursors.Default
     End Sub
     ''' <summary>
-    ''' Any key press copies the selected worker code into TextBox2, which fires
-    ''' TextBox2_TextChanged. Enter also moves focus to the search button.
+    ''' Any key press copies the selected worker code into TextBox1 and its name into TextBox2,
+    ''' which fires TextBox2_TextChanged. Enter also moves focus to the search button.
     ''' </summary>
     Private Sub ListBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox1.KeyPress
         ResTrabajadorSYDANIA = ListBox1.SelectedValue
-        TextBox2.Text = ResTrabajadorSYDANIA
+        TextBox1.Text = ResTrabajadorSYDANIA
+        TextBox2.Text = ListBox1.Text
         ListBox1.Visible = False
         If e.KeyChar = vbCr Then
             e.Handled = True
@@ -743,7 +746,7 @@ Public Class ParteNaranja
     ''' <summary>
     ''' Writing TextBox2 below fires TextBox2_TextChanged, which shows ListBox1 again once the name
     ''' is over 3 characters; that is why ListBox1 is hidden only after the assignment. If no worker
-    ''' of the company has this code, Rows(0) throws.
+    ''' of the company has this code, the name is left as it is.
     ''' </summary>
     Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1.Click
         ResTrabajadorSYDANIA = ListBox1.SelectedValue
@@ -762,6 +765,9 @@ Public Class ParteNaranja
             Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt.Rows.Count = 0 Then
+            Exit Sub
+        End If
         TextBox2.Text = Convert.ToString(dt.Rows(0).Item("TRNOMBRECOMPLETO"))
         ListBox1.Visible = False
     End Sub
@@ -888,7 +894,7 @@ Public Class ParteNaranja
 
     ''' <summary>
     ''' Picks a client from the name search, fills in its code and name, and loads its subclients
-    ''' into ListBox4. If the client is not found, Rows(0) throws.
+    ''' into ListBox4. If the client is not found, the boxes are left as they are.
     ''' </summary>
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3.Click
         Cli = ListBox3.SelectedValue
@@ -907,6 +913,10 @@ Public Class ParteNaranja
             Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox8.Text = Convert.ToString(dt.Rows(0).Item("CLNOMBRE"))
         TextBox11.Text = Convert.ToString(dt.Rows(0).Item("CLCODIGO"))
         ' ListBox3 is hidden only after TextBox8 is written, because that write fires
@@ -1012,7 +1022,7 @@ Public Class ParteNaranja
     End Sub
     ''' <summary>
     ''' Shows per-worker totals by labor in ResumenParteNaranja and empties DataGridView1's rows.
-    ''' This query applies neither the Guardia join nor cadenita3.
+    ''' This query applies the same Guardia and cadenita3 restrictions as the main search.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ResumenParteNaranja.Show()
@@ -1026,6 +1036,9 @@ Public Class ParteNaranja
         USUARIOTXT2 = ""
         USUARIOTXT2 = Mid(DateTimePicker2.Value, 1, 10)
         Cadena1 = ""
+        If VarAcceso = "7" Then
+            Cadena1 = cadenita3
+        End If
         If TextBox1.Text <> "" Then
             TTIALD = TextBox1.Text
             If Cadena1 = "" Then
@@ -1051,25 +1064,32 @@ Public Class ParteNaranja
         If DataGridView1.CurrentCell IsNot Nothing Then
             DataGridView1.CurrentCell.Selected = False
         End If
-        ' Each half sums one measure, hours or rooms, per worker and labor. UNION drops identical
-        ' rows, so when a worker's hour total and room total for the same labor are equal, only
-        ' one line appears.
+        Dim Guardia = ""
+        If varAutorizado = "N" Then
+            If CheckBoxGuardiaNP.Checked Then
+                Guardia = " and exists (select 1 from PRIVAVIA.dbo.DETALLEEMPLEADOS where DETALLEEMPLEADOS.empresa = Restauracion.EMPRESA and DETALLEEMPLEADOS.centro = Restauracion.CENTRO and DETALLEEMPLEADOS.idcliente = Restauracion.IDCLIENTE and Restauracion.IDSUBCLIENTE = DETALLEEMPLEADOS.idsubcliente) "
+            Else
+                Guardia = " and exists (select 1 from PRIVAVIA.dbo.DETALLEEMPLEADOS where DETALLEEMPLEADOS.empresa = Restauracion.EMPRESA and DETALLEEMPLEADOS.centro = Restauracion.CENTRO and DETALLEEMPLEADOS.idcliente = Restauracion.IDCLIENTE and Restauracion.IDSUBCLIENTE = DETALLEEMPLEADOS.idsubcliente and DETALLEEMPLEADOS.idempleado = @idempleado) "
+            End If
+        End If
+        ' Each half sums one measure, hours or rooms, per worker and labor. UNION ALL keeps both
+        ' lines even when a worker's hour total and room total for the same labor are equal.
         Dim cmd13 = New SqlCommand("SELECT RESTAURACION.IDTRABAJADOR,RESTAURACION.TRABAJADOR, vunombre,sum(pisos.HORASPISOS) as cantidad -- ,cxhorasdia   
 FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join           no3001.dbo.valuni ON pisos.IDLABOR = valuni.vucodigo  
 --inner join no3001.dbo.contraxref on cxempresa = EMPRESA and IDTRABAJADOR = cxtrabajador and cxfechafinreal is null
         WHERE        (RESTAURACION.FECHAINICIO >= @desde) AND (RESTAURACION.FECHAINICIO <= @hasta) AND 
         (RESTAURACION.EMPRESA = @empresa) AND (RESTAURACION.CENTRO = @centro)  AND 
                          (RESTAURACION.TIPOCONTRATO = 'DIARIO DE CONTRATO') AND (RESTAURACION.IDPADRE IS NOT NULL) AND 
-						 pisos.HORASPISOS > '0' " & Cadena1 & "  AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
+						 pisos.HORASPISOS > '0' " & Cadena1 & Guardia & "  AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
                          group by RESTAURACION.IDTRABAJADOR, RESTAURACION.TRABAJADOR,  vunombre--,cxhorasdia
-        union
+        union all
         SELECT RESTAURACION.IDTRABAJADOR,RESTAURACION.TRABAJADOR, vunombre,sum(pisos.habitaciones) as cantidad  --,cxhorasdia   
 FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETICION inner join           no3001.dbo.valuni ON pisos.IDLABOR = valuni.vucodigo  
 --inner join no3001.dbo.contraxref on cxempresa = EMPRESA and IDTRABAJADOR = cxtrabajador and cxfechafinreal is null
         WHERE        (RESTAURACION.FECHAINICIO >= @desde) AND (RESTAURACION.FECHAINICIO <= @hasta) AND 
         (RESTAURACION.EMPRESA = @empresa) AND (RESTAURACION.CENTRO = @centro) AND 
                          (RESTAURACION.TIPOCONTRATO = 'DIARIO DE CONTRATO') AND (RESTAURACION.IDPADRE IS NOT NULL) AND
-						 pisos.HABITACIONES > '0' " & Cadena1 & "  AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
+						 pisos.HABITACIONES > '0' " & Cadena1 & Guardia & "  AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
 						 group by RESTAURACION.IDTRABAJADOR, RESTAURACION.TRABAJADOR,  vunombre --,cxhorasdia
         ORDER BY RESTAURACION.TRABAJADOR,vunombre", ConexionPrivavia)
         cmd13.Parameters.AddWithValue("@desde", If(USUARIOTXT, ""))
@@ -1079,6 +1099,7 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
         cmd13.Parameters.AddWithValue("@sydania", If(TTIALD, ""))
         cmd13.Parameters.AddWithValue("@cli", If(Cli, ""))
         cmd13.Parameters.AddWithValue("@cli2", If(CLI2, ""))
+        cmd13.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
         Dim da13 As New SqlDataAdapter(cmd13)
         Dim dt13 As New DataTable
 
