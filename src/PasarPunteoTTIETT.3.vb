@@ -23,6 +23,7 @@ Partial Public Class PasarPunteoTTIETT
         End If
 
 
+        Try
         Dim sql2 As String = "UPDATE Restauracion
         SET estado = null 
         FROM Restauracion 
@@ -61,9 +62,11 @@ Partial Public Class PasarPunteoTTIETT
         Dim Adapterconta As New SqlDataAdapter(commandcontora)
         Dim Tablaconta As New DataTable
         Adapterconta.Fill(Tablaconta)
-        cnx.Close()
+        Finally
+            cnx.Close()
 
-        Me.Cursor = Cursors.Default
+            Me.Cursor = Cursors.Default
+        End Try
 
         MsgBox("ACTUALIZACION COMPLETA")
 
@@ -84,7 +87,7 @@ Partial Public Class PasarPunteoTTIETT
         sps = Split(lvalstr, ",")
         spsresult = sps(0)
         Try
-            decafterup = sps(1)
+            decafterup = CInt(sps(1).PadRight(2, "0"c).Substring(0, 2))
         Catch ex As Exception
 
         End Try
