@@ -90,8 +90,8 @@ Partial Public Class PasarPunteoTTIETT
         ' CadenaSIN uses the alias r, so it only fits queries that alias the table as r.
         CadenaSIN = " AND YEAR(r.fechainicio) = '" + ano + "' "
         ' Maps the month name to its number. For example, "MARZO" sets MES to "3" and appends "
-        ' AND MONTH(fechainicio) = '3'". An unlisted name adds no month filter and leaves MES at
-        ' its previous value.
+        ' AND MONTH(fechainicio) = '3'". An empty or unlisted name aborts before anything is
+        ' changed.
         Select Case periodo
             Case "ENERO"
                 If Cadena1 = "" Then
@@ -262,6 +262,9 @@ Partial Public Class PasarPunteoTTIETT
                     CadenaSP &= " AND MONTH(prfecha) = '12'"
                 End If
                 CadenaSIN &= " AND MONTH(r.fechainicio) = '12'"
+            Case Else
+                MsgBox("Selecciona un mes")
+                Exit Sub
         End Select
 
         If valorEmpresptti = "1" Then
@@ -305,6 +308,8 @@ Partial Public Class PasarPunteoTTIETT
             Dim numeroDeFilas312 As Integer = dt20.Rows.Count
         Catch ex As Exception
             MsgBox("algo ha fallado actualizando presencias en beltelio" + vbNewLine + ex.Message)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         ' ccid comes from the hidden column of the billed grid. Deleting by it removes exactly
         ' that client's closure for the month.
