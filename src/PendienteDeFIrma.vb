@@ -14,8 +14,8 @@ Public Class PendienteDeFIrma
     ''' </summary>
     Dim CadenaLista1
     ''' <summary>
-    ''' Appended to the novation parts of the document search. Concatenating Nothing gives an empty
-    ''' string, so while unset it adds no condition.
+    ''' Appended to the novation parts of the document search: the same rdiddoc condition as
+    ''' CadenaLista1, empty when no document is checked.
     ''' </summary>
     Dim CadenaLista1n
     Dim fechainipf
@@ -726,6 +726,7 @@ and acftipacc='FIEMP'),getdate()))" & excep & " "
             If CONSULTA1 = "" Then
                 MsgBox("Selecciona que quieres ver")
                 Me.Cursor = System.Windows.Forms.Cursors.Default
+                conn.Close()
                 Exit Sub
             End If
             ' @fechaini, @ahora, @empresa and @centro are always bound even when the text omits
@@ -972,6 +973,12 @@ and acftipacc='FIEMP'),getdate()))" & excep & " "
             Case Else
                 valorCentro = "1"
         End Select
+        If CheckBox1VPFEMP.Checked = True Then
+            SiHayEmpresa = ""
+        Else
+            SiHayEmpresa = " and ctempresa = @empresa and ctcentro = @centro"
+        End If
+        CadenaLista1n = ""
 
         ' The novation part of the document search starts with " union all " because it is
         ' appended after the contract SELECT. It must return the same 15 columns in the same
@@ -1062,7 +1069,11 @@ inner join no3" & ModoSG & ".dbo.cencli on cclcodigo = ctcliente and ctempresa =
                 End If
             End If
         Next
-        CadenaLista1 = " and (" & CadenaLista1 & ")"
+        If CadenaLista1 <> "" Then
+            CadenaLista1 = " and (" & CadenaLista1 & ")"
+        End If
+        CadenaLista1n = CadenaLista1
+        CONSULTA1 = CONSULTA1 & CadenaLista1n
 
         ' Contract part of the document search, with the start date window from @fechaini to
         ' @fechasal. Its ORDER BY comes after the appended novation part, so it sorts both parts
@@ -1126,7 +1137,7 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
  and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofirmadigitalctolab ='C' or cttipofirmadigitalctolab is null)
  and ctrefcontratoanterior is null 
  and rdestado is null " & CadenaLista1 & " " & CONSULTA1 & " 
-ORDER BY prnombrecompleto,Empresa,prnombrecompleto", conn)
+ORDER BY prnombrecompleto,Empresa", conn)
         consulta2.Parameters.AddWithValue("@fechaini", fechainipf)
         consulta2.Parameters.AddWithValue("@fechasal", "" & fechasalpf)
         consulta2.Parameters.AddWithValue("@empresa", "" & valorEmpresa)
@@ -1241,6 +1252,7 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
         ' Each COUNT without GROUP BY returns one row even when nothing matches. The SUM therefore
         ' sees at least one value and Rows(0) always exists.
         Label5.Text = Convert.ToString(tabla4.Rows(0).Item("total"))
+        conn.Close()
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
 
@@ -1249,10 +1261,14 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
 
     ''' <summary>
     ''' Column 26 is trtelefmovil only in the 43-column layout from the main search. The document
-    ''' search binds 15 columns, so this handler depends on the main search having filled the grid.
+    ''' search binds 15 columns, where the mobile phone is column 8.
     ''' </summary>
     Private Sub DataGridVerfir_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridVerfir.CellContentClick
-        AsignacionVariables.TELEFONO = Convert.ToString(DataGridVerfir.CurrentRow.Cells(26).Value)
+        If DataGridVerfir.ColumnCount > 26 Then
+            AsignacionVariables.TELEFONO = Convert.ToString(DataGridVerfir.CurrentRow.Cells(26).Value)
+        Else
+            AsignacionVariables.TELEFONO = Convert.ToString(DataGridVerfir.CurrentRow.Cells(8).Value)
+        End If
         Telefono.Show()
     End Sub
 
@@ -1288,7 +1304,7 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
         For i As Integer = 1 To columnas
             If DataGridVerfir.Columns(i - 1).Visible Then
                 exhoja.Cells.Item(7, columnadestino) = DataGridVerfir.Columns(i - 1).HeaderText.ToString
-                exhoja.Cells(7, columnadestino).Interior.Color() = System.Drawing.Color.LightSeaGreen
+                exhoja.Cells(7, columnadestino).Interior.Color() = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSeaGreen)
                 exhoja.Cells(7, columnadestino).Font.Bold() = True
                 columnadestino = columnadestino + 1
             End If
