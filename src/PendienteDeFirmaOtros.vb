@@ -24,7 +24,7 @@ Public Class PendienteDeFirmaOtros
         ' name-to-code table appears in ComboBox4_SelectedIndexChanged,
         ' ComboBox2_SelectedIndexChanged and PictureBox2_Click, and in the docentro/ctcentro CASE
         ' lists in the SQL. All of them have to agree.
-        Select Case ComboBox2vp.SelectedItem
+        Select Case ComboBox2vp.Text
             Case "Madrid" : valorCentro = "1"
             Case "Guadalajara" : valorCentro = "19"
             Case "Malaga" : valorCentro = "2"
@@ -42,8 +42,8 @@ Public Class PendienteDeFirmaOtros
                 Exit Sub
             End If
             ' The designer hides CheckBox1VPFEMP, so normally these fragments carry the company
-            ' and centre filter. SiHayEmpresa is spliced into the queries in PictureBox2_Click;
-            ' the queries in this method filter through @empresa and @centro instead.
+            ' and centre filter. PictureBox2_Click sets its own SiHayEmpresa; the queries in this
+            ' method filter through @empresa and @centro instead.
             If CheckBox1VPFEMP.Checked = True Then
                 SiHayEmpresa = ""
                 SiHayEmpresado = ""
@@ -284,6 +284,7 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
             If CADENAaaa = "" Then
                 MsgBox("Selecciona que quieres ver")
                 Me.Cursor = Cursors.Default
+                cn.Close()
                 Exit Sub
 
             End If
@@ -297,7 +298,12 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
             com.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
             Dim ad As New SqlDataAdapter(com)
             Dim dt As New DataTable
-            ad.Fill(dt)
+            Try
+                ad.Fill(dt)
+            Catch
+                cn.Close()
+                Throw
+            End Try
             DataGridVerfir.DataSource = dt
             ' Column positions follow the SELECT order of the CheckBox2PFR query: 4 is doentidad,
             ' 5 nombre, 7 dotipodoc, 9 dofecha, 11 tddescripcion, 12 dodescripcion, 21 to 26 the
@@ -482,7 +488,7 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
         fechainipf = "" : fechainipf = Mid(DateTimePicker1vp.Value, 1, 10)
         cn.Open()
         Dim uaa
-        Select Case ComboBox2vp.SelectedItem
+        Select Case ComboBox2vp.Text
             Case "Madrid" : valorCentro = "1"
             Case "Guadalajara" : valorCentro = "19"
             Case "Malaga" : valorCentro = "2"
@@ -492,6 +498,12 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
             Case "Valencia" : valorCentro = "46"
             Case Else : valorCentro = "1"
         End Select
+        If CheckBox1VPFEMP.Checked = True Then
+            SiHayEmpresa = ""
+        Else
+            SiHayEmpresa = " and ctempresa = @empresa and ctcentro = @centro"
+        End If
+        CadenaLista1n = ""
         ' Novation half of the UNION ALL. Its column list must keep the same count and order as
         ' the first SELECT in ComandoBBB. str(ncnumrel,4,0) right-aligns the number in 4
         ' characters and ltrim strips the padding, so 12 becomes "12". The accctofirma join takes
@@ -575,7 +587,9 @@ Case acftipacc
             End If
         Next
         ' With two checked items this gives " and ( rdiddoc = @iddoc0 or rdiddoc = @iddoc1)".
-        CadenaLista1 = " and (" & CadenaLista1 & ")"
+        If CadenaLista1 <> "" Then CadenaLista1 = " and (" & CadenaLista1 & ")"
+        CadenaLista1n = CadenaLista1
+        CadenaLista1o = CadenaLista1o & CadenaLista1n
         ' DISTINCT applies to each half separately, UNION ALL keeps rows found in both halves, and
         ' the ORDER BY sorts the combined result by worker name.
         Dim ComandoBBB As New SqlCommand("Select  distinct
@@ -631,9 +645,11 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
  and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofirmadigitalctolab ='C' or cttipofirmadigitalctolab is null)
  and ctrefcontratoanterior is null 
  and rdestado is null " & CadenaLista1 & " " & CadenaLista1o & " 
-ORDER BY prnombrecompleto,Empresa,prnombrecompleto", cn)
+ORDER BY prnombrecompleto,Empresa", cn)
         ComandoBBB.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
         ComandoBBB.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
+        ComandoBBB.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
+        ComandoBBB.Parameters.AddWithValue("@centro", CStr(valorCentro))
         For n = 0 To ValoresIddoc.Count - 1
             ComandoBBB.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
         Next
@@ -724,12 +740,15 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
  and rdestado is null " & CadenaLista1 & "  " & CadenaLista1o2 & ") as na", cn)
         ComandoBBaaaB.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
         ComandoBBaaaB.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
+        ComandoBBaaaB.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
+        ComandoBBaaaB.Parameters.AddWithValue("@centro", CStr(valorCentro))
         For n = 0 To ValoresIddoc.Count - 1
             ComandoBBaaaB.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
         Next
         Dim adBBB As New SqlDataAdapter(ComandoBBaaaB)
         Dim dtBBB As New DataTable
         adBBB.Fill(dtBBB)
+        cn.Close()
         ' SUM over the count rows always yields exactly one row, and COUNT never returns NULL, so
         ' Rows(0) is present and "total" is a number.
         Label5.Text = Convert.ToString(dtBBB.Rows(0).Item("total"))
