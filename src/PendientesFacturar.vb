@@ -80,6 +80,7 @@ Public Class PendientesFacturar
 
         Cursor = Cursors.WaitCursor
         Dim conexion As New SqlConnection(CadenaConexionSYDANIA)
+        Try
         conexion.Open()
 
         ' Four SELECTs joined by UNION, each filling one count column and '0' in the rest. The
@@ -159,7 +160,12 @@ Public Class PendientesFacturar
 
         ' Shows the raw row count until the loop below replaces it with cuantos.
         Label1.Text = DataGridView1.Rows.Count.ToString
-        conexion.Close()
+        Catch
+            Cursor = Cursors.Default
+            Throw
+        Finally
+            conexion.Close()
+        End Try
 
         pos = 1
 
@@ -443,6 +449,7 @@ Public Class PendientesFacturar
                 Exit Sub
             End If
 
+            Try
             ' There is no Select Case here: valorEmpresa and valorCentro are whatever the branch
             ' handler or the name search last set.
             Dim cmd1 As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '" & valorEmpresa & "' AND CLCENTRO = '" & valorCentro & "' 
@@ -452,13 +459,16 @@ Public Class PendientesFacturar
             Dim da As New SqlDataAdapter(cmd1)
             Dim tabla As New DataTable
             da.Fill(tabla)
+            If tabla.Rows.Count = 0 Then Exit Sub
             ' Setting TextBox8.Text raises TextBox8_TextChanged, which reruns the search and shows
             ' ListBox3 again. Hiding the list must come after this line.
             TextBox8.Text = Convert.ToString(tabla.Rows(0)("CLNOMBRE"))
             TextBox11.Text = Convert.ToString(tabla.Rows(0)("CLCODIGO"))
             ListBox3.Visible = False
-            Cursor = Cursors.Default
-            conexionSql.Close()
+            Finally
+                Cursor = Cursors.Default
+                conexionSql.Close()
+            End Try
             ActiveControl = ComboBox5
 
         End If
