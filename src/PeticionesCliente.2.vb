@@ -21,6 +21,9 @@ Partial Public Class PeticionesCliente
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1NPC.SelectedIndexChanged
 
         Try
+            ' Binding the list in Load raises this event while SelectedValue is still the row itself;
+            ' Load builds the filters and fills the grids after it.
+            If TypeOf ComboBox1NPC.SelectedValue Is DataRowView Then Exit Sub
             AsignacionVariables.Cli = ComboBox1NPC.SelectedValue
             AsignacionVariables.CliE = ComboBox1NPC.Text
             cadenitaA = " ( clientes.clcodigo = @cli
@@ -74,10 +77,12 @@ Partial Public Class PeticionesCliente
             Next
             ' With sub-centres 10 and 20 this gives " AND ( PCIDSUBCLIENTE = '10' OR
             ' PCIDSUBCLIENTE = '20')". The parentheses keep the ORs from binding with the
-            ' surrounding ANDs. With no sub-centres both filter strings stay empty, and the
-            ' request queries run with only their validated and completed conditions.
+            ' surrounding ANDs. With no sub-centres the sub-centre filter stays empty, and the
+            ' request queries are limited only by the client, company and centre filter.
             If cadenacliysub <> "" Then
                 cadenacliysub = " AND (" & cadenacliysub & ")"
+            Else
+                cadenacliysub2 = " and PCIDCLIENTE = @pcidcliente and PCEMPRESA = @pcempresa and PCCENTRO = @pccentro"
             End If
 
             With ComboBox2NPC
@@ -94,6 +99,9 @@ Partial Public Class PeticionesCliente
 
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
 
         ' Empties the previous table before rebinding so old rows do not linger if the fill below
@@ -122,6 +130,9 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
+        Turnos.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
+        Turnos.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
+        Turnos.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
         Dim Turnos11 = New SqlDataAdapter(Turnos)
         Dim Turnos111 = New DataTable
         Try
@@ -229,6 +240,9 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
+        Turnos2.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
+        Turnos2.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
+        Turnos2.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
         Dim Turnos12 = New SqlDataAdapter(Turnos2)
         Dim Turnos112 = New DataTable
         Try

@@ -100,6 +100,9 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
+            Consulta5.Parameters.AddWithValue("@pcidcliente", Cli & "")
+            Consulta5.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
+            Consulta5.Parameters.AddWithValue("@pccentro", valorCentro & "")
             ' Fill opens and closes ConexionPrivavia itself when it is closed. The update loop
             ' instead uses its own connection, opened above.
             Dim Adaptador5 As New SqlDataAdapter(Consulta5)
@@ -187,6 +190,9 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
+            comando2.Parameters.AddWithValue("@pcidcliente", Cli & "")
+            comando2.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
+            comando2.Parameters.AddWithValue("@pccentro", valorCentro & "")
             Dim adaptador2 As New SqlDataAdapter(comando2)
             Dim tabla2 As New DataTable
             Try
