@@ -56,6 +56,11 @@ Public Class GestionUsuariosCliente
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt3.Rows.Count = 0 Then
+            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", vbCritical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         With ComboBox1GCGSH
             .DataSource = dt
             .DisplayMember = "CLNOMBRE"
@@ -212,8 +217,22 @@ Public Class GestionUsuariosCliente
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1GCGSH.SelectedIndexChanged
         Try
+            If TypeOf ComboBox1GCGSH.SelectedValue Is DataRowView Then Exit Try
             Cli = ComboBox1GCGSH.SelectedValue
             CliE = ComboBox1GCGSH.Text
+
+            Dim comandoEC As New SqlCommand("select distinct EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
+                inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
+                where idempleado = @idempleado and clcodigo = @cli", ConexionPrivavia)
+            comandoEC.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            comandoEC.Parameters.AddWithValue("@cli", If(Cli, ""))
+            Dim dtEC As New DataTable
+            Dim daEC As New SqlDataAdapter(comandoEC)
+            daEC.Fill(dtEC)
+            If dtEC.Rows.Count > 0 Then
+                valorEmpresa = Convert.ToString(dtEC.Rows(0).Item("EMPRESA"))
+                valorCentro = Convert.ToString(dtEC.Rows(0).Item("centro"))
+            End If
 
             dtLimpia3 = CType(DataGridView1GCGSH.DataSource, DataTable)
             If dtLimpia3 Is Nothing Then
@@ -300,7 +319,7 @@ Public Class GestionUsuariosCliente
 
             End If
         Catch ex As Exception
-
+            MsgBox("No se han podido cargar los datos del cliente seleccionado" & vbCrLf & ex.Message, vbCritical)
         End Try
         Me.Cursor = Cursors.Default
     End Sub
@@ -620,6 +639,11 @@ Public Class GestionUsuariosCliente
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt3.Rows.Count = 0 Then
+            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", vbCritical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         With ComboBox1GCGSH
             .DataSource = dt
             .DisplayMember = "CLNOMBRE"
