@@ -464,7 +464,8 @@ Public Class Inactividad
         'RECUPERAMOS EL ULTIMO ID DE MODIFICACION CON EL EXISTE
         Dim sqlbuscanummodif As String
 
-        ' The new ID is the current maximum plus one; an empty table counts as 0. This Fill and
+        ' The new ID is the current maximum plus one; an empty table counts as 0. The log insert
+        ' takes it again under lock, so two saves at once cannot store the same ID. This Fill and
         ' the one for the log insert are not inside Try.
         sqlbuscanummodif = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
 
@@ -481,7 +482,7 @@ Public Class Inactividad
         ' Unlike the document rows, the log entry is stamped with this PC's clock.
         Dim FECHAACTUAL = Date.Now
         Dim sqlmodiffecha As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@idmodif,@usuario,@fechamod,@modificacion)", ConexionPrivavia)
+                    SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fechamod,@modificacion FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
         sqlmodiffecha.Parameters.AddWithValue("@idmodif", CStr(numeromodif))
         sqlmodiffecha.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
         sqlmodiffecha.Parameters.AddWithValue("@fechamod", CStr(FECHAACTUAL))
