@@ -54,6 +54,7 @@ Public Class Notas
     Private Sub Notas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         Dim cnx As New SqlConnection(CadenaConexionPrivavia)
+        Try
         cnx.Open()
         celda2.Name = "YA"
         celda2.HeaderText = "DES"
@@ -109,6 +110,10 @@ Public Class Notas
         cnx.Close()
         Label8.Text = NOMBREACCESO
         Me.Cursor = Cursors.Default
+        Finally
+            cnx.Close()
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
@@ -116,6 +121,7 @@ Public Class Notas
         Me.Cursor = Cursors.WaitCursor
         Cadena1 = ""
         Dim cnx As New SqlConnection(CadenaConexionPrivavia)
+        Try
         cnx.Open()
         dt8 = DataGridView1.DataSource
         ' Rows of the previous table are cleared before the new one is bound.
@@ -176,7 +182,7 @@ Public Class Notas
         ' strings, so the server converts them according to its own date format settings.
         Dim sqlcommand3 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario  AND (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
+                                        FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime))) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
         sqlcommand3.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
         sqlcommand3.Parameters.AddWithValue("@desde", FechaSalida2)
         sqlcommand3.Parameters.AddWithValue("@hasta", FechaSalida3)
@@ -221,20 +227,27 @@ Public Class Notas
         cnx.Close()
         Label8.Text = NOMBREACCESO
         Me.Cursor = Cursors.Default
+        Finally
+            cnx.Close()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Me.Cursor = Cursors.WaitCursor
         Cadena1 = ""
         Dim cnx As New SqlConnection(CadenaConexionPrivavia)
+        Try
         cnx.Open()
 
         'sacar el max de id para darle un numero unico a la nota
-        Dim sqlcommand2 As New SqlCommand(" SELECT MAX(id) id FROM notas", cnx)
+        Dim tran As SqlTransaction = cnx.BeginTransaction()
+        Dim sqlcommand2 As New SqlCommand(" SELECT MAX(id) id FROM notas WITH (UPDLOCK, HOLDLOCK)", cnx, tran)
         Dim sqladapter2 As New SqlDataAdapter(sqlcommand2)
         Dim dt2 As New DataTable
         sqladapter2.Fill(dt2)
         Dim NumeroId As String = Convert.ToString(dt2.Rows(0)("id"))
+        If NumeroId = "" Then NumeroId = "0"
         ' The string is converted to a number for the addition, e.g. "41" + 1 gives 42.
         NumeroId = NumeroId + 1
         'fin parte que me saca el numero unico de la nota
@@ -242,9 +255,9 @@ Public Class Notas
         'parte que me hace la insercion de la nota
         Dim sqlcommand3 As New SqlCommand("INSERT INTO NOTAS ( [FECHANOTA] ,[NOTA] ,[IDUSUARIO],[CLIENTE],[FECHAI],id )
                                      VALUES(@fechanota, @nota, @idusuario, @cliente,
-                                    @fechai, @id)", cnx)
-        ' DateTimePicker3 is hidden and never set here, so the note date is whatever value the
-        ' picker holds, time included.
+                                    @fechai, @id)", cnx, tran)
+        ' DateTimePicker3 is hidden; it is set to the current date and time just before each insert.
+        DateTimePicker3.Value = DateTime.Now
         sqlcommand3.Parameters.AddWithValue("@fechanota", CStr(DateTimePicker3.Value))
         sqlcommand3.Parameters.AddWithValue("@nota", TextBox1.Text)
         sqlcommand3.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
@@ -255,6 +268,7 @@ Public Class Notas
         Dim dt3 As New DataTable
         ' Fill only runs the INSERT; dt3 stays empty.
         sqladapter3.Fill(dt3)
+        tran.Commit()
         'fin parte que hace la insercion
 
 
@@ -280,7 +294,7 @@ Public Class Notas
 
         Dim sqlcommand5 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario and descartada = 'N' and (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
+                                        FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime))) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
         sqlcommand5.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
         sqlcommand5.Parameters.AddWithValue("@desde", FechaSalida2)
         sqlcommand5.Parameters.AddWithValue("@hasta", FechaSalida3)
@@ -323,9 +337,14 @@ Public Class Notas
         cnx.Close()
         Label8.Text = NOMBREACCESO
         Me.Cursor = Cursors.Default
+        Finally
+            cnx.Close()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.RowIndex < 0 OrElse DataGridView1.CurrentRow Is Nothing Then Exit Sub
         ' The id and status are read before the column is checked, so a click on any cell reads
         ' them, but only column 0 changes anything.
         Dim idnota As String = Convert.ToString(DataGridView1.CurrentRow.Cells(5).Value)
@@ -347,6 +366,7 @@ Public Class Notas
                 Exit Sub
             Else
                 Dim cnx As New SqlConnection(CadenaConexionPrivavia)
+                Try
                 cnx.Open()
                 Dim sqlcommand As New SqlCommand("UPDATE NOTAS
                                             SET descartada = @descartada
@@ -376,7 +396,7 @@ Public Class Notas
                 ' boxes say, so a note just marked as finished drops out of the list.
                 Dim sqlcommand2 As New SqlCommand("SELECT CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario and descartada = 'N' and (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) order by [NOTAS].fechanota", cnx)
+                                        FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime))) order by [NOTAS].fechanota", cnx)
                 sqlcommand2.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
                 sqlcommand2.Parameters.AddWithValue("@desde", FechaSalida2)
                 sqlcommand2.Parameters.AddWithValue("@hasta", FechaSalida3)
@@ -416,6 +436,9 @@ Public Class Notas
                     End If
                 Next
                 cnx.Close()
+                Finally
+                    cnx.Close()
+                End Try
             End If
         End If
     End Sub
