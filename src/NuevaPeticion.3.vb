@@ -9,8 +9,7 @@ Partial Public Class NuevaPeticion
         ' DrawItem can be raised with Index -1 for an empty list, so out-of-range indexes draw
         ' nothing.
         If e.Index >= 0 AndAlso e.Index < ListBoxempguvGC.Items.Count Then
-            ' The text is captured before CampoVisible is reassigned below, so this paint draws
-            ' the item as it stood when the call began.
+            ' The item keeps its company name; only the colours below depend on the company.
             Dim Textotmp As String = ListBoxempguvGC.Items(e.Index).ToString
             elidNP = TryCast(ListBoxempguvGC.Items(e.Index), listavvr)
             Dim backgroundColor As Color
@@ -20,22 +19,16 @@ Partial Public Class NuevaPeticion
             ' NuevaPeticion_Load.
             Select Case elidNP.CampoOculto
                 Case 1
-                    elidNP.CampoVisible = "Trabajadores externos"
                     backgroundColor = Color.DarkGreen
                 Case 3
-                    elidNP.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.DimGray
                 Case 4
-                    elidNP.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.SaddleBrown
                 Case 5
-                    elidNP.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.DarkBlue
                 Case 6
-                    elidNP.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.Crimson
                 Case 9
-                    elidNP.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.DarkViolet
                 Case Else
                     backgroundColor = Color.White
@@ -101,8 +94,11 @@ Partial Public Class NuevaPeticion
 
         ' Companies and centres are read through ConexionCarga; the category check, server date
         ' and recent requests go through ConexionPrivavia.
-        Dim ConexionCarga As New SqlConnection(CadenaConexionPrivavia)
-        ConexionCarga.Open()
+        Using ConexionCarga As New SqlConnection(CadenaConexionPrivavia)
+        Try
+            ConexionCarga.Open()
+        Catch ex As Exception
+        End Try
 
         If ConexionCarga.State = ConnectionState.Open Then
         Else
@@ -271,8 +267,8 @@ Partial Public Class NuevaPeticion
         valorCentroNP = ComboBox2NPIb.SelectedValue
 
         '***BUSCAR CATEGORIA PARA QUE NO PEDRA CATEGORIAS LARAJDAS
-        Dim cmdcat As SqlCommand = New SqlCommand("select cacodigo from no3001.dbo.catego inner join PRIVAVIA.DBO.EnlaceDptoCat on cacodigo = IDCATEGORIA
-                                    where cacodigo <> IDCATEGORIA", ConexionPrivavia)
+        Dim cmdcat As SqlCommand = New SqlCommand("select cacodigo from no3001.dbo.catego left join PRIVAVIA.DBO.EnlaceDptoCat on cacodigo = IDCATEGORIA
+                                    where IDCATEGORIA is null", ConexionPrivavia)
         Dim dtcat As DataTable = New DataTable()
         Dim dacat As SqlDataAdapter = New SqlDataAdapter(cmdcat)
         Try
@@ -449,13 +445,14 @@ Partial Public Class NuevaPeticion
             Next
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
         ' Clears the selection so no request appears selected when the form opens.
         DataGridView1NPI.ClearSelection()
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
+        End Using
     End Sub
 
 End Class
