@@ -17,9 +17,13 @@ Partial Public Class NuevaPeticion
             If AsignacionVariables.valor3 = vbYes Then
 
                 Dim infoInput As String
-                ' InputBox returns an empty string on Cancel, and that empty reason is still
-                ' logged and the mode still switches on.
+                ' InputBox returns an empty string on Cancel; with no reason the mode is switched
+                ' back off, as when the question is declined, and nothing is logged.
                 infoInput = InputBox("Escribe el motivo de porque pinchas guardia", "", "")
+                If infoInput = "" Then
+                    CheckBoxGuardiaNP.Checked = False
+                    Exit Sub
+                End If
 
                 CheckBoxGuardiaNP.Text = "Guardia Acceso " & AsignacionVariables.NOMBREACCESO
 
@@ -46,9 +50,11 @@ Partial Public Class NuevaPeticion
 
 
 
-        Dim DCConexionPrivavia As SqlClient.SqlConnection
-        DCConexionPrivavia = New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        DCConexionPrivavia.Open()
+        Using DCConexionPrivavia As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Try
+            DCConexionPrivavia.Open()
+        Catch ex As Exception
+        End Try
         If DCConexionPrivavia.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -212,7 +218,7 @@ Partial Public Class NuevaPeticion
 
         If AsignacionVariables.varAutorizado = "N" Then
             ' Rows are stored from index 1, with column 1 holding the company and column 2 the
-            ' centre. Only indices 0 to 10 exist in each dimension.
+            ' centre. The first dimension has room for every row.
             If DTDatos.Rows.Count > 1 Then
                 For j2 As Integer = 0 To DTDatos.Rows.Count - 1
                     contfilas = contfilas + 1
@@ -257,7 +263,7 @@ Partial Public Class NuevaPeticion
         AsignacionVariables.valorCentroNP = ComboBox2NPIb.SelectedValue
 
         Me.Cursor = Cursors.Default
-
+        End Using
 
     End Sub
 
