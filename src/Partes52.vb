@@ -162,6 +162,12 @@ Public Class Partes52
         Me.Close()
     End Sub
 
+    Private Sub LiberarFuentes(ParamArray fuentes() As Font)
+        For Each f As Font In fuentes
+            If f IsNot Nothing Then f.Dispose()
+        Next
+    End Sub
+
     Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked = True Then
             ' Mid on a Date first turns it into text in the current culture. Positions 1, 4 and 7
@@ -295,6 +301,7 @@ Public Class Partes52
             ' HasMorePages stays False.
             If NEXO = "System.Data.DataRowView" Then
                 MsgBox("Selecciona una peticion")
+                conn.Close()
                 Exit Sub
             End If
             ' This only warns; printing continues with the current NEXO.
@@ -317,6 +324,10 @@ Public Class Partes52
             da.Fill(dt)
             da.Dispose()
             Dim Registros As Integer = dt.Rows.Count
+            If Registros = 0 Then
+                conn.Close()
+                Exit Sub
+            End If
 
 
             ' Fill executes the UPDATE and leaves dt2 empty. The WHERE matches the SELECT above,
@@ -329,6 +340,7 @@ Public Class Partes52
             Dim dt2 As DataTable = New DataTable()
             da2.Fill(dt2)
             da2.Dispose()
+            conn.Close()
 
             ' z is the left offset that every column position adds to.
             x = 30
@@ -377,8 +389,8 @@ Public Class Partes52
 
 
             ' Here i still equals posi1: 0 on the first page, and the undrawn row after a break.
-            ' These dates therefore come from the first row due on this page. With an empty
-            ' result, Rows(i) throws.
+            ' These dates therefore come from the first row due on this page. An empty
+            ' result has already ended the call.
             Dim dia1 As String = Mid(Convert.ToString(dt.Rows(i).Item("fechainicio")), 1, 2)
             Dim mes1 As String = Mid(Convert.ToString(dt.Rows(i).Item("fechainicio")), 4, 2)
             Dim ano1 As String = Mid(Convert.ToString(dt.Rows(i).Item("fechainicio")), 7, 4)
@@ -432,6 +444,7 @@ Public Class Partes52
                     e.HasMorePages = True
                     maspag = maspag + 1
                     id2 = id
+                    LiberarFuentes(Font8, Font16, Font9bia, Font9, Font12bia, Font8bia, Font10bia)
                     Exit Sub
                 Else
                     e.HasMorePages = False
@@ -558,6 +571,7 @@ Public Class Partes52
                 Dim dt2 As DataTable = New DataTable()
                 da2.Fill(dt2)
                 da2.Dispose()
+                conn.Close()
 
 
                 x = 30
@@ -628,6 +642,7 @@ Public Class Partes52
                         e.HasMorePages = True
                         maspag = maspag + 1
                         id2 = id
+                        LiberarFuentes(Font8, Font16, Font9bia, Font9, Font12bia, Font8bia, Font10bia)
                         Exit Sub
                     Else
                         e.HasMorePages = False
@@ -719,7 +734,7 @@ Public Class Partes52
                 Dim cmd2 As SqlCommand = New SqlCommand("UPDATE RESTAURACION SET IMPRESO = '@'
                         FROM restauracion
                          WHERE DEPARTAMENTO = @dpto and (FECHAINICIO = @fecha) AND (CONFIRMADO = 'S') AND (ESTADO IS NULL OR ESTADO = '' OR ESTADO = 'L') AND (IDCLIENTE = @cli " & CadenaSublientes & ") AND 
-                        (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO') AND EMPRESA = @empresa AND CENTRO = @centro " & cadenaUbicaciones & "", conn)
+                        (RTRIM(TIPOCONTRATO)= 'DIARIO DE CONTRATO') AND EMPRESA = @empresa AND CENTRO = @centro " & cadenaUbicaciones & " " & CadenaMensual & "", conn)
                 cmd2.Parameters.AddWithValue("@dpto", If(Dpto, ""))
                 cmd2.Parameters.AddWithValue("@fecha", If(FECHAMAIL, ""))
                 cmd2.Parameters.AddWithValue("@cli", If(Cli, ""))
@@ -729,6 +744,7 @@ Public Class Partes52
                 Dim dt2 As DataTable = New DataTable()
                 da2.Fill(dt2)
                 da2.Dispose()
+                conn.Close()
 
                 x = 30
                 z = 30
@@ -798,6 +814,7 @@ Public Class Partes52
                         e.HasMorePages = True
                         maspag = maspag + 1
                         id2 = id
+                        LiberarFuentes(Font8, Font16, Font9bia, Font9, Font12bia, Font8bia, Font10bia)
                         Exit Sub
                     Else
                         e.HasMorePages = False
@@ -870,13 +887,14 @@ Public Class Partes52
             cadenaUbicaciones = ""
 
         End If
+        LiberarFuentes(Font8, Font16, Font9bia, Font9, Font12bia, Font8bia, Font10bia)
 
 
     End Sub
 
     ''' <summary>
-    ''' This reloads CliE, the client name used in the header, for the selected code. Rows(0) needs
-    ''' the code to be an unblocked client of the current empresa and centro; otherwise it throws.
+    ''' This reloads CliE, the client name used in the header, for the selected code. CliE changes
+    ''' only when the code is an unblocked client of the current empresa and centro.
     ''' </summary>
     Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4.SelectedIndexChanged
         cuenta = cuenta + 1
@@ -904,7 +922,10 @@ Public Class Partes52
             Dim dtrsClientesE As DataTable = New DataTable()
             Dim dtpClientesE As New SqlDataAdapter(clienteE)
             dtpClientesE.Fill(dtrsClientesE)
-            CliE = Convert.ToString(dtrsClientesE.Rows(0)("CLNOMBRE"))
+            conn.Close()
+            If dtrsClientesE.Rows.Count > 0 Then
+                CliE = Convert.ToString(dtrsClientesE.Rows(0)("CLNOMBRE"))
+            End If
             Me.Cursor = Cursors.Default
         End If
 
@@ -1002,7 +1023,12 @@ Public Class Partes52
         ' Date-range printing always uses PrintDocument2. The single-request option CheckBox4 is
         ' read only by PrintDocument1.
         If CheckBox5.Checked = True Then
-            Cli = ComboBox4.SelectedValue.ToString
+            Try
+                Cli = ComboBox4.SelectedValue.ToString
+            Catch ex As Exception
+                MsgBox("Selecciona un cliente")
+                Exit Sub
+            End Try
             ' Cli holds the text System.Data.DataRowView when SelectedValue returned a row instead
             ' of a code.
             If (Cli = "" Or Cli = "System.Data.DataRowView") And cuenta > 1 Then
@@ -1175,6 +1201,7 @@ Public Class Partes52
         Dim dt2 As DataTable = New DataTable()
         da2.Fill(dt2)
         da2.Dispose()
+        conn.Close()
 
         x = 30
         z = 30
@@ -1254,6 +1281,7 @@ Public Class Partes52
                     e.HasMorePages = True
                     maspag = maspag + 1
                     id2 = id
+                    LiberarFuentes(Font8, Font16, Font9bia, Font9, Font12bia, Font8bia, Font10bia, Font9b)
                     Exit Sub
                 Else
                     e.HasMorePages = False
@@ -1272,6 +1300,7 @@ Public Class Partes52
                     y = 200
                     e.HasMorePages = True
                     maspag = maspag + 1
+                    LiberarFuentes(Font8, Font16, Font9bia, Font9, Font12bia, Font8bia, Font10bia, Font9b)
                     Exit Sub
                 Else
                     e.HasMorePages = False
@@ -1344,6 +1373,7 @@ Public Class Partes52
         ' This line is reached only after the final page, because every page break exits first.
         ' The location filter stays in force for every page and is cleared afterwards.
         cadenaUbicaciones = ""
+        LiberarFuentes(Font8, Font16, Font9bia, Font9, Font12bia, Font8bia, Font10bia, Font9b)
 
     End Sub
 
