@@ -98,4 +98,38 @@ Public Class MenuPrincipalTests
             m.Dispose()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub BuscarEnElMenuMuestraElMenuDeLaEntradaEncontrada()
+        Using mensajes As New Mensajes
+            Dim m = Abrir()
+            m.TextBoxBusMenu.Text = "diaponibilidad"
+            Assert.True(m.RestauraciónToolStripMenuItem.Available)
+            Assert.False(m.InformacionToolStripMenuItem.Available)
+            Assert.Empty(mensajes.Textos)
+            m.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CerrarConNivel8CuentaLasDeHoyYUnNoNoVuelveAPreguntar()
+        Dim nivel = AsignacionVariables.VarAcceso
+        AsignacionVariables.VarAcceso = "8"
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, FECHAINICIO, CONFIRMADO, empresa, TIPOCONTRATO, IDDPTO) VALUES (38100, @f, 'N', '1', 'CAMARERO', 1)", "@f", Date.Today)
+        Try
+            Using mensajes As New Mensajes With {.Respuesta = DialogResult.No}
+                Dim m = Abrir()
+                ' The close event's handler, run once: closing the window here also calls mpr.dll.
+                Dim cierre As New ComponentModel.CancelEventArgs
+                Record.Exception(Sub() GetType(MDIMenu).GetMethod("MDIMenu_Closing", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(m, {m, cierre}))
+                Assert.True(cierre.Cancel)
+                Assert.Single(mensajes.Textos)
+                Assert.Contains("peticiones por confirmar hoy", mensajes.Textos(0))
+                m.Dispose()
+            End Using
+        Finally
+            AsignacionVariables.VarAcceso = nivel
+            Entorno.Ejecutar("PRIVAVIA", "DELETE FROM Restauracion WHERE ID = 38100")
+        End Try
+    End Sub
 End Class

@@ -754,7 +754,8 @@ Public Class P1Tests
             Dim p = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
             ClicEnLaEmpresaSeleccionada(p.ListBoxempguvPS, p.Panel1)
             p.Close()
-            Assert.Empty(m.Textos)
+            ' Opening NuevaPeticion warns of the categories other tests left without a department.
+            Assert.Empty(m.Textos.Where(Function(t) Not t.StartsWith("Hay categorias no definidas")))
         End Using
     End Sub
 
@@ -1055,5 +1056,225 @@ Public Class P1Tests
             f.Close()
         End Try
         Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@' AND ID = 36830").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PeticionesClienteSinSubcentrosActivosListaSoloLasDelCliente()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '1', 38101, '1', '1');
+            INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCVALIDADO, PCCOMPLETADA, PCFECHAINICIO) VALUES (38101, '38101', '1', '1', '1', 'S', 'N', @d), (38102, '38109', '1', '1', '1', 'S', 'N', @d)", "@d", New Date(2031, 8, 4))
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 38101, '1', 'BLOQUEADO G1');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '38101', 1, '1', 'SALA G1', 'S')")
+        Try
+            Using m As New Mensajes
+                Dim f = AbrirPeticionesCliente()
+                Try
+                    f.ComboBox1NPC.SelectedValue = 38101
+                    Dim ids = Textos(f.DataGridsolicitados, "IDPETCLI")
+                    Assert.Contains("00038101", ids)
+                    Assert.DoesNotContain("00038102", ids)
+                    Assert.Empty(m.Textos)
+                Finally
+                    f.Close()
+                End Try
+            End Using
+        Finally
+            Entorno.Ejecutar("PRIVAVIA", "DELETE FROM DETALLEEMPLEADOS WHERE idcliente = 38101")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HistorialPeticionesClienteDeOtraEmpresaListaSoloLasDeEseCliente()
+        AsignarCliente()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '3', 38110, '2', '5');
+            INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCVALIDADO, PCCOMPLETADA, PCFECHAINICIO) VALUES (38110, '38110', '2', '3', '5', 'S', 'N', @d), (38111, '9601', '1', '1', '1', 'S', 'N', @d)", "@d", New Date(2031, 12, 10))
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('3', 38110, '5', 'HISTORIAL G1');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (3, '38110', 2, '5', 'SALON G1', 'N')")
+        Try
+            Using m As New Mensajes
+                Dim f = Abrir(Of HistorialPeticionesCliente)("HistorialPeticionesClienteToolStripMenuItem")
+                Try
+                    If CInt(f.ComboBox1HPECL.SelectedValue) <> 9601 Then f.ComboBox1HPECL.SelectedValue = 9601
+                    f.ComboBox1HPECL.SelectedValue = 38110
+                    f.DateTimePicker1HPECL.Value = New Date(2031, 12, 10) : f.DateTimePicker2HPECL.Value = New Date(2031, 12, 11)
+                    Pulsar(f.PictureBox2HPECL)
+                    Assert.Equal({"00038110"}, Textos(f.DataGridHPECL, "IDPETCLI"))
+                    Assert.Empty(m.Textos)
+                Finally
+                    f.Close()
+                End Try
+            End Using
+        Finally
+            Entorno.Ejecutar("PRIVAVIA", "DELETE FROM DETALLEEMPLEADOS WHERE idcliente = 38110")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HacerPeticionesFDPideUnaSolaVezPorTrabajadorYSaltaAlQueNoEstaEnLaEmpresa()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre, cacno) VALUES (38120, 'LIMPIADOR G1', '9120');
+            INSERT INTO trabajador (trtrabajador, trcodigo, trempresa) VALUES (38121, 381210, '1');
+            INSERT INTO peticion (ptcempresa, ptccentro, ptccodigo) VALUES (1, 1, 38120)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO trabajadoresFD (fdidtrabajador, ifcategoria, pasados, fdnivelsalarial, fdcodigoriesgo, fdocupacion) VALUES ('38121', '38120', 0, 'N1', 'R1', 'OC1'), ('38122', '38120', 0, 'N1', 'R1', 'OC1')")
+        Dim peticiones = Function() Entorno.Ejecutar("no3001", "SELECT COUNT(*) FROM peticion WHERE ptccliente = 3").Rows(0)(0)
+        Dim antes = CInt(peticiones())
+        Using m As New Mensajes
+            Dim f = Abrir(Of HacerPeticionesFD)("PeticionesFDToolStripMenuItem")
+            Try
+                f.Button2.PerformClick()
+                f.Button2.PerformClick()
+                Assert.Equal({"Fin", "Fin"}, m.Textos.ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Assert.Equal(antes + 1, CInt(peticiones()))
+        Assert.Equal(1, Entorno.Ejecutar("no3001", "SELECT * FROM asignaciones WHERE asgtrabajador = '38121'").Rows.Count)
+        Assert.Empty(Entorno.Ejecutar("no3001", "SELECT * FROM asignaciones WHERE asgtrabajador = '38122'").Rows)
+    End Sub
+
+    <Fact>
+    Public Sub NuevaPeticionCuentaLosTurnosDeNocheYNoAdmiteMasDeOchoHoras()
+        Using m As New Mensajes
+            Dim f = Abrir(Of NuevaPeticion)("NuevaPeticionToolStripMenuItem")
+            Try
+                ' Enter in the exit time. Mono's MaskedTextBox raises KeyPress only without a mask (.NET raises it first), so its handlers are run here.
+                Dim clave = GetType(Control).GetField("KeyPressEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+                Dim turno = Sub(entrada As MaskedTextBox, salida As MaskedTextBox, desde As String, hasta As String)
+                                entrada.Text = desde : salida.Text = hasta
+                                Dim eventos = CType(GetType(System.ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(salida), System.ComponentModel.EventHandlerList)
+                                CType(eventos(clave), KeyPressEventHandler)(salida, New KeyPressEventArgs(ChrW(13)))
+                            End Sub
+                ' 22:10 to 06:00 is 1 h 50 min before midnight and 6 h after it, in the request and in a split shift's part.
+                turno(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "2210", "0600")
+                turno(f.MaskedTextBox5, f.MaskedTextBox6, "2210", "0600")
+                Assert.Equal({7.83, 7.83}, {Math.Round(CDbl(f.TextBox2NPI.Text), 2), Math.Round(CDbl(f.TextBox19.Text), 2)})
+                Assert.DoesNotContain("NO SE PUEDEN PONER MAS DE 8 HORAS", m.Textos)
+                ' 8.5 hours, and exits before a morning or noon entry (the next day), are more than 8.
+                turno(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "0900", "1730")
+                turno(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "1200", "0400")
+                turno(f.MaskedTextBox5, f.MaskedTextBox6, "1000", "0800")
+                Assert.Equal(3, m.Textos.Where(Function(t) t = "NO SE PUEDEN PONER MAS DE 8 HORAS").Count())
+                Assert.Equal("22", f.TextBox19.Text)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NuevaPeticionListaLosResponsablesDelClienteYTomaElElegido()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESPONSABLES (Id, IDCENTRO, idcliente, IDEMPRESA, RESPONSABLE) VALUES (38201, '901', 38201, '1', 'GARCIA G2')")
+        Using m As New Mensajes
+            Dim f = Abrir(Of NuevaPeticion)("NuevaPeticionToolStripMenuItem")
+            Try
+                AsignacionVariables.CliNP = "38201" : AsignacionVariables.ValorEmpresaNP = "1" : AsignacionVariables.valorCentroNP = "901"
+                f.TextBox5NPI.Text = "GARC"
+                Assert.True(f.ListBox6NPI.Visible)
+                f.ListBox6NPI.SelectedIndex = 0
+                Pulsar(f.ListBox6NPI)
+                Assert.Equal("GARCIA G2", f.TextBox5NPI.Text)
+                Assert.False(f.ListBox6NPI.Visible)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NuevaPeticionAvisaDeUnaCategoriaSinDepartamentoYDejaLosNombresDeLasEmpresas()
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (38202, 'SIN DPTO G2')")
+        Using m As New Mensajes
+            Dim f = Abrir(Of NuevaPeticion)("NuevaPeticionToolStripMenuItem")
+            Try
+                Assert.Contains("Hay categorias no definidas en la tabla de asignación, ponte en contacto con informática para incluirla", m.Textos)
+                Dim lista = f.ListBoxempguvGC
+                Using g = lista.CreateGraphics()
+                    For n = 0 To lista.Items.Count - 1
+                        GetType(ListBox).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {New DrawItemEventArgs(g, lista.Font, lista.GetItemRectangle(n), n, DrawItemState.None)})
+                    Next
+                End Using
+                Assert.Contains("EMPRESA P1", lista.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+            Finally
+                f.Close()
+                Entorno.Ejecutar("no3001", "DELETE FROM catego WHERE cacodigo = 38202")
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportarParteNorviviaMarcaImpresosSoloLosDelSubclienteExportado()
+        Dim dia = New Date(2032, 3, 8)
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM clientes WHERE clcodigo = 658) INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 658, '1', 'NORVIVIA G3');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE) VALUES (1, '658', 38301, '1', 'BODAS G3'), (1, '658', 38302, '1', 'CONGRESOS G3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, DEPARTAMENTO, FECHAINICIO, CONFIRMADO, ESTADO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, TRABAJADOR, HORAENTRADA, HORASALIDA, horas, SUBCLIENTE) VALUES " &
+                         "(38301, 38301, 38301, 'Restauracion', @d, 'S', 'L', 658, '38301', '12', 'CAMARERO', 'DIARIO DE CONTRATO', 'BODA G3', '09:00', '15:00', 6, 'BODAS G3'), " &
+                         "(38302, 38302, 38302, 'Restauracion', @d, 'S', 'L', 658, '38302', '12', 'CAMARERO', 'DIARIO DE CONTRATO', 'CONGRESO G3', '09:00', '15:00', 6, 'CONGRESOS G3')", "@d", dia)
+        IO.Directory.CreateDirectory(IO.Path.Combine(Entorno.Compartida, "datos", "shercocap", "restauracion", "@"))
+        Using m As New Mensajes
+            Dim f = Abrir(Of ExportarParteNorvivia)("NORVIVIAToolStripMenuItem")
+            f.ComboBox6CPRIU.SelectedItem = "Restauracion"
+            f.DateTimePicker1CPRIU.Value = dia
+            f.ComboBox1CPRIU.SelectedValue = 38302 : f.ComboBox1CPRIU.SelectedValue = 38301
+            f.CheckBox1CPRIU.Checked = True
+            f.Button1CPRIU.PerformClick()
+            Assert.Equal({"Exportacion realizada con exito"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal({38301}, Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE impreso = '@' AND ID IN (38301, 38302)").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ModificarPeticionNoAdmiteOchoHorasYMedia()
+        Dim dia = New Date(2032, 4, 20)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, IDCLIENTE, CLIENTE, IDTRABAJADOR, TRABAJADOR, CONTRATO, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(38311, 38311, 38311, '1', '1', '1', @d, @d, '08:00', '16:00', 38311, 'MODIFICA G3', 38311, 'SOL G3', 0, 'EVENTUAL', 'S', 8)", "@d", dia)
+        Using m As New Mensajes
+            Dim f = BuscarETT(dia)
+            Using AlAbrirse(Of ModificarPeticion)(Sub(d)
+                                                      d.MaskedTextBox1.Text = "08:00" : d.MaskedTextBox2.Text = "16:30"
+                                                      ' Enter on the exit time; Mono's MaskedTextBox raises no KeyPress for it, so its handler is called.
+                                                      GetType(ModificarPeticion).GetMethod("MaskedTextBox2_KeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(d, {d.MaskedTextBox2, New KeyPressEventArgs(ChrW(13))})
+                                                      d.Button4.PerformClick()
+                                                  End Sub)
+                Try
+                    PulsarCelda(f.DataGridView1VPETT, 38311, 1)
+                    Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS"}, m.Textos.ToArray())
+                Finally
+                    f.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>Imports a DATOS sheet with these lines for responsible RESPONSABLE through ImortarPedido and returns its messages.</summary>
+    Private Shared Function ImportarPedido(responsable As String, ParamArray lineas() As String) As String()
+        Dim carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "g3-pedido-" & Entorno.Puerto)
+        IO.Directory.CreateDirectory(IO.Path.Combine(carpeta, "C:", "Dallaren"))
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "C:", "Dallaren", "pedido.xlsx"), "#DATOS" & vbCrLf &
+            "FECHA;;FACTURAR;FUNCIONES;CANTIDAD;ENTRADA;HORAS;;SERVICIO;DIMENSION;SALON;EVENTO" & vbCrLf & String.Join(vbCrLf, lineas) & vbCrLf)
+        Dim antes = Environment.CurrentDirectory
+        Environment.CurrentDirectory = carpeta
+        Try
+            Using m As New Mensajes, f As New ImortarPedido
+                f.Show()
+                f.ComboBox6.SelectedItem = "Restauracion"
+                f.TextBox5.Text = responsable
+                f.Button1.PerformClick()
+                Return m.Textos.ToArray()
+            End Using
+        Finally
+            Environment.CurrentDirectory = antes
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub ImortarPedidoGuardaElServicioComoSalonDeUnaLineaSinSalon()
+        Assert.Equal({"2 Peticiones importadas"}, ImportarPedido("JEFE G3", "2032-09-03;;FACT G3;CAMARERO;1;900;8;;COMIDA;100;SALON G3;BODA G3", "2032-09-03;;FACT G3;CAMARERO;1;900;8;;CENA;100;;GALA G3"))
+        Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT SALON FROM Restauracion WHERE pedidopor = 'JEFE G3' ORDER BY ID")
+        Assert.Equal({"COMIDA/SALON G3/BODA G3", "CENA"}, filas.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ImortarPedidoConUnaFuncionDesconocidaNoGuardaNingunaLinea()
+        Assert.Equal({"CATEGORIA NO DEFINIDA, PONTE EN CONTACTO CON EL DEPARTAMENTO DE INFORMATICA"}, ImportarPedido("JEFA G3", "2032-09-04;;FACT G3;CAMARERO;1;900;8;;COMIDA;100;SALON G3;BODA G3", "2032-09-04;;FACT G3;MALABARISTA;1;900;8;;COMIDA;100;SALON G3;BODA G3"))
+        Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE pedidopor = 'JEFA G3'").Rows)
     End Sub
 End Class

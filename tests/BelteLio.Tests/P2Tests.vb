@@ -1428,4 +1428,196 @@ Public Class P2Tests
         Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA FROM RESTAURACION WHERE TRABAJADOR = 'TRABAJADOR HK G8'").Rows(0)
         Assert.Equal("09:00 17:00", $"{r(0)} {r(1)}")
     End Sub
+
+    <Fact>
+    Public Sub LaboresAnadeConElClienteElegidoTrasQuitarUnaLabor()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO LABORES (IDLABOR, LABOR, IDCLIENTE, IDSUBCLIENTE, SUBCLIENTE) VALUES (38320, 'BORRAR G3', 38329, '7', 'SUB G3'), (38322, 'QUEDA G3', 38329, '7', 'SUB G3')")
+        Using f As New Labores, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            Cli = "38321" : CliE = "CLIENTE G3 LABOR" : CLI2 = "2" : CLIE2 = "SUB LABOR G3"
+            f.ComboBox5.SelectedItem = "Sevilla"
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "38320").Cells(0)
+            f.Button3.PerformClick()
+            f.ComboBox1.SelectedIndex = 0
+            f.Button1.PerformClick()
+        End Using
+        Dim t = Entorno.Ejecutar("PRIVAVIA", "SELECT IDCLIENTE, EMPRESA, CENTRO FROM LABORES WHERE CLIENTE = 'CLIENTE G3 LABOR'")
+        Assert.Equal("38321 1 3", String.Join(" ", t.Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub PasarPunteoNoReabreSinMes()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (38340, '1', '1', 'CLIENTE G3 PASAR'); INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('38340', '1', 1, 1, 'SUB G3')")
+        For Each mes In {9, 10}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, CONTROLPARTE) VALUES (@id, '1', '1', 38340, '1', @f, '3'); INSERT INTO PISOS (IDPETICION, IDLABOR, CONCILIADO) VALUES (@id, 650, 'S')", "@id", 38330 + mes, "@f", New Date(2031, mes, 10))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CLIENTESCERRADOS (CCEMPRESA, CCCENTRO, CCIDCLIENTE, CCIDSUBCLIENTE, ccmes, ccyear) VALUES ('1', '1', '38340', '1', @m, 2031)", "@m", CStr(mes))
+        Next
+        Dim f = AbrirPasarPunteo("SEPTIEMBRE")
+        Using m As New Mensajes
+            Clic(f.PictureBox3)
+            f.DataGridView1fac.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDCLIENTE").Value) = 38340).Cells("Self").Value = True
+            f.ComboBox7mes.Text = ""
+            Clic(f.PictureBox4PREP)
+            Assert.Equal({"Selecciona un mes"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(2, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM RESTAURACION WHERE IDCLIENTE = 38340 AND CONTROLPARTE = '3'")))
+        Assert.Equal(2, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '38340'")))
+    End Sub
+
+    ''' <summary>Contract CONTRATO of client 200 starting on 3 May 2032 at centre CENTRO, with its request, its base and, where given, its transport.</summary>
+    Private Shared Sub ContratoOS(contrato As String, centro As String, Optional transporte As Object = Nothing)
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctempresa, ctcentro, ctcontrato, cttrabajador, ctcliente, ctcencli, ctfechaini, ctfechafinprev, ctcatepuesto, ctfuncion, ctobra) VALUES ('1', @c, @k, '38350', 200, '1', @f, @f, '14', 'LIMPIEZA G3', 'OBRA G3')", "@c", centro, "@k", contrato, "@f", New Date(2032, 5, 3))
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM trabajador WHERE trtrabajador = 38350) INSERT INTO trabajador (trempresa, trtrabajador, trnombrecompleto) VALUES ('1', 38350, 'ANA OS G3')")
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM catego WHERE cacodigo = 14) INSERT INTO catego (cacodigo, canombre) VALUES (14, 'CAMARERA PISOS')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucontra (uocontrato, uocentro, uoempresa, uounitario, uovalor) VALUES (@k, @c, 1, 1, 1200)", "@k", contrato, "@c", centro)
+        If transporte IsNot Nothing Then Entorno.Ejecutar("no3001", "INSERT INTO ucontra (uocontrato, uocentro, uoempresa, uounitario, uovalor) VALUES (@k, @c, 1, 44, @v)", "@k", contrato, "@c", centro, "@v", transporte)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (CONTRATO, fechainicio, TIPOCONTRATO, SALON, GRUPO, iddpto) VALUES (@k, @f, 'EVENTUAL', 'SALON G3', '', 2)", "@k", contrato, "@f", New Date(2032, 5, 3))
+    End Sub
+
+    ''' <summary>Lists May 2032's unsent orders in MandarOS, sends those of these contracts (the answer Yes given by the caller's Mensajes) and returns the screen.</summary>
+    Private Shared Function EnviarOSDeMayo(ParamArray contratos() As String) As MandarOS
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "shercocap", "Plantillas_SYDANIA", "ETT", "Madrid", "200", "Os"))
+        Dim f = Abrir(Of MandarOS)("OSLorleniaCastillaToolStripMenuItem")
+        f.ComboBoxOSCat.Text = "Ver todos"
+        f.DateTimePicker2OS.Value = New Date(2032, 5, 31)
+        f.DateTimePicker1OS.Value = New Date(2032, 5, 1)
+        f.Button4.PerformClick()
+        For Each r As DataGridViewRow In f.DataGridViewOS.Rows : r.Selected = contratos.Contains(CStr(r.Cells("ctcontrato").Value)) : Next
+        Clic(f.PictureBox2)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub MandarOSDaPorEnviadaLaOrdenDeOtroCentro()
+        ContratoOS("38351", "8", 3.5)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = EnviarOSDeMayo("38351")
+            Assert.DoesNotContain(f.DataGridViewOS.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("ctcontrato").Value) = "38351")
+        End Using
+        Assert.Equal(8, CInt(Valor("PRIVAVIA", "SELECT OSCENTRO FROM OSENVIADAS WHERE OSCONTRATO = '38351'")))
+    End Sub
+
+    <Fact>
+    Public Sub MandarOSSigueConLasOrdenesTrasUnContratoSinPlusDeTransporte()
+        ContratoOS("38352", "1")
+        ContratoOS("38353", "1", 2)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            EnviarOSDeMayo("38352", "38353")
+        End Using
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM OSENVIADAS WHERE OSCONTRATO = '38352'")))
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM OSENVIADAS WHERE OSCONTRATO = '38353'")))
+    End Sub
+
+    <Fact>
+    Public Sub PendientesFacturarIntroEnLaListaSinClienteElegido()
+        Dim f = Abrir(Of PendientesFacturar)("PendientesCerrarToolStripMenuItem")
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox3, {New KeyPressEventArgs(ChrW(13))})
+        Assert.Equal("", f.TextBox11.Text)
+        Assert.Equal(Cursors.Default, f.Cursor)
+    End Sub
+
+    <Fact>
+    Public Sub ParteNaranjaDejaLasDosLineasDeHorasYHabitacionesIguales()
+        Sembrar99()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, idcliente, idsubcliente, cliente, IDTRABAJADOR, TRABAJADOR, CATEGORIA, fechainicio, TIPOCONTRATO, HORAS, IDPADRE) VALUES (38401, '99', '73', 7302, '1', 'CLIENTE P2 PISOS', 38401, 'EVA G4', 'CAMARERA', @f, 'DIARIO DE CONTRATO', 8, 1)", "@f", New Date(2034, 4, 3))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, HORASPISOS, HORASTOTAL) VALUES (38401, 730, 5, 5, 5)")
+        Dim f = Abrir(Of ParteNaranja)("ControlPorTrabajadoresToolStripMenuItem1")
+        Using m As New Mensajes
+            f.ComboBox2.SelectedValue = "73"
+            f.DateTimePicker1.Value = New Date(2034, 4, 1)
+            f.DateTimePicker2.Value = New Date(2034, 4, 30)
+            Clic(f.Button1)
+            Assert.Equal({"EVA G4 5", "EVA G4 5"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) $"{x.Cells(4).Value} {x.Cells(9).Value:0}").ToArray())
+            f.Button2.PerformClick()
+            Dim r = BelteLio.My.MyProject.Forms.ResumenParteNaranja
+            Assert.Equal({"38401 LIMPIEZA P2 5", "38401 LIMPIEZA P2 5"}, r.DataGridViewRPN.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) $"{x.Cells(0).Value} {x.Cells(2).Value} {x.Cells(3).Value:0}").ToArray())
+            r.Close()
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ParteNaranjaBuscaElTrabajadorElegidoConElTeclado()
+        Sembrar99()
+        For Each t In {({38402, "LUIS G4 TECLADO"}), ({38403, "MARTA G4 TECLADO"})}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa) VALUES (@id, @n, '99')", "@id", t(0), "@n", t(1))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, idcliente, idsubcliente, cliente, IDTRABAJADOR, TRABAJADOR, CATEGORIA, fechainicio, TIPOCONTRATO, HORAS, IDPADRE) VALUES (@id, '99', '73', 7302, '1', 'CLIENTE P2 PISOS', @id, @n, 'CAMARERA', @f, 'DIARIO DE CONTRATO', 8, 1)", "@id", t(0), "@n", t(1), "@f", New Date(2034, 3, 10))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, HORASPISOS, HORASTOTAL) VALUES (@id, 730, 3, 0, 3)", "@id", t(0))
+        Next
+        Dim f = Abrir(Of ParteNaranja)("ControlPorTrabajadoresToolStripMenuItem1")
+        Using m As New Mensajes
+            f.ComboBox2.SelectedValue = "73"
+            f.DateTimePicker1.Value = New Date(2034, 3, 10)
+            f.DateTimePicker2.Value = New Date(2034, 3, 10)
+            f.TextBox2.Text = "G4 TECLADO"
+            f.ListBox1.SelectedValue = 38403
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ListBox1, {New KeyPressEventArgs(ChrW(13))})
+            Clic(f.Button1)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal({"MARTA G4 TECLADO"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(r) CStr(r.Cells(4).Value)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ParteNaranjaDelCoordinadorConOnceCentros()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, DPTO, Autorizado, OKCONDICIONES, GRADO, empresa, centro) VALUES (38400, 'coordinador g4', 'clave', 5, 'DPTO G4', 'N', 'S', 1, 38499, 38400)")
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('38499', 'EMPRESA G4')")
+        For c = 38400 To 38410
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES (@c, @n); INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, centro, idcliente, idsubcliente) VALUES ('38400', '38499', @c, 0, '1')", "@c", CStr(c), "@n", "CENTRO G4 " & c)
+        Next
+        Entorno.Entrar("coordinador g4", "clave")
+        Using m As New Mensajes
+            Dim f = Abrir(Of ParteNaranja)("ControlPorTrabajadoresToolStripMenuItem1")
+            Assert.Equal(11, CType(f.ComboBox2.DataSource, DataTable).Rows.Count)
+            ElegirEmpresa(f.ListBoxempguvGC, "38499")
+            Assert.Equal(11, CType(f.ComboBox2.DataSource, DataTable).Rows.Count)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Partes52SinUbicacionesNoMarcaImpresosLosMensuales()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (38404, '1', '1', 'CLIENTE G4 PARTES', 'N')")
+        For Each letra In {"D", "M"}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (empresa, centro, idcliente, DEPARTAMENTO, CONFIRMADO, TIPOCONTRATO, fechainicio, TRABAJADOR, CATEGORIA, SALON, GRUPO, HORAENTRADA, HORASALIDA, IDTRABAJADOR, LETRACONTRATO) VALUES ('1', '1', 38404, 'Restauracion', 'S', 'DIARIO DE CONTRATO', @f, @t, 'CAMARERO', 'SALON G4', '', '08:00', '16:00', 38404, @l)", "@f", New Date(2034, 5, 3), "@t", "TRABAJADOR G4 " & letra, "@l", letra)
+        Next
+        CadenaSublientes = "" : cadenaUbicaciones = ""
+        Using f As New Partes52
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.ComboBox4.SelectedValue = 38404
+            f.DateTimePicker1.Value = New Date(2034, 5, 3)
+            Assert.Equal(1, Imprimir(f.PrintDocument1, f.Button1))
+        End Using
+        Assert.Equal("D:@ M:", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT LETRACONTRATO + ':' + ISNULL(IMPRESO, '') FROM RESTAURACION WHERE IDCLIENTE = 38404 ORDER BY LETRACONTRATO").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))))
+    End Sub
+
+    <Fact>
+    Public Sub Partes52ImprimeUnaPeticionSinDiarios()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (38405, '1', '1', 'CLIENTE G4 PEDIDO', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, IDPADRE, NEXO, TIPOCONTRATO, FECHAINICIO, FECHAFIN, TRABAJADOR, IDTRABAJADOR) VALUES ('1', '1', 38405, 38405, 384050, 'EVENTUAL', @i, @i, 'PEDIDO G4', 38405)", "@i", New Date(2034, 5, 4))
+        CadenaSublientes = ""
+        Using f As New Partes52, m As New Mensajes
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.ComboBox4.SelectedValue = 38405
+            f.DateTimePicker1.Value = New Date(2034, 5, 4)
+            f.CheckBox4.Checked = True
+            Assert.Equal(1, Imprimir(f.PrintDocument1, f.Button1))
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Partes52PorFechasSinClientePideElCliente()
+        Using f As New Partes52, m As New Mensajes
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.CheckBox5.Checked = True
+            f.ComboBox4.SelectedIndex = -1
+            f.ComboBox4.SelectedIndex = -1
+            Assert.Equal(0, Imprimir(f.PrintDocument2, f.Button1))
+            Assert.Equal("Selecciona un cliente", m.Textos.Last())
+        End Using
+    End Sub
 End Class

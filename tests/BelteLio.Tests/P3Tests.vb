@@ -1295,4 +1295,60 @@ Public Class P3Tests
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DOCUMENTOS WHERE DSIDTRABAJADOR = 36801 AND DSEMPRESA = 93").Rows.Count)
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM DOCUMENTOS WHERE DSNOMBREDOC = '36800-93Doc.pdf'").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub PendienteDeFirmaOtrosBuscaLosDeHorecaEnBarcelona()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto, traceptafirmadigital) VALUES ('38501', '9', '8', 'PAU HORECA G5', 'S')")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO tipodocumentos (tdcodigo, tddescripcion) VALUES ('G5D', 'AVISO G5')")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, docentro, dotipoentidad, doentidad, dotipodoc, docontador, dofecha, donombrefichero, dodescripcion) VALUES ('9', '8', 1, '38501', 'G5D', '5', @hoy, 'AVISO38501.pdf', 'Aviso G5')", "@hoy", Date.Today)
+        Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdempanex, rdsucanex, rdaccion, rdtipodoc, rdtipoentidad, rdentidad, rdnumdoc, rdcontador, rdcontrato, rdempresa, rdcentro, rdiddoc) VALUES ('9', '8', 1000, 'G5D', '1', '38501', '5', '5', 0, '9', '8', 'D38501')")
+        Entorno.Ejecutar("no3001", "INSERT INTO accctofirma (acfempresa, acfcentro, acfcontrato, acftipo, acftipacc, acffechaacc, acfnumimagen, acfiddoc, acftrabajador) VALUES ('9', '8', 0, 1000, 'EEATR', @f, '5', 'D38501', '38501')", "@f", Date.Now.AddHours(-1))
+        Using f As New PendienteDeFirmaOtros, m As New Mensajes
+            f.Show()
+            ' HORECA sets Barcelona (centre 8) as the hidden list's text; ALDETALLE's list has no Barcelona to select.
+            f.ComboBox4vp.SelectedItem = "ALDETALLE"
+            f.ComboBox4vp.SelectedItem = "HORECA"
+            f.DateTimePicker1vp.Value = Date.Today.AddDays(-1)
+            Clic(f.PictureBox1vp)
+            Assert.Equal("PAU HORECA G5", f.DataGridVerfir.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("doentidad").Value) = "38501").Cells("nombre").Value)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImprimirItextsherpEnviaUnCorreoPorCadaCliente()
+        Dim ayer = Date.Today.AddDays(-1)
+        For Each c In {"38502", "38503"}
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', @c, 'HOTEL G5', 'N')", "@c", c)
+            Entorno.Ejecutar("no3001", "INSERT INTO contacencli (coclcliente, coclcempresa, coclccentro, coclnombre, coclemail) VALUES (@c, '1', '1', 'RESPONSABLE SGM', 'sgm@g5.example')", "@c", c)
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO SGMCLIENTES (Id, idcliente, empresa, centro) VALUES (@c, @c, '1', '1')", "@c", c)
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, CLIENTE, TRABAJADOR, CATEGORIA, SALON, HORAENTRADA2, HORASALIDA2, HORAS2, OKENTRADA, TIPOCONTRATO, fechainicio) VALUES ('1', '1', @c, 'HOTEL G5', @t, 'CAMARERO', 'SALON G5', '08:00', '16:00', 8, 'S', 'DIARIO DE CONTRATO', @ayer)", "@c", c, "@t", "TRABAJADOR " & c, "@ayer", ayer)
+        Next
+        Using f As New Imprimir_itextsherp, g As New Drawing.Bitmap(10, 10), lienzo = Drawing.Graphics.FromImage(g)
+            Dim pagina As New Drawing.Printing.PrintPageEventArgs(lienzo, New Drawing.Rectangle(0, 0, 10, 10), New Drawing.Rectangle(0, 0, 10, 10), Nothing)
+            GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.PrintDocument1, {pagina})
+        End Using
+        Dim correos = servicios.Recibidos("mail")
+        Assert.Contains(correos, Function(t) t.Contains("TRABAJADOR 38502"))
+        Assert.Contains(correos, Function(t) t.Contains("TRABAJADOR 38503"))
+    End Sub
+
+    <Fact>
+    Public Sub LeerPDFEscribeUnaVezElParDeCadaAlta()
+        Dim archivo = Path.Combine(Entorno.Compartida, "ssett5.pdf")
+        Dim doc As New iTextSharp.text.Document
+        Using fs As New FileStream(archivo, FileMode.Create)
+            iTextSharp.text.pdf.PdfWriter.GetInstance(doc, fs)
+            doc.Open()
+            doc.Add(New iTextSharp.text.Paragraph("DIAS COT. 12 ALTA 00000093T"))
+            doc.Close()
+        End Using
+        Using f As New LeerPDF
+            f.Show()
+            ' A second click reads the file again.
+            f.recorrePaginas(archivo)
+            f.recorrePaginas(archivo)
+            Assert.EndsWith("00000093T", f.TextBox1.Text.Split({vbNewLine}, StringSplitOptions.RemoveEmptyEntries).Single())
+        End Using
+    End Sub
 End Class

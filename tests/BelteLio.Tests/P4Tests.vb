@@ -1602,4 +1602,88 @@ Public Class P4Tests
             Assert.Equal("1", f.LabelAsig2.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub HorasRestantesBuscaEnElClienteElegidoConElTeclado()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 38406, 'CLI G4 TECLA UNO', 'N'), (1, 1, 38407, 'CLI G4 TECLA DOS', 'N')")
+        For Each c In {"38406", "38407"}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, CATEGORIA, CLIENTE, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, DEPARTAMENTO, HORAS2) VALUES (@id, 'TECLA G4 ' + @id, 'CAMARERO', 'CLI G4', @id, '1', '1', '2034-06-05', '2034-06-05', 'DIARIO DE CONTRATO', 'Restauracion', 4)", "@id", c)
+        Next
+        AsignacionVariables.cadenaUbicaciones = ""
+        Using f As New HorasRestantes
+            f.Show()
+            f.ComboBox6.SelectedItem = "Restauracion"
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.DateTimePicker1.Value = New Date(2034, 6, 5)
+            f.TextBox8.Text = "CLI G4 TECLA"
+            f.ListBox3.SelectedValue = 38406
+            Tecla(f.ListBox3, ChrW(13))
+            f.Button1.PerformClick()
+            Assert.Equal({"38406"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HorasRestantesNoFallaAlPulsarLaListaVacia()
+        Using f As New HorasRestantes
+            f.Show()
+            f.ComboBox5.SelectedItem = "Madrid"
+            f.TextBox8.Text = "CLI G4 QUE NO EXISTE"
+            Pulsar(f.ListBox3)
+            Assert.Equal("", f.TextBox11.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InformacionLimpiarBorraElCorreoYBuscaPorNombre()
+        Trabajador(38601, "CORREO G6 UNO")
+        Trabajador(38602, "NOMBRE G6 DOS")
+        Entorno.Ejecutar("no3001", "UPDATE trabajador SET tremail = 'uno.g6@example.com' WHERE trtrabajador = 38601")
+        Using f As New INFORMACION
+            f.Show()
+            f.TextBox8.Text = "uno.g6@example.com"
+            f.Button1.PerformClick()
+            f.Button2.PerformClick()
+            f.TextBox1.Text = "NOMBRE G6 DOS"
+            f.Button1.PerformClick()
+            Assert.Equal({"NOMBRE G6 DOS"}, f.DataGridView1INF.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InformacionNoDaNumeroAlTrabajadorQueNoEstaEnLaEmpresa1()
+        Trabajador(38603, "SOLO ALD G6", empresa:="5", numss:="386000000003")
+        Using f As New INFORMACION, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            AsignacionVariables.NumSS = "386000000003"
+            AsignacionVariables.TRABAJADOR = "SOLO ALD G6"
+            For Each b In {f.Button10, f.Button9, f.Button11, f.Button20}
+                b.PerformClick()
+            Next
+            ' AL DETALLE (Button9) finds the worker already in company 5; the other three copy nothing.
+            Assert.Equal(3, m.Textos.Where(Function(t) t.StartsWith("Se va pasar")).Count())
+            Assert.DoesNotContain(m.Textos, Function(t) t.Contains("SE LE HA ASIGNADO"))
+        End Using
+        Assert.Equal(1, Entorno.Ejecutar("no3001", "SELECT trempresa FROM trabajador WHERE trnumss = '386000000003'").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ModificarHorasConservaLasFraccionesDeSegundo()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, EMPRESA, CENTRO, FECHAINICIO) VALUES (38600, 38604, '1', '1', '2031-10-06')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (IDPEDIDO, tipo, FECHA, HORAREAL) VALUES ('38600', 'Salida', '2031-10-06 18:00', '2031-10-06 18:03:27.500')")
+        Using f As New ModificarHoras, m As New Mensajes
+            f.Show()
+            Dim hoja As New DataTable
+            For Each c In {"EMPRESA", "CENTRO", "IDTRABAJADOR", "HORANUEVAE", "HORANUEVAS"}
+                hoja.Columns.Add(c)
+            Next
+            hoja.Columns.Add("FECHA", GetType(Date))
+            hoja.Columns.Add("HORANUEVAE_TS", GetType(TimeSpan))
+            hoja.Columns.Add("HORANUEVAS_TS", GetType(TimeSpan))
+            hoja.Rows.Add("1", "1", "38604", Nothing, "17:55", New Date(2031, 10, 6), DBNull.Value, New TimeSpan(17, 55, 0))
+            GetType(ModificarHoras).GetField("dtExcel", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, hoja)
+            f.btnUpdate.PerformClick()
+        End Using
+        Assert.Equal(New TimeSpan(0, 17, 55, 27, 500), CDate(Entorno.Ejecutar("PRIVAVIA", "SELECT HORAREAL FROM FIRMAS WHERE IDPEDIDO = '38600'").Rows(0)(0)).TimeOfDay)
+    End Sub
 End Class

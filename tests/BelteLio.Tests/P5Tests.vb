@@ -648,4 +648,51 @@ Public Class P5Tests
         End Using
         Assert.Equal({"S", "", "ETT"}, Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, vespaj, PASADOTTI FROM trabajador WHERE trcodigo = '36820'").Rows(0).ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub ListadoCursosColoreaSinDiplomaYAvisaDeLosCandidatos()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 38551, '385510', 'Gil G5, Ada'), ('1', '1', NULL, '385520', 'Paz G5, Leo')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (38551, 'Cocteles G5'); INSERT INTO PROMOCIONES (PROID, PRONOMBRE) VALUES (38551, 'Promo G5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO, CUPRECIO, CUIDPROF, CUIDTIPOCURSO, CUIDPROMO) VALUES (38551, 'Cocteleria G5', 100, '3', 38551, '38551')")
+        ' Ada's diploma column is NULL; Leo is still a candidate (no trtrabajador).
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLECURSOS (DCID, DCIDCURSO, DCCODTRA, DCEMPRESA, DCPRECIO, DCENVIADODIPLOMA) VALUES (38551, '38551', '385510', 1, 100, NULL), (38552, '38551', '385520', 1, 100, 'N')")
+        Dim f = Abrir(Of ListadoCursos)("GestionarCursoToolStripMenuItem")
+        f.CheckBox1ncul.Checked = True : f.CheckBox2ncul.Checked = True : f.CheckBox3ncul.Checked = True : f.CheckBox5ncul.Checked = True
+        f.TextBox1ncul.Text = "Cocteleria G5"
+        Using m As New Mensajes
+            Pulsar(f.PictureBox1ncul)
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView2ncul, {New DataGridViewCellMouseEventArgs(1, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Dim ada = f.DataGridView2ncul.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("dcid").Value) = "38551")
+            Assert.Equal(Drawing.Color.LightCoral, ada.Cells("DCENVIADODIPLOMA").Style.BackColor)
+            Assert.Empty(m.Textos)
+            f.DataGridView2ncul.ClearSelection()
+            f.DataGridView2ncul.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("dcid").Value) = "38552").Selected = True
+            Pulsar(f.PictureBox3)
+            Assert.StartsWith("Estos trabajadores son candidatos todavía", m.Textos.Single())
+            Assert.Contains("Paz G5, Leo", m.Textos.Single())
+        End Using
+    End Sub
+
+    ''' <summary>Types the start and end times in NuevoCurso and presses Enter in the end box.</summary>
+    Private Shared Sub Horario(f As NuevoCurso, inicio As String, fin As String)
+        f.MaskedTextBox1NPIc.Text = inicio : f.MaskedTextBox2NPIc.Text = fin
+        ' A key raised through OnKeyPress of Mono's MaskedTextBox does not reach the form's handler, so it is called as the Enter key calls it.
+        GetType(NuevoCurso).GetMethod("MaskedTextBox2_KeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.MaskedTextBox2NPIc, New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    <Fact>
+    Public Sub NuevoCursoCuentaLasHorasDelDiaYAvisaDeMasDeOcho()
+        Dim f = Abrir(Of NuevoCurso)("NuevoCursoToolStripMenuItem1")
+        Using m As New Mensajes
+            Horario(f, "08:00", "16:30")
+            Assert.Equal(8.5, CDbl(f.TextBox2NPIc.Text))
+            Horario(f, "12:00", "01:00")
+            Assert.Equal(13, CDbl(f.TextBox2NPIc.Text))
+            Horario(f, "22:10", "02:00")
+            Assert.Equal(3.83, Math.Round(CDbl(f.TextBox2NPIc.Text), 2))
+            Horario(f, "25:00", "02:00")
+            Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS", "NO SE PUEDEN PONER MAS DE 8 HORAS", "LA HORA NO ES CORRECTA"}, m.Textos.ToArray())
+        End Using
+    End Sub
 End Class

@@ -850,4 +850,104 @@ Public Class P6Tests
         Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM EMPLEADO WHERE TelefonoEmp = '600000001'").Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub NotasMantVerTodosHastaHoyListaLasDeHoyDentroDeLasFechas()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (38150, 'G1 nota hoy', 'INFORMATICA', 'N', GETDATE()), (38151, 'G1 nota antigua', 'INFORMATICA', 'S', DATEADD(day, -30, GETDATE()))")
+        Using f As New NotasMant
+            f.Show()
+            f.CheckBox1.Checked = False
+            f.CheckBox5.Checked = True
+            f.DateTimePicker1.Value = Today.AddDays(-7)
+            f.DateTimePicker2.Value = Today
+            f.TextBox2.Text = "G1 nota"
+            f.Button1.PerformClick()
+            Assert.Equal({"G1 nota hoy"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NOTA").Value)).ToArray())
+        End Using
+    End Sub
+    <Fact>
+    Public Sub NotasBuscaHastaHoyConLasNotasDeHoy()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTAS (Id, IDUSUARIO, NOTA, cliente, FECHANOTA, descartada) VALUES (38700, '1', 'G7 nota de hoy', 'HOTEL', GETDATE(), 'N')")
+        Using f As New Notas
+            f.Show()
+            f.DateTimePicker1.Value = Today.AddDays(-7)
+            f.DateTimePicker2.Value = Today
+            f.TextBox2.Text = "G7 nota de hoy"
+            f.Button1.PerformClick()
+            Assert.Equal(1, f.DataGridView1.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NotasDptoBuscaHastaHoyYLaCabeceraNoCambiaLaNota()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, departamento, descartada, FECHANOTA) VALUES (38701, 'G7 dpto de hoy', 'INFORMATICA', 'N', GETDATE())")
+        Using f As New NotasDpto, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.CheckBox1ND.Checked = False
+            f.DateTimePicker1ND.Value = Today.AddDays(-7)
+            f.DateTimePicker2ND.Value = Today
+            f.TextBox2ND.Text = "G7 dpto de hoy"
+            f.Button1ND.PerformClick()
+            Assert.Equal(1, f.DataGridView1notas.Rows.Count)
+            f.DataGridView1notas.CurrentCell = f.DataGridView1notas.Rows(0).Cells(1)
+            ' Windows raises CellClick with row -1 for a header click; Mono's OnCellClick cannot, so the handler is called.
+            GetType(NotasDpto).GetMethod("DataGridView1_CellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f.DataGridView1notas, New DataGridViewCellEventArgs(0, -1)})
+            Assert.Empty(m.Textos)
+            Assert.Equal("N", Entorno.Ejecutar("PRIVAVIA", "SELECT descartada FROM NOTASDPTO WHERE Id = 38701").Rows(0)(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IngresarChecklistBuscaElClienteDelEmpleadoEnLaEmpresaElegida()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clempresa, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES (38710, '5', '2', 'HOTEL G7', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclempresa, cclcentro, cclcentrocliente, cclnombre) VALUES ('38710', '5', '2', 1, 'COCINA G7')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, centro, idcliente, idsubcliente) VALUES ('1', '5', '2', 38710, '1')")
+        Dim autorizado = varAutorizado
+        varAutorizado = "N"
+        Try
+            Using f As New IngresarChecklist, m As New Mensajes
+                f.Show()
+                f.CBIEmpresa.SelectedItem = "EVVOMEX"
+                f.CBICentro.SelectedItem = "Malaga"
+                f.TextBox11PP.Text = "38710"
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11PP, {New KeyPressEventArgs(ChrW(13))})
+                Assert.Empty(m.Textos)
+                Assert.Equal("HOTEL G7", f.TextBox8PP.Text)
+            End Using
+        Finally
+            varAutorizado = autorizado
+            Entorno.Ejecutar("PRIVAVIA", "DELETE FROM DETALLEEMPLEADOS WHERE idcliente = 38710")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub IngresarChecklistPideUnCodigoDeClienteNumerico()
+        Using f As New IngresarChecklist, m As New Mensajes
+            f.Show()
+            f.CBIEmpresa.SelectedItem = "ETT"
+            f.CBICentro.SelectedItem = "Madrid"
+            f.TextBox11PP.Text = "61A"
+            f.CBSeleccionar.SelectedItem = "Accesorio"
+            f.CBIAccesorio.Text = "Aspiradoras"
+            f.TBICantidad.Text = "1"
+            f.Button1.PerformClick()
+            Assert.Equal({"Debe Ingresar el Cliente"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncidenciasBuscaElClientePorNombreSinSaltarAlBotonNiFallarTrasCambiarDeCentro()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clempresa, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES (38720, '1', '1', 'HOTEL G7 INCI', 'N')")
+        Using f As New Incidencias, m As New Mensajes
+            f.Show()
+            f.TextBox8NPII.Focus()
+            f.TextBox8NPII.Text = "G7 INCI"
+            Assert.Same(f.TextBox8NPII, f.ActiveControl)
+            Assert.True(f.ListBox3NPII.Visible)
+            f.ComboBoxcentcuI.SelectedItem = "Malaga"
+            Pulsar(f.ListBox3NPII)
+            Assert.Equal("", f.TextBox11NPII.Text)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
 End Class

@@ -739,6 +739,35 @@ Public Class P7Tests
             Assert.Empty(m.Textos)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UsuariosDeClienteSinClientesLoDice()
+        Entorno.EntrarSinEmpresa()
+        Using g As New GestionUsuariosCliente, m As New Mensajes
+            g.Show()
+            Lanzar(g.PictureBox7GCGSH, "OnClick", EventArgs.Empty)
+            Assert.Equal(2, m.Textos.Count)
+            Assert.All(m.Textos, Sub(t) Assert.StartsWith("No tienes clientes asociados", t))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UsuariosDeClienteOtroClienteTraeSuEmpresaYCentro()
+        Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, Autorizado, OKCONDICIONES, empresa, centro) VALUES (38801, 'gestor g8', 'c8', '10', 'S', 'S', 1, 1);
+            INSERT INTO EMPLEADO (Id, Nombre, NombreCompleto, Pass, NivelAcceso, idcliente, empresa, centro) VALUES (38802, 'beta g8', 'Usuario Beta G8', 'b8', '20', 38820, 39, 2);
+            INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('38801', '38', 38810, '1', '1'), ('38801', '39', 38820, '1', '2');
+            INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('38', 38810, '1', 'G8 Alfa', 'N'), ('39', 38820, '2', 'G8 Beta', 'N');
+            INSERT INTO no3001.dbo.cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE) VALUES (38, '38810', 1, '1', 'Hotel G8 Alfa'), (39, '38820', 1, '2', 'Hotel G8 Beta')")
+        Entorno.Entrar("gestor g8", "c8")
+        Using g As New GestionUsuariosCliente, m As New Mensajes
+            g.Show()
+            Elegir(g.ComboBox1GCGSH, 38820)
+            Assert.Equal({"39", "2"}, {AsignacionVariables.valorEmpresa, AsignacionVariables.valorCentro})
+            Assert.Equal({"Hotel G8 Beta"}, g.DataGridView1GCGSH.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("cclnombre").Value.ToString()).ToArray())
+            Assert.Equal({"beta g8"}, g.DataGridView3GCGSH.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("NOMBRE").Value.ToString()).ToArray())
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
 End Class
 
 ''' <summary>Closes the program's own dialogs named when they open (as a user would) and keeps their names.</summary>
