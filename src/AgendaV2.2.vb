@@ -5,8 +5,7 @@ Partial Public Class AgendaV2
 
     Private Sub ListBoxempguvGC_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ListBoxempguvGCnt.DrawItem
         If e.Index >= 0 AndAlso e.Index < ListBoxempguvGCnt.Items.Count Then
-            ' The text is captured before CampoVisible is changed below, so this paint draws the
-            ' item's earlier state.
+            ' The item keeps its company name; only the colours below depend on the company.
             Dim textoListaguv As String = ListBoxempguvGCnt.Items(e.Index).ToString()
             ' This local hides the field, and the Click handler reads the selected item. Items must be listavvr,
             ' otherwise TryCast gives Nothing and the Select Case below throws.
@@ -18,22 +17,16 @@ Partial Public Class AgendaV2
             ' must match the Panel11 and Panel10 colours set in the Click handlers.
             Select Case elidAG1.CampoOculto
                 Case 1
-                    elidAG1.CampoVisible = "Trabajadores externos"
                     backColor = Color.DarkGreen
                 Case 3
-                    elidAG1.CampoVisible = "Trabajadores internos"
                     backColor = Color.DimGray
                 Case 4
-                    elidAG1.CampoVisible = "Trabajadores internos"
                     backColor = Color.SaddleBrown
                 Case 5
-                    elidAG1.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkBlue
                 Case 6
-                    elidAG1.CampoVisible = "Trabajadores internos"
                     backColor = Color.Crimson
                 Case 9
-                    elidAG1.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkViolet
                 Case Else
                     backColor = Color.White
@@ -61,22 +54,16 @@ Partial Public Class AgendaV2
 
             Select Case elidAG2.CampoOculto
                 Case 1
-                    elidAG2.CampoVisible = "Trabajadores externos"
                     backColor = Color.DarkGreen
                 Case 3
-                    elidAG2.CampoVisible = "Trabajadores internos"
                     backColor = Color.DimGray
                 Case 4
-                    elidAG2.CampoVisible = "Trabajadores internos"
                     backColor = Color.SaddleBrown
                 Case 5
-                    elidAG2.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkBlue
                 Case 6
-                    elidAG2.CampoVisible = "Trabajadores internos"
                     backColor = Color.Crimson
                 Case 9
-                    elidAG2.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkViolet
                 Case Else
                     backColor = Color.White

@@ -21,6 +21,10 @@ Partial Public Class Conciliacion
             If valor3 = 6 Then
                 Dim motivo As String
                 motivo = InputBox("Escribe el motivo de porque pinchas guardia", "", "")
+                If motivo = "" Then
+                    CheckBoxguardia.Checked = False
+                    Exit Sub
+                End If
                 CheckBoxguardia.Text = "Guardia Acceso " & NOMBREACCESO
                 CheckBoxguardia.ForeColor = Color.White
 

@@ -19,29 +19,22 @@ Partial Public Class Conciliacion
             Dim backbrush As Color
             Dim forebrush As Color = Color.White
 
-            ' Every item must be a listavvr, because otherwise TryCast returns Nothing here. Each
-            ' repaint also rewrites CampoVisible: 1 means external, while 3, 4, 5, 6 and 9 mean
-            ' internal, each with its own colour. Other codes keep their label and get a white
-            ' background.
+            ' Every item must be a listavvr, because otherwise TryCast returns Nothing here. 1 means
+            ' external, while 3, 4, 5, 6 and 9 mean internal, each with its own colour. Other codes
+            ' get a white background.
             Select Case elidVCOn.CampoOculto
 
                 Case 1
-                    elidVCOn.CampoVisible = "Trabajadores externos"
                     backbrush = Color.DarkGreen
                 Case 3
-                    elidVCOn.CampoVisible = "Trabajadores internos"
                     backbrush = Color.DimGray
                 Case 4
-                    elidVCOn.CampoVisible = "Trabajadores internos"
                     backbrush = Color.SaddleBrown
                 Case 5
-                    elidVCOn.CampoVisible = "Trabajadores internos"
                     backbrush = Color.DarkBlue
                 Case 6
-                    elidVCOn.CampoVisible = "Trabajadores internos"
                     backbrush = Color.Crimson
                 Case 9
-                    elidVCOn.CampoVisible = "Trabajadores internos"
                     backbrush = Color.DarkViolet
                 Case Else
 

@@ -2,38 +2,29 @@ Partial Public Class ControlRatios
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Owner-drawn list: each employee is painted in the colour of its group code and marked as an
-    ''' external or internal worker.
+    ''' Owner-drawn list: each employee is painted in the colour of its group code.
     ''' </summary>
     Private Sub ListBoxempguvvr_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ListBoxempguvvr.DrawItem
         If e.Index >= 0 AndAlso e.Index < ListBoxempguvvr.Items.Count Then
             Dim item As String = ListBoxempguvvr.Items(e.Index).ToString()
-            ' TryCast only works on reference types, so setting CampoVisible below changes the
-            ' list item itself, not a copy.
             elidvp = TryCast(ListBoxempguvvr.Items(e.Index), listavvr)
 
             Dim backColor As Color = Color.White ' Color del fondo del elemento
 
             ' Code 1 is external; 3, 4, 5, 6 and 9 are internal, each with its own colour. Any
-            ' other code gets white and leaves CampoVisible unchanged.
+            ' other code gets white.
             Select Case elidvp.CampoOculto
                 Case 1
-                    elidvp.CampoVisible = "Trabajadores externos"
                     backColor = Color.DarkGreen
                 Case 3
-                    elidvp.CampoVisible = "Trabajadores internos"
                     backColor = Color.DimGray
                 Case 4
-                    elidvp.CampoVisible = "Trabajadores internos"
                     backColor = Color.SaddleBrown
                 Case 5
-                    elidvp.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkBlue
                 Case 6
-                    elidvp.CampoVisible = "Trabajadores internos"
                     backColor = Color.Crimson
                 Case 9
-                    elidvp.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkViolet
                 Case Else
                     backColor = Color.White

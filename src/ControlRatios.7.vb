@@ -10,6 +10,10 @@ Partial Public Class ControlRatios
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
             If valor3 = vbYes Then
                 Dim ms8 As String = InputBox("Escribe el motivo de porque pinchas guardia", , "")
+                If ms8 = "" Then
+                    CheckBoxguardia.Checked = False
+                    Exit Sub
+                End If
                 CheckBoxguardia.Text = "Guardia Acceso " & NOMBREACCESO
                 CheckBoxguardia.ForeColor = Color.White
                 ' empant and valorCentror still hold the company and centre from before this

@@ -30,8 +30,7 @@ Public Class CorreosConciliacion
     Dim cadenitaA = ""
     Private Sub ListBoxempguvGC_DrawItem(sender As System.Object, e As System.Windows.Forms.DrawItemEventArgs) Handles ListBoxempguvGC.DrawItem
         If e.Index >= 0 AndAlso e.Index < ListBoxempguvGC.Items.Count Then
-            ' Read before CampoVisible is rewritten below, so this paint uses the text the item
-            ' held on entry.
+            ' The item keeps its company name; only the colours below depend on the company.
             Dim message As String = ListBoxempguvGC.Items(e.Index).ToString
             ' The Click handler for this list sets this field from SelectedItem before reading
             ' it. The field is left pointing at the last item painted.
@@ -39,25 +38,19 @@ Public Class CorreosConciliacion
             Dim c As Color
             Dim c2 As Color = Color.White
             ' Same company-to-colour mapping as in Load and ListBoxempguvGC_Click. Codes not
-            ' listed keep their text and draw on white.
+            ' listed draw on white.
             Select Case elidGC.CampoOculto
                 Case "1"
-                    elidGC.CampoVisible = "Trabajadores externos"
                     c = Color.DarkGreen
                 Case "3"
-                    elidGC.CampoVisible = "Trabajadores internos"
                     c = Color.DimGray
                 Case "4"
-                    elidGC.CampoVisible = "Trabajadores internos"
                     c = Color.SaddleBrown
                 Case "5"
-                    elidGC.CampoVisible = "Trabajadores internos"
                     c = Color.DarkBlue
                 Case "6"
-                    elidGC.CampoVisible = "Trabajadores internos"
                     c = Color.Crimson
                 Case "9"
-                    elidGC.CampoVisible = "Trabajadores internos"
                     c = Color.DarkViolet
                 Case Else
                     c = Color.White
@@ -1076,7 +1069,7 @@ Public Class CorreosConciliacion
 
     ''' <summary>
     ''' An item in the company list. CampoOculto holds the company code that the handlers read.
-    ''' CampoVisible is the shown text, which DrawItem rewrites for known codes.
+    ''' CampoVisible is the shown text.
     ''' </summary>
     Public Class listavvr
 

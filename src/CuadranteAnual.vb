@@ -64,10 +64,8 @@ Public Class CuadranteAnual
     Dim dt6xca As New DataTable
 
     ''' <summary>
-    ''' Owner-drawn company list. The item text is captured before the Select Case, so the first
-    ''' paint shows the company name. The branches then overwrite CampoVisible, which ToString
-    ''' returns, so later repaints of the same item show the fixed label instead. Codes other than
-    ''' 1, 3, 4, 5, 6 and 9 keep their name and get a white background.
+    ''' Owner-drawn company list. Each item shows its company name; codes 1, 3, 4, 5, 6 and 9 get
+    ''' their own background colour and the others a white one.
     ''' </summary>
     Private Sub ListBoxempguvCP_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ListBoxempguvCA.DrawItem
         ' Verificar que el índice del elemento sea válido
@@ -83,22 +81,16 @@ Public Class CuadranteAnual
             elidca = TryCast(ListBoxempguvCA.Items(e.Index), listavvr)
             Select Case elidca.CampoOculto
                 Case 1
-                    elidca.CampoVisible = "Trabajadores externos"
                     backgroundColor = Color.DarkGreen
                 Case 3
-                    elidca.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.DimGray
                 Case 4
-                    elidca.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.SaddleBrown
                 Case 5
-                    elidca.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.DarkBlue
                 Case 6
-                    elidca.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.Crimson
                 Case 9
-                    elidca.CampoVisible = "Trabajadores internos"
                     backgroundColor = Color.DarkViolet
                 Case Else
                     backgroundColor = Color.White
@@ -988,11 +980,15 @@ union all
         If CheckBoxguardia.Checked = True Then
             ' Confirmation is required before the extended view. On Yes, the typed reason is
             ' logged through GuardaTraza with the current company and centre. InputBox returns an
-            ' empty string on Cancel, and that empty string is logged as the reason.
+            ' empty string on Cancel, and with no reason the box is unchecked again.
             AsignacionVariables.valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
             If AsignacionVariables.valor3 = vbYes Then
                 Dim Var11 As String
                 Var11 = InputBox("Escribe el motivo de porque pinchas guardia",,)
+                If Var11 = "" Then
+                    CheckBoxguardia.Checked = False
+                    Exit Sub
+                End If
                 CheckBoxguardia.Text = "Guardia Acceso " & AsignacionVariables.NOMBREACCESO
                 CheckBoxguardia.ForeColor = Color.White
                 'consulta guarda accesos

@@ -409,7 +409,7 @@ Partial Public Class DatosContrato
     Public Function MandaMensajeSupervisionp(ElCli As String, Lahora As String, Eldia As String, LaPet As String) As Object
         Dim token As String = "<TELEGRAM_BOT_TOKEN_SUPERVISION>"
         Dim chat_id As String = "<TELEGRAM_CHAT_ID_SUPERVISION>"
-        Dim mensaje = "Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")"
+        Dim mensaje = Uri.EscapeDataString("Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")")
         Dim url As String
         url = My.Settings.TelegramApi & "/bot" & token & "/sendMessage?chat_id=" & chat_id & " &text=" & mensaje
         Dim requestWebC As System.Net.HttpWebRequest
@@ -431,7 +431,7 @@ Partial Public Class DatosContrato
     Public Function MandaMensajeAdminp(ElCli As String, Lahora As String, Eldia As String, LaPet As String) As Object
         Dim token As String = "<TELEGRAM_BOT_TOKEN_ADMIN>"
         Dim chat_id As String = "<TELEGRAM_CHAT_ID_ADMIN>"
-        Dim mensaje = "Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")"
+        Dim mensaje = Uri.EscapeDataString("Presencia eliminada del contrato " & ElCli & " de " & Lahora & " del dia " & Eldia & ". Hay que modificar el contrato. (petición: " & LaPet & ")")
         Dim url As String
         url = My.Settings.TelegramApi & "/bot" & token & "/sendMessage?chat_id=" & chat_id & " &text=" & mensaje
         Dim requestWebC As System.Net.HttpWebRequest

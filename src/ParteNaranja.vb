@@ -74,9 +74,7 @@ Public Class ParteNaranja
         If e.Index < 0 OrElse e.Index >= ListBoxempguvGC.Items.Count Then
             Exit Sub
         Else
-            ' t is read before CampoVisible is reassigned below. This pass therefore draws the
-            ' text the item held on entry, and a later repaint of the same item draws the replaced
-            ' label.
+            ' The item keeps its company name; only the colours below depend on the company.
             Dim t As String = ListBoxempguvGC.Items.Item(e.Index).ToString
             ' Items are only ever added as listavvr in ParteNaranja_Load, so the cast returns an
             ' instance for them.
@@ -87,22 +85,16 @@ Public Class ParteNaranja
             ' Case 1. A non-numeric code throws InvalidCastException here.
             Select Case elidNP.CampoOculto
                 Case 1
-                    elidNP.CampoVisible = "Trabajadores externos"
                     c = Color.DarkGreen
                 Case 3
-                    elidNP.CampoVisible = "Trabajadores internos"
                     c = Color.DimGray
                 Case 4
-                    elidNP.CampoVisible = "Trabajadores internos"
                     c = Color.SaddleBrown
                 Case 5
-                    elidNP.CampoVisible = "Trabajadores internos"
                     c = Color.DarkBlue
                 Case 6
-                    elidNP.CampoVisible = "Trabajadores internos"
                     c = Color.Crimson
                 Case 9
-                    elidNP.CampoVisible = "Trabajadores internos"
                     c = Color.DarkViolet
                 Case Else
                     c = Color.White
@@ -1136,8 +1128,8 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
 
     ''' <summary>
     ''' Ticking Guardia needs a confirmation and a reason. The reason is logged through GuardaTraza
-    ''' only for "N" users outside VarAcceso "7", and an empty or cancelled InputBox still logs an
-    ''' empty reason.
+    ''' only for "N" users outside VarAcceso "7"; an empty or cancelled InputBox unticks the box
+    ''' again.
     ''' </summary>
     Private Sub CheckBox6_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxGuardiaNP.CheckedChanged
         Cursor = Cursors.WaitCursor
@@ -1145,6 +1137,10 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", vbYesNo, "ESTA SEGURO ?")
             If valor3 = vbYes Then
                 Dim INPUTtexto1 As String = InputBox("Escribe el motivo de porque pinchas guardia", "")
+                If INPUTtexto1 = "" Then
+                    CheckBoxGuardiaNP.Checked = False
+                    Exit Sub
+                End If
                 CheckBoxGuardiaNP.Text = "Guardia Acceso " & NOMBREACCESO
                 CheckBoxGuardiaNP.ForeColor = Color.White
                 If varAutorizado = "N" And VarAcceso <> "7" Then

@@ -53,22 +53,6 @@ Partial Public Class PunteoPisosSYDANIA
             End If
         Next
 
-        ' Removing the closure record comes first; if it fails, the method stops and neither the
-        ' reports nor the lists are touched.
-        Dim cadenaorigen = "delete from PRIVAVIA.DBO.CLIENTESCERRADOS where ccid = @ccid"
-        Dim comandoOrigen As SqlCommand = New SqlCommand(cadenaorigen, ConexionSYDANIA)
-        comandoOrigen.Parameters.AddWithValue("@ccid", Convert.ToString(ccid))
-        Dim dataAdapterOrigen As SqlDataAdapter = New SqlDataAdapter(comandoOrigen)
-        Dim dataTableOrigen As DataTable = New DataTable
-        Try
-            ' Fill runs the DELETE; no result set comes back, so the table stays empty.
-            dataAdapterOrigen.Fill(dataTableOrigen)
-        Catch ex As Exception
-            MsgBox("ERROR AL DESBLOQUEAR EL CLIENTE" & vbNewLine & ex.Message)
-            Me.Cursor = Cursors.Default
-            Exit Sub
-        End Try
-
         ' Reports in state '3' for this client, subclient, company and centre go back to '2'.
         ' Cadena1 sits between two conditions, so it must be empty or start with AND.
         Dim act = "update restauracion
@@ -84,12 +68,29 @@ Partial Public Class PunteoPisosSYDANIA
         Dim act2 As SqlDataAdapter = New SqlDataAdapter(act1)
         Dim dta As DataTable = New DataTable
         Try
-            ' A failure here is only reported and the refresh still runs, with the closure record
-            ' already deleted.
+            ' A failure here stops before the closure record is deleted.
             act2.Fill(dta)
             Dim num31 As Integer = dta.Rows.Count
         Catch ex As Exception
             MsgBox("algo ha fallado actualizando presencias en beltelio" & vbNewLine & ex.Message)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+
+        ' The closure record is removed once the reports are back at '2'; if that fails, the method
+        ' stops and the lists are not refreshed.
+        Dim cadenaorigen = "delete from PRIVAVIA.DBO.CLIENTESCERRADOS where ccid = @ccid"
+        Dim comandoOrigen As SqlCommand = New SqlCommand(cadenaorigen, ConexionSYDANIA)
+        comandoOrigen.Parameters.AddWithValue("@ccid", Convert.ToString(ccid))
+        Dim dataAdapterOrigen As SqlDataAdapter = New SqlDataAdapter(comandoOrigen)
+        Dim dataTableOrigen As DataTable = New DataTable
+        Try
+            ' Fill runs the DELETE; no result set comes back, so the table stays empty.
+            dataAdapterOrigen.Fill(dataTableOrigen)
+        Catch ex As Exception
+            MsgBox("ERROR AL DESBLOQUEAR EL CLIENTE" & vbNewLine & ex.Message)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
 
         ' Open clients for the month: NOT EXISTS drops any client with a CLIENTESCERRADOS row for

@@ -11,7 +11,7 @@ Partial Public Class RecepcionNuevaPeticion
     ''' checks the eight-hour cap and stores the result in CONTAA4 for the running total.
     ''' </summary>
     Private Sub MaskedTextBox8_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MaskedTextBox8.KeyPress
-        Dim HORAS As Integer
+        Dim HORAS As Double
         If e.KeyChar = ChrW(Keys.Return) Then
             e.Handled = True
             Dim LONGITUD1 As String
@@ -42,9 +42,7 @@ Partial Public Class RecepcionNuevaPeticion
                     HORA1 = Format(MaskedTextBox7.Text, "Short Time")
                     HORA2 = Format(MaskedTextBox8.Text, "Short Time")
                     If HORA2 > HORA1 Then
-                        ' TextBox20 shows the exact fraction, but HORAS is an Integer that rounds
-                        ' half to even. So 6.5 becomes 6, 8.5 becomes 8 and passes the cap, and
-                        ' 8.75 becomes 9 and fails.
+                        ' TextBox20 and HORAS both keep the exact fraction, so 8.5 fails the cap.
                         TextBox20.Text = DateDiff(DateInterval.Minute, HORA1, HORA2) / 60
                         HORAS = DateDiff(DateInterval.Minute, HORA1, HORA2) / 60
                     Else
@@ -57,8 +55,7 @@ Partial Public Class RecepcionNuevaPeticion
                             ' same minute past midnight. Example: 22:30 to 06:00 gives 2, plus
                             ' 00:30 to 06:00 (5.5), for 7.5.
                             CASE4 = 24 - CASE1
-                            ' Only quarter-hour minutes are mapped. Any other value leaves HORA1
-                            ' at the original start.
+                            ' The start minutes are kept as 00:mm.
                             Select Case CASE3
                                 Case "00"
                                     HORA1 = "00:00"
@@ -68,20 +65,21 @@ Partial Public Class RecepcionNuevaPeticion
                                     HORA1 = "00:30"
                                 Case "45"
                                     HORA1 = "00:45"
+                                Case Else
+                                    HORA1 = "00:" & CASE3
                             End Select
                             TextBox20.Text = DateDiff(DateInterval.Minute, HORA1, HORA2) / 60 + CASE4
                             HORAS = DateDiff(DateInterval.Minute, HORA1, HORA2) / 60 + CASE4
                         Else
-                            ' This branch fills only the text box, so HORAS stays 0 for the cap
-                            ' and the total.
-                            TextBox20.Text = DateDiff(DateInterval.Minute, HORA2, HORA1) / 60
+                            ' The end is on the next day, so the span crosses midnight.
+                            TextBox20.Text = 24 - (DateDiff(DateInterval.Minute, HORA2, HORA1) / 60)
+                            HORAS = 24 - DateDiff(DateInterval.Minute, HORA2, HORA1) / 60
                         End If
                     End If
                 End If
 
 
-                ' Client "531" is exempt from the cap. The check uses the rounded HORAS, not the
-                ' displayed value.
+                ' Client "531" is exempt from the cap.
                 If HORAS > 8 And AsignacionVariables.Cli <> "531" Then
                     TextBox20.BackColor = Color.Coral
                     MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
@@ -114,7 +112,7 @@ Partial Public Class RecepcionNuevaPeticion
     ''' CONTAA5, and the total covers all five slots.
     ''' </summary>
     Private Sub MaskedTextBox10_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MaskedTextBox10.KeyPress
-        Dim HORAS As Integer
+        Dim HORAS As Double
         If e.KeyChar = ChrW(Keys.Return) Then
             e.Handled = True
             Dim LONGITUD1 As String
@@ -153,11 +151,14 @@ Partial Public Class RecepcionNuevaPeticion
                                     HORA1 = "00:30"
                                 Case "45"
                                     HORA1 = "00:45"
+                                Case Else
+                                    HORA1 = "00:" & CASE3
                             End Select
                             TextBox21.Text = DateDiff(DateInterval.Minute, HORA1, HORA2) / 60 + CASE4
                             HORAS = DateDiff(DateInterval.Minute, HORA1, HORA2) / 60 + CASE4
                         Else
-                            TextBox21.Text = DateDiff(DateInterval.Minute, HORA2, HORA1) / 60
+                            TextBox21.Text = 24 - (DateDiff(DateInterval.Minute, HORA2, HORA1) / 60)
+                            HORAS = 24 - DateDiff(DateInterval.Minute, HORA2, HORA1) / 60
                         End If
                     End If
                 End If
@@ -214,7 +215,7 @@ Partial Public Class RecepcionNuevaPeticion
         Dim url As String
         apikey = "YOUR_BOT_TOKEN_ADMIN"
         chat_id = "YOUR_CHAT_ID_ADMIN"
-        mensaje = "Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
+        mensaje = Uri.EscapeDataString("Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + "")
         url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
@@ -234,7 +235,7 @@ Partial Public Class RecepcionNuevaPeticion
         Dim url As String
         apikey = "YOUR_BOT_TOKEN_SUPERVISION"
         chat_id = "YOUR_CHAT_ID_SUPERVISION"
-        mensaje = "Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
+        mensaje = Uri.EscapeDataString("Contrato pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + "")
         url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
@@ -254,7 +255,7 @@ Partial Public Class RecepcionNuevaPeticion
         Dim url As String
         apikey = "YOUR_BOT_TOKEN_RESTAURACION"
         chat_id = "YOUR_CHAT_ID_RESTAURACION"
-        mensaje = "Petición pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
+        mensaje = Uri.EscapeDataString("Petición pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + "")
         url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
@@ -274,7 +275,7 @@ Partial Public Class RecepcionNuevaPeticion
         Dim url As String
         apikey = "YOUR_BOT_TOKEN_PISOS"
         chat_id = "YOUR_CHAT_ID_PISOS"
-        mensaje = "Petición pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
+        mensaje = Uri.EscapeDataString("Petición pendiente de " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + "")
         url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try
@@ -295,7 +296,7 @@ Partial Public Class RecepcionNuevaPeticion
         Dim url As String
         apikey = "YOUR_BOT_TOKEN_RRHH"
         chat_id = "YOUR_CHAT_ID_RRHH"
-        mensaje = "Contrato realizado en " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + ""
+        mensaje = Uri.EscapeDataString("Contrato realizado en " + ElCli + " que comienza a las " + Lahora + " del dia " + Eldia + "")
         url = My.Settings.TelegramApi & "/bot" + apikey + "/sendMessage?chat_id=" + chat_id + " &text=" + (mensaje)
         Dim request = DirectCast(WebRequest.Create(url), HttpWebRequest)
         Try

@@ -168,9 +168,13 @@ Partial Public Class RecepcionNuevaPeticion
         If CheckBoxGuardiaNPC.Checked = True Then
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
             If valor3 = vbYes Then
-                ' The reason can be empty, since InputBox returns "" on Cancel. The box stays
-                ' checked either way.
+                ' InputBox returns "" on Cancel; with no reason the box is unchecked again, as
+                ' when the question is declined, and nothing is logged.
                 Dim valor = InputBox("Escribe el motivo de porque pinchas guardia", "", "")
+                If valor = "" Then
+                    CheckBoxGuardiaNPC.Checked = False
+                    Exit Sub
+                End If
                 CheckBoxGuardiaNPC.Text = "Guardia Acceso " & NOMBREACCESO
                 CheckBoxGuardiaNPC.ForeColor = Color.White
                 ' The trace is written only for unauthorised users whose access level is not "7".

@@ -502,7 +502,7 @@ Partial Public Class RecepcionNuevaPeticion
                 Exit Sub
             End If
             Dim trabajadas As Integer
-            Dim Result As Integer
+            Dim Result As Double
             ' If either mask is not full, no hours are computed and Result stays 0, so this slot
             ' counts as 0 in the total.
             If MaskedTextBox4.MaskFull = True And MaskedTextBox3.MaskFull = True Then
@@ -522,9 +522,8 @@ Partial Public Class RecepcionNuevaPeticion
                 If Final > Inicio Then
 
 
-                    ' Example: 08:00 to 12:30 is 270 minutes, so 4.5 is shown. Result is an
-                    ' Integer, so 4.5 is stored as 4 (round half to even), and the eight-hour
-                    ' check and the total use that whole number.
+                    ' Example: 08:00 to 12:30 is 270 minutes, so 4.5 is shown, and Result keeps
+                    ' 4.5 for the eight-hour check and the total.
                     TextBox18.Text = DateDiff(DateInterval.Minute, Inicio, Final) / 60
                     Result = DateDiff(DateInterval.Minute, Inicio, Final) / 60
                 Else
@@ -536,8 +535,7 @@ Partial Public Class RecepcionNuevaPeticion
 
                         ' This adds the whole hours left until midnight, then moves Inicio to
                         ' 00:mm so the rest is counted from midnight. Example: 22:30 to 06:00
-                        ' gives 24 - 22 = 2, plus 00:30 to 06:00 = 5.5, for 7.5 in all. Minutes
-                        ' other than 00, 15, 30 or 45 leave Inicio at the original start.
+                        ' gives 24 - 22 = 2, plus 00:30 to 06:00 = 5.5, for 7.5 in all.
                         Dim resultj As Double = 24 - Mid(MaskedTextBox3.Text, 1, 2)
                         Select Case xsegundo2
                             Case "00"
@@ -551,6 +549,8 @@ Partial Public Class RecepcionNuevaPeticion
 
                             Case "45"
                                 Inicio = "00:45"
+                            Case Else
+                                Inicio = "00:" & xsegundo2
                         End Select
 
 
@@ -559,10 +559,10 @@ Partial Public Class RecepcionNuevaPeticion
                     Else
 
 
-                        ' Here the start hour is 12 or less and the end is not after it. The field
-                        ' shows start minus end, so 10:00 to 08:00 shows 2, but Result is not set
-                        ' and stays 0.
-                        TextBox18.Text = DateDiff(DateInterval.Minute, Final, Inicio) / 60
+                        ' Here the start hour is 12 or less and the end is not after it, so the
+                        ' span crosses midnight: 10:00 to 08:00 gives 22.
+                        TextBox18.Text = 24 - (DateDiff(DateInterval.Minute, Final, Inicio) / 60)
+                        Result = 24 - DateDiff(DateInterval.Minute, Final, Inicio) / 60
                     End If
 
                 End If
@@ -615,7 +615,7 @@ Partial Public Class RecepcionNuevaPeticion
                 Exit Sub
             End If
             Dim trabajadas As Integer
-            Dim Result As Integer
+            Dim Result As Double
             If MaskedTextBox6.MaskFull = True And MaskedTextBox5.MaskFull = True Then
                 Dim ho As Integer
                 Dim mi As Integer
@@ -645,13 +645,16 @@ Partial Public Class RecepcionNuevaPeticion
                                 Inicio = "00:30"
                             Case "45"
                                 Inicio = "00:45"
+                            Case Else
+                                Inicio = "00:" & xsegundo2
                         End Select
 
                         TextBox19.Text = DateDiff(DateInterval.Minute, Inicio, Final) / 60 + resultj
                         Result = DateDiff(DateInterval.Minute, Inicio, Final) / 60 + resultj
                     Else
 
-                        TextBox19.Text = DateDiff(DateInterval.Minute, Final, Inicio) / 60
+                        TextBox19.Text = 24 - (DateDiff(DateInterval.Minute, Final, Inicio) / 60)
+                        Result = 24 - DateDiff(DateInterval.Minute, Final, Inicio) / 60
                     End If
 
                 End If

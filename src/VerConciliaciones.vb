@@ -26,22 +26,16 @@ Public Class VerConciliaciones
             ' Lógica para determinar los colores según la empresa
             Select Case elidVCO.CampoOculto
                 Case 1
-                    elidVCO.CampoVisible = "Trabajadores externos"
                     backColor = Color.DarkGreen
                 Case 3
-                    elidVCO.CampoVisible = "Trabajadores internos"
                     backColor = Color.DimGray
                 Case 4
-                    elidVCO.CampoVisible = "Trabajadores internos"
                     backColor = Color.SaddleBrown
                 Case 5
-                    elidVCO.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkBlue
                 Case 6
-                    elidVCO.CampoVisible = "Trabajadores internos"
                     backColor = Color.Crimson
                 Case 9
-                    elidVCO.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkViolet
                 Case Else
                     backColor = Color.White
@@ -882,6 +876,10 @@ Public Class VerConciliaciones
         Me.Cursor = Cursors.WaitCursor
         If CheckBoxGuardiaVCO.Checked = True Then
             Dim textoinput = InputBox("Escribe el motivo de porque pinchas guardia", "")
+            If textoinput = "" Then
+                CheckBoxGuardiaVCO.Checked = False
+                Exit Sub
+            End If
             AsignacionVariables.valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", vbYesNo, "ESTA SEGURO ?")
             If AsignacionVariables.valor3 = vbYes Then
                 CheckBoxGuardiaVCO.Text = "Guardia Acceso " & AsignacionVariables.NOMBREACCESO

@@ -231,8 +231,12 @@ Partial Public Class VerPeticionesPisos
         If CheckBoxguardia.Checked = True Then
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", vbYesNo, "ESTA SEGURO ?")
             If valor3 = vbYes Then
-                ' Cancel gives an empty reason, which is still logged.
+                ' Cancel gives an empty reason, which unchecks the box again.
                 Dim locvpq As String = InputBox("Escribe el motivo de porque pinchas guardia")
+                If locvpq = "" Then
+                    CheckBoxguardia.Checked = False
+                    Exit Sub
+                End If
                 CheckBoxguardia.Text = "Guardia Acceso " & NOMBREACCESO
                 CheckBoxguardia.ForeColor = Color.White
 

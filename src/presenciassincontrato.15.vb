@@ -12,6 +12,10 @@ Partial Public Class presenciassincontrato
             ' 6 is the Yes result of MsgBox, the same as MsgBoxResult.Yes.
             If valor3 = 6 Then
                 Dim input As String = InputBox("Escribe el motivo de porque pinchas guardia")
+                If input = "" Then
+                    CheckBoxguardia.Checked = False
+                    Exit Sub
+                End If
                 CheckBoxguardia.Text = "Guardia Acceso " & NOMBREACCESO
                 CheckBoxguardia.ForeColor = Color.White
                 ' The activation is logged before the reload below, so it records the company and

@@ -17,26 +17,19 @@ Partial Public Class presenciassincontrato
         Dim varcolorcla As Color
 
         Dim colorclaro As Color = Color.White
-        ' Changes CampoVisible on the stored item itself. After the first paint, anything reading
-        ' it sees the group label instead of the epnombre loaded in Load.
+        ' The item keeps the epnombre loaded in Load; only the colours depend on the company.
         Select Case elidPS.CampoOculto
             Case "1"
-                elidPS.CampoVisible = "Trabajadores externos"
                 varcolorcla = Color.DarkGreen
             Case "3"
-                elidPS.CampoVisible = "Trabajadores internos"
                 varcolorcla = Color.DimGray
             Case "4"
-                elidPS.CampoVisible = "Trabajadores internos"
                 varcolorcla = Color.SaddleBrown
             Case "5"
-                elidPS.CampoVisible = "Trabajadores internos"
                 varcolorcla = Color.DarkBlue
             Case "6"
-                elidPS.CampoVisible = "Trabajadores internos"
                 varcolorcla = Color.Crimson
             Case "9"
-                elidPS.CampoVisible = "Trabajadores internos"
                 varcolorcla = Color.DarkViolet
             Case Else
                 varcolorcla = Color.White
