@@ -45,6 +45,11 @@ Public Class AltaClienteSGM
             Dim adaptadorCLIENTESm As New SqlDataAdapter(consultaCLIENTESm)
             Dim dtCLIENTESm As New DataTable
             adaptadorCLIENTESm.Fill(dtCLIENTESm)
+            If dtCLIENTESm.Rows.Count = 0 Then
+                conexion.Close()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             TextBox8.Text = Convert.ToString(dtCLIENTESm.Rows(0).Item("CLNOMBRE"))
             TextBox11.Text = Convert.ToString(dtCLIENTESm.Rows(0).Item("CLCODIGO"))

@@ -509,6 +509,10 @@ Public Class ConfigCliente
             Exit Sub
 
         End Try
+        If dt.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         TextBox8NPI.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
         TextBox11NPI.Text = Convert.ToString(dt.Rows(0)("CLCODIGO"))

@@ -307,6 +307,11 @@ Public Class ConfirmarAlta
         Dim ADAPTADOR99 As New SqlDataAdapter(COMANDO99)
         Dim TABLA99 As New DataTable
         ADAPTADOR99.Fill(TABLA99)
+        If TABLA99.Rows.Count = 0 Then
+            CONSULTA99.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox8.Text = Convert.ToString(TABLA99.Rows(0)("CLNOMBRE"))
         TextBox11.Text = Convert.ToString(TABLA99.Rows(0)("CLCODIGO"))
         ListBox3.Visible = False
@@ -406,6 +411,11 @@ Public Class ConfirmarAlta
             Dim ADAPTADOR99 As New SqlDataAdapter(COMANDO99)
             Dim TABLA99 As New DataTable
             ADAPTADOR99.Fill(TABLA99)
+            If TABLA99.Rows.Count = 0 Then
+                CONSULTA99.Close()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8.Text = Convert.ToString(TABLA99.Rows(0)("CLNOMBRE"))
             TextBox11.Text = Convert.ToString(TABLA99.Rows(0)("CLCODIGO"))
             ListBox3.Visible = False

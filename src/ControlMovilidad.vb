@@ -220,6 +220,10 @@ Public Class ControlMovilidad
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dt11.Rows.Count = 0 Then
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             Me.TextBox8.Text = Convert.ToString(dt11.Rows(0).Item("CLNOMBRE"))
             Me.TextBox11.Text = Convert.ToString(dt11.Rows(0).Item("CLCODIGO"))
             ListBox3.Visible = False
@@ -585,6 +589,10 @@ Public Class ControlMovilidad
             Cursor = Cursors.Default
             Exit Sub
         End Try
+        If tb2.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         Me.TextBox2.Text = Convert.ToString(tb2.Rows(0).Item("TRNOMBRECOMPLETO"))
         Me.ListBox1.Visible = False

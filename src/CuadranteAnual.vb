@@ -630,8 +630,11 @@ union all
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        ' Rows(0) assumes the selected code exists for the current company. With no row this
-        ' throws, and nothing here catches it.
+        ' With no item selected, or a code that does not exist for the current company, there is
+        ' no row and nothing is filled in.
+        If dt.Rows.Count = 0 Then
+            Exit Sub
+        End If
         TextBox2an.Text = Convert.ToString(dt.Rows(0)("TRNOMBRECOMPLETO"))
         ' This must stay after the name is written. Setting TextBox2an.Text fires TextChanged,
         ' which for names longer than three characters runs the lookup again and makes ListBox1

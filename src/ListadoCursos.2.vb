@@ -344,6 +344,10 @@ Partial Public Class ListadoCursos
             Me.Cursor = Cursors.Default
             Return
         End Try
+        If dtRISInom.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Setting the name fires TextBox2VPETTl_TextChanged, which reloads and shows the list
         ' again, so the list has to be hidden after this line, not before.
         TextBox2VPETTl.Text = Convert.ToString(dtRISInom.Rows(0)("TRNOMBRECOMPLETO"))

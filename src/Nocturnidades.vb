@@ -250,7 +250,7 @@ FROM         NOCTURNIDADES LEFT OUTER JOIN no3" & ModoSG & ".dbo.clientes
         End If
 
         ' The client is checked again as unblocked and belonging to the current empresa and
-        ' centro. An empty result makes Rows(0) throw.
+        ' centro. With no match nothing is filled in.
         Dim cmd As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO  = @cli", conn)
         cmd.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
@@ -259,6 +259,11 @@ FROM         NOCTURNIDADES LEFT OUTER JOIN no3" & ModoSG & ".dbo.clientes
         Dim dt As New DataTable
         Dim da As New SqlDataAdapter(cmd)
         da.Fill(dt)
+        If dt.Rows.Count = 0 Then
+            conn.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
 
         TextBox8.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
@@ -520,6 +525,11 @@ FROM         NOCTURNIDADES LEFT OUTER JOIN no3" & ModoSG & ".dbo.clientes
             Dim dt As New DataTable
             Dim da As New SqlDataAdapter(cmd)
             da.Fill(dt)
+            If dt.Rows.Count = 0 Then
+                conn.Close()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
 
             TextBox8.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))

@@ -542,6 +542,10 @@ Public Class PendientesFirmaPRL
             Cursor = Cursors.Default
             Exit Sub
         End Try
+        If tablaSYDANIA.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         ' Assigning the name raises TextBox2VPETT_TextChanged, which reruns the name search and
         ' shows ListBox1VPETT again for names over three characters. Hiding the list must stay
         ' after this line.

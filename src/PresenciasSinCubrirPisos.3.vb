@@ -26,6 +26,10 @@ Partial Public Class PresenciasSinCubrirPisos
             Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox2VPETTSC.Text = Convert.ToString(dt.Rows(0).Item("TRNOMBRECOMPLETO"))
         ListBox1VPETTSC.Visible = False
         Cursor = Cursors.Default

@@ -193,6 +193,10 @@ Partial Public Class PresenciasSinCubrirPisos
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtk999.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8VPETTSC.Text = Convert.ToString(dtk999.Rows(0)("CLNOMBRE"))
             TextBox11VPETTSC.Text = Convert.ToString(dtk999.Rows(0)("CLCODIGO"))
             ListBox3VPETTSC.Visible() = False
@@ -234,6 +238,10 @@ Partial Public Class PresenciasSinCubrirPisos
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtk999.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8VPETTSC.Text = Convert.ToString(dtk999.Rows(0)("CLNOMBRE"))
             TextBox11VPETTSC.Text = Convert.ToString(dtk999.Rows(0)("CLCODIGO"))
             ListBox3VPETTSC.Visible() = False

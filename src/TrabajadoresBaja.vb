@@ -80,6 +80,10 @@ Public Class TrabajadoresBaja
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dbDataSet.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         ' Assigning TextBox2VPETTacb.Text reruns the name search and can show ListBox1VPETTacb
         ' again, so hiding it has to stay after these assignments.

@@ -453,6 +453,11 @@ Public Class TrabajadoresHoras
             Dim dacl As New SqlDataAdapter(comando)
             Dim dtcl As New DataTable
             dacl.Fill(dtcl)
+            If dtcl.Rows.Count = 0 Then
+                Conn.Close()
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8.Text = Convert.ToString(dtcl.Rows(0)("CLNOMBRE"))
             TextBox11.Text = Convert.ToString(dtcl.Rows(0)("CLCODIGO"))
 
@@ -487,6 +492,11 @@ Public Class TrabajadoresHoras
         Dim dacl As New SqlDataAdapter(comando)
         Dim dtcl As New DataTable
         dacl.Fill(dtcl)
+        If dtcl.Rows.Count = 0 Then
+            Conn.Close()
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox8.Text = Convert.ToString(dtcl.Rows(0)("CLNOMBRE"))
         TextBox11.Text = Convert.ToString(dtcl.Rows(0)("CLCODIGO"))
 

@@ -645,6 +645,10 @@ Public Class VerConciliaciones
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If datables.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox8.Text = Convert.ToString(datables.Rows(0)("CLNOMBRE"))
         TextBox11vc.Text = Convert.ToString(datables.Rows(0)("CLCODIGO"))
         ListBox3.Visible = False

@@ -877,6 +877,11 @@ Public Class VerPedales
         dtt2 = New DataTable
 
         sdp.Fill(dtt2)
+        If dtt2.Rows.Count = 0 Then
+            cn.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         TextBox5.Text = Convert.ToString(dtt2.Rows(0).Item("CLNOMBRE"))
         TextBox11.Text = Convert.ToString(dtt2.Rows(0).Item("CLCODIGO"))

@@ -144,6 +144,10 @@ Partial Public Class VerPeticionesETT
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If TablaEmpresa.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         TextBox2VPETT.Text = Convert.ToString(TablaEmpresa.Rows(0).Item("TRNOMBRECOMPLETO"))
         ' The code taken from the list is replaced with the trtrabajador value stored in the

@@ -227,6 +227,10 @@ Partial Public Class VerPeticionesPisos
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtselconS.Rows.Count = 0 Then
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             ' Overwrites the typed code with the stored one, so both text boxes show the database
             ' values.
             TextBox8PP.Text = Convert.ToString(dtselconS.Rows(0)("CLNOMBRE"))
@@ -262,6 +266,10 @@ Partial Public Class VerPeticionesPisos
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtselcon.Rows.Count = 0 Then
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8PP.Text = Convert.ToString(dtselcon.Rows(0)("CLNOMBRE"))
             TextBox11PP.Text = Convert.ToString(dtselcon.Rows(0)("CLCODIGO"))
             ListBox3.Visible = False

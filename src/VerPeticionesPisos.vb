@@ -438,6 +438,10 @@ Partial Public Class VerPeticionesPisos
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dtSYDANIA.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         ' The worker list is hidden only after the name is filled in. If the lookup fails and the
         ' method exits early, the list stays visible and TextBox2 keeps its previous text.

@@ -52,8 +52,8 @@ Public Class clienteDatosContrato
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
-        ' This assumes the clicked code still exists unblocked in the same company and centre.
-        ' Rows(0) below raises if the table is empty.
+        ' The clicked code must still exist unblocked in the same company and centre; otherwise
+        ' the click ends after the lookup and the boxes keep their text.
         Dim SqlDR = New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO  = @codigo", Conexion3)
         SqlDR.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
@@ -62,6 +62,10 @@ Public Class clienteDatosContrato
         Dim adapterDR = New SqlDataAdapter(SqlDR)
         Dim tablaDR As DataTable = New DataTable()
         adapterDR.Fill(tablaDR)
+        If tablaDR.Rows.Count = 0 Then
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         Cli = Convert.ToString(tablaDR.Rows(0).Item("CLCODIGO"))
         CliE = Convert.ToString(tablaDR.Rows(0).Item("CLNOMBRE"))

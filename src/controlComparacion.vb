@@ -658,6 +658,10 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtCli.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             ' The first returned row supplies the client name and code shown in the text boxes.
             TextBox8VPETT.Text = Convert.ToString(dtCli.Rows(0)("CLNOMBRE"))
             TextBox11VPETT.Text = Convert.ToString(dtCli.Rows(0)("CLCODIGO"))
@@ -693,6 +697,10 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtCli.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             TextBox8VPETT.Text = Convert.ToString(dtCli.Rows(0)("CLNOMBRE"))
             TextBox11VPETT.Text = Convert.ToString(dtCli.Rows(0)("CLCODIGO"))

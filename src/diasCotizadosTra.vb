@@ -65,6 +65,10 @@ Public Class diasCotizadosTra
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         TextBox2VPETTcz.Text = Convert.ToString(dt.Rows(0).Item("TRNOMBRECOMPLETO"))
         TextBox1VPETTcz.Text = Convert.ToString(dt.Rows(0).Item("trtrabajador"))

@@ -472,6 +472,10 @@ ORDER BY Nombre"
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If DataTable.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         TextBox8PPz.Text = Convert.ToString(DataTable.Rows(0).Item("CLNOMBRE"))
         TextBox11PPz.Text = Convert.ToString(DataTable.Rows(0).Item("CLCODIGO"))

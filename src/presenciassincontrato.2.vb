@@ -383,7 +383,11 @@ Partial Public Class presenciassincontrato
             Me.Cursor = Cursors.Default
             Return
         End Try
-        ' Only the first row is read. If no worker matches, Rows(0) throws here, outside the Try.
+        ' Only the first row is read. If no worker matches, the lookup ends here.
+        If dt.Rows.Count = 0 Then
+            Me.Cursor = Cursors.Default
+            Return
+        End If
         TextBox2VPETTSC.Text = Convert.ToString(dt.Rows(0)("TRNOMBRECOMPLETO"))
         DNI = Convert.ToString(dt.Rows(0)("trnif"))
         ' The list is hidden only after a successful lookup. After a failed one it stays open for

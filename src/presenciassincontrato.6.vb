@@ -215,6 +215,10 @@ Partial Public Class presenciassincontrato
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dta.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8VPETTSC.Text = Convert.ToString(dta.Rows(0).Item("CLNOMBRE"))
             TextBox11VPETTSC.Text = Convert.ToString(dta.Rows(0).Item("CLCODIGO"))
 
@@ -256,6 +260,10 @@ Partial Public Class presenciassincontrato
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dt.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8VPETTSC.Text = Convert.ToString(dt.Rows(0).Item("CLNOMBRE"))
             TextBox11VPETTSC.Text = Convert.ToString(dt.Rows(0).Item("CLCODIGO"))
 

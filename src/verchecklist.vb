@@ -346,7 +346,7 @@ Public Class verchecklist
                         ' This is an exact string comparison, so a code typed with spaces or
                         ' leading zeros does not match. Convert.ToString turns a null column into
                         ' an empty string, which never equals a non-empty code.
-                        If TextBox11PP.Text = Convert.ToString(dt.Rows(i)("clcodigo")) And valorEmpresaVPP = Convert.ToString(dt.Rows(i)("EMPRESA")) And valorCentroVPP = Convert.ToString(dt.Rows(i)("centro")) Then
+                        If TextBox11PP.Text = Convert.ToString(dt.Rows(i)("clcodigo")) And valorEmpresaVPE = Convert.ToString(dt.Rows(i)("EMPRESA")) And valorCentroVPP = Convert.ToString(dt.Rows(i)("centro")) Then
                             contador = contador + 1
                             If cadenitaA = "" Then
                                 cadenitaA = " cclCENTROCLIENTE = " & AgregarCentroCliente(Convert.ToString(dt.Rows(i)("cclcentrocliente"))) & " "
@@ -442,6 +442,12 @@ Public Class verchecklist
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dt.Rows.Count = 0 Then
+                MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                Cursor = Cursors.Default
+                consl.Close()
+                Exit Sub
+            End If
             ' Setting this text raises TextBox8_TextChanged at once. That handler empties
             ' cadenitaA and valoresCadenitaA, rebinds ListBox3 and may show it. So the filter has
             ' to be built after this line, and the list is hidden afterwards.
@@ -449,7 +455,7 @@ Public Class verchecklist
             TextBox11PP.Text = Convert.ToString(dt.Rows(0)("CLCODIGO"))
             ListBox3.Visible = False
             For i = 0 To dt.Rows.Count - 1
-                If TextBox11PP.Text = Convert.ToString(dt.Rows(i)("clcodigo")) And valorEmpresaVPP = Convert.ToString(dt.Rows(i)("CLEMPRESA")) And valorCentroVPP = Convert.ToString(dt.Rows(i)("CLCENTRO")) Then
+                If TextBox11PP.Text = Convert.ToString(dt.Rows(i)("clcodigo")) And valorEmpresaVPE = Convert.ToString(dt.Rows(i)("CLEMPRESA")) And valorCentroVPP = Convert.ToString(dt.Rows(i)("CLCENTRO")) Then
                     If cadenitaA = "" Then
                         cadenitaA = " cclCENTROCLIENTE = " & AgregarCentroCliente(Convert.ToString(dt.Rows(i)("cclcentrocliente"))) & " "
                     Else
@@ -468,7 +474,7 @@ Public Class verchecklist
                 where " & eldatodecmbo & " idcliente = @CLIVPP and CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO", consl)
             comando6.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(IDEmpleado))
             comando6.Parameters.AddWithValue("@CLIVPP", Convert.ToString(CLIVPP))
-            comando6.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPP))
+            comando6.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
             comando6.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
 
             Dim adaptador6 As New SqlDataAdapter(comando6)
@@ -480,11 +486,17 @@ Public Class verchecklist
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dt6.Rows.Count = 0 Then
+                MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                Cursor = Cursors.Default
+                consl.Close()
+                Exit Sub
+            End If
             TextBox8PP.Text = Convert.ToString(dt6.Rows(0)("CLNOMBRE"))
             TextBox11PP.Text = Convert.ToString(dt6.Rows(0)("CLCODIGO"))
             ListBox3.Visible = False
             For i = 0 To dt6.Rows.Count - 1
-                If TextBox11PP.Text = Convert.ToString(dt6.Rows(i)("clcodigo")) And valorEmpresaVPP = Convert.ToString(dt6.Rows(i)("EMPRESA")) And valorCentroVPP = Convert.ToString(dt6.Rows(i)("centro")) Then
+                If TextBox11PP.Text = Convert.ToString(dt6.Rows(i)("clcodigo")) And valorEmpresaVPE = Convert.ToString(dt6.Rows(i)("EMPRESA")) And valorCentroVPP = Convert.ToString(dt6.Rows(i)("centro")) Then
                     If cadenitaA = "" Then
                         cadenitaA = " cclCENTROCLIENTE = " & AgregarCentroCliente(Convert.ToString(dt6.Rows(i)("cclcentrocliente"))) & " "
                     Else
@@ -628,7 +640,7 @@ Public Class verchecklist
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO 
                                     AND CLNOMBRE  LIKE '%' + @CLNOMBRE + '%' and IDEMPLEADO = @IDEMPLEADO ORDER BY CLNOMBRE", consl)
                 comando4.Parameters.AddWithValue("@CLNOMBRE", TextBox8PP.Text)
-                comando4.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPP))
+                comando4.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
                 comando4.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
                 comando4.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(IDEmpleado))
                 Dim TablaClientes2 As New DataTable

@@ -131,7 +131,7 @@ Partial Public Class verfirmasconimagen
         If (e.KeyChar = CChar(ChrW(13))) Then
             e.Handled = True
             ' A code chosen from the list is looked up again under the same company and centre
-            ' filters, so Rows(0) expects a match.
+            ' filters; with no match the keypress ends after the lookup.
             Cli = ListBox3VFCI.SelectedValue
 
 
@@ -156,6 +156,11 @@ Partial Public Class verfirmasconimagen
             Dim da As New SqlDataAdapter(consulta)
             Dim dt As New DataTable
             da.Fill(dt)
+            If dt.Rows.Count = 0 Then
+                ConexionPrivavia.Close()
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8VFCI.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
             TextBox11VFCI.Text = Convert.ToString(dt.Rows(0)("CLCODIGO"))
             ' The list must be hidden after TextBox8 is set, because setting TextBox8 runs the
@@ -213,7 +218,12 @@ Partial Public Class verfirmasconimagen
         Dim da As New SqlDataAdapter(consulta)
         Dim dt As New DataTable
         da.Fill(dt)
-        ' Rows(0) requires the worker to exist for this company.
+        ' The worker must exist for this company; otherwise the click ends here.
+        If dt.Rows.Count = 0 Then
+            ConexionPrivavia.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox2VFCI.Text = Convert.ToString(dt.Rows(0)("TRNOMBRECOMPLETO"))
         TextBox1VFCI.Text = Convert.ToString(dt.Rows(0)("TRtrabajador"))
         ConexionPrivavia.Close()
@@ -361,6 +371,11 @@ Partial Public Class verfirmasconimagen
         Dim da As New SqlDataAdapter(consulta)
         Dim dt As New DataTable
         da.Fill(dt)
+        If dt.Rows.Count = 0 Then
+            ConexionPrivavia.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         TextBox8VFCI.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
         TextBox11VFCI.Text = Convert.ToString(dt.Rows(0)("CLCODIGO"))

@@ -234,6 +234,11 @@ Partial Public Class verfirmavb
             tabla = New DataTable()
 
             valorcmd.Fill(tabla)
+            If tabla.Rows.Count = 0 Then
+                conn.Close()
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8VERF.Text = Convert.ToString(tabla.Rows(0)("CLNOMBRE"))
             TextBox11VERF.Text = Convert.ToString(tabla.Rows(0)("CLCODIGO"))
 
@@ -486,6 +491,11 @@ Partial Public Class verfirmavb
         tabla = New DataTable()
 
         valorcmd.Fill(tabla)
+        If tabla.Rows.Count = 0 Then
+            conn.Close()
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
         TextBox8VERF.Text = Convert.ToString(tabla.Rows(0)("CLNOMBRE"))
         TextBox11VERF.Text = Convert.ToString(tabla.Rows(0)("CLCODIGO"))
 
