@@ -488,7 +488,7 @@ Public Class AltaClienteSGM
 
                 ' The log ID is one above the highest IDMODIFICACION. For example, 120 becomes
                 ' 121. IDPETICION stores the deleted SGMCLIENTES ID.
-                Dim consultaMaxMod As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", conexion)
+                Dim consultaMaxMod As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", conexion)
                 Dim adaptadorMaxMod As New SqlDataAdapter(consultaMaxMod)
                 Dim dtMaxMod As New DataTable
                 adaptadorMaxMod.Fill(dtMaxMod)

@@ -1068,9 +1068,9 @@ Public Class AnexoFD
       Exit Sub
     End Try
 
-    ' The next modification ID is MAX + 1, for example 41 gives 42. If the table is empty, MAX
-    ' returns NULL, which becomes "" and fails to convert to Integer. This block has no Try.
-    Dim strSQLconta As New SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES",
+    ' The next modification ID is MAX + 1, for example 41 gives 42; an empty table counts as 0.
+    ' This block has no Try.
+    Dim strSQLconta As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES",
     ConexionPrivavia)
     Dim dataAdapterconta As New SqlClient.SqlDataAdapter(strSQLconta)
     Dim dtconta As New DataTable

@@ -146,7 +146,7 @@ Partial Public Class Conciliacion
                         Exit Sub
                     End Try
 
-                    Dim comandox As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                    Dim comandox As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                     Dim Adaptadorx As New SqlDataAdapter(comandox)
                     Dim Tablax As New DataTable
                     Adaptadorx.Fill(Tablax)

@@ -593,7 +593,7 @@ Public Class ConfirmarAlta
                 Dim ADAPTADOR As New SqlDataAdapter(COMANDO)
                 Dim TABLA As New DataTable
                 ADAPTADOR.Fill(TABLA)
-                Dim COMANDO22 As SqlCommand = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", CONSULTA)
+                Dim COMANDO22 As SqlCommand = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", CONSULTA)
                 Dim ADAPTADOR22 As New SqlDataAdapter(COMANDO22)
                 Dim TABLA22 As New DataTable
                 ADAPTADOR22.Fill(TABLA22)

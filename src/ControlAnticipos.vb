@@ -696,7 +696,7 @@ Public Class ControlAnticipos
                             MsgBox("Error al sumar el anticipo" & vbLf & ex.Message, vbCritical)
                         End Try
 
-                        Dim cmdconta66 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", conct)
+                        Dim cmdconta66 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", conct)
 
                         Dim dacmd6 As New SqlDataAdapter(cmdconta66)
                         Dim adacmd6 As New DataTable
@@ -777,7 +777,7 @@ Public Class ControlAnticipos
                             MsgBox("Error al añadir el 103" & vbLf & ex.Message, vbCritical)
                         End Try
 
-                        Dim cmdconta66 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", conct)
+                        Dim cmdconta66 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", conct)
 
                         Dim dacmd6 As New SqlDataAdapter(cmdconta66)
                         Dim adacmd6 As New DataTable

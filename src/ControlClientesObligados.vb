@@ -236,10 +236,9 @@ Public Class ControlClientesObligados
             End Try
 
 
-            ' The log id is the current maximum plus one. For example, a MAX of 41 writes 42. This
-            ' assumes MODIFPETICIONES already holds a row, because a NULL maximum becomes an empty
-            ' string that cannot be read as an Integer.
-            Dim cmsm As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cxs)
+            ' The log id is the current maximum plus one. For example, a MAX of 41 writes 42. An
+            ' empty MODIFPETICIONES counts as 0.
+            Dim cmsm As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cxs)
             Dim adp As New SqlDataAdapter(cmsm)
             Dim tabla As New DataTable
             adp.Fill(tabla)
@@ -461,7 +460,7 @@ Public Class ControlClientesObligados
                     Exit Sub
                 End Try
 
-                Dim cmsm As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cxs)
+                Dim cmsm As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cxs)
                 Dim adp As New SqlDataAdapter(cmsm)
                 Dim tabla As New DataTable
                 adp.Fill(tabla)

@@ -635,9 +635,8 @@ Public Class ControlDeUniformes
                             End Try
 
 
-                            ' The next log id is MAX + 1. On an empty MODIFPETICIONES, MAX is
-                            ' NULL, and converting the resulting empty string to Integer throws.
-                            Dim com1auf As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                            ' The next log id is MAX + 1; an empty MODIFPETICIONES counts as 0.
+                            Dim com1auf As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                             Dim adatador22auf As New SqlDataAdapter(com1auf)
                             Dim dt1auf As New DataTable
                             adatador22auf.Fill(dt1auf)
@@ -700,7 +699,7 @@ Public Class ControlDeUniformes
                             End Try
 
 
-                            Dim com1auf As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                            Dim com1auf As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                             Dim adatador22auf As New SqlDataAdapter(com1auf)
                             Dim dt1auf As New DataTable
                             adatador22auf.Fill(dt1auf)

@@ -356,7 +356,7 @@ modcontpd:
 
 
         'Inserta la Accion A4
-        Dim com1 = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cnn)
+        Dim com1 = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cnn)
         Dim dar1 = New SqlDataAdapter(com1)
         Dim dt1 = New DataTable
         dar1.Fill(dt1)
@@ -366,7 +366,7 @@ modcontpd:
 
         ' The log row is written before the request itself is updated, with a fixed action text.
         Dim comm2 = New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
-            SELECT MAX(IDMODIFICACION) + 1,@idpeticion,@usuario,'" & Date.Now & "','CPD Y CONTRATO PETICION' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", cnn)
+            SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@idpeticion,@usuario,'" & Date.Now & "','CPD Y CONTRATO PETICION' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", cnn)
         comm2.Parameters.AddWithValue("@idpeticion", If(ResID, ""))
         comm2.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
         Dim dar2 = New SqlDataAdapter(comm2)
@@ -452,7 +452,7 @@ modcontpd:
                 cnni2.Open()
 
                 'Inserta la Accion A2
-                Dim comi2 = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
+                Dim comi2 = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
                 Dim dari2 = New SqlDataAdapter(comi2)
                 Dim dti2 = New DataTable
                 dari2.Fill(dti2)
@@ -559,7 +559,7 @@ modcontpd:
                 cnni2.Open()
 
                 'Inserta la Accion A2
-                Dim comi2 = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
+                Dim comi2 = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
                 Dim dari2 = New SqlDataAdapter(comi2)
                 Dim dti2 = New DataTable
                 dari2.Fill(dti2)
@@ -600,7 +600,7 @@ modcontpd:
                 cnni2.Open()
 
                 'Inserta la Accion A2
-                Dim comi2 = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
+                Dim comi2 = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
                 Dim dari2 = New SqlDataAdapter(comi2)
                 Dim dti2 = New DataTable
                 dari2.Fill(dti2)
@@ -640,7 +640,7 @@ modcontpd:
                 cnni2.Open()
 
                 'Inserta la Accion A2
-                Dim comi2 = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
+                Dim comi2 = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cnni2)
                 Dim dari2 = New SqlDataAdapter(comi2)
                 Dim dti2 = New DataTable
                 dari2.Fill(dti2)

@@ -47,7 +47,7 @@ Public Class DetalleRatio
             con.Close()
             Exit Sub
         End Try
-        sqlquery1 = " SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES"
+        sqlquery1 = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
         Sqlcomman1 = New SqlCommand(sqlquery1, con)
         SqlDAdapter1 = New SqlDataAdapter(Sqlcomman1)
         dtable1 = New DataTable

@@ -49,7 +49,7 @@ Public Class DetalleRatio2
                 Exit Sub
             End Try
 
-            Dim consulta As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", conexion)
+            Dim consulta As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", conexion)
             Dim DT12 As SqlDataAdapter = New SqlDataAdapter(consulta)
             Dim TABLA12 As DataTable = New DataTable
             DT12.Fill(TABLA12)

@@ -274,10 +274,9 @@ Partial Public Class ListadoCursos
                     Exit Sub
                 End Try
 
-                ' The next id is MAX + 1, so 41 becomes 42. On an empty table MAX returns NULL,
-                ' the resulting empty string fails the conversion to Integer, and this block has
-                ' no Try.
-                Dim commandmod As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                ' The next id is MAX + 1, so 41 becomes 42; an empty table counts as 0. This block
+                ' has no Try.
+                Dim commandmod As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                 Dim adaptermod As New SqlDataAdapter(commandmod)
                 Dim tablemod As New DataTable()
                 adaptermod.Fill(tablemod)

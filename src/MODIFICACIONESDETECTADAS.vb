@@ -560,9 +560,8 @@ Public Class Modificacionesdetectadas
         If e.ColumnIndex = 0 Then
             Dim cnsherco3 As New SqlConnection(CadenaConexionPrivavia)
             cnsherco3.Open()
-            ' The new log id is MAX + 1. On an empty MODIFPETICIONES, MAX is NULL and the
-            ' resulting "" cannot convert to Integer.
-            Dim CmdMODIF As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cnsherco3)
+            ' The new log id is MAX + 1; an empty MODIFPETICIONES counts as 0.
+            Dim CmdMODIF As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cnsherco3)
             Dim dadMODIF As New SqlDataAdapter(CmdMODIF)
             Dim dtMODIF As New DataTable
             dadMODIF.Fill(dtMODIF)

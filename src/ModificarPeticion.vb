@@ -322,15 +322,13 @@ siguiente19c:
 
             Connection6.Open()
 
-            Dim Command3 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", Connection6)
+            Dim Command3 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", Connection6)
             Dim da3 As New SqlClient.SqlDataAdapter(Command3)
             Dim ds3 As New DataTable
             da3.Fill(ds3)
 
 
-            ' On an empty table MAX gives DBNull. Convert.ToString turns that into "", and
-            ' converting "" to Integer throws into the catch below. Example: MAX 41 gives the next
-            ' id 42.
+            ' An empty table counts as 0. Example: MAX 41 gives the next id 42.
             Dim ContadorNum As Integer = Convert.ToString(ds3.Rows(0)("IDMODIFICACION"))
             ContadorNum = ContadorNum + 1
 

@@ -19,7 +19,7 @@ Partial Public Class PresenciasPisos
                 ' After the loop, id holds the request of the last selected row, and the reload
                 ' below uses only that value.
                 id = Trim(row.Cells("idpeticion").Value)
-                Dim tbip As New Data.SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", conn)
+                Dim tbip As New Data.SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", conn)
                 Dim dsip1 As New SqlClient.SqlDataAdapter(tbip)
                 Dim dt As New Data.DataTable
                 dsip1.Fill(dt)

@@ -228,13 +228,12 @@ Partial Public Class PresenciasSinCubrirPisos
                     End If
 
                     ' The audit key is MAX(IDMODIFICACION) + 1; a maximum of 57 gives 58.
-                    Dim MiConsultaaa100 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                    Dim MiConsultaaa100 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                     Dim SDAaa100 As New SqlDataAdapter(MiConsultaaa100)
                     Dim dbDataSetaa100 As New DataTable
                     SDAaa100.Fill(dbDataSetaa100)
 
-                    ' On an empty MODIFPETICIONES, MAX returns NULL. Convert.ToString then yields
-                    ' "", and assigning that to an Integer throws.
+                    ' An empty MODIFPETICIONES counts as 0.
                     Dim lista170 As Integer = Convert.ToString(dbDataSetaa100.Rows(0)("IDMODIFICACION"))
 
                     lista170 = lista170 + 1

@@ -197,14 +197,13 @@ Partial Public Class VerPeticionesETT
                 Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
                 ConexionPrivavia.Open()
                 Dim QueryAcceso As String
-                QueryAcceso = " SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES"
+                QueryAcceso = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
                 Dim comando As New SqlCommand(QueryAcceso, ConexionPrivavia)
                 Dim Adaptadordatos As New SqlDataAdapter(comando)
                 Dim Tabladatos As New DataTable
                 Adaptadordatos.Fill(Tabladatos)
 
-                ' The next id is MAX + 1. On an empty table MAX is NULL, so the text is empty, the
-                ' conversion throws, and no log row is written.
+                ' The next id is MAX + 1; an empty table counts as 0.
                 Dim mx As Integer = Convert.ToString(Tabladatos.Rows(0)("IDMODIFICACION"))
                 mx = mx + 1
 

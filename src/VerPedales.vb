@@ -343,10 +343,8 @@ Public Class VerPedales
                 Dim cmd As SqlCommand
 
                 ' Each change is first logged in MODIFPETICIONES under the current maximum number
-                ' plus one. On an empty table MAX returns NULL and Convert.ToString gives an empty
-                ' string. CInt then throws, and the catch shows the error without touching the
-                ' record.
-                cmd = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cn)
+                ' plus one. An empty table counts as 0.
+                cmd = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cn)
 
                 Dim sdc As SqlDataAdapter
                 sdc = New SqlDataAdapter(cmd)
@@ -419,7 +417,7 @@ Public Class VerPedales
 
                 Dim cmd As SqlCommand
 
-                cmd = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cn)
+                cmd = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cn)
 
                 Dim sdc As SqlDataAdapter
                 sdc = New SqlDataAdapter(cmd)
@@ -485,7 +483,7 @@ Public Class VerPedales
 
                 Dim cmd As SqlCommand
 
-                cmd = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cn)
+                cmd = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cn)
 
                 Dim sdc As SqlDataAdapter
                 sdc = New SqlDataAdapter(cmd)
@@ -551,7 +549,7 @@ Public Class VerPedales
 
                 Dim cmd As SqlCommand
 
-                cmd = New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", cn)
+                cmd = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cn)
 
                 Dim sdc As SqlDataAdapter
                 sdc = New SqlDataAdapter(cmd)

@@ -839,7 +839,7 @@ Partial Public Class VerPeticionesETT
 
                     ' The modification id is the current maximum plus one, read again on every
                     ' day.
-                    Dim sql6 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                    Dim sql6 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                     Dim ad6 As New SqlDataAdapter(sql6)
                     Dim dt6 As New DataTable
                     ad6.Fill(dt6)

@@ -534,12 +534,12 @@ Partial Public Class VerPeticionesETT
                             If msgresult4 = MsgBoxResult.Yes Then
 
                                 '' METER QUE SE SOLICITE LA CANCELACION AL SUMINISTRADOR
-                                Dim cm4 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                                Dim cm4 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                                 Dim da4 As New SqlDataAdapter(cm4)
                                 Dim dt4 As New DataTable
                                 da4.Fill(dt4)
-                                ' The log id is the current maximum plus one, so MODIFPETICIONES
-                                ' must already hold a row for the conversion to succeed.
+                                ' The log id is the current maximum plus one; an empty
+                                ' MODIFPETICIONES counts as 0.
                                 Dim IDmodi4 As Integer = Convert.ToString(dt4.Rows(0)("IDMODIFICACION"))
                                 IDmodi4 = IDmodi4 + 1
                                 Dim cm5 As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,IDPADRE,MODIFICACION) 
@@ -600,7 +600,7 @@ Partial Public Class VerPeticionesETT
                                 Next
                             End If
 
-                            Dim cm6 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                            Dim cm6 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                             Dim da6 As New SqlDataAdapter(cm6)
                             Dim dt6 As New DataTable
                             da6.Fill(dt6)
@@ -668,7 +668,7 @@ Partial Public Class VerPeticionesETT
                             End If
 
                             ' METER QUE SE SOLICITE LA ANULACION
-                            Dim cm4 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                            Dim cm4 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                             Dim da4 As New SqlDataAdapter(cm4)
                             Dim dt4 As New DataTable
                             da4.Fill(dt4)

@@ -23,7 +23,7 @@ Partial Public Class VerPeticionesETT
                 ' "S".
                 If varAutorizado = "N" And VarAcceso <> "7" Then
                     varAutorizado = "S"
-                    Dim Minumdoop As New SqlClient.SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+                    Dim Minumdoop As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                     Dim dapMin As New SqlClient.SqlDataAdapter(Minumdoop)
                     Dim dstMin As New DataTable
                     dapMin.Fill(dstMin)

@@ -683,7 +683,7 @@ A2:
             Next
 
             'fin del bucle de presencias
-            Dim scommand3 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
+            Dim scommand3 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
 
             Dim sadapter3 As New SqlDataAdapter(scommand3)
 
@@ -878,7 +878,7 @@ A2:
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
-                Dim scommand3 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES",
+                Dim scommand3 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES",
                                                 ConexionPrivavia)
 
                 Dim sadapter3 As New SqlDataAdapter(scommand3)

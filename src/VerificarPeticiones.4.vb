@@ -563,14 +563,13 @@ Partial Public Class VerificarPeticiones
                     Adapter.Fill(tabla)
 
                     '' UNA MODIFICACION MAS
-                    Dim Command2 As New SqlCommand(" SELECT MAX(IDMODIFICACION) IDMODIFICACION FROM MODIFPETICIONES", connection)
+                    Dim Command2 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", connection)
                     Dim Adapter2 As New SqlDataAdapter(Command2)
                     Dim tabla2 As New DataTable
                     Adapter2.Fill(tabla2)
 
-                    ' The next audit id is the current maximum plus one, e.g. 41 gives 42. This
-                    ' needs MODIFPETICIONES to hold at least one row, because MAX over no rows is
-                    ' NULL.
+                    ' The next audit id is the current maximum plus one, e.g. 41 gives 42. An empty
+                    ' MODIFPETICIONES counts as 0.
                     Dim idmod As Integer = Convert.ToString(tabla2.Rows(0)("IDMODIFICACION"))
                     Dim sum As Integer = idmod + 1
 
