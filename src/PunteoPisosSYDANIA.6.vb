@@ -233,6 +233,10 @@ Partial Class PunteoPisosSYDANIA
                     CadenaSP = CadenaSP & " AND MONTH(sprfecha) = '12'"
                 End If
                 CadenaSIN = CadenaSIN & " AND MONTH(r.fechainicio) = '12'"
+            Case Else
+                MsgBox("Selecciona un mes")
+                Me.Cursor = Cursors.Default
+                Exit Sub
         End Select
 
         Dim contadorsinbl As Integer
