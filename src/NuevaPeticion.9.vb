@@ -354,6 +354,10 @@ Partial Public Class NuevaPeticion
             ' The list stays open so the category can be picked again.
             Exit Sub
         End Try
+        If TablaSYDANIA.Rows.Count = 0 Then
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
         CATE = Convert.ToString(TablaSYDANIA.Rows(0).Item("canombre"))
         TextBox10NPI.Text = Convert.ToString(TablaSYDANIA.Rows(0).Item("canombre"))
         Me.Cursor = System.Windows.Forms.Cursors.Default

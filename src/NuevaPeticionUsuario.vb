@@ -475,6 +475,9 @@ Public Class NuevaPeticionUsuario
         Dim AdpTraN As New SqlClient.SqlDataAdapter(ConexionTra)
         Dim ComboConsultaN = New DataTable
         AdpTraN.Fill(ComboConsultaN)
+        If ComboConsultaN.Rows.Count = 0 Then
+            Exit Sub
+        End If
 
         If Convert.ToString(ComboConsultaN.Rows(0)("TRNUMSS")) IsNot DBNull.Value Then
             AsignacionVariables.NumSS = Convert.ToString(ComboConsultaN.Rows(0)("TRNUMSS"))
@@ -533,7 +536,13 @@ Public Class NuevaPeticionUsuario
 
                 Dim RES As Double = Convert.ToDouble(dt4.Rows(0)("totalhoras"))
 
-                RES = RES + Convert.ToDouble(TextBox2.Text)
+                Dim RESHORAS As Double
+                If Not Double.TryParse(TextBox2.Text, RESHORAS) Then
+                    MsgBox("Introduce un numero de horas valido", MsgBoxStyle.Critical)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End If
+                RES = RES + RESHORAS
                 ' Any positive total refuses the worker. VarAcceso 5, 10 and 8 skip this refusal.
                 If RES > "0" And AsignacionVariables.VarAcceso <> "5" And AsignacionVariables.VarAcceso <> "10" And AsignacionVariables.VarAcceso <> "8" Then
                     Dim RESTOTAL3 As Double = RES - 8

@@ -108,10 +108,12 @@ Partial Public Class PeticionesCliente
             End If
         Next
         ' The parentheses keep the OR chain from escaping the AND conditions, giving for example "
-        ' AND ( PCIDSUBCLIENTE = 'a' OR PCIDSUBCLIENTE = 'b')". With no centre rows, both
-        ' fragments stay empty and only the validation and completion filters apply.
+        ' AND ( PCIDSUBCLIENTE = 'a' OR PCIDSUBCLIENTE = 'b')". With no centre rows only the
+        ' client, company and centre filter applies.
         If Not cadenacliysub = "" Then
             cadenacliysub = " AND (" & cadenacliysub & ")"
+        Else
+            cadenacliysub2 = " and PCIDCLIENTE = @pcidcliente and PCEMPRESA = @pcempresa and PCCENTRO = @pccentro"
         End If
         ' Binding the centres selects the first one, which then drives the category query through
         ' ComboBox2NPC.SelectedValue.
@@ -183,6 +185,9 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
+            sQuery8.Parameters.AddWithValue("@pcidcliente", Cli & "")
+            sQuery8.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
+            sQuery8.Parameters.AddWithValue("@pccentro", valorCentro & "")
             Dim dp7 As New System.Data.SqlClient.SqlDataAdapter(sQuery8)
             Try
                 dp7.Fill(dt4R)
@@ -259,6 +264,9 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where   pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
+            sQueryPC.Parameters.AddWithValue("@pcidcliente", Cli & "")
+            sQueryPC.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
+            sQueryPC.Parameters.AddWithValue("@pccentro", valorCentro & "")
             Dim dpPC As New System.Data.SqlClient.SqlDataAdapter(sQueryPC)
             Dim dSPC As New DataTable
             Try

@@ -119,7 +119,7 @@ Public Class PonTrabajador
             Dim dt2 As New DataTable
             da2.Fill(dt2)
             DNI = Convert.ToString(dt2.Rows(0).Item("TRNIF"))
-            If Not Convert.ToString(dt2.Rows(0).Item("TRNUMSS")) Is DBNull.Value Then
+            If Not IsDBNull(dt2.Rows(0).Item("TRNUMSS")) Then
                 DNI = Convert.ToString(dt2.Rows(0).Item("TRNIF"))
                 NumSS = Convert.ToString(dt2.Rows(0).Item("TRNUMSS"))
 

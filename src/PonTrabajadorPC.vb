@@ -105,9 +105,8 @@ Public Class PonTrabajadorPC
         vatZ2.Fill(dataTevez)
         DNI = Convert.ToString(dataTevez.Rows(0)("TRNIF"))
         VarTelefMovil = Convert.ToString(dataTevez.Rows(0)("trtelefmovil"))
-        ' This branch is never taken: Convert.ToString returns a String, never DBNull.Value. A
-        ' null TRNUMSS arrives as an empty string, and the incident lookup runs for every worker.
-        If Convert.ToString(dataTevez.Rows(0)("TRNUMSS")) Is DBNull.Value Then
+        ' A worker without a social security number skips the incident lookup.
+        If IsDBNull(dataTevez.Rows(0)("TRNUMSS")) Then
         Else
             DNI = Convert.ToString(dataTevez.Rows(0)("TRNIF"))
             NumSS = Convert.ToString(dataTevez.Rows(0)("TRNUMSS"))

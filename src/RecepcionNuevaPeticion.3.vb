@@ -11,7 +11,7 @@ Partial Public Class RecepcionNuevaPeticion
         ' DrawItem can be raised with an Index of -1, for example when the list is empty, so only
         ' indexes of existing items are drawn.
         If e.Index >= 0 AndAlso e.Index < ListBoxempguvGC.Items.Count Then
-            ' The text is read before CampoVisible is reassigned below.
+            ' The item keeps its own name; only the colours below depend on its code.
             Dim item As String = ListBoxempguvGC.Items(e.Index).ToString()
             ' elidNPC is not a local, so after each repaint it refers to the last item drawn. The
             ' Click handler hands over the selected item instead.
@@ -21,28 +21,21 @@ Partial Public Class RecepcionNuevaPeticion
             Dim foreColor As Color = Color.White ' Color de texto predeterminado
 
             ' CampoOculto holds the worker type code: "1" marks external workers, and 3, 4, 5, 6
-            ' and 9 mark internal workers, each with its own colour. Painting also writes the
-            ' matching label into CampoVisible on the item.
+            ' and 9 mark internal workers, each with its own colour.
             Select Case elidNPC.CampoOculto
                 Case "1"
-                    elidNPC.CampoVisible = "Trabajadores externos"
                     backColor = Color.DarkGreen
                 Case "3"
-                    elidNPC.CampoVisible = "Trabajadores internos"
                     backColor = Color.DimGray
                 Case "4"
-                    elidNPC.CampoVisible = "Trabajadores internos"
                     backColor = Color.SaddleBrown
                 Case "5"
-                    elidNPC.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkBlue
                 Case "6"
-                    elidNPC.CampoVisible = "Trabajadores internos"
                     backColor = Color.Crimson
                 Case "9"
-                    elidNPC.CampoVisible = "Trabajadores internos"
                     backColor = Color.DarkViolet
-                ' Any other code keeps a white background and leaves CampoVisible unchanged.
+                ' Any other code keeps a white background.
                 Case Else
                     backColor = Color.White
             End Select

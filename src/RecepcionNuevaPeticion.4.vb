@@ -233,8 +233,8 @@ Partial Public Class RecepcionNuevaPeticion
 
 
 
-        Dim CmdEmpCentro As New SqlCommand("select cacodigo from no3001.dbo.catego inner join PRIVAVIA.DBO.EnlaceDptoCat on cacodigo = IDCATEGORIA
-                                    where cacodigo <> IDCATEGORIA", ConexionPrivavia)
+        Dim CmdEmpCentro As New SqlCommand("select cacodigo from no3001.dbo.catego left join PRIVAVIA.DBO.EnlaceDptoCat on cacodigo = IDCATEGORIA
+                                    where IDCATEGORIA is null", ConexionPrivavia)
         Dim DtEmpCentro As New DataTable
         Dim DaEmpCentro As New SqlDataAdapter(CmdEmpCentro)
         Try

@@ -5,12 +5,18 @@ Imports System.Drawing.Printing
 Partial Public Class RecepcionNuevaPeticion
     Inherits System.Windows.Forms.Form
 
+    ' Centre filter of the client last chosen (clicked, or typed by its code) and the values of
+    ' its placeholders, reused by the sub-client search.
+    Private filtroSubclientesRNP As String = " AND 1 = 0"
+    Private valoresSubclientesRNP As New List(Of String)
+
     ''' <summary>
     ''' Loads the sub-clients of the picked client into ListBox4RNPE, limited to those the user may
     ''' see, and builds the OR condition that carries that limit.
     ''' </summary>
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3RNPE.Click
         Cli = ListBox3RNPE.SelectedValue
+        filtroSubclientesRNP = " AND 1 = 0"
         Dim sqlcDatos As SqlClient.SqlCommand
         Dim dadDatos As SqlClient.SqlDataAdapter
         Dim dtDatos As DataTable
@@ -34,10 +40,15 @@ Partial Public Class RecepcionNuevaPeticion
             Try
                 dadDatos.Fill(dtDatos)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtDatos.Rows.Count = 0 Then
+                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8RNPE.Text = Convert.ToString(dtDatos.Rows(0).Item("CLNOMBRE"))
             TextBox11RNPE.Text = Convert.ToString(dtDatos.Rows(0).Item("CLCODIGO"))
             ListBox3RNPE.Visible = False
@@ -79,10 +90,15 @@ Partial Public Class RecepcionNuevaPeticion
             Try
                 dadDatos2.Fill(dtDatos2)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
+            If dtDatos2.Rows.Count = 0 Then
+                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             TextBox8RNPE.Text = Convert.ToString(dtDatos2.Rows(0).Item("CLNOMBRE"))
             TextBox11RNPE.Text = Convert.ToString(dtDatos2.Rows(0).Item("CLCODIGO"))
             ListBox3RNPE.Visible = False
@@ -103,6 +119,8 @@ Partial Public Class RecepcionNuevaPeticion
         If cadenitaA <> "" Then
             cadenitaA = " AND (" & cadenitaA & ")"
         End If
+        filtroSubclientesRNP = cadenitaA
+        valoresSubclientesRNP = valoresCentroCliente
         Dim sqlcDatosF As SqlClient.SqlCommand
         Dim dadDatosF As SqlClient.SqlDataAdapter
         Dim dtDatosF As DataTable
@@ -193,7 +211,7 @@ Partial Public Class RecepcionNuevaPeticion
             ' Aquí obtenemos los valores únicos para predecir 
             sqlcDatosF = New SqlClient.SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
                       cencli ON clientes.clempresa = cencli.cclempresa AND clientes.clcentro = cencli.cclcentro AND clientes.clcodigo = cencli.cclcodigo
-                        WHERE (clientes.clcodigo = @cli) AND (CLEMPRESA = @empresa AND CLCENTRO = @centro) AND
+                        WHERE (clientes.clcodigo = @cli) AND (CLEMPRESA = @empresa AND CLCENTRO = @centro) " & If(varAutorizado = "S", "", filtroSubclientesRNP) & " AND
                         CCLNOMBRE <> '.' AND CCLNOMBRE <> ',' AND CCLNOMBRE <> '0'  AND CCLNOMBRE <> '1'    and (cencli.cclbloqueado = 'N' or cencli.cclbloqueado is null)
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
@@ -202,6 +220,9 @@ Partial Public Class RecepcionNuevaPeticion
             sqlcDatosF.Parameters.AddWithValue("@empresa", If(valorEmpresacpcl, ""))
             sqlcDatosF.Parameters.AddWithValue("@centro", If(valorCentroCPcl, ""))
             sqlcDatosF.Parameters.AddWithValue("@texto", TextBox9RNPE.Text)
+            For n = 0 To valoresSubclientesRNP.Count - 1
+                sqlcDatosF.Parameters.AddWithValue("@centrocliente" & n, valoresSubclientesRNP(n))
+            Next
             dtDatosF = New DataTable
             dadDatosF = New SqlClient.SqlDataAdapter(sqlcDatosF)
 

@@ -23,6 +23,10 @@ Partial Public Class RecepcionNuevaPeticion
             ' The list stays open so the category can be picked again.
             Exit Sub
         End Try
+        If TablaSYDANIA.Rows.Count = 0 Then
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
         CATE = Convert.ToString(TablaSYDANIA.Rows(0).Item("canombre"))
         TextBox10RNPE.Text = Convert.ToString(TablaSYDANIA.Rows(0).Item("canombre"))
         Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -86,7 +90,7 @@ Partial Public Class RecepcionNuevaPeticion
                         adaptadort.Fill(t)
 
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Me.Cursor = System.Windows.Forms.Cursors.Default
                         Exit Sub
 
@@ -119,6 +123,9 @@ Partial Public Class RecepcionNuevaPeticion
                     ' Two matching centres A and B give " AND ( cclCENTROCLIENTE = 'A'  or
                     ' cclCENTROCLIENTE = 'B' )". The value stays empty for authorised users.
                     If cadenitaA <> "" Then cadenitaA = " AND (" & cadenitaA & ")"
+                    ' The sub-client search of this client keeps the same filter.
+                    filtroSubclientesRNP = cadenitaA
+                    valoresSubclientesRNP = New List(Of String)
 
                 End If
                 ' Always at least 1 here: authorised users set it to 1, and others exit above when

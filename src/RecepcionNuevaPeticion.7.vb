@@ -29,7 +29,7 @@ Partial Public Class RecepcionNuevaPeticion
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        If Convert.ToString(dt.Rows(0)("TRNUMSS")) Is DBNull.Value Then
+        If dt.Rows.Count = 0 OrElse IsDBNull(dt.Rows(0)("TRNUMSS")) Then
             GoTo fin
         End If
         NumSS = Convert.ToString(dt.Rows(0)("TRNUMSS"))
@@ -110,7 +110,13 @@ fin:
             ' Only the first date returned by cmd7 is tested against the eight-hour limit.
             If dt8.Rows.Count > 0 Then
                 Dim sumaII As Double = Convert.ToDouble(dt8.Rows(0)("totalhoras"))
-                sumaII = sumaII + Convert.ToDouble(TextBox2RNPE.Text)
+                Dim horasII As Double
+                If Not Double.TryParse(TextBox2RNPE.Text, horasII) Then
+                    MsgBox("Introduce un numero de horas valido", MsgBoxStyle.Critical)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End If
+                sumaII = sumaII + horasII
 
                 ' The worker is blocked only when all three conditions hold. Client "531" and
                 ' access levels 5, 8 and 10 are never blocked.
@@ -314,8 +320,9 @@ fin:
                 .Text = "SELECCIONA RESPONSABLE"
             End With
             Me.Cursor = Cursors.Default
+        Else
+            ListBox6RNPE.Visible = False
         End If
-        ListBox6RNPE.Visible = False
     End Sub
 
     ''' <summary>
@@ -339,7 +346,7 @@ fin:
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        If Convert.ToString(dt.Rows(0)("UBICACION")) Is DBNull.Value Then
+        If dt.Rows.Count = 0 OrElse IsDBNull(dt.Rows(0)("UBICACION")) Then
             MsgBox("ESte cliente no tiene ubicaciones")
             ListBox2RNPE.Visible = False
             Me.Cursor = Cursors.Default
@@ -372,7 +379,7 @@ fin:
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        If Convert.ToString(dt.Rows(0)("RESPONSABLE")) Is DBNull.Value Then
+        If dt.Rows.Count = 0 OrElse IsDBNull(dt.Rows(0)("RESPONSABLE")) Then
             MsgBox("Este cliente no tiene responsables")
             ListBox6RNPE.Visible = False
             Me.Cursor = Cursors.Default

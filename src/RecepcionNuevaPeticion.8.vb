@@ -75,7 +75,7 @@ Partial Public Class RecepcionNuevaPeticion
                 Try
                     da.Fill(dt)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     pantalla.Cursor = Cursors.Default
 
                     Exit Sub
