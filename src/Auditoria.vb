@@ -205,7 +205,7 @@ Public Class Auditoria
         For k = 1 To nColum
             If DataGridViewListotl.Columns(k - 1).Visible = True Then
                 Hoja.Cells(7, j) = DataGridViewListotl.Columns(k - 1).HeaderText.ToString
-                Hoja.Cells(7, j).Interior.Color = Color.LightSeaGreen
+                Hoja.Cells(7, j).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 Hoja.Cells(7, j).Font.Bold = True
                 j = j + 1
             End If

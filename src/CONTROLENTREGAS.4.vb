@@ -31,7 +31,7 @@ Partial Public Class ControlEntregas
         For i As Integer = 1 To A
             If (DataGridViewentu.Columns(i - 1).Visible) Then
                 shXL.Cells(7, x) = DataGridViewentu.Columns(i - 1).HeaderText.ToString()
-                shXL.Cells(7, x).Interior.Color = Color.LightSeaGreen
+                shXL.Cells(7, x).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 shXL.Cells(7, x).Font.Bold = True
                 x = x + 1
             End If

@@ -59,7 +59,7 @@ Public Class ControlAlmacenvb
 
         For j = 0 To DataGridViewLisUnfd.ColumnCount - 1
             oSheet.Cells.Item(7, j + 1) = DataGridViewLisUnfd.Columns(j).HeaderText
-            oSheet.Cells.Item(7, j + 1).Interior.Color = Color.LightSeaGreen
+            oSheet.Cells.Item(7, j + 1).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
             For i = 0 To DataGridViewLisUnfd.RowCount - 1
                 oSheet.Cells.Item(i + 8, j + 1) = DataGridViewLisUnfd.Rows(i).Cells(j).Value
             Next

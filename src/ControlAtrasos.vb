@@ -336,7 +336,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
         For j = 1 To totalColumnas Step 1
             If DataGridViewAtras.Columns(j - 1).Visible Then
                 hoja.Cells.Item(7, guardarColumna) = DataGridViewAtras.Columns(j - 1).HeaderText.ToString
-                hoja.Cells.Item(7, guardarColumna).Interior.Color = Color.LightSeaGreen
+                hoja.Cells.Item(7, guardarColumna).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 hoja.Cells.Item(7, guardarColumna).Font.Bold = True
                 guardarColumna += 1
             End If

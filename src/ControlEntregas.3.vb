@@ -267,7 +267,7 @@ Partial Public Class ControlEntregas
         For i = 1 To numerocolum
             If DataGridViewLisUnfd.Columns(i - 1).Visible = True Then
                 oSheet.Cells.Item(7, numcolum) = DataGridViewLisUnfd.Columns(i - 1).HeaderText.ToString
-                oSheet.Cells.Item(7, numcolum).Interior.Color = Color.LightSeaGreen
+                oSheet.Cells.Item(7, numcolum).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 oSheet.Cells.Item(7, numcolum).Font.Bold = True
                 numcolum += 1
             End If

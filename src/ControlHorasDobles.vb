@@ -371,7 +371,7 @@ ss:
                 ' Headers go on row 7 and data starts on row 8, leaving rows 1-6 for the title and
                 ' the logo.
                 worksheet.Cells(7, contador2) = DataGridViewhd.Columns(columnas - 1).HeaderText.ToString
-                worksheet.Cells(7, contador2).Interior.Color = System.Drawing.Color.LightSeaGreen
+                worksheet.Cells(7, contador2).Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSeaGreen)
                 worksheet.Cells(7, contador2).Font.Bold = True
                 contador2 += 1
             End If

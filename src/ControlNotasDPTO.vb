@@ -63,10 +63,10 @@ Public Class ControlNotasDPTO
 
         Else
             If Cadena1 = "" Then
-                ' Both ends are inclusive. The literals are written in day/month/year order.
-                Cadena1 = "  where (FECHANOTA >= '" & FechaSalida2 & "' AND FECHANOTA <= '" & FechaSalida3 & "')"
+                ' Both ends are inclusive; the end takes the whole day. The literals are written in day/month/year order.
+                Cadena1 = "  where (FECHANOTA >= '" & FechaSalida2 & "' AND FECHANOTA < DATEADD(day, 1, '" & FechaSalida3 & "'))"
             Else
-                Cadena1 = Cadena1 & " AND (FECHANOTA >= '" & FechaSalida2 & "' AND FECHANOTA <= '" & FechaSalida3 & "')"
+                Cadena1 = Cadena1 & " AND (FECHANOTA >= '" & FechaSalida2 & "' AND FECHANOTA < DATEADD(day, 1, '" & FechaSalida3 & "'))"
             End If
         End If
 

@@ -917,7 +917,7 @@ Public Class ControlPedidos
 
             If DataGridViewCPET.Columns(i - 1).Visible = True Then
                 hojaTrabajo.Cells(7, columnasEsc) = DataGridViewCPET.Columns(i - 1).HeaderText.ToString
-                hojaTrabajo.Cells(7, columnasEsc).Interior.Color = System.Drawing.Color.LightSeaGreen
+                hojaTrabajo.Cells(7, columnasEsc).Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSeaGreen)
                 hojaTrabajo.Cells(7, columnasEsc).Font.Bold = True
 
                 columnasEsc += 1

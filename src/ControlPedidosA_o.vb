@@ -670,7 +670,7 @@ Public Class ControlPedidosAño
             If DataGridViewCPETA.Columns(k - 1).Visible = True Then
                 exShh.Cells(7, Cont) = DataGridViewCPETA.Columns(k - 1).HeaderText.ToString
                 'Negrita
-                exShh.Cells(7, Cont).Interior.Color = Color.LightSeaGreen
+                exShh.Cells(7, Cont).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 exShh.Cells(7, Cont).Font.Bold = True
                 Cont = Cont + 1
             End If

@@ -555,7 +555,7 @@ Public Class ControlPresenciasComparavb
             ' reach the sheet. indicecab keeps the exported headers contiguous.
             If DataGridViewCPETAC.Columns(c - 1).Visible = True Then
                 oSheet.Cells(7, indicecab) = DataGridViewCPETAC.Columns(c - 1).HeaderText.ToString()
-                oSheet.Cells(7, indicecab).Interior.Color = Color.LightSeaGreen
+                oSheet.Cells(7, indicecab).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 oSheet.Cells(7, indicecab).Font.Bold = True
                 indicecab = indicecab + 1
             End If

@@ -211,7 +211,7 @@ Partial Public Class ControlRatios
                 ' Headers go in row 7 and data starts at row 8; rows 1 to 6 hold the logo and the
                 ' title.
                 xlworksheet.Cells(7, C) = DataGridViewratios.Columns(i - 1).HeaderText.ToString
-                xlworksheet.Cells(7, C).Interior.Color = Color.LightSeaGreen
+                xlworksheet.Cells(7, C).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 xlworksheet.Cells(7, C).Font.Bold = True
                 C += 1
             End If

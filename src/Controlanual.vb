@@ -1007,7 +1007,7 @@ Public Class Controlanual
         For i As Integer = 1 To totcolumnasT
             If Me.DataGridViewratiosa.Columns(i - 1).Visible = True Then
                 xlHoja1.Cells(7, posicioncolumna) = Me.DataGridViewratiosa.Columns(i - 1).HeaderText.ToString
-                xlHoja1.Cells(7, posicioncolumna).Interior.Color = Color.LightSeaGreen
+                xlHoja1.Cells(7, posicioncolumna).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 xlHoja1.Cells(7, posicioncolumna).Font.Bold = True
                 posicioncolumna = posicioncolumna + 1
             End If

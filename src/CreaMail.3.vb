@@ -193,8 +193,8 @@ Partial Public Class CreaMail
                 sal2 = ""
 
             Next i
-            ' pag counts the closing page too. Pages that end in a break number themselves at
-            ' 600,810, and the last page uses 700,1100.
+            ' pag counts the closing page too. Pages that end in a break and the last page number
+            ' themselves at 600,810.
             pag = pag + 1
             ' This prints the total number of rows in the whole list, not just the rows on this
             ' page.
@@ -208,7 +208,7 @@ Partial Public Class CreaMail
                 e.Graphics.DrawString("Observaciones: " + TextBox2CREM.Text, fuente7, Brushes.Black, 40, y + 30)
             End If
 
-            e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 700, 1100)
+            e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 600, 810)
         Else
             ' COMIENZA OPCION 2 DE LISTADO
             '
@@ -336,7 +336,7 @@ Partial Public Class CreaMail
                     e.Graphics.DrawString("Observaciones: " + TextBox2CREM.Text, fuente7, Brushes.Black, 40, y + 30)
                 End If
 
-                e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 700, 1100)
+                e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 600, 810)
             Else
                 ' Mode 3 runs when neither mode checkbox is ticked. It uses the same filter as
                 ' mode 2.
@@ -461,7 +461,7 @@ Partial Public Class CreaMail
                     e.Graphics.DrawString("Observaciones: " + TextBox2CREM.Text, fuente7, Brushes.Black, 40, y + 30)
                 End If
 
-                e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 700, 1100)
+                e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 600, 810)
 
             End If
 

@@ -204,7 +204,7 @@ Partial Public Class CreaMail
             e.Graphics.DrawString("Observaciones: " & TextBox2CREM.Text, fuente18, Brushes.Black, 40, (y + 30))
             e.Graphics.DrawString("CPD/Cont: " & sal2, fuente12, Brushes.Black, 40, (y + 50))
         End If
-        e.Graphics.DrawString("Pagina: " & pag, fuente18, Brushes.Black, 700, 1100)
+        e.Graphics.DrawString("Pagina: " & pag, fuente18, Brushes.Black, 600, 810)
         ' Reached only when the loop finishes, which means on the last page. Earlier pages return
         ' before this line and so still filter by location.
         AsignacionVariables.cadenaUbicaciones = ""

@@ -728,7 +728,7 @@ union all
         For J = 1 To Y
             If (DataGridView1CUPISa.Columns(J - 1).Visible) Then
                 hojatrabajo.Cells(7, I) = DataGridView1CUPISa.Columns(J - 1).HeaderText.ToString
-                hojatrabajo.Cells(7, I).Interior.Color = System.Drawing.Color.LightSeaGreen
+                hojatrabajo.Cells(7, I).Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSeaGreen)
                 hojatrabajo.Cells(7, I).Font.Bold = True
                 I = I + 1
             End If

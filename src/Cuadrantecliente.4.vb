@@ -114,7 +114,7 @@ Partial Public Class Cuadrantecliente
                     With Sht.Range("A6", "AK6")
                         .Font.Bold = True
                         .VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
-                        .Interior.Color = Color.LightSeaGreen
+                        .Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                         .RowHeight = 15
                     End With
                     Sht.Range("A6", "AK6").Cells.Borders(Excel.XlBordersIndex.xlEdgeLeft).LineStyle = Excel.XlLineStyle.xlContinuous
@@ -148,15 +148,15 @@ Partial Public Class Cuadrantecliente
                                 Sht.Cells(i + 7, j + 1).HorizontalAlignment = Excel.XlVAlign.xlVAlignCenter
                                 If XApp.Cells(i + 7, j + 1).value = "N" Then
                                     XApp.Cells(i + 7, j + 1).value = "Sin Verificar"
-                                    XApp.Cells(i + 7, j + 1).Interior.Color = Color.LightCoral
+                                    XApp.Cells(i + 7, j + 1).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightCoral)
                                     ' Column 5 (E) is TOTAL, so the row total takes the same
                                     ' colour as its status.
-                                    XApp.Cells(i + 7, 5).Interior.Color = Color.LightCoral
+                                    XApp.Cells(i + 7, 5).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightCoral)
 
                                 Else
                                     XApp.Cells(i + 7, j + 1).value = "Verificado"
-                                    XApp.Cells(i + 7, j + 1).Interior.Color = Color.LightGreen
-                                    XApp.Cells(i + 7, 5).Interior.Color = Color.LightGreen
+                                    XApp.Cells(i + 7, j + 1).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightGreen)
+                                    XApp.Cells(i + 7, 5).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightGreen)
                                 End If
                             End If
                             ' Grid column 3 is column D, the worker column, which is set in a
@@ -226,7 +226,7 @@ Partial Public Class Cuadrantecliente
                     With Sht.Range("A6", "AJ6")
                         .Font.Bold = True
                         .VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
-                        .Interior.Color = Color.LightSeaGreen
+                        .Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                         .RowHeight = 15
                     End With
                     Sht.Range("A6", "AJ6").Cells.Borders(Excel.XlBordersIndex.xlEdgeLeft).LineStyle = Excel.XlLineStyle.xlContinuous
@@ -256,14 +256,14 @@ Partial Public Class Cuadrantecliente
                                 Sht.Cells(i + 7, j + 1).HorizontalAlignment = Excel.XlVAlign.xlVAlignCenter
                                 If XApp.Cells(i + 7, j + 1).value = "N" Then
                                     XApp.Cells(i + 7, j + 1).value = "Sin Verificar"
-                                    XApp.Cells(i + 7, j + 1).Interior.Color = Color.LightCoral
-                                    XApp.Cells(i + 7, 4).Interior.Color = Color.LightCoral
+                                    XApp.Cells(i + 7, j + 1).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightCoral)
+                                    XApp.Cells(i + 7, 4).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightCoral)
 
 
                                 Else
                                     XApp.Cells(i + 7, j + 1).value = "Verificado"
-                                    XApp.Cells(i + 7, j + 1).Interior.Color = Color.LightGreen
-                                    XApp.Cells(i + 7, 4).Interior.Color = Color.LightGreen
+                                    XApp.Cells(i + 7, j + 1).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightGreen)
+                                    XApp.Cells(i + 7, 4).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightGreen)
 
                                 End If
                             End If

@@ -941,7 +941,7 @@ Public Class DiasCotizadosDesdeHasta
         For i As Integer = 1 To NCol
             If DataGridViewctfinal.Columns(i - 1).Visible = True Then
                 exHoja.Cells.Item(7, dcol) = DataGridViewctfinal.Columns(i - 1).HeaderText.ToString
-                exHoja.Cells(7, dcol).Interior.Color = Color.LightSeaGreen
+                exHoja.Cells(7, dcol).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 exHoja.Cells(7, dcol).Font.Bold = True
                 dcol = dcol + 1
             End If

@@ -391,9 +391,9 @@ Partial Public Class EnviadoDiplomas
                 End Try
 
                 ' DSID is found again by file name, worker and company. IDTRABAJADOR is "0" for
-                ' every worker with a NULL trTRABAJADOR, so the match rests on the file name being
-                ' unique. With several matches, Rows(0) takes whichever the server returns first.
-                Dim comandoCb As New SqlClient.SqlCommand("SELECT DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc and DSIDTRABAJADOR = @trabajador and DSEMPRESA = @empresa", ConexionPrivavia)
+                ' every worker with a NULL trTRABAJADOR, so the match rests on the file name. With
+                ' several matches, the newest row (highest DSID) is taken.
+                Dim comandoCb As New SqlClient.SqlCommand("SELECT TOP 1 DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc and DSIDTRABAJADOR = @trabajador and DSEMPRESA = @empresa ORDER BY DSID DESC", ConexionPrivavia)
                 comandoCb.Parameters.AddWithValue("@nombredoc", CStr(nombrepdf))
                 comandoCb.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
                 comandoCb.Parameters.AddWithValue("@empresa", IDEMPRESA)

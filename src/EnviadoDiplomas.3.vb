@@ -483,9 +483,9 @@ Partial Public Class EnviadoDiplomas
 
                 '''''''''''''''''''''''''''''''''''''''''''''''''''
                 Dim idocus As String
-                ' The ID is read back by file name, worker and company, and the first row is
-                ' taken. Rows(0) throws if nothing comes back.
-                Dim Coman3 As New SqlCommand("SELECT DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @NOMBDOC and DSIDTRABAJADOR = @IDTRA and DSEMPRESA = @EMPRESA", ConexionPrivavia)
+                ' The ID is read back by file name, worker and company, and the newest row
+                ' (highest DSID) is taken. Rows(0) throws if nothing comes back.
+                Dim Coman3 As New SqlCommand("SELECT TOP 1 DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @NOMBDOC and DSIDTRABAJADOR = @IDTRA and DSEMPRESA = @EMPRESA ORDER BY DSID DESC", ConexionPrivavia)
                 Coman3.Parameters.AddWithValue("@NOMBDOC", CStr(Pdffinal))
                 Coman3.Parameters.AddWithValue("@IDTRA", IDTRA)
                 Coman3.Parameters.AddWithValue("@EMPRESA", EMPRESA)

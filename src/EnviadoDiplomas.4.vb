@@ -462,9 +462,8 @@ Partial Public Class EnviadoDiplomas
                 End Try
 
                 ' The insert returns no key, so the new DSID is found again by document name,
-                ' worker and company. The random suffix in the name is what keeps this lookup to
-                ' one row, and Rows(0) takes the first if several match.
-                Dim ConsultaID As New SqlClient.SqlCommand("SELECT DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc and DSIDTRABAJADOR = @idtrabajador and DSEMPRESA = @empresa", ConexionPrivavia)
+                ' worker and company. If several match, the newest row (highest DSID) is taken.
+                Dim ConsultaID As New SqlClient.SqlCommand("SELECT TOP 1 DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc and DSIDTRABAJADOR = @idtrabajador and DSEMPRESA = @empresa ORDER BY DSID DESC", ConexionPrivavia)
                 ConsultaID.Parameters.AddWithValue("@nombredoc", CStr(ItemEvenro))
                 ConsultaID.Parameters.AddWithValue("@idtrabajador", If(CStr(IDTRABAJADOR), ""))
                 ConsultaID.Parameters.AddWithValue("@empresa", EMPRESA)

@@ -225,7 +225,7 @@ Public Class ExportarDallaren
             .Font.Name = "ARIAL"
             .Font.Bold = True
             .VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
-            .Interior.Color = System.Drawing.Color.Bisque
+            .Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Bisque)
             .Font.Size = 7
         End With
         'parametros de impresion

@@ -350,7 +350,7 @@ Public Class ExportarParteNorvivia
             .Font.Name = "ARIAL"
             .Font.Bold = True
             .VerticalAlignment = Microsoft.Office.Interop.Excel.XlVAlign.xlVAlignCenter
-            .Interior.Color = System.Drawing.Color.Bisque
+            .Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.Bisque)
             .Font.Size = 7
 
         End With

@@ -206,8 +206,8 @@ Partial Public Class ListadoCursos
 
                 ' DSID is found again by file name, worker and company 1, the values just
                 ' inserted, so the file name is what makes the match specific. If several rows
-                ' match, the first one returned is used; if none match, Rows(0) below throws.
-                Dim commandid As New SqlCommand("SELECT DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc and DSIDTRABAJADOR = @trabajador and DSEMPRESA = 1", ConexionPrivavia)
+                ' match, the newest (highest DSID) is used; if none match, Rows(0) below throws.
+                Dim commandid As New SqlCommand("SELECT TOP 1 DSID FROM DOCUMENTOS WHERE DSNOMBREDOC = @nombredoc and DSIDTRABAJADOR = @trabajador and DSEMPRESA = 1 ORDER BY DSID DESC", ConexionPrivavia)
                 commandid.Parameters.AddWithValue("@nombredoc", PageNumEvent)
                 commandid.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
                 Dim adapterid As New SqlDataAdapter(commandid)

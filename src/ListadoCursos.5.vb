@@ -114,12 +114,10 @@ Partial Public Class ListadoCursos
                         Dim da22 As New SqlDataAdapter(comand22)
                         Dim dt22 As New DataTable
                         da22.Fill(dt22)
-                        ' MAX over no rows returns NULL, and Convert.ToString turns that into "".
-                        ' An empty string cannot convert to Integer and throws, so company 4 must
-                        ' already have at least one worker.
-                        Dim numerotrabajador As Integer = Convert.ToString(dt22.Rows(0)("trtrabajador3"))
+                        ' While company 4 has no workers MAX returns NULL, and the count starts from 0.
+                        Dim numerotrabajador As Integer = If(IsDBNull(dt22.Rows(0)("trtrabajador3")), "0", Convert.ToString(dt22.Rows(0)("trtrabajador3")))
                         numerotrabajador = numerotrabajador + 1
-                        Dim numerocodigo As Integer = Convert.ToString(dt22.Rows(0)("trcodigo3"))
+                        Dim numerocodigo As Integer = If(IsDBNull(dt22.Rows(0)("trcodigo3")), "0", Convert.ToString(dt22.Rows(0)("trcodigo3")))
                         numerocodigo = numerocodigo + 1
 
                         ' Copies the company 1 worker with this trnumss into company 4 under the

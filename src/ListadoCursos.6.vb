@@ -50,7 +50,7 @@ Partial Public Class ListadoCursos
         'Ponemos el rango de celdas a partir de (7, 1) en el que queremos pegar los datos
         Xhoja.Range(Xhoja.Cells(7, 1), Xhoja.Cells(7, Cabeceras.Count)).Value2 = ArrayCabeceras
 
-        Xhoja.Range(Xhoja.Cells(7, 1), Xhoja.Cells(7, Cabeceras.Count)).Interior.Color = Color.LightSeaGreen
+        Xhoja.Range(Xhoja.Cells(7, 1), Xhoja.Cells(7, Cabeceras.Count)).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
 
         'Ponemos la fuente de las cabeceras en negrita.
         Xhoja.Rows(7).Font.Bold = True

@@ -287,9 +287,9 @@ Public Class NotasMant
         Dim commandy2 As New SqlClient.SqlCommand("INSERT INTO NOTASDPTO ( [FECHANOTA] ,[NOTA] ,[IDUSUARIO],[asunto],[FECHAI],id,usuario,departamento,GUARDIA )
                                      VALUES(@fechanota,@nota,@idusuario,@asunto,
                                     @fechai,@id,@usuario,@departamento,@guardia)", connexio)
-        ' DateTimePicker3 is never shown, so the note date is the value the picker got when the
-        ' form was created. That is the current date and time at that moment, not the action date
-        ' from DateTimePicker4.
+        ' DateTimePicker3 is never shown; it is set to the current date and time just before each
+        ' insert, so the note date is the save time, not the action date from DateTimePicker4.
+        DateTimePicker3.Value = DateTime.Now
         commandy2.Parameters.AddWithValue("@fechanota", CType(DateTimePicker3.Value, String))
         commandy2.Parameters.AddWithValue("@nota", TextBox1.Text)
         commandy2.Parameters.AddWithValue("@idusuario", IDEmpleado & "")
@@ -433,7 +433,7 @@ Public Class NotasMant
             ' fecha" is checked. The hidden pickers keep their values.
             Dim command1 As New SqlClient.SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,asunto,[NOTA],usuario,id,descartada,GUARDIA FROM [NOTASDPTO] 
                                       where DEPARTAMENTO = @departamento and descartada = 'N' and (FECHANOTA >= @desde AND 
-                                        FECHANOTA <= @hasta) order by [NOTASDPTO].fechanota", connexio)
+                                        FECHANOTA < DATEADD(day, 1, @hasta)) order by [NOTASDPTO].fechanota", connexio)
             command1.Parameters.AddWithValue("@departamento", Trim(VarIDDPTOUsuario))
             command1.Parameters.AddWithValue("@desde", FechaSalida2)
             command1.Parameters.AddWithValue("@hasta", FechaSalida3)

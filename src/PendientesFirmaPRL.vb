@@ -691,7 +691,7 @@ Public Class PendientesFirmaPRL
             ' it shifts left by one.
             If (DataGridVerfirprl.Columns(i - 1).Visible = True) Then
                 hoja.Cells(7, comienzo) = DataGridVerfirprl.Columns(i - 1).HeaderText.ToString()
-                hoja.Cells(7, comienzo).Interior.Color = Color.LightSeaGreen
+                hoja.Cells(7, comienzo).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 hoja.Cells(7, comienzo).Font.Bold = True
                 comienzo = comienzo + 1
             End If

@@ -373,7 +373,7 @@ order by trtrabajador,ctfechaini,cttipcon"
         For aaa = 1 To NumeroColumnas
             If DataGridView199pp.Columns(aaa - 1).Visible = True Then
                 hoja.Cells(7, encabezado) = DataGridView199pp.Columns(aaa - 1).HeaderText.ToString
-                hoja.Cells(7, encabezado).Interior.Color = System.Drawing.Color.LightSeaGreen
+                hoja.Cells(7, encabezado).Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSeaGreen)
                 hoja.Cells(7, encabezado).Font.Bold = True
                 encabezado = encabezado + 1
             End If

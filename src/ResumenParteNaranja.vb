@@ -30,7 +30,7 @@ Public Class ResumenParteNaranja
         For i = 1 To NumeroColumnas
             If DataGridViewRPN.Columns(i - 1).Visible = True Then
                 hoja.Cells(7, s) = DataGridViewRPN.Columns(i - 1).HeaderText.ToString
-                hoja.Cells(7, s).Interior.Color = Color.LightSeaGreen
+                hoja.Cells(7, s).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 hoja.Cells(7, s).Font.Bold = True
                 s = s + 1
             End If

@@ -114,7 +114,7 @@ Public Class SubirPrecios
             For i As Integer = 1 To columns
                 If DataGridViewsubpre.Columns(i - 1).Visible = True Then
                     hoja.Cells(7, col) = DataGridViewsubpre.Columns(i - 1).HeaderText.ToString
-                    hoja.Cells(7, col).Interior.Color = Color.LightSeaGreen
+                    hoja.Cells(7, col).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                     hoja.Cells(7, col).Font.Bold = True
                     col += 1
                 End If

@@ -164,7 +164,7 @@ Public Class SubirPreciosN
         For x = 1 To cols
             If DataGridViewsubpren.Columns(x - 1).Visible = True Then
                 hojas.Cells.Item(7, pos) = DataGridViewsubpren.Columns(x - 1).HeaderText.ToString
-                hojas.Cells.Item(7, pos).Interior.Color = Color.LightSeaGreen
+                hojas.Cells.Item(7, pos).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 hojas.Cells.Item(7, pos).Font.Bold = True
                 pos = pos + 1
             End If

@@ -597,7 +597,7 @@ Public Class TrabajadoresHoras
                     ' and value columns stay aligned.
                     .Cells(7, cont) = DataGridViewPetMad1.Columns(nColumna - 1).HeaderText.ToString
                     'Damos formato a las cabeceras de las columnas
-                    .Cells(7, cont).Interior.Color = Color.LightSeaGreen
+                    .Cells(7, cont).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                     .Cells(7, cont).Font.Bold = True
                     cont += 1
                 End If

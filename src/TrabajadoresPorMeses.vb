@@ -484,7 +484,7 @@ Public Class TrabajadoresPorMeses
         For i As Integer = 1 To columnas
             If DataGridView1CUPISl.Columns(i - 1).Visible = True Then
                 hoja.Cells.Item(7, variable) = DataGridView1CUPISl.Columns(i - 1).HeaderText.ToString
-                hoja.Cells(7, variable).Interior.Color = Color.LightSeaGreen
+                hoja.Cells(7, variable).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 hoja.Cells(7, variable).Font.Bold = True
                 variable = variable + 1
             End If

@@ -671,7 +671,7 @@ ORDER BY
                 ' title.
                 hoja.Cells.Item(7, colExcel) = DataGridViewdiastra.Columns(i - 1).HeaderText.ToString
                 ' poner color del interior de la celda con .Interior, utilizando libreria Drawing
-                hoja.Cells.Item(7, colExcel).Interior.Color = Color.LightSeaGreen
+                hoja.Cells.Item(7, colExcel).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 hoja.Cells.Item(7, colExcel).Font.Bold = True ' negrita
                 colExcel = colExcel + 1
             End If

@@ -286,7 +286,7 @@ ORDER BY Nombre"
                 ' title. J counts only visible columns, so hidden grid columns leave no gap in the
                 ' sheet.
                 oSheet.Cells.Item(7, J) = Me.DataGridViewdiastra.Columns(diasncon - 1).HeaderText.ToString()
-                oSheet.Cells.Item(7, J).Interior.Color = Color.LightSeaGreen
+                oSheet.Cells.Item(7, J).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 oSheet.Cells.Item(7, J).Font.Bold = True
                 J += 1
             End If

@@ -261,7 +261,7 @@ FORMAT( FECHAFIN, 'dd/MM/yyyy','es-ES') AS FECHAFIN, SALON,GRUPO,PROYECTO
                 'Genera la fila de cabecera con el nombre de las columnas y lo pone
                 'en negrita
                 hoja.Cells(7, Col) = DataGridView2.Columns(k - 1).HeaderText.ToString
-                hoja.Cells(7, Col).Interior.Color = Color.LightSeaGreen
+                hoja.Cells(7, Col).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 hoja.Cells(7, Col).Font.Bold = True
                 Col = Col + 1
             End If

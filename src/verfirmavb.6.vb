@@ -43,7 +43,7 @@ Partial Public Class verfirmavb
                 ' contador moves only on visible columns, so hidden columns leave no gap. Header n
                 ' sits over the nth visible column, in the same order the data loop fills with y.
                 hoja.Cells(7, contador) = DataGridView1VERF.Columns(x - 1).HeaderText.ToString
-                hoja.Cells(7, contador).Interior.Color = System.Drawing.Color.LightSeaGreen
+                hoja.Cells(7, contador).Interior.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightSeaGreen)
                 hoja.Cells(7, contador).Font.Bold = True
                 contador = contador + 1
             End If
