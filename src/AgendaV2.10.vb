@@ -222,24 +222,14 @@ Partial Public Class AgendaV2
                                 MsgBox("Error al añadir el 103", vbCritical)
                             End Try
 
-                            ' The next log id is MAX + 1, an empty table counting as 0. The
-                            ' insert below takes it again under lock, so two runs at once cannot
-                            ' store the same id. Errors in this query and the insert below are not
-                            ' caught.
-                            Dim cs177 As String = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
-                            Dim ct17 As New SqlClient.SqlCommand(cs177, sqlcnnasp)
-                            Dim da17 As New SqlClient.SqlDataAdapter(ct17)
-                            Dim dt177 As New DataTable
-                            da17.Fill(dt177)
-
-                            Dim idm As Integer = Convert.ToString(dt177.Rows(0).Item("IDMODIFICACION"))
-                            idm = idm + 1
+                            ' The insert takes the next log id, MAX + 1 (an empty table counting
+                            ' as 0), under lock, so two runs at once cannot store the same id. Its
+                            ' errors are not caught.
                             Dim cs16 As String = "INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fechamod,
                     @modificacion FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)"
                             '16/11/2021
                             Dim sqlcnn16 As New SqlClient.SqlCommand(cs16, sqlcnnasp)
-                            sqlcnn16.Parameters.AddWithValue("@idm", idm)
                             ' A null user name is logged as an empty string.
                             sqlcnn16.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
                             ' The timestamp is stored as text in the local date format.

@@ -708,18 +708,9 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             'añadirie en miodificaion el pago
             Cursor = Cursors.WaitCursor
 
-            ' The next modification id is MAX + 1: a stored 41 gives 42.
-            Dim idmaximoSHERCOSQL As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
-            Dim idmaximoadapter As New SqlClient.SqlDataAdapter(idmaximoSHERCOSQL)
-            Dim idmaximodatatable As New DataTable
-            idmaximoadapter.Fill(idmaximodatatable)
-
-            Dim idmodificacion As Integer = Convert.ToString(idmaximodatatable.Rows(0).Item("IDMODIFICACION"))
-            idmodificacion = CInt(idmodificacion) + 1
-
+            ' The insert takes the next modification id, MAX + 1, under lock.
             Dim slqmodificaciones = New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fechamod,@modificacion FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
-            slqmodificaciones.Parameters.AddWithValue("@idmodificacion", idmodificacion)
             slqmodificaciones.Parameters.AddWithValue("@usuario", Trim(AsignacionVariables.NOMBREACCESO))
             ' The modification date is the local clock as text, not the server date used for the
             ' documents.

@@ -356,12 +356,6 @@ modcontpd:
 
 
         'Inserta la Accion A4
-        Dim com1 = New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", cnn)
-        Dim dar1 = New SqlDataAdapter(com1)
-        Dim dt1 = New DataTable
-        dar1.Fill(dt1)
-        Dim maxid As Integer = Convert.ToString(dt1.Rows(0)("IDMODIFICACION"))
-        maxid = maxid + 1
 
 
         ' The log row is written before the request itself is updated, with a fixed action text.

@@ -465,18 +465,11 @@ Partial Public Class EnviadoDiplomas
                     Exit Function
                 End Try
 
-                ' The next id is MAX + 1, so 41 gives 42. If MODIFPETICIONES is empty, ISNULL turns
-                ' the NULL from MAX into 0, so the first id is 1.
-                Dim comandoMO As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
-                Dim adaptadorMO As New SqlClient.SqlDataAdapter(comandoMO)
-                Dim tablaMO As New DataTable
-                adaptadorMO.Fill(tablaMO)
-                Dim IdModi As Integer = Convert.ToString(tablaMO.Rows(0).Item("IDMODIFICACION"))
-                IdModi = IdModi + 1
+                ' The insert takes the next id, MAX + 1, under lock. If MODIFPETICIONES is empty, ISNULL
+                ' turns the NULL from MAX into 0, so the first id is 1.
 
                 Dim cadenaMO As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1, @usuario, @fecha, 'Añadido diploma curso restauracón' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
-                cadenaMO.Parameters.AddWithValue("@id", CStr(IdModi))
                 cadenaMO.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                 ' This log date comes from the client clock, unlike the document dates, which use
                 ' the server clock.

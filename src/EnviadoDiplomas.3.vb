@@ -582,20 +582,11 @@ Partial Public Class EnviadoDiplomas
 
                 ' Modificacion en base de datos
                 ' modificar id de modificar peticiones.
-
-                Dim Coman113 As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
-                Dim SDA113 As New SqlDataAdapter(Coman113)
-                Dim dt113 As New DataTable
-                SDA113.Fill(dt113)
-                Dim IDMOD As Integer
-                ' MAX+1 numbering runs outside any Try. On an empty MODIFPETICIONES, ISNULL turns
-                ' the NULL from MAX into 0, and the insert takes MAX plus one under a range lock.
-                IDMOD = Convert.ToString(dt113.Rows(0).Item("IDMODIFICACION"))
-                IDMOD = IDMOD + 1
+                ' The insert takes MAX plus one under a range lock, outside any Try. On an empty
+                ' MODIFPETICIONES, ISNULL turns the NULL from MAX into 0.
 
                 Dim Coma6 As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@USUARIO,@FECHAMOD,'Añadido diploma curso oficinas' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
-                Coma6.Parameters.AddWithValue("@IDMOD", CStr(IDMOD))
                 Coma6.Parameters.AddWithValue("@USUARIO", Trim(NOMBREACCESO))
                 ' The log date comes from the workstation clock, unlike the document dates, which
                 ' come from the server.

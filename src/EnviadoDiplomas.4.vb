@@ -535,15 +535,8 @@ Partial Public Class EnviadoDiplomas
 
                 ' The insert takes the next IDMODIFICACION as MAX plus one under a range lock. On an empty
                 ' table ISNULL turns the NULL from MAX into 0, so the first id is 1.
-                Dim sqlFecha As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
-                Dim daFech As New SqlClient.SqlDataAdapter(sqlFecha)
-                Dim dtFech As New DataTable
-                daFech.Fill(dtFech)
-                Dim Fecha2 As Integer = Convert.ToString(dtFech.Rows(0).Item("IDMODIFICACION"))
-                Fecha2 = Fecha2 + 1
                 Dim SQlIngMov As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fecha,'Añadido diploma curso oficinas' FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
-                SQlIngMov.Parameters.AddWithValue("@id", CStr(Fecha2))
                 SQlIngMov.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                 ' Unlike the document rows, this log time comes from the client clock.
                 SQlIngMov.Parameters.AddWithValue("@fecha", CStr(Date.Now))

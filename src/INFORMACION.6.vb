@@ -143,19 +143,12 @@ Partial Public Class INFORMACION
             Exit Sub
         End Try
 
-        ' The log key is the current maximum plus one; an empty table counts as 0. The insert
-        ' takes it again under lock, so two sends at once cannot store the same key.
-        Dim COMANDOINC As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
-        Dim ADAPTADORINC As New SqlDataAdapter(COMANDOINC)
-        Dim TABLAINC As New DataTable
-        ADAPTADORINC.Fill(TABLAINC)
-        Dim Inc As Integer = Convert.ToString(TABLAINC.Rows(0)("IDMODIFICACION"))
-        Inc = Inc + 1
+        ' The insert takes the log key as the current maximum plus one under lock, an empty table
+        ' counting as 0, so two sends at once cannot store the same key.
 
         ' save
         Dim COMANDOADD As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@USUARIO,@FECHAMOD,@MODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
-        COMANDOADD.Parameters.AddWithValue("@INC", CStr(Inc))
         COMANDOADD.Parameters.AddWithValue("@USUARIO", Trim(NOMBREACCESO))
         ' Uses the local clock, not the server date read above.
         COMANDOADD.Parameters.AddWithValue("@FECHAMOD", CStr(Date.Now))

@@ -458,32 +458,12 @@ Public Class Inactividad
         annoo22b = Mid(DateTimePicker2in.Value, 7, 4)
         Dim fpfgg11b As String = diaa11b & "/" & mess11b & "/" & annoo11b
         Dim fpfgg22b As String = diaa22b & "/" & mess22b & "/" & annoo22b
-        Dim numeromodif As Integer
-
-
-        'RECUPERAMOS EL ULTIMO ID DE MODIFICACION CON EL EXISTE
-        Dim sqlbuscanummodif As String
-
-        ' The new ID is the current maximum plus one; an empty table counts as 0. The log insert
-        ' takes it again under lock, so two saves at once cannot store the same ID. This Fill and
-        ' the one for the log insert are not inside Try.
-        sqlbuscanummodif = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
-
-        Dim comandonummodif As New SqlCommand(sqlbuscanummodif, ConexionPrivavia)
-        Dim adaptadornummodif As New SqlDataAdapter(comandonummodif)
-        Dim dtnummodif As New DataTable
-
-        adaptadornummodif.Fill(dtnummodif)
-
-        numeromodif = Convert.ToString(dtnummodif.Rows(0)("IDMODIFICACION"))
-
-        'SUMAMOS 1 A LA ULTIMA MODIFICACION PARA GUARDARLA LUEGO
-        numeromodif = numeromodif + 1
+        ' The log insert takes MAX(IDMODIFICACION) + 1 under lock, an empty table counting as 0, so
+        ' two saves at once cannot store the same ID. It is not inside Try.
         ' Unlike the document rows, the log entry is stamped with this PC's clock.
         Dim FECHAACTUAL = Date.Now
         Dim sqlmodiffecha As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, USUARIO, FECHAMOD,MODIFICACION) 
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fechamod,@modificacion FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
-        sqlmodiffecha.Parameters.AddWithValue("@idmodif", CStr(numeromodif))
         sqlmodiffecha.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
         sqlmodiffecha.Parameters.AddWithValue("@fechamod", CStr(FECHAACTUAL))
         sqlmodiffecha.Parameters.AddWithValue("@modificacion", CStr("Añadida inactividad fechas de " & veltti))

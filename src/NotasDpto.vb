@@ -336,16 +336,8 @@ Public Class NotasDpto
         cn.Open()
 
 
-        ' The stored id is MAX(id) + 1, worked out by the INSERT itself in the same statement, so
-        ' two saves at once cannot get the same id; the INSERT does not read @id (idmax).
-        Dim sqlCmpd1 = New SqlCommand(" SELECT ISNULL(MAX(id),0) id FROM NOTASDPTO", cn)
-        Dim sqlDtpd1 = New SqlDataAdapter(sqlCmpd1)
-        Dim dtpd1 = New DataTable
-        sqlDtpd1.Fill(dtpd1)
-        Dim idmax = Convert.ToString(dtpd1.Rows(0)("id"))
-
-
-        idmax = idmax + 1
+        ' The stored id is MAX(id) + 1, worked out by the INSERT itself under lock, so two saves at
+        ' once cannot get the same id.
 
         Dim sqlCmpd = New SqlCommand("INSERT INTO NOTASDPTO ( [FECHANOTA] ,[NOTA] ,[IDUSUARIO],[asunto],[FECHAI],id,usuario,departamento,GUARDIA )" & vbCrLf _
                                     & "                                     SELECT @fechanota,@nota,@idusuario,@asunto," & vbCrLf _
@@ -360,7 +352,6 @@ Public Class NotasDpto
         ' Dates are sent as text in the current culture's format, and the server parses them with
         ' its own date settings.
         sqlCmpd.Parameters.AddWithValue("@fechai", CStr(DateTimePicker4ND.Value))
-        sqlCmpd.Parameters.AddWithValue("@id", idmax)
         sqlCmpd.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
         sqlCmpd.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         ' New notes are always stored with GUARDIA = 'N'.
