@@ -27,12 +27,11 @@ Partial Public Class PeticionesCliente
         USUARIOTXT2 = ""
         USUARIOTXT2 = DIAD & "/" & MESD & "/" & AÑOD
 
-        FechaSalida2B = AÑOD & MESD & DIAD
+        FechaSalida2B = Mid(DateTimePicker1NPC.Value, 7, 4) & Mid(DateTimePicker1NPC.Value, 4, 2) & Mid(DateTimePicker1NPC.Value, 1, 2)
         FechaSalida3B = AÑOH & MESH & DIAH
 
         ' Both strings are yyyyMMdd of equal length, so text comparison follows date order.
-        ' FechaSalida2B holds the server date here because DIAD, MESD and AÑOD were reassigned
-        ' above.
+        ' FechaSalida2B holds the start date read from DateTimePicker1NPC.
         If FechaSalida3B < FechaSalida2B Then
 
             FechaSalida3B = DIAH & "/" & MESH & "/" & AÑOH
@@ -72,7 +71,7 @@ Partial Public Class PeticionesCliente
 
         Dim tcad As String
         Dim lon As Integer
-        Dim DowHours As Integer
+        Dim DowHours As Double
 
 
         If e.KeyChar = Convert.ToChar(13) Then
@@ -113,7 +112,7 @@ Partial Public Class PeticionesCliente
 
                         diferencia = DateDiff(DateInterval.Minute, fechaxx, FECHFINAL) / 60
                         TextBox2NPC.Text = diferencia
-                        ' Assigning to an Integer rounds half to even, so 4.5 hours becomes 4.
+                        ' Fractions are kept, so 4.5 hours stays 4.5.
                         DowHours = DateDiff(DateInterval.Minute, fechaxx, FECHFINAL) / 60
                     Else
                         ' Both are two-digit strings, so text comparison matches the numeric hour.
@@ -124,8 +123,7 @@ Partial Public Class PeticionesCliente
                             ACI = 24 - dia1
 
                             ' The start minutes are moved to just after midnight. A 22:30 to 06:30
-                            ' span gives 2 plus 6, so 8. Minutes other than 00, 15, 30 or 45 leave
-                            ' fechaxx at the start time.
+                            ' span gives 2 plus 6, so 8.
                             Select Case mes
 
                                 Case "00"
@@ -136,6 +134,8 @@ Partial Public Class PeticionesCliente
                                     fechaxx = "00:30"
                                 Case "45"
                                     fechaxx = "00:45"
+                                Case Else
+                                    fechaxx = "00:" & mes
 
                             End Select
 
@@ -145,10 +145,10 @@ Partial Public Class PeticionesCliente
 
                             DowHours = DateDiff(DateInterval.Minute, fechaxx, FECHFINAL) / 60 + ACI
                         Else
-                            ' DowHours stays 0 on this path, so the 8-hour check below always
-                            ' passes.
-                            diferencia = DateDiff(DateInterval.Minute, FECHFINAL, fechaxx) / 60
+                            ' The end falls on the next day, so the span runs past midnight.
+                            diferencia = 24 - DateDiff(DateInterval.Minute, FECHFINAL, fechaxx) / 60
                             TextBox2NPC.Text = diferencia
+                            DowHours = diferencia
                         End If
 
 
