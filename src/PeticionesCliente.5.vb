@@ -49,75 +49,6 @@ Partial Public Class PeticionesCliente
         cli = ComboBox1NPC.SelectedValue
         CliE = ComboBox1NPC.Text
 
-        ' Only centres that are not blocked (cclbloqueado 'N' or null) and do not carry one of the
-        ' listed names are returned.
-        cadenitaA = " ( clientes.clcodigo = @cli
-                            and clempresa = @empresa and cclcentro = @centro)"
-        Dim cmd = New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
-                      cencli ON clientes.clempresa = cencli.cclempresa AND clientes.clcentro = cencli.cclcentro AND clientes.clcodigo = cencli.cclcodigo
-                        WHERE " & cadenitaA & "  AND 
-                        CCLNOMBRE <> '.' AND CCLNOMBRE <> ',' AND CCLNOMBRE <> '0'  AND CCLNOMBRE <> '1'    and (cencli.cclbloqueado = 'N' or cencli.cclbloqueado is null)
-                        AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
-                        AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
-                        AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
-        Dim da = New SqlDataAdapter(cmd)
-        Dim dttSYDANIA As New DataTable
-        ' AddWithValue gets an empty string instead of Nothing, so each parameter is always sent
-        ' with a value.
-        cmd.Parameters.AddWithValue("@cli", If(cli, ""))
-        cmd.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
-        cmd.Parameters.AddWithValue("@centro", If(valorCentro, ""))
-        Try
-            da.Fill(dttSYDANIA)
-        Catch ex As Exception
-            MsgBox("No se ha podido conectar al servidor", vbCritical)
-            Me.Cursor = Cursors.Default
-            Exit Sub
-        End Try
-        cadenitaA = ""
-        cadenacliysub = ""
-        cadenacliysub2 = ""
-        Dim filtroSub As String = ""
-        Dim filtroCli As String = ""
-        Dim valoresSub As New List(Of String)
-        Dim valorCliFiltro As String = ""
-        Dim valorEmpresaFiltro As String = ""
-        Dim valorCentroFiltro As String = ""
-        For i = 0 To dttSYDANIA.Rows.Count - 1 Step 1
-            Dim cadenita As String = Convert.ToString(dttSYDANIA.Rows(i).Item("cclcentrocliente"))
-            Dim cadenita2 As String = cli
-            Dim cadenita3 As String = valorEmpresa
-            Dim cadenita4 As String = valorCentro
-
-            ' The client, company and centre filter is built only from the first row. Its values
-            ' come from cli, valorEmpresa and valorCentro, which are the same for every row.
-            If cadenacliysub = "" Then
-                cadenacliysub = " PCIDSUBCLIENTE = '" & cadenita & "'"
-                cadenacliysub2 = " and PCIDCLIENTE = '" & cadenita2 & "' and PCEMPRESA = '" & cadenita3 & "' and PCCENTRO = '" & cadenita4 & "'"
-                ' Placeholders are numbered with valoresSub.Count before the Add at the end of the
-                ' loop, so @subN always matches valoresSub(N). With three sub-centres the filter
-                ' is @sub0 OR @sub1 OR @sub2.
-                filtroSub = " PCIDSUBCLIENTE = @sub" & valoresSub.Count
-                filtroCli = " and PCIDCLIENTE = @pcidcliente and PCEMPRESA = @pcempresa and PCCENTRO = @pccentro"
-                valorCliFiltro = If(cadenita2, "")
-                valorEmpresaFiltro = If(cadenita3, "")
-                valorCentroFiltro = If(cadenita4, "")
-            Else
-                cadenacliysub = cadenacliysub & " OR PCIDSUBCLIENTE = '" & cadenita & "'"
-                filtroSub = filtroSub & " OR PCIDSUBCLIENTE = @sub" & valoresSub.Count
-
-            End If
-            valoresSub.Add(If(cadenita, ""))
-        Next
-        ' The wrapping parentheses keep the OR list from escaping the ANDs around it in the grid
-        ' query. With no sub-centre rows, filtroSub and filtroCli stay empty and the grid lists
-        ' every pending request.
-        If cadenacliysub <> "" Then
-            cadenacliysub = " AND (" & cadenacliysub & ")"
-        End If
-        If filtroSub <> "" Then
-            filtroSub = " AND (" & filtroSub & ")"
-        End If
         ' The reference date and time come from the database server, so every workstation is
         ' checked against the same clock. This needs RESTAURACION to hold at least one row.
         Dim cmdSrv = New SqlCommand("SELECT TOP 1 GETDATE() AS FECHASERVER FROM RESTAURACION ", ConexionPrivavia)
@@ -178,14 +109,6 @@ Partial Public Class PeticionesCliente
         horali1 = FECHASERVER.ToString("HH:mm")
         ht3 = Mid(horali1, 4, 2) 'COGE LA HORA ACTUAL DE SERVIDOR Y LE QUITA LOS DOS ULTIMOS DIGITOS CON LOS MINUTOS
         ht2 = Mid(horali1, 1, 2)
-        ' Minute 0 is turned into 60 when the other minute is past the half hour, so a start just
-        ' after the next full hour is measured against the current minute.
-        If ht3 = "0" And ht5 > 29 Then
-            ht3 = "60"
-        End If
-        If ht5 = "0" And ht3 > 29 Then
-            ht5 = "60"
-        End If
         Dim Fecha2 As Integer = (ffAÑO + ffMES + ffDIA)
 
         If VarAcceso <> "10" And VarAcceso <> "5" Then 'ES DECIR SI NO ES ADICIONES Y NEGOCIADO
@@ -205,16 +128,10 @@ Partial Public Class PeticionesCliente
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 Else
-                    Dim ht6 As Object
-                    If ht5 = "60" Then
-                        ht6 = ht3
-                    Else
-                        ht6 = 0
-                    End If
-                    ' Worked example: server time 10:40 and requested start 11:00 gives ht5 = 60
-                    ' and ht6 = 40, so 60 - 40 = 20 is under 30 and the request is rejected. A
-                    ' start of 11:15 gives ht6 = 0, and since 40 <= 15 is false it passes.
-                    If (ht4 = ht2 And ht3 <= ht5 And ht5 - ht3 < 30) Or (ht4 = ht2 + 1 And ht3 <= ht5 And ht5 - ht6 < 30) Then
+                    ' Worked example: server time 10:40 and requested start 11:00 gives 660 - 640
+                    ' = 20 minutes, under 30, so the request is rejected. A start of 11:15 gives
+                    ' 35 minutes and passes.
+                    If (ht4 * 60 + ht5) - (ht2 * 60 + ht3) < 30 Then
                         MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
                         Me.Cursor = Cursors.Default
                         Exit Sub
@@ -254,7 +171,7 @@ Partial Public Class PeticionesCliente
             Me.ActiveControl = Me.MaskedTextBox2NPC
             Exit Sub
         End If
-        Dim horasCalculadas As Integer
+        Dim horasCalculadas As Double
         If MaskedTextBox2NPC.MaskFull And MaskedTextBox1NPC.MaskFull Then
             Dim H1 As String = Mid(MaskedTextBox1NPC.Text, 1, 2)
             Dim H2 As String = Mid(MaskedTextBox2NPC.Text, 1, 2)
@@ -262,8 +179,8 @@ Partial Public Class PeticionesCliente
             Dim Entrada As Date = Format(MaskedTextBox1NPC.Text, "Short Time")
             Dim Salida As Date = Format(MaskedTextBox2NPC.Text, "Short Time")
             If Salida > Entrada Then
-                ' The text box keeps the fraction. horasCalculadas is an Integer and holds the
-                ' value rounded to a whole number. For example, 08:00–14:30 gives 390 / 60 = 6.5.
+                ' The text box keeps the fraction. horasCalculadas holds the same value with its
+                ' fraction. For example, 08:00–14:30 gives 390 / 60 = 6.5.
                 TextBox2NPC.Text = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
                 horasCalculadas = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
 
@@ -280,6 +197,8 @@ Partial Public Class PeticionesCliente
                         Entrada = "00:30"
                     ElseIf H3 = "45" Then
                         Entrada = "00:45"
+                    Else
+                        Entrada = "00:" & H3
                     End If
 
                     ' Entry after noon: HV is the hours left until midnight, and Entrada is moved
@@ -289,7 +208,8 @@ Partial Public Class PeticionesCliente
                     horasCalculadas = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + HV)
                 Else
 
-                    TextBox2NPC.Text = DateDiff(DateInterval.Minute, Salida, Entrada) / 60
+                    TextBox2NPC.Text = (1440 - DateDiff(DateInterval.Minute, Salida, Entrada)) / 60
+                    horasCalculadas = (1440 - DateDiff(DateInterval.Minute, Salida, Entrada)) / 60
                 End If
             End If
         End If
@@ -297,6 +217,7 @@ Partial Public Class PeticionesCliente
             TextBox2NPC.BackColor = Color.Coral
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
             MaskedTextBox1NPC.Select()
+            Me.Cursor = Cursors.Default
             Exit Sub
         Else
             HorasDia = horasCalculadas
@@ -321,6 +242,7 @@ Partial Public Class PeticionesCliente
         ' Both strings are eight-digit yyyyMMdd, so plain string order is the same as date order.
         If CadFechFin < CadFechIni Then
             MsgBox("NO PUEDE SER LA FECHA FINAL MENOR QUE LA INICIAL")
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
         Resfechafin = USUARIOTXT2
@@ -348,6 +270,7 @@ Partial Public Class PeticionesCliente
         Dim cantid As Short = CantidadNPC.Text
         If cantid > 50 Then
             MsgBox("No se permiten mas de 50", vbCritical)
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -451,19 +374,13 @@ Partial Public Class PeticionesCliente
       ,[PCIDSUBCLIENTE]
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
-      ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & filtroSub & " " & filtroCli & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-        ' There is one parameter here for every @subN in filtroSub. Both come from the same loop,
-        ' so the counts always match.
-        For j = 0 To valoresSub.Count - 1 Step 1
-            cmd5.Parameters.AddWithValue("@sub" & j, valoresSub(j))
-        Next
-        ' @pcidcliente, @pcempresa and @pccentro appear in the SQL only when the loop ran at least
-        ' once, so they are added only then.
-        If filtroCli <> "" Then
-            cmd5.Parameters.AddWithValue("@pcidcliente", valorCliFiltro)
-            cmd5.Parameters.AddWithValue("@pcempresa", valorEmpresaFiltro)
-            cmd5.Parameters.AddWithValue("@pccentro", valorCentroFiltro)
-        End If
+      ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
+        ' The list keeps the client's filter that Load or ComboBox1NPC's handler built, with all the
+        ' client's centres in every company, as the other reloads do.
+        cmd5.Parameters.AddWithValue("@pcidcliente", Cli & "")
+        cmd5.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
+        cmd5.Parameters.AddWithValue("@pccentro", valorCentro & "")
+        ParametrosCentros(cmd5)
         Dim da5 = New SqlDataAdapter(cmd5)
         Dim dtt5 As New DataTable
         Try
