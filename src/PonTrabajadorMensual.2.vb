@@ -517,34 +517,27 @@ UNION ALL
 
 
             DataGridViewRPNPTM.DataSource = dtCPD
-            DataGridViewRPNPTM.Columns(0).HeaderText = "Num"
+            DataGridViewRPNPTM.Columns(0).HeaderText = "FD"
             DataGridViewRPNPTM.Columns(0).Width = 30
-            DataGridViewRPNPTM.Columns(1).HeaderText = "FD"
-            DataGridViewRPNPTM.Columns(1).Width = 30
-            DataGridViewRPNPTM.Columns(2).HeaderText = "SYDANIA"
-            DataGridViewRPNPTM.Columns(2).Width = 50
-            DataGridViewRPNPTM.Columns(3).HeaderText = "Trabajador"
-            DataGridViewRPNPTM.Columns(3).Width = 180
-            DataGridViewRPNPTM.Columns(4).HeaderText = "CLI"
-            DataGridViewRPNPTM.Columns(4).Width = 40
-            DataGridViewRPNPTM.Columns(5).HeaderText = "Cliente"
-            DataGridViewRPNPTM.Columns(5).Width = 180
-            DataGridViewRPNPTM.Columns(6).HeaderText = "Cat"
-            DataGridViewRPNPTM.Columns(6).Width = 40
-            DataGridViewRPNPTM.Columns(7).HeaderText = "Categoria"
-            DataGridViewRPNPTM.Columns(7).Width = 140
-            DataGridViewRPNPTM.Columns(8).Visible = False
-            DataGridViewRPNPTM.Columns(9).HeaderText = "Horas"
-            DataGridViewRPNPTM.Columns(9).Width = 50
-            DataGridViewRPNPTM.Columns(10).Visible = False
-            DataGridViewRPNPTM.Columns(11).HeaderText = "Antiguedad"
-            DataGridViewRPNPTM.Columns(11).Width = 80
-            DataGridViewRPNPTM.Columns(12).HeaderText = "Turnos"
-            DataGridViewRPNPTM.Columns(12).Width = 40
-            DataGridViewRPNPTM.Columns(13).Visible = False
-            DataGridViewRPNPTM.Columns(14).HeaderText = "Rechz"
-            DataGridViewRPNPTM.Columns(14).Width = 40
-            For j = 0 To 14
+            DataGridViewRPNPTM.Columns(1).HeaderText = "SYDANIA"
+            DataGridViewRPNPTM.Columns(1).Width = 50
+            DataGridViewRPNPTM.Columns(2).HeaderText = "Trabajador"
+            DataGridViewRPNPTM.Columns(2).Width = 180
+            DataGridViewRPNPTM.Columns(3).HeaderText = "CLI"
+            DataGridViewRPNPTM.Columns(3).Width = 40
+            DataGridViewRPNPTM.Columns(4).HeaderText = "Cliente"
+            DataGridViewRPNPTM.Columns(4).Width = 180
+            DataGridViewRPNPTM.Columns(5).HeaderText = "Cat"
+            DataGridViewRPNPTM.Columns(5).Width = 40
+            DataGridViewRPNPTM.Columns(6).HeaderText = "Categoria"
+            DataGridViewRPNPTM.Columns(6).Width = 140
+            DataGridViewRPNPTM.Columns(7).Visible = False
+            DataGridViewRPNPTM.Columns(8).HeaderText = "Horas"
+            DataGridViewRPNPTM.Columns(8).Width = 50
+            DataGridViewRPNPTM.Columns(9).Visible = False
+            DataGridViewRPNPTM.Columns(10).HeaderText = "Antiguedad"
+            DataGridViewRPNPTM.Columns(10).Width = 80
+            For j = 0 To 10
                 DataGridViewRPNPTM.Columns(j).HeaderCell.Style.BackColor = Orange
             Next
         End If
