@@ -80,6 +80,7 @@ Partial Public Class PonTrabajadorMensual
             vermens = ""
             verfd = ""
         End If
+        verfd = verfd & vermens
 
         Dim existediariosart2
 
@@ -411,6 +412,8 @@ UNION ALL
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and cdidcliente = @cliente
 		" & clicon & " " & comllave & " " & vertrab & "  " & turnos & " " & verfd & " " & verfd1 & "
+		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
+		where DAIDTRABAJADOR = CT.cttrabajador )
 		" & existediariosart2 & " " & vrecha1 & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
@@ -466,6 +469,8 @@ UNION ALL
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		" & clicon & " " & comllavelibe & " " & vertrab & " " & turnos & " " & verfd & " " & verfd1 & "
+		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
+		where HAIDTRABAJADOR = CT.cttrabajador )
 		" & existediariosart2 & " " & vrecha1 & "
         ORDER BY ctfechaini"
 
