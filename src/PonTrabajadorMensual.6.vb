@@ -77,7 +77,7 @@ Partial Public Class PonTrabajadorMensual
         If CheckBox3ptm.Checked = True Then
             verfd = " and trfijodiscontinuo = 'S'"
         Else
-            verfd = ""
+            verfd = vermens
         End If
         ' With both contract boxes checked, both filters are cleared and all contract types are
         ' listed.
