@@ -71,6 +71,7 @@ Partial Public Class PonTrabajadorMensual
 		where FIIDTRABAJADOR = CT.cttrabajador and @fini BETWEEN FIDESDE AND FIHASTA)"
             vercontrato = " ,'' as rechazo"
         End If
+        verfd = verfd & vermens & condhoras
         Dim dias As Long
         Dim fecha1 As Object
         Dim fecha1semana As String
