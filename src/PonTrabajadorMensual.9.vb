@@ -124,6 +124,7 @@ Partial Public Class PonTrabajadorMensual
         Dim CadenaNifCurso As String = Await Buscarcurso2(TraBuscar2)
 
         Dim _netdata As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(CadenaNifCurso)
+        If _netdata Is Nothing Then Return
 
         Dim NumVeces As Integer = 1
         Dim EstadoCurso As Decimal
