@@ -78,6 +78,7 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
             vermens = ""
             verfd = ""
         End If
+        SentBusCategoMensual = SentBusCategoMensual & vermens
         'diferencia de días entre una fecha y otra
         Dim auxdiasemana
         Dim rellenodiasem = ""
@@ -214,7 +215,7 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         ' can come out of two branches. Each branch numbers its own rows, so RowNum restarts at 1
         ' per branch and the final ORDER BY ctfechaini mixes the sequences. The '31/3/2022'
         ' literal only converts under a day-first date setting on the server.
-        Dim SQL = "SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum, trfijodiscontinuo,
+        Dim SQL = "SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum, trfijodiscontinuo,
         TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
@@ -241,7 +242,7 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
 		" & rellenodiasem & " " & SentBusPers & " " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & " " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
         
 UNION ALL
-		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -272,7 +273,7 @@ UNION ALL
 		where HAIDTRABAJADOR = CT.cttrabajador )
         " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
          trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -301,7 +302,7 @@ UNION ALL
 		where HAIDTRABAJADOR = CT.cttrabajador )
         " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
 UNION ALL
-		SELECT distinct  ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT distinct  DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -331,7 +332,7 @@ UNION ALL
 		where HAIDTRABAJADOR = CT.cttrabajador )
         " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -361,7 +362,7 @@ UNION ALL
 		where DAIDTRABAJADOR = CT.cttrabajador )
         " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -391,7 +392,7 @@ UNION ALL
         " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
 		
 UNION ALL
-		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -420,7 +421,7 @@ UNION ALL
         " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
 		
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
