@@ -205,7 +205,7 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         End If
 
 
-        Dim cmd As New SqlCommand("SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum, trfijodiscontinuo,
+        Dim cmd As New SqlCommand("SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum, trfijodiscontinuo,
         TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
@@ -229,9 +229,9 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & Menganito3 & " " & respuestas & "
-		" & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & ComCategoria & " " & Fulanito & "
+		" & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & " " & Fulanito & "
 UNION ALL
-		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -252,7 +252,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
-        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -261,7 +261,7 @@ UNION ALL
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
          trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -283,13 +283,13 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		" & Menganito3 & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 UNION ALL
-		SELECT distinct  ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT distinct  DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -312,13 +312,13 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & esteotrodia & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		" & esteotrodia & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -341,14 +341,14 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		" & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -372,12 +372,12 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = '" & CliTraMensual & "'
-		" & Menganito3 & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & "
+		" & Menganito3 & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 		
 UNION ALL
-		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -400,12 +400,12 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & esteotrodia & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & ComCategoria & " 
+		" & esteotrodia & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 		
 UNION ALL
-		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
+		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
@@ -429,7 +429,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & ComCategoria & "
+		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & " ORDER BY ctfechaini", ConexionSYDANIA)
 
