@@ -80,6 +80,7 @@ Partial Public Class PonTrabajadorMensual2
             vermens = ""
             verfd = ""
         End If
+        Xdptoptm &= vermens
 
         Dim Dif As Long
         ' The day count includes both ends: the 1st to the 7th of a month gives a DateDiff of 6,
@@ -221,11 +222,11 @@ Partial Public Class PonTrabajadorMensual2
         ' of that join by NOT IN, so that filter does not restrict them. The branches are, in
         ' order: all three tables, none, client only, days only, hours only, client with hours,
         ' days with hours, client with days. Every branch must return the same columns in the same
-        ' order, because the grid headers are set by position. ROW_NUMBER is computed per branch,
+        ' order, because the grid headers are set by position. DENSE_RANK is computed per branch,
         ' so Num restarts at 1 in each branch. The final ORDER BY sorts the whole union by
         ' contract start. ModoSG2 is appended to the database name in every PRIVAVIA reference, so
         ' all of those references must change together.
-        Dim cmd As New SqlCommand("SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum, trfijodiscontinuo," & vbCrLf &
+        Dim cmd As New SqlCommand("SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum, trfijodiscontinuo," & vbCrLf &
                               "        TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
                               "        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION" & vbCrLf &
@@ -251,7 +252,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		" & FiltrocliQ & " " & WHF1 & vbCrLf &
                               "		" & distdia & " " & xtrabajador & " " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
                               "UNION ALL" & vbCrLf &
-                              "		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
+                              "		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
                               "        trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
@@ -281,7 +282,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
                               "		where HAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "UNION ALL" & vbCrLf &
-                              "		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
+                              "		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
                               "        trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
@@ -309,7 +310,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
                               "		where HAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "UNION ALL" & vbCrLf &
-                              "		SELECT distinct  ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
+                              "		SELECT distinct  DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
                               "        trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
@@ -338,7 +339,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
                               "		where HAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "UNION ALL" & vbCrLf &
-                              "		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
+                              "		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
                               "        trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
@@ -368,7 +369,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		where DAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "" & vbCrLf &
                               "UNION ALL" & vbCrLf &
-                              "		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
+                              "		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
                               "        trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
@@ -397,7 +398,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		where DAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
                               "UNION ALL" & vbCrLf &
-                              "		SELECT distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
+                              "		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
                               "        trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
@@ -425,7 +426,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
                               "UNION ALL" & vbCrLf &
-                              "		SELECT  distinct ROW_NUMBER() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
+                              "		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
                               "        trtelefmovil  " & vbCrLf &
                               "        ,(SELECT SUM(HORAS2) AS HORAS2" & vbCrLf &
@@ -538,7 +539,9 @@ Partial Public Class PonTrabajadorMensual2
         DataGridViewRPNPTM.Columns(12).HeaderText = "Turnos"
         DataGridViewRPNPTM.Columns(12).Width = 40
 
-        DataGridViewRPNPTM.Columns(13).Visible = False
+        If DataGridViewRPNPTM.Columns.Count > 13 Then
+            DataGridViewRPNPTM.Columns(13).Visible = False
+        End If
 
         For cpd = 0 To 12
             DataGridViewRPNPTM.Columns(cpd).HeaderCell.Style.BackColor = Color.Orange
