@@ -103,6 +103,11 @@ Public Class PonTrabajadorPC
         Dim vatZ2 As New SqlClient.SqlDataAdapter(vatZ)
         Dim dataTevez As New DataTable
         vatZ2.Fill(dataTevez)
+        If dataTevez.Rows.Count = 0 Then
+            conection21.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         DNI = Convert.ToString(dataTevez.Rows(0)("TRNIF"))
         VarTelefMovil = Convert.ToString(dataTevez.Rows(0)("trtelefmovil"))
         ' A worker without a social security number skips the incident lookup.
@@ -129,11 +134,13 @@ Public Class PonTrabajadorPC
             Dim dataTevezCHERO As New DataTable
             vatZCHERO2.Fill(dataTevezCHERO)
             conection22CHERO.Close()
+            conection21CHERO.Close()
             If dataTevezCHERO.Rows.Count() > 0 Then
                 ' The incident dialog only informs; the assignment continues after it closes.
                 AlertaIncidencia.ShowDialog()
             End If
         End If
+        conection21.Close()
         Dim conection22 As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionPrivavia)
         conection22.Open()
         valorDoble = ""
@@ -195,9 +202,15 @@ Public Class PonTrabajadorPC
                     Dim iaa As Integer = 0
                 Catch ex As Exception
                     MsgBox("Error al asignar el doblete a los otros registros")
+                    conection22.Close()
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
             End If
+        Else
+            conection22.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End If
         Try
 
@@ -219,6 +232,8 @@ Public Class PonTrabajadorPC
             vatZ2DNI.Fill(dataTevezDNI)
         Catch ex As Exception
             MsgBox("Error al asignar el trabajador a la peticion")
+            conection22.Close()
+            Me.Cursor = Cursors.Default
             Exit Sub
         End Try
         conection22.Close()
@@ -264,6 +279,8 @@ Public Class PonTrabajadorPC
         Catch ex As Exception
             MsgBox("Error al asignar el trabajador a la peticion")
             Exit Sub
+        Finally
+            conection22CHERO.Close()
         End Try
         Me.Close()
     End Sub
