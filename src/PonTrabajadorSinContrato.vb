@@ -98,6 +98,12 @@ Public Class PonTrabajadorSinContrato
         ' sharing a name would be indistinguishable, so the assignment stops here.
         If dt6.Rows.Count > 1 Then
             MsgBox("Hay mas trabajadores con el mismo nombre", MsgBoxStyle.Critical)
+            cn.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        ElseIf dt6.Rows.Count = 0 Then
+            cn.Close()
+            Me.Cursor = Cursors.Default
             Exit Sub
         Else
 
@@ -140,6 +146,7 @@ Public Class PonTrabajadorSinContrato
                 End If
             End If
 
+            cn.Close()
             Dim cnV As New SqlConnection(CadenaConexionPrivavia)
             cnV.Open()
             valorDoble = ""
@@ -201,14 +208,20 @@ Public Class PonTrabajadorSinContrato
                         ' worker can be picked.
                         If Respu9 = vbNo Then
                             cnV.Close()
-                            Me.Cursor = Cursors.WaitCursor
+                            Me.Cursor = Cursors.Default
                             Exit Sub
                         End If
                     Catch eD As Exception
                         MsgBox("Error al asignar el doblete a los otros registros", MsgBoxStyle.OkOnly)
+                        cnV.Close()
+                        Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
                 End If
+            Else
+                cnV.Close()
+                Me.Cursor = Cursors.Default
+                Exit Sub
             End If
 
             Try
@@ -231,6 +244,8 @@ Public Class PonTrabajadorSinContrato
                 da5.Fill(dt5)
             Catch ex As Exception
                 MsgBox("Error al asignar el trabajador a la peticion", MsgBoxStyle.OkOnly)
+                cnV.Close()
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
             cnV.Close()
@@ -276,8 +291,10 @@ Public Class PonTrabajadorSinContrato
 
         Catch ex As Exception
             MsgBox("Error al asignar el trabajador a la peticion", MsgBoxStyle.OkOnly)
+            cnV.Close()
             Exit Sub
         End Try
+        cnV.Close()
         Me.Close()
     End Sub
 End Class
