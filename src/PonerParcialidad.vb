@@ -49,11 +49,11 @@ Public Class PonerParcialidad
 
         Dim cn11 As New SqlConnection(CadenaConexionSYDANIA)
         cn11.Open()
-        ' There are three branches. Departments below 3 and other clients use horas2 from parts
-        ' marked PARTEOK = 'S'. Department 3 or above with other clients use HORASTOTAL of
-        ' requests that have a PISOS row. Clients 199, 520 and 402 count only some labour codes.
-        ' idlabor is compared as text, so the 600–799 range holds only for three-digit codes. The
-        ' grid code reads columns by this select order.
+        ' There are three branches. Departments below 3, and other clients' requests with no PISOS
+        ' row, use horas2 from parts marked PARTEOK = 'S'. Department 3 or above with other
+        ' clients use HORASTOTAL of requests that have a PISOS row. Clients 199, 520 and 402 count
+        ' only some labour codes. idlabor is compared as text, so the 600–799 range holds only for
+        ' three-digit codes. The grid code reads columns by this select order.
         Dim SqlQuery1 As Object = "select CTCONTRATO,idcliente,trtrabajador, trnombrecompleto,trnumss, ctfechaini,        
 ctfechafinprev,ctfechafinreal,cttipcon,cthorassemana, SUM(horas2) as horas,'0' as horas3      
 from contra ctra          inner join PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION res2 on ctcontrato = CONTRATO and ctempresa = EMPRESA and ctcentro = CENTRO   
@@ -61,7 +61,7 @@ inner join trabajador on trtrabajador = cttrabajador and trempresa = ctempresa
  where  ctempresa = '1' " & Cadena11 & "  
         and ctcentro = @centro           and (res2.ESTADO is null or (res2.ESTADO <> 'C' and res2.ESTADO <> 'F'))   
 and res2.TIPOCONTRATO = 'DIARIO DE CONTRATO' and res2.PARTEOK = 'S'
-and (IDDPTO < 3 or (IDDPTO >= 3 and idcliente <> '199' and idcliente <> '520'  and idcliente <> '402')) 
+and (IDDPTO < 3 or (IDDPTO >= 3 and idcliente <> '199' and idcliente <> '520'  and idcliente <> '402' and not exists (select 1 from PRIVAVIA" & ModoSG2 & ".DBO.PISOS pis0 where pis0.IDPETICION = res2.id))) 
 
 group by cttrabajador, ctfechaini, ctfechafinprev,cttipcon,ctempresa,idcliente,trtrabajador, trnombrecompleto,trnumss,    
 CTCONTRATO,ctfechafinreal,cthorassemana   
@@ -108,7 +108,7 @@ order by trtrabajador,ctfechaini,cttipcon"
         Try
             adapter12.Fill(vacio)
         Catch ex As Exception
-            MsgBox("Error al sacar la lista de trabajadores", vbCritical) : Me.Cursor = Cursors.Default : Cadena11 = "" : Exit Sub
+            MsgBox("Error al sacar la lista de trabajadores", vbCritical) : Me.Cursor = Cursors.Default : Cadena11 = "" : cn11.Close() : Exit Sub
         End Try
         ' This is the count before merging; merged rows stay in the grid.
         Label2pp.Text = vacio.Rows.Count
@@ -174,8 +174,9 @@ order by trtrabajador,ctfechaini,cttipcon"
         Try
             adapter13.Fill(vacio3)
         Catch ex As Exception
-            MsgBox("Error al sacar la lista de trabajadores", vbCritical) : Me.Cursor = Cursors.Default : Cadena11 = "" : Exit Sub
+            MsgBox("Error al sacar la lista de trabajadores", vbCritical) : Me.Cursor = Cursors.Default : Cadena11 = "" : cn11.Close() : Exit Sub
         End Try
+        cn11.Close()
         Label4bajas.Text = vacio3.Rows.Count
         DataGridView1Bajas.Columns.Clear()
         DataGridView1Bajas.DataSource = vacio3
@@ -231,7 +232,7 @@ order by trtrabajador,ctfechaini,cttipcon"
                     DataGridView199pp.Rows(i).Cells("cttipcon").Value = "0"
                     For b = 0 To vacio.Rows.Count - 1
                         If DataGridView199pp.Rows(b).Cells("trtrabajador").Value = cct Then
-                            If (DataGridView199pp.Rows(b).Cells("ctfechaini").Value <= cfi And DataGridView199pp.Rows(b).Cells("ctfechafinprev").Value >= cfi) And (DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "75" And DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "76") Then
+                            If (DataGridView199pp.Rows(b).Cells("ctfechaini").Value <= cfi And DataGridView199pp.Rows(b).Cells("ctfechafinprev").Value >= cfi) And (DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "75" And DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "76") And b <> i Then
                                 DataGridView199pp.Rows(b).Cells("horas").Value = DataGridView199pp.Rows(b).Cells("horas").Value + chr : Exit For
                             End If
                         End If
@@ -291,7 +292,7 @@ order by trtrabajador,ctfechaini,cttipcon"
                 Else : rdesde15 = ctfechaini2
                 End If
                 Dim rhasta15 As Date
-                If ctfechafinprev2 > fecha21 Then rhasta15 = fecha21 Else : rhasta15 = ctfechafinprev2
+                If ctfechafinprev2 > fecha21 Then rhasta15 = fecha21 Else rhasta15 = ctfechafinprev2
 
                 resta15 = DateDiff("d", Mid(rdesde15, 1, 10), Mid(rhasta15, 1, 10)) + 1
 
@@ -439,7 +440,7 @@ order by trtrabajador,ctfechaini,cttipcon"
                     DataGridView199pp.Rows(dcd).Cells("cttipcon").Value = "0"
                     For b = 0 To cuantasg2 - 1
                         If DataGridView199pp.Rows(b).Cells("trtrabajador").Value = cct Then
-                            If (DataGridView199pp.Rows(b).Cells("ctfechaini").Value <= cfi And DataGridView199pp.Rows(b).Cells("ctfechafinprev").Value >= cfi) And (DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "75" And DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "76") Then
+                            If (DataGridView199pp.Rows(b).Cells("ctfechaini").Value <= cfi And DataGridView199pp.Rows(b).Cells("ctfechafinprev").Value >= cfi) And (DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "75" And DataGridView199pp.Rows(b).Cells("cttipcon").Value <> "76") And b <> dcd Then
                                 DataGridView199pp.Rows(b).Cells("horas").Value = DataGridView199pp.Rows(b).Cells("horas").Value + chr : Exit For
                             End If
                         End If
@@ -448,6 +449,7 @@ order by trtrabajador,ctfechaini,cttipcon"
                 End If
             Catch ex As Exception
                 MsgBox("Error al final", vbOKOnly)
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
 
@@ -480,9 +482,18 @@ order by trtrabajador,ctfechaini,cttipcon"
                 resta15 = DateDiff("d", ctfechaini2, ctfechafinprev2) + 1
             End If
 
-            ' Unlike the search, this pass does not clip to the selected month, does not format
-            ' horas3 and does not recolour rows.
+            ' Unlike the search, this pass does not format horas3 and does not recolour rows.
             If resta15 >= 30 Then
+                Dim fecha15 As Date = CDate("01/" & mes11 & "/" & ComboBox5ano.Text)
+                Dim fecha21 As Date = DateSerial(ComboBox5ano.Text, mes11 + 1, 0)
+                Dim rdesde15 As Date
+                If ctfechaini2 < fecha15 Then
+                    rdesde15 = fecha15
+                Else : rdesde15 = ctfechaini2
+                End If
+                Dim rhasta15 As Date
+                If ctfechafinprev2 > fecha21 Then rhasta15 = fecha21 Else rhasta15 = ctfechafinprev2
+                resta15 = DateDiff("d", Mid(rdesde15, 1, 10), Mid(rhasta15, 1, 10)) + 1
                 DataGridView199pp.Rows(i).Cells("horas3").Value = DataGridView199pp.Rows(i).Cells("horas").Value * 7 / resta15
                 If DataGridView199pp.Rows(i).Cells("horas3").Value > 40 Then DataGridView199pp.Rows(i).Cells("horas3").Value = 40
             End If
