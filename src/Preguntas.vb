@@ -15,7 +15,7 @@ Public Class preguntas
     Dim preg1, preg1ID, preg1CAB, preg1VAL, preg1PRE, preg2, preg2ID, preg2CAB, preg2VAL, preg2PRE, preg3, preg3ID, preg3CAB, preg3VAL, preg3PRE, preg4, preg4ID, preg4CAB, preg4VAL, preg4PRE, preg5, preg5ID, preg5CAB, preg5VAL, preg5PRE As Object
 
     Private Sub preguntas_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Dim bdsherco As New SqlConnection(CadenaConexionPrivavia)
+        Using bdsherco As New SqlConnection(CadenaConexionPrivavia)
 
         bdsherco.Open()
         If bdsherco.State = ConnectionState.Open Then
@@ -31,8 +31,13 @@ Public Class preguntas
         Dim Dtsherco As New DataTable
 
         Dasherco.Fill(Dtsherco)
-        ' Index of the last row, used as the upper bound for the draw. It is -1 when the query
-        ' returns nothing.
+        If Dtsherco.Rows.Count() < 5 Then
+            MsgBox("No hay suficientes preguntas disponibles", vbCritical)
+            BeginInvoke(New MethodInvoker(AddressOf Close))
+            Exit Sub
+        End If
+        ' Index of the last row, used as the upper bound for the draw. It is at least 4, since
+        ' fewer than five rows end the load above.
         Dim filas As Integer = Dtsherco.Rows.Count() - 1
 
         Dim min As Integer = 0
@@ -50,8 +55,8 @@ Public Class preguntas
         preg1PRE = Trim(Convert.ToString(Dtsherco.Rows(CInt(preg1))("PREGUNTA")))
 
         ' Each loop redraws until the index differs from every earlier pick, so the five questions
-        ' are always distinct rows. This needs at least five rows in the result. With fewer, one
-        ' of these loops never exits, and with none, Rows(0) above throws.
+        ' are always distinct rows. This needs at least five rows in the result, which is checked
+        ' before the first draw.
         While True ' pregunta 2
             numero = Me.numAleatorioEntre(min, max)
 
@@ -123,6 +128,7 @@ Public Class preguntas
         Labelpreg4.Text = (preg4PRE)
         Labelpreg5.Text = (preg5PRE)
         bdsherco.Close()
+        End Using
     End Sub
 
     Public Function numAleatorioEntre(ByVal minimo As Integer, ByVal maximo As Integer) As Integer
@@ -307,6 +313,7 @@ Public Class preguntas
             ' The codes follow the columns: 0 under "Si", 1 under "No" and 2 under "A veces". The
             ' same code is saved as DETPREVALORACION.
             CHEK1 = 0
+            resp1 = ""
         Else
             ' Unticking the chosen box leaves the question unanswered and hides the save button at
             ' once.
@@ -353,6 +360,7 @@ Public Class preguntas
             CheckBoxpre13.Checked = False
             CUANTASCHEK = 1
             CHEK1 = 1
+            resp1 = ""
         Else
             CheckBoxpre11.Checked = False
             CheckBoxpre13.Checked = False
@@ -424,6 +432,7 @@ Public Class preguntas
             CheckBoxpre23.Checked = False
             CUANTASCHEK2 = 1
             CHEK2 = 0
+            resp2 = ""
         Else
             CheckBoxpre22.Checked = False
             CheckBoxpre23.Checked = False
@@ -462,6 +471,7 @@ Public Class preguntas
             CheckBoxpre23.Checked = False
             CUANTASCHEK2 = 1
             CHEK2 = 1
+            resp2 = ""
         Else
             CheckBoxpre21.Checked = False
             CheckBoxpre23.Checked = False
@@ -533,6 +543,7 @@ Public Class preguntas
             CheckBoxpre33.Checked = False
             CUANTASCHEK3 = 1
             CHEK3 = 0
+            resp3 = ""
         Else
             CheckBoxpre32.Checked = False
             CheckBoxpre33.Checked = False
@@ -571,6 +582,7 @@ Public Class preguntas
             CheckBoxpre33.Checked = False
             CUANTASCHEK3 = 1
             CHEK3 = 1
+            resp3 = ""
         Else
             CheckBoxpre31.Checked = False
             CheckBoxpre33.Checked = False
@@ -643,6 +655,7 @@ Public Class preguntas
             CheckBoxpre43.Checked = False
             CUANTASCHEK4 = 1
             CHEK4 = 0
+            resp4 = ""
         Else
             CheckBoxpre42.Checked = False
             CheckBoxpre43.Checked = False
@@ -681,6 +694,7 @@ Public Class preguntas
             CheckBoxpre43.Checked = False
             CUANTASCHEK4 = 1
             CHEK4 = 1
+            resp4 = ""
         Else
             CheckBoxpre41.Checked = False
             CheckBoxpre43.Checked = False
@@ -754,6 +768,7 @@ Public Class preguntas
             CheckBoxpre53.Checked = False
             CUANTASCHEK5 = 1
             CHEK5 = 0
+            resp5 = ""
         Else
             CheckBoxpre52.Checked = False
             CheckBoxpre53.Checked = False
@@ -792,6 +807,7 @@ Public Class preguntas
             CheckBoxpre53.Checked = False
             CUANTASCHEK5 = 1
             CHEK5 = 1
+            resp5 = ""
         Else
             CheckBoxpre51.Checked = False
             CheckBoxpre53.Checked = False
