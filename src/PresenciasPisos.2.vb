@@ -20,7 +20,7 @@ Partial Public Class PresenciasPisos
         celda2.HeaderText = "Eliminar"
         celda2.Width = 50
 
-        Dim cn As New SqlClient.SqlConnection(CadenaConexionPrivavia) ' Coneccion de la variable cn con la cadena de arriba en connection String
+        Using cn As New SqlClient.SqlConnection(CadenaConexionPrivavia) ' Coneccion de la variable cn con la cadena de arriba en connection String
         cn.Open()
 
         ' The button is hidden only for reconciled requests ("S") when the user matches none of
@@ -553,5 +553,6 @@ cyway:
             Me.DataGridView3PREP.Columns.Item(5).HeaderCell.Style.BackColor = Color.Orange
         End If
         cn.Close()
+        End Using
     End Sub
 End Class
