@@ -10,7 +10,7 @@ Partial Public Class PresenciasPisos
     ''' </summary>
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1PREP.SelectedIndexChanged
         Me.Cursor = Cursors.WaitCursor
-        Dim conn As New SqlConnection(CadenaConexionSYDANIA)
+        Using conn As New SqlConnection(CadenaConexionSYDANIA)
 
         conn.Open()
 
@@ -205,6 +205,7 @@ Partial Public Class PresenciasPisos
                 DataGridView1PREP.Columns(5).HeaderCell.Style.BackColor = Color.Orange
 
         End Select
+        End Using
         Me.Cursor = Cursors.Default
     End Sub
 End Class
