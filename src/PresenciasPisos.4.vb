@@ -19,6 +19,7 @@ Partial Public Class PresenciasPisos
         ' One connection serves the whole handler, so every early exit below closes it and
         ' restores the cursor before leaving.
         Dim Conndispo As New SqlConnection(CadenaConexionPrivavia)
+        Try
         Conndispo.Open()
         ' anovacas holds the holiday year for this click. Only unit 800 rows set it, and unit 702,
         ' 716 and 801 rows with a quantity clear it again.
@@ -237,7 +238,7 @@ Partial Public Class PresenciasPisos
                 End If
 
                 'buscamos el idpisos
-                Dim dgcd As New SqlCommand(" SELECT MAX(IDpisos) IDpisos FROM PISOS", Conndispo)
+                Dim dgcd As New SqlCommand(" SELECT ISNULL(MAX(IDpisos), 0) IDpisos FROM PISOS", Conndispo)
                 Dim dad As New SqlDataAdapter(dgcd)
                 Dim dtatd As New DataTable
                 dad.Fill(dtatd)
@@ -378,6 +379,7 @@ Partial Public Class PresenciasPisos
                         IDTrabajadorBus = ""
                         ContratoBus = ""
                     Catch ex As Exception
+                        MsgBox("Error al guardar las vacaciones" & vbCrLf & ex.Message)
                     End Try
 
                 End If
@@ -424,7 +426,7 @@ Partial Public Class PresenciasPisos
 
         Dim fontGrid As New DataGridViewCellStyle
         fontGrid.Font = New Font("Courier", 6.5, FontStyle.Regular)
-        DataGridView2PREP.Columns(0).DefaultCellStyle = fontGrid
+        DataGridView2PREP.Columns(1).DefaultCellStyle = fontGrid
         'cambiamos color de la campa de la primera columna
         DataGridView2PREP.Columns(0).HeaderCell.Style.BackColor = Color.Orange
         DataGridView2PREP.Columns(1).HeaderCell.Style.BackColor = Color.Orange
@@ -505,7 +507,9 @@ Partial Public Class PresenciasPisos
         ' Cleared so the next click does not start with this click's observaciones.
         Varobserva = ""
 
+        Finally
         Conndispo.Close()
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 End Class
