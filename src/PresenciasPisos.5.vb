@@ -8,6 +8,7 @@ Partial Public Class PresenciasPisos
         Dim inicio As DateTime = DateTime.Now()
         Dim np As Integer = 1
         Dim conn As New SqlConnection(CadenaConexionPrivavia)
+        Try
         conn.Open()
         Dim id
 
@@ -168,6 +169,10 @@ Partial Public Class PresenciasPisos
 
         conn.Close()
         Me.Cursor = Cursors.Default
+        Finally
+            conn.Dispose()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub DataGridView1_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView1PREP.CurrentCellDirtyStateChanged
@@ -203,8 +208,8 @@ Partial Public Class PresenciasPisos
                 End If
                 Dim vate As Object
                 vate = DataGridView1PREP.Rows(varRowi).Cells("observaciones").Value
-                canti = Convert.ToInt16(DataGridView1PREP.Rows(varRowi).Cells("Cantidad").Value)
                 Try
+                    canti = Convert.ToInt16(DataGridView1PREP.Rows(varRowi).Cells("Cantidad").Value)
                     ' Cantidad must be at least 1, because it is the number of sign rows created
                     ' below.
                     If canti < 1 Then
@@ -236,11 +241,14 @@ Partial Public Class PresenciasPisos
                 colHoras2.Width = 40
                 ' The column names set above are the keys used by the Cells(...) lookups in the
                 ' fill loop.
-                Carteles.DataGridView1.Columns.Add(pruchek2)
+                If Not Carteles.DataGridView1.Columns.Contains(pruchek2) Then
+                    Carteles.DataGridView1.Columns.Add(pruchek2)
 
-                Carteles.DataGridView1.Columns.Add(colHabita2)
-                Carteles.DataGridView1.Columns.Add(colHoras2)
-                Carteles.DataGridView1.Columns.Add(colObserva2)
+                    Carteles.DataGridView1.Columns.Add(colHabita2)
+                    Carteles.DataGridView1.Columns.Add(colHoras2)
+                    Carteles.DataGridView1.Columns.Add(colObserva2)
+                End If
+                Carteles.DataGridView1.Rows.Clear()
                 Carteles.DataGridView1.Rows.Add(canti)
 
                 For i = 0 To 3
