@@ -18,6 +18,7 @@ Partial Public Class PresenciasPisos
             ' Code 702 with a quantity cannot be saved without a room list.
             If DataGridView3PREP.Rows(con).Cells("utunitario").Value = "702" And (DataGridView3PREP.Rows(con).Cells("observaciones").Value = "" Or DataGridView3PREP.Rows(con).Cells("observaciones").Value Is Nothing) And DataGridView3PREP.Rows(con).Cells("cantidad").Value > "0" Then
                 MsgBox("Fata poner las habitaciones en el cartel (ejemplo: 102,105)")
+                Sqlconex3.Close()
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
@@ -153,7 +154,7 @@ Partial Public Class PresenciasPisos
                 End If
                 ' The new key is the current maximum plus one, so a maximum of 57 gives 58 for
                 ' this line.
-                Dim SqlFecha3 As New SqlClient.SqlCommand(" SELECT MAX(IDpisos) IDpisos FROM PISOS", Sqlconex3)
+                Dim SqlFecha3 As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDpisos), 0) IDpisos FROM PISOS", Sqlconex3)
                 Dim da3 As New SqlClient.SqlDataAdapter(SqlFecha3)
                 Dim ds3 As New DataTable
                 da3.Fill(ds3)
@@ -397,8 +398,8 @@ Partial Public Class PresenciasPisos
                     DetalleRatio2.ShowDialog()
                     DetalleRatio2.Dispose()
                 End If
-                Sqlconex.Close()
             End If
+            Sqlconex.Close()
         End If
         Me.Dispose()
         Me.Close()
