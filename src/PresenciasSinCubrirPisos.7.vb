@@ -508,7 +508,7 @@ Crea_nueva_peticionpc:
             trabajadorseg = SYDANIATraPC
             nomtrabajadorseg = NomTraPC
 
-        Else
+        ElseIf trabajadorseg = "" Then
             trabajadorseg = trabajador
             nomtrabajadorseg = nomtrabajador
 
@@ -690,7 +690,7 @@ Crea_nueva_peticionpc:
         diapc = Mid(fechaserver, 7, 4)
 
         hora2pc = Mid(horaentrada, 1, 2)
-        min2pc = Mid(horasalida, 4, 2)
+        min2pc = Mid(horaentrada, 4, 2)
 
 
         Dim fechahoraactualvbPC As Date
