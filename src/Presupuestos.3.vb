@@ -58,6 +58,7 @@ Partial Public Class Presupuestos
         Catch ex As Exception
             MessageBox.Show("Ha ocurrido un error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            SumarVariables()
             totalesresponsable()
             costotalresponsable()
         End Try
@@ -104,6 +105,12 @@ Partial Public Class Presupuestos
             ' For example, 1,000.00 salary + 50.00 extras + 50.00 variable gives 1,100.00.
             sumasalario = salario + pluses + vsalarios
             LBLSumSalarios.Text = FormatearMoneda(sumasalario)
+            If CheckBoxVacaciones.Checked Then
+                calculovacaciones()
+            Else
+                vacaciones = 0
+            End If
+            salariovacaciones()
 
         Catch ex As Exception
             MessageBox.Show("Error al sumar las variables: " & ex.Message)
@@ -127,6 +134,8 @@ Partial Public Class Presupuestos
             ' the absence cost and social security.
             salavacaciones = sumasalario + vacaciones
             LblSalarioVacaciones.Text = FormatearMoneda(salavacaciones)
+            If CheckBox56horas.Checked Then calculo56horas()
+            If IsNumeric(TBAbsentbaja.Text) Then ausentismobajas()
 
         Catch ex As Exception
             MessageBox.Show("Error al calcular el salario y las vacaciones: " & ex.Message)
@@ -156,9 +165,12 @@ Partial Public Class Presupuestos
                 totalesresponsable()
                 costotalresponsable()
             Else
+                vacaciones = 0
+                salariovacaciones()
                 LblVacaciones.Text = ""
                 LblSalarioVacaciones.Text = FormatearMoneda(sumasalario)
                 totalesresponsable()
+                costotalresponsable()
             End If
         Catch ex As Exception
 
@@ -195,6 +207,7 @@ Partial Public Class Presupuestos
             MessageBox.Show("Error al calcular las 56 horas: " & ex.Message)
         Finally
             Lbl56HS.Text = FormatearMoneda(calc56horas)
+            totalesresponsable()
             costotalresponsable()
         End Try
     End Sub
@@ -214,6 +227,7 @@ Partial Public Class Presupuestos
             ' This runs even when the parse fails. ausentismobajas reads the box again on its own
             ' instead of using totalabsentbaja.
             ausentismobajas()
+            costotalresponsable()
         End Try
     End Sub
     Private Sub ausentismobajas()
@@ -308,6 +322,7 @@ Partial Public Class Presupuestos
         cprl = 0
         uniformidad = 0
         cccomplemento = 0
+        complibre = 0
         mopapel = 0
         moimptoner = 0
         costomatofic = 0
@@ -417,6 +432,7 @@ Partial Public Class Presupuestos
             ' overwrites the label that was set in the Else branch.
             calcoscomplemento()
             Lblcomlibre.Text = FormatearMoneda(complibre)
+            costotalresponsable()
 
         End Try
 
@@ -517,6 +533,7 @@ Partial Public Class Presupuestos
             MessageBox.Show("Ha ocurrido un error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             costomaterialesoficina()
+            costotalresponsable()
         End Try
 
     End Sub
