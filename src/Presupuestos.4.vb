@@ -26,6 +26,7 @@ Partial Public Class Presupuestos
             ' This sits in Finally so the materials total refreshes both for valid input and for
             ' the zero left by a failed parse.
             costomaterialesoficina()
+            costotalresponsable()
         End Try
 
     End Sub
@@ -48,6 +49,7 @@ Partial Public Class Presupuestos
             MessageBox.Show("Ha ocurrido un error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             costomaterialesoficina()
+            costotalresponsable()
         End Try
 
     End Sub
@@ -68,6 +70,9 @@ Partial Public Class Presupuestos
         ' This is the cost before margin, and margenrenpon takes its percentage from this value.
         ctresponsable = totalrespon + calculocosteindirecto + cccomplemento + costomatofic
         LblCTCResponsable.Text = (FormatearMoneda(ctresponsable))
+        margenrenpon()
+        costotal()
+        totalesconmargenes()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -104,8 +109,8 @@ Partial Public Class Presupuestos
     End Sub
     Private Sub margenrenpon()
         Try
-            ' The margin is a percentage of ctresponsable, which the shown code only refreshes
-            ' from Button1. For example, a cost of 2000 with 10 typed gives 200.
+            ' The margin is a percentage of ctresponsable, and costotalresponsable runs this after
+            ' each change of it. For example, a cost of 2000 with 10 typed gives 200.
             margenesresponsable = (ctresponsable * mresponsable / 100)
             LblMRespon.Text = (FormatearMoneda(margenesresponsable))
             LblMargTotalResponsable.Text = (FormatearMoneda(margenesresponsable))
@@ -198,6 +203,10 @@ Partial Public Class Presupuestos
         Try
             sumasalariosup = SalSup + Supplus + suvrssalarios
             Lblsumasupsalario.Text = (FormatearMoneda(sumasalariosup))
+            If Cbsupvac.Checked Then calculosupvacaciones() Else recalcularMontoSinVacaciones()
+            If CBSup56horas.Checked Then calculosup56horas()
+            supcalausentismobajas()
+            costeindsupervisora()
         Catch ex As Exception
             MessageBox.Show("Error al sumar saldos supervisora: " & ex.Message)
         End Try
@@ -289,6 +298,7 @@ Partial Public Class Presupuestos
             MessageBox.Show("Error al calcular las 56 horas: " & ex.Message)
         Finally
             costotalsupervisor()
+            costeindsupervisora()
         End Try
     End Sub
 
@@ -315,6 +325,7 @@ Partial Public Class Presupuestos
             ' This runs even when the sum fails, and the label then keeps showing the previous
             ' totalsuper.
             LblCTSTSup.Text = (FormatearMoneda(totalsuper))
+            ctcostetotalsuper()
         End Try
     End Sub
 
@@ -374,6 +385,7 @@ Partial Public Class Presupuestos
         Catch ex As Exception
             MessageBox.Show("Error en el Procedimiento de Coste Indirecto: " & ex.Message)
         End Try
+        ctcostetotalsuper()
     End Sub
     'Complementos Supervisora 
     Private Sub complementossupervisora()
@@ -383,7 +395,7 @@ Partial Public Class Presupuestos
         comptotalsup = compvssup + compprlsup + compunisup + complibresup
         LblComplSup.Text = FormatearMoneda(comptotalsup)
         LblCTCISSup.Text = FormatearMoneda(comptotalsup)
-
+        ctcostetotalsuper()
     End Sub
     Private Sub ChcBPRLSup_CheckedChanged(sender As Object, e As EventArgs) Handles ChcBPRLSup.CheckedChanged
         Try
