@@ -11,8 +11,8 @@ Partial Public Class Presupuestos
     Private Sub margsuper()
 
         Try
-            ' The margin is taken from conctotcosttotal as it stands before the Finally block
-            ' recomputes it in ctcostetotalsuper. For example, a total of 1000 with msupervisora
+            ' The margin is taken from conctotcosttotal as it stands here, and ctcostetotalsuper in
+            ' the Finally block recomputes both. For example, a total of 1000 with msupervisora
             ' 12 gives 120.
             margensupervisora = (conctotcosttotal * msupervisora / 100)
             LblMRSup.Text = FormatearMoneda(margensupervisora)
@@ -34,6 +34,11 @@ Partial Public Class Presupuestos
             ' role.
             conctotcosttotal = totalsuper + cisuptotal + comptotalsup + montomatsup
             LblCostIndSupCT.Text = FormatearMoneda(conctotcosttotal)
+            ' The margin and the role total follow the concept total.
+            margensupervisora = (conctotcosttotal * msupervisora / 100)
+            LblMRSup.Text = FormatearMoneda(margensupervisora)
+            totalessupervisora()
+            totalesconmargenes()
         Catch ex As Exception
             MessageBox.Show("Ha ocurrido un error en el coste total de la Supervisora: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -127,10 +132,20 @@ Partial Public Class Presupuestos
 
     Private Sub salariosmozo()
         Try
-            ' sumasalvacamozo is not refreshed here. It changes only when the vacation checkbox
-            ' handlers run, so totalsalmozo keeps the value they last stored.
+            ' sumasalvacamozo is refreshed here from the vacation checkbox, so totalsalmozo and
+            ' the indirect costs use the current salary sum.
             sumasalariomozo = SalMozo + plusesmozo + vsmozo
             LBSSMozo.Text = FormatearMoneda(sumasalariomozo)
+            If CheckBVSMozo.Checked = True Then
+                CalcularVacacionesMozo()
+            Else
+                RecalcularVacacionesMozo()
+            End If
+            If CB56HMozo.Checked = True Then
+                calculosmozo56horas()
+            End If
+            ausentismobajamozo()
+            costeindmozo()
         Catch ex As Exception
             MessageBox.Show("Ha ocurrido un error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -141,7 +156,7 @@ Partial Public Class Presupuestos
             Try
                 ' Each addend stays at its last stored value until its own routine runs. An
                 ' untouched option contributes its initial value.
-                salariototalmozo = sumasalvacamozo + calc56horasmozo + calsupausentismobajas
+                salariototalmozo = sumasalvacamozo + calc56horasmozo + calmozoausentismobajas
                 LblTSalMozo.Text = FormatearMoneda(salariototalmozo)
                 LblConcTotalSalario.Text = FormatearMoneda(salariototalmozo)
             Catch ex As Exception
@@ -164,6 +179,7 @@ Partial Public Class Presupuestos
             MessageBox.Show("Error al calcular las vacaciones mozo: " & ex.Message)
         Finally
             totalsalmozo()
+            salariosmozo()
         End Try
     End Sub
 
@@ -203,14 +219,15 @@ Partial Public Class Presupuestos
             If CB56HMozo.Checked = True Then
                 calculosmozo56horas()
             Else
-                ' Unticking clears Lbl56hSup before the amount is reset to 0 below.
-                Lbl56hSup.Text = ""
+                ' Unticking clears Lbl56HMozo before the amount is reset to 0 below.
+                Lbl56HMozo.Text = ""
                 recalculo56hmozo()
             End If
         Catch ex As Exception
             MessageBox.Show("Error al calcular las 56 horas: " & ex.Message)
         Finally
             totalsalmozo()
+            costeindmozo()
         End Try
     End Sub
 
@@ -276,10 +293,10 @@ Partial Public Class Presupuestos
     Private Sub ausentismobajamozo()
         Try
             ' The percentage applies to sumasalvacamozo as last stored. For example, 1200 at 5
-            ' gives 60. This figure is recalculated only when TBABMozo changes.
-            calsupausentismobajas = sumasalvacamozo * mozoabbajas / 100
-            LblABMozo.Text = FormatearMoneda(calsupausentismobajas)
-            LblAbBMozo.Text = FormatearMoneda(calsupausentismobajas)
+            ' gives 60. This figure is recalculated when TBABMozo or the salary sum changes.
+            calmozoausentismobajas = sumasalvacamozo * mozoabbajas / 100
+            LblABMozo.Text = FormatearMoneda(calmozoausentismobajas)
+            LblAbBMozo.Text = FormatearMoneda(calmozoausentismobajas)
         Catch ex As Exception
             MessageBox.Show("Error al calcular el procedimiento de mozo ausentismo / bajas: " & ex.Message)
         End Try
@@ -297,7 +314,7 @@ Partial Public Class Presupuestos
 
             LblSegSocMozo.Text = FormatearMoneda(segsocialm)
 
-            Dim abtrantesimo As Decimal = calsupausentismobajas * 0.4691D
+            Dim abtrantesimo As Decimal = calmozoausentismobajas * 0.4691D
 
             LblCIBaAbtesimo.Text = FormatearMoneda(abtrantesimo)
 
@@ -495,10 +512,15 @@ Partial Public Class Presupuestos
     End Sub
 
     Private Sub montostotalesmozo()
-        ' This sum does not recompute the margin. LabTotalesMozo is refreshed only when
-        ' TBMargenMozo changes and totalmozo runs.
+        ' This sum also recomputes the margin from the percentage in TBMargenMozo and refreshes
+        ' LabTotalesMozo through totalmozo.
         sumaconceptosmozo = salariototalmozo + cimozototal + totcompmozo + totalmatmozo
         LblCTCTMozo.Text = FormatearMoneda(sumaconceptosmozo)
+        Dim pctmozo As Decimal = 0
+        Decimal.TryParse(TBMargenMozo.Text, pctmozo)
+        marmozo = sumaconceptosmozo * pctmozo / 100
+        LblMargenMozo.Text = FormatearMoneda(marmozo)
+        totalmozo()
     End Sub
 
     Private Sub TBMargenMozo_TextChanged(sender As Object, e As EventArgs) Handles TBMargenMozo.TextChanged
@@ -587,7 +609,7 @@ Partial Public Class Presupuestos
         Finally
             ' This runs even after a failure, so the dependent totals are recomputed from whatever
             ' totalsalariolimp holds.
-            conceptostotaleslimpiadora()
+            vacacionessustitucion()
         End Try
     End Sub
 

@@ -98,6 +98,7 @@ Partial Public Class Presupuestos
     Dim calc56horasmozo As Decimal
     Dim cimozototal As Decimal
     Dim mozoabbajas As Decimal
+    Dim calmozoausentismobajas As Decimal
     Dim totcompmozo, totalmatmozo As Decimal
     Dim sumaconceptosmozo As Decimal
 
