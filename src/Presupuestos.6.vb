@@ -38,6 +38,9 @@ Partial Public Class Presupuestos
             ' branch.
             LblSumTotLimp.Text = FormatearMoneda(sunmvacsuslimp)
             LblSumSalarioVacaLimp.Text = FormatearMoneda(sunmvacsuslimp)
+            ' The 56-hour extra and the absence rest on this total, so both are worked out again.
+            CheckB56Horaslim_CheckedChanged(CheckB56Horaslim, EventArgs.Empty)
+            TBAusentbajasLimp_TextChanged(TBAusentbajasLimp, EventArgs.Empty)
         End Try
     End Sub
 
@@ -49,7 +52,7 @@ Partial Public Class Presupuestos
             If CheckB56Horaslim.Checked Then
                 ' Working 56 hours instead of 40 adds 16/40 of the base, that is 40%. For example,
                 ' 1,200 × 56 / 40 − 1,200 = 480. The base is sunmvacsuslimp, so vacation cover
-                ' must be settled first, and vacacionessustitucion does not recompute this amount.
+                ' must be settled first; vacacionessustitucion runs this again when it changes.
                 sumcal56hrslimp = sumcal56hrslimp + ((sunmvacsuslimp * 56) / 40 - sunmvacsuslimp)
                 Lbl56HSemLimp.Text = FormatearMoneda(sumcal56hrslimp)
             Else
@@ -68,6 +71,8 @@ Partial Public Class Presupuestos
             Lbl56HSemLimp.Text = FormatearMoneda(sumcal56hrslimp)
             Lbl56HorSemLimp.Text = FormatearMoneda(sumcal56hrslimp)
             LblSumTotLimp.Text = FormatearMoneda(sumsalvac56h)
+            sumasalariototallimp()
+            costeindlimpiadora()
         End Try
     End Sub
 
@@ -319,11 +324,11 @@ Partial Public Class Presupuestos
         LblCTCostIndLimp.Text = FormatearMoneda(cilimptotal)
         LblCTCompleLimp.Text = FormatearMoneda(totalcompLimp)
         LblCTMatLimp.Text = FormatearMoneda(totalmateriaLimp)
-        ' The margin is not recomputed here. sumatotaleslimpiadorar is set in
-        ' TBMargLimp_TextChanged, so the grand total can lag behind this sum until the margin text
-        ' changes.
+        ' The margin and sumatotaleslimpiadorar are set in TBMargLimp_TextChanged, which is run
+        ' after this sum so the grand total follows it.
         sumactlimpiadora = salatotallimp + cilimptotal + totalcompLimp + totalmateriaLimp
         LblCTtotalesLimp.Text = FormatearMoneda(sumactlimpiadora)
+        TBMargLimp_TextChanged(TBMargLimp, EventArgs.Empty)
     End Sub
 
     Private Sub TBMargLimp_TextChanged(sender As Object, e As EventArgs) Handles TBMargLimp.TextChanged
