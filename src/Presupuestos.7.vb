@@ -35,10 +35,15 @@ Partial Public Class Presupuestos
         End Try
     End Sub
 
+    Private Sub MTBDiasTrab_Validated(sender As Object, e As EventArgs) Handles MTBDiasTrab.Validated
+        diasTrab2 = ObtenerValorDecimal2(MTBDiasTrab, LblDiasTrab2)
+        If diasTrab2 <> 0 AndAlso calratioLimpiadora <> 0 Then precioporconceptolimpiadora()
+    End Sub
+
     Private Sub MTBDiasTrab_MaskInputRejected(sender As Object, e As MaskInputRejectedEventArgs) Handles MTBDiasTrab.MaskInputRejected
         Try
-            ' diasTrab2 is assigned only here. precioporconceptolimpiadora refuses to price while
-            ' it is zero.
+            ' diasTrab2 is assigned here and when the box is left. precioporconceptolimpiadora
+            ' refuses to price while it is zero.
             diasTrab2 = ObtenerValorDecimal2(MTBDiasTrab, LblDiasTrab2)
 
             If diasTrab2 = 0 Then
