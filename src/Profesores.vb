@@ -18,10 +18,11 @@ Public Class Profesores
         ElseIf Trim(TextBox2nculp.Text) = "" Then
             MsgBox("Pon el email", vbCritical)
         Else
-            Dim cnConsee As New SqlClient.SqlConnection(BelteLio.AsignacionVariables.CadenaConexionPrivavia)
+            Using cnConsee As New SqlClient.SqlConnection(BelteLio.AsignacionVariables.CadenaConexionPrivavia)
             cnConsee.Open()
             If cnConsee.State = ConnectionState.Open Then
-                Dim cdProf As New SqlClient.SqlCommand(" SELECT MAX(PROFID) PROFID FROM profesores", cnConsee)
+                Dim trProf As SqlClient.SqlTransaction = cnConsee.BeginTransaction()
+                Dim cdProf As New SqlClient.SqlCommand(" SELECT MAX(PROFID) PROFID FROM profesores WITH (UPDLOCK, HOLDLOCK)", cnConsee, trProf)
                 Dim daProfe As New SqlClient.SqlDataAdapter(cdProf)
                 Dim ProfTab As New DataTable
                 daProfe.Fill(ProfTab)
@@ -37,6 +38,7 @@ Public Class Profesores
                 Dim cdAñaProfe As New SqlClient.SqlCommand(" insert into profesores (PROFID,PROFNOMBRE,[PROAPELLIDOS],[PROEMAIL],[PROTELEFONO],[PROEMPRESA]) 
             values(@PROFID,@PROFNOMBRE,@PROAPELLIDOS,@PROEMAIL
             ,@PROTELEFONO,@PROEMPRESA)", cnConsee)
+                cdAñaProfe.Transaction = trProf
                 cdAñaProfe.Parameters.AddWithValue("@PROFID", CStr(Idprof))
                 cdAñaProfe.Parameters.AddWithValue("@PROFNOMBRE", Trim(TextBox1nculp.Text))
                 cdAñaProfe.Parameters.AddWithValue("@PROAPELLIDOS", Trim(TextBox5nculp.Text))
@@ -48,6 +50,7 @@ Public Class Profesores
                 ' The insert returns no rows, so Fill only runs the command and the table stays
                 ' empty.
                 daAñaProfe.Fill(AñaProfTab)
+                trProf.Commit()
             Else
                 MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Exit Sub
@@ -87,6 +90,7 @@ Public Class Profesores
 
 
             cnConsee.Close()
+            End Using
         End If
     End Sub
     'BOTON AÑADIR PROFESOR A LA BASE DE DATOS PROFESORES
@@ -95,7 +99,7 @@ Public Class Profesores
     Private Sub Profesores_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
-        Dim cnConsee As New SqlClient.SqlConnection(BelteLio.AsignacionVariables.CadenaConexionPrivavia)
+        Using cnConsee As New SqlClient.SqlConnection(BelteLio.AsignacionVariables.CadenaConexionPrivavia)
         cnConsee.Open()
 
 
@@ -124,6 +128,7 @@ Public Class Profesores
         For l As Integer = 0 To 4
             DataGridView2nculp.Columns(l).HeaderCell.Style.BackColor = Color.Orange
         Next
+        End Using
     End Sub
     'CARGAR DATOS PROFESORES 
 End Class
