@@ -82,8 +82,8 @@ Partial Public Class PuntearETT
         Dim numtra1b As Integer = GrdGeneral1b.Rows.Count
         Dim mensaje1b = "¿Estas seguro de añadir el coste extra del cliente " & idclips & " de " & numtra1b & " trabajadores?"
         Dim BORRAR1b = MsgBox(mensaje1b, MsgBoxStyle.YesNo)
-        ' Answering No skips both inserts, but the list is still reloaded and the success message
-        ' still shows.
+        ' Answering No skips both inserts and leaves without reloading the list or showing the
+        ' success message.
         If BORRAR1b = MsgBoxResult.Yes Then
             ' Turns a decimal comma into a dot, so "12,50" is sent as "12.50". The same text is
             ' stored in both mvprecio and mvprefac.
@@ -93,15 +93,13 @@ Partial Public Class PuntearETT
             For cont1b As Integer = 0 To GrdGeneral1b.Rows.Count - 1
                 Dim dnii1b As String = Convert.ToString(GrdGeneral1b.Rows(cont1b).Item("cpd"))
                 Dim Docc1b As String = Convert.ToString(GrdGeneral1b.Rows(cont1b).Item("cttrabajador"))
-                Dim fechaa1b As String = Convert.ToString(GrdGeneral1b.Rows(cont1b).Item("fecha"))
-                ' Keeps the first 10 characters of the date's text form. This drops the time part,
-                ' which only works while the culture's date format is 10 characters long.
-                fechaa1b = Mid(fechaa1b, 1, 10)
+                ' The date part goes as a date, so neither the culture nor the server's date
+                ' format settings change it.
+                Dim fechaa1b As Date = Convert.ToDateTime(GrdGeneral1b.Rows(cont1b).Item("fecha")).Date
                 Dim comando4b1b As New SqlCommand("select mvlinea from [movtos] 
                 where mvcpd = @cpd", ConexionSYDANIA)
                 comando4b1b.Parameters.AddWithValue("@cpd", dnii1b)
-                ' Stays 1 when the movement query throws, because that exception is caught with no
-                ' handler.
+                ' Stays 1 when the worker has no movement lines yet.
                 Dim numerolinea1b As Integer = 1
                 Dim dbLector2b1b As New SqlDataAdapter(comando4b1b)
                 Dim Dregistros2b1b As New DataTable
@@ -126,6 +124,11 @@ Partial Public Class PuntearETT
                         numerolinea1b = 1
                     End If
                 Catch ex As Exception
+                    MsgBox("No se ha podido leer las lineas de movimientos" & vbCrLf & ex.Message)
+                    Me.Cursor = Cursors.Default
+                    Cadena1ETT = ""
+                    CadenaSPETT = ""
+                    Exit Sub
                 End Try
                 Dim cadena2b1b As String
                 cadena2b1b = "insert into no3001.dbo.[movtos] ( [mvempresa]
@@ -201,6 +204,9 @@ Partial Public Class PuntearETT
                 CadenaSPETT = ""
                 Exit Sub
             End Try
+        Else
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End If
         Me.Cursor = Cursors.Default
         ' Lists each invoiced client once for the chosen month and year, sorted by name and then
