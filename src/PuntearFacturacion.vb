@@ -228,6 +228,7 @@ Public Class PuntearFacturacion
         Try
             AdaptadorETTEntre.Fill(TablaETTEntre)
         Catch ex As Exception
+            ConexionEXCELETTffa.Close()
             MsgBox("No se ha podido obtener los clientes" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -268,6 +269,7 @@ Public Class PuntearFacturacion
         Try
             AdaptadorETTEntra.Fill(TablaETTEntra)
         Catch ex As Exception
+            ConexionEXCELETTffa.Close()
             MsgBox("No se ha podido obtener los clientes facturados" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -380,6 +382,7 @@ Public Class PuntearFacturacion
         Dim empresaget1 As String = ""
         Dim ConexionEXCELETTEE As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
         ConexionEXCELETTEE.Open()
+        Dim transaccionFac As SqlTransaction = ConexionEXCELETTEE.BeginTransaction()
 
         ' DataGridPETT1F has MultiSelect off, so this loop runs at most once and the marker below
         ' uses this row's keys. The hidden columns empresa, centro, idcliente and idsubcliente are
@@ -498,7 +501,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
   and CENTRO = @centro AND [utconcfact] IS NOT NULL
   group by pisos.[IDLABOR],[PLINEA],[scocodigo],idcategoria,[utconcfact],[spfvalor],empresa,centro"
 
-            Dim strPetticionETTEEXCEL As New SqlCommand(infoEXCELPrivavia, ConexionEXCELETTEE)
+            Dim strPetticionETTEEXCEL As New SqlCommand(infoEXCELPrivavia, ConexionEXCELETTEE, transaccionFac)
             Dim AdaptadorETTEEXCEL As New SqlDataAdapter(strPetticionETTEEXCEL)
             Dim TablaETTEEXCEL As New DataTable
             strPetticionETTEEXCEL.CommandTimeout = 100
@@ -511,6 +514,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
             Try
                 AdaptadorETTEEXCEL.Fill(TablaETTEEXCEL)
             Catch ex As Exception
+                ConexionEXCELETTEE.Close()
                 MsgBox("No se ha podido obtener los clientes" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -546,11 +550,11 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
                 ' highest smvlinea is 7, the new row gets 8. It is read again for every detail
                 ' row, so two rows with the same contract and line get 8 and 9, because each
                 ' insert is already visible to the next MAX on this connection.
-                Dim infosmovtosmaxcontadorexcel As String = "SELECT MAX(smvlinea) + 1 as contador  FROM [no3001].[dbo].[servmovtos]  where 
+                Dim infosmovtosmaxcontadorexcel As String = "SELECT ISNULL(MAX(smvlinea), 0) + 1 as contador  FROM [no3001].[dbo].[servmovtos]  where 
                 smvservcontra = @contrato   and smvservlinea = @linea and smvempresa = @empresa
                 and smvcentro = @centro"
 
-                Dim strPetticionsmvcontadorexcel As New SqlCommand(infosmovtosmaxcontadorexcel, ConexionEXCELETTEE)
+                Dim strPetticionsmvcontadorexcel As New SqlCommand(infosmovtosmaxcontadorexcel, ConexionEXCELETTEE, transaccionFac)
                 Dim Adaptadorsmvcontadorexcel As New SqlDataAdapter(strPetticionsmvcontadorexcel)
                 Dim Tablasmvcontadorexcel As New DataTable
                 strPetticionsmvcontadorexcel.CommandTimeout = 100
@@ -561,6 +565,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
                 Try
                     Adaptadorsmvcontadorexcel.Fill(Tablasmvcontadorexcel)
                 Catch ex As Exception
+                    ConexionEXCELETTEE.Close()
                     MsgBox("No se ha podido el maximo del contador" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
                     Exit Sub
@@ -576,7 +581,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
                 values (@empresa,@centro,@contrato,@linea,@contador,400,@puesto,0 " & concepto2 & ",@fecha,'M',@param1,@param2,0 
                 ,'" & origenexcel & "','N',@idcliente,@idsubcliente,@param2,0,0)"
 
-                Dim strPetticionsmvaddexcel As New SqlCommand(infosmovtosaddexcel, ConexionEXCELETTEE)
+                Dim strPetticionsmvaddexcel As New SqlCommand(infosmovtosaddexcel, ConexionEXCELETTEE, transaccionFac)
                 Dim Adaptadorsmvaddexcel As New SqlDataAdapter(strPetticionsmvaddexcel)
                 Dim Tablasmvaddexcel As New DataTable
                 strPetticionsmvaddexcel.CommandTimeout = 100
@@ -598,6 +603,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
                     ' table stays empty.
                     Adaptadorsmvaddexcel.Fill(Tablasmvaddexcel)
                 Catch ex As Exception
+                    ConexionEXCELETTEE.Close()
                     MsgBox("No se ha podido añadir los registros en facturacion" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
                     Exit Sub
@@ -608,12 +614,12 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
 
         ' Marks the client as invoiced for the month and year, so from then on the search lists it
         ' under Facturados instead of Pendientes. It runs only after every movement insert has
-        ' succeeded; any earlier error exits first, leaving the client pending while the movements
-        ' already inserted stay in servmovtos.
+        ' succeeded; any earlier error exits first and closes the connection, which rolls back the
+        ' movements already inserted and leaves the client pending.
         Dim insertfacturado1 = "insert into PRIVAVIA.dbo.CLIENTESFACTURADOSOUT (CCFOEMPRESA,CCFOCENTRO,CCFOIDCLIENTE,CCFOIDSUBCLIENTE,CCFOMES,CCFOYEAR)
                 values (@empresa,@centro,@idcliente,@idsubcliente," & MesF & ",@anno)"
 
-        Dim strPetticioninsertfacturado As New SqlCommand(insertfacturado1, ConexionEXCELETTEE)
+        Dim strPetticioninsertfacturado As New SqlCommand(insertfacturado1, ConexionEXCELETTEE, transaccionFac)
         Dim Adaptador1insertfacturado As New SqlDataAdapter(strPetticioninsertfacturado)
         Dim Tablainsertfacturado As New DataTable
         strPetticioninsertfacturado.CommandTimeout = 100
@@ -625,12 +631,14 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
         Try
             Adaptador1insertfacturado.Fill(Tablainsertfacturado)
         Catch ex As Exception
+            ConexionEXCELETTEE.Close()
             MsgBox("No se ha podido añadir los registros en clientes facturados" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
 
         Me.Cursor = Cursors.Default
+        transaccionFac.Commit()
         ConexionEXCELETTEE.Close()
         MsgBox("Facturada con exito")
     End Sub
@@ -840,6 +848,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
             Try
                 AdaptadorETTEEXCEL.Fill(TablaETTEEXCEL)
             Catch ex As Exception
+                ConexionEXCELETTEE.Close()
                 MsgBox("No se ha podido obtener los clientes" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -876,7 +885,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
 
             ' The contract comes from the first detail row only, so the totals cover that one
             ' contract and not every contract in the grid.
-            Dim contrato As String = Convert.ToString(TablaETTEEXCEL.Rows(0).Item("scocodigo"))
+            Dim contrato As String = If(TablaETTEEXCEL.Rows.Count > 0, Convert.ToString(TablaETTEEXCEL.Rows(0).Item("scocodigo")), "")
 
 
             ' Totals for the contract in the month. The 'M' row sums origins M and A and feeds
@@ -902,6 +911,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
             Try
                 AdaptadorTotales.Fill(TablaTotales)
             Catch ex As Exception
+                ConexionEXCELETTEE.Close()
                 MsgBox("No se ha podido sacar los totales" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -1169,6 +1179,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
             Try
                 AdaptadorETTEEXCEL.Fill(TablaETTEEXCEL)
             Catch ex As Exception
+                ConexionEXCELETTEE.Close()
                 MsgBox("No se ha podido obtener los clientes" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -1201,7 +1212,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
             DataGridViewdetfac.Columns(14).Width = 100
 
             ' As above, only the first detail row's contract is totalled.
-            Dim contrato As String = Convert.ToString(TablaETTEEXCEL.Rows(0).Item("scocodigo"))
+            Dim contrato As String = If(TablaETTEEXCEL.Rows.Count > 0, Convert.ToString(TablaETTEEXCEL.Rows(0).Item("scocodigo")), "")
 
 
             ' This is the same totals query as for pending clients. The movements posted by this
@@ -1225,6 +1236,7 @@ sum(HORAS2) as cantidad,isnull([spfvalor],0) as precio
             Try
                 AdaptadorTotales.Fill(TablaTotales)
             Catch ex As Exception
+                ConexionEXCELETTEE.Close()
                 MsgBox("No se ha podido sacar los totales" & Chr(10) & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
