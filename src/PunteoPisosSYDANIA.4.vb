@@ -54,6 +54,7 @@ Partial Public Class PunteoPisosSYDANIA
             Dim fecha = "01/" & MES & "/" & ANNO
 
             ' One insert per grouped worker. An empty result inserts nothing.
+            Button1.Enabled = False
             For contadorempleados = 0 To Eltabla.Rows.Count - 1
 
 
@@ -76,8 +77,9 @@ Partial Public Class PunteoPisosSYDANIA
                 Dim Eltabla3 As New DataTable
 
 
-                ' Cantidad is the room count when the summed rooms are above zero, otherwise the
-                ' summed HORASPISOS.
+                ' Cantidad is the room count when the summed rooms are above zero, the summed
+                ' HORASPISOS when they are zero, and null otherwise: a worker without it is left out.
+                If IsDBNull(Eltabla.Rows(contadorempleados).Item("Cantidad")) Then Continue For
                 Dim Ladecimal As Decimal = Trim(Convert.ToDecimal(Eltabla.Rows(contadorempleados).Item("Cantidad")))
 
 
@@ -101,9 +103,11 @@ Partial Public Class PunteoPisosSYDANIA
                 Catch ex As Exception
                     MsgBox("No se ha podido añadir las presencias de los 9 cts" & Label9.Text & vbCrLf & ex.Message)
                     Cursor = Cursors.Default
+                    Button1.Enabled = True
                     Exit Sub
                 End Try
             Next
+            Button1.Enabled = True
         End If
 
 
