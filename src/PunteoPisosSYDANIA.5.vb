@@ -460,16 +460,16 @@ group by RESTAURACION.IDCLIENTE, clnombre, RESTAURACION.IDSUBCLIENTE, cclnombre"
         ' Requests of type 'DIARIO DE CONTRATO' for the chosen company and branch in the chosen
         ' period that have no PISOS row, counted per client and subclient. ESTADO 'C' and 'F' are
         ' excluded here as in the other two queries.
-        Dim Comandosina As New SqlClient.SqlCommand("SELECT r.idcliente,r.clnombre, r.IDSUBCLIENTE, r.cclnombre,COUNT (*) as cant FROM   PRIVAVIA.DBO.RESTAURACION 
+        Dim Comandosina As New SqlClient.SqlCommand("SELECT r.idcliente,clnombre, r.IDSUBCLIENTE, cclnombre,COUNT (*) as cant FROM   PRIVAVIA.DBO.RESTAURACION AS R 
         inner join no3" & ModoSG & ".dbo.clientes on IDCLIENTE = clcodigo and clcentro = centro and clempresa = EMPRESA     
-        inner join no3" & ModoSG & ".dbo.cencli on IDCLIENTE = cclcodigo and cclcentro = centro and cclempresa = EMPRESA  and cclcentrocliente = IDSUBCLIENTE AS R
+        inner join no3" & ModoSG & ".dbo.cencli on IDCLIENTE = cclcodigo and cclcentro = centro and cclempresa = EMPRESA  and cclcentrocliente = IDSUBCLIENTE
 
         WHERE  R.EMPRESA= '" & valorEmpresptti & "' AND R.TIPOCONTRATO = 'DIARIO DE CONTRATO'
         and R.CENTRO = '" & valorCentrptt & "' " & Cadena1 & "
         and (r.ESTADO is null or  (r.ESTADO <> 'C' and r.ESTADO <> 'F'))
         AND not exists (SELECT *  FROM PRIVAVIA.DBO.PISOS WHERE PISOS.IDPETICION = R.ID)
-        group by r.idcliente,r.clnombre, r.IDSUBCLIENTE, r.cclnombre
-        order by r.clnombre", ConexionSYDANIA)
+        group by r.idcliente,clnombre, r.IDSUBCLIENTE, cclnombre
+        order by clnombre", ConexionSYDANIA)
         Comandosina.Parameters.AddWithValue("@ano", ComboBox5ano.Text)
         Dim da5 As New SqlDataAdapter(Comandosina)
         Dim dt5 As New DataTable
