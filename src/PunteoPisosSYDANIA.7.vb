@@ -12,8 +12,9 @@ Partial Public Class PunteoPisosSYDANIA
 
     'Desbloquea los clientes
     Private Sub PictureBox4PREP_Click(sender As Object, e As EventArgs) Handles PictureBox4PREP.Click
-        ' Moving focus off the grid ends any pending checkbox edit, so the Selfb values read below
+        ' Ending the grid's edit commits any pending checkbox change, so the Selfb values read below
         ' include the last click.
+        DataGridView4Bloq.EndEdit()
         PictureBox1bs.Select()
         Me.Cursor = Cursors.WaitCursor
 
