@@ -10,8 +10,9 @@ Partial Public Class PunteoPisosSYDANIA
 
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
 
-        ' Moving focus off the grid ends any checkbox edit still in progress, so the Selfb values
+        ' Ending the grid's edit commits any checkbox change still in progress, so the Selfb values
         ' read below include the last click.
+        DataGridView4Bloq.EndEdit()
         PictureBox3PREP.Select()
 
         Dim contador = 0
@@ -36,6 +37,7 @@ Partial Public Class PunteoPisosSYDANIA
         Dim empresa = valorEmpresptti
         Dim cliente As Object
         Dim subcliente As Object
+        Dim anadidos = 0
 
         For Each row As DataGridViewRow In DataGridView4Bloq.Rows
 
@@ -67,6 +69,7 @@ Partial Public Class PunteoPisosSYDANIA
 
                     ' Fill runs the insert; the statement returns no rows, so dt stays empty.
                     ds.Fill(dt)
+                    anadidos = anadidos + 1
 
 
                 Catch ex As Exception
@@ -126,8 +129,10 @@ Partial Public Class PunteoPisosSYDANIA
         Me.Cursor = Cursors.Default
 
 
-        ' Shown even when some inserts above failed.
-        MsgBox("Añadido con exito")
+        ' Shown even when some inserts above failed, as long as at least one succeeded.
+        If anadidos > 0 Then
+            MsgBox("Añadido con exito")
+        End If
 
     End Sub
 
