@@ -17,8 +17,10 @@ Partial Public Class RestAdmin
 
         ' The connection string comes from AsignacionVariables. The connection is opened before
         ' any mode is chosen and is shared by whichever mode runs. The id and CPD modes close it
-        ' before their own Exit Sub; the other modes close it at the end of the method.
+        ' before their own Exit Sub; the other modes close it at the end of the method. The Finally
+        ' closes it and restores the cursor on every path, an error included.
         Dim conn As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Try
         conn.Open()
 
         Dim Cadena1 As String
@@ -113,7 +115,6 @@ Partial Public Class RestAdmin
         If Cadena98 <> "" Then
             Cadena98 = " and (" & Cadena98 & ")"
         End If
-        Cadena98 = ""
 
 
         If CheckBox4RESADM.Checked = True Then
@@ -341,7 +342,7 @@ Fro" &
 
 
             For Each row As DataGridViewRow In DataGridView1RESADM.Rows 'Recorrer el DataGrid1 registro a registro para pintar las filas
-                If row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("FECHAFIN").Style.BackColor = Color.Beige
                 End If
 
@@ -383,7 +384,7 @@ Fro" &
                 End If
 
 
-                If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+                If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
 
                     ' Values are trimmed so that a type stored with trailing spaces still matches
                     ' its literal. DIARIO DE CONTRATO and SUSTITUCION share dark orange; only
@@ -647,7 +648,7 @@ Fro" &
                         End If
 
                         'PARA TODOS LOS ANTERIORES QUE NO YA ENTRARON PERO NO HAN SALIDO
-                        If FEHI99 < fechahoy Then
+                        If FechaEntrada.Date < Date.Today Then
                             row.Cells("trabajo").Value = 0
                             row.Cells("trabajo").Style.BackColor = System.Drawing.Color.BlueViolet
                             row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
@@ -673,28 +674,31 @@ Fro" &
                         ' and 60 minutes. For example, an entry at 10:50 with the time now 10:10
                         ' gives a gap of 40. A gap of exactly 30 matches neither the first
                         ' alternative here nor the status 1 rule above.
-                        If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 Or (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
+                        If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 And (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
                             row.Cells("trabajo").Value = 2
                             row.Cells("trabajo").Style.BackColor = System.Drawing.Color.SandyBrown
                             row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                         End If
 
                         'CON RETRASOS DE 3 HORAS 
+                        ' Minutes from now to today's entry, across hours: the hour and minute parts above
+                        ' alone can't tell gaps of one hour or more apart.
+                        Dim faltan As Integer = (HoraMaquina1 * 60 + CInt(Minuto1Rs)) - (contadorhe2 * 60 + CInt(Mid(HoraMaquina2, 4, 2)))
 
-                        If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 60 And MinutoMaquina1 - contadorHE < 180)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 60) Or (MinutoMaquina1 - Entro1 < 180)))) And FEHI99 = fechahoy Then
+                        If faltan > 60 And faltan < 180 And FEHI99 = fechahoy Then
                             row.Cells("trabajo").Value = 3
                             row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Yellow
                             row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                         End If
 
-                        If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 180 And MinutoMaquina1 - contadorHE < 300)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 180) Or (MinutoMaquina1 - Entro1 < 300)))) And FEHI99 = fechahoy Then
+                        If faltan > 180 And faltan < 300 And FEHI99 = fechahoy Then
                             row.Cells("trabajo").Value = 4
                             row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Blue
                             row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
                         End If
                         'CON RETRASOS DE 5 HORAS EN ADELANTE.
 
-                        If (HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And MinutoMaquina1 - contadorHE > 300) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - Entro1 > 30) And FEHI99 = fechahoy) Then
+                        If faltan > 300 And FEHI99 = fechahoy Then
                             row.Cells("trabajo").Value = 5
                             row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Orange
                             row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
@@ -976,7 +980,7 @@ from Restauracion
                     ' The colour rules here are identical to the period mode loop. Keep the copies
                     ' in step when any one of them changes.
                     For Each row As DataGridViewRow In DataGridView1RESADM.Rows 'Recorrer el DataGrid1 registro a registro para pintar las filas
-                        If row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                        If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                             row.Cells("FECHAFIN").Style.BackColor = Color.Beige
                         End If
 
@@ -1010,7 +1014,7 @@ from Restauracion
                             End If
 
                         End If
-                        If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+                        If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
 
                             If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                                 row.Cells("CATEGORIA").Style.BackColor = Color.LightBlue
@@ -1245,7 +1249,7 @@ from Restauracion
                                 End If
 
                                 'PARA TODOS LOS ANTERIORES QUE NO YA ENTRARON PERO NO HAN SALIDO
-                                If FEHI99 < fechahoy Then
+                                If FechaEntrada.Date < Date.Today Then
                                     row.Cells("trabajo").Value = 0
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.BlueViolet
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
@@ -1269,28 +1273,31 @@ from Restauracion
                                 ' Status 2 applies in the same hour when the gap is strictly
                                 ' between 30 and 60 minutes; for example, entry 10:50 with the
                                 ' time now 10:10.
-                                If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 Or (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
+                                If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 And (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 2
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.SandyBrown
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                                 End If
 
                                 'CON RETRASOS DE 3 HORAS 
+                                ' Minutes from now to today's entry, across hours: the hour and minute parts above
+                                ' alone can't tell gaps of one hour or more apart.
+                                Dim faltan As Integer = (HoraMaquina1 * 60 + CInt(Minuto1Rs)) - (contadorhe2 * 60 + CInt(Mid(HoraMaquina2, 4, 2)))
 
-                                If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 60 And MinutoMaquina1 - contadorHE < 180)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 60) Or (MinutoMaquina1 - Entro1 < 180)))) And FEHI99 = fechahoy Then
+                                If faltan > 60 And faltan < 180 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 3
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Yellow
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                                 End If
 
-                                If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 180 And MinutoMaquina1 - contadorHE < 300)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 180) Or (MinutoMaquina1 - Entro1 < 300)))) And FEHI99 = fechahoy Then
+                                If faltan > 180 And faltan < 300 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 4
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Blue
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
                                 End If
                                 'CON RETRASOS DE 5 HORAS EN ADELANTE.
 
-                                If (HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And MinutoMaquina1 - contadorHE > 300) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - Entro1 > 30) And FEHI99 = fechahoy) Then
+                                If faltan > 300 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 5
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Orange
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
@@ -1302,8 +1309,6 @@ from Restauracion
 
                     Next
 
-                    ' The cursor is restored here because Exit Sub skips the reset at the end of
-                    ' the method.
                     Cursor = Cursors.Default
                     Exit Sub
                 End If
@@ -1432,7 +1437,7 @@ from Restauracion
                     ' The colour rules here are identical to the period mode loop. Keep the copies
                     ' in step.
                     For Each row As DataGridViewRow In DataGridView1RESADM.Rows 'Recorrer el DataGrid1 registro a registro para pintar las filas
-                        If row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                        If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                             row.Cells("FECHAFIN").Style.BackColor = Color.Beige
                         End If
 
@@ -1467,7 +1472,7 @@ from Restauracion
 
                         End If
 
-                        If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+                        If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
 
                             If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                                 row.Cells("CATEGORIA").Style.BackColor = Color.LightBlue
@@ -1699,7 +1704,7 @@ from Restauracion
                                 End If
 
                                 'PARA TODOS LOS ANTERIORES QUE NO YA ENTRARON PERO NO HAN SALIDO
-                                If FEHI99 < fechahoy Then
+                                If FechaEntrada.Date < Date.Today Then
                                     row.Cells("trabajo").Value = 0
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.BlueViolet
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
@@ -1722,27 +1727,30 @@ from Restauracion
                                 ' Status 2 applies in the same hour when the gap is strictly
                                 ' between 30 and 60 minutes. A gap of exactly 30 matches neither
                                 ' this rule nor status 1.
-                                If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 Or (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
+                                If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 And (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 2
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.SandyBrown
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                                 End If
                                 'CON RETRASOS DE 3 HORAS 
+                                ' Minutes from now to today's entry, across hours: the hour and minute parts above
+                                ' alone can't tell gaps of one hour or more apart.
+                                Dim faltan As Integer = (HoraMaquina1 * 60 + CInt(Minuto1Rs)) - (contadorhe2 * 60 + CInt(Mid(HoraMaquina2, 4, 2)))
 
-                                If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 60 And MinutoMaquina1 - contadorHE < 180)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 60) Or (MinutoMaquina1 - Entro1 < 180)))) And FEHI99 = fechahoy Then
+                                If faltan > 60 And faltan < 180 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 3
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Yellow
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                                 End If
 
-                                If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 180 And MinutoMaquina1 - contadorHE < 300)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 180) Or (MinutoMaquina1 - Entro1 < 300)))) And FEHI99 = fechahoy Then
+                                If faltan > 180 And faltan < 300 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 4
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Blue
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
                                 End If
                                 'CON RETRASOS DE 5 HORAS EN ADELANTE.
 
-                                If (HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And MinutoMaquina1 - contadorHE > 300) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - Entro1 > 30) And FEHI99 = fechahoy) Then
+                                If faltan > 300 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 5
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Orange
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
@@ -1815,7 +1823,6 @@ from Restauracion
                 If Cadena98 <> "" Then
                     Cadena98 = " and (" & Cadena98 & ")"
                 End If
-                Cadena98 = ""
 
                 ' The value lives in AsignacionVariables rather than in this method, so it is
                 ' reset here to keep an earlier run's filter from carrying over.
@@ -2226,7 +2233,7 @@ where (fechainicio >= '" & FechaSalida2 & "' AND FECHAINICIO <= '" & FechaSalida
                     ' The colour rules are the same as in the period mode loop, except for the
                     ' MODI rule further down.
                     For Each row As DataGridViewRow In DataGridView1RESADM.Rows 'Recorrer el DataGrid1 registro a registro para pintar las filas
-                        If row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                        If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                             row.Cells("FECHAFIN").Style.BackColor = Color.Beige
                         End If
 
@@ -2261,7 +2268,7 @@ where (fechainicio >= '" & FechaSalida2 & "' AND FECHAINICIO <= '" & FechaSalida
 
                         End If
 
-                        If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+                        If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
 
                             If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                                 row.Cells("CATEGORIA").Style.BackColor = Color.LightBlue
@@ -2496,7 +2503,7 @@ where (fechainicio >= '" & FechaSalida2 & "' AND FECHAINICIO <= '" & FechaSalida
                                 End If
 
                                 'PARA TODOS LOS ANTERIORES QUE NO YA ENTRARON PERO NO HAN SALIDO
-                                If FEHI99 < fechahoy Then
+                                If FechaEntrada.Date < Date.Today Then
                                     row.Cells("trabajo").Value = 0
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.BlueViolet
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
@@ -2520,27 +2527,30 @@ where (fechainicio >= '" & FechaSalida2 & "' AND FECHAINICIO <= '" & FechaSalida
                                 ' Status 2 applies in the same hour when the gap is strictly
                                 ' between 30 and 60 minutes; for example, entry 10:50 with the
                                 ' time now 10:10.
-                                If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 Or (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
+                                If ((HoraMaquina1 = contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 30 And MinutoMaquina1 - contadorHE < 60)) Or (HoraMaquina1 = contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1) > 30 And (MinutoMaquina1 - Entro1 < 60)))) And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 2
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.SandyBrown
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                                 End If
                                 'CON RETRASOS DE 3 HORAS 
+                                ' Minutes from now to today's entry, across hours: the hour and minute parts above
+                                ' alone can't tell gaps of one hour or more apart.
+                                Dim faltan As Integer = (HoraMaquina1 * 60 + CInt(Minuto1Rs)) - (contadorhe2 * 60 + CInt(Mid(HoraMaquina2, 4, 2)))
 
-                                If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 60 And MinutoMaquina1 - contadorHE < 180)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 60) Or (MinutoMaquina1 - Entro1 < 180)))) And FEHI99 = fechahoy Then
+                                If faltan > 60 And faltan < 180 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 3
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Yellow
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
                                 End If
 
-                                If ((HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - contadorHE > 180 And MinutoMaquina1 - contadorHE < 300)) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And ((MinutoMaquina1 - Entro1 > 180) Or (MinutoMaquina1 - Entro1 < 300)))) And FEHI99 = fechahoy Then
+                                If faltan > 180 And faltan < 300 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 4
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Blue
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.White
                                 End If
                                 'CON RETRASOS DE 5 HORAS EN ADELANTE.
 
-                                If (HoraMaquina1 > contadorhe2 And contadorHE <= MinutoMaquina1 And MinutoMaquina1 - contadorHE > 300) Or (HoraMaquina1 > contadorhe2 + 1 And contadorHE <= MinutoMaquina1 And (MinutoMaquina1 - Entro1 > 30) And FEHI99 = fechahoy) Then
+                                If faltan > 300 And FEHI99 = fechahoy Then
                                     row.Cells("trabajo").Value = 5
                                     row.Cells("trabajo").Style.BackColor = System.Drawing.Color.Orange
                                     row.Cells("trabajo").Style.ForeColor = System.Drawing.Color.Black
@@ -2570,6 +2580,10 @@ where (fechainicio >= '" & FechaSalida2 & "' AND FECHAINICIO <= '" & FechaSalida
             CADENAPEDAL = ""
 
         End If
+        Finally
+            conn.Close()
+            Cursor = Cursors.Default
+        End Try
 
     End Sub
 
