@@ -70,7 +70,7 @@ Partial Public Class RestAdmin
 
         ' One connection serves every update in the loop. Both exits close it: the early return
         ' and the end of the method.
-        Dim cn As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
+        Using cn As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
         cn.Open()
 
         Dim nRangos As DataGridViewSelectedRowCollection
@@ -136,6 +136,7 @@ Partial Public Class RestAdmin
         Next
 
         cn.Close()
+        End Using
 
     End Sub
 
@@ -163,8 +164,14 @@ Partial Public Class RestAdmin
             Cmd2.Parameters.AddWithValue("@empresa", valorEmpresa)
             Dim datatabla2 As New DataTable()
             Dim rst2 As SqlDataAdapter = New SqlDataAdapter(Cmd2)
-            rst2.Fill(datatabla2)
-            Cn2.Close()
+            Try
+                rst2.Fill(datatabla2)
+            Catch
+                Cursor = Cursors.Default
+                Throw
+            Finally
+                Cn2.Close()
+            End Try
             ' Selection is cleared before the new data is bound so that no old row stays
             ' highlighted.
             If (DataGridView2RESADM.CurrentCell IsNot Nothing) Then
