@@ -68,6 +68,7 @@ Partial Public Class RestAdmin
             MsgBox("No se ha podido conectar al servidor", vbCritical)
             Exit Sub
         End If
+        ConexionGSS.Close()
         'TABLA RESTAURACION
         Dim ConexionRES As New SqlConnection(CadenaConexionPrivavia)
         ConexionRES.Open()
@@ -102,6 +103,7 @@ Partial Public Class RestAdmin
         'Conexion y datatable final de rest azul
         Dim ConexionFinal As New SqlConnection(CadenaConexionSYDANIA)
         ConexionFinal.Open()
+        Try
         If ConexionRES.State = ConnectionState.Open Then
             Me.Cursor = Cursors.WaitCursor
         Else
@@ -282,6 +284,11 @@ Partial Public Class RestAdmin
                 Next
                 ' Company and centre come from the first daily row, so the nexo needs at least one
                 ' 'DIARIO DE CONTRATO' row that is not cancelled or finished.
+                If dtable2.Rows.Count = 0 Then
+                    MsgBox("No se ha podido localizar las presencias", vbCritical)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
+                End If
                 Dim ELempresa As String = Convert.ToString(dtable2.Rows(0)("empresa"))
                 Dim ElCentro As String = Convert.ToString(dtable2.Rows(0)("centro"))
 
@@ -347,9 +354,9 @@ Partial Public Class RestAdmin
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
-                ' ctobra is only written when a supuesto text exists for the contract type;
-                ' otherwise it keeps its previous value.
-                If DtableSupues.Rows.Count > 0 Then
+                ' ctobra is only written when a supuesto text exists for the contract type and a
+                ' booking carries the contract; otherwise it keeps its previous value.
+                If DtableSupues.Rows.Count > 0 AndAlso dtable3.Rows.Count > 0 Then
                     Dim ELTexto As String = Trim(Convert.ToString(DtableSupues.Rows(0)("sutexto")))
                     ' Text order is supuesto text, project, room, group, joined by single spaces.
                     ELTexto = ELTexto & " " & Trim(Convert.ToString(dtable3.Rows(0)("proyecto"))) & " " & Trim(Convert.ToString(dtable3.Rows(0)("salon"))) & " " & Trim(Convert.ToString(dtable3.Rows(0)("grupo")))
@@ -385,6 +392,10 @@ Partial Public Class RestAdmin
         ' Grabadas counts bookings with a contract found, not database rows changed.
         MsgBox(Grabadas & " PETICIONES ACTUALIZADAS CORRECTAMENTE")
         Label12.Text = ""
+        Finally
+            ConexionRES.Close()
+            ConexionFinal.Close()
+        End Try
 
     End Sub
 
