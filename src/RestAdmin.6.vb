@@ -11,7 +11,7 @@ Partial Public Class RestAdmin
     Private Sub DataGridView1_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1RESADM.ColumnHeaderMouseClick
         For Each row As DataGridViewRow In DataGridView1RESADM.Rows
             ' A shift whose end date is later than its start date gets its end date highlighted.
-            If row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+            If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                 row.Cells("FECHAFIN").Style.BackColor = Color.Beige
             End If
 
@@ -47,7 +47,7 @@ Partial Public Class RestAdmin
             ' Each value is trimmed before matching, so padded values still match the exact labels
             ' below. Both monthly types share light blue, and both weekly types share dark blue
             ' with white text.
-            If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL CLIENTE" Then
                     row.Cells("CATEGORIA").Style.BackColor = Color.LightBlue
                 End If
@@ -323,12 +323,12 @@ Partial Public Class RestAdmin
 
     Private Sub CheckBox19_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox19RESADM.CheckedChanged
 
-        CheckBox20RESADM.Checked = False
+        If CheckBox19RESADM.Checked Then CheckBox20RESADM.Checked = False
 
     End Sub
 
     Private Sub CheckBox20_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox20RESADM.CheckedChanged
-        CheckBox19RESADM.Checked = False
+        If CheckBox20RESADM.Checked Then CheckBox19RESADM.Checked = False
 
     End Sub
 
