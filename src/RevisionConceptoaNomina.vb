@@ -92,7 +92,13 @@ Public Class RevisionConceptoaNomina
 
         Dim connectionsh = New SqlConnection(CadenaConexionPrivavia) : Dim commandsh As SqlCommand : Dim dtsh As DataTable : Dim adaptersh As SqlDataAdapter
 
-        connectionsh.Open()
+        Try
+            connectionsh.Open()
+        Catch ex As Exception
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
 
         commandsh = New SqlCommand("SELECT hnempresa,hncentro,hncontrato,hnanyoliq,hnmesliq,hntiponom,hnnumnom,hnnumero,hnsecuencia,
         hnconcepto,hnunidades,hnprecio,hnimporte
