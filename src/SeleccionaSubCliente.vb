@@ -12,6 +12,7 @@ Public Class SeleccionaSubCliente
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
+        Try
 
         ' Sub-clients of one client, matched on company, centre and code; blocked ones and the
         ' listed placeholder names are left out.
@@ -34,8 +35,10 @@ Public Class SeleccionaSubCliente
         DataGridView1.Columns(1).HeaderText = "Subcliente"
         DataGridView1.Columns(1).Width = 300
         DataGridView1.Columns(2).Visible = False
+        Finally
         Me.Cursor = Cursors.Default
         connection.Close()
+        End Try
 
 
     End Sub
