@@ -13,6 +13,7 @@ Public Class SeleccionarCategoria
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
+        Try
         ' Lists categories of daily-contract workers inside the period, leaving out any worker
         ' whose contract ends exactly on @fechaFin. cADENAsiNcATE is pasted into the WHERE clause
         ' as SQL text, so it must be empty or begin with AND.
@@ -40,8 +41,10 @@ Public Class SeleccionarCategoria
             .ValueMember = "CATEGORIA"
 
         End With
-        Me.Cursor = Cursors.Default
-        connection.Close()
+        Finally
+            Me.Cursor = Cursors.Default
+            connection.Close()
+        End Try
 
 
     End Sub
