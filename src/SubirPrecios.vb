@@ -82,6 +82,7 @@ Public Class SubirPrecios
             adaptadorexp.Fill(DS)
         Catch ex As Exception
             MsgBox("No se ha podido obtener el listado" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            conn.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -147,7 +148,7 @@ Public Class SubirPrecios
             If P < 1 Then P = 1
             Dim T = rightPos.Top + (Himg / 1.2) - 77.5
             If T < 1 Then T = 1
-            With hoja.Cells(3, 4)
+            With hoja.Cells(4, 4)
                 .Font.Bold = True
                 .Font.Size = 24
                 .WrapText = False
@@ -254,6 +255,7 @@ Public Class SubirPrecios
                 adaptadorexp.Fill(DS)
             Catch ex As Exception
                 MsgBox("No se ha podido actualizar el listado" & vbLf & ex.Message, MsgBoxStyle.Critical)
+                conn.Close()
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -270,11 +272,10 @@ Public Class SubirPrecios
                 Dim concfact As Object = row.Cells("ftconcfact").Value
                 Dim convenio As Object = row.Cells("cclconvenio").Value
                 Dim conveniolab As Object = row.Cells("cclconveniolaboral").Value
-                ' CDec parses with the current culture, so the dot is turned into a comma first.
-                ' This assumes a culture whose decimal separator is the comma: 12.5 becomes "12,5"
-                ' and reads as 12.5.
-                Dim cif As Decimal = CDec(Replace(row.Cells("ftvalor").Value, ".", ","))
-                Dim cpd As Decimal = CDec(Replace(row.Cells("Con_subida").Value, ".", ","))
+                ' The prices are converted straight from the cells' numeric values, so the current
+                ' culture's separators do not affect them.
+                Dim cif As Decimal = CDec(row.Cells("ftvalor").Value)
+                Dim cpd As Decimal = CDec(row.Cells("Con_subida").Value)
                 Dim añoActual As Integer = Year(DateTimePickercontfechaf.Value)
                 ' APFECHAMOD is the current time as dd/MM/yyyy HH:mm, with a two-digit hour so the
                 ' server reads it before 10:00 too. APANOSUBIDA is the year of the start-date picker, not the
@@ -300,6 +301,7 @@ Public Class SubirPrecios
                     adaptadorexp3.Fill(DS3)
                 Catch ex As Exception
                     MsgBox("No se ha podido actualizar el control" & vbLf & ex.Message, MsgBoxStyle.Critical)
+                    conn.Close()
                     Me.Cursor = Cursors.Default
                     ' A failing log insert stops the loop, but the prices are already updated and
                     ' the earlier log rows stay. Nothing here runs in a transaction.
