@@ -108,6 +108,7 @@ Public Class SubirPreciosN
             DASPpreciosn.Fill(DSSPpreciosn)
         Catch ex As Exception
             MsgBox("No se ha podido obtener el listado" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            CONEXIONsppreciosn.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -202,7 +203,7 @@ Public Class SubirPreciosN
             GU = 1
         End If
 
-        With hojas.Cells(3, 4)
+        With hojas.Cells(4, 4)
             .Font.Bold = True
             .Font.Size = 24
             .WrapText = False
@@ -259,10 +260,10 @@ Public Class SubirPreciosN
             Dim conceptofactt = row2c.Cells.Item("utconcfact").Value
             Dim convenio = row2c.Cells.Item("cclconvenio").Value
             Dim conveniolaboral = row2c.Cells.Item("cclconveniolaboral").Value
-            ' The price is turned to text with '.' replaced by ',' before Decimal conversion,
-            ' which reads it in the current culture.
-            Dim precioant As Decimal = (Replace(row2c.Cells.Item("utvalor").Value, ".", ","))
-            Dim preciotope As Decimal = (Replace(row2c.Cells.Item("Con_subida").Value, ".", ","))
+            ' The price is converted straight from the cell's numeric value, so the current
+            ' culture's separators do not affect it.
+            Dim precioant As Decimal = CDec(row2c.Cells.Item("utvalor").Value)
+            Dim preciotope As Decimal = CDec(row2c.Cells.Item("Con_subida").Value)
             ' The subida year comes from the contract-date picker, not from the Inicio/Fin period
             ' pickers.
             Dim aniosubidan = Year(DateTimePickercontfecha.Value)
@@ -297,6 +298,7 @@ Public Class SubirPreciosN
                 ' Rows inserted before the failing one stay in the table, and the remaining rows
                 ' are not attempted.
                 MsgBox("No se ha podido actualizar el control" & vbLf & ex.Message, MsgBoxStyle.Critical)
+                CONEXIONpreciosn.Close()
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
