@@ -38,7 +38,7 @@ Public Class TabletEduca
 
         ' At most one box is ticked, because each CheckedChanged handler clears the other four. If
         ' several were ticked, the highest number would win, since later checks overwrite earlier
-        ' ones. With no box ticked, @id stays empty.
+        ' ones. With no box ticked, nothing is saved.
         If CheckBox1.Checked = True Then
             seleccionado = "1"
         End If
@@ -57,6 +57,12 @@ Public Class TabletEduca
 
         If CheckBox5.Checked = True Then
             seleccionado = "5"
+        End If
+
+        If seleccionado = "" Then
+            MsgBox("Seleccione una tablet", MsgBoxStyle.Exclamation)
+            conn.Close()
+            Exit Sub
         End If
 
         Dim SqlCommand = New SqlCommand("UPDATE tablets  SET nombre = @nombre, " & "tema = @tema" & " FROM tablets WHERE (id = @id)", conn)
