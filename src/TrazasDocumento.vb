@@ -25,8 +25,8 @@ Public Class TrazasDocumento
         AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
         and CFENVIADOCERTIFICADO = 0 
         --AND CFFECHAENVIO >= '1/11/2024' and CFIDCURSO in (35)
-        AND IDTRABAJADOR = 28037
-		and CFIDCURSO in (34)
+        --AND IDTRABAJADOR = 28037
+		--and CFIDCURSO in (34)
         AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa)
 		group by EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,trnif,cfidcurso,CFPRESENCIAL,CENTRO,CFENVIADOCERTIFICADO
         order by TRABAJADOR"
@@ -38,7 +38,8 @@ Public Class TrazasDocumento
         Try
             adaptador1.Fill(tablesherco1)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
         contador = tablesherco1.Rows.Count
         DataGridViewTZDoc.DataSource = tablesherco1
@@ -52,10 +53,12 @@ Public Class TrazasDocumento
         Dim TZarguments As New Dictionary(Of String, Object)()
         TZarguments.Add("NIF", nifassigns)
         TZarguments.Add("IDCurso", cfidcurstasig)
-        Dim restelegr1 As String = Await Buscarcurso2BZ(TZarguments)
         Cursor = Cursors.WaitCursor
+        Dim restelegr1 As String = Await Buscarcurso2BZ(TZarguments)
+        Cursor = Cursors.Default
 
         Dim JsonTesteoTZ As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(restelegr1)
+        If JsonTesteoTZ Is Nothing Then Exit Sub
         Dim niccursor As Integer = DataGridViewTZDoc.Rows.Count - 1
         For i = 0 To JsonTesteoTZ.Length - 1
             For Z = 0 To niccursor
