@@ -48,7 +48,7 @@ Partial Public Class VerPeticionesETT
             If Not row.Cells("contrato").Value Is DBNull.Value Then
                 gh9 += 1
                 ha = Trim(CStr(row.Cells("contrato").Value))
-                If Cpd < ha And Trim(CStr(row.Cells("tipocontrato").Value)) <> "DIARIO DE CONTRATO" Then
+                If Val(Cpd) < Val(ha) And Trim(CStr(row.Cells("tipocontrato").Value)) <> "DIARIO DE CONTRATO" Then
                     Cpd = Trim(CStr(row.Cells("contrato").Value))
                     contrato = Trim(CStr(row.Cells("cpd").Value))
                     fechainicio = Trim(CStr(row.Cells("fechainicio").Value))
@@ -122,9 +122,10 @@ Partial Public Class VerPeticionesETT
                 Exit Sub
             End If
 
+            If cad <> "" Then
             com = New SqlCommand("update Restauracion set fechafin = @fechafin
         where id = @id", ConexionPrivavia)
-            com.Parameters.AddWithValue("@fechafin", cad)
+            com.Parameters.AddWithValue("@fechafin", f9)
             com.Parameters.AddWithValue("@id", idregistro)
             dav = New SqlDataAdapter(com)
             dt = New DataTable()
@@ -137,6 +138,7 @@ Partial Public Class VerPeticionesETT
                 VarDeVuelta = 0
                 Exit Sub
             End Try
+            End If
 
             ' Daily attendance rows outside the target parent are moved under it and take its
             ' nexo, contrato and cpd. Each update commits on its own, so an exit partway through
@@ -194,7 +196,7 @@ Partial Public Class VerPeticionesETT
             Try
 
                 ' This local connection hides the form's field and is used only for the log.
-                Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
+                Using ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
                 ConexionPrivavia.Open()
                 Dim QueryAcceso As String
                 QueryAcceso = " SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES"
@@ -219,6 +221,7 @@ Partial Public Class VerPeticionesETT
                 Dim tbl As New DataTable
                 adpr.Fill(tbl)
                 ConexionPrivavia.Close()
+                End Using
             Catch ex As Exception
                 MsgBox("Algo falla al intentar alctualizar el registro")
             End Try
