@@ -175,7 +175,6 @@ Partial Class VentaProductos
         Me.PanelBebidas.Controls.Add(Me.Buttonfl)
         Me.PanelBebidas.Controls.Add(Me.Buttonfn)
         Me.PanelBebidas.Controls.Add(Me.Buttoncervsin)
-        Me.PanelBebidas.Controls.Add(Me.PanelComida)
         Me.PanelBebidas.Location = New System.Drawing.Point(174, 12)
         Me.PanelBebidas.Name = "PanelBebidas"
         Me.PanelBebidas.Size = New System.Drawing.Size(812, 750)
@@ -271,7 +270,6 @@ Partial Class VentaProductos
         '
         'PanelComida
         '
-        Me.PanelComida.Controls.Add(Me.PanelCombinados)
         Me.PanelComida.Controls.Add(Me.Button3)
         Me.PanelComida.Controls.Add(Me.Button4)
         Me.PanelComida.Controls.Add(Me.Button6)
@@ -282,7 +280,7 @@ Partial Class VentaProductos
         Me.PanelComida.Controls.Add(Me.Button10)
         Me.PanelComida.Controls.Add(Me.Buttonganch)
         Me.PanelComida.Controls.Add(Me.Button12)
-        Me.PanelComida.Location = New System.Drawing.Point(63, 81)
+        Me.PanelComida.Location = New System.Drawing.Point(174, 12)
         Me.PanelComida.Name = "PanelComida"
         Me.PanelComida.Size = New System.Drawing.Size(812, 750)
         Me.PanelComida.TabIndex = 132
@@ -561,7 +559,7 @@ Partial Class VentaProductos
         Me.PanelCombinados.Controls.Add(Me.Button19)
         Me.PanelCombinados.Controls.Add(Me.Button20)
         Me.PanelCombinados.Controls.Add(Me.Button21)
-        Me.PanelCombinados.Location = New System.Drawing.Point(197, 27)
+        Me.PanelCombinados.Location = New System.Drawing.Point(174, 12)
         Me.PanelCombinados.Name = "PanelCombinados"
         Me.PanelCombinados.Size = New System.Drawing.Size(812, 750)
         Me.PanelCombinados.TabIndex = 133
@@ -764,6 +762,8 @@ Partial Class VentaProductos
         Me.Controls.Add(Me.Button5)
         Me.Controls.Add(Me.Buttonver)
         Me.Controls.Add(Me.Labelnb)
+        Me.Controls.Add(Me.PanelCombinados)
+        Me.Controls.Add(Me.PanelComida)
         Me.Controls.Add(Me.PanelBebidas)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)
