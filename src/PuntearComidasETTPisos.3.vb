@@ -45,6 +45,7 @@ Partial Public Class PuntearComidasETTPisos
             ConexionSYDANIA.Close()
             Exit Sub
         End If
+        ConexcionBucle.Close()
 
         For Each row As DataGridViewRow In DataGridView199.Rows
             Sel = row.Cells("Sel").Value
@@ -469,12 +470,12 @@ Partial Public Class PuntearComidasETTPisos
                             CadenaCLIE = ""
                         End If
 
-                        ' This writes one lock row per ticked site for the chosen month and year.
+                        ' This writes the lock row of this site for the chosen month and year.
                         ' A site with a lock row drops out of the open list built at the end and
                         ' shows up in the closed list.
                         For Each rowcier As DataGridViewRow In DataGridView199.Rows
                             Dim SelCIER As Boolean = rowcier.Cells("Sel").Value
-                            If SelCIER = True Then
+                            If SelCIER = True AndAlso rowcier.Index = rowins.Index Then
                                 Cli = rowcier.Cells("idcliente").Value
                                 CLI2 = rowcier.Cells("idsubcliente").Value
 
@@ -571,11 +572,9 @@ Partial Public Class PuntearComidasETTPisos
                             sql67.Parameters.AddWithValue("@centro", Trim(Convert.ToString(dataTable5aa.Rows(fila)("CENTRO"))))
                             sql67.Parameters.AddWithValue("@cpd", Trim(Convert.ToString(dataTable5aa.Rows(fila)("CPD"))))
                             sql67.Parameters.AddWithValue("@contrato", Trim(Convert.ToString(dataTable5aa.Rows(fila)("CONTRATO"))))
-                            ' This takes the first 10 characters of the date's text in the current
-                            ' culture. With a dd/MM/yyyy culture, "05/03/2024 0:00:00" gives
-                            ' "05/03/2024". It is sent as a string, so the server's date format
-                            ' settings decide how it is read.
-                            sql67.Parameters.AddWithValue("@fecha", Mid((Convert.ToString(dataTable5aa.Rows(fila)("FECHAINICIO"))), 1, 10))
+                            ' The date part of FECHAINICIO goes as a date, so neither the culture nor
+                            ' the server's date format settings change it.
+                            sql67.Parameters.AddWithValue("@fecha", Convert.ToDateTime(dataTable5aa.Rows(fila)("FECHAINICIO")).Date)
                             sql67.Parameters.AddWithValue("@concepto", Trim(Convert.ToString(dataTable5aa.Rows(fila)("prconcepto"))))
                             ' The associated code is "1" followed by the concept, so 814 gives
                             ' "1814".
@@ -601,6 +600,7 @@ Partial Public Class PuntearComidasETTPisos
                     End If
 
                 Next rowins
+                Exit For
 
             End If
 
