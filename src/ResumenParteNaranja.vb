@@ -5,6 +5,7 @@ Public Class ResumenParteNaranja
 
 
         Dim aplicacion As New Microsoft.Office.Interop.Excel.Application
+        Try
         Dim libros_trabajo As Microsoft.Office.Interop.Excel.Workbook
         Dim hoja As Microsoft.Office.Interop.Excel.Worksheet
         libros_trabajo = aplicacion.Workbooks.Add()
@@ -91,6 +92,12 @@ Public Class ResumenParteNaranja
         libros_trabajo = Nothing
         aplicacion = Nothing
         Me.Cursor = Cursors.Default
+        Catch
+            aplicacion.DisplayAlerts = False
+            aplicacion.Quit()
+            Me.Cursor = Cursors.Default
+            Throw
+        End Try
 
     End Sub
 
