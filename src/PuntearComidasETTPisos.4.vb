@@ -51,6 +51,7 @@ Partial Public Class PuntearComidasETTPisos
             ConexionSYDANIA.Close()
             Exit Sub
         End If
+        CONEXIO2.Close()
         For Each rw2 As DataGridViewRow In DataGridView1fac.Rows
             Dim EstaSeleccionado2 As Boolean = rw2.Cells("Self").Value
             If EstaSeleccionado2 = True Then
@@ -434,12 +435,11 @@ Partial Public Class PuntearComidasETTPisos
                             wherecli = ""
                         End If
                         ' This runs only after the user confirmed the deletion, or when the count
-                        ' was zero. Each row ticked in "Self" loses its closure mark for this
-                        ' month and year, so that month can be ticked again. Cli and CLI2 are
-                        ' reassigned here from that row.
+                        ' was zero. This client loses its closure mark for this month and year,
+                        ' so that month can be ticked again.
                         For Each rw2avGH As DataGridViewRow In DataGridView1fac.Rows
                             Dim EstaSeleccionado2avtyu As Boolean = rw2avGH.Cells("Self").Value
-                            If EstaSeleccionado2avtyu = True Then
+                            If EstaSeleccionado2avtyu = True AndAlso rw2avGH.Index = rw2av.Index Then
                                 Cli = rw2avGH.Cells("idcliente").Value
                                 CLI2 = rw2avGH.Cells("idsubcliente").Value
                                 ' The mark is matched on company, centre, client, subclient, month
@@ -469,6 +469,7 @@ Partial Public Class PuntearComidasETTPisos
                         Next
                     End If
                 Next
+                Exit For
             End If
         Next
 
