@@ -3,6 +3,7 @@ Partial Class PunteoPisosSYDANIA
 
     Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
         Me.Cursor = Cursors.WaitCursor
+        DataGridView1sinbl.EndEdit()
         PictureBox4PREP.Select()
         Dim connection As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         '----------Abrimos la conexión---------- 
@@ -17,6 +18,7 @@ Partial Class PunteoPisosSYDANIA
         SET estado = null 
         FROM Restauracion 
         WHERE estado = '' or estado = ' '"
+        Try
         Dim comandoestado = New SqlClient.SqlCommand(queryestado, connection)
         Dim adapestado = New SqlClient.SqlDataAdapter(comandoestado)
         Dim dtestado = New DataTable
@@ -46,6 +48,12 @@ Partial Class PunteoPisosSYDANIA
         Dim dt15 = New DataTable
         comando15.CommandTimeout = 100
         adap15.Fill(dt15)
+        Catch ex As Exception
+            MsgBox("No se ha podido actualizar los datos" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+            connection.Close()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
         connection.Close()
 
         Cadena1 = ""
@@ -269,6 +277,8 @@ Partial Class PunteoPisosSYDANIA
         '------------------SISTEMA GESTION----------------
 
         PictureBox3PREP.Select()
+        PictureBox3PREP.Enabled = False
+        Try
 
         For Each fila As DataGridViewRow In DataGridView1sinbl.Rows
 
@@ -323,6 +333,8 @@ Partial Class PunteoPisosSYDANIA
                             preseliminadas = dt2.Rows.Count
                         Catch ex As Exception
                             MsgBox("algo ha fallado eliminando presencias en SYDANIA" & vbCrLf & ex.Message)
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
                         End Try
                     Else
                         MsgBox("OPERACION CANCELADA", MsgBoxStyle.Information)
@@ -478,7 +490,7 @@ Partial Class PunteoPisosSYDANIA
                                 End Try
                                 If cantidadhoras > "0" Then
                                     horascontra = Trim(Convert.ToString(dthoras.Rows(0).Item("totalhoras")))
-                                    If horascontra > "8" Then horascontra = "8"
+                                    If CDec(horascontra) > 8 Then horascontra = "8"
                                     Dim idlabor12 As Integer
                                     idlabor12 = 12
                                     If (Trim(Convert.ToString(dt5.Rows(registro).Item("CONTRASERV"))) = "104" Or Trim(Convert.ToString(dt5.Rows(registro).Item("CONTRASERV"))) = "116") And Trim(Convert.ToString(dt5.Rows(registro).Item("EMPRESA"))) = "6" Then
@@ -502,6 +514,7 @@ Partial Class PunteoPisosSYDANIA
                                         adapfestivo.Fill(dtfesti)
                                         Application.DoEvents()
                                     Catch ex As Exception
+                                        MsgBox("No se ha podido añadir la presencia del festivo " & Label9.Text & vbCrLf & ex.Message)
                                     End Try
                                 End If
                             End If
@@ -537,7 +550,7 @@ Partial Class PunteoPisosSYDANIA
                                 End Try
                                 If cantidadhoras > "0" Then
                                     horascontra = Trim(Convert.ToString(dthoras.Rows(0).Item("totalhoras")))
-                                    If horascontra > "8" Then horascontra = "8"
+                                    If CDec(horascontra) > 8 Then horascontra = "8"
 
                                     Dim queryfestivo = New SqlClient.SqlCommand("insert into [servpresencias] ([sprempresa],[sprcentroservcontra],[sprservcontra],[sprlinea],[sprcentrocontrato],[sprcontrato],[sprfecha],[sprconcepto],[sprtipo],[sprasociado],[sprtrabajador]
                                 ,[sprcantidad] ,[sprpunteada],[sprtraspasada],[sprfacturada],[sprlineattc])
@@ -557,6 +570,7 @@ Partial Class PunteoPisosSYDANIA
                                         adapfestivo.Fill(dtfesti)
                                         Application.DoEvents()
                                     Catch ex As Exception
+                                        MsgBox("No se ha podido añadir la presencia del festivo " & Label9.Text & vbCrLf & ex.Message)
                                     End Try
                                 End If
 
@@ -594,6 +608,7 @@ Partial Class PunteoPisosSYDANIA
                         End Try
                     End If
 
+                    If IsDBNull(dt.Rows(registro).Item("Cantidad")) Then Continue For
                     Dim query9 = New SqlClient.SqlCommand("insert into [servpresencias] ([sprempresa],[sprcentroservcontra],[sprservcontra],[sprlinea],[sprcentrocontrato],[sprcontrato],[sprfecha],[sprconcepto],[sprtipo],[sprasociado],[sprtrabajador]
                     ,[sprcantidad] ,[sprpunteada],[sprtraspasada],[sprfacturada],[sprlineattc])
                     values ('" & Trim(Convert.ToString(dt.Rows(registro).Item("empresa"))) & "','" & Trim(Convert.ToString(dt.Rows(registro).Item("CENTRO"))) & "','" & Trim(Convert.ToString(dt.Rows(registro).Item("CONTRASERV"))) & "','" & Trim(Convert.ToString(dt.Rows(registro).Item("PLINEA"))) & "',
@@ -615,6 +630,9 @@ Partial Class PunteoPisosSYDANIA
                         Try
                             adap1.Fill(dt1)
                         Catch ex As Exception
+                            MsgBox("No se ha podido añadir las presencias " & Label9.Text & vbCrLf & ex.Message)
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
                         End Try
                         'Final parseo
                         ProgressBar1.Value += 1
@@ -1193,6 +1211,7 @@ FROM          (select distinct servpresencias.* from  servpresencias left JOIN
             Next
         Catch ex As Exception
             MsgBox("No se ha podido obtener los clientes bloqueados" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
             Cadena1 = ""
             CadenaSP = ""
             Exit Sub
@@ -1200,5 +1219,8 @@ FROM          (select distinct servpresencias.* from  servpresencias left JOIN
         MsgBox("Precencias creadas con exito")
         Cadena1 = ""
         Me.Cursor = Cursors.Default
+        Finally
+            PictureBox3PREP.Enabled = True
+        End Try
     End Sub
 End Class

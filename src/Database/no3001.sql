@@ -642,6 +642,7 @@ CREATE TABLE [dbo].[servpresencias] (
     [sprfecha] datetime NULL,
     [sprlinea] nvarchar(255) NULL,
     [sprlineattc] nvarchar(255) NULL,
+    [sprnumerofac] nvarchar(255) NULL,
     [sprpunteada] nvarchar(255) NULL,
     [sprservcontra] nvarchar(255) NULL,
     [sprtipo] nvarchar(255) NULL,
