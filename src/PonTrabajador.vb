@@ -105,8 +105,11 @@ Public Class PonTrabajador
         ' sharing a name cannot be told apart and the assignment stops.
         If dt.Rows.Count > 1 Then
             MsgBox("Hay mas trabajadores con el mismo nombre", MsgBoxStyle.Critical)
+            objConexionVT.Close()
+            Me.Cursor = Cursors.Default
             Exit Sub
         ElseIf dt.Rows.Count = 0 Then
+            objConexionVT.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         Else
@@ -143,6 +146,7 @@ Public Class PonTrabajador
                 Dim dtINC As New DataTable
                 daINC.Fill(dtINC)
                 objConexionVT02.Close()
+                objConexionVT01.Close()
 
                 If dtINC.Rows.Count > 0 Then
                     ' The incident dialog only warns; the assignment continues after it is closed.
@@ -150,6 +154,7 @@ Public Class PonTrabajador
                 End If
             End If
 
+            objConexionVT.Close()
             Dim objConexionVTX As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
             objConexionVTX.Open()
             valorDoble = ""
@@ -211,6 +216,8 @@ Public Class PonTrabajador
                         End If
                     Catch ex As Exception
                         MsgBox("Error al asignar el doblete a los otros registros")
+                        objConexionVTX.Close()
+                        Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
 
@@ -243,6 +250,8 @@ Public Class PonTrabajador
                 da3.Fill(dt3)
             Catch ex As Exception
                 MsgBox("Error al asignar el trabajador a la peticion")
+                objConexionVTX.Close()
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
 
@@ -288,6 +297,8 @@ Public Class PonTrabajador
         Catch ex As Exception
             MsgBox("Error al asignar el trabajador a la peticion")
             Exit Sub
+        Finally
+            objConexionVTX.Close()
         End Try
         Me.Close()
 
