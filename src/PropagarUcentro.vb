@@ -181,6 +181,7 @@ Public Class PropagarUcentro
         End If
 
         adaptador.Fill(dtResultados)
+        ConexionPrivavia.Close()
 
         If dtResultados.Rows.Count > 0 Then
             For i As Integer = 0 To dtResultados.Rows.Count - 1
@@ -362,6 +363,7 @@ Public Class PropagarUcentro
         End If
 
         adaptador2.Fill(dtResultados2)
+        ConexionPrivavia.Close()
 
         DataGridViewunit.Columns.Clear() ' PAra que no se fastidie el datagrid y le añado las otras columnas
 
@@ -532,7 +534,6 @@ Public Class PropagarUcentro
             Cursor = Cursors.Default
             ListBox3VERF.Visible = True
             TopMost = True
-            Pcli = ListBox3VERF.SelectedValue
 
             Dim vConsulta5 As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES
                                     WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @emp AND CLCENTRO = @cen 
@@ -710,7 +711,9 @@ Public Class PropagarUcentro
                             .Text = ""
                         End With
 
-                        ComboBox3VPETT.Text = Convert.ToString(vData_Table2.Rows(0).Item("CCLNOMBRE"))
+                        If vData_Table2.Rows.Count > 0 Then
+                            ComboBox3VPETT.Text = Convert.ToString(vData_Table2.Rows(0).Item("CCLNOMBRE"))
+                        End If
                     End If
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
