@@ -306,6 +306,7 @@ Public Class TrabajadoresBaja
         when 3 then 'OUT'
         when 5 then 'ALD'
         when 6 then 'RIA'
+        when 9 then 'HOR'
         end as EMP
         ,case vicentro
         when 1 then 'Madrid'
@@ -313,6 +314,7 @@ Public Class TrabajadoresBaja
         when 3 then 'Sevilla'
         when 19 then 'Guadalajara'
         when 8 then 'Barcelona'
+        when 99 then 'Servicios internos'
         end As Delegación
         , vitrabajador as SYDANIA,trnombrecompleto as Nombre,convert(VARCHAR,clcodigo) + ' - ' + clnombre as Cliente,convert(VARCHAR,cclcentrocliente) + ' - ' + cclnombre as subcliente,
         vifinicio as Inicio,viffinal as Alta,viobs,tonombre,viffinal
@@ -322,7 +324,7 @@ Public Class TrabajadoresBaja
 	    inner join clientes on  viempresa = clempresa and vicentro = clcentro and clcodigo = ctcliente
 	    inner join cencli on  viempresa = cclempresa and vicentro = cclcentro and cclcodigo = ctcliente and ctcencli = cclcentrocliente
         inner join [no3001].[dbo].[tipoco] on tocodigo = vitipoco
-	    WHERE vicentro <> 99 
+	    WHERE vicentro = @centro 
         " & Centro & " " & Trab & " " & contratosabiertos & "
 	    order by trnombrecompleto,vifinicio"
 
@@ -333,9 +335,8 @@ Public Class TrabajadoresBaja
         cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroacutb))
         cmd.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaacutb))
         cmd.Parameters.AddWithValue("@trabajador", TextBox1VPETTacb.Text.Trim)
-        ' @desde is sent as text: the first 10 characters of the date as the current culture
-        ' prints it. SQL Server then parses that text using its own date settings.
-        cmd.Parameters.AddWithValue("@desde", Mid(CStr(DateTimePickerba.Value), 1, 10))
+        ' @desde is sent as a date (the picker's day), so no culture's text is parsed.
+        cmd.Parameters.AddWithValue("@desde", DateTimePickerba.Value.Date)
         Dim dbDataSet As New DataTable()
         Dim sda As New SqlDataAdapter(cmd)
         Try
