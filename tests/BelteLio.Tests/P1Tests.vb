@@ -153,6 +153,50 @@ Public Class P1Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub VerPeticionesETTCambiaLasHorasConSuFraccionYNoAdmiteUnaSalidaAntesDeLaEntradaDeLaManana()
+        Dim dia = New Date(2031, 4, 24)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, IDCLIENTE, CLIENTE, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(41150, 41150, 41150, '1', '1', '1', @d, @d, '09:00', '15:00', 41150, 'HORAS ETT P1', 41150, 'SOTO P1', 'DIARIO DE CONTRATO', 'N', 6)", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = BuscarETT(dia)
+            Try
+                f.DataGridView1VPETT.ClearSelection()
+                f.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("id").Value) = 41150).Selected = True
+                ' 10:26 to 16:46 is 6 h 20 min; 10:00 to 08:00 ends the next day, 22 hours.
+                Using ResponderInputBox("0900", "1500", "1026", "1646")
+                    f.Button2VPETT.PerformClick()
+                End Using
+                Using ResponderInputBox("1026", "1646", "1000", "0800")
+                    f.Button2VPETT.PerformClick()
+                End Using
+                Assert.Equal("NO SE PUEDEN PONER MAS DE 8 HORAS", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA, horas FROM Restauracion WHERE ID = 41150").Rows(0)
+        Assert.Equal({"10:26", "16:46", "6,33"}, {CStr(fila(0)), CStr(fila(1)), Math.Round(CDec(fila(2)), 2).ToString("0.00")})
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesETTListaLasPeticionesSinTipoNiFechaFin()
+        Dim dia = New Date(2032, 2, 17)
+        ' NuevaPeticion leaves FECHAFIN empty for a request with no end.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, IDCLIENTE, CLIENTE, IDDPTO, TIPOCONTRATO, FECHAFIN, CONFIRMADO) VALUES " &
+                         "(41050, 41050, 41050, '1', '1', @d, 41050, 'SIN TIPO P1', '1', NULL, NULL, 'N'), (41051, 41051, 41051, '1', '1', @d, 41050, 'ABIERTA P1', '1', 'INDEFINIDO', NULL, 'N')", "@d", dia)
+        Using m As New Mensajes
+            Dim f = BuscarETT(dia)
+            Try
+                Assert.Equal({41050, 41051}, f.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).ToArray())
+                GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1VPETT, {New DataGridViewCellMouseEventArgs(6, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Raises a grid's CellClick on the row of that request id, with that row current, as a click does.</summary>
     Private Shared Sub PulsarCelda(g As DataGridView, id As Integer, columna As Integer)
         Dim fila = g.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("id").Value) = id)
@@ -417,6 +461,35 @@ Public Class P1Tests
                     Dim contrato = Entorno.Ejecutar("PRIVAVIA", "SELECT IDTRABAJADOR, FECHAINICIO FROM Restauracion WHERE TIPOCONTRATO = 'DIARIO' AND NEXO = @n", "@n", cubierta(4))
                     Assert.Equal(1, contrato.Rows.Count)
                     Assert.Equal({"4242", dia.ToString()}, {CStr(contrato.Rows(0)(0)), CDate(contrato.Rows(0)(1)).ToString()})
+                Finally
+                    f.Close()
+                End Try
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PresenciasSinCubrirDeDosTrabajadoresHaceElContratoAlElegido()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, TIPOCONTRATO, BBDD, IDDPTO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CLIENTE, SUBCLIENTE, CATEGORIA, PEDIDOPOR, IDTRABAJADOR, TRABAJADOR) VALUES " &
+                         "(40201, 40201, 40201, '1', '1', @d1, @d1, '10:00', '16:00', 6, 'PRESENCIA SIN', '1', '3', 40201, '1', '12', 'PISOS G2', 'PLANTA', 'CAMARERA PISOS', 'JEFA G2', '40211', 'GOMEZ G2'), " &
+                         "(40202, 40202, 40202, '1', '1', @d2, @d2, '10:00', '16:00', 6, 'PRESENCIA SIN', '1', '3', 40201, '1', '12', 'PISOS G2', 'PLANTA', 'CAMARERA PISOS', 'JEFA G2', '40212', 'RUIZ G2')", "@d1", New Date(2031, 7, 21), "@d2", New Date(2031, 7, 22))
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of PresenciasSinCubrirPisos)("PresenciasSinCubrirToolStripMenuItem")
+            ' The worker of the second row is the one picked in SelecTrabajador.
+            Using AlAbrirse(Of SelecTrabajador)(Sub(d)
+                                                    AsignacionVariables.IDSelecPSC = "40212" : AsignacionVariables.NomSelecPSC = "RUIZ G2"
+                                                    d.Close()
+                                                End Sub)
+                Try
+                    f.ComboBox2VPETTSC.SelectedItem = "Madrid"
+                    f.DateTimePicker1VPETTSC.Value = New Date(2031, 7, 21) : f.DateTimePicker2VPETTSC.Value = New Date(2031, 7, 22)
+                    f.Button1VPETTSC.PerformClick()
+                    For Each r In f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(x) {"40201", "40202"}.Contains(Convert.ToString(x.Cells("ID").Value)))
+                        r.Cells("Selpc").Value = True
+                    Next
+                    f.Button1PRESC.PerformClick()
+                    Dim contrato = Entorno.Ejecutar("PRIVAVIA", "SELECT TIPOCONTRATO, IDTRABAJADOR FROM Restauracion WHERE NEXO = (SELECT NEXO FROM Restauracion WHERE ID = 40201) ORDER BY ID")
+                    Assert.Equal({"DIARIO DE CONTRATO 40212", "DIARIO DE CONTRATO 40212", "DIARIO 40212"}, contrato.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1)).ToArray())
                 Finally
                     f.Close()
                 End Try
@@ -902,7 +975,7 @@ Public Class P1Tests
             End Try
         End Using
         Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, horas FROM Restauracion WHERE IDCLIENTE = 9731 ORDER BY ID")
-        Assert.All(filas.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"10:00", "16:30", "10:00", "16:30", "6"}, {CStr(r(0)), CStr(r(1)), CStr(r(2)), CStr(r(3)), CDec(r(4)).ToString("0")}))
+        Assert.All(filas.Rows.Cast(Of DataRow), Sub(r) Assert.Equal({"10:00", "16:30", "10:00", "16:30", "6,5"}, {CStr(r(0)), CStr(r(1)), CStr(r(2)), CStr(r(3)), CDec(r(4)).ToString("0.#")}))
     End Sub
     <Fact>
     Public Sub RecepcionCopiaLaPeticionElegidaEnElFormularioYComunicaQueEstaProcesada()
@@ -1030,11 +1103,37 @@ Public Class P1Tests
                 Pulsar(f.PictureBox2)
                 Rellenar(f, ocupado, ocupado, "DIARIO", "PINO", 9654)
                 Pulsar(f.PictureBox2)
-                Assert.Equal({"La fecha no puede ser inferior a la de hoy", "La fecha no puede ser inferior a la de hoy", "EL TRABAJADOR PINO P1 ANA YA TIENE UNA PETICION ASIGNADA EL MISMO DIA, SELECCIONA OTRO TRABAJADOR"},
+                ' The pick already finds the worker's day in the dates chosen, and asks for the hours first.
+                Assert.Equal({"La fecha no puede ser inferior a la de hoy", "La fecha no puede ser inferior a la de hoy", "Introduce un numero de horas valido", "EL TRABAJADOR PINO P1 ANA YA TIENE UNA PETICION ASIGNADA EL MISMO DIA, SELECCIONA OTRO TRABAJADOR"},
                              m.Textos.Where(Function(t) Not t.StartsWith("SE VA A ASIGNAR")).ToArray())
             End Using
             Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE IDCLIENTE = 9651 AND TIPOCONTRATO = 'DIARIO'").Rows)
         Finally
+            If m20 IsNot Nothing Then m20.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NuevaPeticionUsuarioNoGuardaOchoHorasYMediaNiUnaSalidaAntesDeLaEntradaDeLaManana()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trnombrecompleto, trnif, trbloqueado) VALUES (41001, '1', 'ROBLE P3 LUIS', '41001X', 'N')")
+        Dim m20 As MDIMenu = Nothing
+        Try
+            Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+                m20 = EntrarComoCliente()
+                m20.NuevasPeticionesToolStripMenuItem.PerformClick()
+                Dim f = m20.PanelContenedor.Controls.OfType(Of NuevaPeticionUsuario)().Single()
+                ' 09:00 to 17:30 is 8.5 hours; 10:00 to 08:00 ends the next day, 22 hours.
+                For Each salida In {"1730", "0800"}
+                    Rellenar(f, New Date(2032, 1, 12), New Date(2032, 1, 12), "DIARIO", "ROBLE", 41001, salida)
+                    If salida = "0800" Then f.MaskedTextBox1.Text = "1000"
+                    f.TextBox2.Text = "8"
+                    Pulsar(f.PictureBox2)
+                Next
+                Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS", "NO SE PUEDEN PONER MAS DE 8 HORAS"}, m.Textos.Where(Function(t) Not t.StartsWith("SE VA A ASIGNAR")).ToArray())
+            End Using
+            Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM Restauracion WHERE idtrabajador = 41001").Rows)
+        Finally
+            For Each c In Application.OpenForms.OfType(Of DatosContrato2)().ToArray() : c.Close() : Next
             If m20 IsNot Nothing Then m20.Dispose()
         End Try
     End Sub
@@ -1161,6 +1260,35 @@ Public Class P1Tests
     End Sub
 
     <Fact>
+    Public Sub RecepcionCuentaLasHorasDelTurnoYNoDejaElFinAntesDelInicio()
+        Using m As New Mensajes
+            Dim f = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
+            Try
+                ' Enter in the exit time, run as in NuevaPeticionCuentaLosTurnosDeNocheYNoAdmiteMasDeOchoHoras.
+                Dim clave = GetType(Control).GetField("KeyPressEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+                Dim eventos = CType(GetType(System.ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f.MaskedTextBox2RNPE), System.ComponentModel.EventHandlerList)
+                Dim turno = Sub(desde As String, hasta As String)
+                                f.MaskedTextBox1RNPE.Text = desde : f.MaskedTextBox2RNPE.Text = hasta
+                                CType(eventos(clave), KeyPressEventHandler)(f.MaskedTextBox2RNPE, New KeyPressEventArgs(ChrW(13)))
+                            End Sub
+                turno("2210", "0600")
+                Assert.Equal(7.83, Math.Round(CDbl(f.TextBox2RNPE.Text), 2))
+                Assert.Equal(7.83, Math.Round(AsignacionVariables.CONTAA, 2))
+                Assert.DoesNotContain("NO SE PUEDEN PONER MAS DE 8 HORAS", m.Textos)
+                ' 8.5 hours, and an exit before a noon entry (the next day), are more than 8.
+                turno("0900", "1730") : turno("1200", "0400")
+                Assert.Equal(2, m.Textos.Where(Function(t) t = "NO SE PUEDEN PONER MAS DE 8 HORAS").Count())
+                ' An end before the start brings the start back to it.
+                f.DateTimePicker1RNPE.Value = New Date(2031, 6, 20)
+                f.DateTimePicker2RNPE.Value = New Date(2031, 6, 18)
+                Assert.Equal(New Date(2031, 6, 18), f.DateTimePicker1RNPE.Value.Date)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub NuevaPeticionListaLosResponsablesDelClienteYTomaElElegido()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESPONSABLES (Id, IDCENTRO, idcliente, IDEMPRESA, RESPONSABLE) VALUES (38201, '901', 38201, '1', 'GARCIA G2')")
         Using m As New Mensajes
@@ -1276,5 +1404,53 @@ Public Class P1Tests
     Public Sub ImortarPedidoConUnaFuncionDesconocidaNoGuardaNingunaLinea()
         Assert.Equal({"CATEGORIA NO DEFINIDA, PONTE EN CONTACTO CON EL DEPARTAMENTO DE INFORMATICA"}, ImportarPedido("JEFA G3", "2032-09-04;;FACT G3;CAMARERO;1;900;8;;COMIDA;100;SALON G3;BODA G3", "2032-09-04;;FACT G3;MALABARISTA;1;900;8;;COMIDA;100;SALON G3;BODA G3"))
         Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE pedidopor = 'JEFA G3'").Rows)
+    End Sub
+
+    <Fact>
+    Public Sub PeticionesClienteConCentrosEnDosEmpresasListaLasDeAmbosConLasCategoriasDeCadaCentro()
+        ' Employee 40101's client 40101 has a centre in company 1, centre 1 and one in company 2, centre 4, each with its category.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('40101', '1', 40101, '1', '1'), ('40101', '2', 40101, '2', '4');
+            INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (40101, 1), (40102, 1);
+            INSERT INTO PETICIONESCLIENTES (IDPETCLI, PCIDCLIENTE, PCIDSUBCLIENTE, PCEMPRESA, PCCENTRO, PCVALIDADO, PCCOMPLETADA, PCFECHAINICIO) VALUES (40101, '40101', '1', '1', '1', 'N', 'N', @d), (40102, '40101', '2', '2', '4', 'N', 'N', @d)", "@d", New Date(2032, 5, 3))
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE) VALUES ('1', 40101, '1', 'CADENA G1'), ('2', 40101, '4', 'CADENA G1');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '40101', 1, '1', 'SALA G1', 'N'), (2, '40101', 2, '4', 'TERRAZA G1', 'N');
+            INSERT INTO catego (cacodigo, canombre) VALUES (40101, 'COCINERO G1'), (40102, 'CAMARERO G1');
+            INSERT INTO fcentr (ftcategoria, ftcencli, ftcliente, ftempresa, ftcentro) VALUES ('40101', '1', '40101', '1', '1'), ('40102', '2', '40101', '2', '4')")
+        Dim usuario = AsignacionVariables.IDEmpleado
+        AsignacionVariables.IDEmpleado = "40101"
+        Using m As New Mensajes
+            Dim f = Abrir(Of PeticionesCliente)("VerPeticionesToolStripMenuItem1")
+            Try
+                Assert.Equal({"00040101", "00040102"}, Textos(f.DataGridViewPC, "IDPETCLI").OrderBy(Function(t) t).ToArray())
+                Dim categoria = Function() If(f.ComboBox2NPC.Text = "SALA G1", "COCINERO G1", "CAMARERO G1")
+                Assert.Equal(categoria(), f.ComboBox3NPC.Text)
+                f.ComboBox2NPC.SelectedIndex = 1 - f.ComboBox2NPC.SelectedIndex
+                Assert.Equal(categoria(), f.ComboBox3NPC.Text)
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+                AsignacionVariables.IDEmpleado = usuario
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PeticionesClienteCuentaElTurnoDeNocheYNoGuardaMasDeOchoHoras()
+        Using m As New Mensajes
+            Dim f = AbrirPeticionesCliente()
+            Try
+                f.DateTimePicker1NPC.Value = New Date(2031, 5, 19) : f.DateTimePicker2NPC.Value = New Date(2031, 5, 19)
+                ' 22:10 to 06:00 is 7 h 50 min; 8.5 hours, and a morning entry with an earlier exit (the next day), are more than 8.
+                For Each turno In {"2210 0600", "0900 1730", "1000 0800"}
+                    f.MaskedTextBox1NPC.Text = turno.Split(" "c)(0) : f.MaskedTextBox2NPC.Text = turno.Split(" "c)(1) : f.TextBox2NPC.Text = "8" : f.CantidadNPC.Text = "1"
+                    Pulsar(f.PictureBox2NPC)
+                Next
+                Assert.Equal({"petición guardada con éxito", "NO SE PUEDEN PONER MAS DE 8 HORAS", "NO SE PUEDEN PONER MAS DE 8 HORAS"}, m.Textos.ToArray())
+                Dim horas = Entorno.Ejecutar("PRIVAVIA", "SELECT PCHORAS FROM PETICIONESCLIENTES WHERE PCFECHAINICIO = @d", "@d", New Date(2031, 5, 19))
+                Assert.Equal({7.83D}, horas.Rows.Cast(Of DataRow).Select(Function(r) Math.Round(CDec(r(0)), 2)).ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Using
     End Sub
 End Class

@@ -1123,8 +1123,23 @@ Public Class P2Tests
             cabecera.Invoke(f.DataGridViewpisfac1f, {New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
             Assert.Equal("50,00", f.Label1tatalg.Text)
         End Using
-        Dim r = Entorno.Ejecutar("no3001", "SELECT smvservcontra, smvservlinea, smvconcepto, smvunidad, smvprecio, smvcliente, smvcencli, smvfecha FROM servmovtos WHERE smvcliente = '793'").Rows(0)
-        Assert.Equal("SC793 1 CF793 20 2,5 793 1 01/03/2031", $"{r(0)} {r(1)} {r(2)} {r(3):0.##} {r(4):0.##} {r(5)} {r(6)} {r(7):dd/MM/yyyy}")
+        Dim r = Entorno.Ejecutar("no3001", "SELECT smvservcontra, smvservlinea, smvconcepto, smvunidad, smvprecio, smvcliente, smvcencli, smvfecha, smvlinea FROM servmovtos WHERE smvcliente = '793'").Rows(0)
+        Assert.Equal("SC793 1 CF793 20 2,5 793 1 01/03/2031 1", $"{r(0)} {r(1)} {r(2)} {r(3):0.##} {r(4):0.##} {r(5)} {r(6)} {r(7):dd/MM/yyyy} {r(8)}")
+    End Sub
+
+    <Fact>
+    Public Sub PuntearFacturacionMuestraSinLineasUnClienteSoloConLaboresFueraDeTarifa()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (405, '1', '3', 'CLIENTE P2 SIN LINEAS')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO) VALUES (40501, '3', '1', 405, '1', @f)", "@f", New Date(2032, 2, 3))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, ZONA, IDCATEGORIA, TIPOCONTRATO, FECHAINICIO) VALUES (40502, '1', '1', '3405', 14, 'DIARIO DE CONTRATO', @f)", "@f", New Date(2032, 2, 3))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, PLINEA) VALUES (40502, 500, 20, '1')")
+        Dim f = Abrir(Of PuntearFacturacion)("PunteoFacturaciónToolStripMenuItem")
+        f.ComboBox3emp.Text = "OUTSOURCING" : f.ComboBox2PETTF.Text = "Madrid" : f.ComboBox5PETTF.Text = "2032" : f.ComboBox7PETTF.Text = "FEBRERO"
+        Clic(f.PictureBox1PETT)
+        Assert.Single(f.DataGridPETT1F.Rows.Cast(Of DataGridViewRow)).Selected = True
+        GetType(DataGridView).GetMethod("OnRowHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridPETT1F, {New DataGridViewCellMouseEventArgs(-1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        Assert.Empty(f.DataGridViewdetfac.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
+        Assert.Equal("0,00", f.Label1tatalg.Text)
     End Sub
 
     <Fact>
@@ -1155,6 +1170,30 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub PuntearComidasPunteaCadaSitioMarcadoConSusComidasYUnBloqueo()
+        For Each c In {40503, 40504}
+            Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (@c, '1', '1', 'CLIENTE P2 COMIDAS ' + CAST(@c AS varchar(5)))", "@c", c)
+            Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES (@c, '1', 1, 1, 'SUB COMIDAS')", "@c", CStr(c))
+            Entorno.Ejecutar("no3001", "INSERT INTO cpd (cpdempresa, cpdcentro, cpdcodigo, cpdcliente, cpdcencli) VALUES ('1', '1', @p, @c, '1')", "@p", "CPD" & c, "@c", CStr(c))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRATO, CPD, IDTRABAJADOR, TRABAJADOR) VALUES (@c, '1', '1', @c, '1', @f, 'DIARIO DE CONTRATO', @c, @p, @c, 'COMENSAL P2')", "@c", c, "@p", "CPD" & c, "@f", New Date(2032, 5, 10))
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, CONCILIADO) VALUES (@c, 814, 'S')", "@c", c)
+        Next
+        Dim f = Abrir(Of PuntearComidasETTPisos)("PunteoETTDeOUTComidasToolStripMenuItem")
+        Using m As New Mensajes With {.Respuesta = DialogResult.OK}
+            f.ComboBox4.Text = "ETT" : f.ComboBox3.Text = "Madrid" : f.ComboBox1.Text = "2032" : f.ComboBox2.Text = "MAYO"
+            Clic(f.PictureBox3)
+            For Each fila As DataGridViewRow In f.DataGridView199.Rows
+                fila.Cells("Sel").Value = True
+            Next
+            Clic(f.PictureBox3PREP)
+            Assert.Equal({"¡¡Completado!!"}, m.Textos.ToArray())
+        End Using
+        ' Each site's meal goes in once, from its own contract, and each site is locked once.
+        Assert.Equal({"CPD40503 40503", "CPD40504 40504"}, Entorno.Ejecutar("no3001", "SELECT prcpd, prcontrato FROM presen WHERE prcpd IN ('CPD40503', 'CPD40504') ORDER BY prcpd").Rows.Cast(Of DataRow).Select(Function(x) $"{x(0)} {x(1)}").ToArray())
+        Assert.Equal({"40503", "40504"}, Entorno.Ejecutar("PRIVAVIA", "SELECT CCIDCLIENTE FROM CLIENTESCERRADOSCOMIDAS WHERE CCIDCLIENTE IN ('40503', '40504') ORDER BY CCIDCLIENTE").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub PunteoPisosSydaniaPunteaElMesDelClienteYLos9CtsEnSydania()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (780, '1', '3', 'CLIENTE P2 PUNTEO')")
         Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('780', '1', 3, 1, 'SUB PUNTEO')")
@@ -1181,6 +1220,56 @@ Public Class P2Tests
         Dim p = Entorno.Ejecutar("no3001", "SELECT sprservcontra, sprlinea, sprcontrato, sprconcepto, sprtrabajador, sprcantidad, sprfecha FROM servpresencias WHERE sprservcontra = 'SV780' AND sprconcepto = '65' ORDER BY sprfecha")
         Assert.Equal({"SV780 1 78000 65 7800 6 05/11/2031", "SV780 1 78000 65 7800 6 06/11/2031"}, p.Rows.Cast(Of DataRow).Select(Function(x) $"{x(0)} {x(1)} {x(2)} {x(3)} {x(4)} {x(5):0} {x(6):dd/MM/yyyy}").ToArray())
         Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '780' AND ccmes = '11' AND ccyear = 2031")))
+    End Sub
+
+    ''' <summary>Ticks the check box of a grid's row as a click on it does: the grid keeps the edit open until it is committed.</summary>
+    Private Shared Sub Marcar(g As DataGridView, fila As DataGridViewRow)
+        g.CurrentCell = fila.Cells(0)
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New DataGridViewCellEventArgs(0, fila.Index)})
+    End Sub
+
+    <Fact>
+    Public Sub PunteoPisosSydaniaPunteaYDesbloqueaElClienteMarcadoConElFestivoEnOchoHoras()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (40600, '1', '3', 'CLIENTE G6 FESTIVO')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('40600', '1', 3, 1, 'SUB FESTIVO')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utunitario, utcategoria, utconcfact) VALUES (3, 1, '40600', '1', 650, '14', '65')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FESTIVOS (FECHA, tipo, NACIONAL) VALUES (@f, 'D', 1); INSERT INTO CLIFESTIVOS (empresa, centro, idcliente, idsubcliente, TIPOFESTIVO) VALUES ('3', '1', 40600, '1', 'T')", "@f", New Date(2033, 4, 4))
+        ' Worker 40601 has a contract of 40 hours and works the holiday; 40602's day has hours and no rooms.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, TIPOCONTRATO, CONTRATO, horas) VALUES (40601, '3', '1', 40600, '1', 'EVENTUAL', 40601, 40)")
+        For Each t In {40601, 40602}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRATO, CONTRASERV, IDCATEGORIA, IDTRABAJADOR) VALUES (@id, '3', '1', 40600, '1', @f, 'DIARIO DE CONTRATO', @t, 'SV406', 14, @t)", "@id", t + 10, "@f", New Date(2033, 4, t - 40597), "@t", t)
+        Next
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, HORASPISOS, PLINEA, CONCILIADO) VALUES (40611, 650, 6, 0, '1', 'S'), (40612, 650, NULL, 8, '1', 'S')")
+        Dim f = Abrir(Of PunteoPisosSYDANIA)("PunteoToolStripMenuItem1")
+        Using m As New Mensajes With {.Respuesta = DialogResult.OK}
+            f.ComboBox3emp.Text = "OUTSOURCING" : f.ComboBox2del.Text = "Madrid" : f.ComboBox5ano.Text = "2033" : f.ComboBox7mes.Text = "ABRIL"
+            Clic(f.PictureBox1bs)
+            Marcar(f.DataGridView1sinbl, f.DataGridView1sinbl.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDCLIENTE").Value) = 40600))
+            Clic(f.PictureBox3PREP)
+            f.Button1.PerformClick()
+            Assert.Equal("Precencias creadas con exito", m.Textos.Last())
+            Marcar(f.DataGridView4Bloq, f.DataGridView4Bloq.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDCLIENTE").Value) = 40600))
+            Clic(f.PictureBox4PREP)
+        End Using
+        Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '40600'")))
+        Dim p = Entorno.Ejecutar("no3001", "SELECT sprtrabajador, sprconcepto, sprcantidad FROM servpresencias WHERE sprservcontra = 'SV406' ORDER BY sprconcepto")
+        Assert.Equal({"40601 12 8", "40601 1932 0,0341", "40601 65 6"}, p.Rows.Cast(Of DataRow).Select(Function(x) $"{x(0)} {x(1)} {x(2):0.####}").ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub PunteoETTCierraElClienteQueSeAcabaDeMarcar()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (40900, '1', '1', 'CLIENTE P2 MARCA')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('40900', '1', 1, 1, 'SUB MARCA')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (empresa, centro, idcliente, idsubcliente, CONTRATO, fechainicio, TIPOCONTRATO, OKENTRADA, OKSALIDA, cliente) VALUES ('1', '1', 40900, '1', 40901, @f, 'DIARIO DE CONTRATO', 'S', 'S', 'CLIENTE P2 MARCA')", "@f", New Date(2034, 2, 6))
+        Dim f = Abrir(Of PuntearETT)("PunteoToolStripMenuItem")
+        Using m As New Mensajes With {.Respuesta = DialogResult.OK}
+            f.ComboBox2PETT.Text = "Madrid" : f.ComboBox5PETT.Text = "2034" : f.ComboBox7PETT.Text = "FEBRERO"
+            Clic(f.PictureBox1PETT)
+            Marcar(f.DataGridPETT1, f.DataGridPETT1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDCLIENTE").Value) = 40900))
+            Clic(f.PictureBox3PREP)
+            Assert.Equal({"¡¡Completado!!"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '40900' AND ccmes = '2' AND ccyear = 2034")))
     End Sub
 
     Private Shared Function AbrirPasarPunteo(mes As String) As PasarPunteoTTIETT
@@ -1336,6 +1425,54 @@ Public Class P2Tests
             Assert.Equal({"no esta confirmada la petición '7721'"}, m.Textos.ToArray())
         End Using
         Assert.Equal("N", Valor("PRIVAVIA", "SELECT CONTABILIZADA FROM RESTAURACION WHERE Id = 7721"))
+    End Sub
+
+    <Fact>
+    Public Sub RestAdminListaLosErroresDeCocinaSinTipoNiFechaFin()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDCLIENTE, EMPRESA, DEPARTAMENTO, DETECTADOERROR, CONFIRMADO, TIPOCONTRATO, FECHAINICIO, FECHAFIN) VALUES (40700, 40700, 40700, '1', 'Cocina', 'S', 'S', NULL, @f, NULL), (40701, 40701, 40700, '1', 'RRHH', 'S', 'S', 'EVENTUAL', @f, @f)", "@f", New Date(2035, 7, 10))
+        Dim f = Abrir(Of RestAdmin)("CerrarSolicitudesToolStripMenuItem")
+        For Each c In {f.CheckBox5RESADM, f.CheckBox6RESADM, f.CheckBox7RESADM, f.CheckBox8RESADM, f.CheckBox9RESADM, f.CheckBox10RESADM}
+            c.Checked = False
+        Next
+        f.CheckBox3RESADM.Checked = True
+        f.DateTimePickerra2.Value = New Date(2035, 7, 31)
+        f.DateTimePickerra1.Value = New Date(2035, 7, 1)
+        Clic(f.PictureBox3RESADM)
+        Assert.Equal(40700, CInt(Assert.Single(f.DataGridView1RESADM.Rows.Cast(Of DataGridViewRow)).Cells("id").Value))
+        GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1RESADM, {New DataGridViewCellMouseEventArgs(3, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        ' "Solo pendientes", then "Ver todas": the last one chosen stays ticked.
+        f.CheckBox20RESADM.Checked = True
+        f.CheckBox19RESADM.Checked = True
+        Assert.Equal({True, False}, {f.CheckBox19RESADM.Checked, f.CheckBox20RESADM.Checked})
+    End Sub
+
+    <Fact>
+    Public Sub RestAdminPoneElContratoSinReservaQueLoLleveNiPresencias()
+        ' 40720 was already okayed by the worker, so the contract goes only on its daily row; 40710 has no daily row.
+        Dim sql = "INSERT INTO RESTAURACION (Id, NEXO, TIPOCONTRATO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, IDTRABAJADOR, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA) VALUES (@id, @n, @t, '3', '1', @n, '1', 12, @n, @f, @f, '08:00', '16:00')"
+        For Each r In {({40720, 40720, "EVENTUAL"}), ({40721, 40720, "DIARIO DE CONTRATO"}), ({40710, 40710, "EVENTUAL"})}
+            Entorno.Ejecutar("PRIVAVIA", sql, "@id", r(0), "@n", r(1), "@t", r(2), "@f", New Date(2031, 1, 7))
+        Next
+        Entorno.Ejecutar("PRIVAVIA", "UPDATE RESTAURACION SET OKTRABAJADOR = 'S' WHERE Id = 40720")
+        For Each n In {"40720", "40710"}
+            Entorno.Ejecutar("no3001", "INSERT INTO contraxref (cxfechaini, cxfechafinprev, cxcliente, cxcencli, cxtrabajador, cxempresa, cxcentrocontrato, cxcatepuesto, cxcontrato) VALUES (@f, @f, @n, '1', @n, 3, '1', '12', @n); INSERT INTO contra (ctempresa, ctcentro, ctcontrato, ctobra) VALUES ('3', '1', @n, 'OBRA G7')", "@f", New Date(2031, 1, 7), "@n", n)
+        Next
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM supuesto WHERE sutipcon = '0') INSERT INTO supuesto (sutipcon, sutexto) VALUES ('0', 'SERVICIO')")
+        Dim f = Abrir(Of RestAdmin)("CerrarSolicitudesToolStripMenuItem")
+        Using m As New Mensajes
+            f.CheckBox18RESADM.Checked = True
+            f.ComboBox1RESADM.Text = "Madrid"
+            f.DateTimePicker4RESADM.Value = New Date(2031, 1, 31)
+            f.DateTimePicker3RESADM.Value = New Date(2031, 1, 1)
+            For Each n In {"40720", "40710"}
+                f.TextBox8RESADM.Text = n
+                Clic(f.PictureBox4RESADM)
+            Next
+            Assert.Equal({"1 PETICIONES ACTUALIZADAS CORRECTAMENTE", "No se ha podido localizar las presencias"}, m.Textos.ToArray())
+        End Using
+        Dim c = Entorno.Ejecutar("no3001", "SELECT ctclausulas, ctobra FROM contra WHERE ctcontrato = '40720'").Rows(0)
+        Assert.EndsWith("7/1/2031 Horario de 08:00 a 16:00", CStr(c(0)))
+        Assert.Equal("OBRA G7", CStr(c(1)))
     End Sub
 
     <Fact>

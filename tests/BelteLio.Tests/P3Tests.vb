@@ -615,20 +615,19 @@ Public Class P3Tests
 
     <Fact>
     Public Sub TrazasDocumentoMuestraElEstadoDelCursoEnLaPlataforma()
-        ' The worker and course the screen's query names (28037, course 34), in a company of its own.
-        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trcodigo, trnif, trnombrecompleto) VALUES ('28037', '94', '1', 9394, '00009394F', 'SARA TRAZAS P3')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFEMPRESA, CFCANDIDATO, CFIDCURSO, cfcurso, CFENVIADOCERTIFICADO, CFPRESENCIAL) VALUES ('94', '9394', 34, 'PRL P3', 0, 'N')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO) VALUES ('94', '1', 28037, 'SARA TRAZAS P3', 'DIARIO DE CONTRATO')")
+        ' Two workers with a course each, in a company of their own.
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trcodigo, trnif, trnombrecompleto) VALUES ('28037', '94', '1', 9394, '00009394F', 'SARA TRAZAS P3'), ('40801', '94', '1', 40801, '00040801X', 'TOMAS TRAZAS P3')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOSPRL (CFEMPRESA, CFCANDIDATO, CFIDCURSO, cfcurso, CFENVIADOCERTIFICADO, CFPRESENCIAL) VALUES ('94', '9394', 34, 'PRL P3', 0, 'N'), ('94', '40801', 35, 'PRL P3', 0, 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO) VALUES ('94', '1', 28037, 'SARA TRAZAS P3', 'DIARIO DE CONTRATO'), ('94', '1', 40801, 'TOMAS TRAZAS P3', 'DIARIO DE CONTRATO')")
         Using f As New TrazasDocumento, m As New Mensajes
             f.Show()
-            Dim celda = f.DataGridViewTZDoc.Rows(0).Cells("Estado")
+            Dim estados = Function() f.DataGridViewTZDoc.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("TRABAJADOR").Value).EndsWith("TRAZAS P3")).Select(Function(r) $"{r.Cells("TRABAJADOR").Value} {r.Cells("Estado").Value}").ToArray()
             Dim hasta = Date.Now.AddSeconds(20)
-            Do While CStr(celda.Value) = "Sin información" AndAlso Date.Now < hasta
+            Do While estados().Any(Function(s) s.EndsWith("Sin información")) AndAlso Date.Now < hasta
                 Application.DoEvents()
                 Threading.Thread.Sleep(20)
             Loop
-            Assert.Equal("SARA TRAZAS P3", f.DataGridViewTZDoc.Rows(0).Cells("TRABAJADOR").Value)
-            Assert.Equal("Sin iniciar", celda.Value)
+            Assert.Equal({"SARA TRAZAS P3 Sin iniciar", "TOMAS TRAZAS P3 Sin iniciar"}, estados())
             Assert.Empty(m.Textos)
         End Using
         Assert.Contains(servicios.Recibidos("consulta.php"), Function(t) t.Contains("00009394F"))

@@ -1120,6 +1120,59 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub PonTrabajadorMensualRespetaLosDiasDelTrabajadorYBuscaPorContrato()
+        ' 40400 has client, hour and day rows, and its day (Thursday) is not the request's Monday.
+        For Each id In {"40400", "40401"}
+            Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (@id, 'DIAS P4 ' + @id, '1', '1', 'S', @id)", "@id", id)
+            Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (@id, 1, 1, 40400, @id, 4040, '2023-01-01')", "@id", id)
+        Next
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 40400, 'CLI DIAS P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (4040, 'CAMARERO DIAS P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (4040, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CLIENTESASOCIADOSTRA (CDIDTRABAJADOR, cdidcliente, CDIDSUBCLIENTE) VALUES ('40400', '40400', '1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO HORASASOCIADASTRA (HAIDTRABAJADOR, HAHORA1, HAHORA2) VALUES ('40400', 8, 12)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DIASASOCIADOSTRA (DAIDTRABAJADOR, DADIASSEMANA) VALUES ('40400', '5')")
+        PeticionMensual("40400", "4040", New Date(2031, 8, 4))
+        Using f As New PonTrabajadorMensual, m As New Mensajes
+            f.Show()
+            f.ComboBox4VPETTSC.SelectedItem = "ETT"
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox2ptm.Text = "DIAS P4"
+            Dim lista = Function() String.Join(",", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("TRTRABAJADOR").Value))
+            f.Button1.PerformClick()
+            Assert.Equal("40401", lista())
+            Pulsar(f.PictureBox1vp)
+            Assert.Equal("40401", lista())
+            Assert.Equal("FD|SYDANIA|Antiguedad", String.Join("|", {0, 1, 10}.Select(Function(i) f.DataGridViewRPNPTM.Columns(i).HeaderText)))
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorMensual2PasosCuatroYTresListanUnaVezACadaTrabajador()
+        Trabajador(40410, "PASOS P4 NUEVA")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (40411, 'PASOS P4 FIJA', '1', '1', 'S', 40411)")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctcatepuesto, ctfechaini) VALUES (40411, 1, 1, 40410, 40411, 4041, '2023-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 40410, 'CLI PASOS P4')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (4041, 'CAMARERO PASOS P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EnlaceDptoCat (IDCATEGORIA, iddpto) VALUES (4041, 1)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DIASASOCIADOSTRA (DAIDTRABAJADOR, DADIASSEMANA) VALUES ('40411', '3'), ('40411', '4')")
+        PeticionMensual("40410", "4041", New Date(2031, 8, 5))
+        AsignacionVariables.ffinTraMensual = "06/08/2031"
+        Using f As New PonTrabajadorMensual2, m As New Mensajes
+            f.Show()
+            f.TextBox2ptm.Text = "PASOS P4"
+            Dim lista = Function() String.Join(",", f.DataGridViewRPNPTM.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("TRTRABAJADOR").Value))
+            f.CheckBox1.Checked = True
+            f.CheckBox1P4.Checked = True
+            f.Button4.PerformClick()
+            Assert.Equal("40410", lista())
+            Pulsar(f.Button3)
+            Assert.Equal("40411", lista())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BuscarTrabajadorMensualFiltraPorDiasDeLaSemanaYRechazos()
         For Each id In {940460, 940461, 940462}
             Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, trfijodiscontinuo, trcodigo) VALUES (@id, 'BUSCAMENSUAL P4 ' + CONVERT(varchar, @id), '1', '1', 'S', @id)", "@id", id)
@@ -1685,5 +1738,100 @@ Public Class P4Tests
             f.btnUpdate.PerformClick()
         End Using
         Assert.Equal(New TimeSpan(0, 17, 55, 27, 500), CDate(Entorno.Ejecutar("PRIVAVIA", "SELECT HORAREAL FROM FIRMAS WHERE IDPEDIDO = '38600'").Rows(0)(0)).TimeOfDay)
+    End Sub
+
+    <Fact>
+    Public Sub PonerParcialidadNoDuplicaHorasNiContratosYRecortaAlMesAlOrdenar()
+        For Each id In {40301, 40302, 40303}
+            Trabajador(id, "PARCIAL G3 " & id)
+        Next
+        ' An entry (type 75) with no other contract to merge into, a department 3 request that has a PISOS row, and a contract longer than the month.
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, cttipcon, cthorassemana, ctfechaini, ctfechafinprev) VALUES (40301, 1, 1, 40300, 40301, 75, 20, '2031-08-01', '2031-08-07'), (40302, 1, 1, 40300, 40302, 401, 20, '2031-08-01', '2031-08-07'), (40303, 1, 1, 40300, 40303, 401, 20, '2031-07-01', '2031-09-30')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, CONTRATO, IDTRABAJADOR, IDCLIENTE, EMPRESA, CENTRO, FECHAINICIO, TIPOCONTRATO, PARTEOK, IDDPTO, HORAS2) VALUES (40301, '40301', 40301, '40300', '1', '1', '2031-08-02', 'DIARIO DE CONTRATO', 'S', 1, 10), (40302, '40302', 40302, '40300', '1', '1', '2031-08-02', 'DIARIO DE CONTRATO', 'S', 3, 5), (40303, '40303', 40303, '40300', '1', '1', '2031-08-02', 'DIARIO DE CONTRATO', 'S', 1, 62)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO pisos (IDPETICION, IDLABOR, HORASTOTAL) VALUES (40302, 700, 8)")
+        Using f As New PonerParcialidad, m As New Mensajes
+            f.Show()
+            f.ComboBox2del.Text = "Madrid"
+            f.ComboBox7mes.Text = "AGOSTO"
+            f.ComboBox5ano.Text = "2031"
+            f.CheckBox1.Checked = True
+            Pulsar(f.PictureBox1bus)
+            Dim horas = Function() String.Join(",", f.DataGridView199pp.Rows.Cast(Of DataGridViewRow).Where(Function(r) {"40301", "40302", "40303"}.Contains(CStr(r.Cells("CTCONTRATO").Value))).
+                Select(Function(r) r.Cells("CTCONTRATO").Value & "=" & CDec(r.Cells("horas").Value).ToString("0.##") & "/" & CDec(r.Cells("horas3").Value).ToString("0.##")))
+            Assert.Equal("40301=10/10,40302=8/8,40303=62/14", horas())
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView199pp, {New DataGridViewCellMouseEventArgs(3, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Assert.Equal("40301=10/10,40302=8/8,40303=62/14", horas())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TrabajadoresBajaMuestraHorecaYServiciosInternos()
+        Trabajador(40330, "BAJA G3 HORECA", empresa:="9", centro:="8")
+        Trabajador(40331, "BAJA G3 INTERNO", empresa:="3", centro:="99")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (9, 8, 40330, 'CLI BAJA G3'), (3, 99, 40330, 'CLI BAJA G3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (9, 8, 40330, 1, 'SUB BAJA G3'), (3, 99, 40330, 1, 'SUB BAJA G3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO tipoco (tocodigo, tonombre) VALUES (40330, 'ENFERMEDAD G3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, cttrabajador, ctfechaini) VALUES (40330, 9, 8, 40330, 1, 40330, '2031-01-01'), (40331, 3, 99, 40330, 1, 40331, '2031-01-01')")
+        Entorno.Ejecutar("no3001", "INSERT INTO varilt (viempresa, vicentro, vicontrato, vitrabajador, vitipoco, vifinicio) VALUES (9, 8, 40330, 40330, 40330, '2031-02-01'), (3, 99, 40331, 40331, 40330, '2031-02-01')")
+        Using f As New TrabajadoresBaja
+            f.Show()
+            Dim filas = Function() String.Join(",", f.DataGridViewtracurb.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & "|" & r.Cells(1).Value))
+            f.ComboBox4empcub.SelectedItem = "HORECA"
+            f.TextBox1VPETTacb.Text = "40330"
+            f.Button1VPETT.PerformClick()
+            Assert.Equal("HOR|Barcelona", filas())
+            f.ComboBox4empcub.SelectedItem = "OUTSOURCING"
+            f.ComboBoxcentcub.SelectedItem = "Servicios internos"
+            f.TextBox1VPETTacb.Text = "40331"
+            f.Button1VPETT.PerformClick()
+            Assert.Equal("OUT|Servicios internos", filas())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PonTrabajadorDobleClicSinSeleccionNoHaceNada()
+        For Each forma As Form In {New PonTrabajadorPC, New PonTrabajadorSinContrato}
+            Using f = forma, m As New Mensajes
+                f.Show()
+                GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.Controls.Find("ListBox1", True)(0), {EventArgs.Empty})
+                Assert.Empty(m.Textos)
+                Assert.True(f.Visible)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PropagarUcentroNoCambiaDeClienteAlEscribirEnElNombre()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (943, 'TERRAZA G3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (40320, 'PROPAGA G3 CAT')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 40320, 'ZZ PROPAGA G3', 'N'), (1, 1, 40321, 'AA ZZ PROPAGA G3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 1, 40320, 1, 'SUB PROPAGA G3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, uttiposal, utunitario, utfinicio, utvalor, utporinc, utporindemn) VALUES (1, 1, 40320, 1, 40320, 1, 943, '2031-01-01', 10, 1, 1)")
+        Using f As New PropagarUcentro, m As New Mensajes
+            f.Show()
+            f.TextBox11VERF.Text = "40320"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            ' The other client's name is typed but not picked: the client stays the one of the code box.
+            f.TextBox8VERF.Text = "AA ZZ PROPAGA G3"
+            Pulsar(f.PictureBox2CCF)
+            Assert.Equal("40320|1", f.TextBox11VERF.Text & "|" & f.LabelAsig2.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopiarUnitariosNoCambiaDeClienteAlEscribirEnElNombre()
+        Entorno.Ejecutar("no3001", "INSERT INTO valuni (vucodigo, vunombre) VALUES (909, 'COPIA P2')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (6, 1, 40950, 'ZZ COPIA P2', 'N'), (6, 1, 40951, 'AA ZZ COPIA P2', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (6, 1, 40950, 1, 'SUB COPIA P2')")
+        Entorno.Ejecutar("no3001", "INSERT INTO ucentr (utempresa, utcentro, utcliente, utcencli, utcategoria, uttiposal, utunitario, utfinicio, utvalor) VALUES (6, 1, 40950, 1, 40950, 1, 909, '2031-01-01', 10)")
+        Using f As New Copiarunitarios, m As New Mensajes
+            f.Show()
+            f.TextBox11VERF.Text = "40950"
+            Tecla(f.TextBox11VERF, ChrW(13))
+            ' The other client's name is typed but not picked: the client stays the one of the code box.
+            f.TextBox8VERF.Text = "AA ZZ COPIA P2"
+            Pulsar(f.PictureBox2CCF)
+            Assert.Equal("40950|1", f.TextBox11VERF.Text & "|" & f.LabelBase.Text)
+        End Using
     End Sub
 End Class

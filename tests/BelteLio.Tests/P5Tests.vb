@@ -559,6 +559,21 @@ Public Class P5Tests
     End Sub
 
     <Fact>
+    Public Sub PreguntasSinCincoPreguntasLoDiceYSeCierra()
+        ' The questions of other tests are set aside for a while with a mark of their own.
+        Entorno.Ejecutar("PRIVAVIA", "UPDATE PREGUNTAS SET PREGUNTACANCELADA = 40800 WHERE PREGUNTAACTIVA = 0 AND PREGUNTACANCELADA = 0")
+        Try
+            Using m As New Mensajes
+                menu.PreguntasToolStripMenuItem.PerformClick()
+                Esperar(Function() Not menu.PanelContenedor.Controls.OfType(Of preguntas)().Any())
+                Assert.Equal({"No hay suficientes preguntas disponibles"}, m.Textos.ToArray())
+            End Using
+        Finally
+            Entorno.Ejecutar("PRIVAVIA", "UPDATE PREGUNTAS SET PREGUNTACANCELADA = 0 WHERE PREGUNTACANCELADA = 40800")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ListadoCursosBuscaLosInscritosDelCursoConLoPagadoYLoQueFalta()
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 7851, '78510', 'Gil P5, Ada'), ('1', '1', 7852, '78520', 'Paz P5, Leo')")
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")

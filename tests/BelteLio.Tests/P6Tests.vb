@@ -541,6 +541,17 @@ Public Class P6Tests
     End Sub
 
     <Fact>
+    Public Sub VentaProductosMuestraLaComidaYLosCombinados()
+        Using f As New VentaProductos
+            f.Show()
+            f.Button2.PerformClick()
+            Assert.True(f.PanelComida.Visible)
+            f.Button5.PerformClick()
+            Assert.True(f.PanelCombinados.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub VentaProductosSumaElTicketYCalculaLaVuelta()
         Using f As New VentaProductos
             f.Show()

@@ -701,6 +701,29 @@ Public Class P7Tests
     End Sub
 
     <Fact>
+    Public Sub PresupuestoSigueAlSalarioEscritoDespuesYLeeLosDiasTrabajados()
+        Using f As New Presupuestos, m As New Mensajes
+            f.Show()
+            f.CheckBoxVacaciones.Checked = True
+            f.CheckBox56horas.Checked = True
+            f.TBSalario.Text = "1100"
+            Assert.Equal(100D.ToString("C"), f.LblVacaciones.Text)
+            Assert.Equal(1680D.ToString("C"), f.LblTotalrespon.Text)
+            f.TBSalM.Text = "1100"
+            Assert.Equal(1100D.ToString("C"), f.LblTSalMozo.Text)
+            ' Cleaner: 1200 plus 34.08 % social security, 10 cleaners (100 rooms, ratio 10), 20 days.
+            f.TBLimpSalBruto.Text = "1200"
+            f.MTBDiasTrab.Text = "020"
+            Lanzar(f.MTBDiasTrab, "OnValidated", EventArgs.Empty)
+            f.TBHabExternealizadas.Text = "100"
+            f.TBdeOcupacion.Text = "100"
+            f.TBRratioLimpiadora.Text = "10"
+            Assert.Equal((1608.96D * 10 / 12 / 20 / 10).ToString("C"), f.LblPreXConcepLimpiadora.Text)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DisponibilidadNoAñadeLaQueEnvuelveAOtra()
         Dim dia = Date.Today.AddDays(420)
         Ejecutar("PRIVAVIA", "INSERT INTO DISPONIBILIDADCITAS (DCTFECHAINICIO, DCTFECHAFIN, DCTHORAINICIO, DCTHORAFIN) VALUES (@a, @a, '10:00', '11:00')", "@a", dia)
