@@ -54,6 +54,7 @@ Partial Public Class PeticionesCliente
             cadenitaA = ""
             cadenacliysub = ""
             cadenacliysub2 = ""
+            valoresCentros.Clear()
             For i As Integer = 0 To Turnos1Tabla.Rows.Count - 1
                 Dim Subclienteparacadena As String
                 Dim Clienteparacadena As String

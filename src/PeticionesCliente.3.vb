@@ -21,10 +21,15 @@ Partial Public Class PeticionesCliente
         Try
             dp.Fill(dS)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dS.Rows.Count = 0 Then
+            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         Dim sQuery10 As New SqlCommand("select distinct clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
                 where idempleado = @idempleado", ConexionPrivavia)
@@ -34,7 +39,7 @@ Partial Public Class PeticionesCliente
         Try
             dpC.Fill(dSc)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -63,13 +68,12 @@ Partial Public Class PeticionesCliente
                             and clempresa = '" & Convert.ToString(dSc.Rows(rowcli)("empresa")) & "' and cclcentro = '" & Convert.ToString(dSc.Rows(rowcli)("centro")) & "')"
                 End If
                 ' When the client has several rows, the last matching row sets the company and
-                ' centre used later by the category query.
+                ' centre, which the selected centre replaces before the category query.
                 valorEmpresa = Convert.ToString(dSc.Rows(rowcli)("empresa"))
                 valorCentro = Convert.ToString(dSc.Rows(rowcli)("centro"))
             End If
         Next
-        ' cadenitaA needs at least one row for the selected client. With none, the WHERE clause is
-        ' empty, the fill fails and the catch below reports a connection error.
+        ' cadenitaA has at least one row for the selected client, since the employee has clients.
         Dim sQuery14 As New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE,clempresa,clcentro,clcodigo FROM clientes INNER JOIN
                       cencli ON clientes.clempresa = cencli.cclempresa AND clientes.clcentro = cencli.cclcentro AND clientes.clcodigo = cencli.cclcodigo
                         WHERE (" & cadenitaA & ")  AND 
@@ -90,6 +94,7 @@ Partial Public Class PeticionesCliente
         cadenitaA = ""
         cadenacliysub = ""
         cadenacliysub2 = ""
+        valoresCentros.Clear()
         Dim dt5 As Integer = dSA.Rows.Count - 1
         Dim Rowcenit As Integer
         Dim sql1, sql2, sql3, sql4 As String
@@ -98,18 +103,21 @@ Partial Public Class PeticionesCliente
             sql2 = Cli
             sql3 = Convert.ToString(dSA.Rows(Rowcenit)("clempresa"))
             sql4 = Convert.ToString(dSA.Rows(Rowcenit)("clcentro"))
+            ' Each centre row adds its own subclient, company and centre alternative: the first row's
+            ' values are @cc0, @cc1 and @cc2, the next row's @cc3 to @cc5 (ParametrosCentros).
+            Dim n As Integer = valoresCentros.Count
+            valoresCentros.AddRange({sql1, sql3, sql4})
             If cadenacliysub = "" Then
-                cadenacliysub = " PCIDSUBCLIENTE = '" & sql1 & "'"
-                ' Client, company and centre come from the first centre row only. Later rows add
-                ' just another subclient alternative.
-                cadenacliysub2 = " and PCIDCLIENTE = '" & sql2 & "' and PCEMPRESA = '" & sql3 & "' and PCCENTRO = '" & sql4 & "'"
+                cadenacliysub = " (PCIDSUBCLIENTE = @cc" & n & " and PCEMPRESA = @cc" & (n + 1) & " and PCCENTRO = @cc" & (n + 2) & ")"
+                ' The client is the same for every centre row.
+                cadenacliysub2 = " and PCIDCLIENTE = @pcidcliente"
             Else
-                cadenacliysub = cadenacliysub & " OR PCIDSUBCLIENTE = '" & sql1 & "'"
+                cadenacliysub = cadenacliysub & " OR (PCIDSUBCLIENTE = @cc" & n & " and PCEMPRESA = @cc" & (n + 1) & " and PCCENTRO = @cc" & (n + 2) & ")"
             End If
         Next
         ' The parentheses keep the OR chain from escaping the AND conditions, giving for example "
-        ' AND ( PCIDSUBCLIENTE = 'a' OR PCIDSUBCLIENTE = 'b')". With no centre rows only the
-        ' client, company and centre filter applies.
+        ' AND ( (PCIDSUBCLIENTE = @cc0 and ...) OR (PCIDSUBCLIENTE = @cc3 and ...))". With no centre
+        ' rows only the client, company and centre filter applies.
         If Not cadenacliysub = "" Then
             cadenacliysub = " AND (" & cadenacliysub & ")"
         Else
@@ -125,6 +133,10 @@ Partial Public Class PeticionesCliente
         id2 = Nothing
         CLI2 = ComboBox2NPC.SelectedValue
         CLIE2 = ComboBox2NPC.Text
+        If ComboBox2NPC.SelectedIndex >= 0 Then
+            valorEmpresa = Convert.ToString(dSA.Rows(ComboBox2NPC.SelectedIndex)("clempresa"))
+            valorCentro = Convert.ToString(dSA.Rows(ComboBox2NPC.SelectedIndex)("clcentro"))
+        End If
         Dim sQuery3 As New SqlCommand("SELECT   distinct  catego.cacodigo, catego.canombre, fcentr.ftcencli, fcentr.ftcliente
                                     From catego INNER Join fcentr On catego.cacodigo = fcentr.ftcategoria
                                     Where (fcentr.ftcencli = @ftcencli) AND (fcentr.ftcliente = @ftcliente) AND 
@@ -188,6 +200,7 @@ Partial Public Class PeticionesCliente
             sQuery8.Parameters.AddWithValue("@pcidcliente", Cli & "")
             sQuery8.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
             sQuery8.Parameters.AddWithValue("@pccentro", valorCentro & "")
+            ParametrosCentros(sQuery8)
             Dim dp7 As New System.Data.SqlClient.SqlDataAdapter(sQuery8)
             Try
                 dp7.Fill(dt4R)
@@ -267,6 +280,7 @@ Partial Public Class PeticionesCliente
             sQueryPC.Parameters.AddWithValue("@pcidcliente", Cli & "")
             sQueryPC.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
             sQueryPC.Parameters.AddWithValue("@pccentro", valorCentro & "")
+            ParametrosCentros(sQueryPC)
             Dim dpPC As New System.Data.SqlClient.SqlDataAdapter(sQueryPC)
             Dim dSPC As New DataTable
             Try
@@ -361,5 +375,19 @@ Partial Public Class PeticionesCliente
         sAnoconsulta = Mid(FECHASERVER, 7, 4)
         Dim IDFECHASERVER As Integer
         IDFECHASERVER = sDiaconsulta & sMesconsulta & sAnoconsulta
+    End Sub
+
+    ''' <summary>
+    ''' The values of the centre alternatives Load writes into cadenacliysub, three a centre:
+    ''' subclient, company and centre. ComboBox1NPC's handler writes its filter without them and
+    ''' empties the list.
+    ''' </summary>
+    Dim valoresCentros As New List(Of String)
+
+    ''' <summary>Gives a request query that pastes cadenacliysub the values of its @ccN names.</summary>
+    Private Sub ParametrosCentros(comando As SqlCommand)
+        For i = 0 To valoresCentros.Count - 1
+            comando.Parameters.AddWithValue("@cc" & i, valoresCentros(i))
+        Next
     End Sub
 End Class

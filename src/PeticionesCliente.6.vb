@@ -68,6 +68,13 @@ Partial Public Class PeticionesCliente
             ' Reloads ComboBox3NPC with the categories valid for this client, end client, company
             ' and centre, then looks up the first one's department into tipocat.
             CLI2 = ComboBox2NPC.SelectedValue
+            ' A centre that Load listed carries its own company and centre, which its categories and
+            ' a new request take.
+            Dim filaCentro = TryCast(ComboBox2NPC.SelectedItem, DataRowView)
+            If filaCentro IsNot Nothing AndAlso filaCentro.Row.Table.Columns.Contains("clempresa") Then
+                valorEmpresa = Convert.ToString(filaCentro("clempresa"))
+                valorCentro = Convert.ToString(filaCentro("clcentro"))
+            End If
 
             Dim sqlCategoria = New SqlCommand("SELECT   distinct  catego.cacodigo, catego.canombre, fcentr.ftcencli, fcentr.ftcliente
                                     From catego INNER Join fcentr On catego.cacodigo = fcentr.ftcategoria
@@ -248,6 +255,7 @@ Partial Public Class PeticionesCliente
             sqlpeticongrupo.Parameters.AddWithValue("@pcidcliente", Cli & "")
             sqlpeticongrupo.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
             sqlpeticongrupo.Parameters.AddWithValue("@pccentro", valorCentro & "")
+            ParametrosCentros(sqlpeticongrupo)
             ' The query pads IDPETCLI with zeros to 8 characters, e.g. 123 becomes '00000123' (8 -
             ' 3 = 5 zeros). An ID longer than 8 digits gives REPLICATE a negative count, which
             ' returns NULL. cadenacliysub and cadenacliysub2 are pasted into the WHERE clause as
@@ -382,6 +390,7 @@ Partial Public Class PeticionesCliente
             sqlpeticongrupo.Parameters.AddWithValue("@pcidcliente", Cli & "")
             sqlpeticongrupo.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
             sqlpeticongrupo.Parameters.AddWithValue("@pccentro", valorCentro & "")
+            ParametrosCentros(sqlpeticongrupo)
             Dim dapeticongrupo = New SqlDataAdapter(sqlpeticongrupo)
             Dim dtpeticongrupo As New DataTable
             Try

@@ -103,6 +103,7 @@ Partial Public Class PeticionesCliente
             Consulta5.Parameters.AddWithValue("@pcidcliente", Cli & "")
             Consulta5.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
             Consulta5.Parameters.AddWithValue("@pccentro", valorCentro & "")
+            ParametrosCentros(Consulta5)
             ' Fill opens and closes ConexionPrivavia itself when it is closed. The update loop
             ' instead uses its own connection, opened above.
             Dim Adaptador5 As New SqlDataAdapter(Consulta5)
@@ -193,6 +194,7 @@ Partial Public Class PeticionesCliente
             comando2.Parameters.AddWithValue("@pcidcliente", Cli & "")
             comando2.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
             comando2.Parameters.AddWithValue("@pccentro", valorCentro & "")
+            ParametrosCentros(comando2)
             Dim adaptador2 As New SqlDataAdapter(comando2)
             Dim tabla2 As New DataTable
             Try
