@@ -40,7 +40,7 @@ Public Class ImortarPedido
             xlApp.Visible = False
             Dim cantidad = "0"
             For fila As Integer = 2 To 5000
-                If xlApp.Worksheets("DATOS").cells(fila, 7).value > "8" Then
+                If CDec(xlApp.Worksheets("DATOS").cells(fila, 7).value) > 8 Then
                     MsgBox("Hay peticiones de mas de 8 horas, cambialo y vuelve a importarlo")
                     Me.Cursor = Cursors.Default
                     xlhojatrabajo = Nothing

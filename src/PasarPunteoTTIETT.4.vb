@@ -16,6 +16,7 @@ Partial Public Class PasarPunteoTTIETT
     ''' reloaded for the same branch, year and month.
     ''' </summary>
     Private Sub PictureBox4PREP_Click(sender As Object, e As EventArgs) Handles PictureBox4PREP.Click
+        DataGridView1fac.EndEdit()
         PictureBox3.Select()
         ' Checked rows are counted first because the later loop keeps only the last checked row's
         ' ids. With more than one checked, the other clients would be silently ignored.
@@ -459,6 +460,7 @@ CCIDSUBCLIENTE = IDSUBCLIENTE and ccmes = @mes and ccyear = @ano)
     ''' then reloaded.
     ''' </summary>
     Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
+        DataGridView199.EndEdit()
         PictureBox3.Select()
         Dim contador As Integer = 0
         For Each row As DataGridViewRow In DataGridView199.Rows

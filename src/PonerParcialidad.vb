@@ -514,8 +514,9 @@ order by trtrabajador,ctfechaini,cttipcon"
     End Sub
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
-        ' Moving focus off the grid commits a checkbox still being edited, so its value is read
-        ' below.
+        ' A picture box takes no focus, so EndEdit commits a checkbox still being edited before its
+        ' value is read below.
+        DataGridView199pp.EndEdit()
         Me.PictureBox1.Select()
         Dim cn As Integer = 0
         Dim cne As Integer = 0

@@ -14,6 +14,7 @@ Partial Public Class PuntearComidasETTPisos
     ''' </summary>
     Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
         Me.Cursor = Cursors.WaitCursor
+        DataGridView199.EndEdit()
         PictureBox3.Select()
         Dim Selecionados As Integer = 0
         Dim Sel As Boolean

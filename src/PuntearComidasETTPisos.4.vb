@@ -16,8 +16,9 @@ Partial Public Class PuntearComidasETTPisos
     ''' </summary>
     Private Sub PictureBox4PREP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox4PREP.Click
         Me.Cursor = Cursors.WaitCursor
-        ' Moving focus off the grid commits a pending checkbox edit. Without it, the last ticked
+        ' Ending the grid's edit commits a pending checkbox change. Without it, the last ticked
         ' cell may still report its old Value.
+        DataGridView1fac.EndEdit()
         PictureBox3.Select()
         Dim cuenta As Integer = 0
         For Each ee As DataGridViewRow In DataGridView1fac.Rows

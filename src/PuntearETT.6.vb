@@ -12,6 +12,7 @@ Partial Public Class PuntearETT
     ''' invoiced list.
     ''' </summary>
     Private Sub PictureBox1_Click_1(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        DataGridViewpisfac1.EndEdit()
         PictureBox3PREP.Select()
         Dim contadorclientes As Integer = 0
         Dim idclips
@@ -256,6 +257,7 @@ Partial Public Class PuntearETT
     ''' so no amount is needed and several clients are allowed.
     ''' </summary>
     Private Sub PictureBoxacf_Click(sender As Object, e As EventArgs) Handles PictureBoxacf.Click
+        DataGridViewpisfac1.EndEdit()
         PictureBox3PREP.Select()
         Dim contadorclientes As Integer = 0
         Dim idclips
@@ -366,6 +368,7 @@ Partial Public Class PuntearETT
     ''' with a CLIENTESCERRADOS row, then reloads the lists through the search.
     ''' </summary>
     Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
+        DataGridPETT1.EndEdit()
         PictureBox1PETT.Select()
         Dim contadorclientes As Integer = 0
         For Each rows As DataGridViewRow In DataGridPETT1.Rows
@@ -405,6 +408,7 @@ Partial Public Class PuntearETT
     ''' ticked closed client, then reloads the lists through the search.
     ''' </summary>
     Private Sub PictureBox4PREP_Click(sender As Object, e As EventArgs) Handles PictureBox4PREP.Click
+        DataGridViewpisfac1.EndEdit()
         PictureBox1PETT.Select()
         Dim contadorclientes As Integer = 0
         For Each rows As DataGridViewRow In DataGridViewpisfac1.Rows
