@@ -369,7 +369,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
         Dim arriba As Single = valorUno.Top + altofila / 2 + 77.5
         If arriba < 1 Then arriba = 1
 
-        With hoja.Cells(3, 4)
+        With hoja.Cells(4, 4)
             .Font.Bold = True
             .Font.Size = 24
             .WrapText = False

@@ -353,7 +353,6 @@ Public Class Copiarunitarios
 
             Me.TopMost = True
 
-            Pcli = ListBox3VERF.SelectedValue
 
             Dim STCbuscacli As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES
                                     WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '" & Pemp & "' AND CLCENTRO = '" & Pcen & "' 
@@ -385,7 +384,6 @@ Public Class Copiarunitarios
 
             Me.TopMost = True
 
-            PcliE = ListBox1.SelectedValue
 
             Dim STCbuscacli As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES
                                     WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '" & PempE & "' AND CLCENTRO = '" & PcenE & "' 

@@ -718,7 +718,7 @@ Public Class CuadranteCursosPRL
             Dim FilasAsistencia As Integer = DataGridViewCONTCUR.Rows.Count - 1
             For i As Integer = 0 To miDatosJson.Length - 1
                 For ir As Integer = 0 To FilasAsistencia
-                    Dim EstadoPuPRL As Decimal = CDec(Replace(miDatosJson(i).ESTADO, ".", ","))
+                    Dim EstadoPuPRL As Decimal = CDec(Val(miDatosJson(i).ESTADO))
                     If DataGridViewCONTCUR.Rows(ir).Cells("TRNIF").Value = miDatosJson(i).NIF And DataGridViewCONTCUR.Rows(ir).Cells("CFIDCURSO").Value = miDatosJson(i).IDCURSO Then
 
                         If EstadoPuPRL = 0 Then

@@ -110,10 +110,9 @@ Partial Public Class EnviadoDiplomas
         TotalCursos = Me.DataGridEnvDip.Rows.Count - 1
         For i2 As Integer = 0 To Deserialized_Data_Curso.Length - 1
             For i1 As Integer = 0 To TotalCursos
-                ' CDec follows the current culture, so the dot in ESTADO is swapped for a comma
-                ' before parsing. For example, "1.5" becomes "1,5" and parses as 1.5. An empty or
-                ' non-numeric ESTADO makes CDec throw.
-                Dim hhf As Decimal = CDec(Replace(Deserialized_Data_Curso.ElementAt(i2).ESTADO, ".", ","))
+                ' Val reads ESTADO with a dot as the decimal separator whatever the current culture,
+                ' so "1.5" reads as 1.5 and "2.0" as 2. An empty or non-numeric ESTADO reads as 0.
+                Dim hhf As Decimal = CDec(Val(Deserialized_Data_Curso.ElementAt(i2).ESTADO))
                 Dim Tipocur As String = Deserialized_Data_Curso.ElementAt(i2).NIF
                 Dim i21 As Integer
                 FechaCurso = Deserialized_Data_Curso.ElementAt(i2).FECHA

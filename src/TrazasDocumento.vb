@@ -62,7 +62,7 @@ Public Class TrazasDocumento
         Dim niccursor As Integer = DataGridViewTZDoc.Rows.Count - 1
         For i = 0 To JsonTesteoTZ.Length - 1
             For Z = 0 To niccursor
-                Dim EstadoObtenido As Decimal = CDec(Replace(JsonTesteoTZ.ElementAt(i).ESTADO, ".", ","))
+                Dim EstadoObtenido As Decimal = CDec(Val(JsonTesteoTZ.ElementAt(i).ESTADO))
                 Dim NIfObtenido As String = JsonTesteoTZ.ElementAt(i).NIF
                 FechaCurso = JsonTesteoTZ.ElementAt(i).FECHA
                 If DataGridViewTZDoc.Rows.Item(Z).Cells("TRNIF").Value = JsonTesteoTZ.ElementAt(i).NIF And DataGridViewTZDoc.Rows.Item(Z).Cells("CFIDCURSO").Value = JsonTesteoTZ.ElementAt(i).IDCURSO Then

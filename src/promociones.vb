@@ -51,7 +51,8 @@ Public Class promociones
 
             '   INSERTAMOS Los DATOS
 
-            Dim ComandoPROID As New SqlCommand(" SELECT MAX(PROID) PROID FROM PROMOCIONES", CadenaConProverImport)
+            Dim TransPROID As SqlTransaction = CadenaConProverImport.BeginTransaction()
+            Dim ComandoPROID As New SqlCommand(" SELECT MAX(PROID) PROID FROM PROMOCIONES WITH (UPDLOCK, HOLDLOCK)", CadenaConProverImport, TransPROID)
 
             Dim DataPROID As New SqlDataAdapter(ComandoPROID)
             dtproid = New DataTable
@@ -68,7 +69,7 @@ Public Class promociones
 
             abrir = abrir + 1
 
-            Dim ComandoplonimXT As New SqlCommand(" insert into PROMOCIONES (PROID,PRONOMBRE) values(@PROID,@PRONOMBRE)", CadenaConProverImport)
+            Dim ComandoplonimXT As New SqlCommand(" insert into PROMOCIONES (PROID,PRONOMBRE) values(@PROID,@PRONOMBRE)", CadenaConProverImport, TransPROID)
             ComandoplonimXT.Parameters.AddWithValue("@PROID", CStr(abrir))
             ComandoplonimXT.Parameters.AddWithValue("@PRONOMBRE", Trim(TextBox1nculp.Text))
 
@@ -78,6 +79,7 @@ Public Class promociones
             ' Fill is used here to execute the INSERT; it returns no rows, and DTplon is replaced
             ' by the refreshed list below.
             DataplonimXT.Fill(DTplon)
+            TransPROID.Commit()
         Else
 
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)

@@ -24,8 +24,9 @@ Public Class tripocursos
                 Dim odataadaptador As SqlDataAdapter
                 Dim consulta As String
                 ' With codes 1 to 7 stored, MAX gives 7 and the new type gets 8.
-                consulta = " SELECT MAX(TCID) TCID FROM TIPOCURSO"
-                odataman = New SqlCommand(consulta, CS)
+                Dim transinsert As SqlTransaction = CS.BeginTransaction()
+                consulta = " SELECT MAX(TCID) TCID FROM TIPOCURSO WITH (UPDLOCK, HOLDLOCK)"
+                odataman = New SqlCommand(consulta, CS, transinsert)
                 odataadaptador = New SqlDataAdapter(odataman)
                 Dim data As New DataTable
                 odataadaptador.Fill(data)
@@ -41,13 +42,14 @@ Public Class tripocursos
                 Dim odataadaptadornuevainsert As SqlDataAdapter
                 Dim consultanuevainsert As String
                 consultanuevainsert = " insert into TIPOCURSO (TCID,TCNOMBRE) values(@TCID,@TCNOMBRE)"
-                odatanuevainsert = New SqlCommand(consultanuevainsert, CS)
+                odatanuevainsert = New SqlCommand(consultanuevainsert, CS, transinsert)
                 odatanuevainsert.Parameters.AddWithValue("@TCID", CStr(numeroinsert))
                 odatanuevainsert.Parameters.AddWithValue("@TCNOMBRE", Trim(TextBox1nculp.Text))
                 odataadaptadornuevainsert = New SqlDataAdapter(odatanuevainsert)
                 Dim datanuevainsert As New DataTable
                 ' Fill runs the insert; no rows come back, so this table stays empty.
                 odataadaptadornuevainsert.Fill(datanuevainsert)
+                transinsert.Commit()
 
             Else
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
