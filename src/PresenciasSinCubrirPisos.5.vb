@@ -72,8 +72,7 @@ Partial Public Class PresenciasSinCubrirPisos
                     Try
                         dad.Fill(dtk)
                     Catch ex As Exception
-                        ' A query failure shows the same message as an empty assignment list.
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
 
                         Me.Cursor = Cursors.Default
                         Exit Sub
@@ -188,7 +187,7 @@ Partial Public Class PresenciasSinCubrirPisos
             Try
                 dad999.Fill(dtk999)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
 
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -234,7 +233,7 @@ Partial Public Class PresenciasSinCubrirPisos
                 dad999.Fill(dtk999)
             Catch ex As Exception
 
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try

@@ -89,12 +89,10 @@ Partial Public Class PresenciasSinCubrirPisos
                 Dim da1 As SqlDataAdapter = New SqlDataAdapter(Micomando1)
                 Dim dt1 As DataTable = New DataTable()
 
-                ' Any failure of this query is reported with the same message as having no
-                ' assigned clients.
                 Try
                     da1.Fill(dt1)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                    MsgBox("No se ha podido conectar al servidor" & vbCrLf & ex.Message, vbCritical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
