@@ -51,6 +51,7 @@ Partial Public Class RecepcionNuevaPeticion
         Me.Cursor = Cursors.WaitCursor
         Dim Conexion As SqlConnection
         Conexion = New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Using Conexion
         Conexion.Open()
         If Conexion.State = ConnectionState.Open Then
         Else
@@ -472,5 +473,6 @@ Partial Public Class RecepcionNuevaPeticion
             Me.DataGridViewPetCli.Columns(CONTCOLORCELDA).HeaderCell.Style.BackColor = Color.Orange
         Next
         Me.Cursor = Cursors.Default
+        End Using
     End Sub
 End Class
