@@ -200,8 +200,7 @@ Partial Public Class RecepcionNuevaPeticion
         ' A start later than the end drags the end picker to the start date, which raises
         ' DateTimePicker2_ValueChanged.
         If FechaSalida2 > FechaSalida3 Then
-            FechaSalida2 = Dia & "/" & Mes & "/" & Año
-            DateTimePicker2RNPE.Value = FechaSalida2
+            DateTimePicker2RNPE.Value = Dia & "/" & Mes & "/" & Año
         End If
         Dia = Mid(FECHASERVER, 1, 2)
         Mes = Mid(FECHASERVER, 4, 2)
@@ -225,8 +224,7 @@ Partial Public Class RecepcionNuevaPeticion
         comandot7.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroCPcl))
         comandot7.Parameters.AddWithValue("@cliente", If(Cli, ""))
         comandot7.Parameters.AddWithValue("@cencli", If(CLI2, ""))
-        ' @fecha gets the yyyyMMdd text, or the dd/MM/yyyy text when the end date was just moved
-        ' above.
+        ' @fecha gets the yyyyMMdd text of the start date.
         comandot7.Parameters.AddWithValue("@fecha", If(FechaSalida2, ""))
 
         Dim TablaCli7 As New DataTable
@@ -261,19 +259,19 @@ Partial Public Class RecepcionNuevaPeticion
         Año = Mid(Me.DateTimePicker1RNPE.Value, 7, 4)
         Año2 = Mid(Me.DateTimePicker2RNPE.Value, 7, 4)
         Dim FechaEntero As Integer = CInt(Dia & Mes & Año)
+        FechaSalida2B = Año & Mes & Dia
 
-        ' From here Dia, Mes and Año hold FECHASERVER, so the check below compares the end date
-        ' with the server date, not with the start picker.
+        ' From here Dia, Mes and Año hold FECHASERVER; the check below compares the end date with
+        ' the start picker, read above.
         Dia = Mid(FECHASERVER, 1, 2)
         Mes = Mid(FECHASERVER, 4, 2)
         Año = Mid(FECHASERVER, 7, 4)
         Dim FechaEntero2 As Integer = CInt(Dia & Mes & Año)
 
         USUARIOTXT2 = ""
-        USUARIOTXT2 = Dia & "/" & Mes & "/" & Año
-        FechaSalida2B = Año & Mes & Dia
+        USUARIOTXT2 = Dia2 & "/" & Mes2 & "/" & Año2
         FechaSalida3B = Año2 & Mes2 & Dia2
-        ' An end date before the server date pulls the start picker back to the end date.
+        ' An end date before the start date pulls the start picker back to the end date.
         If FechaSalida3B < FechaSalida2B Then
             FechaSalida3B = Dia2 & "/" & Mes2 & "/" & Año2
             DateTimePicker1RNPE.Value = FechaSalida3B
@@ -323,7 +321,7 @@ Partial Public Class RecepcionNuevaPeticion
             Else
 
 
-                Dim minutostrabnoc As Integer
+                Dim minutostrabnoc As Double
 
                 If MaskedTextBox2RNPE.MaskFull = True And MaskedTextBox1RNPE.MaskFull = True Then
 
@@ -338,7 +336,7 @@ Partial Public Class RecepcionNuevaPeticion
 
 
                     ' Daytime shift, where hours are minutes over 60. For 08:00 to 16:30 the box
-                    ' shows 8.5, while the Integer minutostrabnoc rounds half to even and gets 8.
+                    ' shows 8.5, and minutostrabnoc keeps 8.5 as well.
                     If EndTime > startTime Then ' The end time is in daytime
                         TextBox2RNPE.Text = (DateAndTime.DateDiff(DateInterval.Minute, startTime, EndTime)) / 60
                         minutostrabnoc = (DateAndTime.DateDiff(DateInterval.Minute, startTime, EndTime)) / 60
@@ -351,8 +349,7 @@ Partial Public Class RecepcionNuevaPeticion
                             ' 24 Minus the start time (in hours)
                             Dim ParteDia As Double = 24 - Horae
 
-                            ' Only quarter-hour minutes are remapped; any other value leaves
-                            ' startTime unchanged.
+                            ' The start minutes are remapped onto 00:mm.
                             Select Case minutose
                                 Case "00"
                                     startTime = "00:00"
@@ -362,6 +359,8 @@ Partial Public Class RecepcionNuevaPeticion
                                     startTime = "00:30"
                                 Case "45"
                                     startTime = "00:45"
+                                Case Else
+                                    startTime = "00:" & minutose
                             End Select
 
 
@@ -371,17 +370,19 @@ Partial Public Class RecepcionNuevaPeticion
                             minutostrabnoc = (DateAndTime.DateDiff(DateInterval.Minute, startTime, EndTime)) / 60 + ParteDia
                         Else
 
-                            ' In this branch minutostrabnoc stays 0, so the eight-hour cap below
-                            ' never fires. It also stays 0 when either mask is incomplete.
-                            TextBox2RNPE.Text = (DateAndTime.DateDiff(DateInterval.Minute, EndTime, startTime)) / 60
+                            ' A start at 12:00 or earlier with an end not after it ends the next
+                            ' day: 12:00 to 04:00 gives 16. minutostrabnoc stays 0 when either
+                            ' mask is incomplete.
+                            TextBox2RNPE.Text = (DateAndTime.DateDiff(DateInterval.Minute, startTime, EndTime.AddDays(1))) / 60
+                            minutostrabnoc = (DateAndTime.DateDiff(DateInterval.Minute, startTime, EndTime.AddDays(1))) / 60
 
                         End If
                     End If
 
                 End If
 
-                ' The cap works on the rounded Integer: 8.5 passes as 8, 8.75 becomes 9 and is
-                ' rejected. Client "531" is exempt.
+                ' The cap works on the exact hours: 8.5 or 8.75 is rejected. Client "531" is
+                ' exempt.
                 If minutostrabnoc > 8 And Cli <> "531" Then
                     TextBox2RNPE.BackColor = Color.Coral
                     MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
