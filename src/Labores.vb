@@ -169,6 +169,7 @@ Public Class Labores
             Else
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
+            Try
             ' LISTADOS CLIENTES
             Dim comando As New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
                       cencli ON clientes.clempresa = cencli.cclempresa AND clientes.clcentro = cencli.cclcentro AND clientes.clcodigo = cencli.cclcodigo
@@ -192,8 +193,10 @@ Public Class Labores
                 .DisplayMember = "CCLNOMBRE"
                 .ValueMember = "cclCENTROCLIENTE"
             End With
-            Me.Cursor = Cursors.Default
-            connection.Close()
+            Finally
+                Me.Cursor = Cursors.Default
+                connection.Close()
+            End Try
 
         End If
 
@@ -213,6 +216,7 @@ Public Class Labores
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
+        Try
 
         ' LISTADOS CLIENTES
         Dim comando As New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
@@ -247,8 +251,10 @@ Public Class Labores
 
         End Try
 
-        Me.Cursor = Cursors.Default
-        connection.Close()
+        Finally
+            Me.Cursor = Cursors.Default
+            connection.Close()
+        End Try
 
     End Sub
 

@@ -206,7 +206,7 @@ Public Class NuevaPeticionUsuario
                 MsgBox("LA HORA DEBE TENER 4 CIFRAS")
                 Me.ActiveControl = MaskedTextBox2
             Else
-                Dim SUMA As Integer
+                Dim SUMA As Double
 
                 If MaskedTextBox2.MaskFull = True And MaskedTextBox1.MaskFull = True Then
                     Dim pippo As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
@@ -218,16 +218,15 @@ Public Class NuevaPeticionUsuario
                     ' Same-day shift: 09:00 to 17:30 is 510 minutes, shown as 8.5 hours.
                     If pedro > luis Then
                         TextBox2.Text = DateDiff(DateInterval.Minute, luis, pedro) / 60
-                        ' SUMA is a local Integer that hides the form field, so the hours are
-                        ' rounded. 8.5 becomes 8 and passes the 8-hour limit, while 8.75 becomes 9
-                        ' and fails.
+                        ' SUMA is a local Double that hides the form field, so the hours keep
+                        ' their fraction: 8.5 fails the 8-hour limit.
                         SUMA = DateDiff(DateInterval.Minute, luis, pedro) / 60
 
                     Else
                         ' Overnight shift starting after 12, compared as two-digit text. The hours
                         ' up to midnight are 24 minus the start hour, and the start is moved to
                         ' the same minutes after midnight. Example: 22:30 to 06:00 gives 2 plus
-                        ' 5.5, so 7.5 hours. Only minutes 00, 15, 30 and 45 are moved.
+                        ' 5.5, so 7.5 hours.
                         If pippo > "12" Then
 
                             Dim sumpan As Double = 24 - pippo
@@ -239,14 +238,17 @@ Public Class NuevaPeticionUsuario
                                 luis = "00:30"
                             ElseIf pippo3 = "45" Then
                                 luis = "00:45"
+                            Else
+                                luis = "00:" & pippo3
                             End If
 
                             TextBox2.Text = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
                             SUMA = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
                         Else
-                            ' End not after start, with a start hour up to 12: TextBox2 shows
-                            ' start minus end and SUMA stays 0, so the 8-hour check below passes.
-                            TextBox2.Text = DateDiff(DateInterval.Minute, pedro, luis) / 60
+                            ' End not after start, with a start hour up to 12: the end falls on
+                            ' the next day, so the span runs past midnight.
+                            TextBox2.Text = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
+                            SUMA = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
                         End If
 
                     End If
@@ -779,15 +781,6 @@ Public Class NuevaPeticionUsuario
 
         pippo2 = Microsoft.VisualBasic.Mid(pipo33, 4, 2)
         pippo1 = Microsoft.VisualBasic.Mid(pipo33, 1, 2)
-        ' Minutes are moved to 60 so the 30-minute margin below still works across an hour
-        ' boundary. Example: server time 10:40 and start 11:00 give a start minute of 60. Then 11
-        ' = 10 + 1, 40 <= 60 and 60 - 40 = 20 < 30, so the request is refused.
-        If pippo2 = "0" And pippo4 > "29" Then
-            pippo2 = "60"
-        End If
-        If pippo4 = "0" And pippo2 > "29" Then
-            pippo4 = "60"
-        End If
         'Validacion paco para el dia dd/mes/iiii y dia dd /mes/iii
         Dim paco2 As Integer = (pipo13 + pipo12 + pipo1)
 
@@ -814,19 +807,10 @@ Public Class NuevaPeticionUsuario
                 End If
 
 
-                Dim Multi As Object
-
-                If pippo4 = "60" Then
-                    Multi = pippo2
-                Else
-                    Multi = 0
-                End If
-
-                ' Refuses a start less than 30 minutes after the server time, in the same hour or
-                ' the next one. Server 10:20 with start 11:00 leaves the start minute at 0, so 20
-                ' <= 0 is false and the request goes through. The same happens for server 10:40
-                ' with start 11:15.
-                If (pippo3 = pippo1 And pippo2 <= pippo4 And pippo4 - pippo2 < 30) Or (pippo3 = pippo1 + 1 And pippo2 <= pippo4 And pippo4 - Multi < 30) Then
+                ' Refuses a start less than 30 minutes after the server time, counted in minutes
+                ' of the day. Server 10:40 with start 11:00 gives 660 - 640 = 20, so the request
+                ' is refused; start 11:15 gives 35 and passes.
+                If (pippo3 * 60 + pippo4) - (pippo1 * 60 + pippo2) < 30 Then
                     MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
                     Me.Cursor = Cursors.Default
                     Exit Sub
@@ -875,9 +859,9 @@ Public Class NuevaPeticionUsuario
             Me.ActiveControl = MaskedTextBox2
             Exit Sub
         End If
-        Dim Horas5 As Integer
+        Dim Horas5 As Double
         ' Same calculation as MaskedTextBox2_KeyPress, repeated so the hours are filled even when
-        ' Enter was never pressed in the exit time. Horas5 is rounded to an Integer the same way.
+        ' Enter was never pressed in the exit time. Horas5 keeps the fraction the same way.
         If MaskedTextBox2.MaskFull = True And MaskedTextBox1.MaskFull = True Then
             Dim pippo As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
             Dim pippo5 As String = Microsoft.VisualBasic.Mid(MaskedTextBox2.Text, 1, 2)
@@ -901,13 +885,16 @@ Public Class NuevaPeticionUsuario
                         luis = "00:30"
                     ElseIf pippo6 = "45" Then
                         luis = "00:45"
+                    Else
+                        luis = "00:" & pippo6
                     End If
 
                     TextBox2.Text = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
 
                     Horas5 = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
                 Else
-                    TextBox2.Text = DateDiff(DateInterval.Minute, pedro, luis) / 60
+                    TextBox2.Text = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
+                    Horas5 = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
 
                 End If
 
@@ -920,6 +907,7 @@ Public Class NuevaPeticionUsuario
             TextBox2.BackColor = Coral
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
             MaskedTextBox1.Select()
+            Me.Cursor = Cursors.Default
             Exit Sub
 
         End If

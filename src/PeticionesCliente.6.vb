@@ -223,11 +223,14 @@ Partial Public Class PeticionesCliente
                         ' Rows already deleted earlier in the loop stay deleted, because each
                         ' DELETE runs on its own.
                         MsgBox("No se ha podido eliminar la Petición", vbCritical)
+                        Cursor = Cursors.Default
+                        conexion.Close()
                         Exit Sub
                     End Try
 
                 End If
             Next
+            conexion.Close()
             MsgBox("Peticiones eliminadas con exito", vbInformation)
 
             ' The old table is emptied before the new one is bound.
@@ -359,11 +362,13 @@ Partial Public Class PeticionesCliente
                         ' Deletions made before a failure are kept.
                         MsgBox("No se ha podido eliminar la Petición", vbCritical)
                         Cursor = Cursors.Default
+                        conexion.Close()
                         Exit Sub
                     End Try
 
                 End If
             Next
+            conexion.Close()
             MsgBox("Peticiones eliminadas con exito", vbInformation)
 
             dtLimpia = DataGridsolicitados.DataSource

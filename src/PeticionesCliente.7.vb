@@ -67,11 +67,14 @@ Partial Public Class PeticionesCliente
                         MsgBox("No se ha podido solicitar la Petición", MsgBoxStyle.Critical)
                         ' Each UPDATE runs on its own, with no transaction. Rows confirmed before
                         ' the failing one stay confirmed, and neither grid is reloaded.
+                        Cursor = Cursors.Default
+                        conexion.Close()
                         Exit Sub
                     End Try
 
                 End If
             Next
+            conexion.Close()
             MsgBox("Peticiones solicitadas con exito", MsgBoxStyle.Information)
             ' Emptying the bound table first means a failed reload leaves the grid blank rather
             ' than showing stale rows.

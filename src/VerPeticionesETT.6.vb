@@ -232,15 +232,6 @@ Partial Public Class VerPeticionesETT
         Dim hora As String = Date.Now.ToString("HH:mm")
         minutosin0 = Mid(hora, 4, 2)
         horape = Mid(hora, 1, 2)
-        ' These two rewrites let a minute of 0 count as 60 when the other minute is in the
-        ' upper half-hour, so the margin check works across the hour boundary. Only minutosin0
-        ' and minutoep are changed; Result3 keeps the minutes as typed.
-        If minutosin0 = "0" And minutoep > 29 Then
-            minutosin0 = "60"
-        End If
-        If minutoep = "0" And minutosin0 > 29 Then
-            minutoep = "60"
-        End If
         'CALCULO FECHAS
         Dim fech22 As Integer
         fech22 = AnoAb & MesAb & Diaab
@@ -269,17 +260,10 @@ Partial Public Class VerPeticionesETT
                     Exit Sub
                 End If
 
-                Dim minutochivato As Object
-                If minutoep = "60" Then
-                    minutochivato = minutosin0
-                Else
-                    minutochivato = 0
-                End If
-                ' Rejects a new entry less than 30 minutes ahead of now, either within the
-                ' current hour or early in the next one. With the rewrite to 60, now 10:45 and
-                ' entry 11:00 give 60 - 45 = 15, so it is refused. Now 10:10 and entry 10:30
-                ' give 20, also refused.
-                If (iftodate = horape And minutosin0 <= minutoep And minutoep - minutosin0 < 30) Or iftodate = horape + 1 And minutosin0 <= minutoep And minutoep - minutochivato < 30 And currDate331 = Date01 Then
+                ' Rejects a new entry less than 30 minutes ahead of now, counted in minutes of
+                ' the day. Now 10:45 and entry 11:00 give 660 - 645 = 15, so it is refused. Now
+                ' 10:10 and entry 10:30 give 20, also refused; entry 11:20 gives 70 and passes.
+                If (iftodate * 60 + minutoep) - (horape * 60 + minutosin0) < 30 Then
                     If VarAcceso <> 10 And VarAcceso <> 5 Then
                         MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
                         Me.Cursor = Cursors.Default

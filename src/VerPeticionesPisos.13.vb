@@ -1095,10 +1095,10 @@ WHERE [ID] = " & IDcontrato & ";"
                         Dim hayasalidahoraria As String = docHORASALIDA.ToString
                         Dim hayaentradahoraria As String = docHORAENTRADA.ToString
 
-                        ' haysl is the hour of the entry time and haysm the minutes of the exit
-                        ' time, both cut from "hh:mm" text.
+                        ' haysl is the hour and haysm the minutes of the entry time, both cut
+                        ' from "hh:mm" text.
                         haysl = Mid(hayaentradahoraria, 1, 2)
-                        haysm = Mid(hayasalidahoraria, 4, 2)
+                        haysm = Mid(hayaentradahoraria, 4, 2)
 
                         Dim slfecha As Date = CDate(calendarioactual)
                         Dim ysobro As TimeSpan = slfecha.TimeOfDay
@@ -1107,17 +1107,6 @@ WHERE [ID] = " & IDcontrato & ";"
                         ' 4-5 the minutes.
                         hayactualminutos = Mid(horayminutos, 4, 2)
                         hayactualhoras = Mid(horayminutos, 1, 2)
-
-                        ' A zero minute is treated as 60 when the other minute is past 29. With
-                        ' the current minute at 0 and haysm at 45, the check compares 60 against
-                        ' 45.
-                        If hayactualminutos = "0" And haysm > 29 Then
-                            hayactualminutos = 60
-                        End If
-
-                        If haysm = "0" And hayactualminutos > 29 Then
-                            haysm = 60
-                        End If
 
                         Dim hayasl As Integer = slany & slmes & sldia
                         Dim ahoraactual As String = Mid(DateTime.Now(), 1, 10)
@@ -1128,18 +1117,10 @@ WHERE [ID] = " & IDcontrato & ";"
                         If VarAcceso <> "10" And VarAcceso <> "5" Then
 
                             If ahoraactual = paraque Then
-                                Dim slmaxhoraminus As Object
-                                If haysm = "60" Then
-                                    slmaxhoraminus = hayactualminutos
-                                Else
-                                    slmaxhoraminus = 0
-                                End If
-                                ' And binds tighter than Or in VB, so this reads (entry hour
-                                ' equals the current hour, current minute <= haysm, gap under 30)
-                                ' Or (entry hour is the next hour, current minute <= haysm, haysm
-                                ' - slmaxhoraminus under 30, for today). It only shows a message
-                                ' and never stops the copy.
-                                If haysl = hayactualhoras And hayactualminutos <= haysm And haysm - hayactualminutos < 30 Or haysl = hayactualhoras + 1 And hayactualminutos <= haysm And haysm - slmaxhoraminus < 30 And paraque = ahoraactual Then
+                                ' The entry must be at least 30 minutes after the server time,
+                                ' counted in minutes of the day. It only shows a message and
+                                ' never stops the copy.
+                                If (haysl * 60 + haysm) - (hayactualhoras * 60 + hayactualminutos) < 30 Then
                                     MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN. !!AVISA A ADMINISTRACIÓN URGENTE!!")
                                 End If
                             End If

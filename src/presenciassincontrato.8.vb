@@ -222,13 +222,6 @@ Partial Public Class presenciassincontrato
         hoy1 = Mid(horaentrada, 4, 2)
         salida = Mid(horaentrada, 1, 2)
 
-        If hoy1 = "0" And entrada > "29" Then
-            hoy1 = "60" ' PARA QUE CON 0 MINUTOS DE 1 HORA NO DEJE PONER UNA HORA ANTES DE LA ACTUAL
-        End If
-        If entrada = "0" And hoy1 > "29" Then
-            entrada = "60" ' PARA QUE CON 0 MINUTOS DE 1 HORA NO DEJE PONER UNA HORA ANTES DE LA ACTUAL
-        End If
-
         Dim hoy As Integer
         hoy = f3 + f2 + f1
 
@@ -255,16 +248,9 @@ Partial Public Class presenciassincontrato
                     Cursor = Cursors.Default
                     Exit Sub
                 End If
-                Dim RESTOMINUTOS
-                If entrada = "60" Then
-                    RESTOMINUTOS = hoy1
-                Else
-                    RESTOMINUTOS = 0
-                End If
-                ' And binds tighter than Or, so either group alone rejects the time. For example,
-                ' at 10:10 a new entry of 10:30 is in the same hour with 20 minutes of notice, so
-                ' it is refused.
-                If horanueva = salida And hoy1 <= entrada And entrada - hoy1 < 30 Or (horanueva = salida + 1 And hoy1 <= entrada And (entrada - RESTOMINUTOS) < 30 And sqlFecha1 = FECHAHOY) Then
+                ' The notice is counted in minutes of the day. For example, at 10:10 a new entry
+                ' of 10:30 gives 630 - 610 = 20 minutes of notice, so it is refused.
+                If (horanueva * 60 + entrada) - (salida * 60 + hoy1) < 30 Then
                     If VarAcceso <> 10 And VarAcceso <> 5 Then
                         MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
                         Cursor = Cursors.Default
