@@ -67,11 +67,10 @@ Public Class AltasGSH
                     Dim Adaptador1 As New SqlDataAdapter(Orden1)
                     Dim Datos1 As New DataTable
 
-                    ' A failed query gets the same message as an empty result.
                     Try
                         Adaptador1.Fill(Datos1)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -181,7 +180,7 @@ Public Class AltasGSH
             Try
                 AdaptadortSYDANIA2.Fill(DatostSYDANIA2)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -227,7 +226,7 @@ Public Class AltasGSH
             Try
                 Adaptadortc2.Fill(Datostc2)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -378,7 +377,7 @@ Public Class AltasGSH
                 Try
                     Adaptador2.Fill(Datos2)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try

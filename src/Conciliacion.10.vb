@@ -67,8 +67,7 @@ Partial Public Class Conciliacion
                 If CheckBoxguardia.Checked = False Then
 
                     ' This check ignores company, centre, blocked state and the typed name. It
-                    ' only asks whether the employee has any assigned client at all. A fill error
-                    ' shows the same message as an empty result.
+                    ' only asks whether the employee has any assigned client at all.
                     Dim BuscarCLIENTECOMPLETOr As New SqlCommand("select clcodigo,clcentro, EMPRESA,centro from PRIVAVIA.dbo.DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo and clcentro = CENTRO 
                     where IDEMPLEADO = @idempleado ", ConexionPrivavia)
                     BuscarCLIENTECOMPLETOr.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
@@ -77,7 +76,7 @@ Partial Public Class Conciliacion
                     Try
                         adaptersql9.Fill(prueba)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                        MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -133,7 +132,7 @@ Partial Public Class Conciliacion
                     Try
                         adaptersql201.Fill(dad11)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                        MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -264,7 +263,7 @@ Partial Public Class Conciliacion
                         Try
                             adaptersql92.Fill(prueba12)
                         Catch ex As Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                            MsgBox("No se ha podido conectar al servidor", vbCritical)
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -317,7 +316,7 @@ Partial Public Class Conciliacion
                         Try
                             adaptersql011.Fill(dad111)
                         Catch ex As Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                            MsgBox("No se ha podido conectar al servidor", vbCritical)
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try

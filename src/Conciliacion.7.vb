@@ -39,7 +39,7 @@ Partial Public Class Conciliacion
             Try
                 adp1.Fill(Tabla4)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -94,7 +94,7 @@ Partial Public Class Conciliacion
             Try
                 adp1.Fill(Tabla4)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try

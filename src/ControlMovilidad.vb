@@ -135,7 +135,7 @@ Public Class ControlMovilidad
                     Try
                         adp4.Fill(dt4)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -216,7 +216,7 @@ Public Class ControlMovilidad
             Try
                 adp11.Fill(dt11)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -249,7 +249,7 @@ Public Class ControlMovilidad
             Try
                 adp11.Fill(dt11)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try

@@ -141,7 +141,7 @@ Public Class ControlPedales
                     Try
                         adaptadorRC.Fill(tablaRC)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -271,7 +271,7 @@ Public Class ControlPedales
                 Try
                     adaptadorRC.Fill(tablaRC)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -338,7 +338,7 @@ Public Class ControlPedales
             Try
                 AdaptadorAP.Fill(TablaAP)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -380,7 +380,7 @@ Public Class ControlPedales
             Try
                 adaptadorRC.Fill(tablaRC)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try

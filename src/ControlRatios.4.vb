@@ -261,12 +261,12 @@ Partial Public Class ControlRatios
                         Try
                             DA_Clien3.Fill(DT_Clien3)
                         Catch ex As System.Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try
-                        ' An empty result gets the same message as a failed query, and the lookup
-                        ' stops before the code is searched.
+                        ' An empty result gets the no-clients message, and the lookup stops before
+                        ' the code is searched.
                         If DT_Clien3.Rows.Count = 0 Then
                             MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                             Me.Cursor = Cursors.Default
@@ -315,7 +315,7 @@ Partial Public Class ControlRatios
                         Try
                             DA_Clien5.Fill(DT_Clien5)
                         Catch ex As System.Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try

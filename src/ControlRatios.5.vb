@@ -50,7 +50,7 @@ Partial Public Class ControlRatios
             Try
                 da2.Fill(dt2)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 cn.Close()
                 Exit Sub
@@ -95,7 +95,7 @@ Partial Public Class ControlRatios
             Try
                 da.Fill(dt)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 cn.Close()
                 Exit Sub
@@ -225,7 +225,7 @@ Partial Public Class ControlRatios
                     Try
                         da.Fill(dt)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         cn.Close()
                         Exit Sub
@@ -288,7 +288,7 @@ Partial Public Class ControlRatios
                     Try
                         da2.Fill(dt2)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         cn.Close()
                         Exit Sub

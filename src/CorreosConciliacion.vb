@@ -315,7 +315,7 @@ Public Class CorreosConciliacion
                 Try
                     da1.Fill(dt1)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -418,7 +418,7 @@ Public Class CorreosConciliacion
                     Try
                         da1.Fill(dt1)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try

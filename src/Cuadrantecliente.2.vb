@@ -22,7 +22,7 @@ Partial Public Class Cuadrantecliente
         Try
             sqldata.Fill(Tab)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -40,7 +40,7 @@ Partial Public Class Cuadrantecliente
         Try
             sqldata2.Fill(Tab2)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
             Exit Sub
         End Try

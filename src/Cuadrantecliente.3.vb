@@ -35,7 +35,7 @@ Partial Public Class Cuadrantecliente
             da.Fill(ds)
 
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen" + ex.Message, MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor" & vbNewLine & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -53,7 +53,7 @@ Partial Public Class Cuadrantecliente
         Try
             Datos.Fill(VerClientesSelect)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen" + ex.Message, MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor" & vbNewLine & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
 
             Exit Sub

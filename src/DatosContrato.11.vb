@@ -60,7 +60,7 @@ Partial Public Class DatosContrato
                 Try
                     da2.Fill(ds2)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -122,7 +122,7 @@ Partial Public Class DatosContrato
             Try
                 da4.Fill(ds4)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -168,7 +168,7 @@ Partial Public Class DatosContrato
             Try
                 da4.Fill(ds4)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -272,7 +272,7 @@ Partial Public Class DatosContrato
                     Try
                         da4.Fill(ds4)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try

@@ -61,7 +61,7 @@ Partial Public Class DatosContrato2
                 Try
                     adaptador2.Fill(tabla2)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                    MsgBox("No se ha podido conectar al servidor", vbCritical)
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -132,7 +132,7 @@ Partial Public Class DatosContrato2
             Try
                 adaptador2.Fill(tabla2)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -175,7 +175,7 @@ Partial Public Class DatosContrato2
             Try
                 adaptador2.Fill(tabla2)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -282,7 +282,7 @@ Partial Public Class DatosContrato2
                     Try
                         adaptador2.Fill(tabla2)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                        MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try

@@ -38,7 +38,7 @@ Public Class GestionUsuariosCliente
             da.Fill(dt)
 
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", vbCritical)
+            MsgBox("No se ha podido conectar al servidor", vbCritical)
             Me.Cursor = Cursors.Default
 
             Exit Sub
@@ -52,7 +52,7 @@ Public Class GestionUsuariosCliente
         Try
             da3.Fill(dt3)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", vbCritical)
+            MsgBox("No se ha podido conectar al servidor", vbCritical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -621,7 +621,7 @@ Public Class GestionUsuariosCliente
             da.Fill(dt)
 
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", vbCritical)
+            MsgBox("No se ha podido conectar al servidor", vbCritical)
             Me.Cursor = Cursors.Default
 
             Exit Sub
@@ -635,7 +635,7 @@ Public Class GestionUsuariosCliente
         Try
             da3.Fill(dt3)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", vbCritical)
+            MsgBox("No se ha podido conectar al servidor", vbCritical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try

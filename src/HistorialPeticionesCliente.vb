@@ -142,15 +142,18 @@ Public Class HistorialPeticionesCliente
         CmdPrivavia.Parameters.AddWithValue("@idempleado", ValorParametro(IDEmpleado))
         Dim da2Privavia As New SqlDataAdapter(CmdPrivavia)
         Dim dt2Privavia As New DataTable
-        ' An empty result does not reach the Catch. The message appears only when the query itself
-        ' fails; otherwise the client list is just left empty.
         Try
             da2Privavia.Fill(dt2Privavia)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
+        If dt2Privavia.Rows.Count = 0 Then
+            MsgBox("No tienes clientes asociados, habla con el servicio tecnico para que los asignen", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         Dim CmdShercobis As New SqlCommand("select distinct clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
@@ -161,7 +164,7 @@ Public Class HistorialPeticionesCliente
         Try
             da2Shercobis.Fill(dt2Shercobis)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con el servicio técnico para que los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try

@@ -185,11 +185,9 @@ Public Class IngresarChecklist
                     objADAPTERR = New SqlDataAdapter(objCOMMANDD)
                     objTABLAA = New DataTable
                     Try
-                        ' A failed query is reported with the same message as having no assigned
-                        ' clients.
                         objADAPTERR.Fill(objTABLAA)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido conectar al servidor" & vbLf & ex.Message, MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         objconection.Close()
                         Exit Sub
@@ -300,7 +298,7 @@ Public Class IngresarChecklist
             Try
                 objADAPTERR.Fill(objTABLAA)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 objconection.Close()
                 Exit Sub
@@ -343,7 +341,7 @@ Public Class IngresarChecklist
             Try
                 objADAPTERR.Fill(objTABLAA)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 objconection.Close()
                 Exit Sub
@@ -487,7 +485,7 @@ Public Class IngresarChecklist
                 Try
                     objADAPTERR.Fill(objTABLAA)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor" & vbLf & ex.Message, MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
                     objconection.Close()
                     Exit Sub

@@ -498,7 +498,7 @@ Public Class ParteNaranja
                 Try
                     da4.Fill(dt5)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -1218,7 +1218,7 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
                 Try
                     da4.Fill(dt5)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try

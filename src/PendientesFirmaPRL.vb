@@ -317,7 +317,7 @@ Public Class PendientesFirmaPRL
                 Try
                     AdaptadorCLIENTESCENTRO.Fill(TablaCLIENTESCENTRO)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
@@ -400,7 +400,7 @@ Public Class PendientesFirmaPRL
             Try
                 AdaptadorCLIENTESTEXT.Fill(TablaCLIENTESTEXT)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -436,7 +436,7 @@ Public Class PendientesFirmaPRL
             Try
                 AdaptadorCLIENTESCENTROy.Fill(TablaCLIENTESCENTROy)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -613,7 +613,7 @@ Public Class PendientesFirmaPRL
                 Try
                     AdaptadorCLIENTESCENTRO.Fill(TablaCLIENTESCENTRO)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try

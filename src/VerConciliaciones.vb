@@ -521,7 +521,7 @@ Public Class VerConciliaciones
                         Try
                             dataadaptador4.Fill(datables4)
                         Catch ex As Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                            MsgBox("No se ha podido conectar al servidor", vbCritical)
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -569,7 +569,7 @@ Public Class VerConciliaciones
                         Try
                             dataad.Fill(clientescli)
                         Catch ex As Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                            MsgBox("No se ha podido conectar al servidor", vbCritical)
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -641,7 +641,7 @@ Public Class VerConciliaciones
         Try
             dataAdapter.Fill(datables)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+            MsgBox("No se ha podido conectar al servidor", vbCritical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -709,7 +709,7 @@ Public Class VerConciliaciones
                 Try
                     dataadaptador4.Fill(datables4)
                 Catch ex As Exception
-                    MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                    MsgBox("No se ha podido conectar al servidor", vbCritical)
                     Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try

@@ -148,12 +148,12 @@ Partial Public Class VerPeticionesPisos
                         Try
                             dtaclie2.Fill(dtclie2)
                         Catch ex As Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                            MsgBox("No se ha podido conectar al servidor", vbCritical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End Try
                         ' Fill returns zero rows without throwing, so an empty result needs its
-                        ' own check to show the same message.
+                        ' own check to show the no-clients message.
                         If dtclie2.Rows.Count = 0 Then
                             MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
                             Cursor = Cursors.Default
@@ -223,7 +223,7 @@ Partial Public Class VerPeticionesPisos
             Try
                 selaConS.Fill(dtselconS)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", CType(vbCritical + vbOKOnly, MsgBoxStyle))
+                MsgBox("No se ha podido conectar al servidor", CType(vbCritical + vbOKOnly, MsgBoxStyle))
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -262,7 +262,7 @@ Partial Public Class VerPeticionesPisos
             Try
                 selaCon.Fill(dtselcon)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", CType(vbCritical + vbOKOnly, MsgBoxStyle))
+                MsgBox("No se ha podido conectar al servidor", CType(vbCritical + vbOKOnly, MsgBoxStyle))
                 Cursor = Cursors.Default
                 Exit Sub
             End Try

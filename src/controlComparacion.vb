@@ -550,7 +550,7 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
                     Try
                         resultadoTodos.Fill(dtTodos)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                        MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -654,7 +654,7 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
             Try
                 resultadoCli.Fill(dtCli)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -693,7 +693,7 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
             Try
                 resultadoCli.Fill(dtCli)
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try

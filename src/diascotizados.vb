@@ -468,7 +468,7 @@ ORDER BY Nombre"
         Try
             da.Fill(DataTable)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try

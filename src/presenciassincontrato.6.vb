@@ -102,7 +102,7 @@ Partial Public Class presenciassincontrato
                             dacond.Fill(dtcond)
 
                         Catch ex As Exception
-                            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -211,7 +211,7 @@ Partial Public Class presenciassincontrato
                 daa.Fill(dta)
 
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -256,7 +256,7 @@ Partial Public Class presenciassincontrato
                 da.Fill(dt)
 
             Catch ex As Exception
-                MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try

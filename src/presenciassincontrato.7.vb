@@ -79,8 +79,7 @@ Partial Public Class presenciassincontrato
                     Try
                         adapter.Fill(DTclientes)
                     Catch ex As Exception
-                        ' A query failure shows the same message as having no assigned clients.
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                        MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -142,7 +141,7 @@ Partial Public Class presenciassincontrato
                     Try
                         adapter.Fill(DTallCentros)
                     Catch ex As Exception
-                        MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", vbCritical)
+                        MsgBox("No se ha podido conectar al servidor", vbCritical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try

@@ -390,12 +390,10 @@ Partial Public Class verfirmasconimagen
         CENTROALCLIENTE.Parameters.AddWithValue("@centro", valorCentro & "")
         Dim da2 As New SqlDataAdapter(CENTROALCLIENTE)
         Dim dt2 As New DataTable
-        ' A failure to load work sites is reported as the user having no associated clients, and
-        ' the handler stops there.
         Try
             da2.Fill(dt2)
         Catch ex As Exception
-            MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
