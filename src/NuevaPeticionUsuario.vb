@@ -583,9 +583,8 @@ Public Class NuevaPeticionUsuario
     End Sub
 
     ''' <summary>
-    ''' Compares the end date with the server date, which FechaSalida2B holds here. An earlier end
-    ''' moves the start picker onto it. USUARIOTXT2 is left holding the server date until the save
-    ''' rebuilds it.
+    ''' Compares the end date with the start date, which FechaSalida2B holds here. An earlier end
+    ''' moves the start picker onto it. USUARIOTXT2 takes the end date.
     ''' </summary>
     Private Sub DateTimePicker2_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker2.ValueChanged
 
@@ -597,15 +596,15 @@ Public Class NuevaPeticionUsuario
         Dim pipo6 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
 
         Dim paco As Integer = (pipo + pipo3 + pipo5)
+        FechaSalida2B = (pipo5 + pipo3 + pipo)
 
         pipo = Microsoft.VisualBasic.Mid(FECHASERVER, 1, 2)
         pipo3 = Microsoft.VisualBasic.Mid(FECHASERVER, 4, 2)
         pipo5 = Microsoft.VisualBasic.Mid(FECHASERVER, 7, 4)
         Dim paco2 As Integer = (pipo + pipo3 + pipo5)
         AsignacionVariables.USUARIOTXT2 = ""
-        AsignacionVariables.USUARIOTXT2 = pipo & "/" & pipo3 & "/" & pipo5
+        AsignacionVariables.USUARIOTXT2 = pipo2 & "/" & pipo4 & "/" & pipo6
         'DATA INICIOS P
-        FechaSalida2B = (pipo5 + pipo3 + pipo)
         FechaSalida3B = (pipo6 + pipo4 + pipo2)
 
         If FechaSalida3B < FechaSalida2B Then
@@ -832,9 +831,9 @@ Public Class NuevaPeticionUsuario
 
         End If
 
-        ' Text comparison that relies on the comma decimal format TextBox2 gets under the current
-        ' culture. The Integer check on Horas5 further down is the numeric one.
-        If TextBox2.Text > "8,00" Then
+        ' TextBox2 holds the hours computed when Enter was pressed in the exit time, or nothing
+        ' before that; Horas5 further down is computed again either way.
+        If TextBox2.Text <> "" AndAlso CDec(TextBox2.Text) > 8 Then
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
             Me.Cursor = Cursors.Default
 

@@ -128,14 +128,12 @@ Partial Public Class VerPeticionesETT
         If HORA02 > HORA0act Then
             diferenciahoras2 = (DateDiff(DateInterval.Minute, HORA0act, HORA02)) / 60
         Else
-            ' An end at or before the start is treated as overnight only when the start hour
-            ' is above 12. The hours left until midnight are added to the span from 00:mm to
-            ' the end. For 22:30-06:00: 24 - 22 = 2, plus 00:30 to 06:00 = 5.5, giving 7.5
-            ' hours.
+            ' An end at or before the start runs past midnight. When the start hour is above
+            ' 12, the hours left until midnight are added to the span from 00:mm to the end.
+            ' For 22:30-06:00: 24 - 22 = 2, plus 00:30 to 06:00 = 5.5, giving 7.5 hours.
             If primeraact > "12" Then
                 Dim totalficto = 24 - primeraact
-                ' Only minutes 00, 15, 30 and 45 are moved to just after midnight. Any other
-                ' minute leaves the original start time in place.
+                ' The start minutes are moved to just after midnight.
                 If tercera = "00" Then
                     HORA0act = "00:00"
                 Else
@@ -147,13 +145,15 @@ Partial Public Class VerPeticionesETT
                         Else
                             If tercera = "45" Then
                                 HORA0act = "00:45"
+                            Else
+                                HORA0act = "00:" & tercera
                             End If
                         End If
                     End If
                 End If
                 diferenciahoras2 = (DateDiff(DateInterval.Minute, HORA0act, HORA02)) / 60 + totalficto
             Else
-
+                diferenciahoras2 = (DateDiff(DateInterval.Minute, HORA0act, HORA02.AddDays(1))) / 60
             End If
         End If
 
@@ -184,13 +184,15 @@ Partial Public Class VerPeticionesETT
                         Else
                             If terceraentrada = "45" Then
                                 HORA0 = "00:45"
+                            Else
+                                HORA0 = "00:" & terceraentrada
                             End If
                         End If
                     End If
                 End If
                 REVISA = (DateDiff(DateInterval.Minute, HORA0, HORAFIN)) / 60 + total
             Else
-
+                REVISA = (DateDiff(DateInterval.Minute, HORA0, HORAFIN.AddDays(1))) / 60
             End If
         End If
         ' Exactly 8 hours is accepted; only longer shifts are refused.

@@ -80,7 +80,7 @@ Partial Public Class VerPeticionesETT
     Private ConexionSYDANIA As New System.Data.SqlClient.SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
     Private ConexionPrivavia As New System.Data.SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
     Private VarIdcli As Object
-    Private REVISA As Integer
+    Private REVISA As Double
     Private selecionados As Object = 0
     Private dt8p4 As New DataTable
 

@@ -123,8 +123,8 @@ Partial Public Class presenciassincontrato
         Dim E1 As DateTime = Format(RHORAENTRADA, "Short Time")
         Dim S As DateTime = Format(RHORASALIDA, "Short Time")
         Dim MINUTOS As Object
-        ' When the exit time is not after the entry time and the entry hour is above 12, the shift
-        ' crosses midnight. The hours left before midnight are added to the time from 00:mm to the
+        ' When the exit time is not after the entry time, the shift crosses midnight. With an entry
+        ' hour above 12, the hours left before midnight are added to the time from 00:mm to the
         ' exit. For example, 22:30 to 06:00 gives 24-22 = 2, plus 00:30 to 06:00 = 5.5, for 7.5 in
         ' total.
         If S > E1 Then
@@ -144,12 +144,15 @@ Partial Public Class presenciassincontrato
                         Else
                             If ENTRADAREAL = "45" Then
                                 E1 = "00:45"
+                            Else
+                                E1 = "00:" & ENTRADAREAL
                             End If
                         End If
                     End If
                 End If
                 MINUTOS = (DateDiff(DateInterval.Minute, E1, S) / 60) + HORAMASCERO
             Else
+                MINUTOS = DateDiff(DateInterval.Minute, E1, S.AddDays(1)) / 60
             End If
         End If
         Dim hs1 As String
@@ -160,8 +163,8 @@ Partial Public Class presenciassincontrato
         salidarealentrada = Mid(HE, 4, 2)
         Dim E2 As DateTime = Format(HE, "Short Time")
         Dim S2 As DateTime = Format(HS, "Short Time")
-        ' Same overnight rule as above, applied to the new times. REVISA is an Integer, so a
-        ' fractional total is rounded when stored: 7.5 becomes 8.
+        ' Same overnight rule as above, applied to the new times. REVISA is a Double, so a
+        ' fractional total is kept when stored: 7.5 stays 7.5.
         If S2 > E2 Then
             REVISA = DateDiff(DateInterval.Minute, E2, S2) / 60
         Else
@@ -179,12 +182,15 @@ Partial Public Class presenciassincontrato
                         Else
                             If salidarealentrada = "45" Then
                                 E2 = "00:45"
+                            Else
+                                E2 = "00:" & salidarealentrada
                             End If
                         End If
                     End If
                 End If
                 REVISA = (DateDiff(DateInterval.Minute, E2, S2) / 60) + HORASMASCERO2
             Else
+                REVISA = DateDiff(DateInterval.Minute, E2, S2.AddDays(1)) / 60
             End If
         End If
         ' aqui revisar si se hacen mas de 8 horas
@@ -262,7 +268,7 @@ Partial Public Class presenciassincontrato
         Dim HORASHECHAS
         HORASHECHAS = REVISA - MINUTOS
         Dim rmasivo As String
-        ' The confirmation shows the rounded REVISA, which is the value that is saved.
+        ' The confirmation shows REVISA, which is the value that is saved.
         rmasivo = "¿Quieres hacer un cambio masivo de hora de " + HE + " a " + HS + " con " & REVISA & " horas de las peticiones seleccionadas?"
         Dim respuestam As MsgBoxResult
         respuestam = MsgBox(rmasivo, MsgBoxStyle.YesNo)

@@ -103,7 +103,7 @@ Partial Public Class presenciassincontrato
     Dim ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
     Dim ConexionPrivavia As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
     Dim VarIdcli
-    Dim REVISA As Integer
+    Dim REVISA As Double
     Dim selecionados = 0
     Dim dt8p4PC As New DataTable
     Dim celdapc As New DataGridViewCheckBoxColumn
