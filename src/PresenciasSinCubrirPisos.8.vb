@@ -54,15 +54,14 @@ Partial Public Class PresenciasSinCubrirPisos
         horas = Mid(entrada, 4, 2)
         miau = Format(entrada, "Short Time")
         miau2 = Format(salida, "Short Time")
-        ' Same-day span. For example, 08:00 to 14:00 is 360 minutes, which is 6 hours. REVISA is
-        ' an Integer, so fractional hours are rounded to the nearest whole number with ties to
-        ' even: 4.5 becomes 4.
+        ' Same-day span. For example, 08:00 to 14:00 is 360 minutes, which is 6 hours. REVISA keeps
+        ' the fraction: 4.5 stays 4.5.
         If miau2 > miau Then
             REVISA = DateDiff(DateInterval.Minute, miau, miau2) / 60
         Else
-            ' Overnight span when the start hour is after 12. The hours up to midnight (24 minus
-            ' the start hour) are added to the time from 00:mm to the end. For example, 22:00 to
-            ' 06:00 gives 2 + 6 = 8.
+            ' An end at or before the start runs past midnight. When the start hour is after 12, the
+            ' hours up to midnight (24 minus the start hour) are added to the time from 00:mm to the
+            ' end. For example, 22:00 to 06:00 gives 2 + 6 = 8.
             If tope > "12" Then
                 Dim tope3 As Double
                 tope3 = 24 - tope
@@ -79,8 +78,12 @@ Partial Public Class PresenciasSinCubrirPisos
                 If horas = "45" Then
                     miau = "00:45"
                 End If
+                If horas <> "00" And horas <> "15" And horas <> "30" And horas <> "45" Then
+                    miau = "00:" & horas
+                End If
                 REVISA = DateDiff(DateInterval.Minute, miau, miau2) / 60 + tope3
             Else
+                REVISA = DateDiff(DateInterval.Minute, miau, miau2.AddDays(1)) / 60
             End If
         End If
         ' Eight hours is the upper limit for a request.

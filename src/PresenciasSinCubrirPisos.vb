@@ -123,7 +123,7 @@ Partial Public Class PresenciasSinCubrirPisos
     Dim ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
     Dim ConexionPrivavia As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
     Dim VarIdcli As Object
-    Dim REVISA As Integer
+    Dim REVISA As Double
     Dim selecionados = 0
 
     Dim dt8p4PC As New DataTable
