@@ -73,7 +73,7 @@ Public Class Carteles
             Dim VAR As String
             VAR = Convert.ToString(varhuecos)
             Dim cm As SqlCommand
-            cm = New SqlCommand(" SELECT MAX(IDpisos) IDpisos FROM PISOS", cn)
+            cm = New SqlCommand(" SELECT ISNULL(MAX(IDpisos), 0) IDpisos FROM PISOS", cn)
             Dim da As SqlDataAdapter
             da = New SqlDataAdapter(cm)
             Dim dt As DataTable

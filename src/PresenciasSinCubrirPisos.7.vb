@@ -704,15 +704,6 @@ Crea_nueva_peticionpc:
         min1pc = Mid(fechahoraactualvbstrPC, 4, 2)
         hora1pc = Mid(fechahoraactualvbstrPC, 1, 2)
 
-
-        If min1pc = "0" And min2pc > "29" Then
-            min1pc = "60"
-        End If
-
-        If min2pc = "0" And min1pc > "29" Then
-            min2pc = "60"
-        End If
-
         ' The server date becomes the same yyyymmdd number, so the two dates compare numerically.
         Dim contra1pc As Integer = diapc & mespc & añopc
 
@@ -740,16 +731,9 @@ Crea_nueva_peticionpc:
 
             If hoy = fechacontra Then
 
-                Dim minutosmargen As Object
-                If min2pc = "60" Then
-                    minutosmargen = min1pc
-                Else
-                    minutosmargen = 0
-                End If
-
                 ' For a contract starting today, an entry less than 30 minutes ahead of the server
                 ' time is refused, except for VarAcceso 10 or 5.
-                If hora2pc = hora1pc And min1pc <= min2pc And min2pc - min1pc < 30 Or hora2pc = hora1pc + 1 And min1pc <= min2pc And min2pc - minutosmargen < 30 And fechacontra = hoy Then
+                If (hora2pc * 60 + min2pc) - (hora1pc * 60 + min1pc) < 30 Then
                     MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
                     pantalla.Cursor = Cursors.Default
                     Exit Sub

@@ -61,7 +61,7 @@ Partial Public Class VerPeticionesETT
 
 
             End If
-            If Trim(CType(row.Cells("TIPOCONTRATO").Value, String)) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("TIPO").Value = "Presencia"
                 If row.Cells("IDCLIENTE").Value <> "520" And row.Cells("IDCLIENTE").Value <> "199" And row.Cells("IDCLIENTE").Value <> "402" And (row.Cells("IDDPTO").Value = "1" Or row.Cells("IDDPTO").Value = "2") Then
 
@@ -76,15 +76,15 @@ Partial Public Class VerPeticionesETT
             ' PPNS and DASJ rows disable both icon columns by setting their Tag to "disabled". Any
             ' other non-daily type is shown as "Contrato". Daily-contract rows disable only column
             ' 2.
-            If Trim(CType(row.Cells("TIPOCONTRATO").Value, String)) <> "DIARIO DE CONTRATO" Then
-                If Trim(CType(row.Cells("TIPOCONTRATO").Value, String)) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
                     row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                     row.Cells(3).Tag = "disabled"
                     row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                     row.Cells(2).Tag = "disabled"
                 Else
-                    If Trim(CType(row.Cells("TIPOCONTRATO").Value, String)) = "DASJ" Then
+                    If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
                         row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                         row.Cells(3).Tag = "disabled"
@@ -100,7 +100,7 @@ Partial Public Class VerPeticionesETT
                 row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(2).Tag = "disabled"
             End If
-            If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
 
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
@@ -137,7 +137,7 @@ Partial Public Class VerPeticionesETT
                 End If
                 ' This must stay after the plain DIARIO check above. A DIARIO row whose end date
                 ' is after its start date is turned from white to blue here.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
 
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
@@ -170,7 +170,7 @@ Partial Public Class VerPeticionesETT
             ' Later assignments to the TRABAJADOR background win over earlier ones. The resulting
             ' precedence is: CPD violet, then ESTADO "P" red, then CONTRATO olive, then CONFIRMADO
             ' pink, then this white.
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("CLIENTE").Style.BackColor = Color.DarkOrange
                 row.Cells("trabajador").Style.BackColor = Color.White
 
@@ -186,10 +186,10 @@ Partial Public Class VerPeticionesETT
             End If
 
             ' This method only adds to these counters and never sets them back to zero.
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 totalMarca = totalMarca + 1
             End If
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
                 totalConf = totalConf + 1
             End If
             ' Both counts are compared as trimmed text. "5" and "5" turn the cell green, while "5"

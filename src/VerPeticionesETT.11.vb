@@ -65,7 +65,7 @@ Partial Public Class VerPeticionesETT
 
                 End If
             End If
-            If Trim(Fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(Fila.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
                 Fila.Cells("TIPO").Value = "Presencia"
                 ' Cells(3) is addressed by position, so reordering grid columns moves this icon.
                 If (Fila.Cells("IDCLIENTE").Value <> "520" And Fila.Cells("IDCLIENTE").Value <> "199" And Fila.Cells("IDCLIENTE").Value <> "402") And (Fila.Cells("IDDPTO").Value = "1" Or Fila.Cells("IDDPTO").Value = "2") Then
@@ -76,17 +76,17 @@ Partial Public Class VerPeticionesETT
 
 
             End If
-            If Trim(Fila.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(Fila.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
                 ' PPNS and DASJ rows get both icon cells tagged "disabled". DIARIO DE CONTRATO
                 ' rows only get cell 2 tagged.
-                If Trim(Fila.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+                If Trim(Convert.ToString(Fila.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     Fila.Cells("TIPO").Value = "PPNS Sin uso"
                     Fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                     Fila.Cells(3).Tag = "disabled"
                     Fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                     Fila.Cells(2).Tag = "disabled"
                 Else
-                    If Trim(Fila.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+                    If Trim(Convert.ToString(Fila.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         Fila.Cells("TIPO").Value = "DASJ Sin uso"
                         Fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                         Fila.Cells(3).Tag = "disabled"
@@ -102,7 +102,7 @@ Partial Public Class VerPeticionesETT
                 Fila.Cells(2).Tag = "disabled"
 
             End If
-            If Trim(Fila.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If Fila.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(Fila.Cells("tipocontrato").Value) = "MENSUAL" Then
                     Fila.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     Fila.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -131,7 +131,7 @@ Partial Public Class VerPeticionesETT
                 End If
                 ' This overrides the white set just above when a DIARIO row spans more than one
                 ' day.
-                If Trim(Fila.Cells("tipocontrato").Value) = "DIARIO" And Fila.Cells("FECHAFIN").Value > Fila.Cells("FECHAINICIO").Value Then
+                If Trim(Fila.Cells("tipocontrato").Value) = "DIARIO" AndAlso Fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Fila.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso Fila.Cells("FECHAFIN").Value > Fila.Cells("FECHAINICIO").Value Then
                     Fila.Cells("CLIENTE").Style.BackColor = Color.Blue
                     Fila.Cells("CLIENTE").Style.ForeColor = Color.White
                 End If
@@ -156,7 +156,7 @@ Partial Public Class VerPeticionesETT
                 End If
             End If
             ' This orange replaces any CLIENTE colour chosen from the contract type above.
-            If Trim(Fila.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(Fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 Fila.Cells("CLIENTE").Style.BackColor = Color.DarkOrange
                 ' TRABAJADOR starts white here and may then turn pink (confirmed), olive
                 ' (contract), red (estado P) or violet (CPD). The last match wins.
@@ -168,12 +168,12 @@ Partial Public Class VerPeticionesETT
                     Fila.Cells("TRABAJADOR").Style.BackColor = Color.LightPink
                 End If
             End If
-            If Trim(Fila.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(Fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 ' totalMarca counts DIARIO DE CONTRATO rows; totalConf counts only those with
                 ' CONFIRMADO "S".
                 totalMarca = totalMarca + 1
             End If
-            If Trim(Fila.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" And Fila.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(Fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Fila.Cells("CONFIRMADO").Value = "S" Then
                 totalConf = totalConf + 1
             End If
 

@@ -38,7 +38,7 @@ Partial Public Class VerPeticionesETT
                 End If
             End If
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("TIPO").Value = "Presencia"
                 ' Column 3 gets the llamadox image only when the client is none of the three
                 ' listed ids and the department is 1 or 2. Otherwise it gets the mas image.
@@ -48,8 +48,8 @@ Partial Public Class VerPeticionesETT
                     row.Cells(3).Value = New Bitmap(My.Resources.mas)
                 End If
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" Then
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
                     row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                     ' The "disabled" tag is set on PPNS and DASJ rows for both image cells 2 and
@@ -59,7 +59,7 @@ Partial Public Class VerPeticionesETT
                     row.Cells(2).Tag = "disabled"
                 Else
 
-                    If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+                    If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
                         row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                         row.Cells(3).Tag = "disabled"
@@ -76,7 +76,7 @@ Partial Public Class VerPeticionesETT
                 row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(2).Tag = "disabled"
             End If
-            If Not Trim(row.Cells("tipocontrato").Value) Is DBNull.Value Then
+            If Not row.Cells("tipocontrato").Value Is DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     row.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -103,7 +103,7 @@ Partial Public Class VerPeticionesETT
                 End If
                 ' This block must stay after the plain DIARIO block. It turns a DIARIO row blue
                 ' when FECHAFIN is later than FECHAINICIO.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
                 End If
@@ -126,7 +126,7 @@ Partial Public Class VerPeticionesETT
             End If
 
 
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 ' This overrides whatever CLIENTE colour the contract-type blocks set for
                 ' daily-contract rows.
                 row.Cells("CLIENTE").Style.BackColor = Color.DarkOrange
@@ -143,9 +143,9 @@ Partial Public Class VerPeticionesETT
             End If
 
             ' These form fields are added to on each run and are not zeroed in this handler.
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then totalMarca = totalMarca + 1
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then totalMarca = totalMarca + 1
 
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
                 totalConf = totalConf + 1
             End If
 

@@ -184,7 +184,7 @@ Partial Public Class VerPeticionesETT
                 End If
             End If
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("TIPO").Value = "Presencia"
                 ' llamadox appears only when the client is none of 520, 199 and 402 and the
                 ' department is 1 or 2. Every other DIARIO DE CONTRATO row gets mas.
@@ -199,9 +199,9 @@ Partial Public Class VerPeticionesETT
             End If
 
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
 
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
                     row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                     ' PPNS and DASJ rows have both column 2 and column 3 tagged "disabled". DIARIO
@@ -210,7 +210,7 @@ Partial Public Class VerPeticionesETT
                     row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                     row.Cells(2).Tag = "disabled"
 
-                ElseIf Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+                ElseIf Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                     row.Cells("TIPO").Value = "DASJ Sin uso"
                     row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                     row.Cells(3).Tag = "disabled"
@@ -226,7 +226,7 @@ Partial Public Class VerPeticionesETT
             End If
 
             'inserto color para ver la semaforizacion
-            If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     row.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -261,7 +261,7 @@ Partial Public Class VerPeticionesETT
 
                 ' This comes after the plain DIARIO case, so a DIARIO request whose end date is
                 ' after its start date turns blue instead of white.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
 
@@ -292,7 +292,7 @@ Partial Public Class VerPeticionesETT
             End If
 
             'condicion para el color de contratos
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 ' This runs after the contract-type colours above, so DIARIO DE CONTRATO rows
                 ' always end up orange in CLIENTE.
                 row.Cells("CLIENTE").Style.BackColor = Color.DarkOrange
@@ -310,11 +310,11 @@ Partial Public Class VerPeticionesETT
 
             End If
 
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 totalMarca = totalMarca + 1
             End If
 
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
                 totalConf = totalConf + 1
             End If
 

@@ -66,7 +66,7 @@ Partial Public Class VerPeticionesETT
                     row.Cells("TIPO").Style.BackColor = Color.LightSeaGreen
                 End If
             End If
-            If (Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO") Then
+            If (Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO") Then
                 row.Cells("TIPO").Value = "Presencia"
                 ' Column 3 gets the llamadox icon only outside those three client IDs and only in
                 ' department 1 or 2. Every other client gets the mas icon.
@@ -76,17 +76,17 @@ Partial Public Class VerPeticionesETT
                     row.Cells(3).Value = New Bitmap(My.Resources.mas)
                 End If
             End If
-            If Not Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" Then
+            If Not Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
                 ' PPNS and DASJ rows have both icon columns tagged "disabled". DIARIO DE CONTRATO
                 ' rows have only column 2 disabled.
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
                     row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                     row.Cells(3).Tag = "disabled"
                     row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                     row.Cells(2).Tag = "disabled"
                 Else
-                    If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+                    If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
                         row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                         row.Cells(3).Tag = "disabled"
@@ -101,7 +101,7 @@ Partial Public Class VerPeticionesETT
                 row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(2).Tag = "disabled"
             End If
-            If Trim(row.Cells("tipocontrato").Value) Is DBNull.Value Then
+            If row.Cells("tipocontrato").Value Is DBNull.Value Then
             Else
                 If (Trim(row.Cells("tipocontrato").Value) = "MENSUAL") Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
@@ -130,7 +130,7 @@ Partial Public Class VerPeticionesETT
                 End If
                 ' This runs after the plain DIARIO rule, so a DIARIO row with FECHAFIN after
                 ' FECHAINICIO ends up blue instead of white.
-                If (Trim(row.Cells("tipocontrato").Value) = "DIARIO") And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If (Trim(row.Cells("tipocontrato").Value) = "DIARIO") AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
                 End If
@@ -155,7 +155,7 @@ Partial Public Class VerPeticionesETT
             End If
 
 
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 ' This comes after the contract-type colours, so orange replaces whatever CLIENTE
                 ' colour was set above.
                 row.Cells("CLIENTE").Style.BackColor = Color.DarkOrange
@@ -169,12 +169,12 @@ Partial Public Class VerPeticionesETT
                     row.Cells("TRABAJADOR").Style.BackColor = Color.LightPink
                 End If
             End If
-            If (Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO") Then
+            If (Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO") Then
                 ' These counters are form fields and nothing here resets them, so each call adds
                 ' to the previous totals.
                 totalMarca = totalMarca + 1
             End If
-            If (Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO") And (row.Cells("CONFIRMADO").Value = "S") Then
+            If (Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO") And (row.Cells("CONFIRMADO").Value = "S") Then
                 totalConf = totalConf + 1
             End If
             ' Compared as trimmed values. Equal Total and Confirmados gives green, anything else

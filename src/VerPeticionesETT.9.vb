@@ -52,7 +52,7 @@ Partial Public Class VerPeticionesETT
             End If
 
             ' "DIARIO DE CONTRATO" is the attendance contract type, shown as "Presencia".
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("TIPO").Value = "Presencia"
                 ' Outside these three client ids, an attendance row in department 1 or 2 gets the
                 ' llamadox image in column 3. Every other attendance row gets mas.
@@ -62,8 +62,8 @@ Partial Public Class VerPeticionesETT
                     row.Cells(3).Value = New Bitmap(My.Resources.mas)
                 End If
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" Then
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
                     row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                     ' Tag "disabled" marks the image cells in columns 2 and 3 for PPNS and DASJ
@@ -72,7 +72,7 @@ Partial Public Class VerPeticionesETT
                     row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                     row.Cells(2).Tag = "disabled"
                 Else
-                    If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+                    If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
                         row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                         row.Cells(3).Tag = "disabled"
@@ -86,7 +86,7 @@ Partial Public Class VerPeticionesETT
                 row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(2).Tag = "disabled"
             End If
-            If Not Trim(row.Cells("tipocontrato").Value) Is DBNull.Value Then
+            If Not row.Cells("tipocontrato").Value Is DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     row.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -113,7 +113,7 @@ Partial Public Class VerPeticionesETT
                 End If
                 ' A "DIARIO" row whose end date is after its start date overrides the white set
                 ' just above and shows blue.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
                 End If
@@ -139,7 +139,7 @@ Partial Public Class VerPeticionesETT
             End If
             ' This runs after the contract-type colours, so attendance rows always end with an
             ' orange CLIENTE cell.
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("CLIENTE").Style.BackColor = Color.DarkOrange
                 row.Cells("trabajador").Style.BackColor = Color.White
             End If
@@ -151,14 +151,14 @@ Partial Public Class VerPeticionesETT
                     row.Cells("TRABAJADOR").Style.BackColor = Color.LightPink
                 End If
             End If
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 ' These totals are form fields and this handler only adds to them, so each text
                 ' change counts the visible rows again on top of earlier runs. Any reset has to
                 ' happen before this loop.
                 totalMarca += 1
             End If
             ' This counts the confirmed rows among the attendance contracts counted just above.
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
                 totalConf += 1
             End If
             ' The two counts are compared as trimmed text. Equal values give a green cell,

@@ -38,24 +38,24 @@ Partial Public Class VerPeticionesPisos
             End If
 
             ' The label depends only on TIPOCONTRATO. Both empresa branches produce the same text.
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
                 row.Cells("TIPO").Value = "Presencia"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
                 row.Cells("TIPO").Value = "Presencia"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
 
 
             ' PPNS and DASJ replace the label set above. Cell 2's image is replaced again at the
             ' access-level step below, so only its "disabled" Tag remains from here.
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 row.Cells("TIPO").Value = "PPNS Sin uso"
 
                 row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
@@ -63,7 +63,7 @@ Partial Public Class VerPeticionesPisos
                 row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(2).Tag = "disabled"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
 
                 row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
@@ -73,7 +73,7 @@ Partial Public Class VerPeticionesPisos
             End If
 
 
-            If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     row.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -102,7 +102,7 @@ Partial Public Class VerPeticionesPisos
                 End If
                 ' Must follow the plain DIARIO case. A multi-day DIARIO overrides the white set
                 ' just above.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
                 End If
@@ -156,7 +156,7 @@ Partial Public Class VerPeticionesPisos
             ' At access level 7, INDEFINIDO and FIN DE OBRA rows whose end date is past have both
             ' date cells blackened and emptied.
             If VarAcceso = "7" Then
-                If Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Value = ""

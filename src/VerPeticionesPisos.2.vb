@@ -45,21 +45,21 @@ Partial Public Class VerPeticionesPisos
             End If
             ' These four checks give the same label whether empresa is "1" or not: "Presencia" for
             ' DIARIO DE CONTRATO and "Contrato" for every other type.
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And (row.Cells("empresa").Value = "1") Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And (row.Cells("empresa").Value = "1") Then
                 row.Cells("TIPO").Value = "Presencia"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And (row.Cells("empresa").Value = "1") Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And (row.Cells("empresa").Value = "1") Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And (row.Cells("empresa").Value <> "1") Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And (row.Cells("empresa").Value <> "1") Then
                 row.Cells("TIPO").Value = "Presencia"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And (row.Cells("empresa").Value <> "1") Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And (row.Cells("empresa").Value <> "1") Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
             ' Must run after the labelling above, because it replaces the "Contrato" label.
             ' Columns 2 and 3 get the llamadox image and a "disabled" tag.
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 row.Cells("TIPO").Value = "PPNS Sin uso"
                 row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(3).Tag = "disabled"
@@ -67,14 +67,14 @@ Partial Public Class VerPeticionesPisos
                 row.Cells(2).Tag = "disabled"
 
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
                 row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(3).Tag = "disabled"
                 row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(2).Tag = "disabled"
             End If
-            If Trim(row.Cells("tipocontrato").Value) Is DBNull.Value Then
+            If row.Cells("tipocontrato").Value Is DBNull.Value Then
             Else
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
@@ -108,7 +108,7 @@ Partial Public Class VerPeticionesPisos
                 End If
                 ' Comes after the plain DIARIO rule so that a multi-day DIARIO row ends up blue
                 ' instead of white.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
 
@@ -171,7 +171,7 @@ Partial Public Class VerPeticionesPisos
             If VarAcceso = "7" Then
                 ' Must run before the blanking below, because it still reads the real FECHAFIN.
                 ' When the end date has passed, both dates are blacked out and cleared.
-                If Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Value = ""

@@ -475,14 +475,14 @@ Partial Public Class VerPeticionesPisos
         ' Their difference is shown as pending.
         For Each fila As DataGridViewRow In Me.DataGridViewVerPetPis.Rows
 
-            If Trim(fila.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
 
                 totalMarca = totalMarca + 1
 
             End If
 
 
-            If Trim(fila.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" And fila.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And fila.Cells("CONFIRMADO").Value = "S" Then
 
                 totalConf = totalConf + 1
 
@@ -548,25 +548,25 @@ Partial Public Class VerPeticionesPisos
 
             ' Whatever the empresa value, daily-contract rows read "Presencia" and all others read
             ' "Contrato". The PPNS and DASJ checks below overwrite this.
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
 
                 fila.Cells("TIPO").Value = "Presencia"
 
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
 
                 fila.Cells("TIPO").Value = "Contrato"
 
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
 
                 fila.Cells("TIPO").Value = "Presencia"
 
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
 
                 fila.Cells("TIPO").Value = "Contrato"
 
@@ -574,7 +574,7 @@ Partial Public Class VerPeticionesPisos
 
             ' Cells 1 and 2 get their images again near the end of the loop. For these rows, cell
             ' 2 therefore ends with that later image while its "disabled" tag stays.
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
 
                 fila.Cells("TIPO").Value = "PPNS Sin uso"
                 fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
@@ -584,7 +584,7 @@ Partial Public Class VerPeticionesPisos
 
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
 
 
                 fila.Cells("TIPO").Value = "DASJ Sin uso"
@@ -595,7 +595,7 @@ Partial Public Class VerPeticionesPisos
 
             End If
 
-            If Trim(fila.Cells("tipocontrato").Value) Is DBNull.Value Then
+            If fila.Cells("tipocontrato").Value Is DBNull.Value Then
             Else
 
                 If Trim(fila.Cells("tipocontrato").Value) = "MENSUAL" Then
@@ -644,7 +644,7 @@ Partial Public Class VerPeticionesPisos
 
                 ' Runs after the plain DIARIO colour, so a DIARIO request ending after its start
                 ' day shows blue instead of white.
-                If Trim(fila.Cells("tipocontrato").Value) = "DIARIO" And fila.Cells("FECHAFIN").Value > fila.Cells("FECHAINICIO").Value Then
+                If Trim(fila.Cells("tipocontrato").Value) = "DIARIO" AndAlso fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso fila.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso fila.Cells("FECHAFIN").Value > fila.Cells("FECHAINICIO").Value Then
 
                     fila.Cells("CLIENTE").Style.BackColor = Color.Blue
                     fila.Cells("CLIENTE").Style.ForeColor = Color.White
@@ -737,7 +737,7 @@ Partial Public Class VerPeticionesPisos
             If VarAcceso = "7" Then
 
 
-                If Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
                     fila.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     fila.Cells("FECHAFIN").Style.BackColor = Color.Black
                     fila.Cells("FECHAFIN").Value = ""

@@ -53,22 +53,22 @@ Partial Public Class VerPeticionesPisos
             End If
             ' Together these four blocks set TIPO to "Presencia" for "DIARIO DE CONTRATO" and to
             ' "Contrato" otherwise, whichever empresa is.
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
 
                 fila.Cells("TIPO").Value = "Presencia"
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value = "1" Then
 
                 fila.Cells("TIPO").Value = "Contrato"
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
 
                 fila.Cells("TIPO").Value = "Presencia"
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And fila.Cells("empresa").Value <> "1" Then
 
                 fila.Cells("TIPO").Value = "Contrato"
             End If
@@ -77,7 +77,7 @@ Partial Public Class VerPeticionesPisos
             ' This must stay after the TIPO blocks above so the "Sin uso" label replaces theirs.
             ' Cell 3 keeps this image, but cell 2's image is replaced at the end of the loop while
             ' its "disabled" Tag remains.
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 fila.Cells("TIPO").Value = "PPNS Sin uso"
                 fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                 fila.Cells(3).Tag = "disabled"
@@ -85,7 +85,7 @@ Partial Public Class VerPeticionesPisos
                 fila.Cells(2).Tag = "disabled"
             End If
 
-            If Trim(fila.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+            If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 fila.Cells("TIPO").Value = "DASJ Sin uso"
                 fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                 fila.Cells(3).Tag = "disabled"
@@ -93,7 +93,7 @@ Partial Public Class VerPeticionesPisos
                 fila.Cells(2).Tag = "disabled"
             End If
 
-            If Trim(fila.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If fila.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(fila.Cells("tipocontrato").Value) = "MENSUAL" Then
                     fila.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     fila.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -123,7 +123,7 @@ Partial Public Class VerPeticionesPisos
                 End If
                 ' Comes after the plain DIARIO check so a DIARIO row whose end is after its start
                 ' turns blue instead of white.
-                If Trim(fila.Cells("tipocontrato").Value) = "DIARIO" And fila.Cells("FECHAFIN").Value > fila.Cells("FECHAINICIO").Value Then
+                If Trim(fila.Cells("tipocontrato").Value) = "DIARIO" AndAlso fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso fila.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso fila.Cells("FECHAFIN").Value > fila.Cells("FECHAINICIO").Value Then
                     fila.Cells("CLIENTE").Style.BackColor = Color.Blue
                     fila.Cells("CLIENTE").Style.ForeColor = Color.White
 
@@ -178,7 +178,7 @@ Partial Public Class VerPeticionesPisos
             If AsignacionVariables.VarAcceso = "7" Then
                 ' Reads FECHAFIN before the next block clears it. Only already-ended INDEFINIDO or
                 ' FIN DE OBRA rows lose both dates and turn black.
-                If Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
 
                     fila.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     fila.Cells("FECHAFIN").Style.BackColor = Color.Black

@@ -52,19 +52,19 @@ Partial Public Class VerPeticionesPisos
             ' Between them, these four checks give TIPO "Presencia" for DIARIO DE CONTRATO and
             ' "Contrato" for every other type, whatever empresa holds. The PPNS and DASJ checks
             ' below overwrite that value.
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
                 row.Cells("TIPO").Value = "Presencia"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
                 row.Cells("TIPO").Value = "Presencia"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 row.Cells("TIPO").Value = "PPNS Sin uso"
                 ' Cell 2 gets a new image again at the end of the loop, but its "disabled" tag is
                 ' kept.
@@ -74,7 +74,7 @@ Partial Public Class VerPeticionesPisos
                 row.Cells(2).Tag = "disabled"
             End If
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
                 row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(3).Tag = "disabled"
@@ -82,7 +82,7 @@ Partial Public Class VerPeticionesPisos
                 row.Cells(2).Tag = "disabled"
             End If
 
-            If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     row.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -111,7 +111,7 @@ Partial Public Class VerPeticionesPisos
                 End If
                 ' This check must follow the plain DIARIO check, because a DIARIO row whose end
                 ' date is after its start date is recoloured blue.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
                 End If
@@ -167,7 +167,7 @@ Partial Public Class VerPeticionesPisos
 
             If VarAcceso = "7" Then
 
-                If Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
 

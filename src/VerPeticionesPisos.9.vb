@@ -68,24 +68,24 @@ Partial Public Class VerPeticionesPisos
 
             ' Empresa does not change the outcome. TIPO is "Presencia" for DIARIO DE CONTRATO and
             ' "Contrato" for any other contract type.
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
                 row.Cells("TIPO").Value = "Presencia"
 
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value = "1" Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
                 row.Cells("TIPO").Value = "Presencia"
             End If
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" And row.Cells("empresa").Value <> "1" Then
                 row.Cells("TIPO").Value = "Contrato"
             End If
 
             ' This runs after the labels above so that PPNS, and DASJ below, replace "Contrato".
             ' Cell 2's image is overwritten again at the end of the loop, so only its Tag keeps
             ' the disabled mark.
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 row.Cells("TIPO").Value = "PPNS Sin uso"
                 row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(3).Tag = "disabled"
@@ -93,7 +93,7 @@ Partial Public Class VerPeticionesPisos
                 row.Cells(2).Tag = "disabled"
             End If
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
                 row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
                 row.Cells(3).Tag = "disabled"
@@ -102,7 +102,7 @@ Partial Public Class VerPeticionesPisos
             End If
 
             ''CALENDARIO
-            If Trim(row.Cells("tipocontrato").Value) Is DBNull.Value = False Then
+            If row.Cells("tipocontrato").Value Is DBNull.Value = False Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     row.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -129,7 +129,7 @@ Partial Public Class VerPeticionesPisos
                 End If
                 ' This must follow the plain DIARIO check. A daily contract spanning more than one
                 ' day turns blue instead of white.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
 
@@ -190,7 +190,7 @@ Partial Public Class VerPeticionesPisos
             If VarAcceso = "7" Then
                 ' FECHAFIN is read here before it is blanked below. Only INDEFINIDO or FIN DE OBRA
                 ' rows whose end date has passed get both dates blackened and cleared.
-                If (CDate(Trim(row.Cells("FECHAFIN").Value)) < DateTime.Now) And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso (CDate(Trim(row.Cells("FECHAFIN").Value)) < DateTime.Now) And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Value = ""

@@ -54,7 +54,7 @@ Partial Public Class VerPeticionesETT
 
             End If
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("TIPO").Value = "Presencia"
                 ' Rows from departments 1 or 2 get the llamadox icon, except for the three listed
                 ' client ids. All other rows get mas.
@@ -66,15 +66,15 @@ Partial Public Class VerPeticionesETT
 
             End If
 
-            If Trim(row.Cells("TIPOCONTRATO").Value) <> "DIARIO DE CONTRATO" Then
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "PPNS" Then
+            If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
                     row.Cells(3).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
                     row.Cells(3).Tag = "disabled"
                     row.Cells(2).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
                     row.Cells(2).Tag = "disabled"
                 Else
-                    If Trim(row.Cells("TIPOCONTRATO").Value) = "DASJ" Then
+                    If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
                         row.Cells(3).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
                         row.Cells(3).Tag = "disabled"
@@ -91,7 +91,7 @@ Partial Public Class VerPeticionesETT
                 row.Cells(2).Tag = "disabled"
             End If
 
-            If Trim(row.Cells("tipocontrato").Value) IsNot DBNull.Value Then
+            If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
                 If Trim(row.Cells("tipocontrato").Value) = "MENSUAL" Then
                     row.Cells("CLIENTE").Style.BackColor = Color.LightBlue
                     row.Cells("CLIENTE").Style.ForeColor = Color.Black
@@ -121,7 +121,7 @@ Partial Public Class VerPeticionesETT
 
                 ' This must follow the plain DIARIO rule. A DIARIO row whose FECHAFIN is after
                 ' FECHAINICIO switches from white to blue.
-                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" And row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
+                If Trim(row.Cells("tipocontrato").Value) = "DIARIO" AndAlso row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso row.Cells("FECHAINICIO").Value IsNot DBNull.Value AndAlso row.Cells("FECHAFIN").Value > row.Cells("FECHAINICIO").Value Then
                     row.Cells("CLIENTE").Style.BackColor = Color.Blue
                     row.Cells("CLIENTE").Style.ForeColor = Color.White
 
@@ -150,7 +150,7 @@ Partial Public Class VerPeticionesETT
             End If
             ' This runs after the contract-type colours, so DIARIO DE CONTRATO rows end up orange
             ' in CLIENTE whatever was set earlier.
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 row.Cells("CLIENTE").Style.BackColor = Color.DarkOrange
                 ' TRABAJADOR colours are applied in order and the last match wins. The order is
                 ' white, then pink if confirmed, olive if CONTRATO, red if ESTADO is P, and violet
@@ -163,12 +163,12 @@ Partial Public Class VerPeticionesETT
                 End If
             End If
 
-            If Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 ' totalConf only counts rows already counted here that also have CONFIRMADO = "S".
                 ' For example, 5 such rows with 3 confirmed give totalMarca + 5 and totalConf + 3.
                 totalMarca = totalMarca + 1
             End If
-            If (Trim(row.Cells("tipocontrato").Value) = "DIARIO DE CONTRATO" And (row.Cells("CONFIRMADO").Value = "S")) Then
+            If (Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And (row.Cells("CONFIRMADO").Value = "S")) Then
                 totalConf = totalConf + 1
             End If
             ' Both values are compared as trimmed text. Equal text gives green and anything else
