@@ -104,7 +104,7 @@ Partial Public Class PeticionesCliente
             sql3 = Convert.ToString(dSA.Rows(Rowcenit)("clempresa"))
             sql4 = Convert.ToString(dSA.Rows(Rowcenit)("clcentro"))
             ' Each centre row adds its own subclient, company and centre alternative: the first row's
-            ' values are @cc0, @cc1 and @cc2, the next row's @cc3 to @cc5 (ParametrosCentros).
+            ' values are @cc0, @cc1 and @cc2, the next row's @cc3 to @cc5 (ParametrosFiltro).
             Dim n As Integer = valoresCentros.Count
             valoresCentros.AddRange({sql1, sql3, sql4})
             If cadenacliysub = "" Then
@@ -197,10 +197,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-            sQuery8.Parameters.AddWithValue("@pcidcliente", Cli & "")
-            sQuery8.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
-            sQuery8.Parameters.AddWithValue("@pccentro", valorCentro & "")
-            ParametrosCentros(sQuery8)
+            ParametrosFiltro(sQuery8)
             Dim dp7 As New System.Data.SqlClient.SqlDataAdapter(sQuery8)
             Try
                 dp7.Fill(dt4R)
@@ -277,10 +274,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where   pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-            sQueryPC.Parameters.AddWithValue("@pcidcliente", Cli & "")
-            sQueryPC.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
-            sQueryPC.Parameters.AddWithValue("@pccentro", valorCentro & "")
-            ParametrosCentros(sQueryPC)
+            ParametrosFiltro(sQueryPC)
             Dim dpPC As New System.Data.SqlClient.SqlDataAdapter(sQueryPC)
             Dim dSPC As New DataTable
             Try
@@ -384,8 +378,14 @@ Partial Public Class PeticionesCliente
     ''' </summary>
     Dim valoresCentros As New List(Of String)
 
-    ''' <summary>Gives a request query that pastes cadenacliysub the values of its @ccN names.</summary>
-    Private Sub ParametrosCentros(comando As SqlCommand)
+    ''' <summary>
+    ''' Gives a request query that pastes cadenacliysub and cadenacliysub2 the values of their
+    ''' names: the client, company and centre, and the @ccN of each centre alternative.
+    ''' </summary>
+    Private Sub ParametrosFiltro(comando As SqlCommand)
+        comando.Parameters.AddWithValue("@pcidcliente", Cli & "")
+        comando.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
+        comando.Parameters.AddWithValue("@pccentro", valorCentro & "")
         For i = 0 To valoresCentros.Count - 1
             comando.Parameters.AddWithValue("@cc" & i, valoresCentros(i))
         Next

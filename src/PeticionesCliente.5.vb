@@ -377,10 +377,7 @@ Partial Public Class PeticionesCliente
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
         ' The list keeps the client's filter that Load or ComboBox1NPC's handler built, with all the
         ' client's centres in every company, as the other reloads do.
-        cmd5.Parameters.AddWithValue("@pcidcliente", Cli & "")
-        cmd5.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
-        cmd5.Parameters.AddWithValue("@pccentro", valorCentro & "")
-        ParametrosCentros(cmd5)
+        ParametrosFiltro(cmd5)
         Dim da5 = New SqlDataAdapter(cmd5)
         Dim dtt5 As New DataTable
         Try

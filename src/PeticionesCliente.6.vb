@@ -255,10 +255,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-            sqlpeticongrupo.Parameters.AddWithValue("@pcidcliente", Cli & "")
-            sqlpeticongrupo.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
-            sqlpeticongrupo.Parameters.AddWithValue("@pccentro", valorCentro & "")
-            ParametrosCentros(sqlpeticongrupo)
+            ParametrosFiltro(sqlpeticongrupo)
             ' The query pads IDPETCLI with zeros to 8 characters, e.g. 123 becomes '00000123' (8 -
             ' 3 = 5 zeros). An ID longer than 8 digits gives REPLICATE a negative count, which
             ' returns NULL. cadenacliysub and cadenacliysub2 are pasted into the WHERE clause as
@@ -392,10 +389,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-            sqlpeticongrupo.Parameters.AddWithValue("@pcidcliente", Cli & "")
-            sqlpeticongrupo.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
-            sqlpeticongrupo.Parameters.AddWithValue("@pccentro", valorCentro & "")
-            ParametrosCentros(sqlpeticongrupo)
+            ParametrosFiltro(sqlpeticongrupo)
             Dim dapeticongrupo = New SqlDataAdapter(sqlpeticongrupo)
             Dim dtpeticongrupo As New DataTable
             Try

@@ -103,10 +103,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-            Consulta5.Parameters.AddWithValue("@pcidcliente", Cli & "")
-            Consulta5.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
-            Consulta5.Parameters.AddWithValue("@pccentro", valorCentro & "")
-            ParametrosCentros(Consulta5)
+            ParametrosFiltro(Consulta5)
             ' Fill opens and closes ConexionPrivavia itself when it is closed. The update loop
             ' instead uses its own connection, opened above.
             Dim Adaptador5 As New SqlDataAdapter(Consulta5)
@@ -194,10 +191,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-            comando2.Parameters.AddWithValue("@pcidcliente", Cli & "")
-            comando2.Parameters.AddWithValue("@pcempresa", valorEmpresa & "")
-            comando2.Parameters.AddWithValue("@pccentro", valorCentro & "")
-            ParametrosCentros(comando2)
+            ParametrosFiltro(comando2)
             Dim adaptador2 As New SqlDataAdapter(comando2)
             Dim tabla2 As New DataTable
             Try
