@@ -222,34 +222,7 @@ Partial Public Class PonTrabajadorMensual
 
             Label7cant.Text = dt.Rows.Count
 
-            DataGridViewRPNPTM.DataSource = dt
-            ' Headers and widths are set by position, following the SELECT column order. Columns 7
-            ' (trtelefmovil) and 9 (trnif) stay hidden. Reordering the SELECT moves every header.
-            DataGridViewRPNPTM.Columns(0).HeaderText = "FD"
-            DataGridViewRPNPTM.Columns(0).Width = 30
-            DataGridViewRPNPTM.Columns(1).HeaderText = "SYDANIA"
-            DataGridViewRPNPTM.Columns(1).Width = 50
-            DataGridViewRPNPTM.Columns(2).HeaderText = "Trabajador"
-            DataGridViewRPNPTM.Columns(2).Width = 180
-            DataGridViewRPNPTM.Columns(3).HeaderText = "CLI"
-            DataGridViewRPNPTM.Columns(3).Width = 40
-            DataGridViewRPNPTM.Columns(4).HeaderText = "Cliente"
-            DataGridViewRPNPTM.Columns(4).Width = 180
-            DataGridViewRPNPTM.Columns(5).HeaderText = "Cat"
-            DataGridViewRPNPTM.Columns(5).Width = 40
-            DataGridViewRPNPTM.Columns(6).HeaderText = "Categoria"
-            DataGridViewRPNPTM.Columns(6).Width = 140
-            DataGridViewRPNPTM.Columns(7).Visible = False
-            DataGridViewRPNPTM.Columns(8).HeaderText = "Horas"
-            DataGridViewRPNPTM.Columns(8).Width = 50
-            DataGridViewRPNPTM.Columns(9).Visible = False
-            DataGridViewRPNPTM.Columns(10).HeaderText = "Antiguedad"
-            DataGridViewRPNPTM.Columns(10).Width = 80
-            ' The loop bound is the last column index. The grid holds eleven columns here, and a
-            ' higher index throws.
-            For j = 0 To 10
-                DataGridViewRPNPTM.Columns(j).HeaderCell.Style.BackColor = Orange
-            Next
+            MostrarTrabajadores(dt)
         Else
 
             ' Same free-hours test as above, but correlated on CT.cttrabajador, because every
@@ -516,36 +489,45 @@ UNION ALL
             End If
 
 
-            DataGridViewRPNPTM.DataSource = dtCPD
-            DataGridViewRPNPTM.Columns(0).HeaderText = "FD"
-            DataGridViewRPNPTM.Columns(0).Width = 30
-            DataGridViewRPNPTM.Columns(1).HeaderText = "SYDANIA"
-            DataGridViewRPNPTM.Columns(1).Width = 50
-            DataGridViewRPNPTM.Columns(2).HeaderText = "Trabajador"
-            DataGridViewRPNPTM.Columns(2).Width = 180
-            DataGridViewRPNPTM.Columns(3).HeaderText = "CLI"
-            DataGridViewRPNPTM.Columns(3).Width = 40
-            DataGridViewRPNPTM.Columns(4).HeaderText = "Cliente"
-            DataGridViewRPNPTM.Columns(4).Width = 180
-            DataGridViewRPNPTM.Columns(5).HeaderText = "Cat"
-            DataGridViewRPNPTM.Columns(5).Width = 40
-            DataGridViewRPNPTM.Columns(6).HeaderText = "Categoria"
-            DataGridViewRPNPTM.Columns(6).Width = 140
-            DataGridViewRPNPTM.Columns(7).Visible = False
-            DataGridViewRPNPTM.Columns(8).HeaderText = "Horas"
-            DataGridViewRPNPTM.Columns(8).Width = 50
-            DataGridViewRPNPTM.Columns(9).Visible = False
-            DataGridViewRPNPTM.Columns(10).HeaderText = "Antiguedad"
-            DataGridViewRPNPTM.Columns(10).Width = 80
-            For j = 0 To 10
-                DataGridViewRPNPTM.Columns(j).HeaderCell.Style.BackColor = Orange
-            Next
+            MostrarTrabajadores(dtCPD)
         End If
         ' Fill opens a closed connection and closes it again afterwards, so these calls only
         ' change a connection that was already open.
         ConexionPrivavia.Close()
         ConexionSYDANIA.Close()
         Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Shows a search's workers. Headers and widths are set by position, following the SELECT
+    ''' column order that both searches share: eleven columns, of which 7 (trtelefmovil) and 9
+    ''' (trnif) stay hidden. Reordering the SELECT moves every header, and an index past 10 throws.
+    ''' </summary>
+    Private Sub MostrarTrabajadores(tabla As DataTable)
+        DataGridViewRPNPTM.DataSource = tabla
+        DataGridViewRPNPTM.Columns(0).HeaderText = "FD"
+        DataGridViewRPNPTM.Columns(0).Width = 30
+        DataGridViewRPNPTM.Columns(1).HeaderText = "SYDANIA"
+        DataGridViewRPNPTM.Columns(1).Width = 50
+        DataGridViewRPNPTM.Columns(2).HeaderText = "Trabajador"
+        DataGridViewRPNPTM.Columns(2).Width = 180
+        DataGridViewRPNPTM.Columns(3).HeaderText = "CLI"
+        DataGridViewRPNPTM.Columns(3).Width = 40
+        DataGridViewRPNPTM.Columns(4).HeaderText = "Cliente"
+        DataGridViewRPNPTM.Columns(4).Width = 180
+        DataGridViewRPNPTM.Columns(5).HeaderText = "Cat"
+        DataGridViewRPNPTM.Columns(5).Width = 40
+        DataGridViewRPNPTM.Columns(6).HeaderText = "Categoria"
+        DataGridViewRPNPTM.Columns(6).Width = 140
+        DataGridViewRPNPTM.Columns(7).Visible = False
+        DataGridViewRPNPTM.Columns(8).HeaderText = "Horas"
+        DataGridViewRPNPTM.Columns(8).Width = 50
+        DataGridViewRPNPTM.Columns(9).Visible = False
+        DataGridViewRPNPTM.Columns(10).HeaderText = "Antiguedad"
+        DataGridViewRPNPTM.Columns(10).Width = 80
+        For j = 0 To 10
+            DataGridViewRPNPTM.Columns(j).HeaderCell.Style.BackColor = Orange
+        Next
     End Sub
 
 
