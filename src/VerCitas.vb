@@ -264,7 +264,7 @@ Public Class VerCitas
             ' Colours are applied only after binding, because setting DataSource creates new rows
             ' and drops earlier cell styles. Only the worker, amount and department cells are
             ' coloured.
-            If fila.Cells("ANTICIPOACEPTADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPOACEPTADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.YellowGreen
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.YellowGreen
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.YellowGreen
@@ -273,7 +273,7 @@ Public Class VerCitas
 
 
             ' This test runs after the accepted one, so a row marked "S" in both ends up red.
-            If fila.Cells("ANTICIPORECHAZADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPORECHAZADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.Red
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.Red
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.Red
@@ -336,9 +336,9 @@ Public Class VerCitas
 
     Private Sub DataGridView1_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentDoubleClick
         ' Cells are read by position, and the positions depend on which query filled the grid. In
-        ' the advance views index 3 is PARAQUIEN and IDAGENDA sits at index 10; in the Andres and
-        ' Administracion views IDAGENDA is at index 8. Any change to a SELECT list must be
-        ' mirrored here.
+        ' the advance views index 3 is PARAQUIEN and IDAGENDA sits at index 10; the other views
+        ' read IDAGENDA by name, since "Otro concepto" has only eight columns. Any change to a
+        ' SELECT list must be mirrored here.
         NumSS = Convert.ToString(DataGridView1.CurrentRow.Cells(3).Value)
         If Trim(NumSS) = "Anticipo" Then
             CodigoSYDANIA = Convert.ToString(DataGridView1.CurrentRow.Cells(1).Value)
@@ -347,7 +347,7 @@ Public Class VerCitas
             USUARIOTXT = Convert.ToString(DataGridView1.CurrentRow.Cells(7).Value)
             IDAgendaCitas = CInt(Convert.ToString(DataGridView1.CurrentRow.Cells(10).Value))
         Else
-            IDAgendaCitas = CInt(Convert.ToString(DataGridView1.CurrentRow.Cells(8).Value))
+            IDAgendaCitas = CInt(Convert.ToString(DataGridView1.CurrentRow.Cells("IDAGENDA").Value))
         End If
         ' These are read whatever the view, so their meaning shifts: index 5 is OBSERVACIONES in
         ' most views but TELEFONO in "Otros casos", and index 4 is ANTICIPOCANTIDAD in the advance
@@ -458,10 +458,11 @@ Public Class VerCitas
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
         End If
         Cmd3 = New SqlClient.SqlCommand("SELECT FECHACITA, codigotti, TRABAJADOR, PARAQUIEN, ANTICIPOCANTIDAD, OBSERVACIONES,ANTICIPOACEPTADO, ANTICIPORECHAZADO, TELEFONO, EMPRESA, IDAGENDA 
-                                    FROM AGENDA where " & VerTodos & " PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'ETT' AND SUBSTRING(FECHACITA,5,2) = @Mes order by FECHACITA", ConectarPrivavia)
+                                    FROM AGENDA where " & VerTodos & " PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'ETT' AND SUBSTRING(FECHACITA,5,2) = @Mes AND SUBSTRING(FECHACITA,1,4) = @Ano order by FECHACITA", ConectarPrivavia)
         ' dtmMes comes from the same culture-dependent Mid as at load, so this filter follows the
         ' workstation's date format.
         Cmd3.Parameters.AddWithValue("@Mes", dtmMes)
+        Cmd3.Parameters.AddWithValue("@Ano", Mid(Date.Now, 7, 4))
         DataGridView3 = New SqlClient.SqlDataAdapter(Cmd3)
         Tabla3 = New DataTable()
         DataGridView3.Fill(Tabla3)
@@ -491,13 +492,13 @@ Public Class VerCitas
 
         For Each fila As DataGridViewRow In DataGridView1.Rows
 
-            If fila.Cells("ANTICIPOACEPTADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPOACEPTADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.YellowGreen
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.YellowGreen
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.YellowGreen
 
             End If
-            If fila.Cells("ANTICIPORECHAZADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPORECHAZADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.Red
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.Red
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.Red
@@ -539,8 +540,9 @@ Public Class VerCitas
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
         End If
         Cmd3 = New SqlClient.SqlCommand("SELECT FECHACITA, codigotti, TRABAJADOR, PARAQUIEN, ANTICIPOCANTIDAD, OBSERVACIONES,ANTICIPOACEPTADO, ANTICIPORECHAZADO, TELEFONO, EMPRESA, IDAGENDA  
-                                    FROM AGENDA where " & VerTodos & " PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'OUT' AND SUBSTRING(FECHACITA,5,2) = @Mes order by FECHACITA", ConectarPrivavia)
+                                    FROM AGENDA where " & VerTodos & " PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'OUT' AND SUBSTRING(FECHACITA,5,2) = @Mes AND SUBSTRING(FECHACITA,1,4) = @Ano order by FECHACITA", ConectarPrivavia)
         Cmd3.Parameters.AddWithValue("@Mes", dtmMes)
+        Cmd3.Parameters.AddWithValue("@Ano", Mid(Date.Now, 7, 4))
         DataGridView3 = New SqlClient.SqlDataAdapter(Cmd3)
         Tabla3 = New DataTable()
         DataGridView3.Fill(Tabla3)
@@ -570,13 +572,13 @@ Public Class VerCitas
 
         For Each fila As DataGridViewRow In DataGridView1.Rows
 
-            If fila.Cells("ANTICIPOACEPTADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPOACEPTADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.YellowGreen
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.YellowGreen
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.YellowGreen
 
             End If
-            If fila.Cells("ANTICIPORECHAZADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPORECHAZADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.Red
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.Red
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.Red
@@ -616,8 +618,9 @@ Public Class VerCitas
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
         End If
         Cmd3 = New SqlClient.SqlCommand("SELECT FECHACITA, codigotti, TRABAJADOR, PARAQUIEN, ANTICIPOCANTIDAD, OBSERVACIONES,ANTICIPOACEPTADO, ANTICIPORECHAZADO, TELEFONO, EMPRESA, IDAGENDA  
-                                    FROM AGENDA where " & VerTodos & "  PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'ALD' AND SUBSTRING(FECHACITA,5,2) = @Mes order by FECHACITA", ConectarPrivavia)
+                                    FROM AGENDA where " & VerTodos & "  PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'ALD' AND SUBSTRING(FECHACITA,5,2) = @Mes AND SUBSTRING(FECHACITA,1,4) = @Ano order by FECHACITA", ConectarPrivavia)
         Cmd3.Parameters.AddWithValue("@Mes", dtmMes)
+        Cmd3.Parameters.AddWithValue("@Ano", Mid(Date.Now, 7, 4))
         DataGridView3 = New SqlClient.SqlDataAdapter(Cmd3)
         Tabla3 = New DataTable()
         DataGridView3.Fill(Tabla3)
@@ -647,13 +650,13 @@ Public Class VerCitas
 
         For Each fila As DataGridViewRow In DataGridView1.Rows
 
-            If fila.Cells("ANTICIPOACEPTADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPOACEPTADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.YellowGreen
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.YellowGreen
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.YellowGreen
 
             End If
-            If fila.Cells("ANTICIPORECHAZADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPORECHAZADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.Red
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.Red
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.Red
@@ -707,8 +710,9 @@ Public Class VerCitas
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
         End If
         Cmd3 = New SqlClient.SqlCommand("SELECT FECHACITA, codigotti, TRABAJADOR, PARAQUIEN, ANTICIPOCANTIDAD, OBSERVACIONES,ANTICIPOACEPTADO, ANTICIPORECHAZADO, TELEFONO, EMPRESA, IDAGENDA  
-                                    FROM AGENDA where " & VerTodos & " PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'RIA' AND SUBSTRING(FECHACITA,5,2) = @Mes order by FECHACITA", ConectarPrivavia)
+                                    FROM AGENDA where " & VerTodos & " PAPELESPAROBSERVA = 'Anticipo' AND EMPRESA = 'RIA' AND SUBSTRING(FECHACITA,5,2) = @Mes AND SUBSTRING(FECHACITA,1,4) = @Ano order by FECHACITA", ConectarPrivavia)
         Cmd3.Parameters.AddWithValue("@Mes", dtmMes)
+        Cmd3.Parameters.AddWithValue("@Ano", Mid(Date.Now, 7, 4))
         DataGridView3 = New SqlClient.SqlDataAdapter(Cmd3)
         Tabla3 = New DataTable()
         DataGridView3.Fill(Tabla3)
@@ -738,13 +742,13 @@ Public Class VerCitas
 
         For Each fila As DataGridViewRow In DataGridView1.Rows
 
-            If fila.Cells("ANTICIPOACEPTADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPOACEPTADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.YellowGreen
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.YellowGreen
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.YellowGreen
 
             End If
-            If fila.Cells("ANTICIPORECHAZADO").Value = "S" Then
+            If Convert.ToString(fila.Cells("ANTICIPORECHAZADO").Value) = "S" Then
                 fila.Cells("TRABAJADOR").Style.BackColor = Color.Red
                 fila.Cells("ANTICIPOCANTIDAD").Style.BackColor = Color.Red
                 fila.Cells("PARAQUIEN").Style.BackColor = Color.Red
