@@ -18,7 +18,7 @@ Partial Public Class verfirmavb
         '********************************************
         '**************** ETT / OUTSOURCING / ALDETALLE / RIARYS  *************'
         Select Case ComboBox1VERF.SelectedItem
-            ' laborx and laborx2 are form fields. A company not listed here, such as HORECA, keeps
+            ' laborx and laborx2 are form fields. A company not listed here keeps
             ' whatever values the previous click left.
             Case "ETT"
                 valoremprVF = "1"
@@ -35,6 +35,10 @@ Partial Public Class verfirmavb
                 laborx2 = " and (PISOS.IDLABOR < '800') "
             Case "RIARYS"
                 valoremprVF = "6"
+                laborx = " inner join PISOS on ID = IDPETICION "
+                laborx2 = " and (PISOS.IDLABOR < '800') "
+            Case "HORECA"
+                valoremprVF = "9"
                 laborx = " inner join PISOS on ID = IDPETICION "
                 laborx2 = " and (PISOS.IDLABOR < '800') "
 
@@ -105,11 +109,10 @@ Partial Public Class verfirmavb
         AsignacionVariables.FiltroAdminData2 = DateTimePicker2VERF.Value
 
 
-        ' The pieces are rejoined in the order they were cut. How SQL Server reads the resulting
-        ' literal depends on the session's date format.
-        FechaSalida2 = FechaInicio3VF + "/" + FechaInicioMVF + "/" + FechaInicioAVF
-        FechaSalida3B = FechaFin3VF + "/" + FechaFinMVF + "/" + FechaFinAVF
-        'El mes tiene que ser / Dia / Ańo
+        ' The pieces are rejoined as yyyyMMdd, which SQL Server reads the same way under any
+        ' session date format.
+        FechaSalida2 = FechaInicioAVF + FechaInicioMVF + FechaInicio3VF
+        FechaSalida3B = FechaFinAVF + FechaFinMVF + FechaFin3VF
         Select Case ComboBox5VERF.SelectedItem
             ' valorCentVF is a form field. A centre not listed here keeps the previous click's
             ' value.
@@ -292,6 +295,7 @@ Partial Public Class verfirmavb
 
 
         Dim cn = New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Try
         cn.Open()
         Dim cm As New SqlCommand(CADENAUNION, cn)
 
@@ -362,11 +366,11 @@ Partial Public Class verfirmavb
         For index = 0 To DataGridView1VERF.RowCount - 1
             ' "Control realizado" is also accepted, so a cell that already holds the label keeps
             ' it.
-            If DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value = "S" Or DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value = "Control realizado" Then
+            If Convert.ToString(DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value) = "S" Or Convert.ToString(DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value) = "Control realizado" Then
                 DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value = "Control realizado"
                 DataGridView1VERF.Rows(index).Cells("OKENTRADA").Style.ForeColor = Color.Green
             Else
-                If DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value <> "S" And DataGridView1VERF.Rows(index).Cells("PARTEOK").Value = "S" Then
+                If Convert.ToString(DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value) <> "S" And DataGridView1VERF.Rows(index).Cells("PARTEOK").Value = "S" Then
                     DataGridView1VERF.Rows(index).Cells("OKENTRADA").Value = "Control gestionado"
                     DataGridView1VERF.Rows(index).Cells("OKENTRADA").Style.ForeColor = Color.DarkOrange
                 Else
@@ -374,11 +378,11 @@ Partial Public Class verfirmavb
                     DataGridView1VERF.Rows(index).Cells("OKENTRADA").Style.ForeColor = Color.Red
                 End If
             End If
-            If DataGridView1VERF.Rows(index).Cells("OKSALIDA").Value = "S" Then
+            If Convert.ToString(DataGridView1VERF.Rows(index).Cells("OKSALIDA").Value) = "S" Then
                 DataGridView1VERF.Rows(index).Cells("OKSALIDA").Value = "Control realizado"
                 DataGridView1VERF.Rows(index).Cells("OKSALIDA").Style.ForeColor = Color.Green
             Else
-                If DataGridView1VERF.Rows(index).Cells("OKSALIDA").Value <> "S" And DataGridView1VERF.Rows(index).Cells("PARTEOK").Value = "S" Then
+                If Convert.ToString(DataGridView1VERF.Rows(index).Cells("OKSALIDA").Value) <> "S" And DataGridView1VERF.Rows(index).Cells("PARTEOK").Value = "S" Then
                     DataGridView1VERF.Rows(index).Cells("OKSALIDA").Value = "Control gestionado"
                     DataGridView1VERF.Rows(index).Cells("OKSALIDA").Style.ForeColor = Color.DarkOrange
                 Else
@@ -403,7 +407,9 @@ Partial Public Class verfirmavb
         Next
 
 
+        Finally
         cn.Close()
         Cursor = Cursors.Default
+        End Try
     End Sub
 End Class
