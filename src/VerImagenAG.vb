@@ -1,8 +1,7 @@
 Public Class VerImagenAG
     Private Sub VerImagenAG_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim conai As SqlClient.SqlConnection
-        conai = New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Using conai As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         conai.Open()
 
 
@@ -32,6 +31,7 @@ Public Class VerImagenAG
         ' here.
         Dim stream As New System.IO.MemoryStream(bytes)
         Me.PictureBoxverimgag.BackgroundImage = System.Drawing.Image.FromStream(stream)
+        End Using
 
     End Sub
 End Class
