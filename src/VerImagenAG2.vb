@@ -21,7 +21,11 @@ Public Class VerImagenAG2
         comando.Parameters.AddWithValue("@id", CStr(IDParaImagenAg2))
         Dim dtabla As New DataTable
         Dim adaptador As New SqlClient.SqlDataAdapter(comando)
-        adaptador.Fill(dtabla)
+        Try
+            adaptador.Fill(dtabla)
+        Finally
+            conai.Dispose()
+        End Try
 
         Dim bytes() As Byte
         ' Only the first row is read; DAG2ID must match an entry that holds image bytes.
