@@ -14,6 +14,7 @@ Public Class VerImagenInci
         AdaptadorPREVISObt3 = New SqlClient.SqlDataAdapter(cmdSELECCANT3)
         Dim datPREVISObt3 As New DataTable
         AdaptadorPREVISObt3.Fill(datPREVISObt3)
+        conBtti3.Close()
         Dim lafoto = datPREVISObt3.Rows(0).Item("pantallazo")
         ' A NULL pantallazo shows a notice instead of an image; the form still opens, empty.
         If IsDBNull(lafoto) Then
