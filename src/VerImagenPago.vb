@@ -17,7 +17,11 @@ Public Class VerImagenPago
         odataadaptador2 = New SqlDataAdapter(odataman2)
         Dim data As New DataTable
         Dim nuevo As DataRow
-        odataadaptador2.Fill(data)
+        Try
+            odataadaptador2.Fill(data)
+        Finally
+            CS2.Dispose()
+        End Try
 
         Dim prueba
         ' visor must match a stored payment; with no row, Rows(0) throws.
