@@ -70,6 +70,7 @@ Public Class VerPedales
         End If
 
         Dim cn = New SqlConnection(CadenaConexionPrivavia)
+        Try
         cn.Open()
 
         ' Clearing the selected ID forces a new grid click before the delete button accepts a
@@ -220,9 +221,11 @@ Public Class VerPedales
         ' previous worker.
         CadenaSYDANIA = ""
         numero = Me.DataGridView1.Rows.Count.ToString
-        cn.Close()
+        Finally
+            cn.Close()
 
-        Me.Cursor = Cursors.Default
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub DateTimePicker2_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker2.ValueChanged
@@ -326,10 +329,10 @@ Public Class VerPedales
         ' The nomina checkbox is column 14 in the first layout and column 0 in the shifted one. A
         ' click saves the text now in the Nomina cell, not the checkbox state, so that text has to
         ' be edited before the box is clicked.
-        If e.ColumnIndex = 14 + sumo Or e.ColumnIndex = 0 Then
+        If (sumo = 0 And e.ColumnIndex = 14) Or (sumo = 4 And e.ColumnIndex = 0) Then
             'NOMINA
+            Dim cn = New SqlConnection(CadenaConexionPrivavia)
             Try
-                Dim cn = New SqlConnection(CadenaConexionPrivavia)
                 cn.Open()
 
                 If cn.State = ConnectionState.Open Then
@@ -393,6 +396,7 @@ Public Class VerPedales
 
                 cn.Close()
             Catch ex As Exception
+                cn.Close()
                 MsgBox("NO SE HA PODIDO MODIFICAR LA NOMINA DEL PEDAL")
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -401,10 +405,10 @@ Public Class VerPedales
         End If
 
 
-        If e.ColumnIndex = 16 + sumo Or e.ColumnIndex = 1 Then
+        If (sumo = 0 And e.ColumnIndex = 16) Or (sumo = 4 And e.ColumnIndex = 1) Then
             'FACTURACION
+            Dim cn = New SqlConnection(CadenaConexionPrivavia)
             Try
-                Dim cn = New SqlConnection(CadenaConexionPrivavia)
                 cn.Open()
 
                 If cn.State = ConnectionState.Open Then
@@ -461,16 +465,17 @@ Public Class VerPedales
 
                 cn.Close()
             Catch ex As Exception
+                cn.Close()
                 MsgBox("NO SE HA PODIDO MODIFICAR LA FACTURACION DEL PEDAL")
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
         End If
 
-        If e.ColumnIndex = 18 + sumo Or e.ColumnIndex = 2 Then
+        If (sumo = 0 And e.ColumnIndex = 18) Or (sumo = 4 And e.ColumnIndex = 2) Then
             'observaciones
+            Dim cn = New SqlConnection(CadenaConexionPrivavia)
             Try
-                Dim cn = New SqlConnection(CadenaConexionPrivavia)
                 cn.Open()
 
                 If cn.State = ConnectionState.Open Then
@@ -527,16 +532,17 @@ Public Class VerPedales
 
                 cn.Close()
             Catch ex As Exception
+                cn.Close()
                 MsgBox("NO SE HA PODIDO MODIFICAR LA OBSERVACION DEL PEDAL")
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
         End If
 
-        If e.ColumnIndex = 20 + sumo Or e.ColumnIndex = 3 Then
+        If (sumo = 0 And e.ColumnIndex = 20) Or (sumo = 4 And e.ColumnIndex = 3) Then
             'precio PEDAL
+            Dim cn = New SqlConnection(CadenaConexionPrivavia)
             Try
-                Dim cn = New SqlConnection(CadenaConexionPrivavia)
                 cn.Open()
 
                 If cn.State = ConnectionState.Open Then
@@ -598,6 +604,7 @@ Public Class VerPedales
 
                 cn.Close()
             Catch ex As Exception
+                cn.Close()
                 MsgBox("NO SE HA PODIDO MODIFICAR EL PRECIO DEL PEDAL")
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -722,7 +729,7 @@ Public Class VerPedales
             End Select
 
             Dim cn = New SqlConnection(CadenaConexionSYDANIA)
-
+            Try
             cn.Open()
 
             If cn.State = ConnectionState.Open Then
@@ -748,10 +755,11 @@ Public Class VerPedales
                 .DisplayMember = "CLNOMBRE"
                 .ValueMember = "CLCODIGO"
             End With
-
+            Finally
             Me.Cursor = Cursors.Default
 
             cn.Close()
+            End Try
 
         End If
         Me.Cursor = Cursors.Default
@@ -812,6 +820,7 @@ Public Class VerPedales
                 TextBox5.Text = Convert.ToString(dTable.Rows(0).Item("CLNOMBRE"))
                 Cli = Convert.ToString(dTable.Rows(0).Item("CLCODIGO"))
             Catch ex As Exception
+                cn.Close()
                 MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                 Me.Cursor = Cursors.Default
                 Exit Sub
