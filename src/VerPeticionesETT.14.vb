@@ -33,7 +33,7 @@ Partial Public Class VerPeticionesETT
             FechaInicio = Mid(Trim(fila.Cells("fechainicio").Value), 1, 10)
             VariableFecha = Mid(Trim(fila.Cells("fechainicio").Value), 1, 10)
             FechaFinPrevia = Mid(Trim(fila.Cells("fechafin").Value), 1, 10)
-            Dim tipocontrato = Trim(fila.Cells("tipocontrato").Value)
+            Dim tipocontrato = Trim(Convert.ToString(fila.Cells("tipocontrato").Value))
             'Buscar empresa y centro
             EmpresaPrevia = Trim(fila.Cells("empresa").Value)
             If fila.Cells("contrato").Value IsNot DBNull.Value Then
@@ -63,7 +63,7 @@ Partial Public Class VerPeticionesETT
             MsgBox("La fecha inicio del contrato tiene que ser superior al 1/11/2022")
             Exit Sub
         End If
-        If z > 1 Then
+        If z > 0 Then
             MsgBox("selecciona solo contratos de un FIJO/DISCONTINUO y no presencias")
             Exit Sub
         End If
@@ -76,8 +76,12 @@ Partial Public Class VerPeticionesETT
             Exit Sub
         End If
         ' ddmmaaaa is cut into dd/mm/aaaa and converted with the current culture. Eight characters
-        ' that do not form a valid date throw here.
-        Dim ProrrogaADate As Date = Mid(ProrrogaA, 1, 2) + "/" + Mid(ProrrogaA, 3, 2) + "/" + Mid(ProrrogaA, 5, 4)
+        ' that do not form a valid date are rejected here.
+        Dim ProrrogaADate As Date
+        If Not Date.TryParse(Mid(ProrrogaA, 1, 2) + "/" + Mid(ProrrogaA, 3, 2) + "/" + Mid(ProrrogaA, 5, 4), ProrrogaADate) Then
+            MsgBox("La fecha no es correcta")
+            Exit Sub
+        End If
         Dim ProrrogaADateComp As Date = Mid(ProrrogaADate, 1, 10)
         ' Taking the first ten characters of Now as text drops the time, so the comparison is by
         ' day and today itself is allowed. This needs a short date text of exactly ten characters.
@@ -137,14 +141,19 @@ Partial Public Class VerPeticionesETT
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
+        Dim PreguntaFechaFin As MsgBoxResult = MsgBox("¿quieres actualizar la fecha fin del contrato de: " & VariableTrabajador & " a la fecha: " & ProrrogaADate & If(Comparador = 0, " y crear las presencias?", " y borrar las presencias si las hubiera?"), MsgBoxStyle.YesNo, "¿Cambiamos la fecha fin?")
+        If PreguntaFechaFin = MsgBoxResult.No Then
+            MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         ''Ampliar el contrato
         ''AÑADIR
-        If FechaFinPrevia >= Mid(Date.Now, 1, 10) Then
+        If FechaFinDate >= ahoradate Then
             '' AÑADIR POR PRINCIPIO (FECHA DE HOY) * DEFINITIVO
             Dim AmpliarContratoNET4 As New SqlCommand("select ctfechafinreal,ctfechafinprev,ctcpd
              from no3001.dbo.contra where ctcontrato = @contrato and ctempresa = @empresa  and ctcentro = @centro", ConexionPrivavia)
-            ' These contract table updates run before the confirmation prompt further down, so
-            ' answering No there does not undo them.
+            ' These contract table updates run after the confirmation prompt above.
             AmpliarContratoNET4.Parameters.AddWithValue("@contrato", Contrato)
             AmpliarContratoNET4.Parameters.AddWithValue("@empresa", EmpresaPrevia)
             AmpliarContratoNET4.Parameters.AddWithValue("@centro", CentroPrevio)
@@ -260,7 +269,7 @@ Partial Public Class VerPeticionesETT
         'recuperar datos de la petición
         If Comparador = 0 Then
             ' Extension branch: the new end date is the same as or later than the current one.
-            Dim BorrarPregunta As MsgBoxResult = MsgBox("¿quieres actualizar la fecha fin del contrato de: " & VariableTrabajador & " a la fecha: " & ProrrogaADate & " y crear las presencias?", MsgBoxStyle.YesNo, "¿Cambiamos la fecha fin?")
+            Dim BorrarPregunta As MsgBoxResult = PreguntaFechaFin
             If BorrarPregunta = MsgBoxResult.No Then
                 MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
@@ -691,7 +700,7 @@ Partial Public Class VerPeticionesETT
             End If
         Else
             ' Reduction branch: the new end date is earlier than the current one.
-            Dim BorrarPregunta As MsgBoxResult = MsgBox("¿quieres actualizar la fecha fin del contrato de: " & VariableTrabajador & " a la fecha: " & ProrrogaADate & " y borrar las presencias si las hubiera?", MsgBoxStyle.YesNo, "¿Cambiamos la fecha fin?")
+            Dim BorrarPregunta As MsgBoxResult = PreguntaFechaFin
             If BorrarPregunta = MsgBoxResult.No Then
                 MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
