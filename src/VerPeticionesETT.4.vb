@@ -610,7 +610,7 @@ Partial Public Class VerPeticionesETT
                     VALUES('" & IDmodi & "',@idpeticion,@usuario,'" & Now & "',@modificacion)", ConexionPrivavia)
                             cm7.Parameters.AddWithValue("@idpeticion", AsignacionVariables.ResIDVPE)
                             cm7.Parameters.AddWithValue("@usuario", Trim(AsignacionVariables.NOMBREACCESO))
-                            cm7.Parameters.AddWithValue("@modificacion", "cancelado contrato de " & Trim(AsignacionVariables.ResTrabajador) & " y pasadas presencias sin cubrir")
+                            cm7.Parameters.AddWithValue("@modificacion", "cancelado contrato de " & Trim(AsignacionVariables.ResTrabajadorVPE) & " y pasadas presencias sin cubrir")
                             Dim da7 As New SqlDataAdapter(cm7)
                             Dim dt7 As New DataTable
                             da7.Fill(dt7)
@@ -742,7 +742,7 @@ Partial Public Class VerPeticionesETT
             Dim facturado As Integer = dtvpe.Rows.Count
             ' Billing blocks this column only for daily-contract rows.
             If facturado > 0 And AsignacionVariables.VarAcceso <> "10" And
-                AsignacionVariables.ResTipoContratoVPE = "diario de contrato" Then
+                AsignacionVariables.ResTipoContratoVPE = "DIARIO DE CONTRATO" Then
                 MsgBox("Ya esta facturada, para cualquier cambio habla con Marcos")
                 Me.Cursor = Cursors.Default
                 Exit Sub
