@@ -79,7 +79,7 @@ Partial Public Class VerPeticionesPisos
             MsgBox("Hay varias seleccionadas, selecciona solo un contrato")
             Exit Sub
         End If
-        If VarTiposDeFilas > 1 Then
+        If VarTiposDeFilas > 0 Then
             MsgBox("selecciona solo contratos de un FIJO/DISCONTINUO y no presencias")
             Exit Sub
         End If
