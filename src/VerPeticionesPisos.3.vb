@@ -248,6 +248,26 @@ Partial Public Class VerPeticionesPisos
 
         Dim consultaedempresa As String = ""
 
+        ' The join and the department condition apply to the main query and to the union
+        ' branch.
+        If VarAcceso <> "10" And varAutorizado = "N" Then
+
+            consultaedempresa = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on DETALLEEMPLEADOS.empresa = Restauracion.EMPRESA and DETALLEEMPLEADOS.centro = Restauracion.CENTRO and DETALLEEMPLEADOS.idcliente = Restauracion.IDCLIENTE and Restauracion.IDSUBCLIENTE = DETALLEEMPLEADOS.idsubcliente
+                                     inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO"
+
+            consultapreACTIVOSNONOS = " and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
+
+            ' With guardia unchecked, rows are limited to assignments of the current employee
+            ' and the department condition is dropped. With it checked, rows are limited to
+            ' employees of the user's department, excluding access levels 700 and 7.
+            If CheckBoxguardia.Checked = False Then
+                consultaedempresa = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on DETALLEEMPLEADOS.empresa = Restauracion.EMPRESA and DETALLEEMPLEADOS.centro = Restauracion.CENTRO and DETALLEEMPLEADOS.idcliente = Restauracion.IDCLIENTE
+                and Restauracion.IDSUBCLIENTE = DETALLEEMPLEADOS.idsubcliente and DETALLEEMPLEADOS.IDEMPLEADO = @idempleado"
+                consultapreACTIVOSNONOS = ""
+            End If
+
+        End If
+
         ' Adds a union branch of daily-contract rows whose ZONA encodes the company in character 1
         ' and the client in characters 2 to 4.
         If CheckBox7conett.Checked = True Then
@@ -255,33 +275,14 @@ Partial Public Class VerPeticionesPisos
             Dim doc As String = ""
             Dim dni As String = ""
 
-            ' Pads the client code to 3 digits, e.g. "5" becomes "005" and "42" becomes "042". For
-            ' an empty entry or one longer than 3 characters, VarIdcli keeps whatever value it
-            ' already had.
+            ' Pads the client code to 3 digits, e.g. "5" becomes "005" and "42" becomes "042". An
+            ' empty entry or one longer than 3 characters leaves VarIdcli empty, so the union
+            ' branch adds no rows rather than those of an earlier search's client.
+            VarIdcli = ""
             If Len(TextBox11PP.Text) > 0 Then
                 If Len(TextBox11PP.Text) = 2 Then VarIdcli = "0" & TextBox11PP.Text
                 If Len(TextBox11PP.Text) = 1 Then VarIdcli = "00" & TextBox11PP.Text
                 If Len(TextBox11PP.Text) = 3 Then VarIdcli = TextBox11PP.Text
-            End If
-
-            ' The join and the department condition are only set inside this branch. Without
-            ' CheckBox7conett, neither query is limited to the user's assignments.
-            If VarAcceso <> "10" And varAutorizado = "N" Then
-
-                consultaedempresa = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on DETALLEEMPLEADOS.empresa = Restauracion.EMPRESA and DETALLEEMPLEADOS.centro = Restauracion.CENTRO and DETALLEEMPLEADOS.idcliente = Restauracion.IDCLIENTE and Restauracion.IDSUBCLIENTE = DETALLEEMPLEADOS.idsubcliente
-                                     inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO"
-
-                consultapreACTIVOSNONOS = " and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
-
-                ' With guardia unchecked, rows are limited to assignments of the current employee
-                ' and the department condition is dropped. With it checked, rows are limited to
-                ' employees of the user's department, excluding access levels 700 and 7.
-                If CheckBoxguardia.Checked = False Then
-                    consultaedempresa = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on DETALLEEMPLEADOS.empresa = Restauracion.EMPRESA and DETALLEEMPLEADOS.centro = Restauracion.CENTRO and DETALLEEMPLEADOS.idcliente = Restauracion.IDCLIENTE
-                and Restauracion.IDSUBCLIENTE = DETALLEEMPLEADOS.idsubcliente and DETALLEEMPLEADOS.IDEMPLEADO = @idempleado"
-                    consultapreACTIVOSNONOS = ""
-                End If
-
             End If
 
             ' The column list must match the main SELECT in number and order, or the UNION fails
@@ -737,17 +738,17 @@ Partial Public Class VerPeticionesPisos
             If VarAcceso = "7" Then
 
 
-                If fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA") Then
                     fila.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     fila.Cells("FECHAFIN").Style.BackColor = Color.Black
-                    fila.Cells("FECHAFIN").Value = ""
-                    fila.Cells("FECHAinicio").Value = ""
+                    fila.Cells("FECHAFIN").Value = DBNull.Value
+                    fila.Cells("FECHAinicio").Value = DBNull.Value
 
                 End If
 
-                If Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA" Then
+                If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA" Then
 
-                    fila.Cells("FECHAFIN").Value = ""
+                    fila.Cells("FECHAFIN").Value = DBNull.Value
 
                 End If
 
