@@ -10,7 +10,7 @@ Public Class VerTodosUniformes
 
         Try
 
-            Dim conexion As New SqlConnection(CadenaConexionPrivavia)
+            Using conexion As New SqlConnection(CadenaConexionPrivavia)
             conexion.Open()
             'comprobar que se ha podido conectar, si es correcto, mantiene el cursor de espera, si no, salta el mensaje
             If conexion.State = ConnectionState.Open Then
@@ -77,8 +77,11 @@ Public Class VerTodosUniformes
 
             ' The filled DataTable keeps its rows after the connection closes.
             conexion.Close()
+            End Using
         Catch ex As Exception
             Throw ex
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
         Me.Cursor = Cursors.Default
