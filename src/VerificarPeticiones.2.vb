@@ -8,8 +8,8 @@ Partial Public Class VerificarPeticiones
     Public Sub AbrirHijos(frm As Form)
 
         frm.MdiParent = MDIMenu
-        frm.LayoutMdi(MdiLayout.Cascade)
         frm.Show()
+        MDIMenu.LayoutMdi(MdiLayout.Cascade)
     End Sub
 
     Private Sub VerificarPeticiones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -49,7 +49,7 @@ Partial Public Class VerificarPeticiones
         USUARIOTXT2 = Mid(DateTimePicker2VPADM.Value, 1, 10)
 
         Try
-            Dim SQLconexion As New SqlConnection(CadenaConexionSYDANIA)
+            Using SQLconexion As New SqlConnection(CadenaConexionSYDANIA)
             SQLconexion.Open()
             If SQLconexion.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -85,8 +85,11 @@ Partial Public Class VerificarPeticiones
             End With
 
             SQLconexion.Close()
+            End Using
         Catch ex As Exception
             Throw ex
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
         Me.Cursor = Cursors.Default
@@ -126,7 +129,7 @@ Partial Public Class VerificarPeticiones
         Me.Cursor = Cursors.WaitCursor
 
         Try
-            Dim SQLconexion As New SqlConnection(CadenaConexionSYDANIA)
+            Using SQLconexion As New SqlConnection(CadenaConexionSYDANIA)
             SQLconexion.Open()
             If SQLconexion.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -150,6 +153,7 @@ Partial Public Class VerificarPeticiones
             End With
 
             SQLconexion.Close()
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
