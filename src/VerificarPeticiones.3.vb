@@ -202,6 +202,7 @@ Partial Public Class VerificarPeticiones
         USUARIOTXT2 = Mid(DateTimePicker2VPADM.Value, 1, 10)
         Dim miconMarti As New SqlConnection(CadenaConexionPrivavia)
         miconMarti.Open()
+        Try
 
         dtLimpia3 = DataGridView1VPADM.DataSource
         If dtLimpia3 IsNot Nothing Then
@@ -299,7 +300,9 @@ Partial Public Class VerificarPeticiones
 
         Label4VPADM.Text = DataGridView1VPADM.Rows.Count.ToString
 
-        miconMarti.Close()
+        Finally
+            miconMarti.Close()
+        End Try
 
 
         ' Rows with CONTROLPARTE 3 have their times and hours locked and shown in dark green.
@@ -318,7 +321,8 @@ Partial Public Class VerificarPeticiones
             End If
             ' This check runs after the green styling, so a locked shift over 12 hours shows
             ' orange. The text value is converted to a number for the comparison.
-            If Convert.ToString(row.Cells("HORAS2").Value) > 12 Then
+            Dim horasFila As Decimal
+            If Decimal.TryParse(Convert.ToString(row.Cells("HORAS2").Value), horasFila) AndAlso horasFila > 12 Then
                 row.Cells("HORAS2").Style.BackColor = Color.Orange
                 row.Cells("HORAS2").Style.ForeColor = Color.Black
             End If
@@ -362,6 +366,7 @@ Partial Public Class VerificarPeticiones
 
             Dim miconMarti As New SqlConnection(CadenaConexionSYDANIA)
             miconMarti.Open()
+            Try
 
             If miconMarti.State = ConnectionState.Open Then
 
@@ -394,15 +399,17 @@ Partial Public Class VerificarPeticiones
                 ' The value member is the sub-client code that the search later sends as
                 ' @IDSUBCLIENTE.
                 .ValueMember = "cclCENTROCLIENTE"
+                ' Clearing the selected item leaves nothing chosen, so a search adds no sub-client
+                ' filter until the user picks one. The prompt is set after it.
+                .SelectedIndex = -1
                 .Text = "Selecciona Subcliente"
             End With
-            ' Clearing the selected item leaves nothing chosen, so a search adds no sub-client
-            ' filter until the user picks one.
-            ComboBox3VPADM.SelectedItem = ""
 
 
-            Me.Cursor = Cursors.Default
-            miconMarti.Close()
+            Finally
+                Me.Cursor = Cursors.Default
+                miconMarti.Close()
+            End Try
 
         End If
 
