@@ -22,6 +22,10 @@ Partial Public Class VerificarPeticiones
             ' The client filter applies only while CheckBox4VPADM is unchecked. The subclient
             ' filter is nested inside it and also needs CheckBox1 unchecked.
             If CheckBox4VPADM.Checked = False Then
+                If ComboBox4VPADM.SelectedValue Is Nothing Then
+                    MsgBox("Tienes que seleccionar un cliente")
+                    Exit Sub
+                End If
                 Cli = ComboBox4VPADM.SelectedValue.ToString
                 If CadenaVP1 = "" Then
                     CadenaVP1 = "IDCLIENTE = @idcliente"
@@ -101,6 +105,7 @@ Partial Public Class VerificarPeticiones
             Dim conn As SqlClient.SqlConnection
             conn = New SqlClient.SqlConnection(CadenaConexionPrivavia)
             conn.Open()
+            Try
 
             Dim cmd As SqlClient.SqlCommand
             ' Date range, company and centre are not read from the pickers or the branch combo
@@ -111,7 +116,7 @@ Partial Public Class VerificarPeticiones
                                     from Restauracion
                                     WHERE   (fechainicio >= @desde and fechainicio <= @hasta) AND 
                 (EMPRESA = @empresa AND CENTRO = @centro)  and IDPADRE IS NOT NULL  and ( TIPOCONTRATO = 'DIARIO DE CONTRATO' OR TIPOCONTRATO = 'CONTRATO SIN PARTE')  and (( ESTADO <> 'C' and ESTADO <> 'F' ) or estado is null)
-                 AND " & CadenaVP1 & " " & CadenaProvisionalDepto & "", conn)
+                 " & If(CadenaVP1 = "", "", " AND " & CadenaVP1) & " " & CadenaProvisionalDepto & "", conn)
             ' A parameter whose value is Nothing counts as not supplied in SqlClient, so unset
             ' values are sent as empty strings. Parameters the SQL does not reference are still
             ' added and are ignored.
@@ -127,7 +132,9 @@ Partial Public Class VerificarPeticiones
             ' Fill only runs the UPDATE here. No rows come back, so dt stays empty.
             da.Fill(dt)
 
-            conn.Close()
+            Finally
+                conn.Close()
+            End Try
             MsgBox("Todos recibidos")
         End If
     End Sub
@@ -232,8 +239,8 @@ Partial Public Class VerificarPeticiones
         USUARIOTXT = Mid(DateTimePicker1VPADM.Value, 1, 10)
         USUARIOTXT2 = ""
         USUARIOTXT2 = Mid(DateTimePicker2VPADM.Value, 1, 10)
+        Dim conn As SqlClient.SqlConnection = Nothing
         Try
-            Dim conn As SqlClient.SqlConnection
             conn = New SqlClient.SqlConnection(CadenaConexionSYDANIA)
             conn.Open()
             If conn.State = ConnectionState.Open Then
@@ -268,6 +275,9 @@ Partial Public Class VerificarPeticiones
 
         Catch x As Exception
             Throw x
+        Finally
+            If conn IsNot Nothing Then conn.Close()
+            Me.Cursor = Cursors.Default
         End Try
         ' The string is converted to the integer -1, which clears both selections. ComboBox3VPADM
         ' keeps whatever subclient list it had.
@@ -320,8 +330,8 @@ Partial Public Class VerificarPeticiones
             USUARIOTXT = Mid(DateTimePicker1VPADM.Value, 1, 10)
             USUARIOTXT2 = ""
             USUARIOTXT2 = Mid(DateTimePicker2VPADM.Value, 1, 10)
+            Dim conn As SqlClient.SqlConnection = Nothing
             Try
-                Dim conn As SqlClient.SqlConnection
                 conn = New SqlClient.SqlConnection(CadenaConexionSYDANIA)
                 conn.Open()
                 If conn.State = ConnectionState.Open Then
@@ -369,15 +379,18 @@ Partial Public Class VerificarPeticiones
                     .DataSource = dadt
                     .DisplayMember = "CCLNOMBRE"
                     .ValueMember = "cclCENTROCLIENTE"
+                    ' Cleared so no subclient is preselected. Button2VPADM refuses to run until
+                    ' one is picked. The prompt is set after it.
+                    .SelectedIndex = -1
                     .Text = "Selecciona Subcliente"
                 End With
-                ' Cleared so no subclient is preselected. Button2VPADM refuses to run until one is
-                ' picked.
-                ComboBox3VPADM.SelectedItem = ""
                 Me.Cursor = Cursors.Default
                 conn.Close()
             Catch x As Exception
                 Throw x
+            Finally
+                If conn IsNot Nothing Then conn.Close()
+                Me.Cursor = Cursors.Default
             End Try
             Me.Cursor = Cursors.Default
         End If
