@@ -289,8 +289,8 @@ Partial Public Class Conciliacion
 
         ' Three blocks joined by UNION, which also drops duplicate rows. Labours 550-799, other
         ' than 702, 716, 725, 760 and 761, get blank observations. Labours 702, 725, 760 and 761
-        ' are grouped by their own observations. Labours 716 and 801 get the day's observations
-        ' joined by STUFF/FOR XML PATH, e.g. ", A, B" becomes "A, B". Each block matches rows
+        ' are grouped by their own observations. Labours 716 and 801 get the client's observations
+        ' of the day joined by STUFF/FOR XML PATH, e.g. ", A, B" becomes "A, B". Each block matches rows
         ' either by the Cadena1 client filter or by ZONA with @empresa and @varidcli. States F and
         ' C are excluded, while a NULL state is kept.
         Dim sqlcommenddetT As New SqlCommand("SELECT substring(no3001.dbo.valuni.vunombre,2,39) as nombre, sum(PISOS.HABITACIONES) as TotalHabitaciones, 
@@ -315,6 +315,7 @@ Partial Public Class Conciliacion
                         no3001.dbo.valuni ON PISOS.IDLABOR = no3001.dbo.valuni.vucodigo 
                         inner join [no3001].[dbo].[servlineas] on
                         [sliservcontra] = CONTRASERV   and (sliempresa = EMPRESA or SUBSTRING(ZONA,1,1) = sliempresa) and (slicentro = CENTRO)  and slilinea = PLINEA    
+                        and (slicliente =  SUBSTRING(ZONA,2,3) or slicliente = IDCLIENTE)
 						where (RESTAURACION.FECHAinicio = @fecha AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)  
 						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO' and ( PISOS.IDLABOR  in (702,725,760,761) )  " & Cadena1 & ") 
                         or (RESTAURACION.FECHAinicio = @fecha  and (pisos.idlabor  in (702,725,760,761) )
@@ -330,6 +331,7 @@ Partial Public Class Conciliacion
                         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
 						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO' and ( PISOS.IDLABOR = '716'
 						or PISOS.IDLABOR = '801' ) and PISOS.IDLABOR not IN (725,760,761)  
+                        and (1 = 1 " & Cadena1 & " or (SUBSTRING(ZONA,1,1) = @empresa AND SUBSTRING(ZONA,2,3) = @varidcli and centro = @centro))
                         FOR XML PATH('')), 1, 2, '') As OBSERVACIONES,PISOS.CONCILIADO FROM  PISOS left JOIN
                         RESTAURACION ON RESTAURACION.ID = PISOS.IDPETICION INNER JOIN
                         no3001.dbo.valuni ON PISOS.IDLABOR = no3001.dbo.valuni.vucodigo
