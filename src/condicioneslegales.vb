@@ -66,7 +66,6 @@ Public Class condicioneslegales
             Catch ex As Exception
                 MsgBox("Error al guardar las trazas del detalle condiciones" & vbNewLine & ex.Message)
                 Me.Cursor = Cursors.Default
-                Exit Sub
             End Try
 
             'enviamos correo para notificar el cambio
@@ -99,7 +98,7 @@ Public Class condicioneslegales
                 .Port = My.Settings.SmtpPort
                 .Host = My.Settings.MailEmpresa
                 .Credentials = New System.Net.NetworkCredential("gestion.usuarios@empresa.example", "<SMTP_PASSWORD>")
-                .EnableSsl = False
+                .EnableSsl = True
             End With
 
             With MyMailMessage
@@ -114,8 +113,8 @@ Public Class condicioneslegales
                     & "En el próximo inicio de sesión se le solicitara cambiar la contraseña" & "<br/>"
                 .Body += "</TABLE><br/>" & "Gestionado automaticamente por BelteLio Movil" & "<br/>" _
                     & "Correo enviado automaticamente, no responda a este correo. Cualquier duda contacte con informatica@empresa.example" & "<br/>" _
-                    & "<font size = " & Size & ">" & "<font face= " & Chr(34) & "Verdana, Arial, Helvetica, sans-serif" & Chr(34) _
-                    & "<font color = " & Chr(34) & "Teal" & Chr(34) & ">" & "<font style = " & Chr(34) & "font-style: italic" & Chr(34) & "<br/>" _
+                    & "<font size = " & Size & ">" & "<font face= " & Chr(34) & "Verdana, Arial, Helvetica, sans-serif" & Chr(34) & ">" _
+                    & "<font color = " & Chr(34) & "Teal" & Chr(34) & ">" & "<font style = " & Chr(34) & "font-style: italic" & Chr(34) & ">" & "<br/>" _
                     & "<img src= " & DireccionFaldon & " height=" & HeightFaldon & " width=" & WidthFaldon & " />" & "<br/>" _
                     & "AVISO" & "<br/>" _
                         & "El presente correo electrónico y ficheros adjuntos son confidenciales, siendo para el uso exclusivo del " _
@@ -138,7 +137,10 @@ Public Class condicioneslegales
             Try
                 Mailer.Send(MyMailMessage)
             Catch ex As Exception
-                MessageBox.Show("Error: " & ex.Message, "Error al enviar correo", MessageBoxButtons.OK)
+                MessageBox.Show("Error: " & ex.Message & vbNewLine & "Contraseña temporal: " & passdef, "Error al enviar correo", MessageBoxButtons.OK)
+            Finally
+                MyMailMessage.Dispose()
+                Mailer.Dispose()
             End Try
 
             Me.Cursor = Cursors.Default
