@@ -42,6 +42,8 @@ Public Class craepdfPartido
             rutaPDF = OpenFileDialog1.FileName
             lblRuta.Text = "PDF seleccionado: " & rutaPDF
             NombreCompleto = IO.Path.GetFileName(rutaPDF)
+        Else
+            Exit Sub
         End If
 
         Dim strNombreCompleto As String
@@ -132,7 +134,7 @@ Public Class craepdfPartido
                     If Not gruposPorDni.ContainsKey(dniHallado) Then
                         gruposPorDni(dniHallado) = New List(Of Integer)()
                     End If
-                    gruposPorDni(dniHallado).Add(nPag)
+                    If Not gruposPorDni(dniHallado).Contains(nPag) Then gruposPorDni(dniHallado).Add(nPag)
                 Next
             Next
 
@@ -441,7 +443,7 @@ Public Class craepdfPartido
                 Dim readerFechaServer As SqlDataReader = cmdFechaServer.ExecuteReader()
 
                 If readerFechaServer.Read() Then
-                    FechaDoc = readerFechaServer("FECHASERVER").ToString()
+                    FechaDoc = CDate(readerFechaServer("FECHASERVER")).ToString("yyyy-MM-ddTHH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture)
                 End If
 
                 readerFechaServer.Close()
@@ -536,6 +538,7 @@ Public Class craepdfPartido
                 Dim cmdInsertarArchivo As New SqlCommand(sqlInsertarArchivo, ConexionPrivavia)
                 cmdInsertarArchivo.Parameters.AddWithValue("@iddoc", IdDocumentoInsertado)
                 cmdInsertarArchivo.ExecuteNonQuery()
+                ContadorArchivosEnviados += 1
 
                 ' Mover el archivo procesado a carpeta "Enviados..."
                 Try
@@ -594,9 +597,11 @@ Public Class craepdfPartido
             IO.Directory.CreateDirectory(rutaDestinoOriginal)
         End If
 
-        Dim rutaCompletaOriginal As String = IO.Path.Combine(rutaDestinoOriginal, NombreCompleto)
-        IO.File.Move(rutaPDF, rutaCompletaOriginal)
-        MessageBox.Show(Contador & " Documentos enviado a la base de datos correctamente.", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If ContadorArchivosEnviados = Contador AndAlso IO.File.Exists(rutaPDF) Then
+            Dim rutaCompletaOriginal As String = IO.Path.Combine(rutaDestinoOriginal, NombreCompleto)
+            IO.File.Move(rutaPDF, rutaCompletaOriginal)
+        End If
+        MessageBox.Show(ContadorArchivosEnviados & " Documentos enviado a la base de datos correctamente.", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         DataGridViewVerPDF.Rows.Clear()
         DataGridViewVerPDF.Columns.Clear()
@@ -653,8 +658,8 @@ Public Class craepdfPartido
     End Sub
 
     ''' <summary>
-    ''' Splits the combined PDF into one file per ID. Reading and grouping run in the background;
-    ''' copying pages runs on the UI thread after Await.
+    ''' Splits the combined PDF into one file per ID. Reading, grouping and copying pages run in
+    ''' the background.
     ''' </summary>
     Private Async Sub btnExtraer_Click(sender As Object, e As EventArgs) Handles btnFiltrar.Click
 
@@ -732,13 +737,17 @@ Public Class craepdfPartido
         End Sub
     )
 
-            Dim resultado As ResultadoDivision = Await Task.Run(Function() ExtraerYDividirPDF(rutaPDF, carpetaDestino, tipoDocPDF, TextBoxPeriodo.Text.Trim(), CheckBoxPDFNomTra.Checked, CheckBoxPDFTTI.Checked))
+            Dim periodo As String = TextBoxPeriodo.Text.Trim()
+            Dim incluirNombre As Boolean = CheckBoxPDFNomTra.Checked
+            Dim incluirCodigo As Boolean = CheckBoxPDFTTI.Checked
+            Dim resultado As ResultadoDivision = Await Task.Run(Function() ExtraerYDividirPDF(rutaPDF, carpetaDestino, tipoDocPDF, periodo, incluirNombre, incluirCodigo))
             ' Math.Max keeps the maximum at least 1.
             ProgressBar1.Maximum = Math.Max(1, resultado.TotalPasos)
             ' 5) Ahora, solo generamos (copiamos las páginas) los archivos
             '    para cada trabajador detectado.
             ' -------------------------------------------------------------------------
             Dim pasoActual As Integer = 0
+            Await Task.Run(Sub()
             For Each trabajo As TrabajoPdf In resultado.Trabajos
 
                 ' Creamos el PDF con las páginas detectadas
@@ -765,6 +774,7 @@ Public Class craepdfPartido
                     End Using
                 End Using
             Next
+                           End Sub)
 
             MessageBox.Show("Proceso completado. PDFs guardados en: " & carpetaDestino)
         Catch ex As Exception
