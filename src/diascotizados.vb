@@ -169,11 +169,11 @@ DiasUnicos AS (
         AND ISNULL(c.ctfechafinreal, c.ctfechafinprev) >= y.FechaInicioAnual
     CROSS APPLY (
         -- Genera cada día individualmente entre la fecha de inicio y la fecha de fin del contrato
-        SELECT DATEADD(DAY, n, c.ctfechaini) AS FechaTrabajo
-        FROM (SELECT TOP (DATEDIFF(DAY, c.ctfechaini, ISNULL(c.ctfechafinreal, c.ctfechafinprev)) + 1) 
+        SELECT DATEADD(DAY, n, CASE WHEN c.ctfechaini > y.FechaInicioAnual THEN c.ctfechaini ELSE y.FechaInicioAnual END) AS FechaTrabajo
+        FROM (SELECT TOP (DATEDIFF(DAY, CASE WHEN c.ctfechaini > y.FechaInicioAnual THEN c.ctfechaini ELSE y.FechaInicioAnual END, ISNULL(c.ctfechafinreal, c.ctfechafinprev)) + 1) 
                      ROW_NUMBER() OVER (ORDER BY (SELECT NULL)) - 1 AS n
               FROM sys.all_objects) AS x
-        WHERE DATEADD(DAY, n, c.ctfechaini) BETWEEN y.FechaInicioAnual AND y.FechaFinAnual
+        WHERE DATEADD(DAY, n, CASE WHEN c.ctfechaini > y.FechaInicioAnual THEN c.ctfechaini ELSE y.FechaInicioAnual END) BETWEEN y.FechaInicioAnual AND y.FechaFinAnual
     ) AS d
     WHERE c.ctempresa = 1 " & vcb & "
      and c.ctcentro = '" & valorCentroVPPz & "' and c.ctcliente = @cliente  -- Filtro para el cliente específico
@@ -240,6 +240,7 @@ ORDER BY Nombre"
             DaContratos01.Fill(DtContrato01)
         Catch ex As Exception
             MsgBox("Error al buscar los dias de los trabajadores", MsgBoxStyle.Critical)
+            ConexionSYDANIA.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -255,7 +256,7 @@ ORDER BY Nombre"
 
     ''' <summary>
     ''' This builds a new workbook from whatever the grid shows, with the logo inserted from a file
-    ''' written into the program folder on each export.
+    ''' written into the temporary folder on each export.
     ''' </summary>
     Private Sub PictureBox2expy_Click(sender As Object, e As EventArgs) Handles PictureBox2expy.Click
 
@@ -332,7 +333,7 @@ ORDER BY Nombre"
 
 
         ' Ruta donde se guardará temporalmente la imagen
-        Dim tempPath As String = IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim tempPath As String = IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
 
         ' Guardamos el logo en la ruta temporal
         My.Resources.logopegatina2.Save(tempPath)
@@ -430,6 +431,10 @@ ORDER BY Nombre"
                     ' itself.
                     TextBox8PPz.Text = Convert.ToString(DtContrato01.Rows(0).Item("CLNOMBRE"))
                     cliz = Convert.ToString(DtContrato01.Rows(0).Item("CLCODIGO"))
+                    ComboBoxDPTODZ.DataSource = Nothing
+                    ComboBoxDPTODZ.Items.Clear()
+                    ComboBoxDPTODZ.Text = ""
+                    DptoSel = ""
 
 
                 Catch ex As Exception
@@ -460,7 +465,7 @@ ORDER BY Nombre"
         Me.Cursor = Cursors.WaitCursor
 
         Dim SqlCommand = New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3001.dbo.clientes
-                inner join no3001.dbo.cencli on clEMPRESA = cclempresa and clcodigo = cclcodigo 
+                left join no3001.dbo.cencli on clEMPRESA = cclempresa and clcodigo = cclcodigo 
                 where  clcodigo = @cliz and CLEMPRESA = 1 AND CLCENTRO = '" & valorCentroVPPz & "'", ConexionPrivavia)
         SqlCommand.Parameters.AddWithValue("@cliz", Convert.ToString(cliz))
         Dim da As SqlDataAdapter = New SqlDataAdapter(SqlCommand)
