@@ -17,7 +17,7 @@ Public Class filtroprueba
     End Sub
 
     Private Sub filtroprueba_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim conn As SqlConnection = New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Using conn As SqlConnection = New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
         conn.Open()
 
         If conn.State = ConnectionState.Open Then
@@ -52,6 +52,7 @@ Public Class filtroprueba
         da = New SqlClient.SqlDataAdapter(cmd)
         da.Fill(ds)
 
+        End Using
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
