@@ -225,7 +225,7 @@ Public Class gestionpreguntas
     ''' Only clicks in the tick column change state. Clicks in other columns do nothing.
     ''' </summary>
     Private Sub DataGridViewPreg_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewPreg.CellClick
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             ' The grid is ReadOnly, so the click does not flip the tick. The value still reflects
             ' the last load. Unticked writes PREGUNTAACTIVA = 0, ticked writes 1.
             If DataGridViewPreg.CurrentRow.Cells("prea").Value = False Then
