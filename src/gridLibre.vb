@@ -167,8 +167,9 @@ Public Class gridlibre
         Dim contdefilas As Integer = 0
         Dim datadiaasigna, datclisigna
 
-        ' The delete runs on its own, outside any transaction. If an insert below fails, the loop
-        ' stops and only the cells inserted so far stay stored.
+        ' The delete and the inserts share one transaction. If an insert below fails, the loop
+        ' stops and the stored cells are left as they were.
+        Dim transaccion As SqlTransaction = Nothing
         Dim consulat As SqlCommand = New SqlCommand("delete FROM PRIVAVIA.dbo.CUADRANTEEXCEL where EXIDCUADRANTE = @idcuadrante ", ConexionPrivavia)
         consulat.Parameters.AddWithValue("@idcuadrante", Convert.ToString(IDCUADRANTE))
 
@@ -176,10 +177,14 @@ Public Class gridlibre
         Dim dtp As New DataTable()
 
         Try
+            ConexionPrivavia.Open()
+            transaccion = ConexionPrivavia.BeginTransaction()
+            consulat.Transaction = transaccion
             ' Fill only runs the statement here; the table stays empty.
             sda.Fill(dtp)
 
         Catch ex As Exception
+            DeshacerGuardado(transaccion)
             MsgBox("No se ha podido guardar la información del cuadrante" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -206,6 +211,7 @@ Public Class gridlibre
                     insrtcabcuadrante.Parameters.AddWithValue("@comentario", comentario)
                     insrtcabcuadrante.Parameters.AddWithValue("@izq", posdeceldaleft)
                     insrtcabcuadrante.Parameters.AddWithValue("@arriba", posdeceldatop)
+                    insrtcabcuadrante.Transaction = transaccion
                     Dim sdains As SqlDataAdapter = New SqlDataAdapter(insrtcabcuadrante)
                     Dim dtins As New DataTable()
 
@@ -213,6 +219,7 @@ Public Class gridlibre
                         sdains.Fill(dtins)
 
                     Catch ex As Exception
+                        DeshacerGuardado(transaccion)
                         MsgBox("No se ha podido guardar la información del cuadrante" & vbLf & ex.Message, MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
@@ -229,8 +236,26 @@ Public Class gridlibre
             End If
         Next
 
+        Try
+            transaccion.Commit()
+        Catch ex As Exception
+            DeshacerGuardado(transaccion)
+            MsgBox("No se ha podido guardar la información del cuadrante" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End Try
+        ConexionPrivavia.Close()
+
         MsgBox("Guardado con exito")
 
+    End Sub
+
+    Private Sub DeshacerGuardado(transaccion As SqlTransaction)
+        Try
+            If transaccion IsNot Nothing Then transaccion.Rollback()
+        Catch ex As Exception
+        End Try
+        ConexionPrivavia.Close()
     End Sub
 
     ''' <summary>
@@ -364,8 +389,8 @@ Public Class gridlibre
         ' there is one, always sits at row 3. Cells of rows below empdigi are skipped. Each
         ' finished line, each line with an empty name and each header moves it on by one.
         Dim empdigi = 4
-        Dim ndiastrabajador = 0
-        Dim conthoras = 0
+        Dim ndiastrabajador As Double = 0
+        Dim conthoras As Double = 0
         Dim miercoles = 0
         Dim contdias = 0
         Dim contdedias = 0
@@ -558,6 +583,12 @@ siguientecelda:
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
 
+        For i = FlowLayoutPanelcabcu.Controls.Count - 1 To 0 Step -1
+            FlowLayoutPanelcabcu.Controls(i).Dispose()
+        Next
+        For i = FlowLayoutPanelcu.Controls.Count - 1 To 0 Step -1
+            FlowLayoutPanelcu.Controls(i).Dispose()
+        Next
         FlowLayoutPanelcabcu.Controls.Clear()
         FlowLayoutPanelcu.Controls.Clear()
 
@@ -599,8 +630,12 @@ siguientecelda:
             Exit Sub
         End Try
 
-        ' When the roster row is not found, every count stays 0, and Mescu and añocu keep their
-        ' previous values.
+        ' When the roster row is not found, no grid is built.
+        If dtp.Rows.Count <> 1 Then
+            MsgBox("No se ha podido encontrar el cuadrante")
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         If dtp.Rows.Count = 1 Then
             ''Recuperar los datos de la columna que nos interecan y esta localizada en las columnas 
             contgo = Convert.ToString(dtp.Rows(0).Item("CUGOBER"))
