@@ -107,7 +107,7 @@ Partial Public Class presenciassincontrato
             Else
                 ' Without grouping, the first row of each run of equal FECHAINICIO values is
                 ' shaded. This step reads FECHAINICIO on every row.
-                If Trim(row.Cells("FECHAINICIO").Value) = a1 Then
+                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) = a1 Then
                 Else
                     row.Cells("cliente").Style.BackColor = Color.LightSalmon()
                     row.Cells("subcliente").Style.BackColor = Color.LightSalmon()
@@ -116,7 +116,7 @@ Partial Public Class presenciassincontrato
                     row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon()
                     row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon()
 
-                    a1 = Trim(row.Cells("FECHAINICIO").Value)
+                    a1 = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
                 End If
 
             End If
@@ -258,7 +258,7 @@ Partial Public Class presenciassincontrato
                 End If
 
             Else
-                If Trim(row.Cells("FECHAINICIO").Value) = a1 Then
+                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) = a1 Then
                 Else
                     row.Cells("cliente").Style.BackColor = Color.LightSalmon()
                     row.Cells("subcliente").Style.BackColor = Color.LightSalmon()
@@ -267,7 +267,7 @@ Partial Public Class presenciassincontrato
                     row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon()
                     row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon()
 
-                    a1 = Trim(row.Cells("FECHAINICIO").Value)
+                    a1 = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
                 End If
             End If
             If row.Cells("BBDD").Value IsNot DBNull.Value And row.Cells("USUARIORESERVA").Value IsNot DBNull.Value Then
