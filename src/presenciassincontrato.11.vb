@@ -102,8 +102,8 @@ Partial Public Class presenciassincontrato
                         Exit Sub
                     Else
                         If fechainicioP = fechainicioN Then
-                            ' Hours are converted from the cell text and added to the previous
-                            ' row's hours when both start on the same date. For example, 5
+                            ' Hours are converted from the cell text and added to that day's
+                            ' running total when both start on the same date. For example, 5
                             ' then 4 hours gives 9, which is over 8 and is rejected.
                             totalhoras = totalhoras + Trim(row.Cells("horas").Value)
                             If totalhoras > 8 Then
@@ -113,12 +113,12 @@ Partial Public Class presenciassincontrato
                             End If
                         End If
                     End If
+                    ' The total restarts at this row's hours when the day changes, so rows of
+                    ' the same day keep adding up. Three 3-hour shifts on one day give 6 and
+                    ' then 9, and the third is rejected.
+                    If fechainicioP <> fechainicioN Then totalhoras = Trim(row.Cells("horas").Value)
                     horainicioP = horaInicioN
                     fechainicioP = fechainicioN
-                    ' The total is reset to this row's hours, so the next row is added only to
-                    ' this one. Three 3-hour shifts on one day give 6 and then 6, and none is
-                    ' rejected.
-                    totalhoras = Trim(row.Cells("horas").Value)
                 End If
             Next
 
@@ -364,11 +364,13 @@ Partial Public Class presenciassincontrato
                                 horafinPC = Trim(row.Cells("horasalida").Value)
 
                                 ' idtra and trabajadoraux are overwritten for every selected
-                                ' row. After the loop they hold the last selected row's
-                                ' worker, which is the one used for the name lookup, the
+                                ' row that has a worker. After the loop they hold the last such
+                                ' row's worker, which is the one used for the name lookup, the
                                 ' document and the log.
-                                idtra = Trim(row.Cells("idtrabajador").Value)
-                                trabajadoraux = Trim(row.Cells("trabajador").Value)
+                                If Not row.Cells("idtrabajador").Value Is DBNull.Value Then
+                                    idtra = Trim(row.Cells("idtrabajador").Value)
+                                    trabajadoraux = Trim(row.Cells("trabajador").Value)
+                                End If
 
                                 Dim sentenciaPCT As SqlCommand
                                 Dim tablaPCT As DataTable
@@ -559,7 +561,12 @@ Partial Public Class presenciassincontrato
                             End Try
                             Dim eltrabajador As String
                             ' The worker must exist in trabajador for the current company and
-                            ' centre. An empty result makes Rows(0) throw.
+                            ' centre. An empty result stops here with a message.
+                            If tablaempresa.Rows.Count = 0 Then
+                                MsgBox("No se ha podido obtener el nombre del trabajador", MsgBoxStyle.Critical)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
+                            End If
                             eltrabajador = Convert.ToString(tablaempresa.Rows(0)("trnombre"))
 
                             ' PorraDoc is both the file name and the DSNOMBREDOC key. It joins
@@ -597,7 +604,9 @@ Partial Public Class presenciassincontrato
                                 ' name. FileShare.None keeps the file locked until doc.Close.
                                 writer = PdfWriter.GetInstance(doc, New FileStream(rutapdf, FileMode.Create, FileAccess.Write, FileShare.None))
                             Catch ex As Exception
-
+                                MsgBox("No se ha podido crear el documento PDF" & vbLf & ex.Message, MsgBoxStyle.Critical)
+                                Me.Cursor = Cursors.Default
+                                Exit Sub
                             End Try
 
                             doc.AddTitle("LLamamiento")
@@ -813,9 +822,9 @@ Partial Public Class presenciassincontrato
                             Dim adaptadorRecogeIdDocumento As SqlDataAdapter
                             Dim IdDocInsertado As String
                             ' The insert returns no key, so the new document is looked up
-                            ' again by its file name.
+                            ' again by its file name, among the rows with no stored PDF yet.
                             sentenciaRecogeIdDocumento = New SqlCommand("SELECT DSID FROM DOCUMENTOS
-        WHERE DSNOMBREDOC = @nombredoc ", ConexionPrivavia)
+        WHERE DSNOMBREDOC = @nombredoc AND DSDOCUMENTO IS NULL ", ConexionPrivavia)
                             sentenciaRecogeIdDocumento.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
                             adaptadorRecogeIdDocumento = New SqlDataAdapter(sentenciaRecogeIdDocumento)
                             tablaRecogerIdDocumento = New DataTable
@@ -876,6 +885,7 @@ Partial Public Class presenciassincontrato
                                 Catch ex As Exception
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Error al insertr detalle del documento")
+                                    Exit Sub
                                 End Try
 
                                 'ACTUALIZAR LA PETICION COMO ENVIADA
@@ -893,6 +903,7 @@ Partial Public Class presenciassincontrato
                                 Catch ex As Exception
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Error al actualizar la petición")
+                                    Exit Sub
                                 End Try
                             Next
                             ' The action is logged once per document with the local time, not
