@@ -117,10 +117,11 @@ Partial Public Class presenciassincontrato
                             VarDeVuelta = 0
                             Return
                         End If
+                    Else
+                        horasgenerales = Trim(row.Cells("horas").Value)
                     End If
                     lv = ll5
                     id = ll4
-                    horasgenerales = Trim(row.Cells("horas").Value)
                 End If
             Next
 
@@ -323,8 +324,10 @@ Partial Public Class presenciassincontrato
                     ll0 = Trim(row.Cells("fechainicio").Value)
                     ll1 = Trim(row.Cells("horaentrada").Value)
                     ll3 = Trim(row.Cells("horasalida").Value)
-                    IDTRABAJADOR = Trim(row.Cells("idtrabajador").Value)
-                    ll8 = Trim(row.Cells("trabajador").Value)
+                    If row.Cells("idtrabajador").Value IsNot DBNull.Value Then
+                        IDTRABAJADOR = Trim(row.Cells("idtrabajador").Value)
+                        ll8 = Trim(row.Cells("trabajador").Value)
+                    End If
 
                     Dim sqlCommand001 As New SqlClient.SqlCommand("SELECT * FROM restauracion
          WHERE  EMPRESA = @empresa AND CENTRO = @centro  
@@ -475,6 +478,11 @@ Partial Public Class presenciassincontrato
                 Me.Cursor = Cursors.Default
                 Return
             End Try
+            If sqlTable010.Rows.Count = 0 Then
+                MsgBox("No se ha podido obtener el nombre del trabajador", vbCritical)
+                Me.Cursor = Cursors.Default
+                Return
+            End If
             Dim nombre_trabajador As String = Convert.ToString(sqlTable010.Rows(0)("trnombre"))
 
             PorraDoc = Trim(IDTRABAJADOR) & "1" & Trim(IDEmpleado) & Trim(valorEmpresa) & Trim(valorCentro) & Trim(CliTraMensual) & Trim(CatTraMensual) & Trim(FSINICIO2) & Trim(FSINICIO3) & Trim(FSINICIO4) & Mid(grupo2, 1, 2)
@@ -500,7 +508,10 @@ Partial Public Class presenciassincontrato
             Try
                 PDF = iTextSharp.text.pdf.PdfWriter.GetInstance(pdfDoc, New FileStream(rutasel, FileMode.Create, FileAccess.Write, FileShare.None))
             Catch ex As Exception
-
+                MsgBox("No se ha podido crear el documento PDF" & vbLf & ex.Message, vbCritical)
+                System.IO.File.Delete(rutaenRed)
+                Me.Cursor = Cursors.Default
+                Return
             End Try
             'informacion del documento
             pdfDoc.AddTitle("LLamamiento")
@@ -640,9 +651,9 @@ Partial Public Class presenciassincontrato
                 Return
             End Try
             'necesito el id del documento que acabo de insertar
-            'Compruebo que esta ya en la tabla
+            'Compruebo que esta ya en la tabla, entre los que aun no tienen el PDF guardado
             Dim sqlCommand4y As New SqlClient.SqlCommand("SELECT DSID FROM DOCUMENTOS
-        WHERE DSNOMBREDOC = @nombredoc ", ConexionPrivavia)
+        WHERE DSNOMBREDOC = @nombredoc AND DSDOCUMENTO IS NULL ", ConexionPrivavia)
             sqlCommand4y.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
             Dim sqlDaa4y As New SqlClient.SqlDataAdapter(sqlCommand4y)
             Dim sqlTable4y As New System.Data.DataTable
@@ -661,12 +672,12 @@ Partial Public Class presenciassincontrato
                 Dim respons As System.Net.HttpWebRequest
                 respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=A")
                 nfirma = "A"
-                respons.GetResponse()
+                respons.GetResponse().Close()
             Else
                 Dim respons As System.Net.HttpWebRequest
                 respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=R")
                 nfirma = "R"
-                respons.GetResponse()
+                respons.GetResponse().Close()
             End If
 
 
@@ -690,6 +701,7 @@ Partial Public Class presenciassincontrato
                 Catch ex As Exception
                     Me.Cursor = Cursors.Default
                     MsgBox("Error al insertr detalle del documento")
+                    Return
                 End Try
 
                 Dim sqlComand0A As New SqlClient.SqlCommand("update RESTAURACION set ESTADODOCUMENTO = @estado 
@@ -703,9 +715,10 @@ Partial Public Class presenciassincontrato
                 Catch ex As Exception
                     Me.Cursor = Cursors.Default
                     MsgBox("Error al actualizar la petición")
+                    Return
                 End Try
 
-                If nfirma = "R" Then
+                If nfirma = "R" And L = 0 Then
                     Dim sqlComandod As New SqlClient.SqlCommand("insert into FECHASASOCIADASTRA ( FIIDTRABAJADOR,FIEMPRESA,fidesde,fihasta,ficausa )
                     values (@trabajador,@empresa,@desde,@hasta,'RECHAZO DE LLAMAMIENTO')", ConexionPrivavia)
                     sqlComandod.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
