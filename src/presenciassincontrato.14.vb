@@ -103,9 +103,9 @@ Partial Public Class presenciassincontrato
         Next
 
         For Each row As DataGridViewRow In DataGridView1VPETTSC.Rows
-            Dim fila As Integer = DataGridView1VPETTSC.CurrentRow.Index
+            Dim fila As Integer = row.Index
             Dim idpresenciaconfig As String = ""
-            Dim valorCelda As Boolean = DataGridView1VPETTSC.CurrentCell.EditedFormattedValue
+            Dim valorCelda As Boolean = row.Cells("selpc").EditedFormattedValue
             If valorCelda = False Then
 
                 idpresenciaconfig = Trim(row.Cells("ID").Value)
@@ -115,9 +115,10 @@ Partial Public Class presenciassincontrato
                 Dim da4vptt5 = New SqlDataAdapter(sql5vptt5)
                 Dim dt4vptt5 = New DataTable
                 da4vptt5.Fill(dt4vptt5)
-                Dim selpres As String = Trim(row.Cells("BBDD").Value)
+                Dim selpres As String = "0"
+                If dt4vptt5.Rows.Count > 0 AndAlso dt4vptt5.Rows(0)("BBDD") IsNot DBNull.Value Then selpres = Trim(dt4vptt5.Rows(0)("BBDD").ToString())
                 ' 1 means free and 2 means reserved; each case moves the record to the other
-                ' state. The value tested comes from the grid cell.
+                ' state. The value tested is read from the database.
                 Select Case selpres
                     Case 1
                         Try
@@ -169,7 +170,8 @@ Partial Public Class presenciassincontrato
                 Dim da4vptt5 = New SqlDataAdapter(sql5vptt5)
                 Dim dt4vptt5 = New DataTable
                 da4vptt5.Fill(dt4vptt5)
-                Dim selpres As String = Trim(row.Cells("BBDD").Value)
+                Dim selpres As String = "0"
+                If dt4vptt5.Rows.Count > 0 AndAlso dt4vptt5.Rows(0)("BBDD") IsNot DBNull.Value Then selpres = Trim(dt4vptt5.Rows(0)("BBDD").ToString())
                 Select Case selpres
                     Case 1
                         Try
@@ -232,7 +234,7 @@ Partial Public Class presenciassincontrato
                 ' Only the first row of each run of equal idpadre2 values is coloured. The
                 ' comparison is with the previous row, so the groups follow the current sort
                 ' order. Colours are set here but never cleared.
-                If Trim(row5.Cells("idpadre2").Value) <> idunic Then
+                If row5.Cells("idpadre2").Value IsNot DBNull.Value AndAlso Trim(row5.Cells("idpadre2").Value) <> idunic Then
                     row5.Cells("cliente").Style.BackColor = Color.LightCoral
                     row5.Cells("subcliente").Style.BackColor = Color.LightCoral
                     row5.Cells("faltan").Style.BackColor = Color.LightCoral
@@ -242,14 +244,14 @@ Partial Public Class presenciassincontrato
                     idunic = Trim(row5.Cells("idpadre2").Value)
                 End If
             Else
-                If Trim(row5.Cells("FECHAINICIO").Value) <> idunic Then
+                If Trim(Convert.ToString(row5.Cells("FECHAINICIO").Value)) <> idunic Then
                     row5.Cells("cliente").Style.BackColor = Color.LightSalmon
                     row5.Cells("subcliente").Style.BackColor = Color.LightSalmon
                     row5.Cells("faltan").Style.BackColor = Color.LightSalmon
                     row5.Cells("categoria").Style.BackColor = Color.LightSalmon
                     row5.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
                     row5.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
-                    idunic = Trim(row5.Cells("FECHAINICIO").Value)
+                    idunic = Trim(Convert.ToString(row5.Cells("FECHAINICIO").Value))
                 End If
             End If
 
@@ -376,14 +378,14 @@ Partial Public Class presenciassincontrato
                 End If
 
             Else
-                If Trim(row5.Cells("FECHAINICIO").Value) <> idunic Then
+                If Trim(Convert.ToString(row5.Cells("FECHAINICIO").Value)) <> idunic Then
                     row5.Cells("cliente").Style.BackColor = Color.LightSalmon
                     row5.Cells("subcliente").Style.BackColor = Color.LightSalmon
                     row5.Cells("faltan").Style.BackColor = Color.LightSalmon
                     row5.Cells("categoria").Style.BackColor = Color.LightSalmon
                     row5.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
                     row5.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
-                    idunic = Trim(row5.Cells("FECHAINICIO").Value)
+                    idunic = Trim(Convert.ToString(row5.Cells("FECHAINICIO").Value))
                 End If
 
             End If
