@@ -92,11 +92,11 @@ Partial Public Class presenciassincontrato
                     End If
 
 
-                    ' This join matches on company and client code only. The centre is limited by
-                    ' the CLCENTRO filter, and DISTINCT removes the repeats from multiple detail
-                    ' rows.
+                    ' This join matches on company, client code and centre. The centre is also
+                    ' limited by the CLCENTRO filter, and DISTINCT removes the repeats from multiple
+                    ' detail rows.
                     Dim cmd2 As SqlCommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
                     cmd2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
@@ -212,11 +212,11 @@ Partial Public Class presenciassincontrato
 
                 Catch ex As Exception
 
-                    ' A failure stops the loop at this row. Later ticked rows are not released,
-                    ' and the two connections below are not closed.
+                    ' A failure shows a message and the loop moves on to the next ticked row,
+                    ' so the two connections below are still closed.
                     MsgBox("Error a la hora de liberar la presencia", vbCritical)
                     Me.Cursor = Cursors.Default
-                    Exit Sub
+                    Continue For
                 End Try
 
             End If
