@@ -88,7 +88,8 @@ Public Class pruebaFiltros
         With DataGridViewVerPetPis
 
             ' These seven unbound columns are added before any DataSource is set, so the columns
-            ' generated from the query later are placed after them.
+            ' generated from the query are placed after them until the first Button1 click moves
+            ' these seven to the end.
             .Columns.Add("Team", "Team")
             .Columns.Add("JanWin", "Win")
             .Columns.Add("JanLoss", "Loss")
@@ -148,6 +149,7 @@ Public Class pruebaFiltros
          IDPADRE IS NOT NULL and tipocontrato = 'DIARIO DE CONTRATO' and (status = 'N' or status is null)
          order by empresa desc,idpadre, id,HORAENTRADA", ConexionPrivavia)
         Dim da8p4 As New SqlClient.SqlDataAdapter(cmd8p4)
+        dt8p4.Clear()
         da8p4.Fill(dt8p4)
         Dim count8p4 As Integer
         count8p4 = dt8p4.Rows.Count()
@@ -161,6 +163,11 @@ Public Class pruebaFiltros
             DataGridViewVerPetPis.Columns.Insert(1, BotMODIFICAR)
             DataGridViewVerPetPis.Columns.Insert(2, BotELIMINAR)
             DataGridViewVerPetPis.Columns.Insert(3, BotDIARIO)
+            For k As Integer = 1 To 7
+                Dim colLibre As DataGridViewColumn = DataGridViewVerPetPis.Columns(4)
+                DataGridViewVerPetPis.Columns.RemoveAt(4)
+                DataGridViewVerPetPis.Columns.Add(colLibre)
+            Next
             contaCOM2 = 1
         End If
 
@@ -395,8 +402,9 @@ Public Class pruebaFiltros
         ' 20.5 - 1 = 19.5, which rounds to 20.
         r.Height = (r.Height / 2) - 1
 
-        e.Graphics.FillRectangle(
-            New SolidBrush(DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.BackColor), r)
+        Using fondo As New SolidBrush(DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.BackColor)
+            e.Graphics.FillRectangle(fondo, r)
+        End Using
 
         Dim s As StringFormat = New StringFormat()
 
@@ -415,19 +423,22 @@ Public Class pruebaFiltros
             r.Width = r.Width * 2 - 2
             r.Height = (r.Height / 2) - 1
 
-            e.Graphics.FillRectangle(
-                New SolidBrush(DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.BackColor), r)
+            Using fondoBanda As New SolidBrush(DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.BackColor)
+                e.Graphics.FillRectangle(fondoBanda, r)
+            End Using
 
             s = New StringFormat()
 
             s.Alignment = StringAlignment.Center
             s.LineAlignment = StringAlignment.Center
 
-            e.Graphics.DrawString(month((x / 2)),
-                DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.Font,
-                New SolidBrush(DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.ForeColor),
-                r,
-                s)
+            Using texto As New SolidBrush(DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.ForeColor)
+                e.Graphics.DrawString(month((x / 2)),
+                    DataGridViewVerPetPis.ColumnHeadersDefaultCellStyle.Font,
+                    texto,
+                    r,
+                    s)
+            End Using
 
         Next
     End Sub
@@ -486,11 +497,11 @@ Public Class pruebaFiltros
         r.Height = nHeightRowCabectera
 
         e.Graphics.FillRectangle(
-            New SolidBrush(Color.LightBlue), r)
+            Brushes.LightBlue, r)
 
         e.Graphics.DrawString("",
             DataGridView1.ColumnHeadersDefaultCellStyle.Font,
-            New SolidBrush(Color.Black),
+            Brushes.Black,
             r,
             s)
 
@@ -509,11 +520,11 @@ Public Class pruebaFiltros
         rr.Y += 0
 
         e.Graphics.FillRectangle(
-            New SolidBrush(Color.LightSteelBlue), rr)
+            Brushes.LightSteelBlue, rr)
 
         e.Graphics.DrawString("Datos Básicos",
             DataGridView1.ColumnHeadersDefaultCellStyle.Font,
-            New SolidBrush(Color.Black),
+            Brushes.Black,
             rr,
             s)
 
@@ -528,11 +539,11 @@ Public Class pruebaFiltros
         rrr.Y += 0
 
         e.Graphics.FillRectangle(
-            New SolidBrush(Color.LightSlateGray), rrr)
+            Brushes.LightSlateGray, rrr)
 
         e.Graphics.DrawString("Dimensiones",
             DataGridView1.ColumnHeadersDefaultCellStyle.Font,
-            New SolidBrush(Color.Black),
+            Brushes.Black,
             rrr,
             s)
 
