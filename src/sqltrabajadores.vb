@@ -14,7 +14,8 @@ Public Class sqltrabajadores
             ' Each click opens its own connection, and every insert in the loop runs on it. Each
             ' insert is committed separately, so a failure part way leaves the earlier copies in
             ' place.
-            Dim ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+            Button1.Enabled = False
+            Using ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
             ConexionSYDANIA.Open()
             If ConexionSYDANIA.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -529,8 +530,12 @@ Public Class sqltrabajadores
             Next
 
             ConexionSYDANIA.Close()
+            End Using
         Catch ex As Exception
             Throw ex
+        Finally
+            Me.Cursor = Cursors.Default
+            Button1.Enabled = True
         End Try
         ' Only reached when every row was copied, because any exception is rethrown before this
         ' point.
@@ -543,7 +548,8 @@ Public Class sqltrabajadores
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Try
-            Dim ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
+            Button2.Enabled = False
+            Using ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
             ConexionSYDANIA.Open()
             If ConexionSYDANIA.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -684,8 +690,12 @@ or cclcodigo = '87')", ConexionSYDANIA)
             Next
 
             ConexionSYDANIA.Close()
+            End Using
         Catch ex As Exception
             Throw ex
+        Finally
+            Me.Cursor = Cursors.Default
+            Button2.Enabled = True
         End Try
         ' Shown only after the whole list has been copied without an exception.
         MsgBox("Fin")
