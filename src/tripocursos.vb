@@ -11,7 +11,7 @@ Public Class tripocursos
             ' A blank or space-only name is refused before any connection is opened.
             MsgBox("Pon un nombre", MsgBoxStyle.Critical)
         Else
-            Dim CS As New SqlClient.SqlConnection(CadenaConexionPrivavia)
+            Using CS As New SqlClient.SqlConnection(CadenaConexionPrivavia)
             CS.Open()
             Dim odatamantabla As SqlCommand
             Dim odataadaptadortabla As SqlDataAdapter
@@ -34,7 +34,11 @@ Public Class tripocursos
                 Dim numeroinsert As Integer
                 ' The value passes through a string into an Integer, so TCID has to hold a whole
                 ' number.
-                numeroinsert = Convert.ToString(data.Rows(0).Item("TCID"))
+                If IsDBNull(data.Rows(0).Item("TCID")) Then
+                    numeroinsert = 0
+                Else
+                    numeroinsert = Convert.ToString(data.Rows(0).Item("TCID"))
+                End If
                 numeroinsert = numeroinsert + 1
 
 
@@ -71,6 +75,7 @@ Public Class tripocursos
             DataGridView2nculp.Columns(0).Width = 200
             DataGridView2nculp.Columns(0).HeaderCell.Style.BackColor = Color.Orange
             CS.Close()
+            End Using
         End If
     End Sub
     ''' <summary>
@@ -78,7 +83,7 @@ Public Class tripocursos
     ''' </summary>
     Private Sub tripocursos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim CS As New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Using CS As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         CS.Open()
         Dim odataman As SqlCommand
         Dim odataadaptador As SqlDataAdapter
@@ -92,6 +97,7 @@ Public Class tripocursos
         DataGridView2nculp.Columns(0).HeaderText = "Nombre"
         DataGridView2nculp.Columns(0).Width = 200
         DataGridView2nculp.Columns(0).HeaderCell.Style.BackColor = Color.Orange
+        End Using
 
     End Sub
 End Class
