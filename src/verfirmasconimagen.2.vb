@@ -15,6 +15,7 @@ Partial Public Class verfirmasconimagen
         If Len(TextBox2VFCI.Text) > 3 Then
             ListBox1VFCI.Visible = True
             cnn = New SqlConnection(CadenaConexionSYDANIA)
+            Try
             cnn.Open()
             If cnn.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -44,8 +45,10 @@ Partial Public Class verfirmasconimagen
                 .ValueMember = "TRTRABAJADOR"
                 .Text = "Selecciona Trabajador"
             End With
+            Finally
             cnn.Close()
             Me.Cursor = Cursors.Default
+            End Try
         End If
     End Sub
     Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1VFCI.ValueChanged
