@@ -42,7 +42,7 @@ Partial Public Class verfirmasconimagen
         End If
 
         ' The wait cursor stays on through the folder dialog and file writing, and is reset after
-        ' the last file.
+        ' the last file or when no folder is chosen.
         Cursor = System.Windows.Forms.Cursors.WaitCursor
 
         ' Seleccionar carpeta
@@ -50,7 +50,10 @@ Partial Public Class verfirmasconimagen
         FolderBrowserDialog1.RootFolder = System.Environment.SpecialFolder.MyComputer
 
         FolderBrowserDialog1.ShowNewFolderButton = True
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            Cursor = System.Windows.Forms.Cursors.Default
+            Exit Sub
+        End If
         carpeta = FolderBrowserDialog1.SelectedPath
 
         ENVIADOS = 1
@@ -112,8 +115,13 @@ Partial Public Class verfirmasconimagen
 
             Dim cliente As String
             Dim subcliente As String
-            ' Row 0 supplies client and subclient for the whole file. An empty dt4b2q2 throws here
+            ' Row 0 supplies client and subclient for the whole file. An empty dt4b2q2 stops here
             ' before any file is created.
+            If dt4b2q2.Rows.Count = 0 Then
+                Cursor = System.Windows.Forms.Cursors.Default
+                MsgBox("No hay datos", MsgBoxStyle.Information, "Crear PDF")
+                Exit Sub
+            End If
             cliente = Convert.ToString(dt4b2q2.Rows.Item(0)("cliente"))
             subcliente = Convert.ToString(dt4b2q2.Rows.Item(0)("subcliente"))
             ' DataRow column names are matched without regard to case, so this reads the same
@@ -539,9 +547,9 @@ WhileInicioPDF:
 
                 fechasuav4 = Mid(Convert.ToString(dt4b2q2.Rows.Item(indicefila)("fechainicio")), 1, 10)
 
-                ' The ten-character texts are compared as strings, not as dates. Rows whose text
-                ' sorts before cumentos are skipped.
-                If fechasuav4 < cumentos Then
+                ' The ten-character texts are compared as dates. Rows whose day
+                ' comes before cumentos are skipped.
+                If CDate(fechasuav4) < CDate(cumentos) Then
                     Continue For
                 End If
 
@@ -718,7 +726,7 @@ WhileInicioPDF:
             doc.NewPage()
 
 
-            If contadorfechas <= dt4b2q2.Rows.Count Then
+            If contadorfechas < dt4b2q2.Rows.Count - 1 Then
                 GoTo WhileInicioPDF
             End If
 
