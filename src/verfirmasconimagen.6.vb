@@ -435,14 +435,15 @@ isnull((select top 1 PROCEDENCIA  from FIRMAS where tipo = 'Entrada' and [IDPEDI
         End If
 
         ' cadenaCHEK is used only for ETT. Every other company jumps past this Select and gets the
-        ' general query below, whatever checkboxes are ticked.
+        ' general query below, whatever checkboxes are ticked. ETT with no query checkbox ticked
+        ' also gets the general query.
         CADENAUNION = ""
 
         Select Case ComboBox1VFCI.Text
             Case "ETT"
                 valoremprVF = "1"
                 CADENAUNION = cadenaCHEK
-                GoTo SALTA1K
+                If CADENAUNION <> "" Then GoTo SALTA1K
             Case "OUTSOURCING"
 
             Case "ALDETALLE"
@@ -509,6 +510,7 @@ SALTA1K:
         ' CADENAUNION must be complete here. Every branch above either jumps to this label or
         ' assigns it first.
         cn640q2 = New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Try
         cn640q2.Open()
         cmd640q2 = New SqlCommand(CADENAUNION, cn640q2)
         ' All three parameters are always added, even when the SQL does not reference them. "" &
@@ -725,10 +727,12 @@ SALTA1K:
         Label10.Text = DataGridView1VFCI.RowCount
 
         ' The connection opened for Fill stays open through all the grid formatting and is closed
-        ' only here.
-        cn640q2.Close()
+        ' here, even when a step above throws.
+        Finally
+            cn640q2.Close()
 
-        Me.Cursor = Cursors.Default
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Function
 
