@@ -66,19 +66,19 @@ Partial Public Class verfirmavb
         For i = 0 To DataGridView1VERF.RowCount - 1
             ' Only the exact texts "Control realizado" (green) and "Control gestionado" (orange)
             ' count. Any other value, including an empty one, is shown in red.
-            If DataGridView1VERF.Rows(i).Cells("okentrada").Value = "Control realizado" Then
+            If Convert.ToString(DataGridView1VERF.Rows(i).Cells("okentrada").Value) = "Control realizado" Then
                 DataGridView1VERF.Rows(i).Cells("OKENTRADA").Style.ForeColor = System.Drawing.Color.Green
             Else
-                If DataGridView1VERF.Rows(i).Cells("OKENTRADA").Value = "Control gestionado" Then
+                If Convert.ToString(DataGridView1VERF.Rows(i).Cells("OKENTRADA").Value) = "Control gestionado" Then
                     DataGridView1VERF.Rows(i).Cells("OKENTRADA").Style.ForeColor = System.Drawing.Color.DarkOrange
                 Else
                     DataGridView1VERF.Rows(i).Cells("OKENTRADA").Style.ForeColor = System.Drawing.Color.Red
                 End If
             End If
-            If DataGridView1VERF.Rows(i).Cells("OKSALIDA").Value = "Control realizado" Then
+            If Convert.ToString(DataGridView1VERF.Rows(i).Cells("OKSALIDA").Value) = "Control realizado" Then
                 DataGridView1VERF.Rows(i).Cells("OKSALIDA").Style.ForeColor = System.Drawing.Color.Green
             Else
-                If DataGridView1VERF.Rows(i).Cells("OKSALIDA").Value = "Control gestionado" Then
+                If Convert.ToString(DataGridView1VERF.Rows(i).Cells("OKSALIDA").Value) = "Control gestionado" Then
                     DataGridView1VERF.Rows(i).Cells("OKSALIDA").Style.ForeColor = System.Drawing.Color.DarkOrange
                 Else
                     DataGridView1VERF.Rows(i).Cells("OKSALIDA").Style.ForeColor = System.Drawing.Color.Red
