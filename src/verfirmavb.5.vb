@@ -84,8 +84,8 @@ Partial Public Class verfirmavb
         FiltroAdminData1 = DateTimePicker1VERF.Value
         FiltroAdminData2 = DateTimePicker2VERF.Value
 
-        FechaSalida2 = diaFS1 & "/" & mesFS1 & "/" & anoFS1
-        FechaSalida3B = diaFS2 & "/" & mesFS2 & "/" & anoFS2
+        FechaSalida2 = anoFS1 & mesFS1 & diaFS1
+        FechaSalida3B = anoFS2 & mesFS2 & diaFS2
 
         Select Case ComboBox5VERF.SelectedItem
             Case "Madrid"
@@ -168,13 +168,13 @@ Partial Public Class verfirmavb
             ,DATEADD(MINUTE, DATEDIFF(MINUTE, (select max(HORAREAL) from FIRMAS where IDPEDIDO = ID and TIPO like 'Entrada   '), (select max(HORAREAL) from FIRMAS where IDPEDIDO = ID and TIPO like 'Salida    ')), '00:00') AS diferencia,'' as Dif
             ,(select top 1  PROCEDENCIA  from FIRMAS where IDPEDIDO = ID and TIPO like 'Salida    ') as Procedencia,restauracion.id
             FROM [PRIVAVIA].[dbo].[RESTAURACION] " & laborx & "
-            where (FECHAINICIO >= '" & FechaSalida2 & "' and FECHAINICIO <= '" & FechaSalida3B & "') and FECHAINICIO <> '" & Mid(Date.Now, 1, 10) & "'
+            where (FECHAINICIO >= '" & FechaSalida2 & "' and FECHAINICIO <= '" & FechaSalida3B & "') and FECHAINICIO <> '" & Format(Date.Now, "yyyyMMdd") & "'
             and TIPOCONTRATO = 'DIARIO DE CONTRATO' 
             AND (( ESTADO <> 'C' and ESTADO <> 'F') OR ESTADO IS NULL) 
              and (centro = '" & valorCentVF & "' and empresa = " & valoremprVF & "  " & CADENA1VF & " " & cadtrab & "
              " & cadenaCHEK & "" & aandpto & " " & agestion & " " & laborx2 & ") or
             ((RESTAURACION.EMPRESA = '1') AND (RESTAURACION.CENTRO = '" & valorCentVF & "') 
-            and (FECHAINICIO >= '" & FechaSalida2 & "' and FECHAINICIO <= '" & FechaSalida3B & "') and FECHAINICIO <> '" & Mid(Date.Now, 1, 10) & "'
+            and (FECHAINICIO >= '" & FechaSalida2 & "' and FECHAINICIO <= '" & FechaSalida3B & "') and FECHAINICIO <> '" & Format(Date.Now, "yyyyMMdd") & "'
             AND TIPOCONTRATO = 'DIARIO DE CONTRATO'  
             And SUBSTRING(ZONA,1,1) = '" & valoremprVF & "' AND SUBSTRING(ZONA,2,3) = '" & valoremp1 & "' 
             AND IDPADRE IS NOT NULL AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
@@ -189,13 +189,13 @@ Partial Public Class verfirmavb
             ,DATEADD(MINUTE, DATEDIFF(MINUTE, (select max(HORAREAL) from FIRMAS where IDPEDIDO = ID and TIPO like 'Entrada   '), (select max(HORAREAL) from FIRMAS where IDPEDIDO = ID and TIPO like 'Salida    ')), '00:00') AS diferencia,'' as Dif
             ,(select top 1  PROCEDENCIA  from FIRMAS where IDPEDIDO = ID and TIPO like 'Salida    ') as Procedencia,restauracion.id
             FROM [PRIVAVIA].[dbo].[RESTAURACION] 
-            where  FECHAINICIO = '" & Mid(Date.Now, 1, 10) & "'
+            where  FECHAINICIO = '" & Format(Date.Now, "yyyyMMdd") & "'
             and TIPOCONTRATO = 'DIARIO DE CONTRATO' 
             AND (( ESTADO <> 'C' and ESTADO <> 'F') OR ESTADO IS NULL) 
              and (centro = '" & valorCentVF & "' and empresa = " & valoremprVF & "  " & CADENA1VF & " " & cadtrab & "
              " & cadenaCHEK & "" & aandpto & " " & agestion & " ) or
             ((RESTAURACION.EMPRESA = '1') AND (RESTAURACION.CENTRO = '" & valorCentVF & "') 
-            and FECHAINICIO = '" & Mid(Date.Now, 1, 10) & "'
+            and FECHAINICIO = '" & Format(Date.Now, "yyyyMMdd") & "'
             AND TIPOCONTRATO = 'DIARIO DE CONTRATO'  
             And SUBSTRING(ZONA,1,1) = '" & valoremprVF & "' AND SUBSTRING(ZONA,2,3) = '" & valoremp1 & "' 
             AND IDPADRE IS NOT NULL AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
@@ -209,11 +209,12 @@ Partial Public Class verfirmavb
         Dim da2 As New SqlClient.SqlDataAdapter(sqlcomm3)
         Dim DT3 As New DataTable
         da2.Fill(DT3)
+        conexionSERV.Close()
 
         'FOLDERBROWSER PARA INDICAR DONDE QUIERO COLOCAR EL PDF GENERADO
         FolderBrowserDialog1lc.RootFolder = Environment.SpecialFolder.MyComputer
         FolderBrowserDialog1lc.ShowNewFolderButton = True
-        FolderBrowserDialog1lc.ShowDialog()
+        If FolderBrowserDialog1lc.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         Dim Direc As String = FolderBrowserDialog1lc.SelectedPath
         Dim cabecera1 As String = "https://www.corporativo.example/wp-content/uploads/2019/11/conreloj.png"
         Dim cabecera2 As String = "http://www.corporativo.example/wp-content/uploads/2020/01/Faldon-2020.jpg"
@@ -497,6 +498,7 @@ Partial Public Class verfirmavb
         doc1.Add(table)
         'Escribo los datos
         doc1.Close()
+        Conect1.Close()
         'abro el documento, esto se puede ajustar para que se guarden en un directorio
         System.Diagnostics.Process.Start(direFile)
         VarFirmasT = 0
