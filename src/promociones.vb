@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Public Class promociones
     Private Sub promociones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim CadenaConProverMant As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Using CadenaConProverMant As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
 
         Dim DTNOMBRE As DataTable
 
@@ -25,6 +25,8 @@ Public Class promociones
         DataGridView2nculp.Columns(0).Width = 200
         DataGridView2nculp.Columns(0).HeaderCell.Style.BackColor = Color.Orange
 
+        End Using
+
     End Sub
 
     Private Sub PictureBox1prof_Click(sender As Object, e As EventArgs) Handles PictureBox1prof.Click
@@ -38,7 +40,7 @@ Public Class promociones
 
         End If
 
-        Dim CadenaConProverImport As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Using CadenaConProverImport As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
 
         Dim dtproid As DataTable
         Dim abrir As Integer
@@ -103,6 +105,8 @@ Public Class promociones
         DataGridView2nculp.Columns(0).HeaderCell.Style.BackColor = Color.Orange
 
         CadenaConProverImport.Close()
+
+        End Using
 
     End Sub
 
