@@ -76,8 +76,9 @@ Public Class verchecklist
         Try
             If consl.State = ConnectionState.Open Then
                 ' The column order of this SELECT fixes the indexes 0 to 8 used for headers,
-                ' widths and alignment below, so change both together.
-                Dim comando As New SqlCommand("SELECT clnombre as Cliente,EMPLEADO.Nombre, CKFECHAVISTA, rtrim(CKMOTIVOR) as CKMOTIVOR, CKCCASACA, CKCPANTALON, rtrim(CKRUNIFORMIDAD) AS CKRUNIFORMIDAD, rtrim(CKCONCLUSIONES) AS CKCONCLUSIONES, rtrim(CKAQUIENVISITA) AS CKAQUIENVISITA
+                ' widths and alignment below, so change both together. CKID (9) stays hidden; the
+                ' row header click reads it to list that visit's detail.
+                Dim comando As New SqlCommand("SELECT clnombre as Cliente,EMPLEADO.Nombre, CKFECHAVISTA, rtrim(CKMOTIVOR) as CKMOTIVOR, CKCCASACA, CKCPANTALON, rtrim(CKRUNIFORMIDAD) AS CKRUNIFORMIDAD, rtrim(CKCONCLUSIONES) AS CKCONCLUSIONES, rtrim(CKAQUIENVISITA) AS CKAQUIENVISITA, CKID
                   FROM [PRIVAVIA].[dbo].[CKDETALLEVISITAS]
                   INNER JOIN CKHABITACIONES ON  [CKDHABITACION] = CKUNUMHABITACCION
                   INNER JOIN CKVISITAS ON  CKID = CKDIDVISITA
@@ -125,6 +126,7 @@ Public Class verchecklist
 
                     DGChecklist.Columns(8).HeaderText = "Visita A:"
                     DGChecklist.Columns(8).Width = 150
+                    DGChecklist.Columns(9).Visible = False
 
                     DGChecklist.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                     DGChecklist.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -151,8 +153,8 @@ Public Class verchecklist
         Try
             If consl.State = ConnectionState.Open Then
 
-                ' Three UNION ALL branches list the rooms, accessories and staff of the detail
-                ' rows. Each branch must return the same three columns in the same order, and the
+                ' Three UNION ALL branches list the rooms, accessories and staff of the clicked
+                ' visit's detail rows. Each branch must return the same three columns in the same order, and the
                 ' grid's indexes 0 to 2 rely on that order. CAST to nchar with no length gives a
                 ' fixed 30-character value, so room numbers are padded with trailing spaces.
                 Dim comando As New SqlCommand("SELECT 'Habitación ' + CAST([CKDHABITACION] AS nchar) AS NOMBRE
@@ -161,7 +163,7 @@ Public Class verchecklist
       
                  FROM [PRIVAVIA].[dbo].[CKDETALLEVISITAS]
                  INNER JOIN CKHABITACIONES ON  [CKDHABITACION] = CKUNUMHABITACCION
-                 INNER JOIN CKVISITAS ON  CKID = CKDIDVISITA
+                 INNER JOIN CKVISITAS ON  CKID = CKDIDVISITA AND CKID = @CKID
                  INNER JOIN no3001.dbo.clientes on clcodigo = CKCLIENTE and clempresa = ckempresa and clcentro = ckcentro
                  inner join EMPLEADO ON CKVISITAS.CKCOORDINADORA = EMPLEADO.Id
                  UNION ALL
@@ -172,7 +174,7 @@ Public Class verchecklist
       
                  FROM [PRIVAVIA].[dbo].[CKDETALLEVISITAS]
                  INNER JOIN CKAACCESORIOS ON  [CKDIDACCESORIO] = CKAID
-                 INNER JOIN CKVISITAS ON  CKID = CKDIDVISITA
+                 INNER JOIN CKVISITAS ON  CKID = CKDIDVISITA AND CKID = @CKID
                  INNER JOIN no3001.dbo.clientes on clcodigo = CKCLIENTE and clempresa = ckempresa and clcentro = ckcentro
                  inner join EMPLEADO ON CKVISITAS.CKCOORDINADORA = EMPLEADO.Id
                  UNION ALL
@@ -184,9 +186,10 @@ Public Class verchecklist
       
                  FROM [PRIVAVIA].[dbo].[CKDETALLEVISITAS]
                  INNER JOIN  CKPERSONAL ON CKDETALLEVISITAS.CKDIDPERSONAL = CKPID
-                 INNER JOIN CKVISITAS ON  CKID = CKDIDVISITA
+                 INNER JOIN CKVISITAS ON  CKID = CKDIDVISITA AND CKID = @CKID
                  INNER JOIN no3001.dbo.clientes on clcodigo = CKCLIENTE and clempresa = ckempresa and clcentro = ckcentro
                  inner join EMPLEADO ON CKVISITAS.CKCOORDINADORA = EMPLEADO.Id", consl)
+                comando.Parameters.AddWithValue("@CKID", DGChecklist.Rows(e.RowIndex).Cells("CKID").Value)
 
                 Dim adaptador As New SqlDataAdapter(comando)
                 Dim dt As New DataTable()
@@ -288,7 +291,7 @@ Public Class verchecklist
 
         Dim contador As Integer = 0
 
-        Dim consl As New SqlConnection(CadenaConexionPrivavia)
+        Using consl As New SqlConnection(CadenaConexionPrivavia)
         consl.Open()
 
         ' Only Enter triggers the lookup. An empty code just moves focus to the name box.
@@ -414,6 +417,7 @@ Public Class verchecklist
         ListBox3.Visible = False
         Cursor = Cursors.Default
         consl.Close()
+        End Using
 
     End Sub
 
@@ -424,7 +428,7 @@ Public Class verchecklist
         ' ListBox3's DataSource.
         CLIVPP = ListBox3.SelectedValue
         Cursor = Cursors.WaitCursor
-        Dim consl As New SqlConnection(CadenaConexionPrivavia)
+        Using consl As New SqlConnection(CadenaConexionPrivavia)
         consl.Open()
         If varAutorizado = "S" Then
             Dim comando As New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3" & ModoSG & ".dbo.clientes
@@ -544,13 +548,14 @@ Public Class verchecklist
         cadenitaA = ""
         valoresCadenitaA.Clear()
         consl.Close()
+        End Using
     End Sub
 
     Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs) Handles TextBox8PP.TextChanged
 
         Dim contador As Integer = 0
 
-        Dim consl As New SqlConnection(CadenaConexionPrivavia)
+        Using consl As New SqlConnection(CadenaConexionPrivavia)
         consl.Open()
 
         ' Searches only from the third character on, then runs one query per keystroke. The text
@@ -670,6 +675,7 @@ Public Class verchecklist
         End If
 
         consl.Close()
+        End Using
     End Sub
 
 
