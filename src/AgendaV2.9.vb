@@ -14,7 +14,7 @@ Partial Public Class AgendaV2
 		PictureBoxag.BackgroundImage = Nothing
 		PictureBoxIMG2.BackgroundImage = Nothing
 		' Column 0 holds the image icon. The viewer opens only when the row has a stored image.
-		If e.ColumnIndex = 0 Then
+		If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
 			If DataGridViewAG2D.CurrentRow.Cells("DAG2IMAGEN").Value IsNot DBNull.Value Then
 				VerImagenAG2.ShowDialog()
 			End If

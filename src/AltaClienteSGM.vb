@@ -465,7 +465,7 @@ Public Class AltaClienteSGM
 
         ' Only a click in the button column deletes. A click in any other cell just records the
         ' row's ID.
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
 
             Dim valor = MsgBox("SE VA A ELIMINAR AL CLIENTE " & VARUSUARIO, vbYesNo, "¿ ESTA SEGURO ?")
             If valor = vbYes Then

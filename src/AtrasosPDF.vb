@@ -849,7 +849,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
     Private Sub DataGridViewformaAtrasos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewformaAtrasos.CellClick
         ' Column 0 is the "V" image column inserted on the first listing.
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
 
             ' Column 11 is DSID, counting the image column at 0.
             Dim ELproid As Object = Trim(Convert.ToString(DataGridViewformaAtrasos.CurrentRow.Cells(11).Value))

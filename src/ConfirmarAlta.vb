@@ -580,7 +580,7 @@ Public Class ConfirmarAlta
 
         VarUsuario = Trim(Convert.ToString(DataGridView1.CurrentRow.Cells(4).Value))
         ResID = Trim(Convert.ToString(DataGridView1.CurrentRow.Cells(13).Value))
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             Dim varsino As MsgBoxResult
             varsino = MsgBox("SE VA A BLOQUEAR AL USUARIO " & VarUsuario, MsgBoxStyle.YesNo, "¿ ESTA SEGURO ?")
             If varsino = vbYes Then

@@ -211,7 +211,7 @@ Public Class ControlAnticipos
     End Sub
 
     Private Sub DataGridViewanticipos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewanticipos.CellClick
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             Dim valpc As Boolean
             valpc = DataGridViewanticipos.CurrentRow.Cells("selpc").Value
             If valpc = False Then

@@ -259,7 +259,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
     End Sub
 
     Private Sub DataGridViewformaAtrasos_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewformaAtrasos.CellClick
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             ' Column 0 is VerDoc. Cell 7 is the document name and cell 4 the worker (SYDANIA), per the
             ' shifted column order.
             Dim ELJADESLI = Trim(Convert.ToString(DataGridViewformaAtrasos.CurrentRow.Cells(9).Value))

@@ -557,7 +557,7 @@ Public Class Modificacionesdetectadas
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1MODDT.CellClick
         ResID = Convert.ToString(DataGridView1MODDT.CurrentRow.Cells(1).Value)
         ResCONF = Convert.ToString(DataGridView1MODDT.CurrentRow.Cells(22).Value)
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             Dim cnsherco3 As New SqlConnection(CadenaConexionPrivavia)
             cnsherco3.Open()
             ' The new log id is MAX + 1; an empty MODIFPETICIONES counts as 0.

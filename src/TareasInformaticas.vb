@@ -518,7 +518,7 @@ Public Class TareasInformaticas
         Dim ok = Convert.ToString(DataGridView1DCtp.CurrentRow.Cells(7).Value)
         ok = "S"
 
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             Dim respcen
             respcen = MsgBox("Se va a descartar esta tarea", MsgBoxStyle.YesNo, "¿ESTA SEGURO?")
             If respcen = MsgBoxResult.No Then

@@ -207,7 +207,7 @@ Public Class VerDocumentosNet4
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1vll4.CellClick
 
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             Dim NomAcceso = Trim(Convert.ToString(DataGridView1vll4.CurrentRow.Cells(7).Value))
 
             Try
