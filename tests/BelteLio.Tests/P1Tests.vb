@@ -197,6 +197,51 @@ Public Class P1Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub VerPeticionesETTListaFiltraYCuentaLasPresenciasSinConfirmar()
+        Dim dia = New Date(2032, 3, 23)
+        ' A presence not yet confirmed has no CONFIRMADO; each box of the search filters and colours the grid again.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, CATEGORIA, PROYECTO, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(3121, 3121, 3121, '1', '1', '1', @d, @d, 3121, 1, 'PRESENCIAS G3', 'SALA G3', 'CAMARERO G3', 'PROYECTO G3', 3121, 'RUIZ G3', 'DIARIO DE CONTRATO', NULL, 8), " &
+                         "(3122, 3122, 3122, '1', '1', '1', @d, @d, 3121, 1, 'PRESENCIAS G3', 'SALA G3', 'CAMARERO G3', 'PROYECTO G3', 3121, 'RUIZ G3', 'DIARIO DE CONTRATO', 'S', 8)", "@d", dia)
+        Using m As New Mensajes
+            Dim f = BuscarETT(dia)
+            Try
+                Assert.Equal({"2", "1", "1"}, {f.Label11VPETT.Text, f.Label13VPETT.Text, f.Label15VPETT.Text})
+                For Each caja In {f.TextBox6, f.TextBox4, f.TextBox3, f.TextBox5, f.TextBox7, f.TextBoxbproyvp}
+                    caja.Text = If(caja Is f.TextBox5, "3121", "G3")
+                Next
+                GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1VPETT, {New DataGridViewCellMouseEventArgs(6, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                Assert.Equal({3121, 3122}, f.DataGridView1VPETT.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).OrderBy(Function(i) i).ToArray())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesETTNoCambiaElTrabajadorDeUnaPresenciaDeUnMesFacturado()
+        Dim dia = New Date(2032, 3, 24)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, IDDPTO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, CONFIRMADO, horas) VALUES " &
+                         "(3131, 3131, 3131, '1', '1', '1', @d, @d, 3131, 1, 3131, 'LUZ G3', 'DIARIO DE CONTRATO', 'N', 8);
+            INSERT INTO CLIENTESCERRADOS (CCEMPRESA, CCCENTRO, CCIDCLIENTE, CCIDSUBCLIENTE, ccmes, ccyear) VALUES ('1', '1', '3131', '1', '03', 2032)", "@d", dia)
+        Dim nivel = AsignacionVariables.VarAcceso
+        Using m As New Mensajes
+            Dim f = BuscarETT(dia)
+            Try
+                ' A user below level 10 clicks the worker column of the daily presence.
+                AsignacionVariables.VarAcceso = "5"
+                PulsarCelda(f.DataGridView1VPETT, 3131, 0)
+                Assert.Equal({"Ya esta facturada, para cualquier cambio habla con Marcos"}, m.Textos.ToArray())
+                Assert.False(Application.OpenForms.OfType(Of PonTrabajador)().Any())
+            Finally
+                AsignacionVariables.VarAcceso = nivel
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>Raises a grid's CellClick on the row of that request id, with that row current, as a click does.</summary>
     Private Shared Sub PulsarCelda(g As DataGridView, id As Integer, columna As Integer)
         Dim fila = g.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("id").Value) = id)
@@ -641,6 +686,38 @@ Public Class P1Tests
     End Sub
 
     <Fact>
+    Public Sub VerificarPeticionesSinSubclienteBuscaTodosYConTodosLosClientesLosDaPorRecibidos()
+        Dim dia = New Date(2035, 5, 5)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 5101, '1', 'VERIFICA G5', 'N');
+            INSERT INTO cencli (cclempresa, cclcodigo, cclcentrocliente, cclcentro, CCLNOMBRE, cclbloqueado) VALUES (1, '5101', 2, '1', 'SALA DOS G5', 'N'), (1, '5101', 3, '1', 'SALA TRES G5', 'N')")
+        ' The second diario has no hours yet.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, TRABAJADOR, IDTRABAJADOR, FECHAINICIO, FECHAFIN, HORAENTRADA2, HORASALIDA2, horas2, TIPOCONTRATO, departamento) VALUES " &
+                         "(5101, 5101, 5101, '1', '1', 5101, '2', 'VERIFICA G5', 'SALA DOS G5', 'ROJO G5', 51, @d, @d, '09:00', '15:00', 6, 'DIARIO DE CONTRATO', 'Restauracion'), " &
+                         "(5102, 5102, 5102, '1', '1', 5101, '3', 'VERIFICA G5', 'SALA TRES G5', 'AZUL G5', 52, @d, @d, '10:00', NULL, NULL, 'DIARIO DE CONTRATO', 'Restauracion')", "@d", dia)
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of VerificarPeticiones)("ControlPartesToolStripMenuItem")
+            Try
+                Dim ids = Function() f.DataGridView1VPADM.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("id").Value)).OrderBy(Function(i) i).ToArray()
+                f.ComboBox5VPADM.SelectedItem = "Madrid"
+                f.DateTimePicker1VPADM.Value = dia : f.DateTimePicker2VPADM.Value = dia
+                f.Button3VPADM.PerformClick()
+                ' A client and no sub-client: both sub-clients, the diario without hours too.
+                f.ComboBox4VPADM.SelectedValue = 5101
+                f.Button1VPADM.PerformClick()
+                Assert.Equal({5101, 5102}, ids())
+                f.CheckBox4VPADM.Checked = True
+                f.ComboBox3VPADM.SelectedValue = 2
+                f.Button2VPADM.PerformClick()
+                Assert.Equal("Todos recibidos", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Dim recibidas = Entorno.Ejecutar("PRIVAVIA", "SELECT ID FROM Restauracion WHERE IDCLIENTE = 5101 AND PARTEPENDIENTE = 'N' ORDER BY ID")
+        Assert.Equal({5101, 5102}, recibidas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub CreaMailImprimeLosDiariosConfirmadosDelDiaConUnaHojaPorUbicacionYLosMarcaImpresos()
         Dim dia = New Date(2031, 11, 4)
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 9981, '1', 'MAIL P1', 'N')")
@@ -905,6 +982,132 @@ Public Class P1Tests
         ' The copy's trace row, with its company and centre.
         Assert.Equal("1|901", String.Join("|", Entorno.Ejecutar("PRIVAVIA", "SELECT TRZEMPRESA, TRZCENTRO FROM TRAZAS WHERE TRZIDCANDIDATO = '9712'").Rows(0).ItemArray))
     End Sub
+    ''' <summary>Opens VerPeticionesPisos on company 3's centre 4101 (added once) and the day given.</summary>
+    Private Shared Function AbrirPisosG4(dia As Date) As VerPeticionesPisos
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM empres WHERE epempresa = '3') INSERT INTO empres (epempresa, epnombre) VALUES ('3', 'OUTSOURCING')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM centro WHERE ctrid = '4101') INSERT INTO centro (ctrid, ctrcentro) VALUES ('4101', 'CENTRO G4'); IF NOT EXISTS (SELECT 1 FROM DETALLECENTROS WHERE DETCCENTRO = '4101') INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('4101', '3')")
+        Dim f = Abrir(Of VerPeticionesPisos)("PeticionesToolStripMenuItem")
+        ElegirEmpresa(f.ListBoxempguvpp, "3")
+        f.ComboBox2.SelectedValue = "4101"
+        f.DateTimePicker1VPPIS.Value = dia : f.DateTimePicker2VPPIS.Value = dia
+        Return f
+    End Function
+
+    Private Shared Function IdsPisos(f As VerPeticionesPisos) As Integer()
+        Return f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).OrderBy(Function(i) i).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub VerPeticionesPisosSinAutorizacionListaSoloSusClientesYLeDejaElegirElCliente()
+        Dim dia = New Date(2031, 10, 1)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, CLIENTE, TRABAJADOR, TIPOCONTRATO, CONFIRMADO) VALUES " &
+                         "(4121, 4121, 4121, '3', '4101', @d, @d, 4121, '1', 'SUYO G4', 'ANA G4', 'EVENTUAL', 'N'), (4122, 4122, 4122, '3', '4101', @d, @d, 4122, '1', 'AJENO G4', 'EVA G4', 'EVENTUAL', 'N');
+            INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, idcliente, idsubcliente, centro) VALUES ('1', '3', 4121, '1', '4101')", "@d", dia)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clempresa, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES (4121, '3', '4101', 'SUYO G4', 'N')")
+        Dim autorizado = varAutorizado, nivel = VarAcceso
+        varAutorizado = "N" : VarAcceso = "5"
+        Using m As New Mensajes
+            Dim f = AbrirPisosG4(dia)
+            Try
+                ' Without "Añadir ETT" the search still keeps to the user's clients.
+                f.CheckBox7conett.Checked = False
+                f.Button1.PerformClick()
+                Assert.Equal({4121}, IdsPisos(f))
+                f.TextBox11PP.Text = "4121"
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11PP, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+                Assert.True(f.ListBox3.Visible)
+                Assert.Equal({"SUYO G4"}, f.ListBox3.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("CLNOMBRE"))).ToArray())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+                varAutorizado = autorizado : VarAcceso = nivel
+                Entorno.Ejecutar("PRIVAVIA", "DELETE FROM DETALLEEMPLEADOS WHERE idcliente = 4121")
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesPisosConEttAnadeSoloLosDiariosDelClienteBuscado()
+        Dim dia = New Date(2031, 10, 2)
+        ' ETT's daily rows of company 3's clients 41 and 42, coded in ZONA.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, CLIENTE, TRABAJADOR, TIPOCONTRATO, CONFIRMADO, ZONA) VALUES " &
+                         "(4111, 4111, 4111, '1', '4101', @d, @d, 4111, '1', 'ETT G4', 'LUZ G4', 'DIARIO DE CONTRATO', 'N', '3041'), (4112, 4112, 4112, '1', '4101', @d, @d, 4112, '1', 'ETT G4', 'PAZ G4', 'DIARIO DE CONTRATO', 'N', '3042')", "@d", dia)
+        Using m As New Mensajes
+            Dim f = AbrirPisosG4(dia)
+            Try
+                f.TextBox11PP.Text = "41"
+                f.Button1.PerformClick()
+                Assert.Equal({4111}, IdsPisos(f))
+                ' With the client box emptied no client's daily rows are added, as on a first search.
+                f.TextBox11PP.Text = ""
+                f.Button1.PerformClick()
+                Assert.Empty(IdsPisos(f))
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesPisosDeNivel7BorraElFinDeLosIndefinidosAlBuscarFiltrarYOrdenar()
+        Dim dia = New Date(2025, 3, 3)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, TRABAJADOR, IDTRABAJADOR, TIPOCONTRATO, CONFIRMADO) VALUES " &
+                         "(4131, 4131, 4131, '3', '4101', @d, @d, 4131, '1', 'NIVEL7 G4', 'SUB G4', 'ROSA G4', 4131, 'INDEFINIDO', 'N'), (4132, 4132, 4132, '3', '4101', @d, @d, 4131, '1', 'NIVEL7 G4', 'SUB G4', 'LIS G4', 4132, NULL, 'N'), " &
+                         "(4133, 4133, 4133, '3', '4101', @d, @f, 4131, '1', 'NIVEL7 G4', 'SUB G4', 'TERE G4', 4133, 'FIN DE OBRA', 'N')", "@d", dia, "@f", New Date(2032, 1, 31))
+        Dim nivel = VarAcceso
+        VarAcceso = "7"
+        Using m As New Mensajes
+            Dim f = AbrirPisosG4(dia)
+            Try
+                f.TextBox11PP.Text = "4131"
+                f.Button1.PerformClick()
+                ' Each filter box twice, then two clicks on a column header: every pass restyles the rows.
+                For Each caja In {f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6}
+                    caja.Text = "G4" : caja.Text = ""
+                Next
+                For vez = 1 To 2
+                    GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridViewVerPetPis, {New DataGridViewCellMouseEventArgs(6, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+                Next
+                Dim filas = f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).OrderBy(Function(r) CInt(r.Cells("id").Value)).ToList()
+                Assert.Equal({4131, 4132, 4133}, filas.Select(Function(r) CInt(r.Cells("id").Value)).ToArray())
+                Assert.Equal({"", "03/03/2025", ""}, filas.Select(Function(r) If(r.Cells("FECHAFIN").Value Is DBNull.Value, "", CDate(r.Cells("FECHAFIN").Value).ToString("dd/MM/yyyy"))).ToArray())
+                Assert.Equal({"", "03/03/2025", "03/03/2025"}, filas.Select(Function(r) If(r.Cells("FECHAINICIO").Value Is DBNull.Value, "", CDate(r.Cells("FECHAINICIO").Value).ToString("dd/MM/yyyy"))).ToArray())
+                Assert.Empty(m.Textos)
+            Finally
+                f.Close()
+                VarAcceso = nivel
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VerPeticionesPisosNoRepiteElContratoSiElTrabajadorTieneOtroQueSolapaLasFechas()
+        Dim dia = New Date(2031, 10, 3)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, IDCLIENTE, IDSUBCLIENTE, CLIENTE, TRABAJADOR, IDTRABAJADOR, TIPOCONTRATO, CONFIRMADO) VALUES " &
+                         "(4141, 4141, 4141, '3', '4101', @d, @d, 4141, '1', 'SOLAPE G4', 'MAR G4', 4141, 'EVENTUAL', 'N'), (4142, 4142, 4142, '3', '4101', @i, @f, 4141, '1', 'SOLAPE G4', 'MAR G4', 4141, 'EVENTUAL', 'N')",
+                         "@d", dia, "@i", dia.AddDays(7), "@f", dia.AddDays(11))
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = AbrirPisosG4(dia)
+            Try
+                f.Button1.PerformClick()
+                f.DataGridViewVerPetPis.ClearSelection()
+                f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Single(Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("id").Value) = 4141).Selected = True
+                ' The new dates start inside the other contract and end after it.
+                Using fechas = AlAbrirse(Of FechaCopiarCont)(Sub(d)
+                                                        d.DateCopINI.Value = dia.AddDays(9) : d.DateCopFIN.Value = dia.AddDays(14)
+                                                        d.Button1.PerformClick()
+                                                    End Sub),
+                      listado = AlAbrirse(Of ListadoCopiados)(Sub(d) d.DialogResult = DialogResult.Cancel)
+                    f.ButRepCont.PerformClick()
+                End Using
+                Assert.Contains(m.Textos, Function(t) t.StartsWith("MAR G4 ya tiene algo en las fechas seleccionadas"))
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Assert.Equal(2, CInt(Entorno.Ejecutar("PRIVAVIA", "SELECT COUNT(*) FROM Restauracion WHERE IDTRABAJADOR = 4141").Rows(0)(0)))
+    End Sub
     <Fact>
     Public Sub PresenciasSinContratoListaLasPresenciasSinCubrirYDeLasReservadasSoloLasDelUsuario()
         Dim dia = New Date(2031, 10, 21)
@@ -1032,6 +1235,108 @@ Public Class P1Tests
         Assert.Equal({"9741", "9742"}, detalle.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         Assert.Equal({"E", "E"}, Entorno.Ejecutar("PRIVAVIA", "SELECT ESTADODOCUMENTO FROM Restauracion WHERE IDCLIENTE = 9741").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
+    <Fact>
+    Public Sub PresenciasSinContratoRechazaMasDeOchoHorasEnUnDiaYAtaCadaLlamamientoASuDocumento()
+        Dim dia = New Date(2031, 11, 17)
+        IO.Directory.CreateDirectory(IO.Path.Combine(Entorno.Compartida, "datos", "fotos"))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDTRABAJADOR, TRABAJADOR, TIPOCONTRATO, BBDD, IDDPTO, idpadre2, SALON, PEDIDOPOR, GRUPO, PROYECTO) VALUES " &
+                         "(7141, 7141, 7141, '1', '901', @d1, @d1, '08:00', '11:00', 3, 7141, '1', 'TURNOS G7', 'SALA', 12, 'CAMARERO', 7194, 'SOL G7', 'PRESENCIA SIN', '1', 1, '7141', 'TERRAZA', 'JEFA G7', '', ''), " &
+                         "(7142, 7142, 7142, '1', '901', @d1, @d1, '12:00', '15:00', 3, 7141, '1', 'TURNOS G7', 'SALA', 12, 'CAMARERO', 7194, 'SOL G7', 'PRESENCIA SIN', '1', 1, '7142', 'TERRAZA', 'JEFA G7', '', ''), " &
+                         "(7143, 7143, 7143, '1', '901', @d1, @d1, '16:00', '19:00', 3, 7141, '1', 'TURNOS G7', 'SALA', 12, 'CAMARERO', 7194, 'SOL G7', 'PRESENCIA SIN', '1', 1, '7143', 'TERRAZA', 'JEFA G7', '', ''), " &
+                         "(7144, 7144, 7144, '1', '901', @d2, @d2, '09:00', '15:00', 6, 7141, '1', 'TURNOS G7', 'SALA', 12, 'CAMARERO', 7194, 'SOL G7', 'PRESENCIA SIN', '1', 1, '7144', 'TERRAZA', 'JEFA G7', '', '')", "@d1", dia, "@d2", dia.AddDays(1))
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnombre) VALUES (7194, 71940, '1', '901', 'SOL')")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia.AddDays(1)
+                f.Button1VPETTSC.PerformClick()
+                Dim filas = f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).ToList()
+                ' Three 3-hour shifts of one day add up to 9 hours.
+                For Each r In filas.Where(Function(x) CInt(x.Cells("ID").Value) <> 7144)
+                    r.Cells("Selpc").Value = True
+                Next
+                f.Button1lla.PerformClick()
+                Assert.Equal("Ya has seleccionada presencias que suman mas de 8 horas en el mismo dia", m.Textos.Last())
+                For Each r In filas
+                    r.Cells("Selpc").Value = (CInt(r.Cells("ID").Value) = 7144)
+                Next
+                ' The same call-up sent twice: the second document has the same file name as the first.
+                f.Button1lla.PerformClick()
+                GC.Collect() : GC.WaitForPendingFinalizers()
+                f.Button1lla.PerformClick()
+                Assert.Equal("Llamamiento enviado con exito, dale al boton buscar para actualizar el estado", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT DDPIDDOCUMENTO FROM DETALLEDOCUMENTOS WHERE DDPIDPETICIONSG IN ('7141', '7142', '7143')").Rows)
+        ' Each document holds its own PDF and its own detail row.
+        Dim documentos = Entorno.Ejecutar("PRIVAVIA", "SELECT DSID, (SELECT COUNT(*) FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = DSID AND DDPIDPETICIONSG = '7144') AS detalles, CASE WHEN DSDOCUMENTO IS NULL THEN 0 ELSE 1 END AS pdf FROM DOCUMENTOS WHERE DSIDTRABAJADOR = '7194' ORDER BY DSID")
+        Assert.Equal({"1 1", "1 1"}, documentos.Rows.Cast(Of DataRow).Select(Function(r) $"{r("detalles")} {r("pdf")}").ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub PresenciasSinContratoJuntaLasPresenciasIgualesYSeleccionarTodosNoQuitaLaReservaDeOtro()
+        Dim dia = New Date(2031, 11, 24)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, HORAENTRADA, HORASALIDA, horas, IDCLIENTE, IDSUBCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, TIPOCONTRATO, BBDD, IDDPTO, idpadre2) VALUES " &
+                         "(7151, 7151, 7151, '1', '901', @d, @d, '09:00', '15:00', 6, 7151, '1', 'IGUALES G7', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '1', 1, '7151'), " &
+                         "(7152, 7152, 7152, '1', '901', @d, @d, '09:00', '15:00', 6, 7151, '1', 'IGUALES G7', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '1', 1, '7151'), " &
+                         "(7153, 7153, 7153, '1', '901', @d, @d, '16:00', '20:00', 4, 7151, '1', 'IGUALES G7', 'SALA', 12, 'CAMARERO', 'PRESENCIA SIN', '1', 1, '7153')", "@d", dia)
+        Using m As New Mensajes
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                f.DateTimePicker1VPETTSC.Value = dia : f.DateTimePicker2VPETTSC.Value = dia
+                f.Button1VPETTSC.PerformClick()
+                ' The two equal requests make one row that lacks 2 workers.
+                Assert.Equal({"7152 2", "7153 1"}, f.DataGridView1VPETTSC.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells("ID").Value} {r.Cells("FALTAN").Value}").ToArray())
+                Assert.Equal("3", f.Label11VPETTSC.Text)
+                ' Another user reserves one of the listed presences before this user selects them all.
+                Entorno.Ejecutar("PRIVAVIA", "UPDATE Restauracion SET BBDD = '2', USUARIORESERVA = 'otro' WHERE ID = 7153")
+                f.Button1.PerformClick()
+                Assert.Equal("Operación realizada con exito. Dale al boton buscar para actualizar", m.Textos.Last())
+            Finally
+                f.Close()
+            End Try
+        End Using
+        Assert.Equal("2 otro", String.Join(" ", Entorno.Ejecutar("PRIVAVIA", "SELECT BBDD, USUARIORESERVA FROM Restauracion WHERE ID = 7153").Rows(0).ItemArray))
+    End Sub
+
+    <Fact>
+    Public Sub PresenciasSinContratoSoloOfreceAlEmpleadoLosClientesDeSuCentro()
+        ' The user has client 7181 in centre 7902; centre 901 has a client with that code too.
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '7902', 7181, 'SUYO G7', 'N'), ('1', '901', 7181, 'AJENO G7', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, centro, idcliente, idsubcliente) VALUES (@id, '1', '7902', 7181, '1')", "@id", CStr(IDEmpleado))
+        Dim autorizado = varAutorizado
+        Using m As New Mensajes
+            Dim f = Abrir(Of presenciassincontrato)("PresenciasSinContratoToolStripMenuItem")
+            Try
+                Using AlAbrirse(Of PasandoTrabajadores)(Sub(d) d.Close())
+                    ElegirEmpresa(f.ListBoxempguvPS, "1")
+                End Using
+                f.ComboBox2VPETTSC.SelectedValue = "901"
+                varAutorizado = "N"
+                f.TextBox8VPETTSC.Text = "JENO G7"
+                Assert.Equal(0, f.ListBox3VPETTSC.Items.Count)
+                f.TextBox11VPETTSC.Text = "7181"
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11VPETTSC, {New KeyPressEventArgs(ChrW(13))})
+                Assert.Equal(0, f.ListBox3VPETTSC.Items.Count)
+                Assert.Empty(m.Textos)
+            Finally
+                varAutorizado = autorizado
+                f.Close()
+                Entorno.Ejecutar("PRIVAVIA", "DELETE FROM DETALLEEMPLEADOS WHERE idcliente = 7181")
+            End Try
+        End Using
+    End Sub
+
     Private Shared usuarioCliente As Boolean
 
     ''' <summary>Signs in through Acceso as 'cliente p1', level 20, whose EMPLEADO row names client 9651, subclient 2, company 1, centre 901, and opens MDIMenu for it.</summary>

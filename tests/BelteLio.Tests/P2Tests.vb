@@ -870,6 +870,29 @@ Public Class P2Tests
         Assert.Contains("HABITACIONES P2", texto)
     End Sub
 
+    <Fact>
+    Public Sub ConciliacionSumaYAnotaSoloLosPisosDelCliente()
+        Empresa3Centro71()
+        Dim dia = New Date(2035, 5, 6)
+        Entorno.Ejecutar("no3001", "IF NOT EXISTS (SELECT 1 FROM valuni WHERE vucodigo = 702) INSERT INTO valuni (vucodigo, vunombre) VALUES (702, 'XCAMAS G5'); IF NOT EXISTS (SELECT 1 FROM valuni WHERE vucodigo = 716) INSERT INTO valuni (vucodigo, vunombre) VALUES (716, 'XREPASO G5')")
+        ' Another client has a service line with the same contract, company, centre and line, and notes of its own that day.
+        Entorno.Ejecutar("no3001", "INSERT INTO servlineas (sliservcontra, sliempresa, slicentro, slilinea, slicliente, sliobservaciones) VALUES ('SV5205', '3', '71', 1, '5205', 'LINEA G5'), ('SV5205', '3', '71', 1, '5206', 'LINEA OTRO G5')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, IDCLIENTE, IDSUBCLIENTE, FECHAINICIO, TIPOCONTRATO, CONTRASERV) VALUES (5205, '3', '71', 5205, '1', @f, 'DIARIO DE CONTRATO', 'SV5205'), (5206, '3', '71', 5206, '1', @f, 'DIARIO DE CONTRATO', 'SV5205')", "@f", dia)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR, HABITACIONES, HORASPISOS, PLINEA, OBSERVACIONES, CONCILIADO) VALUES (5205, 702, 10, 4, '1', NULL, 'N'), (5205, 716, 3, 1, '1', 'NOTA PROPIA G5', 'N'), (5206, 716, 5, 2, '1', 'NOTA AJENA G5', 'N')")
+        Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
+        Using m As New Mensajes
+            ElegirEmpresa(f.ListBoxempVCON, "3")
+            f.ComboBox2.SelectedValue = "71"
+            f.DateTimePickerconcilia.Value = dia
+            f.TextBox11con.Text = "5205"
+            f.TextBox8con.Text = "CLIENTE G5"
+            f.CheckBox4.Checked = True
+            Clic(f.PictureBox1)
+            Assert.Equal({"10 4", "3 1 NOTA PROPIA G5"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells(1).Value} {r.Cells(2).Value:0.##} {r.Cells(4).Value}".Trim()).OrderBy(Function(x) x).ToArray())
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
     ''' <summary>Picks a company in a screen's owner-drawn company list, as the user's click does.</summary>
     Private Shared Sub ElegirEmpresa(lista As ListBox, codigo As String)
         lista.SelectedItem = lista.Items.Cast(Of Object)().First(Function(i) CStr(i.CampoOculto) = codigo)
@@ -971,6 +994,33 @@ Public Class P2Tests
             Assert.Equal(1, m.Textos.Count)
         End Using
         Assert.Equal(pdf, File.ReadAllBytes(Path.Combine(carpeta, Trim(NOMBREACCESO) & "72061" & "1.PDF")))
+    End Sub
+
+    <Fact>
+    Public Sub VerConciliacionesDeUnUsuarioNoAutorizadoListaUnaVezYBuscaPorCodigo()
+        ' A user who is not authorised holds client 1122 of company 1120 in two centres; one conciliation of it was sent from centre 1121.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Pass, NivelAcceso, Autorizado, OKCONDICIONES, empresa, centro) VALUES (1120, 'conciliador g1', 'clave', '5', 'N', 'S', 1120, 1121)")
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('1120', 'EMPRESA P2 G1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (1122, '1121', '1120', 'CLIENTE P2 G1', 'N'), (1122, '1123', '1120', 'CLIENTE P2 G1', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('1122', '1121', 1120, 1, 'SUB P2 G1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO centro (ctrid, ctrcentro) VALUES ('1121', 'CENTRO P2 G1'), ('1123', 'OTRO CENTRO P2 G1');
+            INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, empresa, centro, idcliente, idsubcliente) VALUES ('1120', '1120', '1121', 1122, '1'), ('1120', '1120', '1123', 1122, '1')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONCILIACIONPDF (clpid, clpempresa, clpcentro, CLPIDCLIENTE, CLPFECHA, CLPUSUARIO, CLPISCONCILIACION) VALUES ('1124', '1120', '1121', '1122', @f, '1120', 'S')", "@f", New Date(2030, 6, 14))
+        Entorno.Entrar("conciliador g1", "clave")
+        Dim f = Abrir(Of VerConciliaciones)("CuadrantesToolStripMenuItem")
+        Using m As New Mensajes
+            f.ComboBox2NPIll.SelectedValue = "1121"
+            f.DateTimePicker2.Value = New Date(2030, 6, 30)
+            f.DateTimePicker1.Value = New Date(2030, 6, 1)
+            Clic(f.PictureBox2NPI)
+            Assert.Equal({"1124"}, f.DataGridView1vll.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("CLPID").Value)).ToArray())
+            ' Out of guard mode the client's code finds it among his own clients.
+            f.TextBox11vc.Text = "1122"
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11vc, {New KeyPressEventArgs(ChrW(13))})
+            Assert.Equal("CLIENTE P2 G1", f.TextBox8.Text)
+            Assert.Equal({"CLIENTE P2 G1"}, CType(f.ListBox3.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CLNOMBRE"))).Distinct().ToArray())
+            Assert.Empty(m.Textos)
+        End Using
     End Sub
 
     <Fact>
@@ -1380,6 +1430,36 @@ Public Class P2Tests
         End Using
         g.Close()
         Assert.Equal(3, CInt(Valor("PRIVAVIA", "SELECT CUPISOS FROM CUADRANTESLIBRES WHERE CUID = @i", "@i", id)))
+    End Sub
+
+    <Fact>
+    Public Sub GridLibreCuentaLasHorasDeUnaJornadaParcialYNoMuestraUnCuadranteQueNoEsta()
+        Dim id = CInt(ClienteConCuadrante(6160, "CLIENTE G6 PARCIAL", "2030", "8"))
+        ppturempc = "3" : ppturcentc = "1" : ppturclic = "6160" : ppturañoc = "2030" : ppturmesc = "8" : ppturnomclic = "CLIENTE G6 PARCIAL"
+        Dim g = BelteLio.My.MyProject.Forms.gridlibre
+        Using m As New Mensajes
+            g.Show()
+            g.ComboBoxCuDisp.SelectedValue = id
+            g.Button3.PerformClick()
+            Dim celda = Function(fila As String, columna As String) g.FlowLayoutPanelcu.Controls.OfType(Of TextBox).First(Function(c) c.AccessibleName = fila AndAlso c.Name = columna)
+            celda("4", "1").Text = "ANA G6"
+            celda("4", "3").Text = "24"
+            celda("4", "4").Text = "8"
+            celda("4", "5").Text = "8"
+            g.Button2.PerformClick()
+            ' 24 hours a week are 4.8 a day, so two days make 9.6 hours (August: Hor is column 38).
+            Assert.Equal(9.6, CDbl(celda("4", "38").Text), 3)
+            Dim antes = celda("4", "1")
+            ' A month with no roster: Mostrar says so and builds no grid.
+            g.ComboBoxañocu.Text = "2041"
+            g.ComboBoxmescu.Text = "SEPTIEMBRE"
+            g.Button4.PerformClick()
+            g.Button3.PerformClick()
+            Assert.Equal({"No se ha podido encontrar el cuadrante"}, m.Textos.ToArray())
+            Assert.Empty(g.FlowLayoutPanelcu.Controls)
+            Assert.True(antes.IsDisposed)
+        End Using
+        g.Close()
     End Sub
 
     <Fact>

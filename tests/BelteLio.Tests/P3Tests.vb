@@ -562,6 +562,27 @@ Public Class P3Tests
     End Sub
 
     <Fact>
+    Public Sub ClienteDatosContratoPasaElClienteElegidoEnLaListaConSuUltimoSubcliente()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 5301, 'HOTEL LISTA G5', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '5301', 2, 'TERRAZA G5'), (1, '1', '5301', 3, 'SALON G5')")
+        Using f As New clienteDatosContrato, m As New Mensajes
+            f.Show()
+            ' The client is found by name and clicked in the list; a sub-client is picked, then the client and another sub-client again.
+            f.TextBox8.Text = "HOTEL LISTA"
+            For Each subcliente In {2, 3}
+                f.ListBox3.SelectedValue = 5301
+                Clic(f.ListBox3)
+                f.ListBox4.SelectedValue = subcliente
+                Clic(f.ListBox4)
+            Next
+            Clic(f.PictureBox6)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal("HOTEL LISTA G5 - SALON G5", BelteLio.My.MyProject.Forms.DatosContrato.Label11.Text)
+        BelteLio.My.MyProject.Forms.DatosContrato = Nothing
+    End Sub
+
+    <Fact>
     Public Sub VerPendienteFirmaListaLosContratosAvisadosSinFirmar()
         Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) SELECT '1', 'ETT' WHERE NOT EXISTS (SELECT * FROM empres WHERE epempresa = '1')")
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) SELECT 9381, 'AYUDANTE P3' WHERE NOT EXISTS (SELECT * FROM catego WHERE cacodigo = 9381)")
@@ -833,7 +854,7 @@ Public Class P3Tests
         If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Directory.CreateDirectory(carpeta)
         Dim desde = Date.Now.AddSeconds(-1)
-        Using f As New verfirmavb, m As New Mensajes, c As New Carpetas
+        Using f As New verfirmavb, m As New Mensajes, c = CerrarDialogos()
             f.Show()
             f.ComboBox1VERF.SelectedItem = "ETT"
             f.ComboBox5VERF.SelectedItem = "Madrid"
@@ -859,6 +880,36 @@ Public Class P3Tests
     End Sub
 
     <Fact>
+    Public Sub VerfirmavbMuestraEstadosVaciosNoSacaPdfSinCarpetaYHorecaFiltraSuLabor()
+        ' A shift of company 1 whose entry and exit status are NULL, and one of HORECA (company 9, centre 8) of labour 900.
+        Dim ayer = Date.Today.AddDays(-1)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, IDTRABAJADOR, TRABAJADOR, HORAS2, OKENTRADA, OKSALIDA, PARTEOK, iddpto) VALUES
+            (1110, '1', '1', 'DIARIO DE CONTRATO', @ayer, 1110, 1110, 'SIN ESTADO P3', 8, NULL, NULL, 'N', 1), (1111, '9', '8', 'DIARIO DE CONTRATO', @ayer, 1111, 1111, 'HORECA P3', 8, 'S', 'S', 'N', 1)", "@ayer", ayer)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR) VALUES (1111, 900)")
+        Using f As New verfirmavb, m As New Mensajes, c As New Carpetas
+            f.Show()
+            f.ComboBox1VERF.SelectedItem = "ETT"
+            f.ComboBox5VERF.SelectedItem = "Madrid"
+            f.DateTimePicker1VERF.Value = ayer
+            f.DateTimePicker2VERF.Value = ayer
+            f.TextBox11VERF.Text = "1110"
+            f.CheckBox5VERF.Checked = True
+            f.Button4VERF.PerformClick()
+            Dim fila = f.DataGridView1VERF.Rows.Cast(Of DataGridViewRow).Single()
+            Assert.Equal({"SIN ESTADO P3", "Sin realizar", "Sin realizar"}, {fila.Cells("trabajador").Value, fila.Cells("OKENTRADA").Value, fila.Cells("OKSALIDA").Value})
+            ' The folder dialog closed without a folder: no PDF is made.
+            f.Button5VERF.PerformClick()
+            Assert.Empty(m.Textos)
+            ' HORECA after the ETT search keeps its own labour filter, as its PDF does: a shift of labour 900 is left out.
+            f.ComboBox1VERF.SelectedItem = "HORECA"
+            f.TextBox11VERF.Text = "1111"
+            f.Button4VERF.PerformClick()
+            Assert.Empty(f.DataGridView1VERF.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow))
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub VerfirmasconimagenMuestraLasFirmasYSacaElPdfDelCliente()
         Dim ayer = Date.Today.AddDays(-1)
         Dim firma As Byte()
@@ -873,7 +924,7 @@ Public Class P3Tests
         Dim carpeta = Path.Combine(Entorno.Compartida, "conimagen")
         If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Directory.CreateDirectory(carpeta)
-        Using f As New verfirmasconimagen, m As New Mensajes, c As New Carpetas
+        Using f As New verfirmasconimagen, m As New Mensajes, c = CerrarDialogos()
             f.Show()
             f.DateTimePicker1VFCI.Value = ayer
             f.DateTimePicker2VFCI.Value = ayer
@@ -892,6 +943,54 @@ Public Class P3Tests
         Dim lector As New iTextSharp.text.pdf.PdfReader(pdf)
         Assert.Contains("TERESA IMAGEN P3", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
         lector.Close()
+    End Sub
+
+    <Fact>
+    Public Sub VerfirmasconimagenSacaUnPdfPorDiaAlCambiarDeMesYNingunoSiSeCancelaLaCarpeta()
+        Dim firma As Byte()
+        Using b As New Drawing.Bitmap(20, 10), ms As New MemoryStream
+            b.Save(ms, Drawing.Imaging.ImageFormat.Png)
+            firma = ms.ToArray()
+        End Using
+        For Each d In {Tuple.Create(2101, New Date(2024, 3, 31), "ANA"), Tuple.Create(2102, New Date(2024, 4, 1), "LUIS")}
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, empresa, centro, TIPOCONTRATO, fechainicio, IDCLIENTE, cliente, SUBCLIENTE, IDTRABAJADOR, TRABAJADOR, CATEGORIA, HORAENTRADA2, OKENTRADA, HORASALIDA2, OKSALIDA, HORAS2) VALUES (@id, '1', '1', 'DIARIO DE CONTRATO', @dia, 2100, 'HOTEL POR DIA G2', 'SALA', @id, @t, 'CAMARERA', '08:00', 'S', '16:00', 'S', 8)", "@id", d.Item1, "@dia", d.Item2, "@t", d.Item3 & " POR DIA G2")
+            For Each t In {Tuple.Create("Entrada", 8), Tuple.Create("Salida", 16)}
+                Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FIRMAS (idfirma, IDPEDIDO, tipo, FECHA, HORAREAL, PROCEDENCIA, FIRMA) VALUES (@id, @p, @t, @f, @f, 'APP', @firma)", "@id", CStr(d.Item1 + t.Item2 * 10), "@p", CStr(d.Item1), "@t", t.Item1, "@f", d.Item2.AddHours(t.Item2), "@firma", firma)
+            Next
+        Next
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO PISOS (IDPETICION, IDLABOR) VALUES (2101, 700)")
+        Dim carpeta = Path.Combine(Entorno.Compartida, "pordia")
+        If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
+        Directory.CreateDirectory(carpeta)
+        Using f As New verfirmasconimagen, m As New Mensajes
+            f.Show()
+            f.DateTimePicker1VFCI.Value = New Date(2024, 3, 31)
+            f.DateTimePicker2VFCI.Value = New Date(2024, 4, 1)
+            f.TextBox11VFCI.Text = "2100"
+            f.CheckBoxUnoPorDia.Checked = True
+            f.FolderBrowserDialog1.SelectedPath = carpeta
+            ' The folder dialog closed without choosing writes nothing.
+            Using c As New Carpetas
+                f.Button5VFCI.PerformClick()
+            End Using
+            Assert.Empty(m.Textos)
+            Assert.Empty(Directory.GetFiles(carpeta))
+            Using c = CerrarDialogos()
+                f.Button5VFCI.PerformClick()
+            End Using
+            Assert.Equal({"PDF creado con éxito"}, m.Textos.ToArray())
+            ' ETT with no query box ticked lists by the general query (a shift of labour 600 to 799).
+            f.CheckBox5VFCI.Checked = False
+            f.Button4VFCI.PerformClick()
+            Assert.Equal("ANA POR DIA G2", f.DataGridView1VFCI.Rows.Cast(Of DataGridViewRow).Single().Cells("trabajador").Value)
+        End Using
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        For Each d In {Tuple.Create("31032024", "ANA"), Tuple.Create("01042024", "LUIS")}
+            Dim lector As New iTextSharp.text.pdf.PdfReader(Directory.GetFiles(carpeta, "* del dia " & d.Item1 & ".pdf").Single())
+            Assert.Contains(d.Item2 & " POR DIA G2", iTextSharp.text.pdf.parser.PdfTextExtractor.GetTextFromPage(lector, 1))
+            lector.Close()
+        Next
+        Assert.Equal(2, Directory.GetFiles(carpeta).Length)
     End Sub
 
     <Fact>

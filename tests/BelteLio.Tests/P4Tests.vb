@@ -703,6 +703,35 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub DiasCotizadosCuentaLosAñosDeUnContratoLargoYNoFiltraOtroClientePorElDepartamentoDelAnterior()
+        Trabajador(6150, "LARGO G6 COTIZA")
+        Trabajador(6151, "OTRO G6 COTIZA")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 6150, 'CLIG6 CON DEPTO', 'N'), (1, 1, 6152, 'CLIG6 SIN DEPTO', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES (1, 1, '6150', 7, 'DEPTO SIETE G6', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, cttrabajador, ctfechaini, ctfechafinprev) VALUES (6150, 1, 1, 6150, '7', 6150, '2016-01-01', '2025-12-31'), (6151, 1, 1, 6152, '1', 6151, '2024-03-01', '2024-03-10')")
+        Using f As New diascotizados, m As New Mensajes
+            f.Show()
+            f.ComboBoxdelcz.Text = "Madrid"
+            f.TextBox8PPz.Text = "CLIG6 CON"
+            f.ListBox3z.SelectedIndex = 0
+            Pulsar(f.ListBox3z)
+            f.ComboBoxDPTODZ.SelectedIndex = -1
+            f.ComboBoxDPTODZ.SelectedIndex = 0
+            f.Buttonbusdias.PerformClick()
+            ' A contract of ten years counts every day of its last years.
+            Dim r = Assert.Single(f.DataGridViewdiastra.Rows.Cast(Of DataGridViewRow))
+            Assert.Equal("DEPTO SIETE G6|365|366|365", r.Cells("Departamento").Value & "|" & r.Cells("Dias_Trabajados_2023").Value & "|" & r.Cells("Dias_Trabajados_2024").Value & "|" & r.Cells("Dias_Trabajados_2025").Value)
+            ' Another client typed by code with Enter is searched without the first client's department.
+            f.TextBox11PPz.Text = "6152"
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11PPz, {New KeyPressEventArgs(ChrW(13))})
+            f.Buttonbusdias.PerformClick()
+            Assert.Empty(m.Textos)
+            r = Assert.Single(f.DataGridViewdiastra.Rows.Cast(Of DataGridViewRow))
+            Assert.Equal("6151|10", r.Cells("TrabajadorID").Value & "|" & r.Cells("Dias_Trabajados_2024").Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DiasCotizadosDelTrabajadorPorPeriodoDeSuContratoFijo()
         Trabajador(940310, "COTIZA P4 FIJO")
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9431, 'AYUDANTE P4')")

@@ -85,6 +85,23 @@ Public Class P5Tests
     End Sub
 
     <Fact>
+    Public Sub TiposDeCursoAñadeElPrimeroConLaTablaVacia()
+        Dim antes = Entorno.Ejecutar("PRIVAVIA", "SELECT TCID, TCNOMBRE FROM TIPOCURSO")
+        Entorno.Ejecutar("PRIVAVIA", "DELETE FROM TIPOCURSO")
+        Try
+            Dim t = Abrir(Of tripocursos)("ControlTipoCursoToolStripMenuItem")
+            t.TextBox1nculp.Text = "Primer tipo G8"
+            Pulsar(t.PictureBox1prof)
+            Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT TCID FROM TIPOCURSO WHERE TCNOMBRE = 'Primer tipo G8'")))
+        Finally
+            Entorno.Ejecutar("PRIVAVIA", "DELETE FROM TIPOCURSO")
+            For Each r As DataRow In antes.Rows
+                Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOCURSO (TCID, TCNOMBRE) VALUES (@i, @n)", "@i", r(0), "@n", r(1))
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NuevoCursoGuardaElCursoConElIdSiguiente()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CURSOS (CUID, CUNOMBRECURSO) VALUES (9, 'Curso nueve P5'), (10, 'Curso diez P5')")
         Dim f = Abrir(Of NuevoCurso)("NuevoCursoToolStripMenuItem1")
@@ -709,5 +726,16 @@ Public Class P5Tests
             Horario(f, "25:00", "02:00")
             Assert.Equal({"NO SE PUEDEN PONER MAS DE 8 HORAS", "NO SE PUEDEN PONER MAS DE 8 HORAS", "LA HORA NO ES CORRECTA"}, m.Textos.ToArray())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub PruebaFiltrosMuestraCadaPeticionUnaVezBajoSuCabecera()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDPADRE, idcliente, cliente, CATEGORIA, IDTRABAJADOR, TRABAJADOR, fechainicio, FECHAFIN, TIPOCONTRATO, empresa, centro) VALUES (6170, 6170, 6170, 'CLI PF G6', 'CAMARERO', 6170, 'TRAB PF G6', @f, @f, 'DIARIO DE CONTRATO', '1', '1')", "@f", New Date(2022, 1, 5))
+        Dim f = Abrir(Of pruebaFiltros)("FiltrosToolStripMenuItem")
+        f.Button1.PerformClick()
+        f.Button1.PerformClick()
+        Dim g = f.DataGridViewVerPetPis
+        Assert.Equal(1, g.Rows.Cast(Of DataGridViewRow).Count(Function(r) CInt(r.Cells("id").Value) = 6170))
+        Assert.Equal("Nº idpadre|Petición id|Hecho por RECIBIDOPOR", String.Join("|", {4, 5, 34}.Select(Function(i) g.Columns(i).HeaderText & " " & g.Columns(i).DataPropertyName)))
     End Sub
 End Class

@@ -366,6 +366,24 @@ Public Class P6Tests
     End Sub
 
     <Fact>
+    Public Sub VerChecklistMuestraSoloElDetalleDeLaVisitaPulsada()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clempresa, clcentro, CLNOMBRE) VALUES (8120, '1', '1', 'HOTEL G8')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CKVISITAS (CKID, CKCLIENTE, ckempresa, ckcentro, CKCOORDINADORA, CKFECHAVISTA, CKCONCLUSIONES) VALUES ('V8121', '8120', '1', '1', '1', '2031-03-01 00:00:00', 'primera G8'), ('V8122', '8120', '1', '1', '1', '2031-03-08 00:00:00', 'segunda G8')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CKHABITACIONES (CKUNUMHABITACCION) VALUES ('8121'), ('8122')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CKDETALLEVISITAS (CKDHABITACION, CKDIDVISITA, CKDCOMENTARIO) VALUES ('8121', 'V8121', 'sucia'), ('8122', 'V8122', 'limpia')")
+        Using f As New verchecklist
+            f.Show()
+            f.CBCEmpresa.SelectedItem = "ETT"
+            f.CBCCentro.SelectedItem = "Madrid"
+            f.TextBox11PP.Text = "8120"
+            f.Butbuschk.PerformClick()
+            Dim segunda = Fila(f.DGChecklist, "CKCONCLUSIONES", "segunda G8")
+            GetType(DataGridView).GetMethod("OnRowHeaderMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DGChecklist, {New DataGridViewCellMouseEventArgs(-1, segunda, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+            Assert.Equal({"limpia"}, f.DGChkvista.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("CKDCOMENTARIO").Value)).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AlertaIncidenciaMuestraLasDelTrabajadorPorFecha()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO IncidenciasTrabajador (SSTRABAJADOR, FECHA, TIPOINCIDENCIA, OBSERVACIONES) VALUES ('SS60130', GETDATE(), 'NTS', 'segunda'), ('SS60130', DATEADD(day, -3, GETDATE()), 'RETRASO', 'primera'), ('SS60131', GETDATE(), 'NTS', 'ajena')")
         NumSS = "SS60130"
@@ -609,6 +627,9 @@ Public Class P6Tests
             f.Button2.PerformClick()
             f.Button5.PerformClick()
             Dim i = Fila(f.DataGridView1, "ID", "6195")
+            ' A click on the record's ID saves nothing.
+            PulsarCelda(f.DataGridView1, "OnCellContentClick", 0, i)
+            Assert.Empty(Entorno.Ejecutar("PRIVAVIA", "SELECT * FROM MODIFPETICIONES WHERE IDPETICION = 6195").Rows)
             f.DataGridView1.Rows(i).Cells(13).Value = "ENERO P6"
             PulsarCelda(f.DataGridView1, "OnCellContentClick", 14, i)
             Assert.Equal("ENERO P6", Entorno.Ejecutar("PRIVAVIA", "SELECT NOMINA FROM RESTAURACION WHERE Id = 6195").Rows(0)(0))

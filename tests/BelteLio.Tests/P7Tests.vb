@@ -433,6 +433,29 @@ Public Class P7Tests
     End Sub
 
     <Fact>
+    Public Sub VerCitasListaAnticiposSinMarcarSoloDelAñoYAbreOtroConcepto()
+        ' An advance of this month not yet accepted or rejected (both flags NULL), one of the same month a year ago, and an open "Otro concepto".
+        Dim mes = Format(Date.Today, "yyyyMM")
+        Ejecutar("PRIVAVIA", "INSERT INTO AGENDA (IDAGENDA, FECHACITA, TRABAJADOR, PARAQUIEN, PAPELESPAROBSERVA, ANTICIPOCANTIDAD, ANTICIPOENTREGADO, citacerrada, EMPRESA) VALUES
+            ('1101', @este, 'Anticipo nuevo P7', 'Anticipo', 'Anticipo', '80', 'N', 'N', 'ETT'), ('1102', @pasado, 'Anticipo viejo P7', 'Anticipo', 'Anticipo', '90', 'N', 'N', 'ETT'),
+            ('1103', @este, 'Otro concepto P7', 'Administracion', 'Otro concepto', NULL, NULL, 'N', 'ETT')", "@este", mes & "05", "@pasado", Format(Date.Today.AddYears(-1), "yyyyMM") & "05")
+        Using f As New VerCitas, m As New Mensajes
+            f.Show()
+            Lanzar(f.CheckBox3, "OnClick", EventArgs.Empty)
+            Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("IDAGENDA").Value) = "1101")
+            f.Button1.PerformClick()
+            Assert.Equal({"1101"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("IDAGENDA").Value)).Where(Function(i) i.StartsWith("110")).ToArray())
+            Lanzar(f.CheckBox4, "OnClick", EventArgs.Empty)
+            Celda(f.DataGridView1, "OnCellContentDoubleClick", f.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("IDAGENDA").Value) = "1103"), 2)
+            Dim d = BelteLio.My.MyProject.Forms.DatosCita
+            Assert.True(d.Visible)
+            Assert.Equal("1103", d.LabelID.Text)
+            d.Close()
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AltaClienteSGMDaDeAltaAlClienteYSuResponsable()
         Ejecutar("PRIVAVIA", "INSERT INTO SGMCLIENTES (Id, idcliente, empresa, centro) VALUES (7000, 7000, '9', '9');
             INSERT INTO no3001.dbo.clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 7081, '1', 'Cliente SGM P7', 'N');
@@ -664,6 +687,43 @@ Public Class P7Tests
             Using c As New ControlPresenciasComparavb : c.Show() : End Using
             Using c As New controlComparacion : c.Show() : Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty) : End Using
             Assert.Equal({"Falta el nº de petición o el texto en la obervación"}, m.Textos.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControlComparacionRestaLoFacturadoDelConceptoMostradoYSoloDeClientesAsignados()
+        Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 5701, 'COMPARA G5', 'N');
+            INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, '1', '5701', 1, 'SUB COMPARA G5');
+            INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('5701', '1', '1', 'OBRERO G5');
+            INSERT INTO contra (ctempresa, ctcentro, ctcontrato, cttrabajador, ctcliente, ctcencli, ctcpd) VALUES ('1', '1', '57010', '5701', 5701, '1', 5701)")
+        ' Payroll: 10 hours of concept 33333 and 8 of 34; invoiced: 8 of 3333 (33333's), 1 of 11 and 6 of 14 (34's).
+        Ejecutar("no3001", "INSERT INTO varvar (vvempresa, vvcentro, vvcontrato, vvtrabajador, vvcodigo, vvvalor, vvfecha) VALUES ('1', '1', '57010', '5701', 33333, 10, '2025-03-10 00:00:00'), ('1', '1', '57010', '5701', 34, 8, '2025-03-10 00:00:00');
+            INSERT INTO movtos (mvempresa, mvcentro, mvcliente, mvcencli, mvtrabajador, mvcpd, mvconcepto, mvunidad, mvfacturada, mvfecha) VALUES ('1', '1', '5701', '1', '5701', '5701', '3333', 8, 'S', '2025-03-10 00:00:00'), ('1', '1', '5701', '1', '5701', '5701', '11', 1, 'S', '2025-03-10 00:00:00'), ('1', '1', '5701', '1', '5701', '5701', '14', 6, 'S', '2025-03-10 00:00:00')")
+        Using c As New controlComparacion, m As New Mensajes
+            c.Show()
+            c.ComboBox4VPETT.SelectedItem = "ETT"
+            c.ComboBox2VPETT.SelectedItem = "Madrid"
+            c.ComboBox5PETT.SelectedItem = "2025"
+            c.ComboBox7PETT.SelectedItem = "MARZO"
+            c.TextBox11VPETT.Text = "5701"
+            Dim filas = Function() c.DataGridPETT1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells("conceptonom").Value} {r.Cells("conceptofac").Value} {r.Cells("facturadas").Value} {r.Cells("diferencia").Value:0.##}").OrderBy(Function(x) x).ToArray()
+            Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty)
+            Assert.Equal({"33333 3333 8 2", "34 14 6 2"}, filas())
+            ' A user who is not authorized compares only a client assigned to them.
+            Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (IDEMPLEADO, idcliente, idsubcliente, empresa, centro) VALUES ('1', 5701, '1', '1', '1')")
+            Dim autorizado = AsignacionVariables.varAutorizado
+            Try
+                AsignacionVariables.varAutorizado = "N"
+                Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty)
+                Assert.Equal(2, filas().Length)
+                c.TextBox11VPETT.Text = ""
+                Lanzar(c.PictureBox2, "OnClick", EventArgs.Empty)
+                Assert.Empty(filas())
+                Assert.Equal({"No tienes autorizacion para gestionar a este cliente"}, m.Textos.ToArray())
+            Finally
+                AsignacionVariables.varAutorizado = autorizado
+                Ejecutar("PRIVAVIA", "DELETE FROM DETALLEEMPLEADOS WHERE IDEMPLEADO = '1' AND idcliente = 5701")
+            End Try
         End Using
     End Sub
 
