@@ -171,16 +171,16 @@ Partial Public Class VerPeticionesPisos
             If VarAcceso = "7" Then
                 ' Must run before the blanking below, because it still reads the real FECHAFIN.
                 ' When the end date has passed, both dates are blacked out and cleared.
-                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
-                    row.Cells("FECHAFIN").Value = ""
-                    row.Cells("FECHAinicio").Value = ""
+                    row.Cells("FECHAFIN").Value = DBNull.Value
+                    row.Cells("FECHAinicio").Value = DBNull.Value
 
                 End If
                 ' For these two types, FECHAFIN is cleared for level "7" whatever the date.
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA" Then
-                    row.Cells("FECHAFIN").Value = ""
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA" Then
+                    row.Cells("FECHAFIN").Value = DBNull.Value
                 End If
             End If
         Next
