@@ -126,6 +126,7 @@ Partial Public Class VerPeticionesPisos
                             .DataSource = dtclie
                             .DisplayMember = "CLNOMBRE"
                             .ValueMember = "CLCODIGO"
+                            .Visible = True
 
                         End With
 
