@@ -65,7 +65,7 @@ Partial Public Class VerPeticionesPisos
             End Try
 
             ' Row 0 and column 0 are never used. Pair i goes in row i, with empresa in column 1
-            ' and centro in column 2, so at most 10 pairs fit.
+            ' and centro in column 2, with one row for each centre returned.
             Dim MatrizMaterial(tablemat3.Rows.Count, 10)
             Dim textomaterial2 As String = ""
             Dim EncontrMaterial3 = 0
@@ -407,8 +407,8 @@ Partial Public Class VerPeticionesPisos
             Exit Sub
         End Try
 
-        ' Same layout as the search: pairs from row 1, empresa in column 1, centro in column 2, at
-        ' most 10 pairs.
+        ' Same layout as the search: pairs from row 1, empresa in column 1, centro in column 2, one
+        ' row for each centre returned.
         Dim MatrizMaterial2(tablemat32.Rows.Count, 10)
         Dim textomaterial22 As String = ""
         Dim EncontrMaterial32 = 0
