@@ -79,17 +79,17 @@ Partial Public Class VerPeticionesPisos
             ' its "disabled" Tag remains.
             If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 fila.Cells("TIPO").Value = "PPNS Sin uso"
-                fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(3).Value = imgLlamadox
                 fila.Cells(3).Tag = "disabled"
-                fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(2).Value = imgLlamadox
                 fila.Cells(2).Tag = "disabled"
             End If
 
             If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 fila.Cells("TIPO").Value = "DASJ Sin uso"
-                fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(3).Value = imgLlamadox
                 fila.Cells(3).Tag = "disabled"
-                fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(2).Value = imgLlamadox
                 fila.Cells(2).Tag = "disabled"
             End If
 
@@ -178,26 +178,26 @@ Partial Public Class VerPeticionesPisos
             If AsignacionVariables.VarAcceso = "7" Then
                 ' Reads FECHAFIN before the next block clears it. Only already-ended INDEFINIDO or
                 ' FIN DE OBRA rows lose both dates and turn black.
-                If fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If fila.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(fila.Cells("FECHAFIN").Value) < Date.Now And (Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA") Then
 
                     fila.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     fila.Cells("FECHAFIN").Style.BackColor = Color.Black
-                    fila.Cells("FECHAFIN").Value = ""
-                    fila.Cells("FECHAinicio").Value = ""
+                    fila.Cells("FECHAFIN").Value = DBNull.Value
+                    fila.Cells("FECHAinicio").Value = DBNull.Value
                 End If
-                If Trim(fila.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(fila.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA" Then
-                    fila.Cells("FECHAFIN").Value = ""
+                If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA" Then
+                    fila.Cells("FECHAFIN").Value = DBNull.Value
                 End If
             End If
 
             ' Runs last and overwrites cells 1 and 2 on every row, including the cell 2 image set
             ' for PPNS and DASJ.
             If AsignacionVariables.VarAcceso = "7" Then
-                fila.Cells(1).Value = New Bitmap(My.Resources.llamadox)
-                fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(1).Value = imgLlamadox
+                fila.Cells(2).Value = imgLlamadox
             Else
-                fila.Cells(1).Value = New Bitmap(My.Resources.editar)
-                fila.Cells(2).Value = New Bitmap(My.Resources.cancelar)
+                fila.Cells(1).Value = imgEditar
+                fila.Cells(2).Value = imgCancelar
             End If
         Next
     End Sub
