@@ -1,6 +1,11 @@
 Partial Public Class VerPeticionesPisos
     Inherits System.Windows.Forms.Form
 
+    ' One copy of each button image, shared by every row the filter boxes restyle.
+    Private ReadOnly imgLlamadox As Image = My.Resources.llamadox
+    Private ReadOnly imgEditar As Image = My.Resources.editar
+    Private ReadOnly imgCancelar As Image = My.Resources.cancelar
+
     ''' <summary>
     ''' Rebuilds the row filter from the five text boxes and then restyles the rows the filter left
     ''' in the grid.
@@ -68,17 +73,17 @@ Partial Public Class VerPeticionesPisos
                 row.Cells("TIPO").Value = "PPNS Sin uso"
                 ' Cell 2 gets a new image again at the end of the loop, but its "disabled" tag is
                 ' kept.
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
 
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
 
@@ -167,18 +172,18 @@ Partial Public Class VerPeticionesPisos
 
             If VarAcceso = "7" Then
 
-                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
 
                     ' The date cells are painted black before their values are cleared, so the
                     ' cells stay black once empty.
-                    row.Cells("FECHAFIN").Value = ""
-                    row.Cells("FECHAinicio").Value = ""
+                    row.Cells("FECHAFIN").Value = DBNull.Value
+                    row.Cells("FECHAinicio").Value = DBNull.Value
                 End If
                 ' For these types the end date is blanked whether or not it has passed.
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA" Then
-                    row.Cells("FECHAFIN").Value = ""
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA" Then
+                    row.Cells("FECHAFIN").Value = DBNull.Value
                 End If
             End If
 
@@ -186,11 +191,11 @@ Partial Public Class VerPeticionesPisos
             ' Access level 7 sees the llamadox image in both action cells, while every other level
             ' gets the edit and cancel icons.
             If VarAcceso = "7" Then
-                row.Cells(1).Value = New Bitmap(My.Resources.llamadox)
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(1).Value = imgLlamadox
+                row.Cells(2).Value = imgLlamadox
             Else
-                row.Cells(1).Value = New Bitmap(My.Resources.editar)
-                row.Cells(2).Value = New Bitmap(My.Resources.cancelar)
+                row.Cells(1).Value = imgEditar
+                row.Cells(2).Value = imgCancelar
             End If
 
 
