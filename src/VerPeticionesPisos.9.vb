@@ -33,9 +33,9 @@ Partial Public Class VerPeticionesPisos
         End If
 
         Try
-            ' The worker id must match exactly. Each filled search box narrows the result further
-            ' with a contains match. If the expression is rejected, the previous filter stays and
-            ' the rows are still recoloured.
+            ' When given, the worker id must match exactly. Each filled search box narrows the
+            ' result further with a contains match. If the expression is rejected, the previous
+            ' filter stays and the rows are still recoloured.
             If TextBox5.Text = "" Then
                 dt8p4.DefaultView.RowFilter = Mid(buscarfiltro, 6)
             Else
@@ -87,17 +87,17 @@ Partial Public Class VerPeticionesPisos
             ' the disabled mark.
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 row.Cells("TIPO").Value = "PPNS Sin uso"
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
 
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
 
@@ -190,16 +190,16 @@ Partial Public Class VerPeticionesPisos
             If VarAcceso = "7" Then
                 ' FECHAFIN is read here before it is blanked below. Only INDEFINIDO or FIN DE OBRA
                 ' rows whose end date has passed get both dates blackened and cleared.
-                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso (CDate(Trim(row.Cells("FECHAFIN").Value)) < DateTime.Now) And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso (CDate(Trim(row.Cells("FECHAFIN").Value)) < DateTime.Now) And (Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
-                    row.Cells("FECHAFIN").Value = ""
-                    row.Cells("FECHAinicio").Value = ""
+                    row.Cells("FECHAFIN").Value = DBNull.Value
+                    row.Cells("FECHAinicio").Value = DBNull.Value
                 End If
                 ' For restricted users, the end date of these open-ended contracts is always
                 ' hidden, whether or not it has passed.
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA" Then
-                    row.Cells("FECHAFIN").Value = ""
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA" Then
+                    row.Cells("FECHAFIN").Value = DBNull.Value
 
                 End If
             End If
@@ -207,11 +207,11 @@ Partial Public Class VerPeticionesPisos
             ' Restricted users get the llamadox icon in both action columns. Everyone else gets
             ' the edit and cancel icons.
             If VarAcceso = "7" Then
-                row.Cells(1).Value = New Bitmap(My.Resources.llamadox) '' Asigna la imagen
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox) '' Asigna la imagen
+                row.Cells(1).Value = imgLlamadox '' Asigna la imagen
+                row.Cells(2).Value = imgLlamadox '' Asigna la imagen
             Else
-                row.Cells(1).Value = New Bitmap(My.Resources.editar) '' Asigna la imagen
-                row.Cells(2).Value = New Bitmap(My.Resources.cancelar) '' Asigna la imagen
+                row.Cells(1).Value = imgEditar '' Asigna la imagen
+                row.Cells(2).Value = imgCancelar '' Asigna la imagen
             End If
 
         Next
