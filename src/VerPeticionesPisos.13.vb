@@ -67,13 +67,14 @@ Partial Public Class VerPeticionesPisos
                     Dim Consulta4x As New SqlClient.SqlCommand("SELECT distinct idpadre,contrato, nexo,cliente,fechainicio,fechafin,id
                     FROM PRIVAVIA.DBO.RESTAURACION 
                     WHERE empresa = '" & DecirRecordatorio & "' and idtrabajador = @idtrabajador and centro = '" & dtcons & "'
-            		and (('" & fechaACopiar & "' BETWEEN fechainicio AND fechafin) 
-                    and ('" & fechaACopiarFIN & "' BETWEEN fechainicio AND fechafin)) 
+            		and (fechainicio <= @fechafincopia and fechafin >= @fechainiciocopia) 
                     AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
                     and idcliente = '" & IDcliente & "' 
                     and (tipocontrato <> 'DIARIO DE CONTRATO' AND tipocontrato <> 'PRESENCIA SIN')
                     group by idpadre,contrato, nexo,cliente,fechainicio,fechafin,id", ConexionSYDANIA)
                     Consulta4x.Parameters.AddWithValue("@idtrabajador", IDtrabajador)
+                    Consulta4x.Parameters.AddWithValue("@fechainiciocopia", fechaACopiar)
+                    Consulta4x.Parameters.AddWithValue("@fechafincopia", fechaACopiarFIN)
                     Dim sortida4x As New DataTable
                     Dim da4x As New SqlClient.SqlDataAdapter(Consulta4x)
                     da4x.Fill(sortida4x)
@@ -587,15 +588,16 @@ WHERE [ptccodigo] = '" & idpeticioncopiar & "'  and ptcempresa = " & DecirRecord
                         Dim DAInsertarPeticion As New SqlClient.SqlDataAdapter(ComandoInsertarPeticion)
                         Dim DTInsertarPeticion As New DataTable
                         Try
-                            ' A failure is reported but does not stop this row; the asignaciones
-                            ' and the contract are still attempted.
+                            ' A failure is reported and stops the process before the asignaciones
+                            ' and the contract are attempted.
                             DAInsertarPeticion.Fill(DTInsertarPeticion)
                         Catch ex As Exception
                             MsgBox("No se ha podido añadir la petición en Net4" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
                             Me.Cursor = Cursors.Default
+                            Exit Sub
                         End Try
 
-                        ' Runs whether or not the insert above failed.
+                        ' Runs only after the insert above succeeded.
                         AsignacionVariables.GuardaTraza("5", "8", "Añadida petición copiada a " & codigopeticion & " de la petición " & idpeticioncopiar & "", Date.Now, AsignacionVariables.IDEmpleado, IDtrabajador, codigopeticion, "0", DecirRecordatorio, dtcons)
                         'CREAMOS ASIGNACION DE PETICION COPIADA
                         Dim ConsultaCopiarLaAsignacion As New SqlClient.SqlCommand("INSERT INTO [no3001].[dbo].[asignaciones] (
@@ -1075,6 +1077,9 @@ WHERE [ID] = " & IDcontrato & ";"
                         End Try
                         calendarioactual = Convert.ToString(DatablaHora.Rows(0)("FECHASERVER"))
 
+                        ' The day loop above moved fechaACopiar past the end; the notices below are
+                        ' about the copy's first day.
+                        fechaACopiar = fechaInicioCopia
                         Dim sldia As String = Mid(fechaACopiar, 1, 2)
                         Dim slmes As String = Mid(fechaACopiar, 4, 2)
                         Dim slany As String = Mid(fechaACopiar, 7, 4)
@@ -1143,7 +1148,7 @@ WHERE [ID] = " & IDcontrato & ";"
                         Try
                             datAFEs.Fill(dtFes)
                         Catch ex As Exception
-
+                            MsgBox("No se ha podido comprobar si la fecha es festivo" & vbLf & ex.Message, MsgBoxStyle.Critical)
                         End Try
 
                         Dim ejudi As String
