@@ -58,17 +58,17 @@ Partial Public Class VerPeticionesPisos
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 row.Cells("TIPO").Value = "PPNS Sin uso"
 
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
 
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
 
@@ -156,20 +156,20 @@ Partial Public Class VerPeticionesPisos
             ' At access level 7, INDEFINIDO and FIN DE OBRA rows whose end date is past have both
             ' date cells blackened and emptied.
             If VarAcceso = "7" Then
-                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA") Then
+                If row.Cells("FECHAFIN").Value IsNot DBNull.Value AndAlso Trim(row.Cells("FECHAFIN").Value) < Date.Now And (Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA") Then
                     row.Cells("FECHAINICIO").Style.BackColor = Color.Black
                     row.Cells("FECHAFIN").Style.BackColor = Color.Black
-                    row.Cells("FECHAFIN").Value = ""
-                    row.Cells("FECHAinicio").Value = ""
+                    row.Cells("FECHAFIN").Value = DBNull.Value
+                    row.Cells("FECHAinicio").Value = DBNull.Value
 
                 End If
 
                 ' For these contract types the end date is blanked at level 7 even when it has not
                 ' passed.
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "INDEFINIDO" Or Trim(row.Cells("TIPOCONTRATO").Value) = "FIN DE OBRA" Then
+                If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "INDEFINIDO" Or Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "FIN DE OBRA" Then
 
 
-                    row.Cells("FECHAFIN").Value = ""
+                    row.Cells("FECHAFIN").Value = DBNull.Value
 
                 End If
             End If
@@ -178,14 +178,14 @@ Partial Public Class VerPeticionesPisos
             ' images.
             If VarAcceso = "7" Then
 
-                row.Cells(1).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(1).Value = imgLlamadox
 
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
             Else
 
-                row.Cells(1).Value = New Bitmap(My.Resources.editar)
+                row.Cells(1).Value = imgEditar
 
-                row.Cells(2).Value = New Bitmap(My.Resources.cancelar)
+                row.Cells(2).Value = imgCancelar
             End If
 
         Next
