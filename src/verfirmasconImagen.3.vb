@@ -107,16 +107,18 @@ Partial Public Class verfirmasconimagen
                         Else
                             MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                             Me.Cursor = Cursors.Default
+                            ConexionPrivavia.Close()
                             Return
                         End If
 
                     Catch ex As Exception
-
+                        Throw
                     End Try
                 Catch ex As Exception
                     ' A query failure gets the same message as a missing client.
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                     Me.Cursor = Cursors.Default
+                    ConexionPrivavia.Close()
                     Return
                 End Try
                 Me.Cursor = Cursors.Default
@@ -179,7 +181,8 @@ Partial Public Class verfirmasconimagen
         Dim tabla As New PdfPTable(DataGridView1VFCI.ColumnCount)
         tabla.DefaultCell.Padding = 4
         tabla.DefaultCell.BorderWidth = 1
-        Dim parrafo As New Paragraph("Listado de Trabajadores del dia " + FechaSalida2, New Font(Me.Font.Name = "Tahoma", 12, Me.Font.Bold))
+        FontFactory.RegisterDirectories()
+        Dim parrafo As New Paragraph("Listado de Trabajadores del dia " + FechaSalida2, FontFactory.GetFont("Tahoma", 12, CInt(Me.Font.Bold)))
         Dim Imagen As Image
         For i = 0 To DataGridView1VFCI.RowCount - 1
             For j = 0 To DataGridView1VFCI.ColumnCount - 1
@@ -317,6 +320,7 @@ Partial Public Class verfirmasconimagen
                     valoremprVF = "9"
             End Select
             ConexionPrivavia = New SqlConnection(CadenaConexionSYDANIA)
+            Try
             ConexionPrivavia.Open()
             If ConexionPrivavia.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
@@ -341,8 +345,10 @@ Partial Public Class verfirmasconimagen
                 .DisplayMember = "CLNOMBRE"
                 .ValueMember = "CLCODIGO"
             End With
+            Finally
             Me.Cursor = Cursors.Default
             ConexionPrivavia.Close()
+            End Try
 
         End If
 
@@ -395,6 +401,7 @@ Partial Public Class verfirmasconimagen
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ConexionPrivavia.Close()
             Exit Sub
         End Try
         ' WinForms does not allow Items.Clear while a DataSource is bound, so the binding is
