@@ -57,13 +57,17 @@ Public Class VerConciliaciones
         BotVER.Width = 25
 
         Dim ConexionPrivavia As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        ConexionPrivavia.Open()
+        Try
+            ConexionPrivavia.Open()
+        Catch ex As Exception
+        End Try
         If ConexionPrivavia.State = ConnectionState.Open Then
         Else
             MsgBox("No se ha podido conectar al servidor", vbCritical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
+        ConexionPrivavia.Close()
 
 
         Dim sqlempresas = ""
@@ -253,7 +257,7 @@ Public Class VerConciliaciones
         If AsignacionVariables.VarAcceso <> "10" Then
             iguala = ""
             If CheckBoxGuardiaVCO.Checked = False Then
-                iguala = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on DETALLEEMPLEADOS.empresa = CLPEMPRESA and CLPCENTRO = CLPCENTRO and DETALLEEMPLEADOS.idcliente = CLPIDCLIENTE
+                iguala = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on DETALLEEMPLEADOS.empresa = CLPEMPRESA and DETALLEEMPLEADOS.centro = CLPCENTRO and DETALLEEMPLEADOS.idcliente = CLPIDCLIENTE
                 and DETALLEEMPLEADOS.IDEMPLEADO = '" & AsignacionVariables.IDEmpleado & "'"
             End If
         End If
@@ -533,6 +537,7 @@ Public Class VerConciliaciones
                         End If
 
                         Dim commandCli3 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = CENTRO
                 WHERE (clientes.clbloqueado = N'N') and cclcentrocliente > '0' AND
                                 CCLNOMBRE <> '.' AND CCLNOMBRE <> ',' AND CCLNOMBRE <> '0'  AND CCLNOMBRE <> '1'    and (cencli.cclbloqueado = 'N' or cencli.cclbloqueado is null)
                                 AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
@@ -825,6 +830,7 @@ Public Class VerConciliaciones
             DAcentros.Fill(DTcentros)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", vbCritical)
+            ConexionPrivavia.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
