@@ -184,16 +184,18 @@ Partial Public Class verfirmavb
                         ' query only returns CLBLOQUEADO = 'N'.
                         MsgBox("Cliente bloqueado o no existe", vbInformation)
                         Cursor = Cursors.Default
+                        conn.Close()
                         Exit Sub
                     End If
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
 
             Catch ex As Exception
                 MsgBox("Cliente bloqueado o no existe", vbInformation)
                 Cursor = Cursors.Default
+                conn.Close()
                 Exit Sub
 
             End Try
