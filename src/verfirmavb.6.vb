@@ -98,7 +98,7 @@ Partial Public Class verfirmavb
             .Font.Size = 24
             .WrapText = False
         End With
-        hoja.Cells(4, 4).value = "Listado firmas"
+        hoja.Cells(3, 4).value = "Listado firmas"
 
         'Se visualiza el libro de Excel
         objCuaderno.Application.Visible = True
