@@ -9,12 +9,14 @@ Public Class FormImprimirAticipos
     Private filaImpresa As Integer = 0
 
     Private Sub FormImprimirAticipos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Same month test as VerCitas's company buttons: characters 5 and 6 of FECHACITA.
+        ' Same month and year test as VerCitas's company buttons: characters 5 and 6 of FECHACITA,
+        ' then its first four.
         Dim dtmMes As String = Mid(Date.Now, 4, 2)
         Dim ConectarPrivavia As New SqlConnection(CadenaConexionPrivavia)
         Dim Cmd1 As New SqlCommand("SELECT FECHACITA, codigotti, TRABAJADOR, ANTICIPOCANTIDAD, ANTICIPOACEPTADO, ANTICIPORECHAZADO, EMPRESA, IDAGENDA
-                                    FROM AGENDA where PAPELESPAROBSERVA = 'Anticipo' AND SUBSTRING(FECHACITA,5,2) = @Mes order by EMPRESA, FECHACITA", ConectarPrivavia)
+                                    FROM AGENDA where PAPELESPAROBSERVA = 'Anticipo' AND SUBSTRING(FECHACITA,5,2) = @Mes AND SUBSTRING(FECHACITA,1,4) = @Ano order by EMPRESA, FECHACITA", ConectarPrivavia)
         Cmd1.Parameters.AddWithValue("@Mes", dtmMes)
+        Cmd1.Parameters.AddWithValue("@Ano", Mid(Date.Now, 7, 4))
         Dim da As New SqlDataAdapter(Cmd1)
         Dim Tabla As New DataTable
         Try
