@@ -69,6 +69,7 @@ Public Class clienteDatosContrato
 
         Cli = Convert.ToString(tablaDR.Rows(0).Item("CLCODIGO"))
         CliE = Convert.ToString(tablaDR.Rows(0).Item("CLNOMBRE"))
+        Label1.Text = CliE
         ' Setting TextBox8.Text raises TextBox8_TextChanged, which runs the name search again and
         ' shows ListBox3. That is why ListBox3 is hidden only after this line.
         TextBox8.Text = Convert.ToString(tablaDR.Rows(0).Item("CLNOMBRE"))
@@ -163,6 +164,7 @@ Public Class clienteDatosContrato
                     ' client with a click.
                     TextBox8.Text = Convert.ToString(tablaDR.Rows(0).Item("CLNOMBRE"))
                     Label1.Text = Convert.ToString(tablaDR.Rows(0).Item("CLNOMBRE"))
+                    CliE = Label1.Text
                     Cli = Convert.ToString(tablaDR.Rows(0).Item("CLCODIGO"))
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
@@ -206,9 +208,9 @@ Public Class clienteDatosContrato
             ' assignment. That handler shows ListBox4 again and filters it, which is why ListBox4
             ' is hidden only afterwards.
             TextBox9.Text = Convert.ToString(tablaDR.Rows(0).Item("cCLNOMBRE"))
-            ' Each click appends another " - subcentre" segment, and Label1 is never reset. For
-            ' example, "ACME" becomes "ACME - Norte", then "ACME - Norte - Sur".
-            Label1.Text = Label1.Text & " - " & Convert.ToString(tablaDR.Rows(0).Item("cCLNOMBRE"))
+            ' Each click replaces the " - subcentre" segment after the client name. For
+            ' example, "ACME" becomes "ACME - Norte", then "ACME - Sur".
+            Label1.Text = CliE & " - " & Convert.ToString(tablaDR.Rows(0).Item("cCLNOMBRE"))
             CLIE2 = Convert.ToString(tablaDR.Rows(0).Item("cCLNOMBRE"))
         Catch ex As Exception
             Cursor = Cursors.Default
