@@ -67,6 +67,29 @@ Public Class controlComparacion
             Case "HORECA"
                 valorEmpresa = "9"
         End Select
+        ' Without varAutorizado only a client assigned to the employee in this company and
+        ' branch may be compared, as the Enter on the client code checks; an empty code is refused.
+        If varAutorizado <> "S" Then
+            Dim SqlComandoAsig As New SqlCommand("select IDCLIENTE from DETALLEEMPLEADOS where IDEMPLEADO = @idempleado and IDCLIENTE = @cli and EMPRESA = @empresa and centro = @centro", ConexionPrivavia)
+            SqlComandoAsig.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            SqlComandoAsig.Parameters.AddWithValue("@cli", TextBox11VPETT.Text)
+            SqlComandoAsig.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
+            SqlComandoAsig.Parameters.AddWithValue("@centro", If(valorCentro, ""))
+            Dim dtAsig As New DataTable
+            Try
+                Dim resultadoAsig As New SqlDataAdapter(SqlComandoAsig)
+                resultadoAsig.Fill(dtAsig)
+            Catch ex As Exception
+                MsgBox("No se ha podido conectar al servidor", vbCritical)
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End Try
+            If TextBox11VPETT.Text = "" OrElse dtAsig.Rows.Count = 0 Then
+                MsgBox("No tienes autorizacion para gestionar a este cliente", vbCritical)
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End If
         ' Two date filters are built for the same year and month. sqlMes filters movtos.mvfecha
         ' and is pasted into every invoiced-hours subquery. sqlMes2 filters varvar.vvfecha in the
         ' outer WHERE, so both sides cover the same period.
@@ -74,7 +97,7 @@ Public Class controlComparacion
         If sqlMes = "" Then
             ' The year comes from SelectedItem, not Text. A year that does not match an item in
             ' the list is therefore not used.
-            sqlMes = " AND YEAR(mvfecha) = '" & ComboBox5PETT.SelectedItem & "' "
+            sqlMes = " AND YEAR(mvfecha) = '" & ComboBox5PETT.SelectedItem & "' AND mvempresa = @empresa AND mvcentro = @centro "
         Else
             sqlMes = sqlMes & " AND YEAR(mvfecha) = '" & ComboBox5PETT.SelectedItem & "'"
         End If
@@ -268,6 +291,7 @@ case xx.vvcodigo
  when '40' then '26'
  when '33333' then '3333'
  when '90003' then '11'
+ when '34' then '14'
  else xx.vvcodigo
  end as conceptofac
  ,(SELECT  sum(mvunidad) as cantidad
@@ -297,8 +321,8 @@ case xx.vvcodigo
  when '4' then '3'
  when '7' then '4'
  when '40' then '26'
- when '33333' then '11'
- when '90003' then '3333'
+ when '33333' then '3333'
+ when '90003' then '11'
  when '34' then '14'
  else xx.vvcodigo
  end
@@ -324,8 +348,8 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
  when '4' then '3'
  when '7' then '4'
  when '40' then '26'
- when '33333' then '11'
- when '90003' then '3333'
+ when '33333' then '3333'
+ when '90003' then '11'
  when '34' then '14'
  else xx.vvcodigo
  end
@@ -342,6 +366,7 @@ case xx.vvcodigo
  when '40' then '26'
  when '33333' then '3333'
  when '90003' then '11'
+ when '34' then '14'
  else xx.vvcodigo
  end as conceptofac
  ,(SELECT  sum(mvunidad) as cantidad
@@ -371,8 +396,8 @@ case xx.vvcodigo
  when '4' then '3'
  when '7' then '4'
  when '40' then '26'
- when '33333' then '11'
- when '90003' then '3333'
+ when '33333' then '3333'
+ when '90003' then '11'
  when '34' then '14'
  else xx.vvcodigo
  end
@@ -398,8 +423,8 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
  when '4' then '3'
  when '7' then '4'
  when '40' then '26'
- when '33333' then '11'
- when '90003' then '3333'
+ when '33333' then '3333'
+ when '90003' then '11'
  when '34' then '14'
  else xx.vvcodigo
  end
@@ -635,6 +660,7 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
     ''' </summary>
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3VPETT.Click
         Cli = ListBox3VPETT.SelectedValue
+        cadenitaA = ""
         Me.Cursor = Cursors.WaitCursor
         Dim SqlComandoCli As SqlCommand
         Dim resultadoCli As SqlDataAdapter
