@@ -139,6 +139,7 @@ Partial Public Class Conciliacion
                         WHERE RESTAURACION.FECHAinicio = @FECHA and pisos.idlabor <> '807' and pisos.idlabor <> '806'
 						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO' and ( PISOS.IDLABOR = '716'
 						or PISOS.IDLABOR = '801' ) AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and PISOS.IDLABOR not IN (725,760,761)  
+                        and (1 = 1 " + filtroSitio + " or (SUBSTRING(ZONA,1,1) = @EMPRESA AND SUBSTRING(ZONA,2,3) = @ZONACLIENTE and centro = @CENTRO))
                         FOR XML PATH('')), 1, 2, '') As OBSERVACIONES,PISOS.CONCILIADO FROM  PISOS left JOIN
                         RESTAURACION ON RESTAURACION.ID = PISOS.IDPETICION INNER JOIN
                         no3001.dbo.valuni ON PISOS.IDLABOR = no3001.dbo.valuni.vucodigo
@@ -555,7 +556,7 @@ Partial Public Class Conciliacion
 
         ' Same three branches as the service-line query, plus the line number and name on each
         ' row, sorted by line so each section reads in order. In the third branch, the servlineas
-        ' join also accepts the centre from the zone and does not check the client.
+        ' join also accepts the centre from the zone.
         Dim dtBuscPartesTraba1 As New SqlCommand("SELECT substring(no3001.dbo.valuni.vunombre,2,39) as nombre, sum(PISOS.HABITACIONES) as TotalHabitaciones, 
                         sum(PISOS.HORASPISOS) as TotalHoras,habitacion, '' as OBSERVACIONES,PISOS.CONCILIADO,  PISOS.PLINEA,max(cast(sliobservaciones as varchar(200))) as NombreLinea  
                         FROM PISOS left JOIN RESTAURACION ON RESTAURACION.ID = PISOS.IDPETICION INNER JOIN
@@ -593,12 +594,13 @@ Partial Public Class Conciliacion
                         WHERE RESTAURACION.FECHAinicio = @FECHA and pisos.idlabor <> '807' and pisos.idlabor <> '806'
 						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO' and ( PISOS.IDLABOR = '716'
 						or PISOS.IDLABOR = '801'  ) AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and PISOS.IDLABOR not IN (725,760,761)  
+                        and (1 = 1 " + filtroCliente + " or (SUBSTRING(ZONA,1,1) = @EMPRESA AND SUBSTRING(ZONA,2,3) = @ZONACLIENTE and centro = @CENTRO))
                         FOR XML PATH('')), 1, 2, '') As OBSERVACIONES,PISOS.CONCILIADO,  PISOS.PLINEA,max(cast(sliobservaciones as varchar(200))) as NombreLinea   FROM  PISOS left JOIN
                         RESTAURACION ON RESTAURACION.ID = PISOS.IDPETICION INNER JOIN
                         no3001.dbo.valuni ON PISOS.IDLABOR = no3001.dbo.valuni.vucodigo
                         inner join [no3001].[dbo].[servlineas] on            
                         [sliservcontra] = CONTRASERV   and (sliempresa = EMPRESA or SUBSTRING(ZONA,1,1) = sliempresa) and (slicentro = CENTRO or slicentro = SUBSTRING(ZONA,2,3)) 
-                        and [slilinea] = PLINEA 
+                        and [slilinea] = PLINEA   and (slicliente =  SUBSTRING(ZONA,2,3) or slicliente = IDCLIENTE)
                         where (RESTAURACION.FECHAinicio = @FECHA and pisos.idlabor <> '807' and pisos.idlabor <> '806'
 						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO' and (PISOS.IDLABOR = '716'
 						or PISOS.IDLABOR = '801'   ) AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)  and PISOS.IDLABOR not IN (725,760,761)   " + filtroCliente + ") or 

@@ -224,7 +224,8 @@ Partial Public Class VerificarPeticiones
 
             ' This check runs after the locked styling, so more than 12 hours turns the cell
             ' orange even on a locked row.
-            If Convert.ToString(row1.Cells("HORAS2").Value) > 12 Then
+            Dim horasFila As Decimal
+            If Decimal.TryParse(Convert.ToString(row1.Cells("HORAS2").Value), horasFila) AndAlso horasFila > 12 Then
                 row1.Cells("HORAS2").Style.BackColor = Color.Orange
                 row1.Cells("HORAS2").Style.ForeColor = Color.Black
             End If

@@ -330,6 +330,10 @@ Partial Public Class VerificarPeticiones
                 Exit Sub
             End If
             If CheckBox4VPADM.Checked = False Then
+                If ComboBox4VPADM.SelectedValue Is Nothing Then
+                    MsgBox("Tienes que seleccionar un cliente")
+                    Exit Sub
+                End If
                 ' This shared client value is also what the night-hour calculation reads,
                 ' including the client 52 branch.
                 AsignacionVariables.Cli = ComboBox4VPADM.SelectedValue.ToString
@@ -364,6 +368,7 @@ Partial Public Class VerificarPeticiones
 
             Dim CNSH As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
             CNSH.Open()
+            Try
             ' This marks child records only (IDPADRE set) with either contract type, in the date
             ' range, whose state is not C or F or is null. Fill runs the UPDATE; no rows come
             ' back, so DTSH stays empty.
@@ -372,7 +377,7 @@ Partial Public Class VerificarPeticiones
                                     from Restauracion
                                     WHERE  DEPARTAMENTO = @DEPARTAMENTO and  (fechainicio >= @FECHADESDE and fechainicio <= @FECHAHASTA) AND 
                 (EMPRESA = @EMPRESA AND CENTRO = @CENTRO)  and IDPADRE IS NOT NULL  and ( TIPOCONTRATO = 'DIARIO DE CONTRATO' OR TIPOCONTRATO = 'CONTRATO SIN PARTE')  and (( ESTADO <> 'C' and ESTADO <> 'F' ) or estado is null)
-                 AND " & CadenaVP1 & "", CNSH)
+                 " & If(CadenaVP1 = "", "", " AND " & CadenaVP1) & "", CNSH)
             DMSH.Parameters.AddWithValue("@DEPARTAMENTO", If(AsignacionVariables.Dpto, ""))
             ' The date range is passed as text from the USUARIOTXT fields.
             DMSH.Parameters.AddWithValue("@FECHADESDE", If(AsignacionVariables.USUARIOTXT, ""))
@@ -382,7 +387,9 @@ Partial Public Class VerificarPeticiones
             Dim DASH As New SqlDataAdapter(DMSH)
             Dim DTSH As New DataTable
             DASH.Fill(DTSH)
-            CNSH.Close()
+            Finally
+                CNSH.Close()
+            End Try
             MsgBox("Todos NO recibidos")
         End If
 
