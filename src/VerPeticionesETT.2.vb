@@ -191,9 +191,9 @@ Partial Public Class VerPeticionesETT
                 If row.Cells("IDCLIENTE").Value <> "520" And row.Cells("IDCLIENTE").Value <> "199" And row.Cells("IDCLIENTE").Value <> "402" And (row.Cells("IDDPTO").Value = "1" Or row.Cells("IDDPTO").Value = "2") Then
                     ' Columns 2 and 3 are addressed by position, so reordering the grid columns
                     ' changes which cells receive these images and tags.
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                 Else
-                    row.Cells(3).Value = New Bitmap(My.Resources.mas)
+                    row.Cells(3).Value = imagenMas
                 End If
 
             End If
@@ -203,25 +203,25 @@ Partial Public Class VerPeticionesETT
 
                 If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                     ' PPNS and DASJ rows have both column 2 and column 3 tagged "disabled". DIARIO
                     ' DE CONTRATO rows (the Else branch below) have only column 2 tagged.
                     row.Cells(3).Tag = "disabled"
-                    row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(2).Value = imagenLlamadox
                     row.Cells(2).Tag = "disabled"
 
                 ElseIf Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                     row.Cells("TIPO").Value = "DASJ Sin uso"
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                     row.Cells(3).Tag = "disabled"
-                    row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(2).Value = imagenLlamadox
                     row.Cells(2).Tag = "disabled"
 
                 Else
                     row.Cells("TIPO").Value = "Contrato"
                 End If
             Else
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imagenLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
 
@@ -314,7 +314,7 @@ Partial Public Class VerPeticionesETT
                 totalMarca = totalMarca + 1
             End If
 
-            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Convert.ToString(row.Cells("CONFIRMADO").Value) = "S" Then
                 totalConf = totalConf + 1
             End If
 
