@@ -71,9 +71,9 @@ Partial Public Class VerPeticionesETT
                 ' Column 3 gets the llamadox icon only outside those three client IDs and only in
                 ' department 1 or 2. Every other client gets the mas icon.
                 If row.Cells("IDCLIENTE").Value <> "520" And row.Cells("IDCLIENTE").Value <> "199" And row.Cells("IDCLIENTE").Value <> "402" And (row.Cells("IDDPTO").Value = "1" Or row.Cells("IDDPTO").Value = "2") Then
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                 Else
-                    row.Cells(3).Value = New Bitmap(My.Resources.mas)
+                    row.Cells(3).Value = imagenMas
                 End If
             End If
             If Not Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DIARIO DE CONTRATO" Then
@@ -81,16 +81,16 @@ Partial Public Class VerPeticionesETT
                 ' rows have only column 2 disabled.
                 If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                     row.Cells(3).Tag = "disabled"
-                    row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(2).Value = imagenLlamadox
                     row.Cells(2).Tag = "disabled"
                 Else
                     If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
-                        row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(3).Value = imagenLlamadox
                         row.Cells(3).Tag = "disabled"
-                        row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(2).Value = imagenLlamadox
                         row.Cells(2).Tag = "disabled"
                     Else
                         row.Cells("TIPO").Value = "Contrato"
@@ -98,7 +98,7 @@ Partial Public Class VerPeticionesETT
 
                 End If
             Else
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imagenLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
             If row.Cells("tipocontrato").Value Is DBNull.Value Then
@@ -174,7 +174,7 @@ Partial Public Class VerPeticionesETT
                 ' to the previous totals.
                 totalMarca = totalMarca + 1
             End If
-            If (Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO") And (row.Cells("CONFIRMADO").Value = "S") Then
+            If (Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO") And (Convert.ToString(row.Cells("CONFIRMADO").Value) = "S") Then
                 totalConf = totalConf + 1
             End If
             ' Compared as trimmed values. Equal Total and Confirmados gives green, anything else
