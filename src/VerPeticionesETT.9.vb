@@ -1,6 +1,16 @@
 Partial Public Class VerPeticionesETT
     Inherits System.Windows.Forms.Form
 
+    ' The filters and the column-header click give the grid's icon cells these two images on
+    ' every run, so each is made once per form and released with it.
+    Private ReadOnly imagenLlamadox As Image = My.Resources.llamadox
+    Private ReadOnly imagenMas As Image = My.Resources.mas
+
+    Private Sub LiberarImagenesFiltro(sender As Object, e As EventArgs) Handles Me.Disposed
+        imagenLlamadox.Dispose()
+        imagenMas.Dispose()
+    End Sub
+
     Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
         Dim filtro As String = ""
 
@@ -57,33 +67,33 @@ Partial Public Class VerPeticionesETT
                 ' Outside these three client ids, an attendance row in department 1 or 2 gets the
                 ' llamadox image in column 3. Every other attendance row gets mas.
                 If row.Cells("IDCLIENTE").Value <> "520" And row.Cells("IDCLIENTE").Value <> "199" And row.Cells("IDCLIENTE").Value <> "402" And (row.Cells("IDDPTO").Value = "1" Or row.Cells("IDDPTO").Value = "2") Then
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                 Else
-                    row.Cells(3).Value = New Bitmap(My.Resources.mas)
+                    row.Cells(3).Value = imagenMas
                 End If
             End If
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
                 If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                     ' Tag "disabled" marks the image cells in columns 2 and 3 for PPNS and DASJ
                     ' rows. Attendance rows get it on column 2 only.
                     row.Cells(3).Tag = "disabled"
-                    row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(2).Value = imagenLlamadox
                     row.Cells(2).Tag = "disabled"
                 Else
                     If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
-                        row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(3).Value = imagenLlamadox
                         row.Cells(3).Tag = "disabled"
-                        row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(2).Value = imagenLlamadox
                         row.Cells(2).Tag = "disabled"
                     Else
                         row.Cells("TIPO").Value = "Contrato"
                     End If
                 End If
             Else
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imagenLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
             If Not row.Cells("tipocontrato").Value Is DBNull.Value Then
@@ -158,7 +168,7 @@ Partial Public Class VerPeticionesETT
                 totalMarca += 1
             End If
             ' This counts the confirmed rows among the attendance contracts counted just above.
-            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Convert.ToString(row.Cells("CONFIRMADO").Value) = "S" Then
                 totalConf += 1
             End If
             ' The two counts are compared as trimmed text. Equal values give a green cell,
