@@ -65,10 +65,10 @@ Partial Public Class VerPeticionesETT
                 row.Cells("TIPO").Value = "Presencia"
                 If row.Cells("IDCLIENTE").Value <> "520" And row.Cells("IDCLIENTE").Value <> "199" And row.Cells("IDCLIENTE").Value <> "402" And (row.Cells("IDDPTO").Value = "1" Or row.Cells("IDDPTO").Value = "2") Then
 
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
 
                 Else
-                    row.Cells(3).Value = New Bitmap(My.Resources.mas)
+                    row.Cells(3).Value = imagenMas
                 End If
 
             End If
@@ -79,16 +79,16 @@ Partial Public Class VerPeticionesETT
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
                 If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                     row.Cells(3).Tag = "disabled"
-                    row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(2).Value = imagenLlamadox
                     row.Cells(2).Tag = "disabled"
                 Else
                     If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
-                        row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(3).Value = imagenLlamadox
                         row.Cells(3).Tag = "disabled"
-                        row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(2).Value = imagenLlamadox
                         row.Cells(2).Tag = "disabled"
                     Else
                         row.Cells("TIPO").Value = "Contrato"
@@ -97,7 +97,7 @@ Partial Public Class VerPeticionesETT
 
 
             Else
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imagenLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
             If row.Cells("tipocontrato").Value IsNot DBNull.Value Then
@@ -189,7 +189,7 @@ Partial Public Class VerPeticionesETT
             If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then
                 totalMarca = totalMarca + 1
             End If
-            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Convert.ToString(row.Cells("CONFIRMADO").Value) = "S" Then
                 totalConf = totalConf + 1
             End If
             ' Both counts are compared as trimmed text. "5" and "5" turn the cell green, while "5"
