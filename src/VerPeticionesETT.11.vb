@@ -69,9 +69,9 @@ Partial Public Class VerPeticionesETT
                 Fila.Cells("TIPO").Value = "Presencia"
                 ' Cells(3) is addressed by position, so reordering grid columns moves this icon.
                 If (Fila.Cells("IDCLIENTE").Value <> "520" And Fila.Cells("IDCLIENTE").Value <> "199" And Fila.Cells("IDCLIENTE").Value <> "402") And (Fila.Cells("IDDPTO").Value = "1" Or Fila.Cells("IDDPTO").Value = "2") Then
-                    Fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    Fila.Cells(3).Value = imagenLlamadox
                 Else
-                    Fila.Cells(3).Value = New Bitmap(My.Resources.mas)
+                    Fila.Cells(3).Value = imagenMas
                 End If
 
 
@@ -81,16 +81,16 @@ Partial Public Class VerPeticionesETT
                 ' rows only get cell 2 tagged.
                 If Trim(Convert.ToString(Fila.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     Fila.Cells("TIPO").Value = "PPNS Sin uso"
-                    Fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    Fila.Cells(3).Value = imagenLlamadox
                     Fila.Cells(3).Tag = "disabled"
-                    Fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                    Fila.Cells(2).Value = imagenLlamadox
                     Fila.Cells(2).Tag = "disabled"
                 Else
                     If Trim(Convert.ToString(Fila.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         Fila.Cells("TIPO").Value = "DASJ Sin uso"
-                        Fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                        Fila.Cells(3).Value = imagenLlamadox
                         Fila.Cells(3).Tag = "disabled"
-                        Fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                        Fila.Cells(2).Value = imagenLlamadox
                         Fila.Cells(2).Tag = "disabled"
                     Else
                         Fila.Cells("TIPO").Value = "Contrato"
@@ -98,7 +98,7 @@ Partial Public Class VerPeticionesETT
                 End If
 
             Else
-                Fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                Fila.Cells(2).Value = imagenLlamadox
                 Fila.Cells(2).Tag = "disabled"
 
             End If
@@ -173,7 +173,7 @@ Partial Public Class VerPeticionesETT
                 ' CONFIRMADO "S".
                 totalMarca = totalMarca + 1
             End If
-            If Trim(Convert.ToString(Fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Fila.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(Fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Convert.ToString(Fila.Cells("CONFIRMADO").Value) = "S" Then
                 totalConf = totalConf + 1
             End If
 
