@@ -59,9 +59,9 @@ Partial Public Class VerPeticionesETT
                 ' Rows from departments 1 or 2 get the llamadox icon, except for the three listed
                 ' client ids. All other rows get mas.
                 If ((row.Cells("IDCLIENTE").Value <> "520" And row.Cells("IDCLIENTE").Value <> "199" And row.Cells("IDCLIENTE").Value <> "402") And (row.Cells("IDDPTO").Value = "1" Or row.Cells("IDDPTO").Value = "2")) Then
-                    row.Cells(3).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                 Else
-                    row.Cells(3).Value = New System.Drawing.Bitmap(My.Resources.mas)
+                    row.Cells(3).Value = imagenMas
                 End If
 
             End If
@@ -69,16 +69,16 @@ Partial Public Class VerPeticionesETT
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
                 If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
-                    row.Cells(3).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                     row.Cells(3).Tag = "disabled"
-                    row.Cells(2).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
+                    row.Cells(2).Value = imagenLlamadox
                     row.Cells(2).Tag = "disabled"
                 Else
                     If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
-                        row.Cells(3).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
+                        row.Cells(3).Value = imagenLlamadox
                         row.Cells(3).Tag = "disabled"
-                        row.Cells(2).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
+                        row.Cells(2).Value = imagenLlamadox
                         row.Cells(2).Tag = "disabled"
                     Else
                         row.Cells("TIPO").Value = "Contrato"
@@ -87,7 +87,7 @@ Partial Public Class VerPeticionesETT
             Else
                 ' Cell 2 is marked disabled for every DIARIO DE CONTRATO row. PPNS and DASJ rows
                 ' have both cells 2 and 3 marked.
-                row.Cells(2).Value = New System.Drawing.Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imagenLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
 
@@ -168,7 +168,7 @@ Partial Public Class VerPeticionesETT
                 ' For example, 5 such rows with 3 confirmed give totalMarca + 5 and totalConf + 3.
                 totalMarca = totalMarca + 1
             End If
-            If (Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And (row.Cells("CONFIRMADO").Value = "S")) Then
+            If (Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And (Convert.ToString(row.Cells("CONFIRMADO").Value) = "S")) Then
                 totalConf = totalConf + 1
             End If
             ' Both values are compared as trimmed text. Equal text gives green and anything else
