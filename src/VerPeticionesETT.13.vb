@@ -43,27 +43,27 @@ Partial Public Class VerPeticionesETT
                 ' Column 3 gets the llamadox image only when the client is none of the three
                 ' listed ids and the department is 1 or 2. Otherwise it gets the mas image.
                 If (row.Cells("IDCLIENTE").Value <> "520" And row.Cells("IDCLIENTE").Value <> "199" And row.Cells("IDCLIENTE").Value <> "402") And (row.Cells("IDDPTO").Value = "1" Or row.Cells("IDDPTO").Value = "2") Then
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                 Else
-                    row.Cells(3).Value = New Bitmap(My.Resources.mas)
+                    row.Cells(3).Value = imagenMas
                 End If
             End If
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) <> "DIARIO DE CONTRATO" Then
                 If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                     row.Cells("TIPO").Value = "PPNS Sin uso"
-                    row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(3).Value = imagenLlamadox
                     ' The "disabled" tag is set on PPNS and DASJ rows for both image cells 2 and
                     ' 3. It is never cleared in this handler.
                     row.Cells(3).Tag = "disabled"
-                    row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(2).Value = imagenLlamadox
                     row.Cells(2).Tag = "disabled"
                 Else
 
                     If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                         row.Cells("TIPO").Value = "DASJ Sin uso"
-                        row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(3).Value = imagenLlamadox
                         row.Cells(3).Tag = "disabled"
-                        row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                        row.Cells(2).Value = imagenLlamadox
                         row.Cells(2).Tag = "disabled"
                     Else
                         row.Cells("TIPO").Value = "Contrato"
@@ -73,7 +73,7 @@ Partial Public Class VerPeticionesETT
                 End If
             Else
                 ' Daily-contract rows disable only cell 2. Cell 3 keeps the image chosen above.
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imagenLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
             If Not row.Cells("tipocontrato").Value Is DBNull.Value Then
@@ -145,7 +145,7 @@ Partial Public Class VerPeticionesETT
             ' These form fields are added to on each run and are not zeroed in this handler.
             If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" Then totalMarca = totalMarca + 1
 
-            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And row.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(row.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Convert.ToString(row.Cells("CONFIRMADO").Value) = "S" Then
                 totalConf = totalConf + 1
             End If
 
