@@ -483,7 +483,7 @@ Partial Public Class VerPeticionesPisos
             End If
 
 
-            If Trim(Convert.ToString(fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And fila.Cells("CONFIRMADO").Value = "S" Then
+            If Trim(Convert.ToString(fila.Cells("tipocontrato").Value)) = "DIARIO DE CONTRATO" And Convert.ToString(fila.Cells("CONFIRMADO").Value) = "S" Then
 
                 totalConf = totalConf + 1
 
