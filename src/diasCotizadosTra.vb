@@ -537,6 +537,7 @@ ORDER BY
             adaptador.Fill(dtConsulta)
         Catch ex As Exception
             MsgBox("Error al buscar los dias de los trabajadores" & vbLf & ex.Message, MsgBoxStyle.Critical)
+            Conexion.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -715,9 +716,9 @@ ORDER BY
 
         hoja.Cells(3, 4).value = "Días cotizados"
 
-        Dim imagePath As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim imagePath As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "logopegatina2.PNG")
         ' AddPicture takes a file path, so on each export the logo resource is written to a file
-        ' next to the executable, overwriting the previous one.
+        ' in the temporary folder, overwriting the previous one.
         My.Resources.logopegatina2.Save(imagePath)
         hoja.Shapes.AddPicture(imagePath, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)
 
