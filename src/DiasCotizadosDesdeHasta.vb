@@ -990,9 +990,9 @@ Public Class DiasCotizadosDesdeHasta
 
 
         '************************ LOGO EMPRESA *************************************************************
-        Dim micarpet2 As String = Path.Combine(Application.StartupPath, "logopegatina2.PNG")  ' carpeta con el logo
-        ' Writes the logo resource to a file in the startup folder on every export, overwriting
-        ' it; that folder must be writable.
+        Dim micarpet2 As String = Path.Combine(Path.GetTempPath(), "logopegatina2.PNG")  ' carpeta con el logo
+        ' Writes the logo resource to a file in the temporary folder on every export, overwriting
+        ' it.
         My.Resources.logopegatina2.Save(micarpet2)
         ' The last four arguments place the picture at 5,5 points with a size of 100 by 50.
         exHoja.Shapes.AddPicture(micarpet2, 2, 2, 5, 5, 100, 50)
