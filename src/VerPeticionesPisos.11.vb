@@ -53,7 +53,7 @@ Partial Public Class VerPeticionesPisos
             FFin = Mid(Trim(event3.Cells("fechainicio").Value), 1, 10)
             FInicio = Mid(Trim(event3.Cells("fechainicio").Value), 1, 10)
             FFinReal = Mid(Trim(event3.Cells("fechafin").Value), 1, 10)
-            TContrato = Trim(event3.Cells("tipocontrato").Value)
+            TContrato = Trim(Convert.ToString(event3.Cells("tipocontrato").Value))
             Empresa = Trim(event3.Cells("empresa").Value)
             ' A request without a contract stops here, before the selection count is checked.
             If event3.Cells("contrato").Value IsNot DBNull.Value Then
@@ -99,15 +99,18 @@ Partial Public Class VerPeticionesPisos
         Dim caractres As Integer
         caractres = cFechaFin.Length
 
-        ' Only the length is checked. The assignment below joins characters 1-2, 3-4 and 5-8 with
-        ' slashes and converts the result to a Date, which throws if they are not a valid
-        ' day/month/year in the current culture.
+        ' Only the length is checked here. Below, characters 1-2, 3-4 and 5-8 are joined with
+        ' slashes and converted to a Date in the current culture; eight characters that do not
+        ' form a valid day/month/year are rejected there.
         If Not caractres = "8" Then
             MsgBox("La fecha no es correcta")
             Exit Sub
         End If
         Dim cFechaFin2 As Date
-        cFechaFin2 = Mid(cFechaFin, 1, 2) & "/" & Mid(cFechaFin, 3, 2) & "/" & Mid(cFechaFin, 5, 4)
+        If Not Date.TryParse(Mid(cFechaFin, 1, 2) & "/" & Mid(cFechaFin, 3, 2) & "/" & Mid(cFechaFin, 5, 4), cFechaFin2) Then
+            MsgBox("La fecha no es correcta")
+            Exit Sub
+        End If
         ' The first ten characters of Now's text form are today's date without the time, so the
         ' comparison is by whole days. This relies on a ten-character date format such as
         ' dd/MM/yyyy.
@@ -169,6 +172,12 @@ Partial Public Class VerPeticionesPisos
             Exit Sub
         End If
 
+        Dim PreguntaFechaFin = MsgBox("¿quieres actualizar la fecha fin del contrato de: " & vtrabajador & " a la fecha: " & cFechaFin2 & If(varsemana = 0, " y crear las presencias?", " y borrar las presencias si las hubiera?"), MsgBoxStyle.YesNo, "¿Cambiamos la fecha fin?")
+        If PreguntaFechaFin = vbNo Then
+            MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         'Paso 0
         If CDate(FFinReal) >= CDate(Mid(Now(), 1, 10)) Then
             ' Only a contract whose real end is today or later is reopened. An end already in the
@@ -301,7 +310,7 @@ Partial Public Class VerPeticionesPisos
 
         If varsemana = 0 Then
 
-            Dim ResBox = MsgBox("¿quieres actualizar la fecha fin del contrato de: " & vtrabajador & " a la fecha: " & cFechaFin2 & " y crear las presencias?", MsgBoxStyle.YesNo, "¿Cambiamos la fecha fin?")
+            Dim ResBox = PreguntaFechaFin
             If ResBox = vbNo Then
                 MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
@@ -714,7 +723,7 @@ A2:
         End If
 
         If varsemana = 1 Then
-            Dim ResBox = MsgBox("¿quieres actualizar la fecha fin del contrato de: " & vtrabajador & " a la fecha: " & cFechaFin2 & " y borrar las presencias si las hubiera?", MsgBoxStyle.YesNo, "¿Cambiamos la fecha fin?")
+            Dim ResBox = PreguntaFechaFin
             If ResBox = vbNo Then
                 MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
