@@ -117,6 +117,7 @@ Partial Public Class presenciassincontrato
 
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            ConnectionBBDD.Dispose()
             Me.Cursor = Cursors.Default
             Return
         End If
@@ -161,6 +162,7 @@ Partial Public Class presenciassincontrato
             da.Fill(dt)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que empresas tienes acceso" & vbLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            ConnectionBBDD.Dispose()
             Me.Cursor = Cursors.Default
             Return
         End Try
@@ -268,9 +270,11 @@ Partial Public Class presenciassincontrato
             da2.Fill(dt2)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+            ConnectionBBDD.Dispose()
             Me.Cursor = Cursors.Default
             Return
         End Try
+        ConnectionBBDD.Dispose()
 
 
         Dim vEmpresaSel(dt2.Rows.Count, 10)
