@@ -79,6 +79,7 @@ Partial Public Class presenciassincontrato
         Catch ex As Exception
             MsgBox("No se ha podido ver a que empresas tienes acceso" + Chr(10) + ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ctw.Close()
             Exit Sub
         End Try
 
@@ -180,6 +181,7 @@ Partial Public Class presenciassincontrato
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ctw.Close()
             Exit Sub
         End Try
         'cargamos la variable que luego usamos en la busqueda de trabajadores 
@@ -187,10 +189,9 @@ Partial Public Class presenciassincontrato
         Dim jls As String = ""
         Dim fil As Integer = 0
         Dim col As Integer = 0
-        ' Centres go into rows 1 to 10 of matrizcentros, with the company in column 1 and the
-        ' centre in column 2. Row 0 and column 0 stay empty, and an eleventh centre raises
-        ' IndexOutOfRangeException. In this handler centres are stored only when there are two or
-        ' more.
+        ' Centres go into rows 1 upward of matrizcentros, with the company in column 1 and the
+        ' centre in column 2. Row 0 and column 0 stay empty. In this handler centres are stored
+        ' only when there are two or more.
         If varAutorizado = "N" Then
             If dba.Rows.Count > 1 Then
                 For y As Integer = 0 To dba.Rows.Count - 1
@@ -226,6 +227,7 @@ Partial Public Class presenciassincontrato
         ' After binding, SelectedValue is the CENTRO of the first row, which is the last centre
         ' name in alphabetical order. It is Nothing when no centre is found.
         valorCentroPS = ComboBox2VPETTSC.SelectedValue
+        ctw.Close()
 
         Me.Cursor = Cursors.Default
     End Sub
@@ -323,6 +325,7 @@ Partial Public Class presenciassincontrato
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            ctw.Close()
             Exit Sub
         End Try
         'cargamos la variable que luego usamos en la busqueda de trabajadores 
@@ -401,10 +404,11 @@ Partial Public Class presenciassincontrato
         Dim inicioIntervalo2 As TimeSpan = inicio2
         Dim finIntervalo2 As TimeSpan = fin2
 
-        ' When shift 2 starts earlier in the day than shift 1, both of its ends move a day ahead.
+        ' When shift 2 starts earlier in the day than shift 1 and the two do not overlap as given,
+        ' both of its ends move a day ahead.
         ' For example, 22:00–06:00 against 02:00–04:00 becomes 22:00–30:00 against 26:00–28:00,
         ' and these overlap, so the result is True.
-        If inicio2 < inicio1 Then
+        If inicio2 < inicio1 AndAlso Not (inicioIntervalo1 < finIntervalo2 AndAlso finIntervalo1 > inicioIntervalo2) Then
             inicioIntervalo2 = inicio2.Add(TimeSpan.FromDays(1))
             finIntervalo2 = fin2.Add(TimeSpan.FromDays(1))
         End If
@@ -447,9 +451,10 @@ Partial Public Class presenciassincontrato
 
         ' Verificar si es la segunda noche y ajustar los valores
         If horaEntrada1 > horaSalida1 AndAlso horaEntrada2 < horaEntrada1 Then
-            ' Only the start of shift 2 moves forward here, and its end keeps the value set above.
-            ' The next block does the same for shift 1 when shift 2 is the one crossing midnight.
+            ' Both the start and the end of shift 2 move forward here.
+            ' The next block moves the start of shift 1 when shift 2 is the one crossing midnight.
             inicioIntervalo2 = inicioIntervalo2.Add(TimeSpan.FromHours(24))
+            finIntervalo2 = finIntervalo2.Add(TimeSpan.FromHours(24))
         End If
 
         If horaEntrada2 > horaSalida2 AndAlso horaEntrada1 < horaEntrada2 Then
