@@ -105,10 +105,10 @@ Partial Public Class PresenciasSinCubrirPisos
                     Exit Sub
                 Else
 
-                    ' DISTINCT is needed because the join matches DETALLEEMPLEADOS on company and
-                    ' client only, so an employee with several subclients of one client would
-                    ' otherwise list that client once per subclient.
-                    Dim Micomando As SqlCommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    ' DISTINCT is needed because the join matches DETALLEEMPLEADOS on company,
+                    ' client and centre but not subclient, so an employee with several subclients of
+                    ' one client would otherwise list that client once per subclient.
+                    Dim Micomando As SqlCommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE @nombre and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
                     Micomando.Parameters.AddWithValue("@empresa", valorEmpresa)

@@ -89,9 +89,9 @@ Partial Public Class PresenciasSinCubrirPisos
                 End If
 
                 If fechainicio = fechainicioseg Then
-                    ' Hours of consecutive selected rows on the same date are added together, and
-                    ' more than 8 stops the operation. Example: 5 h followed by 4 h on one day
-                    ' gives 9 and is rejected.
+                    ' Hours of the selected rows on the same date are added together, and more
+                    ' than 8 stops the operation. Example: 5 h followed by 4 h on one day gives 9
+                    ' and is rejected.
                     sumahoras = sumahoras + Trim(Fila.Cells("horas").Value)
 
                     If sumahoras > 8 Then
@@ -103,13 +103,13 @@ Partial Public Class PresenciasSinCubrirPisos
 
                 End If
 
+                ' The total restarts from this row's hours when the date changes, so the 8-hour
+                ' limit applies to all the selected rows of one date.
+                If fechainicio <> fechainicioseg Then sumahoras = Trim(Fila.Cells("horas").Value)
+
                 horaentrada = horaentradaseg
 
                 fechainicio = fechainicioseg
-
-                ' The total restarts from this row's hours, so the 8-hour limit is applied to each
-                ' pair of neighbouring rows on one date.
-                sumahoras = Trim(Fila.Cells("horas").Value)
             End If
         Next
 

@@ -327,7 +327,7 @@ Partial Public Class presenciassincontrato
         SALON, GRUPO,PROYECTO,  OBSERVACIONES,PEDIDOPOR , departamento,Restauracion.empresa,Restauracion.centro,
          Restauracion.idcliente,Restauracion.idsubcliente,IDCATEGORIA,IDMULTIPLE,IDDPTO, OBSERVACIONPEDAL ,tipocontrato,
         IDPETICIONCLIENTE,USUARIORESERVA,BBDD,ESTADODOCUMENTO,codigoorden,LINEA,CONTRASERV,zona,zona2) a 
-		GROUP BY  idpadre2,cliente, a.ID,
+		GROUP BY  idpadre2,cliente,
         subcliente,CATEGORIA, IDTRABAJADOR, TRABAJADOR,FECHAINICIO,FECHAFIN, 
          HORAENTRADA, HORASALIDA,horas,
         SALON, GRUPO,PROYECTO,  OBSERVACIONES,PEDIDOPOR , departamento,empresa,centro,
@@ -939,7 +939,7 @@ tacahtml:
         SALON, GRUPO,PROYECTO,  OBSERVACIONES,PEDIDOPOR , departamento,Restauracion.empresa,Restauracion.centro,
          Restauracion.idcliente,Restauracion.idsubcliente,IDCATEGORIA,IDMULTIPLE,IDDPTO, OBSERVACIONPEDAL ,tipocontrato,
         IDPETICIONCLIENTE,USUARIORESERVA,BBDD,ESTADODOCUMENTO,codigoorden,LINEA,CONTRASERV,zona,zona2) a 
-		GROUP BY  idpadre2,cliente, a.ID,
+		GROUP BY  idpadre2,cliente,
         subcliente,CATEGORIA, IDTRABAJADOR, TRABAJADOR,FECHAINICIO,FECHAFIN, 
          HORAENTRADA, HORASALIDA,horas,
         SALON, GRUPO,PROYECTO,  OBSERVACIONES,PEDIDOPOR , departamento,empresa,centro,

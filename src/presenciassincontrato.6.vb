@@ -48,7 +48,7 @@ Partial Public Class presenciassincontrato
                         ' The code matches only if the client is not blocked and is linked to the
                         ' current IDEmpleado in DETALLEEMPLEADOS.
                         Dim sqll As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes  
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO = @codigo and IDEMPLEADO = @empleado ORDER BY CLNOMBRE", ConexionPrivavia)
                         ' Convert.ToString turns Nothing into an empty string, so the parameter

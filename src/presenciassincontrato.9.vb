@@ -98,7 +98,7 @@ Partial Public Class presenciassincontrato
                     End If
                 End If
             Else
-                If Trim(uncell.Cells("FECHAINICIO").Value) <> un Then
+                If Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value)) <> un Then
                     uncell.Cells("cliente").Style.BackColor = Color.LightSalmon
                     uncell.Cells("subcliente").Style.BackColor = Color.LightSalmon
                     uncell.Cells("faltan").Style.BackColor = Color.LightSalmon
@@ -106,7 +106,7 @@ Partial Public Class presenciassincontrato
                     uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
                     uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
 
-                    un = Trim(uncell.Cells("FECHAINICIO").Value)
+                    un = Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value))
 
 
                 End If
@@ -225,14 +225,14 @@ Partial Public Class presenciassincontrato
                     End If
                 End If
             Else
-                If Trim(uncell.Cells("FECHAINICIO").Value) <> un Then
+                If Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value)) <> un Then
                     uncell.Cells("cliente").Style.BackColor = Color.LightSalmon
                     uncell.Cells("subcliente").Style.BackColor = Color.LightSalmon
                     uncell.Cells("faltan").Style.BackColor = Color.LightSalmon
                     uncell.Cells("categoria").Style.BackColor = Color.LightSalmon
                     uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
                     uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
-                    un = Trim(uncell.Cells("FECHAINICIO").Value)
+                    un = Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value))
 
 
                 End If
@@ -343,14 +343,14 @@ Partial Public Class presenciassincontrato
                     End If
                 End If
             Else
-                If Trim(uncell.Cells("FECHAINICIO").Value) <> un Then
+                If Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value)) <> un Then
                     uncell.Cells("cliente").Style.BackColor = Color.LightSalmon
                     uncell.Cells("subcliente").Style.BackColor = Color.LightSalmon
                     uncell.Cells("faltan").Style.BackColor = Color.LightSalmon
                     uncell.Cells("categoria").Style.BackColor = Color.LightSalmon
                     uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
                     uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
-                    un = Trim(uncell.Cells("FECHAINICIO").Value)
+                    un = Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value))
 
 
                 End If
