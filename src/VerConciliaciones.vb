@@ -356,7 +356,7 @@ Public Class VerConciliaciones
 
     Private Sub DataGridView1vll_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1vll.CellClick
 
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             Dim idCon
             idCon = Trim(Convert.ToString(DataGridView1vll.CurrentRow.Cells(7).Value))
             Try

@@ -53,7 +53,7 @@ Partial Public Class presenciassincontrato
         End Try
 
         'FECHAS MULTIPLES
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
             Dim rown As Integer
             Dim Varfila2 As String
             Dim selectca As Boolean
