@@ -53,7 +53,7 @@ Partial Public Class VerificarPeticiones
                 ' hides the HORAS read from the row, so from here on hours come only from HENT and
                 ' HSAL.
                 Dim HORAS As Decimal
-                Dim connection As New SqlConnection(CadenaConexionPrivavia)
+                Using connection As New SqlConnection(CadenaConexionPrivavia)
                 connection.Open()
                 If connection.State = ConnectionState.Open Then
                     Cursor = Cursors.WaitCursor
@@ -90,6 +90,7 @@ Partial Public Class VerificarPeticiones
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
+                End Using
 
 
                 Dim NOC2 As Decimal = Nothing
@@ -451,7 +452,7 @@ Partial Public Class VerificarPeticiones
                     MsgBox("YA PUNTEADO, ES INTOCABLE", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
-                Dim connection As New SqlConnection(CadenaConexionPrivavia)
+                Using connection As New SqlConnection(CadenaConexionPrivavia)
                 connection.Open()
                 ' The new PARTEPENDIENTE value depends on the row's parteOK cell, not on its
                 ' current PARTEPENDIENTE. "N" sets it to 'S'. Blank, a single space or "S" set it
@@ -515,6 +516,7 @@ Partial Public Class VerificarPeticiones
 
                 End Select
 
+                End Using
 
             End If
             If e.ColumnIndex = 14 + sumadatoc Or e.ColumnIndex = 2 Then
@@ -528,7 +530,7 @@ Partial Public Class VerificarPeticiones
                 ' user chose, so a signed row shows its message even after No.
                 validacion = MsgBox("SE VA A ELIMINAR LA PRESENCIA DEL TRABAJADOR " & AsignacionVariables.ResTrabajador, MsgBoxStyle.YesNo, "¿ ESTA SEGURO ?")
 
-                Dim connection As New SqlConnection(CadenaConexionPrivavia)
+                Using connection As New SqlConnection(CadenaConexionPrivavia)
                 connection.Open()
                 '' SI ESTA PETICION YA HA SIDO FIRMADA
                 Dim Command0 As New SqlCommand("SELECT ID FROM RESTAURACION WHERE ID = @id AND (OKENTRADA = 'S' OR OKSALIDA = 'S')", connection)
@@ -585,6 +587,7 @@ Partial Public Class VerificarPeticiones
                     connection.Close()
                 End If
 
+                End Using
             End If
 
         End If
