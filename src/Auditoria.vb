@@ -259,9 +259,9 @@ Public Class Auditoria
 
         Hoja.Cells(3, 2).value = LISTADO
 
-        Dim carpeta As String = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim carpeta As String = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         ' The resource is written to disk first because AddPicture takes a file path. The PNG in
-        ' the startup folder is rewritten on every export.
+        ' the temporary folder is rewritten on every export.
         My.Resources.logopegatina2.Save(carpeta)
         ' The logo is linked and also saved with the workbook, at 5,5 points with a size of 100 by
         ' 50.

@@ -75,8 +75,8 @@ Partial Public Class ControlEntregas
         End With
 
         shXL.Cells(3, 4).value = "STOCK ENTREGADO"
-        Dim fitxerPNG As String = IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-        ' AddPicture needs a file path, so the embedded logo is written to the startup folder
+        Dim fitxerPNG As String = IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' AddPicture needs a file path, so the embedded logo is written to the temporary folder
         ' first. It is overwritten on every export.
         My.Resources.logopegatina2.Save(fitxerPNG)
         ' Places the logo at 5,5 points, 100 wide and 50 high, over the top-left cells.

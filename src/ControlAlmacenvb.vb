@@ -74,7 +74,7 @@ Public Class ControlAlmacenvb
             .WrapText = False
             .value = "CONTROL DE ALMACEN"
         End With
-        Dim path As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim path As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(path)
         oSheet.Shapes.AddPicture(path, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)
 

@@ -376,9 +376,9 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
         End With
         hoja.Cells(4, 4).value = "Atrasos " & TextBoxNIFabuscar.Text
         ' AÑADIR UNA IMAGEN A EXCEL CON LA IMAGEN EN FORMATO RESOURCE
-        Dim rutaImagen3 As String = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-        ' AddPicture needs a file path, so the resource image is written to the startup folder
-        ' first, overwriting any earlier copy. This needs write access to that folder.
+        Dim rutaImagen3 As String = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' AddPicture needs a file path, so the resource image is written to the temporary folder
+        ' first, overwriting any earlier copy.
         My.Resources.logopegatina2.Save(rutaImagen3) ' Guarda temporalmente la imagen
         ' Placed at 5,5 points with a 100x50 size, over the empty top rows.
         hoja.Shapes.AddPicture(rutaImagen3, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)

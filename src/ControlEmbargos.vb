@@ -397,11 +397,11 @@ Public Class ControlEmbargos
         'Procesar pegatina logo
         Dim strTemporaryFolder As String
         Dim strDataAddress As String
-        ' AddPicture needs a file path, so the embedded logo is written next to the executable
+        ' AddPicture needs a file path, so the embedded logo is written in the temporary folder
         ' first and overwritten on every export.
-        strTemporaryFolder = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        strTemporaryFolder = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(strTemporaryFolder)
-        strDataAddress = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        strDataAddress = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         xlSheet.Shapes.AddPicture(strDataAddress, MsoTriState.msoCTrue, MsoTriState.msoCTrue, 5, 5, 100, 50)
 
         ' The workbook is shown unsaved; the user decides whether to keep it.

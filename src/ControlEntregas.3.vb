@@ -314,8 +314,8 @@ Partial Public Class ControlEntregas
         ' headers.
         oSheet.Cells(3, 4).value = "CONTROL ENTREGAS"
 
-        Dim path As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-        ' The logo resource is written to a file in the startup folder because AddPicture takes a
+        Dim path As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' The logo resource is written to a file in the temporary folder because AddPicture takes a
         ' file path.
         My.Resources.logopegatina2.Save(path)
 

@@ -416,8 +416,8 @@ ss:
         worksheet.Cells(3, 4).value = "Horas dobles"
 
         Dim pic As String
-        ' AddPicture needs a file, so the logo resource is first written next to the executable.
-        pic = IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        ' AddPicture needs a file, so the logo resource is first written in the temporary folder.
+        pic = IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(pic)
         worksheet.Shapes.AddPicture(pic, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)
 

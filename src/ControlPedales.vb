@@ -601,9 +601,9 @@ Public Class ControlPedales
             .Font.Size = 24 : .WrapText = False
         End With
         xlWorkSheet.Cells(4, 4).value = Label15.Text
-        ' AddPicture needs a file path, so the logo resource is written to the application folder
-        ' on every export. That folder must be writable.
-        Dim newFile = IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        ' AddPicture needs a file path, so the logo resource is written to the temporary folder
+        ' on every export.
+        Dim newFile = IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
 
         My.Resources.logopegatina2.Save(newFile)
 

@@ -969,8 +969,8 @@ Public Class ControlPedidos
 
         hojaTrabajo.Cells(3, 4).value = Label6.Text
         ' AddPicture takes a file path, so the logo is first saved to a file in the application
-        ' folder, overwriting any earlier copy. That folder must be writable.
-        Dim RutaFichero As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        ' folder, overwriting any earlier copy.
+        Dim RutaFichero As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(RutaFichero)
         hojaTrabajo.Shapes.AddPicture(RutaFichero, MsoTriState.msoCTrue, MsoTriState.msoCTrue, 5, 5, 100, 50)
         ' Excel is left open and visible for the user. Clearing the references below does not

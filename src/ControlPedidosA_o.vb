@@ -710,9 +710,9 @@ Public Class ControlPedidosAño
             ' The title in D3 is the text of Label6.
             exShh.Cells(3, 4).value = Label6.Text
 
-        Dim Isrc1 As String = IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-        ' The logo is written to a file in the startup folder because AddPicture takes a file
-        ' path. This needs write access there and overwrites any earlier copy.
+        Dim Isrc1 As String = IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' The logo is written to a file in the temporary folder because AddPicture takes a file
+        ' path. It overwrites any earlier copy.
         My.Resources.logopegatina2.Save(Isrc1)
         exShh.Shapes.AddPicture(Isrc1, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)
 

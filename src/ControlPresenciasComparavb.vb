@@ -598,8 +598,8 @@ Public Class ControlPresenciasComparavb
         oSheet.Cells(3, 4).value = Label6.Text
 
 
-        Dim imageFilePcp As String = IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-        ' The logo is written to the application folder before being placed, overwriting any file
+        Dim imageFilePcp As String = IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' The logo is written to the temporary folder before being placed, overwriting any file
         ' of that name there.
         My.Resources.logopegatina2.Save(imageFilePcp)
         ' Placed near the top-left corner, 100 by 50 points, inside the empty rows above the

@@ -258,9 +258,9 @@ Partial Public Class ControlRatios
 
         Dim rutanue As String
 
-        rutanue = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-        ' AddPicture needs a file path, so the embedded logo is written to the startup folder on
-        ' every export and overwrites the previous copy; that folder must be writable.
+        rutanue = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' AddPicture needs a file path, so the embedded logo is written to the temporary folder on
+        ' every export and overwrites the previous copy.
         My.Resources.logopegatina2.Save(rutanue)
         ' The logo sits at 5,5 points, 100 by 50, inside the top rows left free above the headers.
         xlworksheet.Shapes.AddPicture(rutanue, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)

@@ -1058,9 +1058,9 @@ Public Class Controlanual
 
         xlHoja1.Cells(3, 4).value = "CONTROL TOTAL TRABAJADORES"
 
-        ' AddPicture takes a file path, so the resource image is first written next to the
-        ' executable, replacing that file on each export.
-        Dim scd As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        ' AddPicture takes a file path, so the resource image is first written to the
+        ' temporary folder, replacing that file on each export.
+        Dim scd As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(scd)
         ' The picture is both linked and saved with the workbook, placed at 5,5 points with a size
         ' of 100 by 50.

@@ -773,9 +773,9 @@ union all
         hojatrabajo.Cells(3, 4).value = "CUADRANTE ANUAL"
 
         ' Aqui insertamo la imagen en la ubicación indicada 
-        Dim rutaImagen As String = IO.Path.Combine(Application.StartupPath, "logopegatina2" & ".PNG")
-        ' The logo is written as a PNG into the startup folder on every export, overwriting the
-        ' previous copy, because AddPicture takes a file path. That folder must be writable.
+        Dim rutaImagen As String = IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2" & ".PNG")
+        ' The logo is written as a PNG into the temporary folder on every export, overwriting the
+        ' previous copy, because AddPicture takes a file path.
         My.Resources.logopegatina2.Save(rutaImagen)
         ' LinkToFile and SaveWithDocument are both true. The picture is placed at 5,5 points with
         ' a size of 100 by 50.

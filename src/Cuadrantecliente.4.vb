@@ -349,9 +349,9 @@ Partial Public Class Cuadrantecliente
                 If miAlto < 1 Then
                     miAlto = 1
                 End If
-                ' AddPicture takes a file path, so the logo resource is written to the program
+                ' AddPicture takes a file path, so the logo resource is written to the temporary
                 ' folder first, replacing any earlier copy.
-                Dim path As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+                Dim path As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
                 My.Resources.logopegatina2.Save(path)
                 ' The picture is linked and also saved with the workbook, placed at 5,5 points
                 ' with a size of 100 by 50 points.

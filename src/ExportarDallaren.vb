@@ -299,7 +299,7 @@ Public Class ExportarDallaren
         iLeft4 = gg.Top + (iTop4 / 2) - 77.5
         If iLeft4 < 1 Then iLeft4 = 1
 
-        Dim imagePath2 As String = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim imagePath2 As String = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(imagePath2)
         '*****************************************************************************************************'
         '******************************AQUI PONDREMOS EL CODIGO QUE GRABE LA HOJA******************************'

@@ -474,7 +474,7 @@ Public Class ExportarParteNorvivia
         Top02 = CSng(RANGOI2.Top + (MINNI4 / 2) - 77.5)
         If Top02 < 1 Then Top02 = 1
 
-        Dim RUTALOGO02 As String = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "logopegatina2.PNG")
+        Dim RUTALOGO02 As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
 
         My.Resources.logopegatina2.Save(RUTALOGO02)
 

@@ -97,8 +97,8 @@ Partial Public Class ListadoCursos
 
         'AÑADIR PNG DESDE RESOURCES RUTINA AÑADIDA 20/11/2023
 
-        Dim Ruta = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-        ' AddPicture needs a file path, so the resource is written to the startup folder first and
+        Dim Ruta = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' AddPicture needs a file path, so the resource is written to the temporary folder first and
         ' overwritten on each export.
         My.Resources.logopegatina2.Save(Ruta)
 

@@ -1361,9 +1361,9 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
 
         exhoja.Cells(3, 4).value = "Pendientes de firma"
 
-        ' The logo resource is written next to the executable on every export, replacing the
-        ' previous file. That folder must be writable.
-        Dim imagen As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        ' The logo resource is written in the temporary folder on every export, replacing the
+        ' previous file.
+        Dim imagen As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(imagen)
         ' The picture is placed at 5,5 points with a size of 100 by 50 points. It covers the top
         ' rows, which is why the table starts at row 7.

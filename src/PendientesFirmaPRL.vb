@@ -731,9 +731,9 @@ Public Class PendientesFirmaPRL
         End With
         hoja.Cells(5, 4).value = "PRLs pendientes de firma"
         'LOGO MARCA AGUA/WATERMARK LOGO
-        Dim filePath As String = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "logopegatina2.PNG")
-        ' AddPicture takes a file path, so the resource is written to the startup folder on every
-        ' export, replacing the previous copy. This needs write access to that folder.
+        Dim filePath As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' AddPicture takes a file path, so the resource is written to the temporary folder on every
+        ' export, replacing the previous copy.
         My.Resources.logopegatina2.Save(filePath)
         hoja.Shapes().AddPicture(filePath, Microsoft.Office.Core.MsoTriState.msoCTrue, _
         Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)

@@ -410,9 +410,9 @@ order by trtrabajador,ctfechaini,cttipcon"
             .WrapText = False
         End With
         hoja.Cells(3, 4).value = "Trabajadores"
-        ' The logo is written to the program folder first because AddPicture takes a file path.
+        ' The logo is written to the temporary folder first because AddPicture takes a file path.
         ' The file is overwritten on each export.
-        Dim Mainpath = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim Mainpath = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         Dim bmpstamp = My.Resources.logopegatina2
         bmpstamp.Save(Mainpath)
         Dim Stamp = hoja.Shapes.AddPicture(Mainpath, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)

@@ -81,7 +81,7 @@ Public Class ResumenParteNaranja
         End With
         hoja.Cells(3, 4).value = "Resumen"
 
-        Dim ruta As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim ruta As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(ruta)
         ' Logo sits at the top left above the row 7 table.
         hoja.Shapes.AddPicture(ruta, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)

@@ -154,9 +154,9 @@ Public Class SubirPrecios
                 .WrapText = False
             End With
             hoja.Cells(4, 4).value = "Listado precios facturacón"
-            Dim ruta As String = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+            Dim ruta As String = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
 
-            ' AddPicture needs a file path, so the logo resource is written to the startup folder
+            ' AddPicture needs a file path, so the logo resource is written to the temporary folder
             ' and overwritten on each export.
             My.Resources.logopegatina2.Save(ruta)
             hoja.Shapes.AddPicture(ruta, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 80)

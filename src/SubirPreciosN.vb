@@ -211,9 +211,9 @@ Public Class SubirPreciosN
 
         hojas.Cells(4, 4).value = "Listado precios nómina"
 
-        ' AddPicture takes a file path, so the logo resource is written to the startup folder
+        ' AddPicture takes a file path, so the logo resource is written to the temporary folder
         ' first, overwriting any earlier copy.
-        Dim img1 = Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim img1 = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(img1)
         hojas.Shapes.AddPicture(img1, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 80)
 

@@ -654,8 +654,8 @@ Public Class TrabajadoresHoras
             ' Funcionalidad para cargar imagen.
 
             ' NOMBRE DE IMAGEN
-            Dim imgLocatio As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
-            ' The logo resource is written to a file in the startup folder, replacing any file
+            Dim imgLocatio As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+            ' The logo resource is written to a file in the temporary folder, replacing any file
             ' already there, because AddPicture takes a file path.
             My.Resources.logopegatina2.Save(imgLocatio)
             ' Links to the file and saves the picture with the workbook. It is placed 5 points

@@ -524,9 +524,9 @@ Public Class TrabajadoresPorMeses
         hoja.Cells(3, 4).value = "Trabajadores"
 
         'Logo
-        Dim rutaLogo = Path.Combine(System.Windows.Forms.Application.StartupPath, "logopegatina2.PNG")
-        ' AddPicture takes a file path, so the logo resource is written to the application folder
-        ' on each export. That folder must be writable.
+        Dim rutaLogo = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        ' AddPicture takes a file path, so the logo resource is written to the temporary folder
+        ' on each export.
         My.Resources.logopegatina2.Save(rutaLogo)
 
         hoja.Shapes.AddPicture(rutaLogo, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 5, 5, 100, 50)

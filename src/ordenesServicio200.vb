@@ -308,10 +308,10 @@ FORMAT( FECHAFIN, 'dd/MM/yyyy','es-ES') AS FECHAFIN, SALON,GRUPO,PROYECTO
 
         hoja.Cells(3, 4).value = "lISTADO SOLMAR"
 
-        Dim pathLopopegatina2 As String = System.IO.Path.Combine(Application.StartupPath, "logopegatina2.PNG")
+        Dim pathLopopegatina2 As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
 
-        ' AddPicture takes a file path, so the logo resource is first written next to the
-        ' executable. The file is overwritten on every export.
+        ' AddPicture takes a file path, so the logo resource is first written to the
+        ' temporary folder. The file is overwritten on every export.
         My.Resources.logopegatina2.Save(pathLopopegatina2)
 
         ' The picture is placed at left 5 and top 5, sized 100 by 50 points, inside the rows kept
