@@ -389,7 +389,7 @@ Public Class AltasGSH
                 Else
                     ' DISTINCT is needed because DETALLEEMPLEADOS holds one row per assigned
                     ' department, which would repeat a client once per department.
-                    Dim OrdentSYDANIA As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    Dim OrdentSYDANIA As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = @empleado ORDER BY CLNOMBRE", ConexionPrivavia)
                     OrdentSYDANIA.Parameters.AddWithValue("@empresa", valorEmpresa & "")

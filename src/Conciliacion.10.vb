@@ -85,11 +85,10 @@ Partial Public Class Conciliacion
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End If
-                    ' DISTINCT removes repeated assignment rows only when all four columns match.
-                    ' Because centro comes from DETALLEEMPLEADOS, a client assigned under two
-                    ' centres there appears twice.
+                    ' This join matches on company, client code and centre. DISTINCT removes the
+                    ' repeats from multiple assignment rows.
                     Dim BuscarCLIENTECOMPLETO As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
                     BuscarCLIENTECOMPLETO.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
@@ -119,7 +118,7 @@ Partial Public Class Conciliacion
                     ' out employees whose NivelAcceso is 700 or 7. This first query only checks
                     ' that the department has at least one such client in this company and centre.
                     Dim cadenasql2014 As String = "select distinct clcodigo,clcentro, clEMPRESA,clcentro from no3001.dbo.clientes  
-                inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo  
+                inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo And DETALLEEMPLEADOS.CENTRO = clcentro  
 				inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                 where (clientes.clbloqueado = N'N') and CLEMPRESA = @empresa AND CLCENTRO = @centro
                                 and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
@@ -144,7 +143,7 @@ Partial Public Class Conciliacion
                     ' DISTINCT is needed here because several employees of the same department can
                     ' hold the same client.
                     Dim BuscarCLIENTECOMPLETOC As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, clempresa, clcentro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo 
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo And DETALLEEMPLEADOS.CENTRO = clcentro 
                     inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) ORDER BY CLNOMBRE", ConexionPrivavia)
@@ -275,7 +274,7 @@ Partial Public Class Conciliacion
                         ' Exact code within the employee's own assignments. No match binds an
                         ' empty list without a message.
                         Dim BuscarCLIENTECOMPLETO1 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                      AND CLCODIGO = @codigo and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
                         BuscarCLIENTECOMPLETO1.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
@@ -303,7 +302,7 @@ Partial Public Class Conciliacion
                         ' looked at, so an empty department stops the lookup whatever code was
                         ' typed.
                         Dim cadenasql9969 As String = "select distinct clcodigo,clcentro, clEMPRESA,clcentro from no3001.dbo.clientes  
-                inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo  
+                inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo And DETALLEEMPLEADOS.CENTRO = clcentro  
 				inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                 where (clientes.clbloqueado = N'N') and CLEMPRESA = @empresa AND CLCENTRO = @centro
                                 and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
@@ -328,7 +327,7 @@ Partial Public Class Conciliacion
                         ' Exact code within the department's clients. As in the branch above, no
                         ' match gives an empty list with no message.
                         Dim BuscarCLIENTECOMPLETO2 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, clempresa, clcentro from no3001.dbo.clientes 
-                        inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo  
+                        inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo And DETALLEEMPLEADOS.CENTRO = clcentro  
 				        inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                         WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                         AND CLCODIGO = @codigo and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) ORDER BY CLNOMBRE", ConexionPrivavia)

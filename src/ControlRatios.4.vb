@@ -276,7 +276,7 @@ Partial Public Class ControlRatios
                         ' centre with exactly the typed code, assigned to this user. If nothing
                         ' matches, the list is shown empty and no message appears.
                         Dim DA_Clien As SqlCommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                    AND CLCODIGO = @codigo and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", sqlconeA)
                         DA_Clien.Parameters.AddWithValue("@empresa", Convert.ToString(empant))

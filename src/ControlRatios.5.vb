@@ -238,7 +238,7 @@ Partial Public Class ControlRatios
                     End If
 
                     cmd = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes  
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empant AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", cn)
                     cmd.Parameters.AddWithValue("@empant", Convert.ToString(empant))
@@ -273,7 +273,7 @@ Partial Public Class ControlRatios
                     Dim cadenita As String
 
                     cadenita = "select distinct clcodigo,clcentro, clEMPRESA,clcentro from no3001.dbo.clientes  
-                inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo  
+                inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo And DETALLEEMPLEADOS.CENTRO = clcentro  
 				inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                 where (clientes.clbloqueado = N'N') and CLEMPRESA = @empant AND CLCENTRO = @centro
                                 and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
@@ -302,7 +302,7 @@ Partial Public Class ControlRatios
                     End If
 
                     empleados = "SELECT distinct CLCODIGO, CLNOMBRE, clempresa, clcentro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo  
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On DETALLEEMPLEADOS.EMPRESA = clempresa And DETALLEEMPLEADOS.IDCLIENTE = clcodigo And DETALLEEMPLEADOS.CENTRO = clcentro  
                     inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empant AND CLCENTRO = @centro and DPTO = @dpto
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' ORDER BY CLNOMBRE"

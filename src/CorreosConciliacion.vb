@@ -331,7 +331,7 @@ Public Class CorreosConciliacion
 
                 ' DISTINCT is needed because DETALLEEMPLEADOS can hold several rows for one
                 ' client, one per subclient, which would repeat the name in the list.
-                Dim Privavia = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                Dim Privavia = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
                 Privavia.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaGC))

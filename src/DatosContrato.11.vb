@@ -72,7 +72,7 @@ Partial Public Class DatosContrato
                 ' DISTINCT is needed because the join yields one row per assignment of the
                 ' employee. Without it, a client would be listed once for each assigned
                 ' sub-centre.
-                Dim dc4 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                Dim dc4 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' and IDEMPLEADO = @empleado ORDER BY CLNOMBRE", ConexionPrivavia)
                 dc4.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))

@@ -506,7 +506,7 @@ Public Class IngresarChecklist
                 ' An employee without authorisation only sees clients joined to them in
                 ' DETALLEEMPLEADOS. DISTINCT collapses the one row per assigned sub-client into
                 ' one row per client.
-                objcommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & AsignacionVariables.ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                objcommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & AsignacionVariables.ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @Empresa AND CLCENTRO = @Centro 
                                     AND CLNOMBRE  LIKE @Nombre and IDEMPLEADO = @IdEmpleado ORDER BY CLNOMBRE", objconection)
                 objcommand.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))

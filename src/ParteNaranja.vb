@@ -1231,7 +1231,7 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
                 End If
                 ' Because of the join, a client with no DETALLEEMPLEADOS row never appears.
                 ' DISTINCT removes repeats when several rows link the same client.
-                Dim cmd3 = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                Dim cmd3 = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' " & cmd & " ORDER BY CLNOMBRE", ConexionPrivavia)
                 cmd3.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaPNA))

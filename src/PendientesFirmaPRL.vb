@@ -624,7 +624,7 @@ Public Class PendientesFirmaPRL
                 End If
                 ' DETALLEEMPLEADOS has a row per sub-client, so DISTINCT collapses them into one
                 ' entry per client.
-                Dim cmdT = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                Dim cmdT = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '" & valorEmpresap & "' AND CLCENTRO = '" & valorCentrop & "' 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = '" & IDEmpleado & "' ORDER BY CLNOMBRE", ConexionPrivavia)
                 cmdT.Parameters.AddWithValue("@nombre", TextBox8VPETT.Text)

@@ -89,7 +89,7 @@ Partial Public Class RecepcionNuevaPeticion
 
                     ' DISTINCT is needed because the join with DETALLEEMPLEADOS repeats a client
                     ' once per matching employee row, for example once per subclient.
-                    Dim conse2 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    Dim conse2 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
                     conse2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresacpcl))

@@ -332,7 +332,7 @@ Public Class TrabajadoresPorMeses
                 End If
                 ' DISTINCT collapses repeats, since DETALLEEMPLEADOS can hold one row per
                 ' subclient (IDSUBCLIENTE) for the same client.
-                Dim ComandoA As New SqlClient.SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                Dim ComandoA As New SqlClient.SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = @empleado ORDER BY CLNOMBRE", ConexionPrivavia)
                 ComandoA.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresal))

@@ -536,7 +536,7 @@ Public Class VerConciliaciones
                             Exit Sub
                         End If
 
-                        Dim commandCli3 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                        Dim commandCli3 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = CENTRO
                 WHERE (clientes.clbloqueado = N'N') and cclcentrocliente > '0' AND
                                 CCLNOMBRE <> '.' AND CCLNOMBRE <> ',' AND CCLNOMBRE <> '0'  AND CCLNOMBRE <> '1'    and (cencli.cclbloqueado = 'N' or cencli.cclbloqueado is null)
@@ -725,7 +725,7 @@ Public Class VerConciliaciones
                     Exit Sub
                 End If
 
-                Dim CommandCliSUSTI As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                Dim CommandCliSUSTI As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '" & valorEmpresaVCO & "' AND CLCENTRO = '" & valorcentrovco & "' 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = '" & AsignacionVariables.IDEmpleado & "' ORDER BY CLNOMBRE",
                                                       ConexionPrivavia)

@@ -171,9 +171,9 @@ Partial Public Class VerPeticionesPisos
                 End If
 
                 ' DISTINCT because a client linked to several employees would otherwise appear
-                ' once per link. The centre is filtered on the client, not on the employee row.
+                ' once per link. The join matches the employee row's centre to the client's.
                 Dim consultarealguvpp = "SELECT distinct CLCODIGO, CLNOMBRE, DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.centro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = DETALLEEMPLEADOS.CENTRO
                     inner join PRIVAVIA.dbo.EMPLEADO on IDEMPLEADO = ID
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' " & textoadicionalgv & " ORDER BY CLNOMBRE"

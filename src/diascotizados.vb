@@ -685,7 +685,7 @@ ORDER BY Nombre"
                 eee2 = "where DPTO = '" & Trim(AsignacionVariables.VarIDDPTOUsuario) & "'"
 
                 Dim sq005 = "SELECT distinct CLCODIGO, CLNOMBRE, DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.centro from no3001.dbo.clientes 
-                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                    inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = DETALLEEMPLEADOS.CENTRO
                     inner join PRIVAVIA.dbo.EMPLEADO on IDEMPLEADO = ID
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = '" & AsignacionVariables.valorEmpresaVPP & "' AND CLCENTRO = '" & valorCentroVPPz & "' 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' " & eee1 & " ORDER BY CLNOMBRE"

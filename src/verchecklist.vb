@@ -641,7 +641,7 @@ Public Class verchecklist
                 ' DISTINCT is needed because DETALLEEMPLEADOS can hold several rows per client,
                 ' one per IDSUBCLIENTE. Without it a client would be listed once per assigned
                 ' subcentre.
-                Dim comando4 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
+                Dim comando4 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO 
                                     AND CLNOMBRE  LIKE '%' + @CLNOMBRE + '%' and IDEMPLEADO = @IDEMPLEADO ORDER BY CLNOMBRE", consl)
                 comando4.Parameters.AddWithValue("@CLNOMBRE", TextBox8PP.Text)
