@@ -184,9 +184,7 @@ Public Class gridlibre
             sda.Fill(dtp)
 
         Catch ex As Exception
-            DeshacerGuardado(transaccion)
-            MsgBox("No se ha podido guardar la información del cuadrante" & vbLf & ex.Message, MsgBoxStyle.Critical)
-            Me.Cursor = Cursors.Default
+            DeshacerGuardado(transaccion, ex)
             Exit Sub
         End Try
 
@@ -219,9 +217,7 @@ Public Class gridlibre
                         sdains.Fill(dtins)
 
                     Catch ex As Exception
-                        DeshacerGuardado(transaccion)
-                        MsgBox("No se ha podido guardar la información del cuadrante" & vbLf & ex.Message, MsgBoxStyle.Critical)
-                        Me.Cursor = Cursors.Default
+                        DeshacerGuardado(transaccion, ex)
                         Exit Sub
                     End Try
 
@@ -239,9 +235,7 @@ Public Class gridlibre
         Try
             transaccion.Commit()
         Catch ex As Exception
-            DeshacerGuardado(transaccion)
-            MsgBox("No se ha podido guardar la información del cuadrante" & vbLf & ex.Message, MsgBoxStyle.Critical)
-            Me.Cursor = Cursors.Default
+            DeshacerGuardado(transaccion, ex)
             Exit Sub
         End Try
         ConexionPrivavia.Close()
@@ -250,12 +244,15 @@ Public Class gridlibre
 
     End Sub
 
-    Private Sub DeshacerGuardado(transaccion As SqlTransaction)
+    ''' <summary>Undoes a failed save of the roster's cells and says why.</summary>
+    Private Sub DeshacerGuardado(transaccion As SqlTransaction, causa As Exception)
         Try
             If transaccion IsNot Nothing Then transaccion.Rollback()
         Catch ex As Exception
         End Try
         ConexionPrivavia.Close()
+        MsgBox("No se ha podido guardar la información del cuadrante" & vbLf & causa.Message, MsgBoxStyle.Critical)
+        Me.Cursor = Cursors.Default
     End Sub
 
     ''' <summary>
@@ -631,11 +628,6 @@ siguientecelda:
         End Try
 
         ' When the roster row is not found, no grid is built.
-        If dtp.Rows.Count <> 1 Then
-            MsgBox("No se ha podido encontrar el cuadrante")
-            Me.Cursor = Cursors.Default
-            Exit Sub
-        End If
         If dtp.Rows.Count = 1 Then
             ''Recuperar los datos de la columna que nos interecan y esta localizada en las columnas 
             contgo = Convert.ToString(dtp.Rows(0).Item("CUGOBER"))
@@ -686,6 +678,10 @@ siguientecelda:
 
             End Select
 
+        Else
+            MsgBox("No se ha podido encontrar el cuadrante")
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End If
 
         '-------------------------------- fin dar valor laberl mes ,año , cliente ----------
