@@ -279,7 +279,7 @@ Partial Public Class MDIMenu
         Timer4.Start()
 
         ' The four counts below share cn1, which stays open until the Close after them. Timer1 to
-        ' Timer4 run each count again on its own connection (MDIMenu.20.vb).
+        ' Timer4 run each count again on its own connection (MDIMenu.AbrirEnPanel.vb).
         Dim cn1 = New SqlConnection(CadenaConexionPrivavia)
         cn1.Open()
         ContarPeticiones(cn1)
