@@ -541,11 +541,11 @@ Partial Public Class MDIMenu
             Dim da14 = New SqlDataAdapter(cd14)
             Dim dt14 As New DataTable
             da14.Fill(dt14)
-            Dim cirateCount14 As Integer = Convert.ToInt32(dt14.Rows(0)("cantidad"))
+            Dim avisosRatio As Integer = Convert.ToInt32(dt14.Rows(0)("cantidad"))
 
             ' Timer5 is started or stopped only in this branch; for level "10" it is left as it
             ' was.
-            If cirateCount14 > 0 Then
+            If avisosRatio > 0 Then
 
                 Timer5.Start()
 
@@ -555,7 +555,7 @@ Partial Public Class MDIMenu
 
             ' Assigning an Integer to Text relies on implicit conversion, which compiles only with
             ' Option Strict Off.
-            ToolStripStatusLabel20.Text = cirateCount14
+            ToolStripStatusLabel20.Text = avisosRatio
 
 
         Else
@@ -564,8 +564,8 @@ Partial Public Class MDIMenu
             Dim da14 = New SqlDataAdapter(cd14)
             Dim dt14 As New DataTable
             da14.Fill(dt14)
-            Dim cirateCount14 As Integer = Convert.ToInt32(dt14.Rows(0)("cantidad"))
-            ToolStripStatusLabel20.Text = cirateCount14
+            Dim avisosRatio As Integer = Convert.ToInt32(dt14.Rows(0)("cantidad"))
+            ToolStripStatusLabel20.Text = avisosRatio
         End If
 
         ' count(msvisto) skips NULLs, but the msvisto = 0 filter already excludes them, so this
@@ -576,9 +576,9 @@ Partial Public Class MDIMenu
         Dim da15 = New SqlDataAdapter(cd15)
         Dim dt15 As New DataTable
         da15.Fill(dt15)
-        Dim cirateCount2 As Integer = Convert.ToInt32(dt15.Rows(0)("visto"))
+        Dim mensajesSinLeer As Integer = Convert.ToInt32(dt15.Rows(0)("visto"))
 
-        If cirateCount2 > 0 Then
+        If mensajesSinLeer > 0 Then
         End If
     End Sub
 
