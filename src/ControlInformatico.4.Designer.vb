@@ -1,4 +1,0 @@
-Partial Class ControlInformatico
-    Inherits System.Windows.Forms.Form
-
-End Class
