@@ -64,13 +64,13 @@ Partial Public Class ControlEntregas
                 Exit Sub
             End Try
 
-            Dim Comandosexo As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION),0) IDMODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", conec, transaccion)
-            Dim Adaptadorsexo As New SqlDataAdapter(Comandosexo)
-            Dim Tablasexo As New DataTable
-            Adaptadorsexo.Fill(Tablasexo)
+            Dim ComandoModif As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION),0) IDMODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", conec, transaccion)
+            Dim AdaptadorModif As New SqlDataAdapter(ComandoModif)
+            Dim TablaModif As New DataTable
+            AdaptadorModif.Fill(TablaModif)
             ' The new log id is MAX(IDMODIFICACION) + 1, so a highest id of 41 gives 42. On an
             ' empty MODIFPETICIONES, the maximum is read as 0, so the first id is 1.
-            Dim idModif As Integer = Convert.ToString(Tablasexo.Rows(0).Item("IDMODIFICACION"))
+            Dim idModif As Integer = Convert.ToString(TablaModif.Rows(0).Item("IDMODIFICACION"))
 
             idModif += 1
 

@@ -12,16 +12,16 @@ Partial Public Class ControlEntregas
     Inherits System.Windows.Forms.Form
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim EmpresaFra As Integer = 0
-        Dim VARIABLE As String
+        Dim seleccionado As Integer = 0
+        Dim sSql As String
 
         Dim i As Integer = 0
         For Each row1 As DataGridViewRow In DataGridViewLisUnfd.SelectedRows
             i = i + 1
         Next
-        Dim MsgBoxResult As MsgBoxResult = MsgBox("¿Quieres eliminar los registros seleccionados ( " & i & " )?", MsgBoxStyle.YesNo, "¿Eliminar?")
+        Dim operacion As MsgBoxResult = MsgBox("¿Quieres eliminar los registros seleccionados ( " & i & " )?", MsgBoxStyle.YesNo, "¿Eliminar?")
 
-        If MsgBoxResult = MsgBoxResult.No Then
+        If operacion = MsgBoxResult.No Then
             MsgBox("Operacion cancelada", MsgBoxStyle.Critical, Nothing)
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -34,10 +34,10 @@ Partial Public Class ControlEntregas
             Exit Sub
         End If
 
-        Dim accesoSQLAccesoproductosCABECERA As New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Dim conec As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         Try
-        accesoSQLAccesoproductosCABECERA.Open()
-        If accesoSQLAccesoproductosCABECERA.State = ConnectionState.Open Then
+        conec.Open()
+        If conec.State = ConnectionState.Open Then
 
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical, Nothing)
@@ -48,14 +48,14 @@ Partial Public Class ControlEntregas
         ' handled before it stay deleted and logged, and the method exits without reloading any
         ' grid.
         For Each row As DataGridViewRow In DataGridViewLisUnfd.SelectedRows
-            EmpresaFra = row.Cells("AG2ID").Value
+            seleccionado = row.Cells("AG2ID").Value
             ' Fill is used only to execute the DELETE; the DataTable stays empty.
-            Dim consultaSELECTCABECERACOPIA As New SqlClient.SqlCommand("delete from AGENDA2 WHERE AG2ID = " & EmpresaFra & "", accesoSQLAccesoproductosCABECERA)
-            Dim adaptadorSELECTCABECERACOPIA As New SqlClient.SqlDataAdapter(consultaSELECTCABECERACOPIA)
-            Dim dataTableSELECTCABECERACOPIA As New DataTable
-            consultaSELECTCABECERACOPIA.CommandTimeout = 100
+            Dim consultaBorrar As New SqlClient.SqlCommand("delete from AGENDA2 WHERE AG2ID = " & seleccionado & "", conec)
+            Dim adaptadorBorrar As New SqlClient.SqlDataAdapter(consultaBorrar)
+            Dim dataTableBorrar As New DataTable
+            consultaBorrar.CommandTimeout = 100
             Try
-                adaptadorSELECTCABECERACOPIA.Fill(dataTableSELECTCABECERACOPIA)
+                adaptadorBorrar.Fill(dataTableBorrar)
 
             Catch ex As Exception
                 MsgBox("No se ha podido eliminar el registro" & vbLf & ex.Message, MsgBoxStyle.Critical, Nothing)
@@ -65,33 +65,33 @@ Partial Public Class ControlEntregas
 
             ' The next log id is MAX(IDMODIFICACION) + 1, so a maximum of 41 gives 42. On an empty
             ' table ISNULL turns the NULL maximum into 0, so the first id is 1.
-            Dim transaccionLog As SqlClient.SqlTransaction = accesoSQLAccesoproductosCABECERA.BeginTransaction()
-            Dim consultaSELECTCABECERAC As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", accesoSQLAccesoproductosCABECERA)
-            consultaSELECTCABECERAC.Transaction = transaccionLog
-            Dim adaptadorSELECTCABECERAC As New SqlClient.SqlDataAdapter(consultaSELECTCABECERAC)
-            Dim dataTableSELECTCABECERAC As New DataTable
-            adaptadorSELECTCABECERAC.Fill(dataTableSELECTCABECERAC)
-            Dim empresaq As Integer = 0
-            empresaq = Convert.ToString(dataTableSELECTCABECERAC.Rows(0)("IDMODIFICACION"))
-            empresaq = empresaq + 1
+            Dim transaccionLog As SqlClient.SqlTransaction = conec.BeginTransaction()
+            Dim consultaModif As New SqlClient.SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)", conec)
+            consultaModif.Transaction = transaccionLog
+            Dim adaptadorModif As New SqlClient.SqlDataAdapter(consultaModif)
+            Dim dataTableModif As New DataTable
+            adaptadorModif.Fill(dataTableModif)
+            Dim idModif As Integer = 0
+            idModif = Convert.ToString(dataTableModif.Rows(0)("IDMODIFICACION"))
+            idModif = idModif + 1
             ' The three cell values are joined with no separator, so "CAMISA", "MASCULINO" and "L"
             ' become "CAMISAMASCULINOL" in the log text.
             Dim prenda As Object = row.Cells("AG2PRENDA").Value & row.Cells("AG2SEXO").Value & row.Cells("AG2TALLA").Value
             Dim fecha As Object = row.Cells("AG2FECHA").Value
             ' Entries written here always carry IDPETICION 0; the garment and date are recorded
             ' only inside the MODIFICACION text.
-            Dim consultaSELECTCABECERA0011 As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES(@IDMODIFICACION,0,@USUARIO,@FECHAMOD,@MODIFICACION )", accesoSQLAccesoproductosCABECERA)
-            consultaSELECTCABECERA0011.Transaction = transaccionLog
-            consultaSELECTCABECERA0011.Parameters.AddWithValue("@IDMODIFICACION", CStr(empresaq))
-            consultaSELECTCABECERA0011.Parameters.AddWithValue("@USUARIO", Trim(NOMBREACCESO))
+            Dim consultaLog As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
+                    VALUES(@IDMODIFICACION,0,@USUARIO,@FECHAMOD,@MODIFICACION )", conec)
+            consultaLog.Transaction = transaccionLog
+            consultaLog.Parameters.AddWithValue("@IDMODIFICACION", CStr(idModif))
+            consultaLog.Parameters.AddWithValue("@USUARIO", Trim(NOMBREACCESO))
             ' FECHAMOD is sent as the current date and time formatted as text in the current
             ' culture.
-            consultaSELECTCABECERA0011.Parameters.AddWithValue("@FECHAMOD", CStr(Date.Now))
-            consultaSELECTCABECERA0011.Parameters.AddWithValue("@MODIFICACION", "Uniforme de agenda eliminado de " & prenda & " del dia " & fecha)
-            Dim adaptadorSELECTCABECERA001 As New SqlClient.SqlDataAdapter(consultaSELECTCABECERA0011)
-            Dim dataTableSELECTCABECERA001 As New DataTable
-            adaptadorSELECTCABECERA001.Fill(dataTableSELECTCABECERA001)
+            consultaLog.Parameters.AddWithValue("@FECHAMOD", CStr(Date.Now))
+            consultaLog.Parameters.AddWithValue("@MODIFICACION", "Uniforme de agenda eliminado de " & prenda & " del dia " & fecha)
+            Dim adaptadorLog As New SqlClient.SqlDataAdapter(consultaLog)
+            Dim dataTableLog As New DataTable
+            adaptadorLog.Fill(dataTableLog)
             transaccionLog.Commit()
 
         Next
@@ -100,10 +100,10 @@ Partial Public Class ControlEntregas
 
 
         '----------------------------------------------Rellenar grid entregas
-        VARIABLE = "SELECT CEEMPRESA,CETTI,CETRABAJADOR,CEFECHA,CEPRENDA,CESEXO,CETALLA,CEMARCA,CEPRECIO,CEENTREGADOA,CECANTIDAD,CEEMPLEADO,CECODIGOALMACEN,ceid
+        sSql = "SELECT CEEMPRESA,CETTI,CETRABAJADOR,CEFECHA,CEPRENDA,CESEXO,CETALLA,CEMARCA,CEPRECIO,CEENTREGADOA,CECANTIDAD,CEEMPLEADO,CECODIGOALMACEN,ceid
         FROM PRIVAVIA.dbo.CONTROLUNIFORMES WHERE CEESTADO = 1 and CEFECHA >= @hoy order by CEFECHA desc"
         ' @hoy is today's date, without the time, sent as a date rather than as text.
-        Dim consultaSELECT As New SqlClient.SqlCommand(VARIABLE, accesoSQLAccesoproductosCABECERA)
+        Dim consultaSELECT As New SqlClient.SqlCommand(sSql, conec)
         consultaSELECT.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
         Dim adaptadorSELECT As New SqlClient.SqlDataAdapter(consultaSELECT)
         Dim dataTableSELECT As New DataTable
@@ -164,7 +164,7 @@ Partial Public Class ControlEntregas
         ' delivered quantities (CEESTADO = 1) and of entries at location 3. Only rows on or after
         ' a fixed cutoff date count, and each missing sum is taken as 0. For example, 20 entered,
         ' 5 delivered and 3 at location 3 gives 20 - (5 + 3) = 12.
-        Dim Desplegable1 = "SELECT prendas.PRENDA,case sksexo when 0 then 'FEMENINO' WHEN 1 THEN 'MASCULINO' END as Sexo,tallas.TALLA,MANOMBRE as Marca,
+        Dim queryL = "SELECT prendas.PRENDA,case sksexo when 0 then 'FEMENINO' WHEN 1 THEN 'MASCULINO' END as Sexo,tallas.TALLA,MANOMBRE as Marca,
                 
                isnull((SELECT SUM([SKCANTIDAD]) 
                 FROM [PRIVAVIA].[dbo].[STOCKROPA]
@@ -184,24 +184,24 @@ Partial Public Class ControlEntregas
               group by prendas.PRENDA,sksexo,tallas.TALLA,MANOMBRE,SKNUEVO
               order by prendas.PRENDA,sksexo,tallas.TALLA,MANOMBRE,SKNUEVO"
 
-        Dim consultaSELECTCABECERA0011112 As New SqlClient.SqlCommand(Desplegable1, accesoSQLAccesoproductosCABECERA)
+        Dim consultaStock As New SqlClient.SqlCommand(queryL, conec)
         ' Concatenating with "" sends all four parameters as strings. IDPRENDAX, IDTALLAX and
         ' IDSEXOX are set outside this method.
-        consultaSELECTCABECERA0011112.Parameters.AddWithValue("@IDPRENDA", "" & IDPRENDAX)
-        consultaSELECTCABECERA0011112.Parameters.AddWithValue("@IDTALLA", "" & IDTALLAX)
-        consultaSELECTCABECERA0011112.Parameters.AddWithValue("@IDSEXO", "" & IDSEXOX)
-        consultaSELECTCABECERA0011112.Parameters.AddWithValue("@NUEVO", "" & NUEVOX)
-        Dim adaptadorSELECTCABECERA00111112 As New SqlClient.SqlDataAdapter(consultaSELECTCABECERA0011112)
-        Dim dataTableSELECTCABECERA0011112 As New DataTable
-        consultaSELECTCABECERA0011112.CommandTimeout = 100
+        consultaStock.Parameters.AddWithValue("@IDPRENDA", "" & IDPRENDAX)
+        consultaStock.Parameters.AddWithValue("@IDTALLA", "" & IDTALLAX)
+        consultaStock.Parameters.AddWithValue("@IDSEXO", "" & IDSEXOX)
+        consultaStock.Parameters.AddWithValue("@NUEVO", "" & NUEVOX)
+        Dim adaptadorStock As New SqlClient.SqlDataAdapter(consultaStock)
+        Dim dataTableStock As New DataTable
+        consultaStock.CommandTimeout = 100
         Try
-            adaptadorSELECTCABECERA00111112.Fill(dataTableSELECTCABECERA0011112)
+            adaptadorStock.Fill(dataTableStock)
         Catch ex As Exception
             MsgBox("No se ha podido obtener los datos de tallas" & vbLf & ex.Message, MsgBoxStyle.Critical, Nothing)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        DataGridViewverdisp.DataSource = dataTableSELECTCABECERA0011112
+        DataGridViewverdisp.DataSource = dataTableStock
 
         DataGridViewverdisp.Columns(0).HeaderText = "Prenda"
         DataGridViewverdisp.Columns(0).Width = 150
@@ -222,7 +222,7 @@ Partial Public Class ControlEntregas
         DataGridViewverdisp.Columns(4).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
         'mostrar peticiones
-        Dim consultaSELECTCABECERA As New SqlClient.SqlCommand("SELECT  DISTINCT  AG2EMPRESA, AG2IDTRABAJADOR,trnombrecompleto,AG2PRENDA, 
+        Dim consultaPeticiones As New SqlClient.SqlCommand("SELECT  DISTINCT  AG2EMPRESA, AG2IDTRABAJADOR,trnombrecompleto,AG2PRENDA, 
         AG2SEXO, AG2TALLA, AG2CANTPRENDA, '' as coste, CASE
         WHEN AG2SINCOSTE = 1 THEN 0   -- si no tiene coste, fuerza el precio a 0
         ELSE precio                  -- en caso contrario, mantén el precio original
@@ -236,17 +236,17 @@ Partial Public Class ControlEntregas
         INNER JOIN NO3001.DBO.trabajador ON AG2IDTRABAJADOR = trtrabajador AND trempresa = AG2EMPRESA
         left JOIN NO3001.DBO.contra ON AG2IDTRABAJADOR = cttrabajador AND ctempresa = AG2EMPRESA
         INNER JOIN PRENDAS ON PRENDA = AG2PRENDA
-        WHERE AG2IDTIPO = 14 AND AG2ENTREGADO = 0", accesoSQLAccesoproductosCABECERA)
+        WHERE AG2IDTIPO = 14 AND AG2ENTREGADO = 0", conec)
         ' Lists pending requests (AG2IDTIPO = 14, AG2ENTREGADO = 0). The LEFT JOIN on contra can
         ' repeat a request once per contract, and DISTINCT collapses identical rows. "dias" adds
         ' up the days of every contract that started or ended within the last year before today.
-        consultaSELECTCABECERA.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
-        Dim adaptadorSELECTCABECERA01 As New SqlClient.SqlDataAdapter(consultaSELECTCABECERA)
-        Dim dataTableSELECTCABECERA01 As New DataTable
-        adaptadorSELECTCABECERA01.Fill(dataTableSELECTCABECERA01)
+        consultaPeticiones.Parameters.Add("@hoy", SqlDbType.DateTime).Value = Date.Today
+        Dim adaptadorPeticiones As New SqlClient.SqlDataAdapter(consultaPeticiones)
+        Dim dataTablePeticiones As New DataTable
+        adaptadorPeticiones.Fill(dataTablePeticiones)
         ' The reload runs on the same connection after the deletes, so the removed requests no
         ' longer appear and the grid's selection is reset.
-        DataGridViewLisUnfd.DataSource = dataTableSELECTCABECERA01
+        DataGridViewLisUnfd.DataSource = dataTablePeticiones
 
         DataGridViewLisUnfd.Columns(0).HeaderText = "Emp"
         DataGridViewLisUnfd.Columns(0).Width = 35
@@ -294,7 +294,7 @@ Partial Public Class ControlEntregas
 
 
         Finally
-        accesoSQLAccesoproductosCABECERA.Close()
+        conec.Close()
         End Try
     End Sub
 

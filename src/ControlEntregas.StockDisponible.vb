@@ -18,17 +18,17 @@ Partial Public Class ControlEntregas
 
         shXL = wbXl.Worksheets.Add
 
-        Dim A As Integer
-        A = DataGridViewentu.ColumnCount
-        Dim F As Integer
-        F = DataGridViewentu.RowCount
+        Dim numerocolum As Integer
+        numerocolum = DataGridViewentu.ColumnCount
+        Dim numerofilas As Integer
+        numerofilas = DataGridViewentu.RowCount
 
         Dim x As Integer = 1
 
         ' Headers go in row 7 and data starts in row 8. Rows 1–6 are left for the logo and title.
         ' Only visible columns are written, and x/y pack them without gaps. For example, visible
         ' grid columns 0 and 2 land in sheet columns 1 and 2.
-        For i As Integer = 1 To A
+        For i As Integer = 1 To numerocolum
             If (DataGridViewentu.Columns(i - 1).Visible) Then
                 shXL.Cells(7, x) = DataGridViewentu.Columns(i - 1).HeaderText.ToString()
                 shXL.Cells(7, x).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
@@ -39,8 +39,8 @@ Partial Public Class ControlEntregas
 
         Dim y As Integer
         y = 1
-        For i As Integer = 0 To F - 1
-            For j As Integer = 0 To A - 1
+        For i As Integer = 0 To numerofilas - 1
+            For j As Integer = 0 To numerocolum - 1
 
                 If (DataGridViewentu.Columns(j).Visible) Then
                     Rango = shXL.Cells
