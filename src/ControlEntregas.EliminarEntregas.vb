@@ -266,7 +266,7 @@ Partial Public Class ControlEntregas
         ' columns do not match grid positions.
         For i = 1 To numerocolum
             If DataGridViewLisUnfd.Columns(i - 1).Visible = True Then
-                oSheet.Cells.Item(7, numcolum) = DataGridViewLisUnfd.Columns(i - 1).HeaderText.ToString
+                oSheet.Cells.Item(7, numcolum) = DataGridViewLisUnfd.Columns(i - 1).HeaderText
                 oSheet.Cells.Item(7, numcolum).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 oSheet.Cells.Item(7, numcolum).Font.Bold = True
                 numcolum += 1

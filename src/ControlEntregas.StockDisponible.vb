@@ -30,7 +30,7 @@ Partial Public Class ControlEntregas
         ' grid columns 0 and 2 land in sheet columns 1 and 2.
         For i As Integer = 1 To numerocolum
             If (DataGridViewentu.Columns(i - 1).Visible) Then
-                shXL.Cells(7, x) = DataGridViewentu.Columns(i - 1).HeaderText.ToString()
+                shXL.Cells(7, x) = DataGridViewentu.Columns(i - 1).HeaderText
                 shXL.Cells(7, x).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 shXL.Cells(7, x).Font.Bold = True
                 x = x + 1
