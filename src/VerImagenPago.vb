@@ -6,27 +6,27 @@ Public Class VerImagenPago
     Private Sub VerImagenPago_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim CS2 As New SqlClient.SqlConnection(CadenaConexionSYDANIA)
         CS2.Open()
-        Dim odataman2 As SqlCommand
-        Dim odataadaptador2 As SqlDataAdapter
+        Dim comando As SqlCommand
+        Dim adaptador As SqlDataAdapter
         Dim consulta2 As String
         ' The table is named with its database, so the query reaches it whichever database the
         ' connection opens.
         consulta2 = "select TCUIMAGEN FROM [PRIVAVIA].[dbo].[CURSOSPAGO] where TCUID = @TCUID "
-        odataman2 = New SqlCommand(consulta2, CS2)
-        odataman2.Parameters.AddWithValue("@TCUID", visor)
-        odataadaptador2 = New SqlDataAdapter(odataman2)
+        comando = New SqlCommand(consulta2, CS2)
+        comando.Parameters.AddWithValue("@TCUID", visor)
+        adaptador = New SqlDataAdapter(comando)
         Dim data As New DataTable
         Dim nuevo As DataRow
         Try
-            odataadaptador2.Fill(data)
+            adaptador.Fill(data)
         Finally
             CS2.Dispose()
         End Try
 
-        Dim prueba
+        Dim lafoto
         ' visor must match a stored payment; with no row, Rows(0) throws.
-        prueba = data.Rows(0)("TCUIMAGEN")
-        If IsDBNull(prueba) Then
+        lafoto = data.Rows(0)("TCUIMAGEN")
+        If IsDBNull(lafoto) Then
             MsgBox("No tiene foto")
         Else
 
