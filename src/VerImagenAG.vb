@@ -17,8 +17,8 @@ Public Class VerImagenAG
         FROM [PRIVAVIA].[dbo].[AGENDA2]
                 where AG2ID = @id"
         Dim comando As New SqlClient.SqlCommand(strSelect, conai)
-        ' The task id travels as a string parameter, whatever its declared type.
-        comando.Parameters.AddWithValue("@id", CStr(IDParaImagenAg))
+        ' The task id travels as a string parameter.
+        comando.Parameters.AddWithValue("@id", IDParaImagenAg)
         Dim dtabla As New DataTable
         Dim adaptador As New SqlClient.SqlDataAdapter(comando)
         adaptador.Fill(dtabla)
