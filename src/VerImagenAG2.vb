@@ -17,8 +17,8 @@ Public Class VerImagenAG2
         FROM [PRIVAVIA].[dbo].[DETALLEAGENDA2]       
         where DAG2ID = @id"
         Dim comando As New SqlClient.SqlCommand(strSelect, conai)
-        ' The trace entry id travels as a string parameter, whatever its declared type.
-        comando.Parameters.AddWithValue("@id", CStr(IDParaImagenAg2))
+        ' The trace entry id travels as a string parameter.
+        comando.Parameters.AddWithValue("@id", IDParaImagenAg2)
         Dim dtabla As New DataTable
         Dim adaptador As New SqlClient.SqlDataAdapter(comando)
         Try
