@@ -60,9 +60,9 @@ Public Class AsignarStock
         where skidproducto = SK.skidproducto and sktalla = SK.SKTALLA and sksexo = SK.SKSEXO and skubicacion = SK.skubicacion and skestado = 0) > 0
         AND SKESTADO = 0 " & laLimitacion & "
         order by prenda, TALLA", ConexionPrivavia)
-        vendetall.Parameters.AddWithValue("@skidcliente", Convert.ToString(skidcliente))
-        vendetall.Parameters.AddWithValue("@skempresa", Convert.ToString(skempresa))
-        vendetall.Parameters.AddWithValue("@skcentro", Convert.ToString(skcentro))
+        vendetall.Parameters.AddWithValue("@skidcliente", skidcliente)
+        vendetall.Parameters.AddWithValue("@skempresa", skempresa)
+        vendetall.Parameters.AddWithValue("@skcentro", skcentro)
         Dim vendetall_sa As New SqlDataAdapter(vendetall)
         Dim vendetall_tabla As New DataTable
 
@@ -161,8 +161,8 @@ Public Class AsignarStock
         ' delivery row. If no worker row is found, loading stops before the assigned grid is
         ' filled and laSSsk stays "0".
         Dim nºss As New SqlCommand("SELECT trnumss,trnif from no3001.dbo.trabajador where trempresa = @trempresa and trtrabajador = @trtrabajador", ConexionPrivavia)
-        nºss.Parameters.AddWithValue("@trempresa", Convert.ToString(skempresaTra))
-        nºss.Parameters.AddWithValue("@trtrabajador", Convert.ToString(skidtrabador))
+        nºss.Parameters.AddWithValue("@trempresa", skempresaTra)
+        nºss.Parameters.AddWithValue("@trtrabajador", skidtrabador)
         Dim nºss_sa As New SqlDataAdapter(nºss)
         Dim nºss_tabla As New DataTable
 
@@ -338,9 +338,9 @@ Public Class AsignarStock
         values (@skid,'" & Date.Now & "',@idtrabajador,@empresa,@usuario,'" & escodes & "',@param1
         ,@observacion,@numss)", ConexionPrivavia)
             PetMat2.Parameters.AddWithValue("@skid", Convert.ToString(SKIDSele))
-            PetMat2.Parameters.AddWithValue("@idtrabajador", Convert.ToString(skidtrabador))
-            PetMat2.Parameters.AddWithValue("@empresa", Convert.ToString(skempresaTra))
-            PetMat2.Parameters.AddWithValue("@usuario", Convert.ToString(IDEmpleado))
+            PetMat2.Parameters.AddWithValue("@idtrabajador", skidtrabador)
+            PetMat2.Parameters.AddWithValue("@empresa", skempresaTra)
+            PetMat2.Parameters.AddWithValue("@usuario", IDEmpleado)
             PetMat2.Parameters.AddWithValue("@observacion", Convert.ToString(ELPRECIO))
             PetMat2.Parameters.AddWithValue("@numss", Convert.ToString(laSSsk))
 
@@ -600,7 +600,7 @@ Public Class AsignarStock
             Dim VerUltimaFecha As New SqlCommand("SELECT [DDPIDDOCUMENTO],DSESTADODOC
             FROM [PRIVAVIA].[dbo].[DETALLEDOCUMENTOS] inner join DOCUMENTOS on DDPIDDOCUMENTO = DSID
             where DDPIDDOCUMENTO = @iddocumento", ConexionPrivavia)
-            VerUltimaFecha.Parameters.AddWithValue("@iddocumento", Convert.ToString(VarPRODUCTOSFirma))
+            VerUltimaFecha.Parameters.AddWithValue("@iddocumento", VarPRODUCTOSFirma)
             Dim VerUltimaFecha_tabla As New DataTable
             Dim VerUltimaFecha_sa As New SqlDataAdapter(VerUltimaFecha)
 
@@ -773,7 +773,7 @@ Public Class AsignarStock
 
         'INSERT documentos
         Dim PETIDOSP2 As New SqlCommand("select * from  documentos  where DSNOMBREDOC = @nombredoc", ConexionPrivavia)
-        PETIDOSP2.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
+        PETIDOSP2.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
         Dim PETIDOSP2_sa As New SqlDataAdapter(PETIDOSP2)
         Dim PETIDOSP2_tabla As New DataTable
 
@@ -791,7 +791,7 @@ Public Class AsignarStock
         If PETIDOSP2_tabla.Rows.Count > 0 Then
             'UPDATE contador  a 1 y hacermos el insert
             Dim PETIDOSP3 As New SqlCommand("UPDATE documentos SET DSCONTADOR = '1' where DSNOMBREDOC = @nombredoc", ConexionPrivavia)
-            PETIDOSP3.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
+            PETIDOSP3.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
             Dim PETIDOSP3_sa As New SqlDataAdapter(PETIDOSP3)
             Dim PETIDOSP3_tabla As New DataTable
 
@@ -809,11 +809,11 @@ Public Class AsignarStock
             values(@fechaini,'6',@idtrabajador,@idempleado,@nombredoc,@empresa,@centro
             ,@fechaserver,@fechaserver)", ConexionPrivavia)
             PETIDOSP3.Parameters.AddWithValue("@fechaini", Markitos)
-            PETIDOSP3.Parameters.AddWithValue("@idtrabajador", Convert.ToString(skidtrabador))
-            PETIDOSP3.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
-            PETIDOSP3.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
-            PETIDOSP3.Parameters.AddWithValue("@empresa", Convert.ToString(skempresa))
-            PETIDOSP3.Parameters.AddWithValue("@centro", Convert.ToString(skcentro))
+            PETIDOSP3.Parameters.AddWithValue("@idtrabajador", skidtrabador)
+            PETIDOSP3.Parameters.AddWithValue("@idempleado", IDEmpleado)
+            PETIDOSP3.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
+            PETIDOSP3.Parameters.AddWithValue("@empresa", skempresa)
+            PETIDOSP3.Parameters.AddWithValue("@centro", skcentro)
             PETIDOSP3.Parameters.AddWithValue("@fechaserver", FECHASERVERSIBE)
             Dim PETIDOSP3_sa As New SqlDataAdapter(PETIDOSP3)
             Dim PETIDOSP3_tabla As New DataTable
@@ -830,7 +830,7 @@ Public Class AsignarStock
         'seleccionamos el ultimo id
         Dim PETIDOS As New SqlCommand("SELECT DSID FROM DOCUMENTOS
         WHERE DSNOMBREDOC = @nombredoc ", ConexionPrivavia)
-        PETIDOS.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
+        PETIDOS.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
         Dim PETIDOS_sa As New SqlDataAdapter(PETIDOS)
         Dim PETIDOS_tabla As New DataTable
 
@@ -870,9 +870,9 @@ Public Class AsignarStock
         ,[DDPFECHAMOV],[DDPIDEMPLEADO])
         values (@dsid,'0',@idtrabajador,'1',@fechaserver,@idempleado)", ConexionPrivavia)
         PetMat1.Parameters.AddWithValue("@dsid", PORRADOCID)
-        PetMat1.Parameters.AddWithValue("@idtrabajador", Convert.ToString(skidtrabador))
+        PetMat1.Parameters.AddWithValue("@idtrabajador", skidtrabador)
         PetMat1.Parameters.AddWithValue("@fechaserver", FECHASERVERSIBE)
-        PetMat1.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        PetMat1.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
         Dim PetMat1_sa As New SqlDataAdapter(PetMat1)
         Dim PetMat1_tabla As New DataTable
