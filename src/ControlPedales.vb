@@ -135,7 +135,7 @@ Public Class ControlPedales
                     Dim ComandoRC As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    ComandoRC.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                    ComandoRC.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     Dim adaptadorRC As New SqlDataAdapter(ComandoRC)
                     Dim tablaRC As New DataTable
                     Try
@@ -265,7 +265,7 @@ Public Class ControlPedales
                 Dim ComandoRC As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                ComandoRC.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                ComandoRC.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim adaptadorRC As New SqlDataAdapter(ComandoRC)
                 Dim tablaRC As New DataTable
                 Try
@@ -289,7 +289,7 @@ Public Class ControlPedales
                     comando.Parameters.AddWithValue("@empresa", valorEmpresa)
                     comando.Parameters.AddWithValue("@centro", valorCentro)
                     comando.Parameters.AddWithValue("@nombre", TextBox8ncul.Text)
-                    comando.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                    comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     Dim tabla As New DataTable
                     Dim adaptador As New SqlDataAdapter(comando)
                     Try
@@ -371,7 +371,7 @@ Public Class ControlPedales
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & cadenitaRC & " idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro",
                                             ConexionPrivavia)
-            ComandoRC.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+            ComandoRC.Parameters.AddWithValue("@idempleado", IDEmpleado)
             ComandoRC.Parameters.AddWithValue("@cli", Cli)
             ComandoRC.Parameters.AddWithValue("@empresa", valorEmpresa)
             ComandoRC.Parameters.AddWithValue("@centro", valorCentro)
