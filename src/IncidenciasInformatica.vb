@@ -28,7 +28,7 @@ Public Class IncidenciasInformatica
                                      VALUES('" & Date.Now & "',@nota,@idusuario,@asunto,
                                     '" & Date.Now & "','" & pos & "',@usuario,'Informatica','N')", cn)
         cmd.Parameters.AddWithValue("@nota", TextBox1IF.Text)
-        cmd.Parameters.AddWithValue("@idusuario", If(CStr(IDEmpleado), ""))
+        cmd.Parameters.AddWithValue("@idusuario", If(IDEmpleado, ""))
         cmd.Parameters.AddWithValue("@asunto", TextBox3IF.Text)
         cmd.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
 
