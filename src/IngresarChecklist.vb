@@ -181,7 +181,7 @@ Public Class IngresarChecklist
                 no3" & AsignacionVariables.ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & AsignacionVariables.ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @IdEmpleado ", objconection)
-                    objCOMMANDD.Parameters.AddWithValue("@IdEmpleado", Convert.ToString(AsignacionVariables.IDEmpleado))
+                    objCOMMANDD.Parameters.AddWithValue("@IdEmpleado", AsignacionVariables.IDEmpleado)
                     objADAPTERR = New SqlDataAdapter(objCOMMANDD)
                     objTABLAA = New DataTable
                     Try
@@ -231,8 +231,8 @@ Public Class IngresarChecklist
                         ' and centre.
                         objcommand = New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM NO3001.DBO.CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @Empresa AND CLCENTRO = @Centro 
                                     AND CLCODIGO = @Cliente ", objconection)
-                        objcommand.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
-                        objcommand.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
+                        objcommand.Parameters.AddWithValue("@Empresa", AsignacionVariables.valorEmpresaVPE)
+                        objcommand.Parameters.AddWithValue("@Centro", AsignacionVariables.valorCentroVPP)
                         objcommand.Parameters.AddWithValue("@Cliente", TextBox11PP.Text)
                         Dim DATATABLA = New DataTable
                         Dim objdatadapter As SqlDataAdapter
@@ -290,9 +290,9 @@ Public Class IngresarChecklist
             objCOMMANDD = New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3" & AsignacionVariables.ModoSG & ".dbo.clientes
                 inner join no3" & AsignacionVariables.ModoSG & ".dbo.cencli on clEMPRESA = cclempresa and clcodigo = cclcodigo 
                 where  clcodigo = @Cliente and CLEMPRESA = @Empresa AND CLCENTRO = @Centro", objconection)
-            objCOMMANDD.Parameters.AddWithValue("@Cliente", Convert.ToString(AsignacionVariables.CLIVPP))
-            objCOMMANDD.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
-            objCOMMANDD.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
+            objCOMMANDD.Parameters.AddWithValue("@Cliente", AsignacionVariables.CLIVPP)
+            objCOMMANDD.Parameters.AddWithValue("@Empresa", AsignacionVariables.valorEmpresaVPE)
+            objCOMMANDD.Parameters.AddWithValue("@Centro", AsignacionVariables.valorCentroVPP)
             objADAPTERR = New SqlDataAdapter(objCOMMANDD)
             objTABLAA = New DataTable
             Try
@@ -331,10 +331,10 @@ Public Class IngresarChecklist
             objCOMMANDD = New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & AsignacionVariables.ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & AsignacionVariables.ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & varIdempleado1 & " idcliente = @Cliente and CLEMPRESA = @Empresa AND CLCENTRO = @Centro", objconection)
-            objCOMMANDD.Parameters.AddWithValue("@IdEmpleado", Convert.ToString(AsignacionVariables.IDEmpleado))
-            objCOMMANDD.Parameters.AddWithValue("@Cliente", Convert.ToString(AsignacionVariables.CLIVPP))
-            objCOMMANDD.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
-            objCOMMANDD.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
+            objCOMMANDD.Parameters.AddWithValue("@IdEmpleado", AsignacionVariables.IDEmpleado)
+            objCOMMANDD.Parameters.AddWithValue("@Cliente", AsignacionVariables.CLIVPP)
+            objCOMMANDD.Parameters.AddWithValue("@Empresa", AsignacionVariables.valorEmpresaVPE)
+            objCOMMANDD.Parameters.AddWithValue("@Centro", AsignacionVariables.valorCentroVPP)
             objADAPTERR = New SqlDataAdapter(objCOMMANDD)
             objTABLAA = New DataTable
 
@@ -383,9 +383,9 @@ Public Class IngresarChecklist
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.' order by cencli.cclnombre", objconection)
-        objCOMMANDD.Parameters.AddWithValue("@Cliente", Convert.ToString(AsignacionVariables.CLIVPP))
-        objCOMMANDD.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
-        objCOMMANDD.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
+        objCOMMANDD.Parameters.AddWithValue("@Cliente", AsignacionVariables.CLIVPP)
+        objCOMMANDD.Parameters.AddWithValue("@Empresa", AsignacionVariables.valorEmpresaVPE)
+        objCOMMANDD.Parameters.AddWithValue("@Centro", AsignacionVariables.valorCentroVPP)
         objADAPTERR = New SqlDataAdapter(objCOMMANDD)
         objTABLAA = New DataTable
 
@@ -444,8 +444,8 @@ Public Class IngresarChecklist
                 Dim objcommand As SqlCommand
                 objcommand = New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM NO3001.DBO.CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @Empresa AND CLCENTRO = @Centro 
                                     AND CLNOMBRE  LIKE @Nombre ORDER BY CLNOMBRE", objconection)
-                objcommand.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
-                objcommand.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
+                objcommand.Parameters.AddWithValue("@Empresa", AsignacionVariables.valorEmpresaVPE)
+                objcommand.Parameters.AddWithValue("@Centro", AsignacionVariables.valorCentroVPP)
                 objcommand.Parameters.AddWithValue("@Nombre", "%" & TextBox8PP.Text & "%")
 
                 OBJTABLA = New DataTable
@@ -479,7 +479,7 @@ Public Class IngresarChecklist
                 objCOMMANDD = New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & AsignacionVariables.ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & AsignacionVariables.ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @IdEmpleado ", objconection)
-                objCOMMANDD.Parameters.AddWithValue("@IdEmpleado", Convert.ToString(AsignacionVariables.IDEmpleado))
+                objCOMMANDD.Parameters.AddWithValue("@IdEmpleado", AsignacionVariables.IDEmpleado)
                 objADAPTERR = New SqlDataAdapter(objCOMMANDD)
                 objTABLAA = New DataTable
                 Try
@@ -509,10 +509,10 @@ Public Class IngresarChecklist
                 objcommand = New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3" & AsignacionVariables.ModoSG & ".dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @Empresa AND CLCENTRO = @Centro 
                                     AND CLNOMBRE  LIKE @Nombre and IDEMPLEADO = @IdEmpleado ORDER BY CLNOMBRE", objconection)
-                objcommand.Parameters.AddWithValue("@Empresa", Convert.ToString(AsignacionVariables.valorEmpresaVPE))
-                objcommand.Parameters.AddWithValue("@Centro", Convert.ToString(AsignacionVariables.valorCentroVPP))
+                objcommand.Parameters.AddWithValue("@Empresa", AsignacionVariables.valorEmpresaVPE)
+                objcommand.Parameters.AddWithValue("@Centro", AsignacionVariables.valorCentroVPP)
                 objcommand.Parameters.AddWithValue("@Nombre", "%" & TextBox8PP.Text & "%")
-                objcommand.Parameters.AddWithValue("@IdEmpleado", Convert.ToString(AsignacionVariables.IDEmpleado))
+                objcommand.Parameters.AddWithValue("@IdEmpleado", AsignacionVariables.IDEmpleado)
 
                 OBJTABLA = New DataTable
                 orderdataadapter = New SqlDataAdapter(objcommand)
