@@ -64,7 +64,7 @@ Public Class Notas
         ' not dates.
         Dim sqlcommand3 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario and descartada = 'N' order by [NOTAS].fechanota", cnx)
-        sqlcommand3.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+        sqlcommand3.Parameters.AddWithValue("@idusuario", IDEmpleado)
         Dim sqladapter As New SqlDataAdapter(sqlcommand3)
         Dim dt As New DataTable
         sqladapter.Fill(dt)
@@ -183,7 +183,7 @@ Public Class Notas
         Dim sqlcommand3 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario  AND (FECHANOTA >= @desde AND 
                                         FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime))) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
-        sqlcommand3.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+        sqlcommand3.Parameters.AddWithValue("@idusuario", IDEmpleado)
         sqlcommand3.Parameters.AddWithValue("@desde", FechaSalida2)
         sqlcommand3.Parameters.AddWithValue("@hasta", FechaSalida3)
         ' Both parameters are added whether or not their clause was appended to Cadena1.
@@ -260,7 +260,7 @@ Public Class Notas
         DateTimePicker3.Value = DateTime.Now
         sqlcommand3.Parameters.AddWithValue("@fechanota", CStr(DateTimePicker3.Value))
         sqlcommand3.Parameters.AddWithValue("@nota", TextBox1.Text)
-        sqlcommand3.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+        sqlcommand3.Parameters.AddWithValue("@idusuario", IDEmpleado)
         sqlcommand3.Parameters.AddWithValue("@cliente", TextBox3.Text)
         sqlcommand3.Parameters.AddWithValue("@fechai", CStr(DateTimePicker4.Value))
         sqlcommand3.Parameters.AddWithValue("@id", NumeroId)
@@ -295,7 +295,7 @@ Public Class Notas
         Dim sqlcommand5 As New SqlCommand("SELECT  CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario and descartada = 'N' and (FECHANOTA >= @desde AND 
                                         FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime))) " & Cadena1 & " order by [NOTAS].fechanota", cnx)
-        sqlcommand5.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+        sqlcommand5.Parameters.AddWithValue("@idusuario", IDEmpleado)
         sqlcommand5.Parameters.AddWithValue("@desde", FechaSalida2)
         sqlcommand5.Parameters.AddWithValue("@hasta", FechaSalida3)
         sqlcommand5.Parameters.AddWithValue("@nota", TextBox2.Text)
@@ -397,7 +397,7 @@ Public Class Notas
                 Dim sqlcommand2 As New SqlCommand("SELECT CONVERT(VARCHAR(10), FECHANOTA, 105) as FECHANOTA ,cliente,[NOTA],CONVERT(VARCHAR(10), FECHAi, 105) as FECHAi,id,descartada FROM [NOTAS] 
                                       where idusuario = @idusuario and descartada = 'N' and (FECHANOTA >= @desde AND 
                                         FECHANOTA < DATEADD(day, 1, CAST(@hasta AS datetime))) order by [NOTAS].fechanota", cnx)
-                sqlcommand2.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+                sqlcommand2.Parameters.AddWithValue("@idusuario", IDEmpleado)
                 sqlcommand2.Parameters.AddWithValue("@desde", FechaSalida2)
                 sqlcommand2.Parameters.AddWithValue("@hasta", FechaSalida3)
                 Dim sqladapter2 As New SqlDataAdapter(sqlcommand2)
