@@ -347,7 +347,7 @@ Public Class NotasDpto
         DateTimePicker3ND.Value = DateTime.Now
         sqlCmpd.Parameters.AddWithValue("@fechanota", CStr(DateTimePicker3ND.Value))
         sqlCmpd.Parameters.AddWithValue("@nota", TextBox1ND.Text)
-        sqlCmpd.Parameters.AddWithValue("@idusuario", CStr(IDEmpleado))
+        sqlCmpd.Parameters.AddWithValue("@idusuario", IDEmpleado)
         sqlCmpd.Parameters.AddWithValue("@asunto", TextBox3ND.Text)
         ' Dates are sent as text in the current culture's format, and the server parses them with
         ' its own date settings.
