@@ -15,7 +15,7 @@ Public Class ResoluciontareaInf
                                             FROM TAREASINFORMATICAS
                                             where TPID = @Id ", ConexionPrivavia)
             CmdGuardarResolucion.Parameters.AddWithValue("@Respuesta", Trim(TextBox1RTI.Text))
-            CmdGuardarResolucion.Parameters.AddWithValue("@Usuario", CStr(IDEmpleado))
+            CmdGuardarResolucion.Parameters.AddWithValue("@Usuario", IDEmpleado)
             CmdGuardarResolucion.Parameters.AddWithValue("@FechaFin", CStr(Date.Now))
             ' A Nothing task id is sent as an empty string.
             CmdGuardarResolucion.Parameters.AddWithValue("@Id", If(tEXcOP, ""))
