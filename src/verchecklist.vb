@@ -328,7 +328,7 @@ Public Class verchecklist
                 no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @IDEMPLEADO ", consl)
-                    comando.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(IDEmpleado))
+                    comando.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
                     Dim adaptador As New SqlDataAdapter(comando)
                     Dim dt As New DataTable()
                     Try
@@ -378,8 +378,8 @@ Public Class verchecklist
                         ' centre.
                         Dim comando5 As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM NO3001.DBO.CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO 
                                     AND CLCODIGO = @CLCODIGO ", consl)
-                        comando5.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
-                        comando5.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
+                        comando5.Parameters.AddWithValue("@EMPRESA", valorEmpresaVPE)
+                        comando5.Parameters.AddWithValue("@CENTRO", valorCentroVPP)
                         comando5.Parameters.AddWithValue("@CLCODIGO", TextBox11PP.Text)
                         Dim TablaClientes As New DataTable
                         Dim adaptador5 As New SqlDataAdapter(comando5)
@@ -434,9 +434,9 @@ Public Class verchecklist
             Dim comando As New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3" & ModoSG & ".dbo.clientes
                 inner join no3" & ModoSG & ".dbo.cencli on clEMPRESA = cclempresa and clcodigo = cclcodigo 
                 where  clcodigo = @CLIVPP and CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO", consl)
-            comando.Parameters.AddWithValue("@CLIVPP", Convert.ToString(CLIVPP))
-            comando.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
-            comando.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
+            comando.Parameters.AddWithValue("@CLIVPP", CLIVPP)
+            comando.Parameters.AddWithValue("@EMPRESA", valorEmpresaVPE)
+            comando.Parameters.AddWithValue("@CENTRO", valorCentroVPP)
             Dim adaptador As New SqlDataAdapter(comando)
             Dim dt As New DataTable()
             Try
@@ -476,10 +476,10 @@ Public Class verchecklist
             Dim comando6 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & eldatodecmbo & " idcliente = @CLIVPP and CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO", consl)
-            comando6.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(IDEmpleado))
-            comando6.Parameters.AddWithValue("@CLIVPP", Convert.ToString(CLIVPP))
-            comando6.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
-            comando6.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
+            comando6.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
+            comando6.Parameters.AddWithValue("@CLIVPP", CLIVPP)
+            comando6.Parameters.AddWithValue("@EMPRESA", valorEmpresaVPE)
+            comando6.Parameters.AddWithValue("@CENTRO", valorCentroVPP)
 
             Dim adaptador6 As New SqlDataAdapter(comando6)
             Dim dt6 As New DataTable()
@@ -526,9 +526,9 @@ Public Class verchecklist
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.' order by cencli.cclnombre", consl)
-        comando2.Parameters.AddWithValue("@CLIVPP", Convert.ToString(CLIVPP))
-        comando2.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
-        comando2.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
+        comando2.Parameters.AddWithValue("@CLIVPP", CLIVPP)
+        comando2.Parameters.AddWithValue("@EMPRESA", valorEmpresaVPE)
+        comando2.Parameters.AddWithValue("@CENTRO", valorCentroVPP)
         ' Binds @CCL0 to @CCLn-1 in list order, matching the placeholders that
         ' AgregarCentroCliente put into cadenitaA.
         For i = 0 To valoresCadenitaA.Count - 1
@@ -589,8 +589,8 @@ Public Class verchecklist
 
                 Dim comando5 As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM NO3001.DBO.CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO 
                                     AND CLNOMBRE  LIKE '%' + @CLNOMBRE + '%' ORDER BY CLNOMBRE", consl)
-                comando5.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
-                comando5.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
+                comando5.Parameters.AddWithValue("@EMPRESA", valorEmpresaVPE)
+                comando5.Parameters.AddWithValue("@CENTRO", valorCentroVPP)
                 comando5.Parameters.AddWithValue("@CLNOMBRE", TextBox8PP.Text)
                 Dim TablaClientes As New DataTable
                 Dim adaptador5 As New SqlDataAdapter(comando5)
@@ -620,7 +620,7 @@ Public Class verchecklist
                 Dim comando As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @IDEMPLEADO ", consl)
-                comando.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(IDEmpleado))
+                comando.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
                 Dim adaptador As New SqlDataAdapter(comando)
                 Dim dt As New DataTable()
                 Try
@@ -645,9 +645,9 @@ Public Class verchecklist
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @EMPRESA AND CLCENTRO = @CENTRO 
                                     AND CLNOMBRE  LIKE '%' + @CLNOMBRE + '%' and IDEMPLEADO = @IDEMPLEADO ORDER BY CLNOMBRE", consl)
                 comando4.Parameters.AddWithValue("@CLNOMBRE", TextBox8PP.Text)
-                comando4.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVPE))
-                comando4.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorCentroVPP))
-                comando4.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(IDEmpleado))
+                comando4.Parameters.AddWithValue("@EMPRESA", valorEmpresaVPE)
+                comando4.Parameters.AddWithValue("@CENTRO", valorCentroVPP)
+                comando4.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
                 Dim TablaClientes2 As New DataTable
                 Dim adaptador4 As New SqlDataAdapter(comando4)
                 Try
