@@ -569,7 +569,7 @@ Public Class ControlPedales
             ' Hidden columns are skipped, so the sheet columns stay packed. Sixteen visible grid
             ' columns fill A to P.
             If DataGridView2ncul.Columns(i - 1).Visible = True Then
-                xlWorkSheet.Cells.Item(7, cc) = DataGridView2ncul.Columns(i - 1).HeaderText.ToString
+                xlWorkSheet.Cells.Item(7, cc) = DataGridView2ncul.Columns(i - 1).HeaderText
                 xlWorkSheet.Cells.Item(7, cc).Interior.Color = System.Drawing.ColorTranslator.ToOle(Color.LightSeaGreen)
                 xlWorkSheet.Cells.Item(7, cc).Font.Bold = True
                 cc += 1
