@@ -642,7 +642,7 @@ Public Class AsignarStock
         PORRACEN2 = Convert.ToInt32(valorCentro)
 
         'INICIO procesar PDF
-        Dim DirectorioINI = My.Application.Info.DirectoryPath.ToString
+        Dim DirectorioINI = My.Application.Info.DirectoryPath
         ' The file goes to a network share because the database server reads it back by this same
         ' path at the OPENROWSET step. It is named after PorraDoc, so a second receipt with the
         ' same name overwrites the file.
