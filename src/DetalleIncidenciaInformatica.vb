@@ -55,22 +55,22 @@ Public Class DetalleIncidenciaInformatica
                                             FROM [NOTASDPTO] 
                                             where id = @ID ", ConexionPrivavia)
         sqlQueryO.Parameters.AddWithValue("@ID", tEXcOP)
-        Dim sqlAdapterLOCAR As SqlDataAdapter = New SqlDataAdapter(sqlQueryO)
-        Dim dtOfertas As DataTable = New DataTable()
+        Dim sqlAdapterNota As SqlDataAdapter = New SqlDataAdapter(sqlQueryO)
+        Dim dtNota As DataTable = New DataTable()
 
 
         Try
-            sqlAdapterLOCAR.Fill(dtOfertas)
+            sqlAdapterNota.Fill(dtNota)
 
         Catch ex As Exception
             MsgBox("Error al buscar datos de la nota")
 
         End Try
-        Dim galaxia
-        Dim RESOLUCION As String = Convert.ToString(dtOfertas.Rows(0)("RESOLUCION"))
-        Dim NOTA As String = Convert.ToString(dtOfertas.Rows(0)("NOTA"))
-        Dim ASUNTO As String = Convert.ToString(dtOfertas.Rows(0)("ASUNTO"))
-        Dim IDUSUARIO As String = Convert.ToString(dtOfertas.Rows(0)("IDUSUARIO"))
+        Dim correoDestino
+        Dim RESOLUCION As String = Convert.ToString(dtNota.Rows(0)("RESOLUCION"))
+        Dim NOTA As String = Convert.ToString(dtNota.Rows(0)("NOTA"))
+        Dim ASUNTO As String = Convert.ToString(dtNota.Rows(0)("ASUNTO"))
+        Dim IDUSUARIO As String = Convert.ToString(dtNota.Rows(0)("IDUSUARIO"))
 
 
         Dim sqlQueryA As SqlCommand = New SqlCommand("select correo                                            
@@ -79,12 +79,12 @@ Public Class DetalleIncidenciaInformatica
         ' IDUSUARIO from the note row is matched against EMPLEADO.id to find the recipient
         ' address.
         sqlQueryA.Parameters.AddWithValue("@ID", IDUSUARIO)
-        Dim sqlAdapterBuscarAlmacen As SqlDataAdapter = New SqlDataAdapter(sqlQueryA)
-        Dim dtBuscarAlmacen As DataTable = New DataTable()
+        Dim sqlAdapterCorreo As SqlDataAdapter = New SqlDataAdapter(sqlQueryA)
+        Dim dtCorreo As DataTable = New DataTable()
 
 
         Try
-            sqlAdapterBuscarAlmacen.Fill(dtBuscarAlmacen)
+            sqlAdapterCorreo.Fill(dtCorreo)
             ConexionPrivavia.Close()
         Catch ex As Exception
             MsgBox("Error al buscar el correo del usuario")
@@ -94,7 +94,7 @@ Public Class DetalleIncidenciaInformatica
         Try
             ' If no employee row matched, Rows(0) throws and the handler exits without mailing.
             ' The resolution is already saved by then.
-            galaxia = Convert.ToString(dtBuscarAlmacen.Rows(0)("correo"))
+            correoDestino = Convert.ToString(dtCorreo.Rows(0)("correo"))
         Catch ex As Exception
             MsgBox("Error al buscar el correo del usuario. avisale de otra manera y añade el correo en empleados")
             Exit Sub
@@ -128,7 +128,7 @@ Public Class DetalleIncidenciaInformatica
         End With
         With correo
             .From = New MailAddress("informatica@gruposherco.example")
-            .To.Add(galaxia)
+            .To.Add(correoDestino)
             ' Every notice is also blind-copied to the sending account.
             .Bcc.Add("cuenta.envio@gruposherco.example")
             .Subject = "Cerrada incidencia informatica"
