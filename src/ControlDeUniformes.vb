@@ -177,12 +177,12 @@ Public Class ControlDeUniformes
         TextBoxbttiu.Text = ""
         Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
         ConexionPrivavia.Open()
-        Dim archivocontrato As Object
+        Dim consulta As Object
         ' The select-list order fixes the grid indexes used below. Column 0 is the tick column, 1
         ' SKEESTADO, 2 company, 3 worker id, 4 name, 5 Prenda, 6 quantity, 7 price, 8 contract and
         ' 9 trcentro. Convert(DATE, ...) drops the time, so the whole To day is included. The
         ' inner join on trabajador leaves out deliveries with no matching worker for that company.
-        archivocontrato = "SELECT SKEESTADO,[SKEEMPRESA],[SKEIDTRABAJADOR],trnombrecompleto," & prtd & ", SUM (skecantidad) as cantidad,sum (SKePRECIO ) as Precio, " &
+        consulta = "SELECT SKEESTADO,[SKEEMPRESA],[SKEIDTRABAJADOR],trnombrecompleto," & prtd & ", SUM (skecantidad) as cantidad,sum (SKePRECIO ) as Precio, " &
             "SKECONTRATO,trcentro " & quv & "
         FROM [PRIVAVIA].[dbo].[STOCKENTREGAS]
         inner join PRENDAS on SKEIDPRODUCTO = IDPRENDA
@@ -193,15 +193,15 @@ Public Class ControlDeUniformes
         group by  SKEESTADO,[SKEEMPRESA],[SKEIDTRABAJADOR],trnombrecompleto, SKECONTRATO,trcentro " & prtv & " " & quv & "
         " & filtroppisp2 & "
         order by trnombrecompleto"
-        Dim comanda5auf As New SqlCommand(archivocontrato, ConexionPrivavia)
+        Dim comanda5auf As New SqlCommand(consulta, ConexionPrivavia)
         ' The strings are sent as text parameters, and SQL Server converts them to DATE with its
         ' own date-format setting. That setting must read them day-first.
         comanda5auf.Parameters.AddWithValue("@desde", FechaDesdeSYDANIA)
         comanda5auf.Parameters.AddWithValue("@hasta", FechaHastaSYDANIA)
-        Dim adaptadorpaymentus As New SqlDataAdapter(comanda5auf)
+        Dim adaptador5auf As New SqlDataAdapter(comanda5auf)
         ' Clears any filter left by the search boxes so the fresh rows are all visible.
         dt5auf.DefaultView.RowFilter = Nothing
-        adaptadorpaymentus.Fill(dt5auf)
+        adaptador5auf.Fill(dt5auf)
 
         ' Computed on STOCKENTREGAS alone with the same WHERE fragments. It has no joins and no
         ' HAVING, so it need not equal the sum of the Precio column.
@@ -807,8 +807,8 @@ Public Class ControlDeUniformes
                     quv = ""
                 End If
 
-                Dim archivocontrato As Object
-                archivocontrato = "SELECT SKEESTADO,[SKEEMPRESA],[SKEIDTRABAJADOR],trnombrecompleto," & prtd & ", SUM (skecantidad) as cantidad,sum (SKePRECIO ) as Precio, " &
+                Dim consulta As Object
+                consulta = "SELECT SKEESTADO,[SKEEMPRESA],[SKEIDTRABAJADOR],trnombrecompleto," & prtd & ", SUM (skecantidad) as cantidad,sum (SKePRECIO ) as Precio, " &
             "SKECONTRATO " & quv & "
         FROM [PRIVAVIA].[dbo].[STOCKENTREGAS]
         inner join PRENDAS on SKEIDPRODUCTO = IDPRENDA
@@ -819,13 +819,13 @@ Public Class ControlDeUniformes
         group by  SKEESTADO,[SKEEMPRESA],[SKEIDTRABAJADOR],trnombrecompleto, SKECONTRATO " & prtv & " " & quv & "
         " & filtroppisp2 & "
         order by trnombrecompleto"
-                Dim comanda5auf As New SqlCommand(archivocontrato, ConexionPrivavia)
+                Dim comanda5auf As New SqlCommand(consulta, ConexionPrivavia)
                 comanda5auf.Parameters.AddWithValue("@desde", FechaDesdeSYDANIA)
                 comanda5auf.Parameters.AddWithValue("@hasta", FechaHastaSYDANIA)
-                Dim adaptadorpaymentus As New SqlDataAdapter(comanda5auf)
+                Dim adaptador5auf As New SqlDataAdapter(comanda5auf)
                 ' Clears any filter left by the search boxes so the fresh rows are all visible.
                 dt5auf.DefaultView.RowFilter = Nothing
-                adaptadorpaymentus.Fill(dt5auf)
+                adaptador5auf.Fill(dt5auf)
                 Dim comandasumauf As New SqlCommand("SELECT  sum (SKePRECIO ) as Total FROM PRIVAVIA.dbo.STOCKENTREGAS
         where  (Convert(DATE, SKEFECHAENTREGA) >= @desde and (Convert(DATE, SKEFECHAENTREGA) <= @hasta)) " & filtroppisi & " " & filtroppisp & "", ConexionPrivavia)
                 comandasumauf.Parameters.AddWithValue("@desde", FechaDesdeSYDANIA)
