@@ -20,8 +20,8 @@ Public Class Incidencias
     Dim dt2 As New DataTable
     Dim dt3 As New DataTable
 
-    Dim valorEmpresaacutcfI
-    Dim valorCentroacutcfi
+    Dim empresaIncidencia
+    Dim centroIncidencia
     Private Sub Incidencias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Only access level "10" sees the delete button. The designer keeps it hidden otherwise.
@@ -67,15 +67,15 @@ Public Class Incidencias
         ' For example, HORECA is "9".
         Select Case ComboBox4empcuI.Text
             Case "ETT"
-                valorEmpresaacutcfI = "1"
+                empresaIncidencia = "1"
             Case "OUTSOURCING"
-                valorEmpresaacutcfI = "3"
+                empresaIncidencia = "3"
             Case "ALDETALLE"
-                valorEmpresaacutcfI = "5"
+                empresaIncidencia = "5"
             Case "RIARYS"
-                valorEmpresaacutcfI = "6"
+                empresaIncidencia = "6"
             Case "HORECA"
-                valorEmpresaacutcfI = "9"
+                empresaIncidencia = "9"
         End Select
 
         LabelNomTrab.Text = NombreTrabIncid
@@ -162,38 +162,38 @@ Public Class Incidencias
         ' Madrid.
         Select Case ComboBoxcentcuI.Text
             Case "Madrid"
-                valorCentroacutcfi = "1"
+                centroIncidencia = "1"
             Case "Guadalajara"
-                valorCentroacutcfi = "19"
+                centroIncidencia = "19"
             Case "Malaga"
-                valorCentroacutcfi = "2"
+                centroIncidencia = "2"
             Case "Sevilla"
-                valorCentroacutcfi = "3"
+                centroIncidencia = "3"
             Case "Servicios internos"
-                valorCentroacutcfi = "99"
+                centroIncidencia = "99"
             Case "Barcelona"
-                valorCentroacutcfi = "8"
+                centroIncidencia = "8"
             Case "Bilbao"
-                valorCentroacutcfi = "48"
+                centroIncidencia = "48"
             Case "Valencia"
-                valorCentroacutcfi = "46"
+                centroIncidencia = "46"
             Case Else
-                valorCentroacutcfi = "1"
+                centroIncidencia = "1"
         End Select
 
         ' This is recomputed at save time. The company box accepts typed text, and text outside
         ' these five names keeps the previous code.
         Select Case ComboBox4empcuI.Text
             Case "ETT"
-                valorEmpresaacutcfI = "1"
+                empresaIncidencia = "1"
             Case "OUTSOURCING"
-                valorEmpresaacutcfI = "3"
+                empresaIncidencia = "3"
             Case "ALDETALLE"
-                valorEmpresaacutcfI = "5"
+                empresaIncidencia = "5"
             Case "RIARYS"
-                valorEmpresaacutcfI = "6"
+                empresaIncidencia = "6"
             Case "HORECA"
-                valorEmpresaacutcfI = "9"
+                empresaIncidencia = "9"
         End Select
 
 
@@ -253,8 +253,8 @@ Public Class Incidencias
                             scmdINSERT.Parameters.AddWithValue("@cli", Trim(CLI))
                             scmdINSERT.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                             scmdINSERT.Parameters.AddWithValue("@idcliente", Trim(CLIID))
-                            scmdINSERT.Parameters.AddWithValue("@centro", Trim(valorCentroacutcfi))
-                            scmdINSERT.Parameters.AddWithValue("@empresa", Trim(valorEmpresaacutcfI))
+                            scmdINSERT.Parameters.AddWithValue("@centro", Trim(centroIncidencia))
+                            scmdINSERT.Parameters.AddWithValue("@empresa", Trim(empresaIncidencia))
 
                             Dim sdatINSERT As New SqlDataAdapter(scmdINSERT)
 
@@ -558,23 +558,23 @@ Public Class Incidencias
 
         Select Case ComboBoxcentcuI.Text
             Case "Madrid"
-                valorCentroacutcfi = "1"
+                centroIncidencia = "1"
             Case "Guadalajara"
-                valorCentroacutcfi = "19"
+                centroIncidencia = "19"
             Case "Malaga"
-                valorCentroacutcfi = "2"
+                centroIncidencia = "2"
             Case "Sevilla"
-                valorCentroacutcfi = "3"
+                centroIncidencia = "3"
             Case "Servicios internos"
-                valorCentroacutcfi = "99"
+                centroIncidencia = "99"
             Case "Barcelona"
-                valorCentroacutcfi = "8"
+                centroIncidencia = "8"
             Case "Bilbao"
-                valorCentroacutcfi = "48"
+                centroIncidencia = "48"
             Case "Valencia"
-                valorCentroacutcfi = "46"
+                centroIncidencia = "46"
             Case Else
-                valorCentroacutcfi = "1"
+                centroIncidencia = "1"
         End Select
     End Sub
 
@@ -586,13 +586,13 @@ Public Class Incidencias
         Me.Cursor = Cursors.WaitCursor ' cambiar cursor
 
         ' This holds CLCODIGO, which comes from the ValueMember set in the name search.
-        Dim kFI = ListBox3NPII.SelectedValue
+        Dim codigoCliente = ListBox3NPII.SelectedValue
 
         Dim scmd5 As New SqlCommand("select clcodigo,clcentro, CLNOMBRE,CLEMPRESA,CLCENTRO from no3001.dbo.clientes
                where  clcodigo = @codigo and CLEMPRESA = @empresa AND CLCENTRO = @centro", cnnEmp)
-        scmd5.Parameters.AddWithValue("@codigo", Convert.ToString(kFI))
-        scmd5.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaacutcfI))
-        scmd5.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroacutcfi))
+        scmd5.Parameters.AddWithValue("@codigo", Convert.ToString(codigoCliente))
+        scmd5.Parameters.AddWithValue("@empresa", Convert.ToString(empresaIncidencia))
+        scmd5.Parameters.AddWithValue("@centro", Convert.ToString(centroIncidencia))
 
         Dim sdat5 As New SqlDataAdapter(scmd5)
 
@@ -642,8 +642,8 @@ Public Class Incidencias
                     ' codes are found, so a blocked client gets the "not found" message.
                     Dim scmd As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM no3001.dbo.CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO = @codigo ", cnnEmp)
-                    scmd.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaacutcfI))
-                    scmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroacutcfi))
+                    scmd.Parameters.AddWithValue("@empresa", Convert.ToString(empresaIncidencia))
+                    scmd.Parameters.AddWithValue("@centro", Convert.ToString(centroIncidencia))
                     scmd.Parameters.AddWithValue("@codigo", TextBox11NPII.Text)
                     Dim Dt As New DataTable
                     Dim da As New SqlDataAdapter(scmd)
@@ -710,8 +710,8 @@ Public Class Incidencias
                 'rellenamos la lista desplegable con los clientes cuyo nombre contiene las letras que estamos poniendo en la casilla----nombre cliente
                 Dim scmd As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM no3001.dbo.CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLnombre like '%' + @nombre + '%' ", cnnEmp)
-                scmd.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaacutcfI))
-                scmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroacutcfi))
+                scmd.Parameters.AddWithValue("@empresa", Convert.ToString(empresaIncidencia))
+                scmd.Parameters.AddWithValue("@centro", Convert.ToString(centroIncidencia))
                 scmd.Parameters.AddWithValue("@nombre", TextBox8NPII.Text)
                 Dim Dt As New DataTable
                 Dim da As New SqlDataAdapter(scmd)
