@@ -628,7 +628,7 @@ Public Class AsignarStock
         Porradia = Mid(Date.Now, 1, 2)
         Porramen = Mid(Date.Now, 4, 2)
         PorraAO = Mid(Date.Now, 7, 4)
-        Dim Markitos = Porradia & "/" & Porramen & "/" & PorraAO
+        Dim FechaHoy = Porradia & "/" & Porramen & "/" & PorraAO
 
         ' PorraDoc depends only on the employee, company, centre, CliTraMensual, CatTraMensual,
         ' day, month, year and worker id. VarCAMBIOCAB is always empty here. Two receipts for the
@@ -656,10 +656,10 @@ Public Class AsignarStock
 
         PDFEmpresa = "PRIVAVIA® STAFF HOTEL (TRABAJO TEMPORAL)"
         PDFCIF = "B00000000"
-        Dim Htmlwrite As PdfWriter
+        Dim escritorPdf As PdfWriter
         Try
             ' FileMode.Create replaces any existing file with this name.
-            Htmlwrite = PdfWriter.GetInstance(Porradocu, New FileStream(ArchivoWordINI, FileMode.Create, FileAccess.Write, FileShare.None))
+            escritorPdf = PdfWriter.GetInstance(Porradocu, New FileStream(ArchivoWordINI, FileMode.Create, FileAccess.Write, FileShare.None))
         Catch ex As Exception
             MsgBox("No se ha podido crear el documento" & vbLf & ex.Message)
             Me.Cursor = Cursors.Default
@@ -691,7 +691,7 @@ Public Class AsignarStock
         Dim EventoPagina As New CClassPDFPage()
         ' The page event must be attached before Open so that OnStartPage also draws the header on
         ' the first page.
-        Htmlwrite.PageEvent = EventoPagina
+        escritorPdf.PageEvent = EventoPagina
 
         '''ABRIMOS EL PDF
         Porradocu.Open()
@@ -720,14 +720,14 @@ Public Class AsignarStock
         Dim PDfPlantillaNombreVal As String = ""
 
         'LETRAS GRANDES
-        Dim cb As PdfContentByte = Htmlwrite.DirectContent
+        Dim cb As PdfContentByte = escritorPdf.DirectContent
 
         Dim ct As ColumnText = New ColumnText(cb)
         Dim RELLENO As ColumnText = New ColumnText(cb)
 
         ct.AddElement(New Paragraph(vbLf & vbLf & vbLf & "ENTREGA UNIFORME" & vbLf & vbLf, FontFactory.GetFont("Helvetica", 20)))
         ct.AddElement(New Paragraph("Código del trabajador: " & skidtrabador & vbLf, FontFactory.GetFont("Helvetica", 10)))
-        ct.AddElement(New Paragraph("Fecha: " & Markitos & vbLf & vbLf, FontFactory.GetFont("Helvetica", 10)))
+        ct.AddElement(New Paragraph("Fecha: " & FechaHoy & vbLf & vbLf, FontFactory.GetFont("Helvetica", 10)))
         ct.AddElement(New Paragraph("TRABAJADOR:", FontFactory.GetFont("Helvetica", 10)))
         ct.AddElement(New Paragraph(Trim(sktrabador), FontFactory.GetFont("Helvetica-Bold", 10)))
         ct.AddElement(New Paragraph("DNI/NIE: " & ElDNI & vbLf & vbLf, FontFactory.GetFont("Helvetica", 10)))
@@ -747,9 +747,9 @@ Public Class AsignarStock
         ' page and text that does not fit is not drawn.
         ct.SetSimpleColumn(Columns1(0).MargenDerecho, 80, Columns1(0).MargenIzquierdo, Porradocu.PageSize.Height, 20, Element.ALIGN_JUSTIFIED)
 
-        Dim ESTAmatis As Integer = 0
-        Dim ESTAmatis2 As Integer = 0
-        ESTAmatis = ct.Go()
+        Dim estadoColumna As Integer = 0
+        Dim estadoColumna2 As Integer = 0
+        estadoColumna = ct.Go()
 
         'AÑADIR AL PDF
         Porradocu.Close()
@@ -808,7 +808,7 @@ Public Class AsignarStock
             [DSNOMBREDOC],[DSEMPRESA],[DSCENTRO],[DSFECHAFIN],[DSFECHAACC])
             values(@fechaini,'6',@idtrabajador,@idempleado,@nombredoc,@empresa,@centro
             ,@fechaserver,@fechaserver)", ConexionPrivavia)
-            PETIDOSP3.Parameters.AddWithValue("@fechaini", Markitos)
+            PETIDOSP3.Parameters.AddWithValue("@fechaini", FechaHoy)
             PETIDOSP3.Parameters.AddWithValue("@idtrabajador", skidtrabador)
             PETIDOSP3.Parameters.AddWithValue("@idempleado", IDEmpleado)
             PETIDOSP3.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
