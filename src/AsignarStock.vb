@@ -756,12 +756,12 @@ Public Class AsignarStock
 
         ' The server's clock is used for the document dates. The query returns a row only when
         ' RESTAURACION holds at least one row, and Rows(0) below relies on that.
-        Dim nºss2 As New SqlCommand("SELECT TOP 1 GETDATE() AS FECHASERVER FROM RESTAURACION ", ConexionPrivavia)
-        Dim nºss2_tabla As New DataTable
-        Dim nºss2_sa As New SqlDataAdapter(nºss2)
+        Dim FechaSrv As New SqlCommand("SELECT TOP 1 GETDATE() AS FECHASERVER FROM RESTAURACION ", ConexionPrivavia)
+        Dim FechaSrv_tabla As New DataTable
+        Dim FechaSrv_sa As New SqlDataAdapter(FechaSrv)
 
         Try
-            nºss2_sa.Fill(nºss2_tabla)
+            FechaSrv_sa.Fill(FechaSrv_tabla)
         Catch ex As Exception
             MsgBox("No se ha podido obtener la fecha del servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
@@ -769,7 +769,7 @@ Public Class AsignarStock
         End Try
 
         ' The server time is passed on as text in the client's culture format.
-        Dim FECHASERVERSIBE As String = Convert.ToString(nºss2_tabla.Rows(0)("FECHASERVER"))
+        Dim FECHASERVERSIBE As String = Convert.ToString(FechaSrv_tabla.Rows(0)("FECHASERVER"))
 
         'INSERT documentos
         Dim PETIDOSP2 As New SqlCommand("select * from  documentos  where DSNOMBREDOC = @nombredoc", ConexionPrivavia)
