@@ -473,8 +473,8 @@ Public Class Chat
 
         dt5h = New DataTable
 
-        Dim IDde214 As String = IdUsuario(COMPLEMENTO)
-        Dim IDpara214 As String = IdUsuario(NOMBREACCESO)
+        Dim IDde As String = IdUsuario(COMPLEMENTO)
+        Dim IDpara As String = IdUsuario(NOMBREACCESO)
 
         Dim comm5 As New SqlCommand(" SELECT MSIDMENSAJE,MSUSUARIOEMISOR,MSFECHAENVIO,MSTEXTO,MSUSUARIORECEPTOR,MSVISTO,MSIMAGEN 
         FROM (select top (100) * from
@@ -482,8 +482,8 @@ Public Class Chat
         where ((MSUSUARIOEMISOR = @de and MSUSUARIORECEPTOR = @para) or         
         (MSUSUARIOEMISOR = @para and MSUSUARIORECEPTOR = @de)) order by MSIDMENSAJE desc) as t
         order by MSIDMENSAJE ASC ", ConexionPrivavia)
-        comm5.Parameters.AddWithValue("@de", IDde214)
-        comm5.Parameters.AddWithValue("@para", IDpara214)
+        comm5.Parameters.AddWithValue("@de", IDde)
+        comm5.Parameters.AddWithValue("@para", IDpara)
 
         Dim da5 As New SqlDataAdapter(comm5)
 
@@ -496,8 +496,8 @@ Public Class Chat
 
         Dim comm11 As New SqlCommand(" UPDATE [PrivaviaChat].[dbo].[MENSAJES] SET MSVISTO = 1 
                                 where (MSUSUARIOEMISOR = @de and MSUSUARIORECEPTOR = @para) and msvisto = 0 ", ConexionPrivavia)
-        comm11.Parameters.AddWithValue("@de", IDde214)
-        comm11.Parameters.AddWithValue("@para", IDpara214)
+        comm11.Parameters.AddWithValue("@de", IDde)
+        comm11.Parameters.AddWithValue("@para", IDpara)
         Dim da11 As New SqlDataAdapter(comm11)
         Dim dt6h As New DataTable
         Try
