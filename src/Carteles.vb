@@ -107,7 +107,7 @@ Public Class Carteles
                 comand997.Parameters.AddWithValue("@idpeticion", If(ResID, ""))
                 comand997.Parameters.AddWithValue("@observaciones", Convert.ToString(Varobserva))
                 comand997.Parameters.AddWithValue("@habitacion", Convert.ToString(calcular))
-                comand997.Parameters.AddWithValue("@plinea", Convert.ToString(VarLinea))
+                comand997.Parameters.AddWithValue("@plinea", VarLinea)
                 ' HABITACIONES is always 1 and HORASPISOS always 0 for these rows.
                 comand997.Parameters.AddWithValue("@param1", varraticonpuntos)
                 comand997.Parameters.AddWithValue("@param2", Vunimin)
