@@ -664,7 +664,7 @@ Public Class Chat
     End Sub
 
     Private Sub TextBoxmensaje2_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBoxmensaje2.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             If TextBoxmensaje2.Text <> Nothing And TextBoxmensaje2.Text <> vbLf Then
                 Dim TODO As String
                 TextBoxmensaje2.Text = TextBoxmensaje2.Text.Trim("")
