@@ -14,9 +14,9 @@ Public Class IncidenciasInformatica
 
         ' The new id is the current highest id plus one. The same value is used for the INSERT and
         ' later for the screenshot UPDATE, so both statements hit the same row.
-        Dim cmdProductos As SqlCommand = New SqlCommand(" SELECT MAX(id) id FROM NOTASDPTO", cn)
+        Dim cmdId As SqlCommand = New SqlCommand(" SELECT MAX(id) id FROM NOTASDPTO", cn)
 
-        Dim daP As SqlDataAdapter = New SqlDataAdapter(cmdProductos)
+        Dim daP As SqlDataAdapter = New SqlDataAdapter(cmdId)
         Dim dtP As New DataTable
 
         daP.Fill(dtP)
@@ -64,12 +64,12 @@ Public Class IncidenciasInformatica
             Dim cnI As SqlConnection = New SqlConnection(CadenaConexionPrivavia)
             cnI.Open()
 
-            Dim daIM As SqlCommand = New SqlCommand("update NOTASDPTO set PANTALLAZO= @param1 where ID = '" & pos & "'", cnI)
-            Dim daImf As SqlDataAdapter = New SqlDataAdapter(daIM)
+            Dim cmdIm As SqlCommand = New SqlCommand("update NOTASDPTO set PANTALLAZO= @param1 where ID = '" & pos & "'", cnI)
+            Dim daIm As SqlDataAdapter = New SqlDataAdapter(cmdIm)
             Dim dtIm As New DataTable
 
-            daIM.Parameters.AddWithValue("@param1", Imag)
-            daImf.Fill(dtIm)
+            cmdIm.Parameters.AddWithValue("@param1", Imag)
+            daIm.Fill(dtIm)
             MsgBox("Imagen añadida correctamente", MsgBoxStyle.OkOnly)
 
 
