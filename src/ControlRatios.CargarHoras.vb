@@ -543,7 +543,7 @@ END AS DifTiempo
 
     ''' <summary>
     ''' Colours a row's HORASTOTAL cell against its contracted hours (both views here and the header
-    ''' click in ControlRatios.5): red when the contract exceeds the hours, green when the hours exceed
+    ''' click in ControlRatios.BuscarCliente): red when the contract exceeds the hours, green when the hours exceed
     ''' the contract. An equal value keeps the cell's colour, and a null cell is left as it is.
     ''' </summary>
     Private Shared Sub ColorearHoras(celda As DataGridViewCell, contratadas As String)
