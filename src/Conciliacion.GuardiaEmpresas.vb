@@ -16,9 +16,9 @@ Partial Public Class Conciliacion
         Cursor = Cursors.WaitCursor
 
         If CheckBoxguardia.Checked = True Then
-            ' Style 4 is Yes/No, and a result of 6 is Yes. Any other answer unchecks the box.
-            valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", 4, "ESTA SEGURO ?")
-            If valor3 = 6 Then
+            ' Any answer other than Yes unchecks the box.
+            valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
+            If valor3 = vbYes Then
                 Dim motivo As String
                 motivo = InputBox("Escribe el motivo de porque pinchas guardia", "", "")
                 If motivo = "" Then
