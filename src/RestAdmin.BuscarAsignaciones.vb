@@ -2564,8 +2564,7 @@ where (fechainicio >= '" & FechaSalida2 & "' AND FECHAINICIO <= '" & FechaSalida
 
 
                 Else
-                    ' Style 16 shows the message with the critical stop icon.
-                    MsgBox("No se ha podido conectar al servidor", 16)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
 
