@@ -70,7 +70,7 @@ Partial Public Class Conciliacion
                     ' only asks whether the employee has any assigned client at all.
                     Dim BuscarCLIENTECOMPLETOr As New SqlCommand("select clcodigo,clcentro, EMPRESA,centro from PRIVAVIA.dbo.DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo and clcentro = CENTRO 
                     where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    BuscarCLIENTECOMPLETOr.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                    BuscarCLIENTECOMPLETOr.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     Dim adaptersql9 As New SqlDataAdapter(BuscarCLIENTECOMPLETOr)
                     Dim prueba As New DataTable
                     Try
@@ -256,7 +256,7 @@ Partial Public Class Conciliacion
 
                         Dim BuscarCLIENTECOMPLETOd As New SqlCommand("select clcodigo,clcentro, EMPRESA,centro from PRIVAVIA.dbo.DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo and clcentro = CENTRO 
                         where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                        BuscarCLIENTECOMPLETOd.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                        BuscarCLIENTECOMPLETOd.Parameters.AddWithValue("@idempleado", IDEmpleado)
                         Dim adaptersql92 As New SqlDataAdapter(BuscarCLIENTECOMPLETOd)
                         Dim prueba12 As New DataTable
                         Try

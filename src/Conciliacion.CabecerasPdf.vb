@@ -56,8 +56,8 @@ Partial Public Class Conciliacion
                 .SetColorFill(BaseColor.BLACK)
                 ' Coordinates are in points from the bottom-left corner; the values at x 180 line
                 ' up with the labels at x 135 on the same baselines.
-                .ShowTextAligned(PdfContentByte.ALIGN_LEFT, Trim(CStr(PDFEmpresa)), 180, 670, 0)
-                .ShowTextAligned(PdfContentByte.ALIGN_LEFT, Trim(CStr(PDFCliente)), 180, 656, 0)
+                .ShowTextAligned(PdfContentByte.ALIGN_LEFT, Trim(PDFEmpresa), 180, 670, 0)
+                .ShowTextAligned(PdfContentByte.ALIGN_LEFT, Trim(PDFCliente), 180, 656, 0)
 
 
                 .EndText()
@@ -71,9 +71,9 @@ Partial Public Class Conciliacion
             ' which is what the Mid calls below read; a change to the pattern must move those
             ' offsets too.
             Dim FechaHora As String = DateTime.Now.ToString("yyyyMMddHH:mm:ss")
-            Dim Horas As String = Mid(CStr(FechaHora), 9, 2)
-            Dim minutos As String = Mid(CStr(FechaHora), 12, 2)
-            Dim segundos As String = Mid(CStr(FechaHora), 15, 2)
+            Dim Horas As String = Mid(FechaHora, 9, 2)
+            Dim minutos As String = Mid(FechaHora, 12, 2)
+            Dim segundos As String = Mid(FechaHora, 15, 2)
 
             'SUmahuellas
             HUELLA1 = ""

@@ -45,7 +45,7 @@ Partial Public Class Conciliacion
         ' Both parameters are always added, so the same command serves whichever query text was
         ' chosen. A query that does not name one of them ignores it.
         cmdempresas.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cmdempresas.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cmdempresas.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dtempresas As New DataTable
         Dim da As New SqlDataAdapter(cmdempresas)
         Try
@@ -145,7 +145,7 @@ Partial Public Class Conciliacion
 
         Dim cmdCentros As SqlCommand = New SqlCommand(SqlCentrosI, ConexionLocal)
         cmdCentros.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cmdCentros.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cmdCentros.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt As New DataTable
         Dim da2 As New SqlDataAdapter(cmdCentros)
         Try

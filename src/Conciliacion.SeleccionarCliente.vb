@@ -31,7 +31,7 @@ Partial Public Class Conciliacion
             ' A Nothing value would leave the parameter unsent and fail the query, so an empty
             ' string is passed instead.
             cmd1.Parameters.AddWithValue("@cli", If(Cli, ""))
-            cmd1.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresaVCOn), ""))
+            cmd1.Parameters.AddWithValue("@empresa", If(valorEmpresaVCOn, ""))
             cmd1.Parameters.AddWithValue("@centro", If(CStr(valorcentrovcon), ""))
             Dim adp1 As New SqlDataAdapter(cmd1)
             Dim Tabla4 As New DataTable
@@ -86,7 +86,7 @@ Partial Public Class Conciliacion
                 where  " & varnadaquitar & " idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
             cmd1.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
             cmd1.Parameters.AddWithValue("@cli", If(Cli, ""))
-            cmd1.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresaVCOn), ""))
+            cmd1.Parameters.AddWithValue("@empresa", If(valorEmpresaVCOn, ""))
             cmd1.Parameters.AddWithValue("@centro", If(CStr(valorcentrovcon), ""))
             Dim adp1 As New SqlDataAdapter(cmd1)
             Dim Tabla4 As New DataTable
@@ -143,7 +143,7 @@ Partial Public Class Conciliacion
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
         cmd3s.Parameters.AddWithValue("@cli", If(Cli, ""))
-        cmd3s.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresaVCOn), ""))
+        cmd3s.Parameters.AddWithValue("@empresa", If(valorEmpresaVCOn, ""))
         cmd3s.Parameters.AddWithValue("@centro", If(CStr(valorcentrovcon), ""))
         Dim adp3s As New SqlDataAdapter(cmd3s)
 
