@@ -62,9 +62,9 @@ Public Class CrearCuadranteLibre
         Dim commandbusqueda As New SqlClient.SqlCommand("select CUEMPRESA,CUCENTRO,CUIDCLIENTE,CUMES,CUANO,CUGOBER,CUPISOS,CUPISOSEX,CUZONAS,CUVALET,
         CUCRISTAL,CUCONVENCION,CULENCERIA,CUMINIBAR,CUVARIOS from  CUADRANTESLIBRES where CUEMPRESA = @emp
         and CUCENTRO = @cent and CUIDCLIENTE = @cli order by CUANO,CUMES ", connection2)
-        commandbusqueda.Parameters.AddWithValue("@emp", CStr(ppturempc))
-        commandbusqueda.Parameters.AddWithValue("@cent", CStr(ppturcentc))
-        commandbusqueda.Parameters.AddWithValue("@cli", CStr(ppturclic))
+        commandbusqueda.Parameters.AddWithValue("@emp", ppturempc)
+        commandbusqueda.Parameters.AddWithValue("@cent", ppturcentc)
+        commandbusqueda.Parameters.AddWithValue("@cli", ppturclic)
         Dim adaptadorbusqueda As New SqlClient.SqlDataAdapter(commandbusqueda)
         Dim tablamandar As New DataTable
 
@@ -127,18 +127,18 @@ Public Class CrearCuadranteLibre
         VALUES (@cli,@emp,@gob,@pisos,@zonas,@valet,
         @mes,@ano,@fecha,@idempleado,@cent,@pisosex,
         @crist,@conven,@lence,@varios,@bar)", connection)
-        commandactualizar.Parameters.AddWithValue("@cli", CStr(ppturclic))
-        commandactualizar.Parameters.AddWithValue("@emp", CStr(ppturempc))
+        commandactualizar.Parameters.AddWithValue("@cli", ppturclic)
+        commandactualizar.Parameters.AddWithValue("@emp", ppturempc)
         ' Each count goes to the database as the text typed in its box.
         commandactualizar.Parameters.AddWithValue("@gob", TextBoxgob.Text)
         commandactualizar.Parameters.AddWithValue("@pisos", TextBoxpisos.Text)
         commandactualizar.Parameters.AddWithValue("@zonas", TextBoxzonas.Text)
         commandactualizar.Parameters.AddWithValue("@valet", TextBoxvalet.Text)
-        commandactualizar.Parameters.AddWithValue("@mes", CStr(ppturmesc))
-        commandactualizar.Parameters.AddWithValue("@ano", CStr(ppturañoc))
+        commandactualizar.Parameters.AddWithValue("@mes", ppturmesc)
+        commandactualizar.Parameters.AddWithValue("@ano", ppturañoc)
         commandactualizar.Parameters.AddWithValue("@fecha", Date.Now)
-        commandactualizar.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
-        commandactualizar.Parameters.AddWithValue("@cent", CStr(ppturcentc))
+        commandactualizar.Parameters.AddWithValue("@idempleado", IDEmpleado)
+        commandactualizar.Parameters.AddWithValue("@cent", ppturcentc)
         commandactualizar.Parameters.AddWithValue("@pisosex", TextBoxpisett.Text)
         commandactualizar.Parameters.AddWithValue("@crist", TextBoxcrist.Text)
         commandactualizar.Parameters.AddWithValue("@conven", TextBoxconven.Text)
@@ -162,9 +162,9 @@ Public Class CrearCuadranteLibre
         Dim commandbusqueda As New SqlClient.SqlCommand("select CUEMPRESA,CUCENTRO,CUIDCLIENTE,CUMES,CUANO,CUGOBER,CUPISOS,CUPISOSEX,CUZONAS,CUVALET,
         CUCRISTAL,CUCONVENCION,CULENCERIA,CUMINIBAR,CUVARIOS from  CUADRANTESLIBRES where CUEMPRESA = @emp
         and CUCENTRO = @cent and CUIDCLIENTE = @cli order by CUANO,CUMES ", connection)
-        commandbusqueda.Parameters.AddWithValue("@emp", CStr(ppturempc))
-        commandbusqueda.Parameters.AddWithValue("@cent", CStr(ppturcentc))
-        commandbusqueda.Parameters.AddWithValue("@cli", CStr(ppturclic))
+        commandbusqueda.Parameters.AddWithValue("@emp", ppturempc)
+        commandbusqueda.Parameters.AddWithValue("@cent", ppturcentc)
+        commandbusqueda.Parameters.AddWithValue("@cli", ppturclic)
         Dim adaptadorbusqueda As New SqlClient.SqlDataAdapter(commandbusqueda)
         Dim tablamandar As New DataTable
 
@@ -225,9 +225,9 @@ Public Class CrearCuadranteLibre
         Dim commandbusqueda As New SqlClient.SqlCommand("select CUEMPRESA,CUCENTRO,CUIDCLIENTE,CUMES,CUANO,CUGOBER,CUPISOS,CUPISOSEX,CUZONAS,CUVALET,
         CUCRISTAL,CUCONVENCION,CULENCERIA,CUMINIBAR,CUVARIOS from  CUADRANTESLIBRES where CUEMPRESA = @emp
         and CUCENTRO = @cent and CUIDCLIENTE = @cli order by CUANO,CUMES ", connection)
-        commandbusqueda.Parameters.AddWithValue("@emp", CStr(ppturempc))
-        commandbusqueda.Parameters.AddWithValue("@cent", CStr(ppturcentc))
-        commandbusqueda.Parameters.AddWithValue("@cli", CStr(ppturclic))
+        commandbusqueda.Parameters.AddWithValue("@emp", ppturempc)
+        commandbusqueda.Parameters.AddWithValue("@cent", ppturcentc)
+        commandbusqueda.Parameters.AddWithValue("@cli", ppturclic)
         Dim adaptadorbusqueda As New SqlClient.SqlDataAdapter(commandbusqueda)
         Dim tablamandar As New DataTable
 
@@ -330,11 +330,11 @@ Public Class CrearCuadranteLibre
         FROM PRIVAVIA.dbo.CUADRANTESLIBRES  
         where CUIDCLIENTE = @cli and CUEMPRESA = @emp and CUMES = @mes
         and CUANO = @ano and CUCENTRO = @cent", connection)
-        commandbusquedacuadantiguo.Parameters.AddWithValue("@cli", CStr(ppturclic))
-        commandbusquedacuadantiguo.Parameters.AddWithValue("@emp", CStr(ppturempc))
+        commandbusquedacuadantiguo.Parameters.AddWithValue("@cli", ppturclic)
+        commandbusquedacuadantiguo.Parameters.AddWithValue("@emp", ppturempc)
         commandbusquedacuadantiguo.Parameters.AddWithValue("@mes", CStr(mesant))
         commandbusquedacuadantiguo.Parameters.AddWithValue("@ano", CStr(añoant))
-        commandbusquedacuadantiguo.Parameters.AddWithValue("@cent", CStr(ppturcentc))
+        commandbusquedacuadantiguo.Parameters.AddWithValue("@cent", ppturcentc)
 
         Dim adaptadorcuadantiguo As New SqlClient.SqlDataAdapter(commandbusquedacuadantiguo)
         Dim tablacuadantiguo As New DataTable
@@ -379,19 +379,19 @@ Public Class CrearCuadranteLibre
         VALUES (@cli,@emp,@gob,@pisos,@zonas,@valet,
         @mes,@ano,@fecha,@idempleado,@cent,@pisosex,
         @crist,@conven,@lence,@varios,@bar)", connection)
-        commandinsert.Parameters.AddWithValue("@cli", CStr(ppturclic))
-        commandinsert.Parameters.AddWithValue("@emp", CStr(ppturempc))
+        commandinsert.Parameters.AddWithValue("@cli", ppturclic)
+        commandinsert.Parameters.AddWithValue("@emp", ppturempc)
         commandinsert.Parameters.AddWithValue("@gob", gobsele)
         commandinsert.Parameters.AddWithValue("@pisos", pisosele)
         commandinsert.Parameters.AddWithValue("@zonas", zonassele)
         commandinsert.Parameters.AddWithValue("@valet", valetsele)
         ' Month and year are the current ones, not mesant and añoant, so the copy is stored under
         ' the month being created.
-        commandinsert.Parameters.AddWithValue("@mes", CStr(ppturmesc))
-        commandinsert.Parameters.AddWithValue("@ano", CStr(ppturañoc))
+        commandinsert.Parameters.AddWithValue("@mes", ppturmesc)
+        commandinsert.Parameters.AddWithValue("@ano", ppturañoc)
         commandinsert.Parameters.AddWithValue("@fecha", Date.Now)
-        commandinsert.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
-        commandinsert.Parameters.AddWithValue("@cent", CStr(ppturcentc))
+        commandinsert.Parameters.AddWithValue("@idempleado", IDEmpleado)
+        commandinsert.Parameters.AddWithValue("@cent", ppturcentc)
         commandinsert.Parameters.AddWithValue("@pisosex", indpisosex)
         commandinsert.Parameters.AddWithValue("@crist", indcrist)
         commandinsert.Parameters.AddWithValue("@conven", indgente)
@@ -416,11 +416,11 @@ Public Class CrearCuadranteLibre
         FROM PRIVAVIA.dbo.CUADRANTESLIBRES  
         where CUIDCLIENTE = @cli and CUEMPRESA = @emp and CUMES = @mes
         and CUANO = @ano and CUCENTRO = @cent", connection)
-        commandbusquedacuadantiguoact.Parameters.AddWithValue("@cli", CStr(ppturclic))
-        commandbusquedacuadantiguoact.Parameters.AddWithValue("@emp", CStr(ppturempc))
-        commandbusquedacuadantiguoact.Parameters.AddWithValue("@mes", CStr(ppturmesc))
-        commandbusquedacuadantiguoact.Parameters.AddWithValue("@ano", CStr(ppturañoc))
-        commandbusquedacuadantiguoact.Parameters.AddWithValue("@cent", CStr(ppturcentc))
+        commandbusquedacuadantiguoact.Parameters.AddWithValue("@cli", ppturclic)
+        commandbusquedacuadantiguoact.Parameters.AddWithValue("@emp", ppturempc)
+        commandbusquedacuadantiguoact.Parameters.AddWithValue("@mes", ppturmesc)
+        commandbusquedacuadantiguoact.Parameters.AddWithValue("@ano", ppturañoc)
+        commandbusquedacuadantiguoact.Parameters.AddWithValue("@cent", ppturcentc)
 
         Dim adaptadorcuadantiguoact As New SqlClient.SqlDataAdapter(commandbusquedacuadantiguoact)
         Dim tablacuadantiguoact As New DataTable
@@ -522,9 +522,9 @@ Public Class CrearCuadranteLibre
         Dim commandbusquedacuadantiguoactenr As New SqlClient.SqlCommand("select CUEMPRESA,CUCENTRO,CUIDCLIENTE,CUMES,CUANO,CUGOBER,CUPISOS,CUPISOSEX,CUZONAS,CUVALET,
         CUCRISTAL,CUCONVENCION,CULENCERIA,CUMINIBAR,CUVARIOS from  CUADRANTESLIBRES where CUEMPRESA = @emp
         and CUCENTRO = @cent and CUIDCLIENTE = @cli order by CUANO,CUMES ", connection)
-        commandbusquedacuadantiguoactenr.Parameters.AddWithValue("@emp", CStr(ppturempc))
-        commandbusquedacuadantiguoactenr.Parameters.AddWithValue("@cent", CStr(ppturcentc))
-        commandbusquedacuadantiguoactenr.Parameters.AddWithValue("@cli", CStr(ppturclic))
+        commandbusquedacuadantiguoactenr.Parameters.AddWithValue("@emp", ppturempc)
+        commandbusquedacuadantiguoactenr.Parameters.AddWithValue("@cent", ppturcentc)
+        commandbusquedacuadantiguoactenr.Parameters.AddWithValue("@cli", ppturclic)
         Dim adaptadorcuadantiguoactenr As New SqlClient.SqlDataAdapter(commandbusquedacuadantiguoactenr)
         Dim tablacuadantiguoactenr As New DataTable
 
