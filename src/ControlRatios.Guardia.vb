@@ -79,7 +79,7 @@ Partial Public Class ControlRatios
         ' Both parameters are always bound so one command serves every query shape. A query that
         ' does not reference one of them ignores it.
         comm32.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        comm32.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        comm32.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt32 As New DataTable
         Dim da32 As New SqlClient.SqlDataAdapter(comm32)
         Try
@@ -192,7 +192,7 @@ Partial Public Class ControlRatios
         ' one held in empant.
         comm3.Parameters.AddWithValue("@empresa", valortabla)
         comm3.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        comm3.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        comm3.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt3 As New DataTable
         Dim da3 As New SqlClient.SqlDataAdapter(comm3)
         Try
