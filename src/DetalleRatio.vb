@@ -28,7 +28,7 @@ Public Class DetalleRatio
         SqlQuery = "update RESTAURACION set OBSERVARATIO2 = @obs, USUARIOOB2 = @usuario, FECHAOB2 = @fecha where id = @id"
         SqlComman = New SqlCommand(SqlQuery, con)
         SqlComman.Parameters.AddWithValue("@obs", TextBoxcomcoor.Text.Trim)
-        SqlComman.Parameters.AddWithValue("@usuario", CStr(IDEmpleado))
+        SqlComman.Parameters.AddWithValue("@usuario", IDEmpleado)
         ' The date is sent as text formatted by the current culture.
         SqlComman.Parameters.AddWithValue("@fecha", CStr(Date.Now))
         ' Concatenating with "" turns a Nothing id into an empty string instead of a null
