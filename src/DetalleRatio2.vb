@@ -28,7 +28,7 @@ Public Class DetalleRatio2
 
             Dim cmd As SqlCommand = New SqlCommand(sql, conexion)
             cmd.Parameters.AddWithValue("@observacion", TextBoxcomcoor.Text.Trim)
-            cmd.Parameters.AddWithValue("@usuario", CStr(IDEmpleado))
+            cmd.Parameters.AddWithValue("@usuario", IDEmpleado)
             ' CStr formats the date with the current culture, so the stored text depends on the
             ' machine's settings.
             cmd.Parameters.AddWithValue("@fecha", CStr(DateTime.Now))
