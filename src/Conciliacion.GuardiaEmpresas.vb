@@ -44,8 +44,8 @@ Partial Public Class Conciliacion
         End If
 
         Dim conex As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
-        Dim Orden As String
-        Dim Orden2 As String
+        Dim Sqlempresas As String
+        Dim empresas As String
         Try
             conex.Open()
         Catch ex As Exception
@@ -58,36 +58,36 @@ Partial Public Class Conciliacion
         End If
 
 
-        Orden = ""
+        Sqlempresas = ""
         ' "N" users see only the companies on their own rows, or on their department's rows in
         ' guard mode. Other users see every company. Companies 2, 7, 8 and 0 are always left out.
         If varAutorizado = "N" Then
             If CheckBoxguardia.Checked = True Then
 
-                Orden = "SELECT DETALLEEMPLEADOS.EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                Sqlempresas = "SELECT DETALLEEMPLEADOS.EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on DETALLEEMPLEADOS.EMPRESA = epempresa
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA not in (2,7,8,0) and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
          group by DETALLEEMPLEADOS.EMPRESA,epnombre order by DETALLEEMPLEADOS.EMPRESA desc"
 
             Else
-                Orden = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                Sqlempresas = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on EMPRESA = epempresa
         where EMPRESA not in (2,7,8,0) and IDEMPLEADO = @idempleado 
          group by EMPRESA,epnombre order by EMPRESA desc"
 
             End If
         Else
-            Orden = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
+            Sqlempresas = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
         where epempresa not in (2,7,8,0) 
         group by epempresa,epnombre order by epempresa desc"
 
 
         End If
-        Orden2 = ""
+        empresas = ""
         ' Both parameters are added for every query variant. A variant that does not reference one
         ' leaves it unused.
-        Dim comando As New SqlCommand(Orden, conex)
+        Dim comando As New SqlCommand(Sqlempresas, conex)
         comando.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
         Dim dt As New DataTable
@@ -105,10 +105,10 @@ Partial Public Class Conciliacion
         If varAutorizado = "N" Then
             If dt.Rows.Count > 1 Then
                 For puntero2 = 0 To dt.Rows.Count - 1
-                    If Orden2 = "" Then
-                        Orden2 = Convert.ToString(dt.Rows(puntero2)("EMPRESA"))
+                    If empresas = "" Then
+                        empresas = Convert.ToString(dt.Rows(puntero2)("EMPRESA"))
                     Else
-                        Orden2 = Orden2 & "," & Convert.ToString(dt.Rows(puntero2)("EMPRESA"))
+                        empresas = empresas & "," & Convert.ToString(dt.Rows(puntero2)("EMPRESA"))
                     End If
                 Next
             End If
@@ -119,10 +119,10 @@ Partial Public Class Conciliacion
         Me.ListBoxempVCON.Items.Clear()
         ListBoxempVCON.ForeColor = Color.White
         For F = 0 To dt.Rows.Count - 1
-            Dim pv As New listavvr
-            pv.CampoVisible = Convert.ToString(dt.Rows(F)("epnombre"))
-            pv.CampoOculto = Convert.ToString(dt.Rows(F)("EMPRESA"))
-            Me.ListBoxempVCON.Items.Add(pv)
+            Dim item0 As New listavvr
+            item0.CampoVisible = Convert.ToString(dt.Rows(F)("epnombre"))
+            item0.CampoOculto = Convert.ToString(dt.Rows(F)("EMPRESA"))
+            Me.ListBoxempVCON.Items.Add(item0)
 
             ' Always row 0, so the current company becomes the first row of the descending list;
             ' with companies 9, 5 and 1 it is "9" and the panels turn DarkViolet. With no rows it
@@ -169,35 +169,35 @@ Partial Public Class Conciliacion
         AddHandler ListBoxempVCON.DrawItem, New DrawItemEventHandler(AddressOf ListBoxempVCO_DrawItem)
         '///////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////////
 
-        Dim orden4 As String
+        Dim SqlCentrosI As String
         Dim valorEmpresaVCOn1
 
         ' The unrestricted centre query reads this copy.
         valorEmpresaVCOn1 = valorEmpresaVCOn
 
-        orden4 = ""
+        SqlCentrosI = ""
         If varAutorizado = "N" Then
             If CheckBoxguardia.Checked = True Then
 
-                orden4 = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                SqlCentrosI = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = DETALLEEMPLEADOS.CENTRO
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA in (" & valorEmpresaVCOn & ") and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
         group by DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.CENTRO, ctrcentro order by ctrcentro desc"
 
             Else
-                orden4 = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                SqlCentrosI = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = CENTRO
         where EMPRESA in (" & valorEmpresaVCOn & ") and IDEMPLEADO = @idempleado 
         group by empresa,CENTRO,ctrcentro order by ctrcentro desc"
             End If
         Else
-            orden4 = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+            SqlCentrosI = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
         inner join DETALLECENTROS ON DETCCENTRO = ctrid
         where DETCEMPRESA in (" & valorEmpresaVCOn1 & ") 
         group by ctrid,ctrcentro order by ctrcentro desc"
         End If
-        Dim comando4 As New SqlCommand(orden4, conex)
+        Dim comando4 As New SqlCommand(SqlCentrosI, conex)
         comando4.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         comando4.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
         Dim dt4 As New DataTable
@@ -212,11 +212,11 @@ Partial Public Class Conciliacion
         End Try
         ' Rows are filled from 1 upward. Column 1 holds the company and column 2 the centre, and
         ' row 0 and column 0 stay empty.
-        Dim vector(dt4.Rows.Count, 10)
+        Dim empresascentros(dt4.Rows.Count, 10)
         Dim puntero As Integer
         puntero = 0
-        Dim clave As String
-        clave = ""
+        Dim UbicacionCampoEmpresas As String
+        UbicacionCampoEmpresas = ""
         Dim yy As Integer
         yy = 0
         If varAutorizado = "N" Then
@@ -228,8 +228,8 @@ Partial Public Class Conciliacion
 
                     puntero += 1
                     yy = 1
-                    vector(puntero, yy) = Convert.ToString(dt4.Rows(X)("EMPRESA"))
-                    vector(puntero, yy + 1) = Convert.ToString(dt4.Rows(X)("CENTRO"))
+                    empresascentros(puntero, yy) = Convert.ToString(dt4.Rows(X)("EMPRESA"))
+                    empresascentros(puntero, yy + 1) = Convert.ToString(dt4.Rows(X)("CENTRO"))
 
 
                 Next
@@ -239,11 +239,11 @@ Partial Public Class Conciliacion
 
         For y = 1 To puntero
 
-            If vector(y, 1) <> "" Then
-                If clave = "" Then
-                    clave = " (idempleado = '" & IDEmpleado & "' and centro = '" & vector(y, 2) & "' and empresa = '" & vector(y, 1) & "')"
+            If empresascentros(y, 1) <> "" Then
+                If UbicacionCampoEmpresas = "" Then
+                    UbicacionCampoEmpresas = " (idempleado = '" & IDEmpleado & "' and centro = '" & empresascentros(y, 2) & "' and empresa = '" & empresascentros(y, 1) & "')"
                 Else
-                    clave = clave & " or (idempleado = '" & IDEmpleado & "' and centro = '" & vector(y, 2) & "' and empresa = '" & vector(y, 1) & "')"
+                    UbicacionCampoEmpresas = UbicacionCampoEmpresas & " or (idempleado = '" & IDEmpleado & "' and centro = '" & empresascentros(y, 2) & "' and empresa = '" & empresascentros(y, 1) & "')"
                 End If
             End If
 
@@ -251,7 +251,7 @@ Partial Public Class Conciliacion
         ' Builds one OR group per (company, centre) pair. For pairs (5, 12) and (5, 14) it gives "
         ' AND ( (idempleado = '…' and centro = '12' and empresa = '5') or (… centro = '14' and
         ' empresa = '5'))". With no pairs it is " AND ()".
-        clave = " AND (" & clave & ")"
+        UbicacionCampoEmpresas = " AND (" & UbicacionCampoEmpresas & ")"
 
         ' Binding selects the first row, so the SelectedValue read below is the CENTRO whose
         ' ctrcentro sorts last. With no rows it is Nothing.
@@ -299,7 +299,7 @@ Partial Public Class Conciliacion
 
         ComboBox2.Select()
 
-        Dim Oracle As String
+        Dim SqlCentrosI As String
 
 
         ' Same colour mapping as in the guard handler; keep both in step.
@@ -334,22 +334,22 @@ Partial Public Class Conciliacion
                 Panel5.BackColor = Color.White
         End Select
 
-        Oracle = ""
+        SqlCentrosI = ""
         If varAutorizado = "N" Then
             If CheckBoxguardia.Checked = True Then
-                Oracle = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                SqlCentrosI = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = DETALLEEMPLEADOS.CENTRO
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA in (" & valorEmpresaVCOn1 & ") and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
         group by DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.CENTRO, ctrcentro order by ctrcentro desc"
             Else
-                Oracle = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                SqlCentrosI = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = CENTRO
         where EMPRESA in (" & valorEmpresaVCOn1 & ") and IDEMPLEADO = @idempleado 
         group by empresa,CENTRO,ctrcentro order by ctrcentro desc"
             End If
         Else
-            Oracle = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+            SqlCentrosI = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
         inner join DETALLECENTROS ON DETCCENTRO = ctrid
         where DETCEMPRESA in (" & valorEmpresaVCOn2 & ") 
         group by ctrid,ctrcentro order by ctrcentro desc"
@@ -369,7 +369,7 @@ Partial Public Class Conciliacion
         End If
 
 
-        Dim comando As New SqlCommand(Oracle, conex)
+        Dim comando As New SqlCommand(SqlCentrosI, conex)
         comando.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
         Dim dt1 As New DataTable
@@ -382,13 +382,13 @@ Partial Public Class Conciliacion
             Cursor = Cursors.Default
             Return
         End Try
-        Dim vector(dt1.Rows.Count, 10)
+        Dim empresascentros(dt1.Rows.Count, 10)
 
         Dim puntero As Integer
         puntero = 0
 
-        Dim clave As String
-        clave = ""
+        Dim UbicacionCampoEmpresas As String
+        UbicacionCampoEmpresas = ""
 
         Dim yy As Integer
         yy = 0
@@ -399,8 +399,8 @@ Partial Public Class Conciliacion
 
                     puntero += 1
                     yy = 1
-                    vector(puntero, yy) = Convert.ToString(dt1.Rows(X)("EMPRESA"))
-                    vector(puntero, yy + 1) = Convert.ToString(dt1.Rows(X)("CENTRO"))
+                    empresascentros(puntero, yy) = Convert.ToString(dt1.Rows(X)("EMPRESA"))
+                    empresascentros(puntero, yy + 1) = Convert.ToString(dt1.Rows(X)("CENTRO"))
 
                 Next
             End If
@@ -409,16 +409,16 @@ Partial Public Class Conciliacion
 
         For y = 1 To puntero
 
-            If vector(y, 1) <> "" Then
-                If clave = "" Then
-                    clave = " (idempleado = '" & IDEmpleado & "' and centro = '" & vector(y, 2) & "' and empresa = '" & vector(y, 1) & "')"
+            If empresascentros(y, 1) <> "" Then
+                If UbicacionCampoEmpresas = "" Then
+                    UbicacionCampoEmpresas = " (idempleado = '" & IDEmpleado & "' and centro = '" & empresascentros(y, 2) & "' and empresa = '" & empresascentros(y, 1) & "')"
                 Else
-                    clave = clave & " or (idempleado = '" & IDEmpleado & "' and centro = '" & vector(y, 2) & "' and empresa = '" & vector(y, 1) & "')"
+                    UbicacionCampoEmpresas = UbicacionCampoEmpresas & " or (idempleado = '" & IDEmpleado & "' and centro = '" & empresascentros(y, 2) & "' and empresa = '" & empresascentros(y, 1) & "')"
                 End If
             End If
 
         Next
-        clave = " AND (" & clave & ")"
+        UbicacionCampoEmpresas = " AND (" & UbicacionCampoEmpresas & ")"
 
         ComboBox2.DataSource = dt1
         ComboBox2.DisplayMember = "ctrcentro"
