@@ -25,24 +25,24 @@ Partial Public Class ControlRatios
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        Dim cadenctrr As String = ""
+        Dim Sqlempresas As String = ""
         If varAutorizado = "N" Then
             ' Non-authorised users see only companies linked to their employee id in
             ' DETALLEEMPLEADOS; authorised users see every company in empres. Companies 0, 2, 7
             ' and 8 are left out in both cases, and the grouping removes duplicates caused by
             ' several detail rows.
-            cadenctrr = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+            Sqlempresas = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on EMPRESA = epempresa
         where EMPRESA not in (2,7,8,0) and IDEMPLEADO = @idempleado 
          group by EMPRESA,epnombre order by EMPRESA desc"
         Else
-            cadenctrr = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
+            Sqlempresas = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
         where epempresa not in (2,7,8,0) 
         group by epempresa,epnombre order by epempresa desc"
         End If
-        Dim condicionac3 As String = ""
+        Dim empresas As String = ""
 
-        Dim DA_Control As SqlCommand = New SqlCommand(cadenctrr, sqlconexionr)
+        Dim DA_Control As SqlCommand = New SqlCommand(Sqlempresas, sqlconexionr)
         DA_Control.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
         Dim DT_PERS As DataTable = New DataTable
         Dim DA_PERS As SqlDataAdapter = New SqlDataAdapter(DA_Control)
@@ -53,15 +53,15 @@ Partial Public Class ControlRatios
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        ' condicionac3 becomes a comma list such as "9,6,3", but only when more than one company
+        ' empresas becomes a comma list such as "9,6,3", but only when more than one company
         ' is returned; with a single company it stays empty.
         If varAutorizado = "N" Then
             If DT_PERS.Rows.Count > 1 Then
                 For i As Integer = 0 To DT_PERS.Rows.Count - 1
-                    If condicionac3 = "" Then
-                        condicionac3 = Convert.ToString(DT_PERS.Rows(i).Item("EMPRESA"))
+                    If empresas = "" Then
+                        empresas = Convert.ToString(DT_PERS.Rows(i).Item("EMPRESA"))
                     Else
-                        condicionac3 = condicionac3 & "," & Convert.ToString(DT_PERS.Rows(i).Item("EMPRESA"))
+                        empresas = empresas & "," & Convert.ToString(DT_PERS.Rows(i).Item("EMPRESA"))
                     End If
                 Next i
             End If
@@ -70,10 +70,10 @@ Partial Public Class ControlRatios
         ListBoxempguvvr.Items.Clear()
         ListBoxempguvvr.ForeColor = Color.White
         For ii As Integer = 0 To DT_PERS.Rows.Count - 1 'añade a la lista de empresas
-            Dim add As New listavvr
-            add.CampoVisible = Convert.ToString(DT_PERS.Rows(ii).Item("epnombre"))
-            add.CampoOculto = Convert.ToString(DT_PERS.Rows(ii).Item("EMPRESA"))
-            ListBoxempguvvr.Items.Add(add)
+            Dim item0 As New listavvr
+            item0.CampoVisible = Convert.ToString(DT_PERS.Rows(ii).Item("epnombre"))
+            item0.CampoOculto = Convert.ToString(DT_PERS.Rows(ii).Item("EMPRESA"))
+            ListBoxempguvvr.Items.Add(item0)
             ' The selected company is always taken from the first row, so every pass applies the
             ' same colour. Because the query sorts by company descending, that first row is the
             ' highest company number. If no companies come back, the loop never runs, no company
@@ -163,7 +163,7 @@ Partial Public Class ControlRatios
             Exit Sub
         End Try
         Dim Array_Centro(DT_centro.Rows.Count, 10)
-        Dim conceptopago As String = ""
+        Dim UbicacionCampoEmpresas As String = ""
         Dim contadorcentro As Integer = 0
         Dim contadorcentro2 As Integer = 0
         ' The authorised centre query returns no EMPRESA column, so the copy into Array_Centro can
@@ -184,15 +184,15 @@ Partial Public Class ControlRatios
 
         For i As Integer = 1 To contadorcentro 'creamos el string de centros para mostrar
             If Array_Centro(i, 1) <> "" Then
-                If conceptopago = "" Then
-                    conceptopago = " (idempleado = '" & IDEmpleado & "' and centro = '" & Array_Centro(i, 2) & "' and empresa = '" & Array_Centro(i, 1) & "')"
+                If UbicacionCampoEmpresas = "" Then
+                    UbicacionCampoEmpresas = " (idempleado = '" & IDEmpleado & "' and centro = '" & Array_Centro(i, 2) & "' and empresa = '" & Array_Centro(i, 1) & "')"
                 Else
-                    conceptopago = conceptopago & " or (idempleado = '" & IDEmpleado & "' and centro = '" & Array_Centro(i, 2) & "' and empresa = '" & Array_Centro(i, 1) & "')"
+                    UbicacionCampoEmpresas = UbicacionCampoEmpresas & " or (idempleado = '" & IDEmpleado & "' and centro = '" & Array_Centro(i, 2) & "' and empresa = '" & Array_Centro(i, 1) & "')"
                 End If
             End If
         Next
 
-        conceptopago = " AND (" & conceptopago & ")"
+        UbicacionCampoEmpresas = " AND (" & UbicacionCampoEmpresas & ")"
         ' Binding DT_centro makes SelectedValue the CENTRO column, and DropDownList blocks free
         ' text. valorCentror is read after binding, so it holds the first listed centre.
         With ComboBoxcentrat

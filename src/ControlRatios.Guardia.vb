@@ -9,8 +9,8 @@ Partial Public Class ControlRatios
         If CheckBoxguardia.Checked = True Then
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
             If valor3 = vbYes Then
-                Dim ms8 As String = InputBox("Escribe el motivo de porque pinchas guardia", , "")
-                If ms8 = "" Then
+                Dim motivo As String = InputBox("Escribe el motivo de porque pinchas guardia", , "")
+                If motivo = "" Then
                     CheckBoxguardia.Checked = False
                     Exit Sub
                 End If
@@ -19,7 +19,7 @@ Partial Public Class ControlRatios
                 ' empant and valorCentror still hold the company and centre from before this
                 ' reload, so the trace records the previous selection, or Nothing if nothing was
                 ' loaded yet.
-                GuardaTraza("2", "4", ms8, Date.Now, IDEmpleado, "0", "0", "0", empant, valorCentror)
+                GuardaTraza("2", "4", motivo, Date.Now, IDEmpleado, "0", "0", "0", empant, valorCentror)
             Else
                 ' Setting Checked here raises CheckedChanged again, which runs the unchecked
                 ' branch and reloads the lists before this call carries on.
@@ -49,7 +49,7 @@ Partial Public Class ControlRatios
             Exit Sub
         End If
 
-        Dim instrucciones322 As String = ""
+        Dim Sqlempresas As String = ""
         ' There are three query shapes. Users not authorised in guard mode see every company of
         ' their department, excluding access levels 700 and 7. Users not authorised outside guard
         ' mode see only their own companies. Authorised users see every company. Companies 2, 7, 8
@@ -57,25 +57,25 @@ Partial Public Class ControlRatios
         If varAutorizado = "N" Then
             'CARGAMOS LO QUE HAYA AUTORIZADO PERO COMO ES CENTRAL NO TENDRA RESTRICCION DE AUTORIZACION
             If CheckBoxguardia.Checked = True Then
-                instrucciones322 = "SELECT DETALLEEMPLEADOS.EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                Sqlempresas = "SELECT DETALLEEMPLEADOS.EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on DETALLEEMPLEADOS.EMPRESA = epempresa
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA not in (2,7,8,0) and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
          group by DETALLEEMPLEADOS.EMPRESA,epnombre order by DETALLEEMPLEADOS.EMPRESA desc"
             Else
-                instrucciones322 = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                Sqlempresas = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on EMPRESA = epempresa
         where EMPRESA not in (2,7,8,0) and IDEMPLEADO = @idempleado 
          group by EMPRESA,epnombre order by EMPRESA desc"
             End If
         Else
-            instrucciones322 = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
+            Sqlempresas = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
         where epempresa not in (2,7,8,0) 
         group by epempresa,epnombre order by epempresa desc"
         End If
 
-        Dim instrucciones1754 As String = ""
-        Dim comm32 As New SqlClient.SqlCommand(instrucciones322, cnsw)
+        Dim empresas As String = ""
+        Dim comm32 As New SqlClient.SqlCommand(Sqlempresas, cnsw)
         ' Both parameters are always bound so one command serves every query shape. A query that
         ' does not reference one of them ignores it.
         comm32.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
@@ -97,10 +97,10 @@ Partial Public Class ControlRatios
         If varAutorizado = "N" Then
             If dt32.Rows.Count > 1 Then
                 For i = 0 To dt32.Rows.Count - 1
-                    If instrucciones1754 = "" Then
-                        instrucciones1754 = Convert.ToString(dt32.Rows(i).Item("EMPRESA"))
+                    If empresas = "" Then
+                        empresas = Convert.ToString(dt32.Rows(i).Item("EMPRESA"))
                     Else
-                        instrucciones1754 = instrucciones1754 + "," + Convert.ToString(dt32.Rows(i).Item("EMPRESA"))
+                        empresas = empresas + "," + Convert.ToString(dt32.Rows(i).Item("EMPRESA"))
                     End If
                 Next
             End If
@@ -111,11 +111,11 @@ Partial Public Class ControlRatios
 
 
         For i = 0 To dt32.Rows.Count - 1
-            Dim items123 = New listavvr
+            Dim item0 = New listavvr
             'Añadimos la información al item
-            items123.CampoVisible = Convert.ToString(dt32.Rows(i).Item("epnombre"))
-            items123.CampoOculto = Convert.ToString(dt32.Rows(i).Item("EMPRESA"))
-            ListBoxempguvvr.Items.Add(items123)
+            item0.CampoVisible = Convert.ToString(dt32.Rows(i).Item("epnombre"))
+            item0.CampoOculto = Convert.ToString(dt32.Rows(i).Item("EMPRESA"))
+            ListBoxempguvvr.Items.Add(item0)
 
             ' Each pass reads row 0, not row i, so the panel colour always follows the first
             ' company returned, which is the highest number given the descending order. With no
@@ -163,34 +163,34 @@ Partial Public Class ControlRatios
         RemoveHandler ListBoxempguvvr.DrawItem, AddressOf ListBoxempguvvr_DrawItem
         AddHandler ListBoxempguvvr.DrawItem, AddressOf ListBoxempguvvr_DrawItem
 
-        Dim valortabla = empant
-        Dim instrucciones3 As String = ""
+        Dim empresap = empant
+        Dim cadenctr As String = ""
         If varAutorizado = "N" Then
             If CheckBoxguardia.Checked = True Then
                 ' The centre queries mirror the company queries above. The authorised shape
                 ' returns no empresa column, only CENTRO and ctrcentro.
-                instrucciones3 = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                cadenctr = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = DETALLEEMPLEADOS.CENTRO
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA in (@empresa) and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
         group by DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.CENTRO, ctrcentro order by ctrcentro desc"
             Else
-                instrucciones3 = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                cadenctr = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = CENTRO
         where EMPRESA in (@empresa) and IDEMPLEADO = @idempleado 
         group by empresa,CENTRO,ctrcentro order by ctrcentro desc"
             End If
         Else
-            instrucciones3 = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+            cadenctr = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
         inner join DETALLECENTROS ON DETCCENTRO = ctrid
         where DETCEMPRESA in (@empresa) 
         group by ctrid,ctrcentro order by ctrcentro desc"
         End If
 
-        Dim comm3 As New SqlClient.SqlCommand(instrucciones3, cnsw)
+        Dim comm3 As New SqlClient.SqlCommand(cadenctr, cnsw)
         ' IN (@empresa) receives a single value, so centres are loaded for one company only: the
         ' one held in empant.
-        comm3.Parameters.AddWithValue("@empresa", valortabla)
+        comm3.Parameters.AddWithValue("@empresa", empresap)
         comm3.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         comm3.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt3 As New DataTable
@@ -205,39 +205,39 @@ Partial Public Class ControlRatios
         End Try
 
 
-        Dim arrayDeCadenas2(,) As Object = New Object(dt3.Rows.Count, 10) {}
-        Dim cadena6 = ""
+        Dim Array_Centro(,) As Object = New Object(dt3.Rows.Count, 10) {}
+        Dim UbicacionCampoEmpresas = ""
 
-        Dim contadorguardia As Integer = 0
-        Dim contadorguardia2 As Integer = 0
+        Dim contadorcentro As Integer = 0
+        Dim contadorcentro2 As Integer = 0
 
 
         If varAutorizado = "N" Then
             If dt3.Rows.Count > 1 Then
                 For i = 0 To dt3.Rows.Count - 1
-                    contadorguardia = contadorguardia + 1
-                    contadorguardia2 = 1
-                    arrayDeCadenas2(contadorguardia, contadorguardia2) = Convert.ToString(dt3.Rows(i).Item("EMPRESA"))
-                    arrayDeCadenas2(contadorguardia, contadorguardia2 + 1) = Convert.ToString(dt3.Rows(i).Item("CENTRO"))
+                    contadorcentro = contadorcentro + 1
+                    contadorcentro2 = 1
+                    Array_Centro(contadorcentro, contadorcentro2) = Convert.ToString(dt3.Rows(i).Item("EMPRESA"))
+                    Array_Centro(contadorcentro, contadorcentro2 + 1) = Convert.ToString(dt3.Rows(i).Item("CENTRO"))
                 Next
             End If
 
         End If
 
 
-        For j = 1 To contadorguardia
+        For j = 1 To contadorcentro
 
-            If arrayDeCadenas2(j, 1) = "" Then
+            If Array_Centro(j, 1) = "" Then
             Else
-                If cadena6 = "" Then
-                    cadena6 = " (idempleado = '" & IDEmpleado & "' and centro = '" & arrayDeCadenas2(j, 2) & "' and empresa = '" & arrayDeCadenas2(j, 1) & "')"
+                If UbicacionCampoEmpresas = "" Then
+                    UbicacionCampoEmpresas = " (idempleado = '" & IDEmpleado & "' and centro = '" & Array_Centro(j, 2) & "' and empresa = '" & Array_Centro(j, 1) & "')"
                 Else
-                    cadena6 = cadena6 + " or (idempleado = '" & IDEmpleado & "' and centro = '" & arrayDeCadenas2(j, 2) & "' and empresa = '" & arrayDeCadenas2(j, 1) & "')"
+                    UbicacionCampoEmpresas = UbicacionCampoEmpresas + " or (idempleado = '" & IDEmpleado & "' and centro = '" & Array_Centro(j, 2) & "' and empresa = '" & Array_Centro(j, 1) & "')"
                 End If
             End If
         Next
 
-        cadena6 = " AND (" & cadena6 & ")"
+        UbicacionCampoEmpresas = " AND (" & UbicacionCampoEmpresas & ")"
 
         With ComboBoxcentrat
             .DataSource = dt3
