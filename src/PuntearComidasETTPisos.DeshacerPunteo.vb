@@ -63,32 +63,32 @@ Partial Public Class PuntearComidasETTPisos
                 Dim wherepres As String = ""
                 Dim wherepres31002 As String = ""
                 Dim WHERE As String = ""
-                Dim añomas As String = ""
-                Dim ayer As String = ""
-                Dim díamások As String = ""
-                Dim UltDiaMes As String = ""
+                Dim AñoMes As String = ""
+                Dim AñoMesAnterior As String = ""
+                Dim AñoMesSiguiente As String = ""
+                Dim MesAnterior As String = ""
                 Dim MesSiguiente As String = ""
                 Dim fecha As Date
                 Dim fecha2 As String
                 Dim fecha3 As String
                 Dim WHERE2 As String = ""
                 Dim WHERE3 As String = ""
-                ' For DICIEMBRE, díamások is the following year. For ENERO, ayer is the previous
-                ' year, for example ENERO 2024 gives ayer "2023". Other months keep the chosen
+                ' For DICIEMBRE, AñoMesSiguiente is the following year. For ENERO, AñoMesAnterior is the previous
+                ' year, for example ENERO 2024 gives AñoMesAnterior "2023". Other months keep the chosen
                 ' year in all three.
                 Select Case ComboBox2.Text
                     Case "DICIEMBRE"
-                        añomas = ComboBox1.Text
-                        díamások = ComboBox1.Text + 1
-                        ayer = ComboBox1.Text
+                        AñoMes = ComboBox1.Text
+                        AñoMesSiguiente = ComboBox1.Text + 1
+                        AñoMesAnterior = ComboBox1.Text
                     Case "ENERO"
-                        añomas = ComboBox1.Text
-                        ayer = ComboBox1.Text - 1
-                        díamások = ComboBox1.Text
+                        AñoMes = ComboBox1.Text
+                        AñoMesAnterior = ComboBox1.Text - 1
+                        AñoMesSiguiente = ComboBox1.Text
                     Case Else
-                        añomas = ComboBox1.Text
-                        ayer = ComboBox1.Text
-                        díamások = ComboBox1.Text
+                        AñoMes = ComboBox1.Text
+                        AñoMesAnterior = ComboBox1.Text
+                        AñoMesSiguiente = ComboBox1.Text
                 End Select
                 If where30001 = "" Then
                     where30001 = " AND YEAR(fechainicio) = '" + ComboBox1.Text + "' "
@@ -110,7 +110,7 @@ Partial Public Class PuntearComidasETTPisos
                 Select Case ComboBox2.Text
                     Case "ENERO"
                         MES = "01"
-                        UltDiaMes = "12"
+                        MesAnterior = "12"
                         MesSiguiente = "2"
                         ' DateSerial with day 0 gives the last day of the month before the one
                         ' passed. MES is text, and adding 1 converts it to a number. For example,
@@ -135,7 +135,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '1'"
                     Case "FEBRERO"
                         MES = "02"
-                        UltDiaMes = "1"
+                        MesAnterior = "1"
                         MesSiguiente = "3"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -153,7 +153,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '2'"
                     Case "MARZO"
                         MES = "03"
-                        UltDiaMes = "2"
+                        MesAnterior = "2"
                         MesSiguiente = "4"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -171,7 +171,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '3'"
                     Case "ABRIL"
                         MES = "04"
-                        UltDiaMes = "3"
+                        MesAnterior = "3"
                         MesSiguiente = "5"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -189,7 +189,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '4'"
                     Case "MAYO"
                         MES = "05"
-                        UltDiaMes = "4"
+                        MesAnterior = "4"
                         MesSiguiente = "6"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -207,7 +207,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '5'"
                     Case "JUNIO"
                         MES = "06"
-                        UltDiaMes = "5"
+                        MesAnterior = "5"
                         MesSiguiente = "7"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -225,7 +225,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '6'"
                     Case "JULIO"
                         MES = "07"
-                        UltDiaMes = "6"
+                        MesAnterior = "6"
                         MesSiguiente = "8"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -243,7 +243,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '7'"
                     Case "AGOSTO"
                         MES = "08"
-                        UltDiaMes = "7"
+                        MesAnterior = "7"
                         MesSiguiente = "9"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -261,7 +261,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '8'"
                     Case "SEPTIEMBRE"
                         MES = "09"
-                        UltDiaMes = "8"
+                        MesAnterior = "8"
                         MesSiguiente = "10"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -281,7 +281,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '9'"
                     Case "OCTUBRE"
                         MES = "10"
-                        UltDiaMes = "9"
+                        MesAnterior = "9"
                         MesSiguiente = "11"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -299,7 +299,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '10'"
                     Case "NOVIEMBRE"
                         MES = "11"
-                        UltDiaMes = "10"
+                        MesAnterior = "10"
                         MesSiguiente = "12"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -317,7 +317,7 @@ Partial Public Class PuntearComidasETTPisos
                         wherepres31002 = wherepres31002 + " AND MONTH(r1.fechainicio) = '11'"
                     Case "DICIEMBRE"
                         MES = "12"
-                        UltDiaMes = "11"
+                        MesAnterior = "11"
                         MesSiguiente = "1"
                         fecha = DateSerial(ComboBox1.Text, MES + 1, 0)
                         fecha2 = "1/" & MES & "/" & Trim(ComboBox1.Text)
@@ -360,7 +360,7 @@ Partial Public Class PuntearComidasETTPisos
                         ' This count covers concepts 814 and 816 in records marked prpunteada 'S'
                         ' for the chosen month and year. Its result drives the confirmation
                         ' prompt.
-                        Dim montamelocon2 As New SqlCommand("select count(*) as cantidad FROM presen INNER JOIN
+                        Dim sqlErasePresen814 As New SqlCommand("select count(*) as cantidad FROM presen INNER JOIN
                       cpd ON presen.prempresa = cpd.cpdempresa AND presen.prcentro = cpd.cpdcentro AND presen.prcpd = cpd.cpdcodigo INNER JOIN
                       clientes ON cpd.cpdcliente = clientes.clcodigo and cpd.cpdempresa = clientes.clempresa and cpd.cpdcentro =clientes.clcentro
                       WHERE clientes.clcodigo = @cli " & quecliente & "  and clientes.clempresa = @empresa and prconcepto in (814,816) AND
@@ -368,48 +368,48 @@ Partial Public Class PuntearComidasETTPisos
                         ' Appending "" turns the value into a string, and Nothing into an empty
                         ' string. A Nothing value passed to AddWithValue would otherwise be
                         ' reported by SQL Server as a parameter that was not supplied.
-                        montamelocon2.Parameters.AddWithValue("@cli", Cli & "")
-                        montamelocon2.Parameters.AddWithValue("@cli2", CLI2 & "")
-                        montamelocon2.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
-                        montamelocon2.Parameters.AddWithValue("@centro", valorCentrptt & "")
-                        montamelocon2.Parameters.AddWithValue("@anio", ComboBox1.Text)
-                        Dim unidaptier99 As New SqlDataAdapter(montamelocon2)
-                        Dim yipuntes99 As New DataTable
+                        sqlErasePresen814.Parameters.AddWithValue("@cli", Cli & "")
+                        sqlErasePresen814.Parameters.AddWithValue("@cli2", CLI2 & "")
+                        sqlErasePresen814.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
+                        sqlErasePresen814.Parameters.AddWithValue("@centro", valorCentrptt & "")
+                        sqlErasePresen814.Parameters.AddWithValue("@anio", ComboBox1.Text)
+                        Dim sdasErasepresen814 As New SqlDataAdapter(sqlErasePresen814)
+                        Dim dtErasePresen814 As New DataTable
                         ' CommandTimeout is in seconds, so 1000 allows about 16.7 minutes. It has
                         ' to be set before Fill runs to take effect.
-                        montamelocon2.CommandTimeout = 1000
-                        unidaptier99.Fill(yipuntes99)
+                        sqlErasePresen814.CommandTimeout = 1000
+                        sdasErasepresen814.Fill(dtErasePresen814)
                         ' count(*) always returns exactly one row, so Rows(0) exists. A count of
                         ' zero skips both the prompt and the delete and goes straight to removing
                         ' closure marks.
-                        Dim ipresneta = yipuntes99.Rows(0).Item("cantidad")
-                        If ipresneta > 0 Then
+                        Dim cantidadARestar = dtErasePresen814.Rows(0).Item("cantidad")
+                        If cantidadARestar > 0 Then
                             ' DefaultButton2 makes Cancel the default, so pressing Enter does not
                             ' confirm the deletion.
-                            Dim aviso = MsgBox("Se han detectado " & ipresneta & " presencias en este cliente ¿Seguro que quieres eliminarlas", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2, "CONFIRMACION")
+                            Dim aviso = MsgBox("Se han detectado " & cantidadARestar & " presencias en este cliente ¿Seguro que quieres eliminarlas", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2, "CONFIRMACION")
                             If aviso = vbOK Then
                                 ' Only records with no invoice number, not transferred (null or
                                 ' 'N'), prfacturada 'N' and company '1' are removed. Billed or
                                 ' transferred records of the same month stay in place.
-                                Dim montamelocon11 As New SqlCommand("DELETE presen FROM presen INNER JOIN
+                                Dim sqlErasePresen814B As New SqlCommand("DELETE presen FROM presen INNER JOIN
                       cpd ON presen.prempresa = cpd.cpdempresa AND presen.prcentro = cpd.cpdcentro AND presen.prcpd = cpd.cpdcodigo INNER JOIN
                       clientes ON cpd.cpdcliente = clientes.clcodigo and cpd.cpdempresa = clientes.clempresa and cpd.cpdcentro =clientes.clcentro
                       WHERE clientes.clcodigo = @cli " & quecliente & "   and clientes.clempresa = @empresa and [clempresa] = '1' and
                       clientes.clcentro = @centro AND (prnumerofac IS NULL ) and (prtraspasada is null or prtraspasada = 'N') and prconcepto in (814,816) and 
                       [prfacturada] ='N' " & wherepres, ConexionSYDANIA)
-                                montamelocon11.Parameters.AddWithValue("@cli", Cli & "")
-                                montamelocon11.Parameters.AddWithValue("@cli2", CLI2 & "")
-                                montamelocon11.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
-                                montamelocon11.Parameters.AddWithValue("@centro", valorCentrptt & "")
-                                montamelocon11.Parameters.AddWithValue("@anio", ComboBox1.Text)
-                                Dim unidaptier11 As New SqlDataAdapter(montamelocon11)
-                                Dim yipuntes11b As New DataTable
-                                montamelocon11.CommandTimeout = 1000
+                                sqlErasePresen814B.Parameters.AddWithValue("@cli", Cli & "")
+                                sqlErasePresen814B.Parameters.AddWithValue("@cli2", CLI2 & "")
+                                sqlErasePresen814B.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
+                                sqlErasePresen814B.Parameters.AddWithValue("@centro", valorCentrptt & "")
+                                sqlErasePresen814B.Parameters.AddWithValue("@anio", ComboBox1.Text)
+                                Dim sdasErasepresen814B As New SqlDataAdapter(sqlErasePresen814B)
+                                Dim dtErasePresen814B As New DataTable
+                                sqlErasePresen814B.CommandTimeout = 1000
                                 Try
                                     ' A DELETE returns no result set, so Fill only executes the
                                     ' command and leaves the table empty.
-                                    unidaptier11.Fill(yipuntes11b)
-                                    Dim jjjj As Integer = yipuntes11b.Rows.Count
+                                    sdasErasepresen814B.Fill(dtErasePresen814B)
+                                    Dim filas As Integer = dtErasePresen814B.Rows.Count
                                 Catch ex As Exception
                                     MsgBox("algo ha fallado eliminando presencias de comidas en SYDANIA" & vbCrLf & ex.Message)
                                     Me.Cursor = Cursors.Default
@@ -439,26 +439,26 @@ Partial Public Class PuntearComidasETTPisos
                         ' was zero. This client loses its closure mark for this month and year,
                         ' so that month can be ticked again.
                         For Each rw2avGH As DataGridViewRow In DataGridView1fac.Rows
-                            Dim EstaSeleccionado2avtyu As Boolean = rw2avGH.Cells("Self").Value
-                            If EstaSeleccionado2avtyu = True AndAlso rw2avGH.Index = rw2av.Index Then
+                            Dim EstaSeleccionado2avGH As Boolean = rw2avGH.Cells("Self").Value
+                            If EstaSeleccionado2avGH = True AndAlso rw2avGH.Index = rw2av.Index Then
                                 Cli = rw2avGH.Cells("idcliente").Value
                                 CLI2 = rw2avGH.Cells("idsubcliente").Value
                                 ' The mark is matched on company, centre, client, subclient, month
                                 ' and year. @mes is the two-digit MES, for example "03", not the
                                 ' unpadded month used in the record filters.
-                                Dim montamelocongt6 As New SqlCommand("delete from CLIENTESCERRADOSCOMIDAS where [CCEMPRESA] = @empresa and [CCCENTRO] = @centro and
+                                Dim sqlEraseCerrados As New SqlCommand("delete from CLIENTESCERRADOSCOMIDAS where [CCEMPRESA] = @empresa and [CCCENTRO] = @centro and
                                 [CCIDCLIENTE] = @cli and [CCIDSUBCLIENTE] = @cli2 and [CCMES] = @mes and [CCYEAR] = @anio", ConexionPrivavia)
-                                montamelocongt6.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
-                                montamelocongt6.Parameters.AddWithValue("@centro", valorCentrptt & "")
-                                montamelocongt6.Parameters.AddWithValue("@cli", Cli & "")
-                                montamelocongt6.Parameters.AddWithValue("@cli2", CLI2 & "")
-                                montamelocongt6.Parameters.AddWithValue("@mes", MES & "")
-                                montamelocongt6.Parameters.AddWithValue("@anio", ComboBox1.Text)
-                                Dim unidarty6 As New SqlDataAdapter(montamelocongt6)
-                                Dim yiclientes6 As New DataTable
-                                montamelocongt6.CommandTimeout = 1000
+                                sqlEraseCerrados.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
+                                sqlEraseCerrados.Parameters.AddWithValue("@centro", valorCentrptt & "")
+                                sqlEraseCerrados.Parameters.AddWithValue("@cli", Cli & "")
+                                sqlEraseCerrados.Parameters.AddWithValue("@cli2", CLI2 & "")
+                                sqlEraseCerrados.Parameters.AddWithValue("@mes", MES & "")
+                                sqlEraseCerrados.Parameters.AddWithValue("@anio", ComboBox1.Text)
+                                Dim sdasEraseCerrados As New SqlDataAdapter(sqlEraseCerrados)
+                                Dim dtEraseCerrados As New DataTable
+                                sqlEraseCerrados.CommandTimeout = 1000
                                 Try
-                                    unidarty6.Fill(yiclientes6)
+                                    sdasEraseCerrados.Fill(dtEraseCerrados)
                                 Catch ex As Exception
                                     ' On failure the cursor is reset and the run stops. Closure
                                     ' marks already removed for earlier rows stay removed.

@@ -59,34 +59,34 @@ Partial Public Class PuntearComidasETTPisos
                 Dim Cadena814COMIDAS As String = ""
                 Dim CadenaSIN As String = ""
                 Dim CadenaYearA2 As String = ""
-                Dim CadenaMesA2 As String = ""
-                Dim CadenaMesA1 As String = ""
-                Dim CadenaMesA11 As String = ""
+                Dim AñoMes As String = ""
+                Dim AñoMesAnterior As String = ""
+                Dim AñoMesSiguiente As String = ""
 
-                Dim ccc As String = ""
-                Dim cif As String = ""
+                Dim MesAnterior As String = ""
+                Dim MesSiguiente As String = ""
 
-                Dim dnii As String
+                Dim fecha3 As String
 
                 Dim doc As String = ""
                 Dim Empre As String = ""
                 ' For January and December the neighbouring month falls in another year. With
-                ' 2024, ENERO gives CadenaMesA1 = 2023 and DICIEMBRE gives CadenaMesA11 = 2025.
+                ' 2024, ENERO gives AñoMesAnterior = 2023 and DICIEMBRE gives AñoMesSiguiente = 2025.
                 ' Other months keep all three at the chosen year. The year text is converted to a
                 ' number for the plus or minus 1.
                 Select Case ComboBox2.Text
                     Case "DICIEMBRE"
-                        CadenaMesA2 = ComboBox1.Text
-                        CadenaMesA11 = ComboBox1.Text + 1
-                        CadenaMesA1 = ComboBox1.Text
+                        AñoMes = ComboBox1.Text
+                        AñoMesSiguiente = ComboBox1.Text + 1
+                        AñoMesAnterior = ComboBox1.Text
                     Case "ENERO"
-                        CadenaMesA2 = ComboBox1.Text
-                        CadenaMesA1 = ComboBox1.Text - 1
-                        CadenaMesA11 = ComboBox1.Text
+                        AñoMes = ComboBox1.Text
+                        AñoMesAnterior = ComboBox1.Text - 1
+                        AñoMesSiguiente = ComboBox1.Text
                     Case Else
-                        CadenaMesA2 = ComboBox1.Text
-                        CadenaMesA1 = ComboBox1.Text
-                        CadenaMesA11 = ComboBox1.Text
+                        AñoMes = ComboBox1.Text
+                        AñoMesAnterior = ComboBox1.Text
+                        AñoMesSiguiente = ComboBox1.Text
                 End Select
 
                 If CadenaSP = "" Then
@@ -104,23 +104,23 @@ Partial Public Class PuntearComidasETTPisos
                 CadenaSIN = " AND YEAR(r1.fechainicio) = @anio "
 
                 ' MES is set zero-padded here ("03"), and the lock rows below store it as CCMES.
-                ' ccc is the previous month and cif the next, wrapping at the ends of the year:
-                ' ENERO gives 12 and 2, DICIEMBRE gives 11 and 1. dnii is year, month and "01", so
+                ' MesAnterior is the previous month and MesSiguiente the next, wrapping at the ends of the year:
+                ' ENERO gives 12 and 2, DICIEMBRE gives 11 and 1. fecha3 is year, month and "01", so
                 ' 2024 with MARZO gives "20240301".
                 Select Case ComboBox2.Text
                     Case "ENERO"
                         MES = "01"
-                        ccc = "12"
-                        cif = "2"
+                        MesAnterior = "12"
+                        MesSiguiente = "2"
                         ' Day 0 of the following month is the last day of MES. For 2024 with MES
                         ' "02" this is DateSerial(2024, 3, 0), which is 29 February 2024. For
                         ' DICIEMBRE, month 13 rolls into January of the next year, so day 0 is
                         ' still 31 December.
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
 
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
 
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '1'"
@@ -138,13 +138,13 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "FEBRERO"
                         MES = "02"
-                        ccc = "1"
-                        cif = "3"
+                        MesAnterior = "1"
+                        MesSiguiente = "3"
 
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
 
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '2'"
@@ -161,12 +161,12 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "MARZO"
                         MES = "03"
-                        ccc = "2"
-                        cif = "4"
+                        MesAnterior = "2"
+                        MesSiguiente = "4"
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
 
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '3'"
@@ -181,12 +181,12 @@ Partial Public Class PuntearComidasETTPisos
                         CadenaSIN = CadenaSIN + " AND MONTH(r1.fechainicio) = '3'"
                     Case "ABRIL"
                         MES = "04"
-                        ccc = "3"
-                        cif = "5"
+                        MesAnterior = "3"
+                        MesSiguiente = "5"
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
 
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '4'"
@@ -202,13 +202,13 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "MAYO"
                         MES = "05"
-                        ccc = "4"
-                        cif = "6"
+                        MesAnterior = "4"
+                        MesSiguiente = "6"
 
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
 
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '5'"
                         Else
@@ -223,13 +223,13 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "JUNIO"
                         MES = "06"
-                        ccc = "5"
-                        cif = "7"
+                        MesAnterior = "5"
+                        MesSiguiente = "7"
 
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
 
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '6'"
@@ -244,13 +244,13 @@ Partial Public Class PuntearComidasETTPisos
                         CadenaSIN = CadenaSIN + " AND MONTH(r1.fechainicio) = '6'"
                     Case "JULIO"
                         MES = "07"
-                        ccc = "6"
-                        cif = "8"
+                        MesAnterior = "6"
+                        MesSiguiente = "8"
 
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
 
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '7'"
                         Else
@@ -265,12 +265,12 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "AGOSTO"
                         MES = "08"
-                        ccc = "7"
-                        cif = "9"
+                        MesAnterior = "7"
+                        MesSiguiente = "9"
 
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '8'"
@@ -286,12 +286,12 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "SEPTIEMBRE"
                         MES = "09"
-                        ccc = "8"
-                        cif = "10"
+                        MesAnterior = "8"
+                        MesSiguiente = "10"
 
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '9'"
@@ -307,12 +307,12 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "OCTUBRE"
                         MES = "10"
-                        ccc = "9"
-                        cif = "11"
+                        MesAnterior = "9"
+                        MesSiguiente = "11"
 
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '10'"
                         Else
@@ -327,11 +327,11 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "NOVIEMBRE"
                         MES = "11"
-                        ccc = "10"
-                        cif = "12"
+                        MesAnterior = "10"
+                        MesSiguiente = "12"
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '11'"
@@ -347,11 +347,11 @@ Partial Public Class PuntearComidasETTPisos
 
                     Case "DICIEMBRE"
                         MES = "12"
-                        ccc = "11"
-                        cif = "1"
+                        MesAnterior = "11"
+                        MesSiguiente = "1"
                         Dim fecha As Date = DateSerial(ComboBox1.Text, MES + 1, 0)
-                        Dim CadenafechaA4 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
-                        dnii = Trim(ComboBox1.Text) & MES & "01"
+                        Dim fecha2 As String = "1/" & MES & "/" & Trim(ComboBox1.Text)
+                        fecha3 = Trim(ComboBox1.Text) & MES & "01"
 
                         If CadenaSP = "" Then
                             CadenaSP = " AND MONTH(fechainicio) = '12'"
@@ -418,8 +418,8 @@ Partial Public Class PuntearComidasETTPisos
                         If cantidadARestar > 0 Then
                             ' DefaultButton2 makes Cancel the default, so pressing Enter does not
                             ' confirm the deletion.
-                            Dim msgbox823 As MsgBoxResult = MsgBox("Se han detectado " & cantidadARestar & " presencias en este cliente ¿Seguro que quieres eliminarlas y volver a puntear", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2, "CONFIRMACION")
-                            If msgbox823 = MsgBoxResult.Ok Then
+                            Dim aviso As MsgBoxResult = MsgBox("Se han detectado " & cantidadARestar & " presencias en este cliente ¿Seguro que quieres eliminarlas y volver a puntear", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2, "CONFIRMACION")
+                            If aviso = MsgBoxResult.Ok Then
                                 ' This has the same joins as the count, but it also
                                 ' requires company '1', no invoice number, not transferred
                                 ' and prfacturada 'N'. The number shown in the prompt can
@@ -443,7 +443,7 @@ Partial Public Class PuntearComidasETTPisos
                                     ' Fill only executes the DELETE here. The statement returns no
                                     ' rows, so the table stays empty.
                                     sdasErasepresen814B.Fill(dtErasePresen814B)
-                                    Dim rowscabezera823 As Integer = dtErasePresen814B.Rows.Count
+                                    Dim filas As Integer = dtErasePresen814B.Rows.Count
                                 Catch ex As Exception
                                     MsgBox("algo ha fallado eliminando presencias en SYDANIA" + vbCrLf + ex.Message)
                                     Me.Cursor = Cursors.Default
@@ -482,18 +482,18 @@ Partial Public Class PuntearComidasETTPisos
 
                                 Dim CadenaInsert As String = "insert into CLIENTESCERRADOSCOMIDAS ([CCEMPRESA],[CCCENTRO],[CCIDCLIENTE],[CCIDSUBCLIENTE],[CCMES],[CCYEAR])  
                                 values (@empresa,@centro,@cli,@cli2,@mes,@anio)"
-                                Dim sql8457 As SqlCommand = New SqlCommand(CadenaInsert, ConexionPrivavia)
-                                sql8457.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresptti), ""))
-                                sql8457.Parameters.AddWithValue("@centro", If(CStr(valorCentrptt), ""))
-                                sql8457.Parameters.AddWithValue("@cli", If(Cli, ""))
-                                sql8457.Parameters.AddWithValue("@cli2", If(CLI2, ""))
-                                sql8457.Parameters.AddWithValue("@mes", If(CStr(MES), ""))
-                                sql8457.Parameters.AddWithValue("@anio", ComboBox1.Text)
-                                Dim sdas8457 As SqlDataAdapter = New SqlDataAdapter(sql8457)
-                                Dim dataTableaaddd8457 As DataTable = New DataTable
-                                sql8457.CommandTimeout = 1000
+                                Dim sqlInsertCerrados As SqlCommand = New SqlCommand(CadenaInsert, ConexionPrivavia)
+                                sqlInsertCerrados.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresptti), ""))
+                                sqlInsertCerrados.Parameters.AddWithValue("@centro", If(CStr(valorCentrptt), ""))
+                                sqlInsertCerrados.Parameters.AddWithValue("@cli", If(Cli, ""))
+                                sqlInsertCerrados.Parameters.AddWithValue("@cli2", If(CLI2, ""))
+                                sqlInsertCerrados.Parameters.AddWithValue("@mes", If(CStr(MES), ""))
+                                sqlInsertCerrados.Parameters.AddWithValue("@anio", ComboBox1.Text)
+                                Dim sdasInsertCerrados As SqlDataAdapter = New SqlDataAdapter(sqlInsertCerrados)
+                                Dim dtInsertCerrados As DataTable = New DataTable
+                                sqlInsertCerrados.CommandTimeout = 1000
                                 Try
-                                    sdas8457.Fill(dataTableaaddd8457)
+                                    sdasInsertCerrados.Fill(dtInsertCerrados)
                                 Catch ex As Exception
                                     ' The run stops here, but any deletion already done for this
                                     ' site is not undone.
