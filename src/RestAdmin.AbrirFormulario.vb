@@ -86,50 +86,50 @@ Partial Public Class RestAdmin
     End Function
     'EN EL FILTRAR CLIENTE
     Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePickerra1.ValueChanged
-        Dim xia1 As String
-        Dim xja1 As String
-        Dim xka1 As String
+        Dim diadesde As String
+        Dim diahasta As String
+        Dim mesdesde As String
         ' Value is turned into text in the current culture's format, and the fixed positions
         ' assume dd/MM/yyyy with two-digit day and month. Other formats give wrong pieces.
-        xia1 = Mid(DateTimePickerra1.Value, 1, 2)
-        xja1 = Mid(DateTimePickerra2.Value, 1, 2)
-        xka1 = Mid(DateTimePickerra1.Value, 4, 2)
-        Dim xla1 As String
-        Dim xma1 As String
-        Dim xna1 As String
-        xla1 = Mid(DateTimePickerra2.Value, 4, 2)
-        xna1 = Mid(DateTimePickerra1.Value, 7, 4)
-        xma1 = Mid(DateTimePickerra2.Value, 7, 4)
-        FechaSalida2 = xna1 & xka1 & xia1
-        FechaSalida3 = xma1 & xla1 & xja1
+        diadesde = Mid(DateTimePickerra1.Value, 1, 2)
+        diahasta = Mid(DateTimePickerra2.Value, 1, 2)
+        mesdesde = Mid(DateTimePickerra1.Value, 4, 2)
+        Dim meshasta As String
+        Dim anyohasta As String
+        Dim anyodesde As String
+        meshasta = Mid(DateTimePickerra2.Value, 4, 2)
+        anyodesde = Mid(DateTimePickerra1.Value, 7, 4)
+        anyohasta = Mid(DateTimePickerra2.Value, 7, 4)
+        FechaSalida2 = anyodesde & mesdesde & diadesde
+        FechaSalida3 = anyohasta & meshasta & diahasta
         ' Rebuilt as yyyyMMdd so comparing the strings follows the calendar, e.g. 05/03/2024
         ' becomes "20240305" and sorts after "20231231".
         If FechaSalida2 > FechaSalida3 Then
-            FechaSalida2 = xia1 & "/" & xka1 & "/" & xna1
+            FechaSalida2 = diadesde & "/" & mesdesde & "/" & anyodesde
             ' Pulls the end up to the start date. This raises the end picker's own ValueChanged,
             ' which finds the dates equal and stops.
             DateTimePickerra2.Value = FechaSalida2
         End If
     End Sub
     Private Sub DateTimePicker2_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePickerra2.ValueChanged
-        Dim xiaB1 As String
-        Dim xjaB1 As String
-        Dim xkaB1 As String
-        xiaB1 = Mid(DateTimePickerra1.Value, 1, 2)
-        xjaB1 = Mid(DateTimePickerra2.Value, 1, 2)
-        xkaB1 = Mid(DateTimePickerra1.Value, 4, 2)
-        Dim xlaB1 As String
-        Dim xmaB1 As String
-        Dim xnaB1 As String
-        xlaB1 = Mid(DateTimePickerra2.Value, 4, 2)
-        xnaB1 = Mid(DateTimePickerra1.Value, 7, 4)
-        xmaB1 = Mid(DateTimePickerra2.Value, 7, 4)
-        FechaSalida2B = xnaB1 & xkaB1 & xiaB1
-        FechaSalida3B = xmaB1 & xlaB1 & xjaB1
+        Dim diadesde As String
+        Dim diahasta As String
+        Dim mesdesde As String
+        diadesde = Mid(DateTimePickerra1.Value, 1, 2)
+        diahasta = Mid(DateTimePickerra2.Value, 1, 2)
+        mesdesde = Mid(DateTimePickerra1.Value, 4, 2)
+        Dim meshasta As String
+        Dim anyohasta As String
+        Dim anyodesde As String
+        meshasta = Mid(DateTimePickerra2.Value, 4, 2)
+        anyodesde = Mid(DateTimePickerra1.Value, 7, 4)
+        anyohasta = Mid(DateTimePickerra2.Value, 7, 4)
+        FechaSalida2B = anyodesde & mesdesde & diadesde
+        FechaSalida3B = anyohasta & meshasta & diahasta
         ' Mirror of the start picker's check: an end earlier than the start moves the start back
         ' to it. Equal dates change nothing, so the two handlers don't loop.
         If FechaSalida3B < FechaSalida2B Then
-            FechaSalida3B = xjaB1 & "/" & xlaB1 & "/" & xmaB1
+            FechaSalida3B = diahasta & "/" & meshasta & "/" & anyohasta
             ' The dd/MM/yyyy string is read back as a date by the current culture, so it relies on
             ' the same format.
             DateTimePickerra1.Value = FechaSalida3B
