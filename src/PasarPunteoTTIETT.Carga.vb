@@ -32,11 +32,9 @@ Partial Public Class PasarPunteoTTIETT
         ' "2024".
         ComboBox5ano.Text = anioactual
 
-        Dim switchonformat5 = mesactual
-
         ' The month is an Integer but the cases are strings, so VB converts each case to a number
         ' before comparing. Month always returns 1 to 12, so exactly one case sets the month text.
-        Select Case switchonformat5
+        Select Case mesactual
 
             Case "1"
                 ComboBox7mes.Text = "ENERO"
@@ -89,11 +87,9 @@ Partial Public Class PasarPunteoTTIETT
 
     Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3emp.SelectedIndexChanged
         'ocultar si es AYT A PSA O SI ES ETT
-        Dim switchonformat4 = ComboBox3emp.Text
-
         ' Only "ETT" is handled. Any other company text leaves the company code, the branch list
         ' and its visibility as they were.
-        Select Case switchonformat4
+        Select Case ComboBox3emp.Text
 
             Case "ETT"
                 valorEmpresptti = "1"
