@@ -34,7 +34,7 @@ Partial Public Class Conciliacion
                 ' A % or _ typed by the user acts as a LIKE wildcard.
                 Dim BuscarCLIENTECOMPLETOr As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' ORDER BY CLNOMBRE", ConexionSYDANIA)
-                BuscarCLIENTECOMPLETOr.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                BuscarCLIENTECOMPLETOr.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                 BuscarCLIENTECOMPLETOr.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                 BuscarCLIENTECOMPLETOr.Parameters.AddWithValue("@nombre", TextBox8con.Text)
                 Dim DAD As New DataTable
@@ -91,10 +91,10 @@ Partial Public Class Conciliacion
                     inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
-                    BuscarCLIENTECOMPLETO.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                    BuscarCLIENTECOMPLETO.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                     BuscarCLIENTECOMPLETO.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                     BuscarCLIENTECOMPLETO.Parameters.AddWithValue("@nombre", TextBox8con.Text)
-                    BuscarCLIENTECOMPLETO.Parameters.AddWithValue("@idempleado", CStr(AsignacionVariables.IDEmpleado))
+                    BuscarCLIENTECOMPLETO.Parameters.AddWithValue("@idempleado", AsignacionVariables.IDEmpleado)
                     Dim dad1 As New DataTable
                     Dim adaptersql1 As New SqlDataAdapter(BuscarCLIENTECOMPLETO)
                     Try
@@ -123,7 +123,7 @@ Partial Public Class Conciliacion
                 where (clientes.clbloqueado = N'N') and CLEMPRESA = @empresa AND CLCENTRO = @centro
                                 and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
                     Dim BuscarCLIENTECOMPLETO201 As New SqlCommand(cadenasql2014, ConexionPrivavia)
-                    BuscarCLIENTECOMPLETO201.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                    BuscarCLIENTECOMPLETO201.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                     BuscarCLIENTECOMPLETO201.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                     BuscarCLIENTECOMPLETO201.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
                     Dim adaptersql201 As New SqlDataAdapter(BuscarCLIENTECOMPLETO201)
@@ -147,7 +147,7 @@ Partial Public Class Conciliacion
                     inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) ORDER BY CLNOMBRE", ConexionPrivavia)
-                    BuscarCLIENTECOMPLETOC.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                    BuscarCLIENTECOMPLETOC.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                     BuscarCLIENTECOMPLETOC.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                     BuscarCLIENTECOMPLETOC.Parameters.AddWithValue("@nombre", TextBox8con.Text)
                     BuscarCLIENTECOMPLETOC.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
@@ -201,7 +201,7 @@ Partial Public Class Conciliacion
                     Try
                         Dim BuscarCLIENTECOMPLETO3 As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO = @codigo ", ConexionSYDANIA)
-                        BuscarCLIENTECOMPLETO3.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                        BuscarCLIENTECOMPLETO3.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                         BuscarCLIENTECOMPLETO3.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                         BuscarCLIENTECOMPLETO3.Parameters.AddWithValue("@codigo", TextBox11con.Text)
                         Dim dadcentro3 As New DataTable
@@ -277,10 +277,10 @@ Partial Public Class Conciliacion
                     inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                      AND CLCODIGO = @codigo and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
-                        BuscarCLIENTECOMPLETO1.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                        BuscarCLIENTECOMPLETO1.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                         BuscarCLIENTECOMPLETO1.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                         BuscarCLIENTECOMPLETO1.Parameters.AddWithValue("@codigo", TextBox11con.Text)
-                        BuscarCLIENTECOMPLETO1.Parameters.AddWithValue("@idempleado", CStr(AsignacionVariables.IDEmpleado))
+                        BuscarCLIENTECOMPLETO1.Parameters.AddWithValue("@idempleado", AsignacionVariables.IDEmpleado)
                         Dim dad12 As New DataTable
                         Dim adaptersql12 As New SqlDataAdapter(BuscarCLIENTECOMPLETO1)
                         Try
@@ -307,7 +307,7 @@ Partial Public Class Conciliacion
                 where (clientes.clbloqueado = N'N') and CLEMPRESA = @empresa AND CLCENTRO = @centro
                                 and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
                         Dim BuscarCLIENTECOMPLETO01 As New SqlCommand(cadenasql9969, ConexionPrivavia)
-                        BuscarCLIENTECOMPLETO01.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                        BuscarCLIENTECOMPLETO01.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                         BuscarCLIENTECOMPLETO01.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                         BuscarCLIENTECOMPLETO01.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
                         Dim adaptersql011 As New SqlDataAdapter(BuscarCLIENTECOMPLETO01)
@@ -331,7 +331,7 @@ Partial Public Class Conciliacion
 				        inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                         WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                         AND CLCODIGO = @codigo and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) ORDER BY CLNOMBRE", ConexionPrivavia)
-                        BuscarCLIENTECOMPLETO2.Parameters.AddWithValue("@empresa", Convert.ToString(AsignacionVariables.valorEmpresaVCOn))
+                        BuscarCLIENTECOMPLETO2.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresaVCOn)
                         BuscarCLIENTECOMPLETO2.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                         BuscarCLIENTECOMPLETO2.Parameters.AddWithValue("@codigo", TextBox11con.Text)
                         BuscarCLIENTECOMPLETO2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))

@@ -397,9 +397,9 @@ Partial Public Class Conciliacion
     Private Sub AgregarParametrosConciliacion(cmd As SqlCommand)
         cmd.Parameters.AddWithValue("@fecha", Convert.ToString(USUARIOTXT))
         cmd.Parameters.AddWithValue("@idcliente", TextBox11con.Text)
-        cmd.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaVCOn))
+        cmd.Parameters.AddWithValue("@empresa", valorEmpresaVCOn)
         cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
-        cmd.Parameters.AddWithValue("@subcliente", Convert.ToString(CLI2))
+        cmd.Parameters.AddWithValue("@subcliente", CLI2)
         cmd.Parameters.AddWithValue("@varidcli", Convert.ToString(VarIdcli))
     End Sub
 

@@ -19,7 +19,7 @@ Partial Public Class Conciliacion
          WHERE  ccEMPRESA = @empresa AND ccCENTRO = @centro and 
          CCIDCLIENTE = @idcliente and ccmes = @mes AND 
          ccyear = @year", ConexionPrivavia)
-                Comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaVCOn))
+                Comando.Parameters.AddWithValue("@empresa", valorEmpresaVCOn)
                 Comando.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                 Comando.Parameters.AddWithValue("@idcliente", TextBox11con.Text)
                 Comando.Parameters.AddWithValue("@mes", Mes)
@@ -132,10 +132,10 @@ Partial Public Class Conciliacion
 						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO'  " & Cadena1 & "", ConexionPrivavia)
                     comando3.Parameters.AddWithValue("@fechainicio", If(USUARIOTXT, ""))
                     comando3.Parameters.AddWithValue("@idcliente", TextBox11con.Text)
-                    comando3.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaVCOn))
+                    comando3.Parameters.AddWithValue("@empresa", valorEmpresaVCOn)
                     comando3.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
                     comando3.Parameters.AddWithValue("@varidcli", Convert.ToString(VarIdcli))
-                    comando3.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+                    comando3.Parameters.AddWithValue("@idsubcliente", CLI2)
                     Dim Adaptador3 As New SqlDataAdapter(comando3)
                     Dim Tabla3 As New DataTable
                     Try
@@ -214,10 +214,10 @@ Partial Public Class Conciliacion
 						and RESTAURACION.tipocontrato = 'DIARIO DE CONTRATO'  " & filtro & "", ConexionPrivavia)
         comando.Parameters.AddWithValue("@fechainicio", If(USUARIOTXT, ""))
         comando.Parameters.AddWithValue("@idcliente", TextBox11con.Text)
-        comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaVCOn))
+        comando.Parameters.AddWithValue("@empresa", valorEmpresaVCOn)
         comando.Parameters.AddWithValue("@centro", Convert.ToString(valorcentrovcon))
         comando.Parameters.AddWithValue("@varidcli", Convert.ToString(VarIdcli))
-        comando.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+        comando.Parameters.AddWithValue("@idsubcliente", CLI2)
         Dim Adaptador As New SqlDataAdapter(comando)
         Dim Tabla As New DataTable
         Try

@@ -207,7 +207,7 @@ Partial Public Class Conciliacion
                     dtInsconci5.Parameters.AddWithValue("@IDSUBCLIENTE", centroa)
                     dtInsconci5.Parameters.AddWithValue("@FECHA", If(USUARIOTXT, ""))
                     dtInsconci5.Parameters.AddWithValue("@USUARIO", If(NOMBREACCESO, ""))
-                    dtInsconci5.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVCOn))
+                    dtInsconci5.Parameters.AddWithValue("@EMPRESA", valorEmpresaVCOn)
                     dtInsconci5.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorcentrovcon))
                     dtInsconci5.Parameters.AddWithValue("@DEPARTAMENTO", If(Dpto, ""))
                     ' The send time is stored as text in the current culture's format.
@@ -304,7 +304,7 @@ Partial Public Class Conciliacion
             dtInsconci5.Parameters.AddWithValue("@IDSUBCLIENTE", If(CLI2, ""))
             dtInsconci5.Parameters.AddWithValue("@FECHA", If(USUARIOTXT, ""))
             dtInsconci5.Parameters.AddWithValue("@USUARIO", If(NOMBREACCESO, ""))
-            dtInsconci5.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVCOn))
+            dtInsconci5.Parameters.AddWithValue("@EMPRESA", valorEmpresaVCOn)
             dtInsconci5.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorcentrovcon))
             dtInsconci5.Parameters.AddWithValue("@DEPARTAMENTO", If(Dpto, ""))
             dtInsconci5.Parameters.AddWithValue("@FECHAENVIO", CStr(DateTime.Now))
@@ -1268,7 +1268,7 @@ Partial Public Class Conciliacion
     Private Sub AgregarParametrosFiltro(cmd As SqlCommand)
         cmd.Parameters.AddWithValue("@FECHA", If(USUARIOTXT, ""))
         cmd.Parameters.AddWithValue("@IDCLIENTE", TextBox11con.Text)
-        cmd.Parameters.AddWithValue("@EMPRESA", Convert.ToString(valorEmpresaVCOn))
+        cmd.Parameters.AddWithValue("@EMPRESA", valorEmpresaVCOn)
         cmd.Parameters.AddWithValue("@CENTRO", Convert.ToString(valorcentrovcon))
         ' VarIdcli must be padded before each call. It is empty when the client code is longer
         ' than three characters, and the zone condition then compares against an empty string.

@@ -89,7 +89,7 @@ Partial Public Class Conciliacion
         ' leaves it unused.
         Dim comando As New SqlCommand(Sqlempresas, conex)
         comando.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt As New DataTable
         Dim adaptador As New SqlDataAdapter(comando)
         Try
@@ -199,7 +199,7 @@ Partial Public Class Conciliacion
         End If
         Dim comando4 As New SqlCommand(SqlCentrosI, conex)
         comando4.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        comando4.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando4.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt4 As New DataTable
         Dim adaptador4 As New SqlDataAdapter(comando4)
         Try
@@ -371,7 +371,7 @@ Partial Public Class Conciliacion
 
         Dim comando As New SqlCommand(SqlCentrosI, conex)
         comando.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt1 As New DataTable
         Dim adaptador As New SqlDataAdapter(comando)
         Try

@@ -84,7 +84,7 @@ Partial Public Class Conciliacion
             Dim cmd1 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where  " & varnadaquitar & " idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            cmd1.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            cmd1.Parameters.AddWithValue("@idempleado", IDEmpleado)
             cmd1.Parameters.AddWithValue("@cli", If(Cli, ""))
             cmd1.Parameters.AddWithValue("@empresa", If(valorEmpresaVCOn, ""))
             cmd1.Parameters.AddWithValue("@centro", If(CStr(valorcentrovcon), ""))
