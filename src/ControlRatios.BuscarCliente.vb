@@ -40,7 +40,7 @@ Partial Public Class ControlRatios
             cmd = New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3001.dbo.clientes
                 inner join no3001.dbo.cencli on clEMPRESA = cclempresa and clcodigo = cclcodigo 
                 where  clcodigo = @clivpe and CLEMPRESA = @empant AND CLCENTRO = @centro", cn)
-            cmd.Parameters.AddWithValue("@clivpe", Convert.ToString(CLIVPE))
+            cmd.Parameters.AddWithValue("@clivpe", CLIVPE)
             cmd.Parameters.AddWithValue("@empant", Convert.ToString(empant))
             cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentror))
 
@@ -86,7 +86,7 @@ Partial Public Class ControlRatios
             cmd = New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where  idcliente = @clivpe and CLEMPRESA = @empant AND CLCENTRO = @centro", cn)
-            cmd.Parameters.AddWithValue("@clivpe", Convert.ToString(CLIVPE))
+            cmd.Parameters.AddWithValue("@clivpe", CLIVPE)
             cmd.Parameters.AddWithValue("@empant", Convert.ToString(empant))
             cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentror))
             da = New SqlDataAdapter(cmd)
@@ -218,7 +218,7 @@ Partial Public Class ControlRatios
 
                     cmd = New SqlCommand("select clcodigo,clcentro, EMPRESA,centro from PRIVAVIA.dbo.DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo and clcentro = CENTRO 
                     where IDEMPLEADO = @idempleado ", cn)
-                    cmd.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    cmd.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     da = New SqlDataAdapter(cmd)
                     dt = New DataTable
 
@@ -244,7 +244,7 @@ Partial Public Class ControlRatios
                     cmd.Parameters.AddWithValue("@empant", Convert.ToString(empant))
                     cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentror))
                     cmd.Parameters.AddWithValue("@nombre", TextBox8VPETTr.Text)
-                    cmd.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    cmd.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                     Dim dt2 As New DataTable
                     Dim da2 As New SqlDataAdapter(cmd)

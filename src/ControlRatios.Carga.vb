@@ -43,7 +43,7 @@ Partial Public Class ControlRatios
         Dim empresas As String = ""
 
         Dim DA_Control As SqlCommand = New SqlCommand(Sqlempresas, sqlconexionr)
-        DA_Control.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        DA_Control.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim DT_PERS As DataTable = New DataTable
         Dim DA_PERS As SqlDataAdapter = New SqlDataAdapter(DA_Control)
         Try
@@ -152,7 +152,7 @@ Partial Public Class ControlRatios
         ' never references does no harm.
         DA_centro.Parameters.AddWithValue("@empresa", Convert.ToString(empresap))
         DA_centro.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        DA_centro.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        DA_centro.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim DT_centro As DataTable = New DataTable
         Dim DA_centrod As SqlDataAdapter = New SqlDataAdapter(DA_centro)
         Try
@@ -255,7 +255,7 @@ Partial Public Class ControlRatios
                         Dim datam As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from PRIVAVIA.dbo.DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo and clcentro = CENTRO 
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = CENTRO 
                 where IDEMPLEADO = @idempleado ", sqlconeA)
-                        datam.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                        datam.Parameters.AddWithValue("@idempleado", IDEmpleado)
                         Dim DA_Clien3 As SqlDataAdapter = New SqlDataAdapter(datam)
                         Dim DT_Clien3 As DataTable = New DataTable
                         Try
@@ -282,7 +282,7 @@ Partial Public Class ControlRatios
                         DA_Clien.Parameters.AddWithValue("@empresa", Convert.ToString(empant))
                         DA_Clien.Parameters.AddWithValue("@centro", Convert.ToString(valorCentror))
                         DA_Clien.Parameters.AddWithValue("@codigo", TextBox11VPETTr.Text)
-                        DA_Clien.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                        DA_Clien.Parameters.AddWithValue("@idempleado", IDEmpleado)
                         Dim DT_Clien As DataTable = New DataTable
                         Dim DA_Clie As SqlDataAdapter = New SqlDataAdapter(DA_Clien)
                         Try

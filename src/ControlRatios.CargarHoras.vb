@@ -272,7 +272,7 @@ END AS DifTiempo
                     horcontra = row.Cells("contrato").Value
                     Dim arraatot(2) As String
                     If horatot > 0 Then
-                        Dim cadtot As String = Convert.ToString(horatot)
+                        Dim cadtot As String = horatot
                         ' The hours text is split on a comma, so this relies on the current
                         ' culture writing decimals with a comma. The numeric(10,2) column gives a
                         ' two-digit fraction such as 7,50, which the bands below assume.
@@ -499,7 +499,7 @@ END AS DifTiempo
                     horcontra = row.Cells("contrato").Value
                     Dim arraatot(2) As String
                     If horatot > 0 Then
-                        Dim cadtot As String = Convert.ToString(horatot)
+                        Dim cadtot As String = horatot
                         arraatot = Split(cadtot, ",")
                         Dim horaslab As String = arraatot(0)
                         Dim catega As Object
