@@ -106,7 +106,7 @@ Public Class CorreosConciliacion
         Dim consulta As New SqlCommand(Command, conc)
         ' The authorised query text has no @idempleado. The parameter is added for both texts
         ' because they share this command.
-        consulta.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        consulta.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dtEmpresas As New DataTable
         Dim DaEmpresas As New SqlDataAdapter(consulta)
         Try
@@ -207,7 +207,7 @@ Public Class CorreosConciliacion
         End If
         Dim consult As New SqlCommand(command5, conc)
         consult.Parameters.AddWithValue("@empresa", Convert.ToString(empresaText))
-        consult.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        consult.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dtCentros As New DataTable
         Dim da As New SqlDataAdapter(consult)
         Try
@@ -308,7 +308,7 @@ Public Class CorreosConciliacion
                 Dim comand As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                comand.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                comand.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                 Dim da1 As New SqlDataAdapter(comand)
                 Dim dt1 As DataTable = New DataTable
@@ -337,7 +337,7 @@ Public Class CorreosConciliacion
                 Privavia.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaGC))
                 Privavia.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroGC))
                 Privavia.Parameters.AddWithValue("@nombre", TextBox8gc.Text)
-                Privavia.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                Privavia.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim dt3 As DataTable = New DataTable
                 Dim da3 As New SqlDataAdapter(Privavia)
                 Try
@@ -411,7 +411,7 @@ Public Class CorreosConciliacion
                     Dim comand As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    comand.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    comand.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                     Dim da1 As New SqlDataAdapter(comand)
                     Dim dt1 As DataTable = New DataTable
@@ -473,7 +473,7 @@ Public Class CorreosConciliacion
                                     AND CLCODIGO  = @cli", ConexionSYDANIA)
         Comand.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaGC))
         Comand.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroGC))
-        Comand.Parameters.AddWithValue("@cli", Convert.ToString(Cli))
+        Comand.Parameters.AddWithValue("@cli", Cli)
         Dim da As New SqlDataAdapter(Comand)
         Dim dt As DataTable = New DataTable
         Try
@@ -507,7 +507,7 @@ Public Class CorreosConciliacion
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
         ' Subclients are left out when their name is one of the literal values above or contains
         ' the quoted fragments, and when blocked. A null cclbloqueado counts as not blocked.
-        coman.Parameters.AddWithValue("@cli", Convert.ToString(Cli))
+        coman.Parameters.AddWithValue("@cli", Cli)
         coman.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaGC))
         coman.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroGC))
         Dim dt1 As DataTable = New DataTable
@@ -576,7 +576,7 @@ Public Class CorreosConciliacion
         ' Both parameters are always sent. When Cadena1 has no @idsubcliente, that value goes
         ' unused.
         comando.Parameters.AddWithValue("@idcliente", TextBox11gc.Text)
-        comando.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+        comando.Parameters.AddWithValue("@idsubcliente", CLI2)
         Dim DataAdapter As New SqlDataAdapter(comando)
         Dim Tabla As New DataTable
         Try
@@ -715,7 +715,7 @@ Public Class CorreosConciliacion
         @correo,@tipo,@tiponombre,@fijo,@movil FROM [CORRCONCILIA] WITH (UPDLOCK, HOLDLOCK)", ConexionPrivavia)
         acu.Parameters.AddWithValue("@idcorreo", Convert.ToString(nuevaID))
         acu.Parameters.AddWithValue("@idcliente", TextBox11gc.Text)
-        acu.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+        acu.Parameters.AddWithValue("@idsubcliente", CLI2)
         acu.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaGC))
         acu.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroGC))
         acu.Parameters.AddWithValue("@nombre", TextBox2.Text)
@@ -749,7 +749,7 @@ Public Class CorreosConciliacion
         comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaGC))
         comando.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroGC))
         comando.Parameters.AddWithValue("@idcliente", TextBox11gc.Text)
-        comando.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+        comando.Parameters.AddWithValue("@idsubcliente", CLI2)
         Dim DataAdapter As New SqlDataAdapter(comando)
         Dim Tabla As New DataTable
         Try
@@ -894,7 +894,7 @@ Public Class CorreosConciliacion
         comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaGC))
         comando.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroGC))
         comando.Parameters.AddWithValue("@idcliente", TextBox11gc.Text)
-        comando.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+        comando.Parameters.AddWithValue("@idsubcliente", CLI2)
         Dim DataAdapter As New SqlDataAdapter(comando)
         Dim Tabla As New DataTable
         Try
@@ -1009,9 +1009,9 @@ Public Class CorreosConciliacion
             Exit Sub
         End If
         Dim consult As New SqlCommand(command5, conc)
-        consult.Parameters.AddWithValue("@empresa", Convert.ToString(empresaText))
+        consult.Parameters.AddWithValue("@empresa", empresaText)
         consult.Parameters.AddWithValue("@empresap", Convert.ToString(empresaTextP))
-        consult.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        consult.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dtCentros As New DataTable
         Dim da As New SqlDataAdapter(consult)
         Try
