@@ -171,7 +171,7 @@ Public Class CuadranteAnual
         Dim COMANDOCO As New SqlCommand(consulta, ConexionPrivavia)
         ' This parameter is added for both queries; the unrestricted one does not reference
         ' @IDEMPLEADO and ignores it.
-        COMANDOCO.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        COMANDOCO.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
         Dim DATATABLECO As New DataTable
         Dim DAco As New SqlDataAdapter(COMANDOCO)
         Try
@@ -276,7 +276,7 @@ Public Class CuadranteAnual
         ' passed here would be matched as one string, not as several companies.
         COMANDO.Parameters.AddWithValue("@EMPRESA", Convert.ToString(Empresa))
         COMANDO.Parameters.AddWithValue("@DPTO", Trim(AsignacionVariables.VarIDDPTOUsuario))
-        COMANDO.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        COMANDO.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
         Dim DATATABLEC As New DataTable
         Dim DAc2 As New SqlDataAdapter(COMANDO)
         Try
@@ -918,7 +918,7 @@ union all
 
         Dim COMANDO As New SqlCommand(consulta2, ConexionPrivavia)
         COMANDO.Parameters.AddWithValue("@EMPRESA", Convert.ToString(Valorneg))
-        COMANDO.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        COMANDO.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
         Dim DATATABLEC As New DataTable
         Dim DAc2 As New SqlDataAdapter(COMANDO)
         Try
@@ -1043,7 +1043,7 @@ union all
         Dim cadenaCO As String = ""
         Dim COMANDOCO As New SqlCommand(consulta, ConexionPrivavia)
         COMANDOCO.Parameters.AddWithValue("@DPTO", Trim(AsignacionVariables.VarIDDPTOUsuario))
-        COMANDOCO.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        COMANDOCO.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
         Dim DATATABLECO As New DataTable
         Dim DAco As New SqlDataAdapter(COMANDOCO)
         Try
