@@ -195,7 +195,7 @@ Public Class ParteNaranja
         Else
             cmd20.Parameters.AddWithValue("@empresa", If(empr2, ""))
         End If
-        cmd20.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        cmd20.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt20 As New DataTable
         Dim da20 As New SqlDataAdapter(cmd20)
         Try
@@ -329,7 +329,7 @@ Public Class ParteNaranja
             End If
             Dim empr = ""
             Comando2 = New SqlCommand(consulta, Conexion2)
-            Comando2.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            Comando2.Parameters.AddWithValue("@idempleado", IDEmpleado)
             Dim dt12 As New DataTable
             Dim da12 As New SqlDataAdapter(Comando2)
             Try
@@ -420,7 +420,7 @@ Public Class ParteNaranja
             ' Branches are loaded for the first company only; picking another company reloads them
             ' in ListBoxempguvGC_Click.
             cmd11.Parameters.AddWithValue("@empresa", Convert.ToString(emprCentro))
-            cmd11.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            cmd11.Parameters.AddWithValue("@idempleado", IDEmpleado)
             Dim dt11 As New DataTable
             Dim da11 As New SqlDataAdapter(cmd11)
             Try
@@ -473,7 +473,7 @@ Public Class ParteNaranja
             privavia.[dbo].[Empleado] on CLCODIGO = idcliente and clempresa = empresa and clcentro = centro inner join cencli on 
             idcliente = cclcodigo and idsubcliente = cclcentrocliente  and empresa = cclempresa and centro = cclcentro 
             WHERE id = @idempleado", ConexionSYDANIA)
-            CmdSYDANIA.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            CmdSYDANIA.Parameters.AddWithValue("@idempleado", IDEmpleado)
             Dim dt2 As New DataTable
             Dim da2 As New SqlDataAdapter(CmdSYDANIA)
 
@@ -492,7 +492,7 @@ Public Class ParteNaranja
                 inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                CmdCod.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                CmdCod.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim da4 As New SqlDataAdapter(CmdCod)
                 Dim dt5 As New DataTable
                 Try
@@ -511,7 +511,7 @@ Public Class ParteNaranja
                 inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo
                 WHERE (CLBLOQUEADO = 'N') AND IDEMPLEADO = @idempleado 
                                     ORDER BY CLNOMBRE", ConexionPrivavia)
-                CmdCliSub.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                CmdCliSub.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim dtCliSub As New DataTable
                 Dim daCliSub As New SqlDataAdapter(CmdCliSub)
                 Try
@@ -666,7 +666,7 @@ Public Class ParteNaranja
         cmd13.Parameters.AddWithValue("@cli", If(Cli, ""))
         cmd13.Parameters.AddWithValue("@cli2", If(CLI2, ""))
         ' Only the join built without Guardia references @idempleado.
-        cmd13.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        cmd13.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim da13 As New SqlDataAdapter(cmd13)
         Dim dt13 As New DataTable
 
@@ -1091,7 +1091,7 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
         cmd13.Parameters.AddWithValue("@sydania", If(TTIALD, ""))
         cmd13.Parameters.AddWithValue("@cli", If(Cli, ""))
         cmd13.Parameters.AddWithValue("@cli2", If(CLI2, ""))
-        cmd13.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        cmd13.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim da13 As New SqlDataAdapter(cmd13)
         Dim dt13 As New DataTable
 
@@ -1212,7 +1212,7 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
                 Dim cmd2 = New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 " & con & " ", ConexionPrivavia)
-                cmd2.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                cmd2.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim da4 As New SqlDataAdapter(cmd2)
                 Dim dt5 As New DataTable
                 Try
@@ -1237,7 +1237,7 @@ FROM            RESTAURACION INNER JOIN PISOS ON RESTAURACION.ID = PISOS.IDPETIC
                 cmd3.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaPNA))
                 cmd3.Parameters.AddWithValue("@centro", Convert.ToString(valorCentropNA))
                 cmd3.Parameters.AddWithValue("@texto", TextBox8.Text)
-                cmd3.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                cmd3.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                 Dim dt14 As New DataTable
                 Dim da3 As New SqlDataAdapter(cmd3)
