@@ -749,7 +749,7 @@ Public Class MandarOS
                     values (1,@centro,200,@contrato,@empleado,@fecha)", ConexionSYDANIA)
                     coma.Parameters.AddWithValue("@centro", DataGridViewOS.Rows(g).Cells("ctcentro").Value)
                     coma.Parameters.AddWithValue("@contrato", contrato)
-                    coma.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+                    coma.Parameters.AddWithValue("@empleado", IDEmpleado)
                     coma.Parameters.AddWithValue("@fecha", CStr(DateTime.Now))
 
                     Dim adaptee As New SqlDataAdapter(coma)
