@@ -125,9 +125,9 @@ Public Class gridlibre
         End If
 
         Dim consultaprincipal As SqlCommand = New SqlCommand(consultacucdisp, ConexionPrivavia)
-        consultaprincipal.Parameters.AddWithValue("@empresa", Convert.ToString(ppturempc))
-        consultaprincipal.Parameters.AddWithValue("@centro", Convert.ToString(ppturcentc))
-        consultaprincipal.Parameters.AddWithValue("@cliente", Convert.ToString(ppturclic))
+        consultaprincipal.Parameters.AddWithValue("@empresa", ppturempc)
+        consultaprincipal.Parameters.AddWithValue("@centro", ppturcentc)
+        consultaprincipal.Parameters.AddWithValue("@cliente", ppturclic)
         consultaprincipal.Parameters.AddWithValue("@mes", Convert.ToString(ppturmesc))
         consultaprincipal.Parameters.AddWithValue("@ano", Convert.ToString(ppturañoc))
         Dim sda As SqlDataAdapter = New SqlDataAdapter(consultaprincipal)
@@ -1551,9 +1551,9 @@ siguientecelda:
 
 
         Dim consultaprincipal As SqlCommand = New SqlCommand(consultacucdisp, ConexionPrivavia)
-        consultaprincipal.Parameters.AddWithValue("@empresa", Convert.ToString(ppturempc))
-        consultaprincipal.Parameters.AddWithValue("@centro", Convert.ToString(ppturcentc))
-        consultaprincipal.Parameters.AddWithValue("@cliente", Convert.ToString(ppturclic))
+        consultaprincipal.Parameters.AddWithValue("@empresa", ppturempc)
+        consultaprincipal.Parameters.AddWithValue("@centro", ppturcentc)
+        consultaprincipal.Parameters.AddWithValue("@cliente", ppturclic)
         consultaprincipal.Parameters.AddWithValue("@mes", Convert.ToString(Mescu))
         consultaprincipal.Parameters.AddWithValue("@ano", ComboBoxañocu.Text)
         Dim sda As SqlDataAdapter = New SqlDataAdapter(consultaprincipal)
