@@ -82,24 +82,24 @@ Partial Public Class PuntearETT
         End Try
         Dim numtra1b As Integer = GrdGeneral1b.Rows.Count
         Dim mensaje1b = "¿Estas seguro de añadir el coste extra del cliente " & idclips & " de " & numtra1b & " trabajadores?"
-        Dim BORRAR1b = MsgBox(mensaje1b, MsgBoxStyle.YesNo)
+        Dim respuesta1b = MsgBox(mensaje1b, MsgBoxStyle.YesNo)
         ' Answering No skips both inserts and leaves without reloading the list or showing the
         ' success message.
-        If BORRAR1b = MsgBoxResult.Yes Then
+        If respuesta1b = MsgBoxResult.Yes Then
             ' Turns a decimal comma into a dot, so "12,50" is sent as "12.50". The same text is
             ' stored in both mvprecio and mvprefac.
             Dim texto1b As String = Replace(TextBox1mov.Text, ",", ".")
             ' If an insert fails, the method exits. Rows already inserted for earlier workers
             ' stay, and the client is not added to CLIENTESFACTURADOS.
             For cont1b As Integer = 0 To GrdGeneral1b.Rows.Count - 1
-                Dim dnii1b As String = Convert.ToString(GrdGeneral1b.Rows(cont1b).Item("cpd"))
-                Dim Docc1b As String = Convert.ToString(GrdGeneral1b.Rows(cont1b).Item("cttrabajador"))
+                Dim cpd1b As String = Convert.ToString(GrdGeneral1b.Rows(cont1b).Item("cpd"))
+                Dim trabajador1b As String = Convert.ToString(GrdGeneral1b.Rows(cont1b).Item("cttrabajador"))
                 ' The date part goes as a date, so neither the culture nor the server's date
                 ' format settings change it.
                 Dim fechaa1b As Date = Convert.ToDateTime(GrdGeneral1b.Rows(cont1b).Item("fecha")).Date
                 Dim comando4b1b As New SqlCommand("select mvlinea from [movtos] 
                 where mvcpd = @cpd", ConexionSYDANIA)
-                comando4b1b.Parameters.AddWithValue("@cpd", dnii1b)
+                comando4b1b.Parameters.AddWithValue("@cpd", cpd1b)
                 ' Stays 1 when the worker has no movement lines yet.
                 Dim numerolinea1b As Integer = 1
                 Dim dbLector2b1b As New SqlDataAdapter(comando4b1b)
@@ -153,9 +153,9 @@ Partial Public Class PuntearETT
       @precio,'0','N','N',@cliente,@subcliente,@precio,'0')"
                 Dim sqlcomm1 = New SqlCommand(cadena2b1b, ConexionSYDANIA)
                 sqlcomm1.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrpttE))
-                sqlcomm1.Parameters.AddWithValue("@cpd", dnii1b)
+                sqlcomm1.Parameters.AddWithValue("@cpd", cpd1b)
                 sqlcomm1.Parameters.AddWithValue("@linea", numerolinea1b)
-                sqlcomm1.Parameters.AddWithValue("@trabajador", Docc1b)
+                sqlcomm1.Parameters.AddWithValue("@trabajador", trabajador1b)
                 sqlcomm1.Parameters.AddWithValue("@fecha", fechaa1b)
                 sqlcomm1.Parameters.AddWithValue("@precio", texto1b)
                 sqlcomm1.Parameters.AddWithValue("@cliente", Convert.ToString(idclips))
@@ -278,15 +278,15 @@ Partial Public Class PuntearETT
             If chk = True Then
                 idclips = rows.Cells("IDCLIENTE").Value
                 idsubclips = rows.Cells("IDSUBCLIENTE").Value
-                Dim cadena2b11a As String
-                cadena2b11a = "insert into CLIENTESFACTURADOS ( [CCFEMPRESA]
+                Dim cadena2b11b As String
+                cadena2b11b = "insert into CLIENTESFACTURADOS ( [CCFEMPRESA]
       ,[CCFCENTRO]
       ,[CCFIDCLIENTE]
       ,[CCFIDSUBCLIENTE]
       ,[CCFMES]
       ,[CCFYEAR]) values ('1',@centro,@cliente,@subcliente,@mes
       ,@year)"
-                Dim sqlcomm11 = New SqlCommand(cadena2b11a, ConexionPrivavia)
+                Dim sqlcomm11 = New SqlCommand(cadena2b11b, ConexionPrivavia)
                 sqlcomm11.Parameters.AddWithValue("@centro", Convert.ToString(valorCentrpttE))
                 sqlcomm11.Parameters.AddWithValue("@cliente", Convert.ToString(idclips))
                 sqlcomm11.Parameters.AddWithValue("@subcliente", Convert.ToString(idsubclips))
