@@ -206,16 +206,16 @@ Public Class MandarOS
 
         ' Answering No skips only the generation. The grid is still reloaded and the completion
         ' message still appears.
-        Dim master As MsgBoxResult
+        Dim respuesta As MsgBoxResult
 
-        master = MsgBox("Se van a enviar " & conto & " OS", MsgBoxStyle.YesNo, "¿Esta seguro?")
+        respuesta = MsgBox("Se van a enviar " & conto & " OS", MsgBoxStyle.YesNo, "¿Esta seguro?")
 
         ' The wait cursor is set before the answer is checked and is restored only after the
         ' reload at the end.
         Me.Cursor = Cursors.WaitCursor
 
 
-        If master = MsgBoxResult.Yes Then
+        If respuesta = MsgBoxResult.Yes Then
             conto = 0
             Dim fecha, nombre, cpos, funcion, contrato, trabajador, obra, grupo, salon, iddpto, codcpt, base, transporte
 
