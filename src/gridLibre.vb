@@ -382,13 +382,13 @@ Public Class gridlibre
         Dim nDias As Integer = Mid(f12, 1, 2)
 
         Dim sumaporcolumaux = 0
-        ' empdigi is the row being processed. It starts at 4 because the first group header, when
-        ' there is one, always sits at row 3. Cells of rows below empdigi are skipped. Each
+        ' filaactual is the row being processed. It starts at 4 because the first group header, when
+        ' there is one, always sits at row 3. Cells of rows below filaactual are skipped. Each
         ' finished line, each line with an empty name and each header moves it on by one.
-        Dim empdigi = 4
+        Dim filaactual = 4
         Dim ndiastrabajador As Double = 0
         Dim conthoras As Double = 0
-        Dim miercoles = 0
+        Dim sumalinea = 0
         Dim contdias = 0
         Dim contdedias = 0
 
@@ -407,12 +407,12 @@ Public Class gridlibre
                 If ctrl.Size.Width = 190 And ctrl.AccessibleName <= FINLineas - 2 Then
 
                     If ctrl.Text = "" Then
-                        empdigi = empdigi + 1
+                        filaactual = filaactual + 1
                     End If
                 End If
 
                 'comrpbar que se ponen las hroas del trabajdor
-                If ctrl.AccessibleName > 1 And ctrl.AccessibleName <= FINLineas - 2 And ctrl.Name = 3 And ctrl.Text = "" And empdigi = ctrl.AccessibleName Then
+                If ctrl.AccessibleName > 1 And ctrl.AccessibleName <= FINLineas - 2 And ctrl.Name = 3 And ctrl.Text = "" And filaactual = ctrl.AccessibleName Then
                     MsgBox("Falta poner las horas del trabajador")
                     Exit Sub
                 End If
@@ -427,29 +427,29 @@ Public Class gridlibre
 
                 ' Hor divided by 5 is what each counted day adds to the hours total: 40 gives 8. A
                 ' non-numeric Hor raises an error that is not caught here.
-                If ctrl.Name = 3 And empdigi = ctrl.AccessibleName Then
+                If ctrl.Name = 3 And filaactual = ctrl.AccessibleName Then
                     ndiastrabajador = ctrl.Text / 5
                 End If
 
 
-                ' Only group headers are wider than 1000; once empdigi has reached a header's row,
+                ' Only group headers are wider than 1000; once filaactual has reached a header's row,
                 ' it moves past it.
                 If ctrl.Size.Width > 1000 Then
 
-                    If empdigi <= ctrl.AccessibleName Then
+                    If filaactual <= ctrl.AccessibleName Then
 
-                        empdigi = empdigi + 1
+                        filaactual = filaactual + 1
 
                     End If
                 End If
-                If empdigi > ctrl.AccessibleName Then
+                If filaactual > ctrl.AccessibleName Then
                     Continue For
                 End If
 
                 'columas para el calendario, que empiezan en la cuarta en adelante hasta el numero de dias del mes
                 If ctrl.AccessibleName > 1 And ctrl.AccessibleName <= FINLineas - 2 And (ctrl.Name > 3 And ctrl.Name <= nDias + 3) Then
 
-                    If empdigi = ctrl.AccessibleName Then
+                    If filaactual = ctrl.AccessibleName Then
 
                         If ctrl.Name > 3 And ctrl.Name <= nDias + 3 Then
 
@@ -490,7 +490,7 @@ Public Class gridlibre
                                 Try
                                     sumaporcolumaux = sumaporcolumaux + ctrl.Text
 
-                                    miercoles = miercoles + ctrl.Text
+                                    sumalinea = sumalinea + ctrl.Text
 
                                     contdedias = contdedias + 1
                                     ArrayParaGuardarasignadas(ctrl.AccessibleName, 0) = ctrl.AccessibleName
@@ -514,14 +514,14 @@ siguientecelda:
 
                 End If
                 If ctrl.AccessibleName > 1 And ctrl.AccessibleName <= FINLineas And ctrl.Name = nDias + 5 Then
-                    ctrl.Text = miercoles
-                    miercoles = 0
+                    ctrl.Text = sumalinea
+                    sumalinea = 0
                 End If
                 If ctrl.AccessibleName > 1 And ctrl.AccessibleName <= FINLineas And ctrl.Name = nDias + 6 Then
                     ctrl.Text = contdedias
                 End If
 
-                ' This is the line's closing column: hours = counted days × Hor / 5, then empdigi
+                ' This is the line's closing column: hours = counted days × Hor / 5, then filaactual
                 ' moves to the next row. Example for a 30-day month: Hor is 40, and 20 numeric
                 ' cells total 240. Add 4 codes with CULYCONTLIB 1 and 2 with CULYCONTDIAS 1. The
                 ' result is Lib 4, Hbs 240, Dias 22 and Hor 176.
@@ -531,7 +531,7 @@ siguientecelda:
                     ctrl.Text = conthoras
                     conthoras = 0
                     contdedias = 0
-                    empdigi = empdigi + 1
+                    filaactual = filaactual + 1
 
                 End If
 
@@ -539,21 +539,21 @@ siguientecelda:
 
         Next
 
-        ' Second pass over the summary rows: empdigi is now the Asignadas row, + 1 is Ocupación
+        ' Second pass over the summary rows: filaactual is now the Asignadas row, + 1 is Ocupación
         ' and + 2 is Diferencia. Only day columns that held at least one number are touched. For
         ' any other column ArrayParaGuardarasignadas(Name, 1) stays 0, and no Name is "0".
-        empdigi = FINLineas - 1
+        filaactual = FINLineas - 1
 
         For Each ctrl As Control In FlowLayoutPanelcu.Controls
 
             If TypeOf ctrl Is TextBox Then
 
-                If ctrl.Name = ArrayParaGuardarasignadas(ctrl.Name, 1) And ctrl.AccessibleName = empdigi Then
+                If ctrl.Name = ArrayParaGuardarasignadas(ctrl.Name, 1) And ctrl.AccessibleName = filaactual Then
                     ctrl.Text = ArrayParaGuardarasignadas(ctrl.Name, 2)
                 End If
 
                 ' Ocupación text that does not sort above "0", empty included, counts as 0.
-                If ctrl.Name = ArrayParaGuardarasignadas(ctrl.Name, 1) And ctrl.AccessibleName = empdigi + 1 Then
+                If ctrl.Name = ArrayParaGuardarasignadas(ctrl.Name, 1) And ctrl.AccessibleName = filaactual + 1 Then
 
                     If ctrl.Text > "0" Then
                         ArrayParaGuardarasignadas(ctrl.Name, 3) = "0"
@@ -569,7 +569,7 @@ siguientecelda:
                 ' Diferencia = assigned minus Ocupación, so a day with 45 assigned and Ocupación
                 ' 50 shows -5. A single pass works only because Asignadas, Ocupación and
                 ' Diferencia come in that order.
-                If ctrl.Name = ArrayParaGuardarasignadas(ctrl.Name, 1) And ctrl.AccessibleName = empdigi + 2 Then
+                If ctrl.Name = ArrayParaGuardarasignadas(ctrl.Name, 1) And ctrl.AccessibleName = filaactual + 2 Then
                     ctrl.Text = ArrayParaGuardarasignadas(ctrl.Name, 2) - ArrayParaGuardarasignadas(ctrl.Name, 3)
                 End If
 
@@ -606,7 +606,7 @@ siguientecelda:
         Dim contlenc = 0
         Dim contvarios = 0
         Dim nombrecliente
-        Dim cuantosdiasposmesforaner = 0
+        Dim columnaLib = 0
 
 
         Dim consulat As SqlCommand = New SqlCommand("SELECT CUIDCLIENTE,CUEMPRESA,CUGOBER,CUPISOS,CUZONAS,CUVALET,CUMES,CUANO,CUCENTRO,clnombre
@@ -686,7 +686,7 @@ siguientecelda:
 
         '-------------------------------- fin dar valor laberl mes ,año , cliente ----------
 
-        Dim conperesaincoporactonew = 0
+        Dim contcabeceras = 0
         Dim ptsy = 0
         Dim ptg = 0
         Dim contpx = 0
@@ -922,13 +922,13 @@ siguientecelda:
                         ' and Hor land on tmp 33 to 36, Names "34" to "37". Those are the nDias +
                         ' 4 to nDias + 7 columns that Button2_Click writes to. Worker rows read
                         ' this value, so row 2 must be built before them.
-                        If cuantosdiasposmesforaner = 0 Then
+                        If columnaLib = 0 Then
 
-                            cuantosdiasposmesforaner = tmp
+                            columnaLib = tmp
 
                         End If
 
-                        If cuantosdiasposmesforaner = tmp Then
+                        If columnaLib = tmp Then
 
                             textboxn.Text = "Lib"
 
@@ -936,7 +936,7 @@ siguientecelda:
 
                         End If
 
-                        If cuantosdiasposmesforaner + 1 = tmp Then
+                        If columnaLib + 1 = tmp Then
 
                             textboxn.Text = "Hbs"
 
@@ -944,14 +944,14 @@ siguientecelda:
 
                         End If
 
-                        If cuantosdiasposmesforaner + 2 = tmp Then
+                        If columnaLib + 2 = tmp Then
 
                             textboxn.Text = "Dias"
 
                             GoTo 30
 
                         End If
-                        If cuantosdiasposmesforaner + 3 = tmp Then
+                        If columnaLib + 3 = tmp Then
 
                             textboxn.Text = "Hor"
                             GoTo 30
@@ -994,7 +994,7 @@ siguientecelda:
                         ' steps past totaldefilas.
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                         ptg = 1
                     End If
                     textboxn.TabIndex = s
@@ -1004,10 +1004,10 @@ siguientecelda:
                 End If
 
                 ' The flag is needed here. Placing the header raises both tm and
-                ' conperesaincoporactonew by one, so this equality still holds on the next step,
+                ' contcabeceras by one, so this equality still holds on the next step,
                 ' and without ptsy the header would be added again. Every later group has its own
                 ' flag for the same reason.
-                If conti > 0 And tm = 3 + contgo + conperesaincoporactonew And ptsy = 0 Then
+                If conti > 0 And tm = 3 + contgo + contcabeceras And ptsy = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1019,7 +1019,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                         ptsy = 1
 
                     End If
@@ -1029,7 +1029,7 @@ siguientecelda:
                     Continue For
                 End If
 
-                If cantidadspisosex > 0 And tm = 3 + contgo + conti + conperesaincoporactonew And ptf = 0 Then
+                If cantidadspisosex > 0 And tm = 3 + contgo + conti + contcabeceras And ptf = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1042,7 +1042,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                         ptf = 1
                     End If
                     textboxn.TabIndex = s
@@ -1051,7 +1051,7 @@ siguientecelda:
                     Continue For
                 End If
 
-                If contjs > 0 And tm = 3 + contgo + conti + cantidadspisosex + conperesaincoporactonew And contpx = 0 Then
+                If contjs > 0 And tm = 3 + contgo + conti + cantidadspisosex + contcabeceras And contpx = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1064,7 +1064,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                         contpx = 1
                     End If
                     textboxn.TabIndex = s
@@ -1073,7 +1073,7 @@ siguientecelda:
                     Continue For
                 End If
 
-                If contk > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + conperesaincoporactonew And contzonas = 0 Then
+                If contk > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contcabeceras And contzonas = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1086,7 +1086,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                     End If
                     textboxn.TabIndex = s
                     FlowLayoutPanelcu.Controls.Add(textboxn)
@@ -1094,7 +1094,7 @@ siguientecelda:
                     Continue For
                 End If
 
-                If contcristal > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + conperesaincoporactonew And contvalet = 0 Then
+                If contcristal > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcabeceras And contvalet = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1107,7 +1107,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                     End If
                     textboxn.TabIndex = s
                     FlowLayoutPanelcu.Controls.Add(textboxn)
@@ -1116,7 +1116,7 @@ siguientecelda:
                 End If
 
 
-                If contlenc > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + conperesaincoporactonew And contcristalero = 0 Then
+                If contlenc > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + contcabeceras And contcristalero = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1129,7 +1129,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                     End If
                     textboxn.TabIndex = s
                     FlowLayoutPanelcu.Controls.Add(textboxn)
@@ -1137,7 +1137,7 @@ siguientecelda:
                     Continue For
                 End If
 
-                If contconven > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + contlenc + conperesaincoporactonew And contlence = 0 Then
+                If contconven > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + contlenc + contcabeceras And contlence = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1150,7 +1150,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                     End If
                     textboxn.TabIndex = s
                     FlowLayoutPanelcu.Controls.Add(textboxn)
@@ -1159,7 +1159,7 @@ siguientecelda:
                 End If
 
 
-                If conto > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + contlenc + contconven + conperesaincoporactonew And contconvenciones = 0 Then
+                If conto > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + contlenc + contconven + contcabeceras And contconvenciones = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1172,7 +1172,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                     End If
                     textboxn.TabIndex = s
                     FlowLayoutPanelcu.Controls.Add(textboxn)
@@ -1180,7 +1180,7 @@ siguientecelda:
                     Continue For
                 End If
 
-                If contvarios > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + contlenc + contconven + conto + conperesaincoporactonew And contminibares = 0 Then
+                If contvarios > 0 And tm = 3 + contgo + conti + cantidadspisosex + contjs + contk + contcristal + contlenc + contconven + conto + contcabeceras And contminibares = 0 Then
                     textboxn.Name = letras(tmp)
                     textboxn.AccessibleName = tm
                     textboxn.BackColor = Color.LightSeaGreen
@@ -1193,7 +1193,7 @@ siguientecelda:
                         textboxn.TextAlign = HorizontalAlignment.Left
                         tm = tm + 1
                         tmp = -1
-                        conperesaincoporactonew = conperesaincoporactonew + 1
+                        contcabeceras = contcabeceras + 1
                     End If
                     textboxn.TabIndex = s
                     FlowLayoutPanelcu.Controls.Add(textboxn)
@@ -1303,17 +1303,17 @@ siguientecelda:
 
                     ' The Lib, Dias and Hor totals are shaded only on worker rows, up to mitad -
                     ' 2.
-                    If cuantosdiasposmesforaner = tmp And (mitad - 2) >= tm Then
+                    If columnaLib = tmp And (mitad - 2) >= tm Then
                         'forma del mes en horas 
                         textboxn.BackColor = Color.LawnGreen
                     End If
 
-                    If cuantosdiasposmesforaner + 2 = tmp And (mitad - 2) >= tm Then
+                    If columnaLib + 2 = tmp And (mitad - 2) >= tm Then
                         'forma del mes en horas 
                         textboxn.BackColor = Color.CadetBlue
                     End If
 
-                    If cuantosdiasposmesforaner + 3 = tmp And (mitad - 2) >= tm Then
+                    If columnaLib + 3 = tmp And (mitad - 2) >= tm Then
                         'forma del mes en horas 
                         textboxn.BackColor = Color.LightSeaGreen
                     End If
@@ -1338,36 +1338,36 @@ siguientecelda:
 
                 ' On summary rows only the columns left of Lib are shaded, which covers CAT, Hor
                 ' and the days.
-                If mitad + 1 = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 1 = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.Yellow
                 End If
 
-                If mitad + 2 = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 2 = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
 
-                If mitad = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightCoral
                 End If
 
-                If mitad + 4 = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 4 = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
-                If mitad + 6 = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 6 = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
-                If mitad + 8 = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 8 = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
-                If mitad + 10 = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 10 = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
-                If mitad + 12 = tm + 1 And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 12 = tm + 1 And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
@@ -1414,17 +1414,17 @@ siguientecelda:
 
                 If tmp >= 3 Then
 
-                    If cuantosdiasposmesforaner = tmp And (mitad - 1) >= tm Then
+                    If columnaLib = tmp And (mitad - 1) >= tm Then
                         'forma del mes en horas
                         textboxn.BackColor = Color.LawnGreen
                     End If
 
-                    If cuantosdiasposmesforaner + 2 = tmp And (mitad - 1) >= tm Then
+                    If columnaLib + 2 = tmp And (mitad - 1) >= tm Then
                         'forma del mes en horas 
                         textboxn.BackColor = Color.CadetBlue
                     End If
 
-                    If cuantosdiasposmesforaner + 3 = tmp And (mitad - 1) >= tm Then
+                    If columnaLib + 3 = tmp And (mitad - 1) >= tm Then
                         'forma del mes en horas 
                         textboxn.BackColor = Color.LightSeaGreen
                     End If
@@ -1447,37 +1447,37 @@ siguientecelda:
 
                 End If
 
-                If mitad + 1 = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 1 = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.Yellow
                 End If
 
-                If mitad + 2 = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 2 = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
 
-                If mitad = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightCoral
                 End If
 
-                If mitad + 4 = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 4 = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
 
-                If mitad + 6 = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 6 = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
-                If mitad + 8 = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 8 = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
-                If mitad + 10 = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 10 = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
-                If mitad + 12 = tm And cuantosdiasposmesforaner >= tmp + 1 Then
+                If mitad + 12 = tm And columnaLib >= tmp + 1 Then
                     textboxn.BackColor = Color.LightGray
                 End If
 
