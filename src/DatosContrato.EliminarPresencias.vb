@@ -8,17 +8,17 @@ Partial Public Class DatosContrato
         Dim xida As Integer = 0
 
         Dim itemsneeliminas As Integer = 0
-        Dim itemselseccionados As Integer = 0
+        Dim filasSeleccionadas As Integer = 0
 
         For Each Row2 As DataGridViewRow In DataGridView1DC.SelectedRows
-            itemselseccionados += 1
+            filasSeleccionadas += 1
         Next
 
-        Dim dupli As Integer = 0
+        Dim avisar As Integer = 0
         Dim horaseliminadas As Double = 0
 
         ' With nothing selected, the method stops before asking for confirmation.
-        If itemselseccionados = 0 Then
+        If filasSeleccionadas = 0 Then
             MsgBox("No hay peticiones seleccionadas para eliminar", vbCritical)
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -36,13 +36,13 @@ Partial Public Class DatosContrato
             Exit Sub
         End If
 
-        Dim rbe As MsgBoxResult
+        Dim msgRes As MsgBoxResult
 
 
         ' Any answer other than Yes skips the loop but still falls through to the reload below.
-        rbe = MsgBox("Se va eliminar " & itemselseccionados & " Peticiones", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
+        msgRes = MsgBox("Se va eliminar " & filasSeleccionadas & " Peticiones", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
 
-        If rbe = vbYes Then
+        If msgRes = vbYes Then
 
             ' Each row's updates run on their own as the loop goes. An Exit Sub on a later row
             ' leaves earlier rows already changed and skips the reload.
@@ -72,7 +72,7 @@ Partial Public Class DatosContrato
                 ' selection is treated as the whole contract. This
                 ' branch runs on the first selected row, before the verification, reconciliation
                 ' and invoicing checks below, so none of them apply to a whole-contract cancel.
-                If dt.Rows.Count = itemselseccionados AndAlso SeleccionEsContrato(dt) Then
+                If dt.Rows.Count = filasSeleccionadas AndAlso SeleccionEsContrato(dt) Then
                     ' todo ok esta seleccionado ya puedo borrar. este case es que se van a borra todas las que hay
                     Dim ycontrato As String = Convert.ToString(dt.Rows(0).Item("contrato"))
                     Dim ycliente As String = Convert.ToString(dt.Rows(0).Item("empresa"))
@@ -134,12 +134,12 @@ Partial Public Class DatosContrato
                             ' dt5 is filled only when this access check runs, and the assignment
                             ' step below reads it again.
                             da11.Fill(dt5)
-                            Dim aa11 As String = Convert.ToString(dt5.Rows(0).Item("CONTROLPARTE"))
+                            Dim validado As String = Convert.ToString(dt5.Rows(0).Item("CONTROLPARTE"))
                             Dim fpetic As String = Convert.ToString(dt5.Rows(0).Item("FECHAINICIO"))
                             ' This is a text comparison, not a numeric one. "", "0" and "1" let
                             ' the deletion through, while "2" or "10" block it, since "10" sorts
                             ' after "1".
-                            If aa11 > "1" Then
+                            If validado > "1" Then
                                 MsgBox("la pertición del día " & fpetic & " no se puede eliminar porque esta verificada", vbCritical)
                                 Me.Cursor = Cursors.Default
                                 Exit Sub
@@ -157,10 +157,10 @@ Partial Public Class DatosContrato
                         Try
                             da11.Fill(dt5)
                             Try
-                                Dim aa11 As String = Convert.ToString(dt5.Rows(0).Item("conciliado"))
+                                Dim validado As String = Convert.ToString(dt5.Rows(0).Item("conciliado"))
                                 Dim fpetic As String = Convert.ToString(dt5.Rows(0).Item("FECHAINICIO"))
                                 ' Only an exact "S" blocks the deletion.
-                                If aa11 = "S" Then
+                                If validado = "S" Then
                                     MsgBox("la pertición del día " & fpetic & " no se puede eliminar porque esta conciliada", vbCritical)
                                     Me.Cursor = Cursors.Default
                                     Exit Sub
@@ -256,11 +256,11 @@ Partial Public Class DatosContrato
                         da2.Fill(dt2)
 
 
-                        If (valorEmpresaDC) = "1" And dupli = 1 Then
+                        If (valorEmpresaDC) = "1" And avisar = 1 Then
 
                         End If
 
-                        dupli = 0
+                        avisar = 0
 
                     Catch ex As Exception
                         MsgBox("No se ha podido eliminar la presencia", vbCritical)
@@ -322,9 +322,9 @@ Partial Public Class DatosContrato
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
-                    Dim yel As String = Convert.ToString(dt20.Rows(0).Item("cuantos"))
+                    Dim cuantos As String = Convert.ToString(dt20.Rows(0).Item("cuantos"))
 
-                    If yel = 0 Then
+                    If cuantos = 0 Then
                         ' Goes through ConexionSYDANIA, a separate connection, so this delete and the
                         ' updates above do not commit or fail together.
                         Dim CMDELIMINAASIGNACION As New SqlCommand("delete from contraxref where [cxcodigoxcontra] = @codigo and cxtrabajador = @trabajador and cxcencli = @cencli and cxcliente = @cliente and cxcentrocontrato = @centrocontrato and 

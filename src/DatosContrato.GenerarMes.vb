@@ -315,13 +315,13 @@ Partial Public Class DatosContrato
                 Exit Sub
             End Try
             Dim resultadoMasPresencias As Double
-            Dim cajita As MsgBoxResult
+            Dim dialogo As MsgBoxResult
             ' Hours are summed per client for the worker's daily records on that day, leaving out
             ' states C, F and P. Answering No skips the day without inserting.
             If dtscheck.Rows.Count > 0 Then
                 resultadoMasPresencias = Convert.ToDouble(dtscheck.Compute("SUM(totalhoras)", ""))
-                cajita = MsgBox("EL TRABAJADOR " & AsignacionVariables.ResTrabajadorDC & " YA TIENE UNA PETICION ASIGNADA EL DIA " & Mid(Convert.ToString(dtscheck.Rows(0).Item("FECHAINICIO")), 1, 10) & " EN " & Trim(Convert.ToString(dtscheck.Rows(0).Item("CLIENTE"))) & " CON " & resultadoMasPresencias & " HORAS", MsgBoxStyle.YesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
-                If cajita = MsgBoxResult.No Then GoTo saltar
+                dialogo = MsgBox("EL TRABAJADOR " & AsignacionVariables.ResTrabajadorDC & " YA TIENE UNA PETICION ASIGNADA EL DIA " & Mid(Convert.ToString(dtscheck.Rows(0).Item("FECHAINICIO")), 1, 10) & " EN " & Trim(Convert.ToString(dtscheck.Rows(0).Item("CLIENTE"))) & " CON " & resultadoMasPresencias & " HORAS", MsgBoxStyle.YesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
+                If dialogo = MsgBoxResult.No Then GoTo saltar
                 resultadoMasPresencias = resultadoMasPresencias + Convert.ToDouble(TextBox2DC.Text)
                 ' The comparison with "8" is numeric because VB converts the string to Double.
                 ' Example: 6 hours already booked plus 4 typed gives 10, which is refused unless
