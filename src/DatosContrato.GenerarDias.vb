@@ -188,16 +188,15 @@ Partial Public Class DatosContrato
         VarLineaDC = Convert.ToString(tabla.Rows(0)("linea"))
         VarContraServDC = Convert.ToString(tabla.Rows(0)("contraserv"))
         NEXODC = Convert.ToString(tabla.Rows(0)("NEXO"))
-        Dim FECHAIN2 As String
-        ' Despite the names, FECHAIN2 takes the contract end date and FECHAFIN2 its start date.
-        ' Keeping only the first 10 characters assumes the text begins with dd/MM/yyyy.
-        FECHAIN2 = Mid(Convert.ToString(tabla.Rows(0)("FECHAFIN")), 1, 10)
         Dim FECHAFIN2 As String
-        FECHAFIN2 = Mid(Convert.ToString(tabla.Rows(0)("fechainicio")), 1, 10)
-        Dim HORAPRUEBA As String
-        HORAPRUEBA = Trim(Convert.ToString(tabla.Rows(0)("horaentrada")))
-        Dim HORAPRUEBA2 As String
-        HORAPRUEBA2 = Trim(Convert.ToString(tabla.Rows(0)("horasalida")))
+        ' Keeping only the first 10 characters assumes the text begins with dd/MM/yyyy.
+        FECHAFIN2 = Mid(Convert.ToString(tabla.Rows(0)("FECHAFIN")), 1, 10)
+        Dim FECHAIN2 As String
+        FECHAIN2 = Mid(Convert.ToString(tabla.Rows(0)("fechainicio")), 1, 10)
+        Dim HORAENTRADA As String
+        HORAENTRADA = Trim(Convert.ToString(tabla.Rows(0)("horaentrada")))
+        Dim HORASALIDA As String
+        HORASALIDA = Trim(Convert.ToString(tabla.Rows(0)("horasalida")))
         letra = Convert.ToString(tabla.Rows(0)("LETRACONTRATO"))
         NOVOFACTURAR = Convert.ToString(tabla.Rows(0)("NOVOFACTURAR"))
         NOVOFUNCIONES = Convert.ToString(tabla.Rows(0)("NOVOFUNCIONES"))
@@ -220,24 +219,24 @@ Partial Public Class DatosContrato
         End If
         ' Characters 1-2 give the day, 4-5 the month and 7-10 the year. For the 31st of month 03,
         ' final1 is year * 10000 + 331, and FechainicioDC2 is the last day to generate.
-        Dim dia1 = Mid(FECHAIN2, 1, 2)
-        Dim mes1 = Mid(FECHAIN2, 4, 2)
-        Dim anno1 = Mid(FECHAIN2, 7, 4)
+        Dim dia1 = Mid(FECHAFIN2, 1, 2)
+        Dim mes1 = Mid(FECHAFIN2, 4, 2)
+        Dim anno1 = Mid(FECHAFIN2, 7, 4)
         FechainicioDC2 = ""
         Dim final1 As Integer
         final1 = anno1 & mes1 & dia1
         FechainicioDC2 = dia1 & "/" & mes1 & "/" & anno1
 
-        Dim dia2 = Mid(FECHAFIN2, 1, 2)
-        Dim mes2 = Mid(FECHAFIN2, 4, 2)
-        Dim anno2 = Mid(FECHAFIN2, 7, 4)
+        Dim dia2 = Mid(FECHAIN2, 1, 2)
+        Dim mes2 = Mid(FECHAIN2, 4, 2)
+        Dim anno2 = Mid(FECHAIN2, 7, 4)
         ' FechainicioDC starts at the contract start and acts as the day cursor. Each pass inserts
         ' a row for it and then moves it one day forward.
         FechainicioDC = ""
         FechainicioDC = dia2 & "/" & mes2 & "/" & anno2
 
         ' Days are counted inclusively. From the 1st to the 5th of a month this gives 4 + 1 = 5.
-        DiasSemanal = DateDiff("d", FECHAFIN2, FECHAIN2) + 1
+        DiasSemanal = DateDiff("d", FECHAIN2, FECHAFIN2) + 1
         ' The same hour count goes into horas and horas2 on every generated day.
         HorasDia = TextBox2DC.Text
 
@@ -319,9 +318,9 @@ Partial Public Class DatosContrato
                 Cursor = Cursors.Default
                 Exit Sub
             End Try
-            Dim vamosver As String
+            Dim fechaInicioContrato As String
             ' Expects at least one matching contract row; only the first start date is read.
-            vamosver = Mid(Convert.ToString(tabla1r.Rows(0)("fechainicio")), 1, 10)
+            fechaInicioContrato = Mid(Convert.ToString(tabla1r.Rows(0)("fechainicio")), 1, 10)
             ' Loads the worker's daily records already on the current day at this company and
             ' centre. Each one is then tested for an overlap with the new shift.
             Dim siguiente1Y1 As New SqlClient.SqlCommand("SELECT * FROM restauracion
@@ -345,16 +344,14 @@ Partial Public Class DatosContrato
             Dim contador4 As Integer
             contador4 = tabla1Y1.Rows.Count
             For t As Integer = 0 To contador4 - 1
-                Dim FECHAIN3 As String
-                FECHAIN3 = Mid(Convert.ToString(tabla1Y1.Rows(t)("FECHAFIN")), 1, 10)
                 Dim FECHAFIN3 As String
-                ' FECHAFIN3 holds the row's start date and FECHAIN3 its end date. The parameters
-                ' below pair them the right way despite the names.
-                FECHAFIN3 = Mid(Convert.ToString(tabla1Y1.Rows(t)("fechainicio")), 1, 10)
-                Dim HORAPRUEBA3 As String
-                HORAPRUEBA3 = Trim(Convert.ToString(tabla1Y1.Rows(t)("horaentrada")))
-                Dim HORAPRUEBA4 As String
-                HORAPRUEBA4 = Trim(Convert.ToString(tabla1Y1.Rows(t)("horasalida")))
+                FECHAFIN3 = Mid(Convert.ToString(tabla1Y1.Rows(t)("FECHAFIN")), 1, 10)
+                Dim FECHAIN3 As String
+                FECHAIN3 = Mid(Convert.ToString(tabla1Y1.Rows(t)("fechainicio")), 1, 10)
+                Dim HORAENTRADA3 As String
+                HORAENTRADA3 = Trim(Convert.ToString(tabla1Y1.Rows(t)("horaentrada")))
+                Dim HORASALIDA3 As String
+                HORASALIDA3 = Trim(Convert.ToString(tabla1Y1.Rows(t)("horasalida")))
                 ' A clash is found when the new start plus one minute, or the new end minus one
                 ' minute, falls inside an existing shift. The minute lets shifts that only touch
                 ' pass. With 08:00–12:00 stored, 12:00–16:00 passes because 12:01 and 15:59 fall
@@ -373,10 +370,10 @@ Partial Public Class DatosContrato
                 todahora.Parameters.AddWithValue("@fecha", TextoSql(FechainicioDC))
                 todahora.Parameters.AddWithValue("@horaini", TextoSql(MaskedTextBox1DC.Text))
                 todahora.Parameters.AddWithValue("@horafin", TextoSql(MaskedTextBox2DC.Text))
-                todahora.Parameters.AddWithValue("@fechaini3", TextoSql(FECHAFIN3))
-                todahora.Parameters.AddWithValue("@horaentrada3", TextoSql(HORAPRUEBA3))
-                todahora.Parameters.AddWithValue("@fechafin3", TextoSql(FECHAIN3))
-                todahora.Parameters.AddWithValue("@horasalida3", TextoSql(HORAPRUEBA4))
+                todahora.Parameters.AddWithValue("@fechaini3", TextoSql(FECHAIN3))
+                todahora.Parameters.AddWithValue("@horaentrada3", TextoSql(HORAENTRADA3))
+                todahora.Parameters.AddWithValue("@fechafin3", TextoSql(FECHAFIN3))
+                todahora.Parameters.AddWithValue("@horasalida3", TextoSql(HORASALIDA3))
                 todahora.Parameters.AddWithValue("@idtrabajador", TextoSql(ResTrabajadorTTIDC))
                 Dim adaptatodahora As New SqlDataAdapter(todahora)
                 Dim tablatodahora As New DataTable()
@@ -401,10 +398,10 @@ Partial Public Class DatosContrato
             ' month. The month and year come from the day being inserted, so each pass tests
             ' that day's month. VarAcceso "10" skips this check.
             If VarAcceso <> "10" Then
-                Dim mesessssss As Integer
-                Dim annossssss As Integer
-                mesessssss = Month(Date.Parse(FechainicioDC))
-                annossssss = Year(Date.Parse(FechainicioDC))
+                Dim mesDia As Integer
+                Dim annoDia As Integer
+                mesDia = Month(Date.Parse(FechainicioDC))
+                annoDia = Year(Date.Parse(FechainicioDC))
 
                 Dim orderyanoestaenlafactura As New SqlCommand("SELECT DISTINCT  ccIDCLIENTE  FROM CLIENTESCERRADOS
                         where  ccEMPRESA = @empresa AND ccCENTRO = @centro and 
@@ -414,8 +411,8 @@ Partial Public Class DatosContrato
                 orderyanoestaenlafactura.Parameters.AddWithValue("@centro", TextoSql(valorCentroDC))
                 orderyanoestaenlafactura.Parameters.AddWithValue("@idcliente", TextoSql(CliDC))
                 orderyanoestaenlafactura.Parameters.AddWithValue("@idsubcliente", TextoSql(Cli2DC))
-                orderyanoestaenlafactura.Parameters.AddWithValue("@mes", mesessssss)
-                orderyanoestaenlafactura.Parameters.AddWithValue("@anno", annossssss)
+                orderyanoestaenlafactura.Parameters.AddWithValue("@mes", mesDia)
+                orderyanoestaenlafactura.Parameters.AddWithValue("@anno", annoDia)
                 Dim tablaorderyanoestaenlafactura As New DataTable()
                 Dim adaptadororderyanoestaenlafactura As New SqlDataAdapter(orderyanoestaenlafactura)
                 Try
