@@ -10,12 +10,12 @@ Partial Public Class DatosContrato
     ''' </summary>
     Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3DC.Click
         Cursor = Cursors.WaitCursor
-        Dim Años As String = Mid(DateTimePicker1DC.Value, 1, 2)
-        Dim Meses As String = Mid(DateTimePicker1DC.Value, 4, 2)
-        Dim Dias As String = Mid(DateTimePicker1DC.Value, 7, 4)
+        Dim vardia As String = Mid(DateTimePicker1DC.Value, 1, 2)
+        Dim varmes As String = Mid(DateTimePicker1DC.Value, 4, 2)
+        Dim varyear As String = Mid(DateTimePicker1DC.Value, 7, 4)
         FechainicioDC = ""
-        Dim Fecha11 As Integer = Años & Meses & Dias
-        FechainicioDC = Años & "/" & Meses & "/" & Dias
+        Dim Fecha11 As Integer = vardia & varmes & varyear
+        FechainicioDC = vardia & "/" & varmes & "/" & varyear
 
         DiasSemanal = 0
         ' Counts days inclusively: the same start and end day gives 1, and a seven-day span gives
@@ -90,7 +90,7 @@ Partial Public Class DatosContrato
                 Dim Horas As String
                 Dim Minutos As String
                 Dim Completar As String
-                Dim iVariable As Double
+                Dim diferencia As Double
                 Horas = Mid(MaskedTextBox1DC.Text, 1, 2)
 
                 Completar = Mid(MaskedTextBox2DC.Text, 1, 2)
@@ -116,7 +116,7 @@ Partial Public Class DatosContrato
                         ' For example, entry 22:30 gives 24 - 22 = 2. The entry minutes are then
                         ' kept by moving entry to 00:30, and 00:30 to 06:00 adds 5.5, for a total
                         ' of 7.5.
-                        iVariable = 24 - Horas
+                        diferencia = 24 - Horas
                         'SE CONSERVAN LOS MINUTOS DE LA ENTRADA, SEAN LOS QUE SEAN
                         If Minutos = "00" Then VarHoraEntrada2 = CDate("00:00")
                         If Minutos = "15" Then VarHoraEntrada2 = CDate("00:15")
@@ -125,9 +125,9 @@ Partial Public Class DatosContrato
                         VarHoraEntrada2 = CDate("00:" & Minutos)
 
 
-                        TextBox2DC.Text = (DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60) + iVariable
+                        TextBox2DC.Text = (DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60) + diferencia
 
-                        a = DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60 + iVariable
+                        a = DateDiff(DateInterval.Minute, VarHoraEntrada2, VarHoraSalida2) / 60 + diferencia
 
                     Else
                         ' Entry at or before 12 and exit earlier than entry, so the shift crosses
@@ -154,12 +154,12 @@ Partial Public Class DatosContrato
                 ' their fraction.
                 HorasDia = a
 
-                Dim Años2 As String = Mid(DateTimePicker1DC.Value, 1, 2)
-                Dim Meses2 As String = Mid(DateTimePicker1DC.Value, 4, 2)
-                Dim Dias2 As String = Mid(DateTimePicker1DC.Value, 7, 4)
+                Dim vardia2 As String = Mid(DateTimePicker1DC.Value, 1, 2)
+                Dim varmes2 As String = Mid(DateTimePicker1DC.Value, 4, 2)
+                Dim varyear2 As String = Mid(DateTimePicker1DC.Value, 7, 4)
                 FechainicioDC = ""
-                Dim Fecha12 As Integer = Años2 & Meses2 & Dias2
-                FechainicioDC = Años2 & "/" & Meses2 & "/" & Dias2
+                Dim Fecha12 As Integer = vardia2 & varmes2 & varyear2
+                FechainicioDC = vardia2 & "/" & varmes2 & "/" & varyear2
 
 
                 ' Obtener el día
@@ -230,24 +230,24 @@ Partial Public Class DatosContrato
                     Cursor = Cursors.Default
                     Exit Sub
                 End Try
-                Dim houro2 As Double
+                Dim contadorhorasdeldia As Double
 
                 If tabla18.Rows.Count > 0 Then
                     ' Only the first group is read, so when the worker already has entries with
                     ' several clients that day, the prompt shows one client and its hours.
-                    houro2 = Convert.ToDouble(tabla18.Rows(0)("totalhoras"))
+                    contadorhorasdeldia = Convert.ToDouble(tabla18.Rows(0)("totalhoras"))
 
-                    Dim mmsg As MsgBoxResult = MsgBox("EL TRABAJADOR " & ResTrabajadorDC & " YA TIENE UNA PETICION ASIGNADA EL MISMO DIA EN " & Trim(Convert.ToString(tabla18.Rows(0)("CLIENTE"))) & " CON " & houro2 & " HORAS", vbYesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
-                    If mmsg = MsgBoxResult.No Then
+                    Dim dialogo As MsgBoxResult = MsgBox("EL TRABAJADOR " & ResTrabajadorDC & " YA TIENE UNA PETICION ASIGNADA EL MISMO DIA EN " & Trim(Convert.ToString(tabla18.Rows(0)("CLIENTE"))) & " CON " & contadorhorasdeldia & " HORAS", vbYesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
+                    If dialogo = MsgBoxResult.No Then
                         Cursor = Cursors.Default : Exit Sub
                     End If
                     ' Adds the new entry's hours to the day's existing total. For example, 5 + 4 =
                     ' 9 is blocked unless the client is "531" or VarAcceso is "5" or "10".
-                    houro2 = Convert.ToDouble(TextBox2DC.Text)
+                    contadorhorasdeldia = Convert.ToDouble(TextBox2DC.Text)
                     For Each filaDia As DataRow In tabla18.Rows
-                        houro2 = houro2 + Convert.ToDouble(filaDia("totalhoras"))
+                        contadorhorasdeldia = contadorhorasdeldia + Convert.ToDouble(filaDia("totalhoras"))
                     Next
-                    If houro2 > "8" And CliDC <> "531" And (VarAcceso <> "5" And VarAcceso <> "10") Then
+                    If contadorhorasdeldia > "8" And CliDC <> "531" And (VarAcceso <> "5" And VarAcceso <> "10") Then
                         MsgBox("NO TIENES AUTORIZACION PARA METER ESTA PRESENCIA (supera las 8 horas)", vbCritical)
                         Cursor = Cursors.Default : Exit Sub
                     End If
@@ -395,10 +395,10 @@ Partial Public Class DatosContrato
                 VarLineaDC = Convert.ToString(tabla15.Rows(0)("linea"))
                 VarContraServDC = Convert.ToString(tabla15.Rows(0)("contraserv"))
                 NEXODC = Convert.ToString(tabla15.Rows(0)("NEXO"))
-                Dim Fechas As String = Mid(Convert.ToString(tabla15.Rows(0)("FECHAFIN")), 1, 10)
-                Dim Fechass As String = Mid(Convert.ToString(tabla15.Rows(0)("fechainicio")), 1, 10)
-                Dim Horases As String = Trim(Convert.ToString(tabla15.Rows(0)("horaentrada")))
-                Dim Horasess As String = Trim(Convert.ToString(tabla15.Rows(0)("horasalida")))
+                Dim FECHAFIN2 As String = Mid(Convert.ToString(tabla15.Rows(0)("FECHAFIN")), 1, 10)
+                Dim FECHAIN2 As String = Mid(Convert.ToString(tabla15.Rows(0)("fechainicio")), 1, 10)
+                Dim HORAENTRADA As String = Trim(Convert.ToString(tabla15.Rows(0)("horaentrada")))
+                Dim HORASALIDA As String = Trim(Convert.ToString(tabla15.Rows(0)("horasalida")))
                 letra = Convert.ToString(tabla15.Rows(0)("LETRACONTRATO"))
 
                 NOVOFACTURAR = Convert.ToString(tabla15.Rows(0)("NOVOFACTURAR"))
@@ -489,10 +489,10 @@ Partial Public Class DatosContrato
 
                     ' Each existing entry supplies its own start date, end date and times as the
                     ' span to test against.
-                    Dim Fechas2 As String = Mid(Convert.ToString(tablaLunesDC3.Rows(i3)("FECHAFIN")), 1, 10)
-                    Dim Fechass2 As String = Mid(Convert.ToString(tablaLunesDC3.Rows(i3)("fechainicio")), 1, 10)
-                    Dim Horases2 As String = Trim(Convert.ToString(tablaLunesDC3.Rows(i3)("horaentrada")))
-                    Dim Horasess2 As String = Trim(Convert.ToString(tablaLunesDC3.Rows(i3)("horasalida")))
+                    Dim FECHAFIN3 As String = Mid(Convert.ToString(tablaLunesDC3.Rows(i3)("FECHAFIN")), 1, 10)
+                    Dim FECHAIN3 As String = Mid(Convert.ToString(tablaLunesDC3.Rows(i3)("fechainicio")), 1, 10)
+                    Dim HORAENTRADA3 As String = Trim(Convert.ToString(tablaLunesDC3.Rows(i3)("horaentrada")))
+                    Dim HORASALIDA3 As String = Trim(Convert.ToString(tablaLunesDC3.Rows(i3)("horasalida")))
 
                     'Buscamos en las de RESTAURACION SI HAY ALGUNA PRESENCIA que sea para ese mismo
                     'dia en un horario que solape. Para ello cruzamos que la hora de entrada de la presencia
@@ -515,10 +515,10 @@ Partial Public Class DatosContrato
                     cmdPresensiDC.Parameters.AddWithValue("@fechainicio", FechainicioDC)
                     cmdPresensiDC.Parameters.AddWithValue("@horaini", Reshoraini)
                     cmdPresensiDC.Parameters.AddWithValue("@horafin", Reshorafin)
-                    cmdPresensiDC.Parameters.AddWithValue("@fechaexini", Fechass2)
-                    cmdPresensiDC.Parameters.AddWithValue("@horaexent", Horases2)
-                    cmdPresensiDC.Parameters.AddWithValue("@fechaexfin", Fechas2)
-                    cmdPresensiDC.Parameters.AddWithValue("@horaexsal", Horasess2)
+                    cmdPresensiDC.Parameters.AddWithValue("@fechaexini", FECHAIN3)
+                    cmdPresensiDC.Parameters.AddWithValue("@horaexent", HORAENTRADA3)
+                    cmdPresensiDC.Parameters.AddWithValue("@fechaexfin", FECHAFIN3)
+                    cmdPresensiDC.Parameters.AddWithValue("@horaexsal", HORASALIDA3)
                     cmdPresensiDC.Parameters.AddWithValue("@idtrabajador", ResTrabajadorTTIDC)
                     cmdPresensiDC.Parameters.AddWithValue("@centro", valorCentroDC)
                     cmdPresensiDC.Parameters.AddWithValue("@empresa", valorEmpresaDC)
