@@ -100,13 +100,13 @@ Partial Public Class DatosContrato2
         'MODIFICADO(12/08/2020)
         If MaskedTextBox2DC.MaskFull And MaskedTextBox1DC.MaskFull = True Then
 
-            Dim xxi1 As String
-            Dim xxo1 As String
-            Dim xxi2 As String
+            Dim horaentrada As String
+            Dim horasalida As String
+            Dim minutos As String
             Dim xxesp As String
-            xxi1 = Mid(MaskedTextBox1DC.Text, 1, 2)
-            xxo1 = Mid(MaskedTextBox2DC.Text, 1, 2)
-            xxi2 = Mid(MaskedTextBox1DC.Text, 4, 2)
+            horaentrada = Mid(MaskedTextBox1DC.Text, 1, 2)
+            horasalida = Mid(MaskedTextBox2DC.Text, 1, 2)
+            minutos = Mid(MaskedTextBox1DC.Text, 4, 2)
             Dim dt As Date = Format(MaskedTextBox1DC.Text, "Short Time")
             Dim dt2 As Date = Format(MaskedTextBox2DC.Text, "Short Time")
             If dt2 > dt Then
@@ -116,26 +116,26 @@ Partial Public Class DatosContrato2
                 horasdifs = DateDiff(DateInterval.Minute, dt, dt2) / 60
             Else
                 ' Exit not after entry with an entry hour past 12 is treated as a shift that
-                ' crosses midnight. iii is the hours from the entry hour to 24, and the entry is
-                ' moved to the same minute past midnight. Example: 22:30 to 06:00 gives iii = 2,
+                ' crosses midnight. diferencia is the hours from the entry hour to 24, and the entry is
+                ' moved to the same minute past midnight. Example: 22:30 to 06:00 gives diferencia = 2,
                 ' then 00:30 to 06:00 is 330 minutes = 5.5, total 7.5.
-                If xxi1 > "12" Then
-                    Dim iii As Double
-                    iii = 24 - xxi1
-                    If xxi2 = "00" Then
+                If horaentrada > "12" Then
+                    Dim diferencia As Double
+                    diferencia = 24 - horaentrada
+                    If minutos = "00" Then
                         dt = CDate("00:00")
-                    ElseIf xxi2 = "15" Then
+                    ElseIf minutos = "15" Then
                         dt = CDate("00:15")
-                    ElseIf xxi2 = "30" Then
+                    ElseIf minutos = "30" Then
                         dt = CDate("00:30")
-                    ElseIf xxi2 = "45" Then
+                    ElseIf minutos = "45" Then
                         dt = CDate("00:45")
                     Else
-                        dt = CDate("00:" & xxi2)
+                        dt = CDate("00:" & minutos)
                     End If
 
-                    TextBox2DC.Text = DateDiff(DateInterval.Minute, dt, dt2) / 60 + iii
-                    horasdifs = DateDiff(DateInterval.Minute, dt, dt2) / 60 + iii
+                    TextBox2DC.Text = DateDiff(DateInterval.Minute, dt, dt2) / 60 + diferencia
+                    horasdifs = DateDiff(DateInterval.Minute, dt, dt2) / 60 + diferencia
                 Else
                     ' Entry at 12 or earlier with exit not after it, including equal times, is
                     ' also a shift past midnight: 24 hours are added to exit minus entry.
