@@ -20,12 +20,12 @@ Partial Public Class DatosContrato2
         Me.Cursor = Cursors.WaitCursor
         ' Mid on the picker value relies on its text form being two-digit day, two-digit month,
         ' four-digit year in positions 1, 4 and 7.
-        Dim ddi As String = Mid(Me.DateTimePicker1DC.Value, 1, 2)
-        Dim mmi As String = Mid(Me.DateTimePicker1DC.Value, 4, 2)
-        Dim aai As String = Mid(Me.DateTimePicker1DC.Value, 7, 4)
+        Dim vardia As String = Mid(Me.DateTimePicker1DC.Value, 1, 2)
+        Dim varmes As String = Mid(Me.DateTimePicker1DC.Value, 4, 2)
+        Dim varyear As String = Mid(Me.DateTimePicker1DC.Value, 7, 4)
         USUARIOTXT = ""
-        Dim FechaOriginal As Integer = ddi & mmi & aai
-        USUARIOTXT = ddi & "/" & mmi & "/" & aai
+        Dim FechaOriginal As Integer = vardia & varmes & varyear
+        USUARIOTXT = vardia & "/" & varmes & "/" & varyear
 
         DiasSemanal = 0
         ' Days in the contract range counted inclusively, so equal start and end give 1.
@@ -160,14 +160,14 @@ Partial Public Class DatosContrato2
 
 
         HorasDia = horasdifs
-        Dim dda As String = Mid(DateTimePicker1DC.Value, 1, 2)
-        Dim mma As String = Mid(DateTimePicker1DC.Value, 4, 2)
-        Dim aaa As String = Mid(DateTimePicker1DC.Value, 7, 4)
+        Dim vardia2 As String = Mid(DateTimePicker1DC.Value, 1, 2)
+        Dim varmes2 As String = Mid(DateTimePicker1DC.Value, 4, 2)
+        Dim varyear2 As String = Mid(DateTimePicker1DC.Value, 7, 4)
         USUARIOTXT = ""
-        FechaOriginal = dda & mma & aaa
+        FechaOriginal = vardia2 & varmes2 & varyear2
         ' USUARIOTXT is passed as text to every date parameter below, so SQL Server converts it
         ' using the session's date format.
-        USUARIOTXT = dda & "/" & mma & "/" & aaa
+        USUARIOTXT = vardia2 & "/" & varmes2 & "/" & varyear2
 
         Dim dateinit As Date = DateTimePicker1DC.Value
         Dim dayfin As Date = Now
@@ -473,13 +473,13 @@ Partial Public Class DatosContrato2
         VarServicioOEtt = Convert.ToString(dtC2.Rows(0)("SERVICIOOETT"))
         VarHabitaoHoras = Convert.ToString(dtC2.Rows(0)("HABITAOHORAS"))
 
-        Dim emp As String
-        Dim epa As String
+        Dim mesfact As String
+        Dim yearfact As String
         ' Month and year are cut from the dd/mm/yyyy text, so month keeps its leading zero. A
         ' CLIENTESCERRADOS row for this company, centre, client, subclient, month and year blocks
         ' the save unless VarAcceso is "10".
-        emp = Mid(USUARIOTXT, 4, 2)
-        epa = Mid(USUARIOTXT, 7, 4)
+        mesfact = Mid(USUARIOTXT, 4, 2)
+        yearfact = Mid(USUARIOTXT, 7, 4)
 
         Dim rej As New SqlCommand("SELECT * FROM CLIENTESCERRADOS
          WHERE  ccEMPRESA = @empresa AND ccCENTRO = @centro and 
@@ -489,8 +489,8 @@ Partial Public Class DatosContrato2
         rej.Parameters.AddWithValue("@centro", valorCentro)
         rej.Parameters.AddWithValue("@cli", Cli & "")
         rej.Parameters.AddWithValue("@cli2", CLI2 & "")
-        rej.Parameters.AddWithValue("@mes", emp)
-        rej.Parameters.AddWithValue("@anio", epa)
+        rej.Parameters.AddWithValue("@mes", mesfact)
+        rej.Parameters.AddWithValue("@anio", yearfact)
         Dim ade As New SqlDataAdapter(rej)
         Dim dtt As New DataTable()
         ade.Fill(dtt)
