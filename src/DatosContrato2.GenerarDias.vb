@@ -20,10 +20,10 @@ Partial Public Class DatosContrato2
         End If
 
         Me.Cursor = Cursors.WaitCursor
-        Dim dame As Date
+        Dim ahora As Date
         Dim fecha As Date
         fecha = DateTimePicker1DC.Value
-        dame = Date.Now
+        ahora = Date.Now
         Dim contador As Integer = 1
         Can = 1
         ' Uses HorasDia as it stands before it is read from TextBox2DC further down. For example,
@@ -227,30 +227,30 @@ Partial Public Class DatosContrato2
         End If
 
         ' Assumes FECHAFIN converts to text as dd/MM/yyyy. For example, "31/05/2024" gives day 31,
-        ' month 05 and year 2024, and the string concatenation makes fecha1y 20240531.
-        Dim fecha44 As String
-        fecha44 = Mid(fecha2, 1, 2)
-        Dim fecha55 As String
-        fecha55 = Mid(fecha2, 4, 2)
-        Dim fecha66 As String
-        fecha66 = Mid(fecha2, 7, 4)
+        ' month 05 and year 2024, and the string concatenation makes final1 20240531.
+        Dim dia1 As String
+        dia1 = Mid(fecha2, 1, 2)
+        Dim mes1 As String
+        mes1 = Mid(fecha2, 4, 2)
+        Dim anno1 As String
+        anno1 = Mid(fecha2, 7, 4)
 
-        Dim fecha1y As Integer
+        Dim final1 As Integer
         USUARIOTXT2 = ""
 
-        fecha1y = (fecha66 + fecha55 + fecha44)
-        USUARIOTXT2 = fecha44 & "/" & fecha55 & "/" & fecha66
+        final1 = (anno1 + mes1 + dia1)
+        USUARIOTXT2 = dia1 & "/" & mes1 & "/" & anno1
 
-        Dim fecha11 As String
-        fecha11 = Mid(fecha1, 1, 2)
-        Dim fecha22 As String
-        fecha22 = Mid(fecha1, 4, 2)
-        Dim fecha33 As String
-        fecha33 = Mid(fecha1, 7, 4)
+        Dim dia2 As String
+        dia2 = Mid(fecha1, 1, 2)
+        Dim mes2 As String
+        mes2 = Mid(fecha1, 4, 2)
+        Dim anno2 As String
+        anno2 = Mid(fecha1, 7, 4)
 
 
         USUARIOTXT = ""
-        USUARIOTXT = fecha11 & "/" & fecha22 & "/" & fecha33
+        USUARIOTXT = dia2 & "/" & mes2 & "/" & anno2
 
         ' This is an inclusive day count: 01/05 to 31/05 is 30 + 1 = 31 days.
         DiasSemanal = DateDiff("d", fecha1, fecha2) + 1
@@ -286,10 +286,10 @@ Partial Public Class DatosContrato2
             If DT4.Rows.Count > 0 Then
                 Dim HorasPuestas As Double
                 HorasPuestas = Convert.ToDouble(DT4.Rows(0)("totalhoras"))
-                Dim SQL6 As MsgBoxResult = MsgBox("EL TRABAJADOR " & ResTrabajador & " YA TIENE UNA PETICION ASIGNADA EL DIA " &
+                Dim dialogo As MsgBoxResult = MsgBox("EL TRABAJADOR " & ResTrabajador & " YA TIENE UNA PETICION ASIGNADA EL DIA " &
                                                      Mid(Convert.ToString(DT4.Rows(0)("FECHAINICIO")), 1, 10) & " EN " & Trim(Convert.ToString(DT4.Rows(0)("CLIENTE"))) & " CON " &
                                                      HorasPuestas & " HORAS", vbYesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
-                If SQL6 = MsgBoxResult.Yes Then
+                If dialogo = MsgBoxResult.Yes Then
                     'no hay nada, se continua
                     HorasPuestas = HorasPuestas + Convert.ToDouble(TextBox2DC.Text)
                 Else
@@ -329,7 +329,7 @@ Partial Public Class DatosContrato2
             SQL.Parameters.AddWithValue("@codigo", CStr(codigo))
             SQL.Parameters.AddWithValue("@fecha", USUARIOTXT)
             ' The click time is sent as text in the current culture's format.
-            SQL.Parameters.AddWithValue("@recepcion", CStr(dame))
+            SQL.Parameters.AddWithValue("@recepcion", CStr(ahora))
             SQL.Parameters.AddWithValue("@entrada", MaskedTextBox1DC.Text)
             SQL.Parameters.AddWithValue("@salida", MaskedTextBox2DC.Text)
             SQL.Parameters.AddWithValue("@recibido", If(NOMBREACCESO, ""))
