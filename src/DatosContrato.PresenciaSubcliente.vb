@@ -416,10 +416,10 @@ Partial Public Class DatosContrato
 
         NEXODC = Convert.ToString(dtusdc.Rows(0).Item("NEXO"))
 
-        Dim cif1 As String = Mid(Convert.ToString(dtusdc.Rows(0).Item("FECHAFIN")), 1, 10)
-        Dim cpd1 As String = Mid(Convert.ToString(dtusdc.Rows(0).Item("fechainicio")), 1, 10)
-        Dim cvs1 As String = Trim(Convert.ToString(dtusdc.Rows(0).Item("horaentrada")))
-        Dim dni1 As String = Trim(Convert.ToString(dtusdc.Rows(0).Item("horasalida")))
+        Dim FECHAFIN2 As String = Mid(Convert.ToString(dtusdc.Rows(0).Item("FECHAFIN")), 1, 10)
+        Dim FECHAIN2 As String = Mid(Convert.ToString(dtusdc.Rows(0).Item("fechainicio")), 1, 10)
+        Dim horaEntradaContrato As String = Trim(Convert.ToString(dtusdc.Rows(0).Item("horaentrada")))
+        Dim horaSalidaContrato As String = Trim(Convert.ToString(dtusdc.Rows(0).Item("horasalida")))
         letra = Convert.ToString(dtusdc.Rows(0).Item("LETRACONTRATO"))
 
         NOVOFACTURAR = Convert.ToString(dtusdc.Rows(0).Item("NOVOFACTURAR"))
@@ -562,9 +562,9 @@ Partial Public Class DatosContrato
             Dim cuentaDC As Integer = dtnnDC.Rows.Count
             ' Each existing entry's range is tested against the new one.
             For i As Integer = 0 To cuentaDC - 1
-                Dim cif As String = Mid(Convert.ToString(dtnnDC.Rows(i).Item("FECHAFIN")), 1, 10)
-                Dim cpd As String = Mid(Convert.ToString(dtnnDC.Rows(i).Item("fechainicio")), 1, 10)
-                Dim cvs As String = Trim(Convert.ToString(dtnnDC.Rows(i).Item("horaentrada")))
+                Dim FECHAFIN3 As String = Mid(Convert.ToString(dtnnDC.Rows(i).Item("FECHAFIN")), 1, 10)
+                Dim FECHAIN3 As String = Mid(Convert.ToString(dtnnDC.Rows(i).Item("fechainicio")), 1, 10)
+                Dim HORAENTRADA3 As String = Trim(Convert.ToString(dtnnDC.Rows(i).Item("horaentrada")))
                 Dim horasal As String = Trim(Convert.ToString(dtnnDC.Rows(i).Item("horasalida")))
 
                 'COMPROBAR RANGOS
@@ -587,9 +587,9 @@ Partial Public Class DatosContrato
                 cmdva.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
                 cmdva.Parameters.AddWithValue("@horaini", Convert.ToString(Reshoraini))
                 cmdva.Parameters.AddWithValue("@horafin", Convert.ToString(Reshorafin))
-                cmdva.Parameters.AddWithValue("@cpd", cpd)
-                cmdva.Parameters.AddWithValue("@cvs", cvs)
-                cmdva.Parameters.AddWithValue("@cif", cif)
+                cmdva.Parameters.AddWithValue("@cpd", FECHAIN3)
+                cmdva.Parameters.AddWithValue("@cvs", HORAENTRADA3)
+                cmdva.Parameters.AddWithValue("@cif", FECHAFIN3)
                 cmdva.Parameters.AddWithValue("@horasal", horasal)
                 cmdva.Parameters.AddWithValue("@idtrabajador", Convert.ToString(ResTrabajadorTTIDC))
                 Dim adava As SqlDataAdapter = New SqlDataAdapter(cmdva)
