@@ -251,7 +251,7 @@ Public Class AnexoFD
     Dim Centroget = ""
     Dim fechainigettransf = ""
     Dim porraxx = 0
-    Dim trabajadar As String = Trim(TextBox16NPIfd.Text)
+    Dim codigoTrabajador As String = Trim(TextBox16NPIfd.Text)
     Dim nombre As String = Trim(TextBox7NPIfd.Text)
 
     ' Top 1 ordered by start date descending picks the worker's newest contract in this centre
@@ -265,7 +265,7 @@ Public Class AnexoFD
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  
 		and cttrabajador = @trabajador order by ctfechaini desc", ConexionSYDANIA)
     StrSQLx1.Parameters.AddWithValue("@centro", Convert.ToString(Centroafd))
-    StrSQLx1.Parameters.AddWithValue("@trabajador", trabajadar)
+    StrSQLx1.Parameters.AddWithValue("@trabajador", codigoTrabajador)
     Dim DTCONTRATO As New DataTable
     Dim dataAdapterx1 As New SqlClient.SqlDataAdapter(StrSQLx1)
     ' The timeout is in seconds, so 10000 is about 2.8 hours. It is set on the command, which the
@@ -300,7 +300,7 @@ Public Class AnexoFD
                 values (@cliente,@subcliente,@trabajador,@centro,@contrato)", ConexionPrivavia)
         strSQLemp.Parameters.AddWithValue("@cliente", dni)
         strSQLemp.Parameters.AddWithValue("@subcliente", doc)
-        strSQLemp.Parameters.AddWithValue("@trabajador", trabajadar)
+        strSQLemp.Parameters.AddWithValue("@trabajador", codigoTrabajador)
         strSQLemp.Parameters.AddWithValue("@centro", Convert.ToString(Centroafd))
         strSQLemp.Parameters.AddWithValue("@contrato", Convert.ToString(ContratoTrabajador))
         ' Statements are run through adapter Fill, which opens the shared connection if it is
@@ -539,12 +539,12 @@ Public Class AnexoFD
         cuentaRows77 = cuentaRows77 + 1
       End If
     Next
-    Dim draaw As MsgBoxResult
+    Dim respuesta As MsgBoxResult
     ' cuentaRows77 counts every selected row, including ones that are skipped later. Answering No
     ' still reloads the grid and reports 0 deleted.
-    draaw = MsgBox("Se van a eliminar " & cuentaRows77 & " clientes. ¿ES correcto?", vbYesNo, "¿Es correcto?")
+    respuesta = MsgBox("Se van a eliminar " & cuentaRows77 & " clientes. ¿ES correcto?", vbYesNo, "¿Es correcto?")
     Dim contador12 As Integer = 0
-    If draaw = vbYes Then
+    If respuesta = vbYes Then
       For posi As Integer = 0 To DataGridView1facd.Rows.Count - 1
         If DataGridView1facd.Rows(posi).Selected = True Then
           ' The trimmed text is compared with "1" as text. Rows marked 1 are skipped and not
@@ -691,7 +691,7 @@ Public Class AnexoFD
     Dim Centroget = ""
     Dim fechainigettransf = ""
     Dim porraxx = 0
-    Dim trabajadar As String = Trim(TextBox16NPIfd.Text)
+    Dim codigoTrabajador As String = Trim(TextBox16NPIfd.Text)
     Dim nombre As String = Trim(TextBox7NPIfd.Text)
 
     ' This is the same contract lookup as in the add handler, plus the mobile number and first
@@ -705,7 +705,7 @@ Public Class AnexoFD
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  
 		and cttrabajador = @trabajador  order by ctfechaini desc", ConexionSYDANIA)
     StrSQLx1.Parameters.AddWithValue("@centro", Convert.ToString(Centroafd))
-    StrSQLx1.Parameters.AddWithValue("@trabajador", trabajadar)
+    StrSQLx1.Parameters.AddWithValue("@trabajador", codigoTrabajador)
     Dim DTCONTRATO As New DataTable
     Dim dataAdapterx1 As New SqlClient.SqlDataAdapter(StrSQLx1)
     StrSQLx1.CommandTimeout = 10000
@@ -734,7 +734,7 @@ Public Class AnexoFD
     'RECUPERAR ANEXOS PARA SABER EN QUE NÚMERO DE ANEXO VAS
     Dim strSQLAnx1 As New SqlClient.SqlCommand("SELECT  axnumero  FROM anexos 
         WHERE  axidtrabajador = @trabajador and axempresa = 1", ConexionPrivavia)
-    strSQLAnx1.Parameters.AddWithValue("@trabajador", trabajadar)
+    strSQLAnx1.Parameters.AddWithValue("@trabajador", codigoTrabajador)
     Dim dt9 As New DataTable
     Dim dataAdapter9 As New SqlClient.SqlDataAdapter(strSQLAnx1)
     strSQLAnx1.CommandTimeout = 10000
@@ -770,7 +770,7 @@ Public Class AnexoFD
     Dim Randomfirma = CInt(Int((anyofirma - mesfirma + 1) * Rnd())) + mesfirma
     ' The file name is made of the worker code, "3", IDEmpleado, "ANX", the signing day, month and
     ' year, the random part and the contract number.
-    PorraDoc = Trim(trabajadar) & "3" & Trim(IDEmpleado) & "ANX" & Trim(Diafirma) & Trim(mesfirma) & Trim(anyofirma) & Trim(Randomfirma) & Trim(documento)
+    PorraDoc = Trim(codigoTrabajador) & "3" & Trim(IDEmpleado) & "ANX" & Trim(Diafirma) & Trim(mesfirma) & Trim(anyofirma) & Trim(Randomfirma) & Trim(documento)
 
     Dim valor1 As Integer = 1
     Dim valor2 As Integer = Convert.ToInt32(Centroafd)
@@ -1003,7 +1003,7 @@ Public Class AnexoFD
             values(@fechaini,'3',@trabajador,@empleado,@nombredoc,@empresa,
             @fechaacc)", ConexionPrivavia)
     strSQLdocs.Parameters.AddWithValue("@fechaini", fecha22no)
-    strSQLdocs.Parameters.AddWithValue("@trabajador", trabajadar)
+    strSQLdocs.Parameters.AddWithValue("@trabajador", codigoTrabajador)
     strSQLdocs.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
     strSQLdocs.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
     strSQLdocs.Parameters.AddWithValue("@empresa", "1")
@@ -1055,7 +1055,7 @@ Public Class AnexoFD
             ,[DDPFECHAMOV],[DDPIDEMPLEADO])
             values (@iddoc,@trabajador,'1',@fechamov,@empleado)", ConexionPrivavia)
     strSQLaddDocDetalle.Parameters.AddWithValue("@iddoc", IDDOC)
-    strSQLaddDocDetalle.Parameters.AddWithValue("@trabajador", trabajadar)
+    strSQLaddDocDetalle.Parameters.AddWithValue("@trabajador", codigoTrabajador)
     strSQLaddDocDetalle.Parameters.AddWithValue("@fechamov", fechaMov)
     strSQLaddDocDetalle.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
     Dim dataAdapteraddDocDetalle As New SqlClient.SqlDataAdapter(strSQLaddDocDetalle)
@@ -1085,7 +1085,7 @@ Public Class AnexoFD
     strSQLMODIFICAR111.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
     ' FECHAMOD uses the local PC clock, unlike the server time used for the document records.
     strSQLMODIFICAR111.Parameters.AddWithValue("@fecha", CStr(System.DateTime.Now))
-    strSQLMODIFICAR111.Parameters.AddWithValue("@modificacion", "Añadida actividad de clientes de " & trabajadar)
+    strSQLMODIFICAR111.Parameters.AddWithValue("@modificacion", "Añadida actividad de clientes de " & codigoTrabajador)
 
     Dim dataAdapterMODIFICAR111 As New SqlClient.SqlDataAdapter(strSQLMODIFICAR111)
     Dim dtMODIFICAR111 As New DataTable
@@ -1099,7 +1099,7 @@ Public Class AnexoFD
         Continue For
       End If
       Dim strSQL8 As New SqlClient.SqlCommand("delete from [PRIVAVIA].[dbo].[CLIENTESASOCIADOSTRA] where CDIDTRABAJADOR = @trabajador and CDID = @cdid and cdaceptado = 0", ConexionPrivavia)
-      strSQL8.Parameters.AddWithValue("@trabajador", trabajadar)
+      strSQL8.Parameters.AddWithValue("@trabajador", codigoTrabajador)
       strSQL8.Parameters.AddWithValue("@cdid", Trim(Convert.ToString(DataGridView1facd.Rows(filaBorrar).Cells("cdid").Value)))
       Dim dataAdapter8 As New SqlClient.SqlDataAdapter(strSQL8)
       Dim dt8 As New DataTable
@@ -1123,7 +1123,7 @@ Public Class AnexoFD
                 values (@cliente,@subcliente,@trabajador,@centro,@contrato,@iddoc)", ConexionPrivavia)
       strSQLemp.Parameters.AddWithValue("@cliente", dni)
       strSQLemp.Parameters.AddWithValue("@subcliente", doc)
-      strSQLemp.Parameters.AddWithValue("@trabajador", trabajadar)
+      strSQLemp.Parameters.AddWithValue("@trabajador", codigoTrabajador)
       strSQLemp.Parameters.AddWithValue("@centro", Convert.ToString(Centroafd))
       ' documento holds the contract number from the contract lookup, not a document ID.
       strSQLemp.Parameters.AddWithValue("@contrato", Convert.ToString(documento))
@@ -1142,7 +1142,7 @@ Public Class AnexoFD
     Dim strSQLanexo As New SqlClient.SqlCommand("insert into [PRIVAVIA].[dbo].[anexos] ([AXIDDOC] ,[AXEMPRESA] ,[AXIDTRABAJADOR] ,[AXNUMERO])
                 values (@iddoc,'1',@trabajador,@numero)", ConexionPrivavia)
     strSQLanexo.Parameters.AddWithValue("@iddoc", IDDOC)
-    strSQLanexo.Parameters.AddWithValue("@trabajador", trabajadar)
+    strSQLanexo.Parameters.AddWithValue("@trabajador", codigoTrabajador)
     strSQLanexo.Parameters.AddWithValue("@numero", Convert.ToString(anexos))
     Dim dataAdapteranexo As New SqlClient.SqlDataAdapter(strSQLanexo)
     Dim dtanexo As New DataTable
