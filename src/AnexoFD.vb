@@ -1004,7 +1004,7 @@ Public Class AnexoFD
             @fechaacc)", ConexionPrivavia)
     strSQLdocs.Parameters.AddWithValue("@fechaini", fecha22no)
     strSQLdocs.Parameters.AddWithValue("@trabajador", codigoTrabajador)
-    strSQLdocs.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+    strSQLdocs.Parameters.AddWithValue("@empleado", IDEmpleado)
     strSQLdocs.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
     strSQLdocs.Parameters.AddWithValue("@empresa", "1")
     strSQLdocs.Parameters.AddWithValue("@fechaacc", fechaMov)
@@ -1057,7 +1057,7 @@ Public Class AnexoFD
     strSQLaddDocDetalle.Parameters.AddWithValue("@iddoc", IDDOC)
     strSQLaddDocDetalle.Parameters.AddWithValue("@trabajador", codigoTrabajador)
     strSQLaddDocDetalle.Parameters.AddWithValue("@fechamov", fechaMov)
-    strSQLaddDocDetalle.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+    strSQLaddDocDetalle.Parameters.AddWithValue("@empleado", IDEmpleado)
     Dim dataAdapteraddDocDetalle As New SqlClient.SqlDataAdapter(strSQLaddDocDetalle)
     Dim dtaddDocDetalle As New DataTable
     Try
