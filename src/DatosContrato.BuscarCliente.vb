@@ -25,8 +25,8 @@ Partial Public Class DatosContrato
                 ' tables by the no3001.dbo three-part name.
                 Dim dc2 As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' ORDER BY CLNOMBRE", ConexionSYDANIA)
-                dc2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-                dc2.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+                dc2.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+                dc2.Parameters.AddWithValue("@centro", valorCentroDC)
                 dc2.Parameters.AddWithValue("@texto", TextBox8DC.Text)
                 Dim da2 As New SqlDataAdapter(dc2)
                 Dim ds2 As New DataTable
@@ -54,7 +54,7 @@ Partial Public Class DatosContrato
                 Dim dc2 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @empleado ", ConexionPrivavia)
-                dc2.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+                dc2.Parameters.AddWithValue("@empleado", IDEmpleado)
                 Dim da2 As New SqlDataAdapter(dc2)
                 Dim ds2 As New DataTable
                 Try
@@ -75,10 +75,10 @@ Partial Public Class DatosContrato
                 Dim dc4 As New SqlCommand("SELECT distinct CLCODIGO, CLNOMBRE, empresa, centro from no3001.dbo.clientes inner join DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                 WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' and IDEMPLEADO = @empleado ORDER BY CLNOMBRE", ConexionPrivavia)
-                dc4.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-                dc4.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+                dc4.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+                dc4.Parameters.AddWithValue("@centro", valorCentroDC)
                 dc4.Parameters.AddWithValue("@texto", TextBox8DC.Text)
-                dc4.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+                dc4.Parameters.AddWithValue("@empleado", IDEmpleado)
                 Dim ds4 As New DataTable
                 Dim da4 As New SqlDataAdapter(dc4)
                 Try
@@ -114,9 +114,9 @@ Partial Public Class DatosContrato
             Dim dc4 As New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3001.dbo.clientes
                 inner join no3001.dbo.cencli on clEMPRESA = cclempresa and clcodigo = cclcodigo 
                 where  clcodigo = @cliente and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            dc4.Parameters.AddWithValue("@cliente", Convert.ToString(CliDC))
-            dc4.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-            dc4.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+            dc4.Parameters.AddWithValue("@cliente", CliDC)
+            dc4.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+            dc4.Parameters.AddWithValue("@centro", valorCentroDC)
             Dim ds4 As New DataTable
             Dim da4 As New SqlDataAdapter(dc4)
             Try
@@ -159,10 +159,10 @@ Partial Public Class DatosContrato
             Dim dc4 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & varConsultaAutorizado & " idcliente = @cliente and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            dc4.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
-            dc4.Parameters.AddWithValue("@cliente", Convert.ToString(CliDC))
-            dc4.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-            dc4.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+            dc4.Parameters.AddWithValue("@empleado", IDEmpleado)
+            dc4.Parameters.AddWithValue("@cliente", CliDC)
+            dc4.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+            dc4.Parameters.AddWithValue("@centro", valorCentroDC)
             Dim ds4 As New DataTable
             Dim da4 As New SqlDataAdapter(dc4)
             Try
@@ -212,9 +212,9 @@ Partial Public Class DatosContrato
                         AND CCLNOMBRE <> 'R.'"
 
         Dim cmd2 As New SqlCommand(sqlMod, ConexionSYDANIA)
-        cmd2.Parameters.AddWithValue("@cliente", Convert.ToString(CliDC))
-        cmd2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-        cmd2.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+        cmd2.Parameters.AddWithValue("@cliente", CliDC)
+        cmd2.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+        cmd2.Parameters.AddWithValue("@centro", valorCentroDC)
         Dim da2 As New SqlDataAdapter(cmd2)
         Dim ds2 As New DataTable
         Try
@@ -266,7 +266,7 @@ Partial Public Class DatosContrato
                     Dim dc4 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @empleado ", ConexionPrivavia)
-                    dc4.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+                    dc4.Parameters.AddWithValue("@empleado", IDEmpleado)
                     Dim da4 As New SqlDataAdapter(dc4)
                     Dim ds4 As New DataTable
                     Try
@@ -315,8 +315,8 @@ Partial Public Class DatosContrato
                     Try
                         Dim dc4 As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO = @codigo ", ConexionSYDANIA)
-                        dc4.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-                        dc4.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+                        dc4.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+                        dc4.Parameters.AddWithValue("@centro", valorCentroDC)
                         dc4.Parameters.AddWithValue("@codigo", TextBox11DC.Text)
                         Dim ds4 As New DataTable
                         Dim da4 As New SqlDataAdapter(dc4)

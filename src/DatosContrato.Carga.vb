@@ -83,8 +83,8 @@ Partial Public Class DatosContrato
         GROUP BY  contraxref.cxhorasdia"
 
         Dim dt As New SqlCommand(Cadena, ConexionPrivavia)
-        dt.Parameters.AddWithValue("@trabajador", Convert.ToString(ResTrabajadorTTIDC))
-        dt.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
+        dt.Parameters.AddWithValue("@trabajador", ResTrabajadorTTIDC)
+        dt.Parameters.AddWithValue("@empresa", valorEmpresaDC)
         Dim da As New SqlDataAdapter(dt)
         Dim DT1 As New DataTable
         ' The timeout is in seconds. A fill failure below shows the message, restores the cursor
@@ -253,7 +253,7 @@ Partial Public Class DatosContrato
                                     NOVOSERVICIO,NOVODIMENSION,NOVOSALON,NOVOEVENTO,DNI,idpadre,SERVICIOOETT,HABITAOHORAS, linea,contraserv,zona,zona2
                                     FROM RESTAURACION WHERE ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and NEXO = @nexo2 ", ConexionPrivavia)
         dtt.Parameters.AddWithValue("@nexo", Trim(NEXODC))
-        dtt.Parameters.AddWithValue("@nexo2", Convert.ToString(NEXODC))
+        dtt.Parameters.AddWithValue("@nexo2", NEXODC)
         Dim da5 As New SqlDataAdapter(dtt)
         Dim dt5 As New DataTable
         Try
@@ -320,7 +320,7 @@ Partial Public Class DatosContrato
 
         Dim dt6 As New SqlCommand("Select cliente FROM RESTAURACION WHERE NEXO = @nexo and (TIPOCONTRATO <> 'DIARIO DE CONTRATO' and TIPOCONTRATO <> 'PRESENCIA SIN') 
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
-        dt6.Parameters.AddWithValue("@nexo", Convert.ToString(NEXODC))
+        dt6.Parameters.AddWithValue("@nexo", NEXODC)
         Dim da6 As New SqlDataAdapter(dt6)
         Dim dt7 As New DataTable
         Try

@@ -200,10 +200,10 @@ Partial Public Class DatosContrato
                     cmdVerificaFacturados2.Parameters.AddWithValue("@id", LID)
                     cmdVerificaFacturados2.Parameters.AddWithValue("@mes", CStr(mfac))
                     cmdVerificaFacturados2.Parameters.AddWithValue("@year", CStr(afac))
-                    cmdVerificaFacturados2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-                    cmdVerificaFacturados2.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-                    cmdVerificaFacturados2.Parameters.AddWithValue("@cliente", Convert.ToString(CliDC))
-                    cmdVerificaFacturados2.Parameters.AddWithValue("@subcliente", Convert.ToString(Cli2DC))
+                    cmdVerificaFacturados2.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+                    cmdVerificaFacturados2.Parameters.AddWithValue("@centro", valorCentroDC)
+                    cmdVerificaFacturados2.Parameters.AddWithValue("@cliente", CliDC)
+                    cmdVerificaFacturados2.Parameters.AddWithValue("@subcliente", Cli2DC)
                     Dim dtVerificaFacturados2 As New DataTable
                     Dim daVerificaFacturados2 As New SqlDataAdapter(cmdVerificaFacturados2)
                     Try

@@ -21,8 +21,8 @@ Partial Public Class DatosContrato
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
         comandoc.Parameters.AddWithValue("@clcodigo", TextBox11DC.Text)
-        comandoc.Parameters.AddWithValue("@clempresa", Convert.ToString(valorEmpresaDC))
-        comandoc.Parameters.AddWithValue("@clcentro", Convert.ToString(valorCentroDC))
+        comandoc.Parameters.AddWithValue("@clempresa", valorEmpresaDC)
+        comandoc.Parameters.AddWithValue("@clcentro", valorCentroDC)
         comandoc.Parameters.AddWithValue("@cclcentrocliente", Convert.ToString(ComboBox3DC.SelectedValue))
         Dim adaptadorc As New SqlClient.SqlDataAdapter(comandoc)
         Dim tablaTTIc As New DataTable
@@ -57,7 +57,7 @@ Partial Public Class DatosContrato
 
         Else
             Cadena = "sliempresa = @sliempresa AND slicliente = @slicliente"
-            CadenaEmpresa = Convert.ToString(valorEmpresaDC)
+            CadenaEmpresa = valorEmpresaDC
             CadenaCliente = TextBox11DC.Text
         End If
 
@@ -83,10 +83,10 @@ Partial Public Class DatosContrato
         order by sliempresa, slicliente", ConexionPrivavia)
                 comandoPres.Parameters.AddWithValue("@sliempresa", CadenaEmpresa)
                 comandoPres.Parameters.AddWithValue("@slicliente", CadenaCliente)
-                comandoPres.Parameters.AddWithValue("@slicentro", Convert.ToString(valorCentroDC))
+                comandoPres.Parameters.AddWithValue("@slicentro", valorCentroDC)
                 ' FechainicioDC is the text built in DateTimePicker1_ValueChanged; the server
                 ' converts it when comparing with the date columns.
-                comandoPres.Parameters.AddWithValue("@fechaini", Convert.ToString(FechainicioDC))
+                comandoPres.Parameters.AddWithValue("@fechaini", FechainicioDC)
                 Dim tablaPres As New DataTable
                 Dim adaptadorPres As New SqlClient.SqlDataAdapter(comandoPres)
                 adaptadorPres.Fill(tablaPres)

@@ -190,7 +190,7 @@ Partial Public Class DatosContrato
                                     FROM RESTAURACION WHERE NEXO = @nexo and (TIPOCONTRATO = 'DIARIO DE CONTRATO')
                                      AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)" & Cadena1 & "   
                                     order by FECHAINICIO", ConexionPrivavia)
-            cmd.Parameters.AddWithValue("@nexo", Trim(CStr(NEXODC)))
+            cmd.Parameters.AddWithValue("@nexo", Trim(NEXODC))
             Dim Adaptador As New SqlDataAdapter(cmd)
             Dim Tabla As New DataTable
 

@@ -635,7 +635,7 @@ Partial Public Class DatosContrato
                 cmd6.Parameters.AddWithValue("@idpadre", ResIDPadreDC)
                 cmd6.Parameters.AddWithValue("@empresa", valorEmpresaDC)
                 cmd6.Parameters.AddWithValue("@centro", valorCentroDC)
-                cmd6.Parameters.AddWithValue("@horascontrato", CStr(HorasContrato))
+                cmd6.Parameters.AddWithValue("@horascontrato", HorasContrato)
                 cmd6.Parameters.AddWithValue("@departamento", Dpto)
                 cmd6.Parameters.AddWithValue("@idtrabajador", ResTrabajadorTTIDC)
                 cmd6.Parameters.AddWithValue("@trabajador", ResTrabajadorDC)

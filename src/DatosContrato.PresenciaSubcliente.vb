@@ -181,7 +181,7 @@ Partial Public Class DatosContrato
 
         End Try
         Dim cmdsub31DC As SqlCommand = New SqlCommand("SELECT canombre FROM CATEGO WHERE (cacodigo = @cacodigo)", ConexionSYDANIA)
-        cmdsub31DC.Parameters.AddWithValue("@cacodigo", Convert.ToString(CATDC))
+        cmdsub31DC.Parameters.AddWithValue("@cacodigo", CATDC)
         Dim dasubDC As SqlDataAdapter = New SqlDataAdapter(cmdsub31DC)
         Dim dtsubdc As DataTable = New DataTable()
         Try
@@ -200,9 +200,9 @@ Partial Public Class DatosContrato
                                         group by idtrabajador, FECHAINICIO,cliente", ConexionPrivavia)
         ' The query sums the worker's daily entries for the same date and company, skipping states
         ' C, F and P, with one row per client.
-        cmdfactdc.Parameters.AddWithValue("@idtrabajador", Convert.ToString(ResTrabajadorTTIDC))
-        cmdfactdc.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-        cmdfactdc.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
+        cmdfactdc.Parameters.AddWithValue("@idtrabajador", ResTrabajadorTTIDC)
+        cmdfactdc.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+        cmdfactdc.Parameters.AddWithValue("@fechainicio", FechainicioDC)
         Dim faDC As SqlDataAdapter = New SqlDataAdapter(cmdfactdc)
         Dim dtf8DC As DataTable = New DataTable()
         Try
@@ -340,7 +340,7 @@ Partial Public Class DatosContrato
                                                      AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
         ' Loads the contract request row for this NEXO. Daily entries, 'PRESENCIA SIN' rows and
         ' states F and C are left out. Later steps read Rows(0) of this result.
-        cmdusDC.Parameters.AddWithValue("@nexo", Convert.ToString(NEXODC))
+        cmdusDC.Parameters.AddWithValue("@nexo", NEXODC)
         Dim adapdc As SqlDataAdapter = New SqlDataAdapter(cmdusDC)
         Dim dtusdc As DataTable = New DataTable
         Try
@@ -357,10 +357,10 @@ Partial Public Class DatosContrato
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
-        cmdsub31DC2.Parameters.AddWithValue("@clcodigo", Convert.ToString(CliDC))
-        cmdsub31DC2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-        cmdsub31DC2.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-        cmdsub31DC2.Parameters.AddWithValue("@centrocliente", Convert.ToString(Cli2DC))
+        cmdsub31DC2.Parameters.AddWithValue("@clcodigo", CliDC)
+        cmdsub31DC2.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+        cmdsub31DC2.Parameters.AddWithValue("@centro", valorCentroDC)
+        cmdsub31DC2.Parameters.AddWithValue("@centrocliente", Cli2DC)
         Dim dasub2DC As SqlDataAdapter = New SqlDataAdapter(cmdsub31DC2)
         Dim dtsub2DC As DataTable = New DataTable()
         Try
@@ -446,10 +446,10 @@ Partial Public Class DatosContrato
          WHERE  ccEMPRESA = @empresa AND ccCENTRO = @centro and 
          CCIDCLIENTE = @idcliente AND CCIDSUBCLIENTE = @idsubcliente and ccmes = @mes AND 
          ccyear = @year", ConexionPrivavia)
-        cmdcfact.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-        cmdcfact.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-        cmdcfact.Parameters.AddWithValue("@idcliente", Convert.ToString(CliDC))
-        cmdcfact.Parameters.AddWithValue("@idsubcliente", Convert.ToString(Cli2DC))
+        cmdcfact.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+        cmdcfact.Parameters.AddWithValue("@centro", valorCentroDC)
+        cmdcfact.Parameters.AddWithValue("@idcliente", CliDC)
+        cmdcfact.Parameters.AddWithValue("@idsubcliente", Cli2DC)
         cmdcfact.Parameters.AddWithValue("@mes", mesfact)
         cmdcfact.Parameters.AddWithValue("@year", yearfact)
         Dim adafDC As SqlDataAdapter = New SqlDataAdapter(cmdcfact)
@@ -486,13 +486,13 @@ Partial Public Class DatosContrato
                     zonaempresa = Mid(VarZona, 1, 1)
                     zonacliente = Mid(VarZona, 2, 3)
                 Else
-                    zonaempresa = Convert.ToString(valorEmpresaDC)
+                    zonaempresa = valorEmpresaDC
                     zonacliente = TextBox11DC.Text
 
                 End If
 
             Else
-                zonaempresa = Convert.ToString(valorEmpresaDC)
+                zonaempresa = valorEmpresaDC
                 zonacliente = TextBox11DC.Text
 
             End If
@@ -518,8 +518,8 @@ Partial Public Class DatosContrato
             ' gives the contract service; without it, the first row in sort order does.
             cmddatos.Parameters.AddWithValue("@zonaempresa", zonaempresa)
             cmddatos.Parameters.AddWithValue("@zonacliente", zonacliente)
-            cmddatos.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-            cmddatos.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
+            cmddatos.Parameters.AddWithValue("@centro", valorCentroDC)
+            cmddatos.Parameters.AddWithValue("@fechainicio", FechainicioDC)
             Dim datoslinea As New DataTable
             Dim dtdatoslinea As SqlDataAdapter = New SqlDataAdapter(cmddatos)
             Try
@@ -527,7 +527,7 @@ Partial Public Class DatosContrato
                 If datoslinea.Rows.Count > 0 Then
                     VarContraServDC = Convert.ToString(datoslinea.Rows(0).Item("sliservcontra"))
                     For Each filaLinea As DataRow In datoslinea.Rows
-                        If Convert.ToString(filaLinea("slilinea")) = Convert.ToString(VarLineaDC) Then VarContraServDC = Convert.ToString(filaLinea("sliservcontra"))
+                        If Convert.ToString(filaLinea("slilinea")) = VarLineaDC Then VarContraServDC = Convert.ToString(filaLinea("sliservcontra"))
                     Next
                 Else
                     MsgBox("No encuentro la linea de contratación, selecciona una y si no hay, habla con Tomás o Informatica para que incluya la zona", MsgBoxStyle.Critical)
@@ -546,10 +546,10 @@ Partial Public Class DatosContrato
          AND fechainicio = @fechainicio and TIPOCONTRATO = 'DIARIO DE CONTRATO' 
          AND IDTRABAJADOR = @idtrabajador
          AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
-            cmdpresencia.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-            cmdpresencia.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-            cmdpresencia.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
-            cmdpresencia.Parameters.AddWithValue("@idtrabajador", Convert.ToString(ResTrabajadorTTIDC))
+            cmdpresencia.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+            cmdpresencia.Parameters.AddWithValue("@centro", valorCentroDC)
+            cmdpresencia.Parameters.AddWithValue("@fechainicio", FechainicioDC)
+            cmdpresencia.Parameters.AddWithValue("@idtrabajador", ResTrabajadorTTIDC)
             Dim adannDC As SqlDataAdapter = New SqlDataAdapter(cmdpresencia)
             Dim dtnnDC As DataTable = New DataTable()
             Try
@@ -584,14 +584,14 @@ Partial Public Class DatosContrato
                 ' For example, existing 08:00–12:00 and new 12:00–16:00: 12:01 and 15:59 both fall
                 ' outside, so the entry is allowed. New 10:00–14:00 is a conflict because 10:01
                 ' falls inside.
-                cmdva.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
-                cmdva.Parameters.AddWithValue("@horaini", Convert.ToString(Reshoraini))
-                cmdva.Parameters.AddWithValue("@horafin", Convert.ToString(Reshorafin))
+                cmdva.Parameters.AddWithValue("@fechainicio", FechainicioDC)
+                cmdva.Parameters.AddWithValue("@horaini", Reshoraini)
+                cmdva.Parameters.AddWithValue("@horafin", Reshorafin)
                 cmdva.Parameters.AddWithValue("@cpd", FECHAIN3)
                 cmdva.Parameters.AddWithValue("@cvs", HORAENTRADA3)
                 cmdva.Parameters.AddWithValue("@cif", FECHAFIN3)
                 cmdva.Parameters.AddWithValue("@horasal", horasal)
-                cmdva.Parameters.AddWithValue("@idtrabajador", Convert.ToString(ResTrabajadorTTIDC))
+                cmdva.Parameters.AddWithValue("@idtrabajador", ResTrabajadorTTIDC)
                 Dim adava As SqlDataAdapter = New SqlDataAdapter(cmdva)
                 Dim dtva As DataTable = New DataTable()
 
@@ -625,10 +625,10 @@ Partial Public Class DatosContrato
                         where  ccEMPRESA = @empresa AND ccCENTRO = @centro and 
                         ccidcliente = @idcliente and ccidsubcliente = @idsubcliente 
                         AND ccmes = @mes AND ccyear = @year", ConexionPrivavia)
-                cmclientecerrado.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-                cmclientecerrado.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-                cmclientecerrado.Parameters.AddWithValue("@idcliente", Convert.ToString(CliDC))
-                cmclientecerrado.Parameters.AddWithValue("@idsubcliente", Convert.ToString(Cli2DC))
+                cmclientecerrado.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+                cmclientecerrado.Parameters.AddWithValue("@centro", valorCentroDC)
+                cmclientecerrado.Parameters.AddWithValue("@idcliente", CliDC)
+                cmclientecerrado.Parameters.AddWithValue("@idsubcliente", Cli2DC)
                 cmclientecerrado.Parameters.AddWithValue("@mes", CStr(MESNUM))
                 cmclientecerrado.Parameters.AddWithValue("@year", CStr(yearmesnum1))
                 Dim datacerradoDC As New DataTable
@@ -686,48 +686,48 @@ Partial Public Class DatosContrato
             cmdnewDC.Parameters.AddWithValue("@param1", HorasDia)
             cmdnewDC.Parameters.AddWithValue("@param2", porcentaje1)
             cmdnewDC.Parameters.AddWithValue("@id", CStr(varnumero))
-            cmdnewDC.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
+            cmdnewDC.Parameters.AddWithValue("@fechainicio", FechainicioDC)
             cmdnewDC.Parameters.AddWithValue("@fecharecepcion", CStr(fechavta))
             cmdnewDC.Parameters.AddWithValue("@horaentrada", MaskedTextBox1DC.Text)
             cmdnewDC.Parameters.AddWithValue("@horasalida", MaskedTextBox2DC.Text)
             cmdnewDC.Parameters.AddWithValue("@recibidopor", If(NOMBREACCESO, ""))
-            cmdnewDC.Parameters.AddWithValue("@idcliente", Convert.ToString(CliDC))
-            cmdnewDC.Parameters.AddWithValue("@idsubcliente", Convert.ToString(Cli2DC))
-            cmdnewDC.Parameters.AddWithValue("@idcategoria", Convert.ToString(CATDC))
-            cmdnewDC.Parameters.AddWithValue("@cliente", Convert.ToString(CliEDC))
-            cmdnewDC.Parameters.AddWithValue("@subcliente", Convert.ToString(CLIE2DC))
-            cmdnewDC.Parameters.AddWithValue("@categoria", Convert.ToString(CATEDC))
+            cmdnewDC.Parameters.AddWithValue("@idcliente", CliDC)
+            cmdnewDC.Parameters.AddWithValue("@idsubcliente", Cli2DC)
+            cmdnewDC.Parameters.AddWithValue("@idcategoria", CATDC)
+            cmdnewDC.Parameters.AddWithValue("@cliente", CliEDC)
+            cmdnewDC.Parameters.AddWithValue("@subcliente", CLIE2DC)
+            cmdnewDC.Parameters.AddWithValue("@categoria", CATEDC)
             cmdnewDC.Parameters.AddWithValue("@salon", TextBox3DC.Text)
             cmdnewDC.Parameters.AddWithValue("@grupo", TextBox1DC.Text)
-            cmdnewDC.Parameters.AddWithValue("@pedidopor", Convert.ToString(PedidoPor))
-            cmdnewDC.Parameters.AddWithValue("@observaciones", Convert.ToString(Observa))
-            cmdnewDC.Parameters.AddWithValue("@idpadre", Convert.ToString(ResIDPadreDC))
-            cmdnewDC.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-            cmdnewDC.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-            cmdnewDC.Parameters.AddWithValue("@horascontrato", CStr(HorasContrato))
-            cmdnewDC.Parameters.AddWithValue("@departamento", Convert.ToString(Dpto))
-            cmdnewDC.Parameters.AddWithValue("@idtrabajador", Convert.ToString(ResTrabajadorTTIDC))
-            cmdnewDC.Parameters.AddWithValue("@trabajador", Convert.ToString(ResTrabajadorDC))
+            cmdnewDC.Parameters.AddWithValue("@pedidopor", PedidoPor)
+            cmdnewDC.Parameters.AddWithValue("@observaciones", Observa)
+            cmdnewDC.Parameters.AddWithValue("@idpadre", ResIDPadreDC)
+            cmdnewDC.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+            cmdnewDC.Parameters.AddWithValue("@centro", valorCentroDC)
+            cmdnewDC.Parameters.AddWithValue("@horascontrato", HorasContrato)
+            cmdnewDC.Parameters.AddWithValue("@departamento", Dpto)
+            cmdnewDC.Parameters.AddWithValue("@idtrabajador", ResTrabajadorTTIDC)
+            cmdnewDC.Parameters.AddWithValue("@trabajador", ResTrabajadorDC)
             cmdnewDC.Parameters.AddWithValue("@cpd", Convert.ToString(cpd))
-            cmdnewDC.Parameters.AddWithValue("@nexo", Convert.ToString(NEXODC))
+            cmdnewDC.Parameters.AddWithValue("@nexo", NEXODC)
             cmdnewDC.Parameters.AddWithValue("@letra", Convert.ToString(letra))
-            cmdnewDC.Parameters.AddWithValue("@novofacturar", Convert.ToString(NOVOFACTURAR))
-            cmdnewDC.Parameters.AddWithValue("@novofunciones", Convert.ToString(NOVOFUNCIONES))
-            cmdnewDC.Parameters.AddWithValue("@novoservicio", Convert.ToString(NOVOSERVICIO))
-            cmdnewDC.Parameters.AddWithValue("@novodimension", Convert.ToString(NOVODIMENSION))
-            cmdnewDC.Parameters.AddWithValue("@novosalon", Convert.ToString(NOVOSALON))
-            cmdnewDC.Parameters.AddWithValue("@novoevento", Convert.ToString(NOVOEVENTO))
-            cmdnewDC.Parameters.AddWithValue("@dni", Convert.ToString(DNI))
-            cmdnewDC.Parameters.AddWithValue("@iddpto", Convert.ToString(VarIDDPTO))
+            cmdnewDC.Parameters.AddWithValue("@novofacturar", NOVOFACTURAR)
+            cmdnewDC.Parameters.AddWithValue("@novofunciones", NOVOFUNCIONES)
+            cmdnewDC.Parameters.AddWithValue("@novoservicio", NOVOSERVICIO)
+            cmdnewDC.Parameters.AddWithValue("@novodimension", NOVODIMENSION)
+            cmdnewDC.Parameters.AddWithValue("@novosalon", NOVOSALON)
+            cmdnewDC.Parameters.AddWithValue("@novoevento", NOVOEVENTO)
+            cmdnewDC.Parameters.AddWithValue("@dni", DNI)
+            cmdnewDC.Parameters.AddWithValue("@iddpto", VarIDDPTO)
             cmdnewDC.Parameters.AddWithValue("@proyecto", Trim(TextBoxpDC.Text))
-            cmdnewDC.Parameters.AddWithValue("@servicioett", Convert.ToString(VarServicioOEtt))
-            cmdnewDC.Parameters.AddWithValue("@habitaohoras", Convert.ToString(VarHabitaoHoras))
-            cmdnewDC.Parameters.AddWithValue("@linea", Convert.ToString(VarLineaDC))
-            cmdnewDC.Parameters.AddWithValue("@contraserv", Convert.ToString(VarContraServDC))
-            cmdnewDC.Parameters.AddWithValue("@zona", Convert.ToString(VarZona))
-            cmdnewDC.Parameters.AddWithValue("@version", Convert.ToString(VERSIONsgt))
-            cmdnewDC.Parameters.AddWithValue("@contrato", Convert.ToString(ContratoDC))
-            cmdnewDC.Parameters.AddWithValue("@zona2", Convert.ToString(Varzonafax))
+            cmdnewDC.Parameters.AddWithValue("@servicioett", VarServicioOEtt)
+            cmdnewDC.Parameters.AddWithValue("@habitaohoras", VarHabitaoHoras)
+            cmdnewDC.Parameters.AddWithValue("@linea", VarLineaDC)
+            cmdnewDC.Parameters.AddWithValue("@contraserv", VarContraServDC)
+            cmdnewDC.Parameters.AddWithValue("@zona", VarZona)
+            cmdnewDC.Parameters.AddWithValue("@version", VERSIONsgt)
+            cmdnewDC.Parameters.AddWithValue("@contrato", ContratoDC)
+            cmdnewDC.Parameters.AddWithValue("@zona2", Varzonafax)
 
             Try
                 ' Fill runs the INSERT as its command text. No rows come back, and dtnDC stays
@@ -748,11 +748,11 @@ Partial Public Class DatosContrato
         where cxtipoxcontra = 'cse' and cxempresa = @empresa and [cxcentrocontrato] = @centro
           and cxcontrato = @contrato and [cxtrabajador] = @trabajador and 
           ([cxfechafinreal] is null or cxfechafinreal >= @fechainicio)", ConexionPrivavia)
-            cmvfcdDC.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-            cmvfcdDC.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+            cmvfcdDC.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+            cmvfcdDC.Parameters.AddWithValue("@centro", valorCentroDC)
             cmvfcdDC.Parameters.AddWithValue("@contrato", Trim(contrato))
-            cmvfcdDC.Parameters.AddWithValue("@trabajador", Convert.ToString(ResTrabajadorTTIDC))
-            cmvfcdDC.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
+            cmvfcdDC.Parameters.AddWithValue("@trabajador", ResTrabajadorTTIDC)
+            cmvfcdDC.Parameters.AddWithValue("@fechainicio", FechainicioDC)
             Dim advfDC As SqlDataAdapter = New SqlDataAdapter(cmvfcdDC)
             Dim valocontraDC As New DataTable
             Try
@@ -773,11 +773,11 @@ Partial Public Class DatosContrato
             Dim cmasignaDC As SqlCommand = New SqlCommand("select * from contraxref
         where (cxfechafinprev >= @fechainicio ) and cxcliente = @cliente and cxempresa = @empresa and cxtrabajador = @trabajador and [cxcentrocontrato] = @centro
         and cxcausabaja is null", ConexionSYDANIA)
-            cmasignaDC.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
-            cmasignaDC.Parameters.AddWithValue("@cliente", Convert.ToString(CliDC))
-            cmasignaDC.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-            cmasignaDC.Parameters.AddWithValue("@trabajador", Convert.ToString(ResTrabajadorTTIDC))
-            cmasignaDC.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
+            cmasignaDC.Parameters.AddWithValue("@fechainicio", FechainicioDC)
+            cmasignaDC.Parameters.AddWithValue("@cliente", CliDC)
+            cmasignaDC.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+            cmasignaDC.Parameters.AddWithValue("@trabajador", ResTrabajadorTTIDC)
+            cmasignaDC.Parameters.AddWithValue("@centro", valorCentroDC)
             Dim Adapconasignadc As SqlDataAdapter = New SqlDataAdapter(cmasignaDC)
             Dim dtaifaDC As New DataTable
             Try
@@ -803,16 +803,16 @@ Partial Public Class DatosContrato
                 Dim dts991dc As DataTable = New DataTable()
 
                 ins2DC.Parameters.AddWithValue("@param1", HorasDia)
-                ins2DC.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaDC))
-                ins2DC.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDC))
-                ins2DC.Parameters.AddWithValue("@contrato", Convert.ToString(ContratoDC))
-                ins2DC.Parameters.AddWithValue("@contraserv", Convert.ToString(VarContraServDC))
-                ins2DC.Parameters.AddWithValue("@linea", Convert.ToString(VarLineaDC))
-                ins2DC.Parameters.AddWithValue("@trabajador", Convert.ToString(ResTrabajadorTTIDC))
-                ins2DC.Parameters.AddWithValue("@cliente", Convert.ToString(CliDC))
-                ins2DC.Parameters.AddWithValue("@cencli", Convert.ToString(Cli2DC))
-                ins2DC.Parameters.AddWithValue("@fechainicio", Convert.ToString(FechainicioDC))
-                ins2DC.Parameters.AddWithValue("@catepuesto", Convert.ToString(CATDC))
+                ins2DC.Parameters.AddWithValue("@empresa", valorEmpresaDC)
+                ins2DC.Parameters.AddWithValue("@centro", valorCentroDC)
+                ins2DC.Parameters.AddWithValue("@contrato", ContratoDC)
+                ins2DC.Parameters.AddWithValue("@contraserv", VarContraServDC)
+                ins2DC.Parameters.AddWithValue("@linea", VarLineaDC)
+                ins2DC.Parameters.AddWithValue("@trabajador", ResTrabajadorTTIDC)
+                ins2DC.Parameters.AddWithValue("@cliente", CliDC)
+                ins2DC.Parameters.AddWithValue("@cencli", Cli2DC)
+                ins2DC.Parameters.AddWithValue("@fechainicio", FechainicioDC)
+                ins2DC.Parameters.AddWithValue("@catepuesto", CATDC)
                 ins2DC.Parameters.AddWithValue("@catesalario", Convert.ToString(ctrDCsal))
                 ins2DC.Parameters.AddWithValue("@tipsal", Convert.ToString(ctrDC))
                 ins2DC.Parameters.AddWithValue("@fechamodif", CStr(Now.Date))
@@ -890,7 +890,7 @@ Partial Public Class DatosContrato
             Dim cmdconDC As SqlCommand = New SqlCommand("Select (SELECT sum(horas) FROM Restauracion WHERE NEXO = @nexo and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)) as TotalHoras,
                                     TRABAJADOR, cliente, HorasContrato, contrato,HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, salon, grupo, horas,idpadre
                                     FROM RESTAURACION WHERE NEXO = @nexo AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
-            cmdconDC.Parameters.AddWithValue("@nexo", Convert.ToString(NEXODC))
+            cmdconDC.Parameters.AddWithValue("@nexo", NEXODC)
             Dim adaptableDC As SqlDataAdapter = New SqlDataAdapter(cmdconDC)
             Dim dttablaDC As DataTable = New DataTable
 
@@ -904,7 +904,7 @@ Partial Public Class DatosContrato
             Dim cmdconSDC As SqlCommand = New SqlCommand("Select  cliente
                                     FROM RESTAURACION WHERE NEXO = @nexo and (TIPOCONTRATO <> 'DIARIO DE CONTRATO' and TIPOCONTRATO <> 'PRESENCIA SIN') 
                                      AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
-            cmdconSDC.Parameters.AddWithValue("@nexo", Convert.ToString(NEXODC))
+            cmdconSDC.Parameters.AddWithValue("@nexo", NEXODC)
             Dim adaptableSDC As SqlDataAdapter = New SqlDataAdapter(cmdconSDC)
             Dim dttablaSDC As DataTable = New DataTable
 

@@ -27,8 +27,8 @@ Partial Public Class DatosContrato
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
         DaContratos.Parameters.AddWithValue("@clcodigo", TextBox11DC.Text)
-        DaContratos.Parameters.AddWithValue("@clempresa", Convert.ToString(valorEmpresaDC))
-        DaContratos.Parameters.AddWithValue("@clcentro", Convert.ToString(valorCentroDC))
+        DaContratos.Parameters.AddWithValue("@clempresa", valorEmpresaDC)
+        DaContratos.Parameters.AddWithValue("@clcentro", valorCentroDC)
         DaContratos.Parameters.AddWithValue("@cclcentrocliente", Convert.ToString(ComboBox3DC.SelectedValue))
         Dim adapter As New SqlDataAdapter(DaContratos)
         Dim DTContratos As New DataTable()
@@ -67,7 +67,7 @@ Partial Public Class DatosContrato
         Else
             ' Both branches use the same filter and differ only in the parameter values.
             sentencia = "sliempresa = @sliempresa AND slicliente = @slicliente"
-            empresaLinea = Convert.ToString(valorEmpresaDC)
+            empresaLinea = valorEmpresaDC
             clienteLinea = TextBox11DC.Text
         End If
         Dim clienteAux As Object
@@ -93,7 +93,7 @@ Partial Public Class DatosContrato
         order by sliempresa, slicliente", ConexionPrivavia)
                 Comando.Parameters.AddWithValue("@sliempresa", empresaLinea)
                 Comando.Parameters.AddWithValue("@slicliente", clienteLinea)
-                Comando.Parameters.AddWithValue("@slicentro", Convert.ToString(valorCentroDC))
+                Comando.Parameters.AddWithValue("@slicentro", valorCentroDC)
                 Comando.Parameters.AddWithValue("@fechainicio", FechainicioDC)
                 Dim tablalineascontratos As New DataTable
                 Dim adap As New SqlDataAdapter(Comando)
