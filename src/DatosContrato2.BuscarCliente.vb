@@ -55,7 +55,7 @@ Partial Public Class DatosContrato2
                 Dim comando2 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                comando2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                comando2.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim adaptador2 As New SqlDataAdapter(comando2)
                 Dim tabla2 As New DataTable()
                 Try
@@ -78,7 +78,7 @@ Partial Public Class DatosContrato2
                 comando.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
                 comando.Parameters.AddWithValue("@centro", If(valorCentro, ""))
                 comando.Parameters.AddWithValue("@nombre", TextBox8DC.Text)
-                comando.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim tabla As New DataTable()
                 Dim adaptador As New SqlDataAdapter(comando)
                 Try
@@ -166,7 +166,7 @@ Partial Public Class DatosContrato2
             Dim comando2 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & IDEMP & " idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            comando2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+            comando2.Parameters.AddWithValue("@idempleado", IDEmpleado)
             comando2.Parameters.AddWithValue("@cli", If(AsignacionVariables.Cli, ""))
             comando2.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
             comando2.Parameters.AddWithValue("@centro", If(valorCentro, ""))
@@ -276,7 +276,7 @@ Partial Public Class DatosContrato2
                     Dim comando2 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    comando2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                    comando2.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     Dim adaptador2 As New SqlDataAdapter(comando2)
                     Dim tabla2 As New DataTable()
                     Try

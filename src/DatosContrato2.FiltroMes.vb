@@ -130,7 +130,7 @@ Partial Public Class DatosContrato2
         Cadena1 = ""
 
         ANNO = ComboBox5DC.SelectedItem
-        If CStr(Cadena1) = "" Then
+        If Cadena1 = "" Then
 
             Cadena1 = " AND YEAR(fechainicio)='" & ComboBox5DC.SelectedItem & "' "
 
@@ -145,7 +145,7 @@ Partial Public Class DatosContrato2
 
             Case Is = "ENERO"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='1'"
                     MES = "1"
                 Else
@@ -153,7 +153,7 @@ Partial Public Class DatosContrato2
                     MES = "1"
                 End If
             Case Is = "FEBRERO"
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='2'"
                     MES = "2"
                 Else
@@ -163,7 +163,7 @@ Partial Public Class DatosContrato2
                 End If
             Case Is = "MARZO"
                 MES = "3"
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='3'"
 
                 Else
@@ -174,7 +174,7 @@ Partial Public Class DatosContrato2
 
             Case Is = "ABRIL"
                 MES = "4"
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='4'"
 
                 Else
@@ -187,7 +187,7 @@ Partial Public Class DatosContrato2
             Case Is = "MAYO"
                 MES = "5"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='5'"
 
                 Else
@@ -200,7 +200,7 @@ Partial Public Class DatosContrato2
             Case Is = "JUNIO"
                 MES = "6"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='6'"
 
                 Else
@@ -211,7 +211,7 @@ Partial Public Class DatosContrato2
 
             Case Is = "JULIO"
                 MES = "7"
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='7'"
 
                 Else
@@ -223,7 +223,7 @@ Partial Public Class DatosContrato2
             Case Is = "AGOSTO"
                 MES = "8"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='8'"
 
                 Else
@@ -235,7 +235,7 @@ Partial Public Class DatosContrato2
             Case Is = "SEPTIEMBRE"
                 MES = "9"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='9'"
 
                 Else
@@ -250,7 +250,7 @@ Partial Public Class DatosContrato2
             Case Is = "OCTUBRE"
                 MES = "10"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='10'"
 
                 Else
@@ -262,7 +262,7 @@ Partial Public Class DatosContrato2
             Case Is = "NOVIEMBRE"
                 MES = "11"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='11'"
 
                 Else
@@ -274,7 +274,7 @@ Partial Public Class DatosContrato2
             Case Is = "DICIEMBRE"
                 MES = "12"
 
-                If CStr(Cadena1) = "" Then
+                If Cadena1 = "" Then
                     Cadena1 = " AND MONTH(fechainicio)='12'"
 
                 Else

@@ -358,7 +358,7 @@ Partial Public Class DatosContrato2
             cmdSQL.Parameters.AddWithValue("@idpadre", ResIDPadre & "")
             cmdSQL.Parameters.AddWithValue("@empresa", valorEmpresa & "")
             cmdSQL.Parameters.AddWithValue("@centro", valorCentro & "")
-            cmdSQL.Parameters.AddWithValue("@horascontrato", CStr(HorasContrato))
+            cmdSQL.Parameters.AddWithValue("@horascontrato", HorasContrato)
             cmdSQL.Parameters.AddWithValue("@dpto", Dpto & "")
             cmdSQL.Parameters.AddWithValue("@idtrabajador", ResTrabajadorSYDANIA & "")
             cmdSQL.Parameters.AddWithValue("@trabajador", ResTrabajador & "")

@@ -567,7 +567,7 @@ Partial Public Class DatosContrato2
         ComGUARDAR.Parameters.AddWithValue("@idpadre", ResIDPadre)
         ComGUARDAR.Parameters.AddWithValue("@empresa", valorEmpresa)
         ComGUARDAR.Parameters.AddWithValue("@centro", valorCentro)
-        ComGUARDAR.Parameters.AddWithValue("@horascontrato", CStr(HorasContrato))
+        ComGUARDAR.Parameters.AddWithValue("@horascontrato", HorasContrato)
         ComGUARDAR.Parameters.AddWithValue("@dpto", Dpto)
         ComGUARDAR.Parameters.AddWithValue("@idtrab", ResTrabajadorSYDANIA)
         ComGUARDAR.Parameters.AddWithValue("@trab", ResTrabajador)

@@ -572,7 +572,7 @@ Partial Public Class DatosContrato2
             If dt13.Rows.Count > 0 Then
                 VarContraServ = Convert.ToString(dt13.Rows(0)("sliservcontra"))
                 For Each FilaLinea As DataRow In dt13.Rows
-                    If Convert.ToString(FilaLinea("slilinea")) = Convert.ToString(VarLinea) Then VarContraServ = Convert.ToString(FilaLinea("sliservcontra"))
+                    If Convert.ToString(FilaLinea("slilinea")) = VarLinea Then VarContraServ = Convert.ToString(FilaLinea("sliservcontra"))
                 Next
             Else
                 MsgBox("No encuentro la linea de contratación, selecciona una y si no hay, habla con Tomás o Informatica para que incluya la zona", MsgBoxStyle.Critical)
