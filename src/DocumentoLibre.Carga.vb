@@ -141,7 +141,7 @@ Partial Public Class DocumentoLibre
         Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
         Dim cn As New SqlCommand(ConsultaEmpresa, ConexionPrivavia)
         cn.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cn.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cn.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt As New DataTable
         Dim adap As New SqlDataAdapter(cn)
         Try
@@ -223,7 +223,7 @@ Partial Public Class DocumentoLibre
         Dim cn2 As New SqlCommand(ConsultaCentro, ConexionPrivavia)
         cn2.Parameters.AddWithValue("@empresa", CStr(empandt))
         cn2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cn2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cn2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim ds As New DataTable
         Dim data2 As New SqlDataAdapter(cn2)
         Try

@@ -145,7 +145,7 @@ Partial Public Class DocumentoLibre
             order by trnombrecompleto"
                     Dim cmd As New SqlClient.SqlCommand(instruccion, myconn)
                     cmd.Parameters.AddWithValue("@empresa", Convert.ToString(idsql))
-                    cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDL))
+                    cmd.Parameters.AddWithValue("@centro", valorCentroDL)
                     For p As Integer = 0 To idsTrabajadores.Count - 1
                         cmd.Parameters.AddWithValue(nombresParametros(p), idsTrabajadores(p))
                     Next
@@ -176,7 +176,7 @@ Partial Public Class DocumentoLibre
                     cmd.Parameters.AddWithValue("@fechades", Mid(DateTimePickerpredes.Value, 1, 10))
                     cmd.Parameters.AddWithValue("@fechahas", Mid(DateTimePickerpreshasta.Value, 1, 10))
                     cmd.Parameters.AddWithValue("@empresa", Convert.ToString(idsql))
-                    cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDL))
+                    cmd.Parameters.AddWithValue("@centro", valorCentroDL)
                     cmd.Parameters.AddWithValue("@idcategoria", TexIDCategoria.Text.Trim)
                     Dim da As New SqlClient.SqlDataAdapter(cmd)
                     Try
@@ -196,7 +196,7 @@ Partial Public Class DocumentoLibre
                 WHERE trtrabajador = @trabajador and trempresa = @empresa " & condicioncentro & "", myconn)
             cmdenv.Parameters.AddWithValue("@trabajador", TextBoxdocttitra.Text.Trim)
             cmdenv.Parameters.AddWithValue("@empresa", Convert.ToString(empandt))
-            cmdenv.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDL))
+            cmdenv.Parameters.AddWithValue("@centro", valorCentroDL)
             Dim daenv As New SqlClient.SqlDataAdapter(cmdenv)
             Try
                 daenv.Fill(dtTra)
@@ -539,10 +539,10 @@ Partial Public Class DocumentoLibre
                 ' dates, SQL Server converts the text using the session's date format.
                 cmd311.Parameters.AddWithValue("@fechaini", fechad)
                 cmd311.Parameters.AddWithValue("@trabajador", Convert.ToString(idtraba))
-                cmd311.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+                cmd311.Parameters.AddWithValue("@empleado", IDEmpleado)
                 cmd311.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
                 cmd311.Parameters.AddWithValue("@empresa", empresaregistro)
-                cmd311.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroDL))
+                cmd311.Parameters.AddWithValue("@centro", valorCentroDL)
                 cmd311.Parameters.AddWithValue("@fechafin", fechad)
                 cmd311.Parameters.AddWithValue("@fechaacc", fechaserver)
                 Dim da311 As New SqlClient.SqlDataAdapter(cmd311)
@@ -599,7 +599,7 @@ Partial Public Class DocumentoLibre
             cmd13.Parameters.AddWithValue("@iddocu", iddocu)
             cmd13.Parameters.AddWithValue("@trabajador", Convert.ToString(idtraba))
             cmd13.Parameters.AddWithValue("@fechamov", fechaserver)
-            cmd13.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+            cmd13.Parameters.AddWithValue("@empleado", IDEmpleado)
             Dim da13 As New SqlClient.SqlDataAdapter(cmd13)
 
             Dim dt13 As New DataTable
