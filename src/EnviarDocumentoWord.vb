@@ -420,7 +420,7 @@ Public Class EnviarDocumentoWord
               "VALUES (@fecha, 22, @trabajador, @empleado, @nombredoc, @empresa, @centro, @fecha, @fecha)", ConexionDB)
                 queryInsertDoc.Parameters.AddWithValue("@fecha", FechaActual)
                 queryInsertDoc.Parameters.AddWithValue("@trabajador", Convert.ToString(TTIDW))
-                queryInsertDoc.Parameters.AddWithValue("@empleado", Convert.ToString(AsignacionVariables.IDEmpleado))
+                queryInsertDoc.Parameters.AddWithValue("@empleado", AsignacionVariables.IDEmpleado)
                 queryInsertDoc.Parameters.AddWithValue("@nombredoc", PorraDocDW & ".pdf")
                 queryInsertDoc.Parameters.AddWithValue("@empresa", Convert.ToString(EmpresaDW))
                 queryInsertDoc.Parameters.AddWithValue("@centro", Convert.ToString(CentroDW))
@@ -440,7 +440,7 @@ Public Class EnviarDocumentoWord
             queryDetalleDoc.Parameters.AddWithValue("@iddocumento", iddocumento)
             queryDetalleDoc.Parameters.AddWithValue("@trabajador", Convert.ToString(TTIDW))
             queryDetalleDoc.Parameters.AddWithValue("@fecha", FechaActual)
-            queryDetalleDoc.Parameters.AddWithValue("@empleado", Convert.ToString(AsignacionVariables.IDEmpleado))
+            queryDetalleDoc.Parameters.AddWithValue("@empleado", AsignacionVariables.IDEmpleado)
             queryDetalleDoc.ExecuteNonQuery()
             ' OPENROWSET BULK reads the file on the SQL Server side, so pdfPath must be reachable
             ' from the server. It takes only a literal path, so the path is concatenated with its
