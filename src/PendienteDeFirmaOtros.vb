@@ -293,8 +293,8 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
             ' declared parameters that a statement does not reference. All three values are sent
             ' as strings.
             Dim com As New SqlCommand(CADENAaaa, cn)
-            com.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-            com.Parameters.AddWithValue("@centro", CStr(valorCentro))
+            com.Parameters.AddWithValue("@empresa", valorEmpresa)
+            com.Parameters.AddWithValue("@centro", valorCentro)
             com.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
             Dim ad As New SqlDataAdapter(com)
             Dim dt As New DataTable
@@ -648,8 +648,8 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
 ORDER BY prnombrecompleto,Empresa", cn)
         ComandoBBB.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
         ComandoBBB.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
-        ComandoBBB.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-        ComandoBBB.Parameters.AddWithValue("@centro", CStr(valorCentro))
+        ComandoBBB.Parameters.AddWithValue("@empresa", valorEmpresa)
+        ComandoBBB.Parameters.AddWithValue("@centro", valorCentro)
         For n = 0 To ValoresIddoc.Count - 1
             ComandoBBB.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
         Next
@@ -740,8 +740,8 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
  and rdestado is null " & CadenaLista1 & "  " & CadenaLista1o2 & ") as na", cn)
         ComandoBBaaaB.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
         ComandoBBaaaB.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
-        ComandoBBaaaB.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-        ComandoBBaaaB.Parameters.AddWithValue("@centro", CStr(valorCentro))
+        ComandoBBaaaB.Parameters.AddWithValue("@empresa", valorEmpresa)
+        ComandoBBaaaB.Parameters.AddWithValue("@centro", valorCentro)
         For n = 0 To ValoresIddoc.Count - 1
             ComandoBBaaaB.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
         Next
