@@ -26,8 +26,8 @@ Public Class clienteDatosContrato
             ' "gar".
             Dim SqlDR = New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @nombre + '%' ORDER BY CLNOMBRE", Conexion3)
-            SqlDR.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-            SqlDR.Parameters.AddWithValue("@centro", CStr(valorCentro))
+            SqlDR.Parameters.AddWithValue("@empresa", valorEmpresa)
+            SqlDR.Parameters.AddWithValue("@centro", valorCentro)
             SqlDR.Parameters.AddWithValue("@nombre", TextBox8.Text)
             Dim tablaDR As DataTable = New DataTable()
             Dim adapterDR = New SqlDataAdapter(SqlDR)
@@ -56,9 +56,9 @@ Public Class clienteDatosContrato
         ' the click ends after the lookup and the boxes keep their text.
         Dim SqlDR = New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO  = @codigo", Conexion3)
-        SqlDR.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-        SqlDR.Parameters.AddWithValue("@centro", CStr(valorCentro))
-        SqlDR.Parameters.AddWithValue("@codigo", CStr(Cli))
+        SqlDR.Parameters.AddWithValue("@empresa", valorEmpresa)
+        SqlDR.Parameters.AddWithValue("@centro", valorCentro)
+        SqlDR.Parameters.AddWithValue("@codigo", Cli)
         Dim adapterDR = New SqlDataAdapter(SqlDR)
         Dim tablaDR As DataTable = New DataTable()
         adapterDR.Fill(tablaDR)
@@ -83,9 +83,9 @@ Public Class clienteDatosContrato
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.'", Conexion3)
-        SqlDR1.Parameters.AddWithValue("@codigo", CStr(Cli))
-        SqlDR1.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-        SqlDR1.Parameters.AddWithValue("@centro", CStr(valorCentro))
+        SqlDR1.Parameters.AddWithValue("@codigo", Cli)
+        SqlDR1.Parameters.AddWithValue("@empresa", valorEmpresa)
+        SqlDR1.Parameters.AddWithValue("@centro", valorCentro)
         Dim adapterDR1 = New SqlDataAdapter(SqlDR1)
         Dim tablaDR1 As DataTable = New DataTable()
         adapterDR1.Fill(tablaDR1)
@@ -117,9 +117,9 @@ Public Class clienteDatosContrato
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.' and CCLNOMBRE  LIKE '%' + @nombre + '%' ORDER BY CCLNOMBRE", Conexion3)
-            SqlDR1.Parameters.AddWithValue("@codigo", CStr(Cli))
-            SqlDR1.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-            SqlDR1.Parameters.AddWithValue("@centro", CStr(valorCentro))
+            SqlDR1.Parameters.AddWithValue("@codigo", Cli)
+            SqlDR1.Parameters.AddWithValue("@empresa", valorEmpresa)
+            SqlDR1.Parameters.AddWithValue("@centro", valorCentro)
             SqlDR1.Parameters.AddWithValue("@nombre", TextBox9.Text)
 
             Dim tablaDR1 As DataTable = New DataTable()
@@ -152,8 +152,8 @@ Public Class clienteDatosContrato
                 Try
                     Dim SqlDR = New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO = @codigo", Conexion3)
-                    SqlDR.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-                    SqlDR.Parameters.AddWithValue("@centro", CStr(valorCentro))
+                    SqlDR.Parameters.AddWithValue("@empresa", valorEmpresa)
+                    SqlDR.Parameters.AddWithValue("@centro", valorCentro)
                     SqlDR.Parameters.AddWithValue("@codigo", TextBox11.Text)
                     Dim tablaDR As DataTable = New DataTable()
                     Dim adapterDR = New SqlDataAdapter(SqlDR)
@@ -195,10 +195,10 @@ Public Class clienteDatosContrato
                         AND CCLNOMBRE <> 'A' AND CCLNOMBRE <> 'Centro cliente 0' AND CCLNOMBRE NOT LIKE  '%NO VALE%'  AND CCLNOMBRE <> 'Sub centro coste 0'
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.' AND  cencli.cclCENTROCLIENTE  = @subcliente", Conexion3)
-        SqlDR.Parameters.AddWithValue("@codigo", CStr(Cli))
-        SqlDR.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
-        SqlDR.Parameters.AddWithValue("@centro", CStr(valorCentro))
-        SqlDR.Parameters.AddWithValue("@subcliente", CStr(CLI2))
+        SqlDR.Parameters.AddWithValue("@codigo", Cli)
+        SqlDR.Parameters.AddWithValue("@empresa", valorEmpresa)
+        SqlDR.Parameters.AddWithValue("@centro", valorCentro)
+        SqlDR.Parameters.AddWithValue("@subcliente", CLI2)
 
         Dim adapterDR = New SqlDataAdapter(SqlDR)
         Dim tablaDR = New DataTable()
