@@ -35,7 +35,7 @@ Public Class condicioneslegales
             'Actualizamos la contraseña
             Dim comandx As New SqlCommand("update empleado set OKCONDICIONES = 'S', CambioPass = 0,Pass = @Pass  where ID = @ID ", ConexionPrivavia)
             comandx.Parameters.AddWithValue("@Pass", passdef)
-            comandx.Parameters.AddWithValue("@ID", CStr(IDEmpleado))
+            comandx.Parameters.AddWithValue("@ID", IDEmpleado)
             Dim adaptadorx As New SqlDataAdapter(comandx)
             Dim dtx As New DataTable
             Try
@@ -57,7 +57,7 @@ Public Class condicioneslegales
             Dim comandv As New SqlCommand("INSERT INTO DETALLECONDICIONES (DCONDFECHA,DCONDTEXTO,DCONDEMPLEADO,DCONDIP) VALUES (@Fecha,@Texto,@Empleado,@IP)", ConexionPrivavia)
             comandv.Parameters.AddWithValue("@Fecha", CStr(Date.Now))
             comandv.Parameters.AddWithValue("@Texto", RichTextBox1.Text.Trim)
-            comandv.Parameters.AddWithValue("@Empleado", CStr(IDEmpleado))
+            comandv.Parameters.AddWithValue("@Empleado", IDEmpleado)
             comandv.Parameters.AddWithValue("@IP", Trim(strIPAddress))
             Dim adaptadorv As New SqlDataAdapter(comandv)
             Dim dtv As New DataTable
