@@ -775,7 +775,7 @@ Public Class AnexoFD
     Dim valor1 As Integer = 1
     Dim valor2 As Integer = Convert.ToInt32(Centroafd)
 
-    Dim Programa = My.Application.Info.DirectoryPath.ToString()
+    Dim Programa = My.Application.Info.DirectoryPath
     ' The file is written to the "datos\fotos" folder on the rutacapIP share under the name
     ' PorraDoc.
     Dim rutaLocal As String = "\\" + rutacapIP + "\datos\fotos\" & PorraDoc & ".pdf"
