@@ -319,7 +319,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             dieta = ImporteCelda(DataGridViewAtras.Rows(x).Cells("Concepto90952").Value)
             pagoextra = ImporteCelda(DataGridViewAtras.Rows(x).Cells("Concepto90950").Value)
 
-            Dim ver As String = My.Application.Info.DirectoryPath.ToString
+            Dim ver As String = My.Application.Info.DirectoryPath
 
             ' One PDF per worker, client code and year of the first period. Example: trabajador
             ' 1234, client 56 and 2022 give Atrasos_1234_56_2022.pdf. FileMode.Create replaces an
