@@ -329,7 +329,7 @@ Partial Public Class DocumentoLibre
             Dim empresa As Integer = Convert.ToInt32(empandt)
             Dim centro As Integer = Convert.ToInt32(valorCentroDL)
             Dim vF As String
-            vF = My.Application.Info.DirectoryPath.ToString
+            vF = My.Application.Info.DirectoryPath
             ' The PDF is written straight to the share, and this same path is read back by SQL
             ' Server further down.
             vF = "\\" + rutacapIP + "\datos\fotos\" & PorraDoc & ".pdf"

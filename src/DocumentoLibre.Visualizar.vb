@@ -234,7 +234,7 @@ FREGRESO:
         Dim valorempresa2 As Integer = Convert.ToInt32(empandt)
         Dim valorcentro2 As Integer = Convert.ToInt32(valorCentroDL)
 
-        Dim srcFile As String = My.Application.Info.DirectoryPath.ToString()
+        Dim srcFile As String = My.Application.Info.DirectoryPath
         Dim rutica As String = "\\" & rutacapIP & "\datos\fotos\" & PorraDoc & ".pdf"
 
         Dim color1 As New BaseColor(218, 141, 27)
