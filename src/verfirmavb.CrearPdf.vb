@@ -257,7 +257,7 @@ Partial Public Class verfirmavb
         Dim centroF As Integer = Convert.ToInt32(valorCentVF)
 
         Dim ruta As String
-        ruta = My.Application.Info.DirectoryPath.ToString
+        ruta = My.Application.Info.DirectoryPath
 
         AsignacionVariables.PDFnumenvioF = AsignacionVariables.PDFnumenvioF + 1
         AsignacionVariables.PDFPorra = anoFS1 & mesFS1 & diaFS1 & Format(AsignacionVariables.PDFClienteF, "000000") & Format(AsignacionVariables.PDFSUbclienteF, "00") & Format(AsignacionVariables.PDFIDDPTOF, "00") & Format(AsignacionVariables.PDFnumenvioF, "00") & "1" & AsignacionVariables.PDFControlenvio & "1" & Format(empresaF, "00") & Format(centroF, "00")
