@@ -537,31 +537,31 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             ct.SetSimpleColumn(PrevLines(0).MargenDerecho, 80, PrevLines(0).MargenIzquierdo, doc.PageSize.Height, 20, 3)
             iMove = ct.Go()
 
-            Dim prueba As New Paragraph
-            prueba.Add(Chunk.NEWLINE)
+            Dim saltolinea As New Paragraph
+            saltolinea.Add(Chunk.NEWLINE)
 
 
             ' ColumnText draws straight onto the page and does not move the document cursor. These
             ' thirteen blank paragraphs, below the 90 pt top margin, are what push the amounts
             ' table under the header text. More lines in the column text need more of them, or the
             ' two overlap.
-            doc.Add(prueba)
+            doc.Add(saltolinea)
 
-            doc.Add(prueba)
-            doc.Add(prueba)
-            doc.Add(prueba)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
 
-            doc.Add(prueba)
-            doc.Add(prueba)
-            doc.Add(prueba)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
 
-            doc.Add(prueba)
-            doc.Add(prueba)
-            doc.Add(prueba)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
 
-            doc.Add(prueba)
-            doc.Add(prueba)
-            doc.Add(prueba)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
+            doc.Add(saltolinea)
 
             doc.Add(table)
 
