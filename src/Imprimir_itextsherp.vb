@@ -137,10 +137,10 @@ Public Class Imprimir_itextsherp
 
     ' Mid turns the date into the current culture's short date text. Offsets 1-2, 4-5 and 7-10
     ' give day, month and year only for a dd/MM/yyyy format.
-    Dim pepe1 As String = Mid(DateTimePicker1.Value, 1, 2)
-    Dim pepe2 As String = Mid(DateTimePicker1.Value, 4, 2)
-    Dim pepe3 As String = Mid(DateTimePicker1.Value, 7, 4)
-    FechaSalida2 = pepe1 & "/" & pepe2 & "/" & pepe3
+    Dim dia As String = Mid(DateTimePicker1.Value, 1, 2)
+    Dim mes As String = Mid(DateTimePicker1.Value, 4, 2)
+    Dim anno As String = Mid(DateTimePicker1.Value, 7, 4)
+    FechaSalida2 = dia & "/" & mes & "/" & anno
 
     Using CON As New SqlConnection(CadenaConexionPrivavia)
     CON.Open()
