@@ -50,22 +50,22 @@ Public Class TrazasDocumento
             nifassigns.Add(Convert.ToString(tablesherco1.Rows(filall).Item("TRNIF")))
             cfidcurstasig.Add(Convert.ToString(tablesherco1.Rows(filall).Item("CFIDCURSO")))
         Next
-        Dim TZarguments As New Dictionary(Of String, Object)()
-        TZarguments.Add("NIF", nifassigns)
-        TZarguments.Add("IDCurso", cfidcurstasig)
+        Dim argumentos As New Dictionary(Of String, Object)()
+        argumentos.Add("NIF", nifassigns)
+        argumentos.Add("IDCurso", cfidcurstasig)
         Cursor = Cursors.WaitCursor
-        Dim restelegr1 As String = Await Buscarcurso2BZ(TZarguments)
+        Dim respuesta As String = Await Buscarcurso2BZ(argumentos)
         Cursor = Cursors.Default
 
-        Dim JsonTesteoTZ As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(restelegr1)
-        If JsonTesteoTZ Is Nothing Then Exit Sub
-        Dim niccursor As Integer = DataGridViewTZDoc.Rows.Count - 1
-        For i = 0 To JsonTesteoTZ.Length - 1
-            For Z = 0 To niccursor
-                Dim EstadoObtenido As Decimal = CDec(Val(JsonTesteoTZ.ElementAt(i).ESTADO))
-                Dim NIfObtenido As String = JsonTesteoTZ.ElementAt(i).NIF
-                FechaCurso = JsonTesteoTZ.ElementAt(i).FECHA
-                If DataGridViewTZDoc.Rows.Item(Z).Cells("TRNIF").Value = JsonTesteoTZ.ElementAt(i).NIF And DataGridViewTZDoc.Rows.Item(Z).Cells("CFIDCURSO").Value = JsonTesteoTZ.ElementAt(i).IDCURSO Then
+        Dim cursos As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(respuesta)
+        If cursos Is Nothing Then Exit Sub
+        Dim ultimaFila As Integer = DataGridViewTZDoc.Rows.Count - 1
+        For i = 0 To cursos.Length - 1
+            For Z = 0 To ultimaFila
+                Dim EstadoObtenido As Decimal = CDec(Val(cursos.ElementAt(i).ESTADO))
+                Dim NIfObtenido As String = cursos.ElementAt(i).NIF
+                FechaCurso = cursos.ElementAt(i).FECHA
+                If DataGridViewTZDoc.Rows.Item(Z).Cells("TRNIF").Value = cursos.ElementAt(i).NIF And DataGridViewTZDoc.Rows.Item(Z).Cells("CFIDCURSO").Value = cursos.ElementAt(i).IDCURSO Then
                     If NIfObtenido = "51" Then
                         Dim nic As Integer = 0 'nic=nif
                     End If
@@ -93,37 +93,37 @@ Public Class TrazasDocumento
     End Sub
     Public Async Function Buscarcurso2BZ(TraBuscar As Dictionary(Of String, Object)) As Task(Of String)
         Dim valo As String = ""
-        Dim traboocz As New HttpRequestMessage(HttpMethod.Post, $"")
-        Dim cursoMBoc As New Dictionary(Of String, Object)
-        Dim encodingtraaBoccz As UTF8Encoding = New UTF8Encoding()
+        Dim peticionCurso As New HttpRequestMessage(HttpMethod.Post, $"")
+        Dim datosConsulta As New Dictionary(Of String, Object)
+        Dim codificacion As UTF8Encoding = New UTF8Encoding()
         Dim Tokenemail As String = "YOUR_API_TOKEN"
         Dim url As String = New String(My.Settings.ServidorWeb & "/Moodle/consulta.php")
         Try
-            Using Tembboco As HttpClient = New HttpClient()
-                Tembboco.BaseAddress = New Uri(url)
-                Tembboco.DefaultRequestHeaders.Accept.Clear()
-                Tembboco.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/json"))
-                cursoMBoc = TraBuscar
-                If cursoMBoc IsNot DBNull.Value Then
-                    If Not cursoMBoc.ContainsKey("Token") Then
-                        cursoMBoc.Add("Token", Tokenemail)
+            Using cliente As HttpClient = New HttpClient()
+                cliente.BaseAddress = New Uri(url)
+                cliente.DefaultRequestHeaders.Accept.Clear()
+                cliente.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/json"))
+                datosConsulta = TraBuscar
+                If datosConsulta IsNot DBNull.Value Then
+                    If Not datosConsulta.ContainsKey("Token") Then
+                        datosConsulta.Add("Token", Tokenemail)
                     End If
                 End If
-                Dim mochNoveltiesBoc = JsonConvert.SerializeObject(cursoMBoc, New JsonSerializerSettings() With {
+                Dim jsonConsulta = JsonConvert.SerializeObject(datosConsulta, New JsonSerializerSettings() With {
                     .PreserveReferencesHandling = PreserveReferencesHandling.Objects,
                     .Formatting = Formatting.Indented
                     })
 
 
-                traboocz.Content = New StringContent(mochNoveltiesBoc, encodingtraaBoccz, "application/json")
+                peticionCurso.Content = New StringContent(jsonConsulta, codificacion, "application/json")
 
-                Dim respocCurso As HttpResponseMessage = Await Tembboco.SendAsync(traboocz).ConfigureAwait(False)
+                Dim respocCurso As HttpResponseMessage = Await cliente.SendAsync(peticionCurso).ConfigureAwait(False)
 
                 If respocCurso.StatusCode = HttpStatusCode.OK Then
                     If respocCurso.Content IsNot Nothing Then
                         Dim resultado As String = Await respocCurso.Content.ReadAsStringAsync
-                        Dim jmochoBoc = JsonConvert.DeserializeObject(resultado)
-                        valo = Convert.ToString(jmochoBoc)
+                        Dim jsonRespuesta = JsonConvert.DeserializeObject(resultado)
+                        valo = Convert.ToString(jsonRespuesta)
                     End If
                 Else
                     MsgBox("error al recibir el status code" & vbLf & respocCurso.StatusCode)
