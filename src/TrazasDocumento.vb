@@ -97,7 +97,7 @@ Public Class TrazasDocumento
         Dim datosConsulta As New Dictionary(Of String, Object)
         Dim codificacion As UTF8Encoding = New UTF8Encoding()
         Dim Tokenemail As String = "YOUR_API_TOKEN"
-        Dim url As String = New String(My.Settings.ServidorWeb & "/Moodle/consulta.php")
+        Dim url As String = My.Settings.ServidorWeb & "/Moodle/consulta.php"
         Try
             Using cliente As HttpClient = New HttpClient()
                 cliente.BaseAddress = New Uri(url)
