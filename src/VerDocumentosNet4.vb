@@ -10,7 +10,7 @@ Public Class VerDocumentosNet4
     Dim primertp2 = 0
     Dim BotVER As New DataGridViewImageColumn()
     Dim dtLimpia As New DataTable()
-    Dim dt3prp24 As New DataTable()
+    Dim tablaDocumentos As New DataTable()
 
     Private Sub PictureBox2NPI_Click(sender As Object, e As EventArgs) Handles PictureBox2NPI4.Click
         Cursor = Cursors.WaitCursor
@@ -47,41 +47,41 @@ Public Class VerDocumentosNet4
         End Select
 
         dtLimpia = DataGridView1vll4.DataSource
-        ' After the first search dtLimpia is dt3prp24 itself. Fill appends rows, so without this
+        ' After the first search dtLimpia is tablaDocumentos itself. Fill appends rows, so without this
         ' clear every search would add to the previous result.
         If Not dtLimpia Is Nothing Then dtLimpia.Rows.Clear()
 
         Dim tres As String = TextBox1lla4.Text
-        Dim oDO2doTXTda4 As Object
+        Dim filtroTrabajador As Object
         If TextBox1lla4.Text <> "" Then
             ' Removes every '0', not only the leading ones, so the typed number must match that
             ' form. For example, "00000120" becomes "12".
-            oDO2doTXTda4 = " and REPLACE(SUBSTRING(doentidad, 1, 8), '0', '') = @trabajador"
+            filtroTrabajador = " and REPLACE(SUBSTRING(doentidad, 1, 8), '0', '') = @trabajador"
         Else
-            oDO2doTXTda4 = ""
+            filtroTrabajador = ""
         End If
 
-        Dim SQL13NPIll3 = "SELECT doempresa,dofecha
+        Dim consulta = "SELECT doempresa,dofecha
         ,REPLACE(SUBSTRING(doentidad, 1, 8), '0', '') as SYDANIA
 	    ,trnombrecompleto,dodescripcion,dotipodoc,donombrefichero,doimagen
         FROM ttidoc001.dbo.documentos
         inner join no3001.dbo.trabajador on trtrabajador = REPLACE(SUBSTRING(doentidad, 1, 8), '0', '') and doempresa = trempresa
-        where doempresa = '" & valorEmpresa & "' " & oDO2doTXTda4 & "
+        where doempresa = '" & valorEmpresa & "' " & filtroTrabajador & "
         and (cast(dofecha as date) >= '" & FechaSalida2 & "' and cast(dofecha as date) <= '" & fechasalida3 & "')
         order by REPLACE(SUBSTRING(doentidad, 1, 8), '0', ''),cast(dofecha as date)"
 
-        Dim cmd As New SqlCommand(SQL13NPIll3, ConexionPrivavia)
+        Dim cmd As New SqlCommand(consulta, ConexionPrivavia)
         ' The parameter is always added; when the clause above is empty, the query does not
         ' reference it.
         cmd.Parameters.AddWithValue("@trabajador", TextBox1lla4.Text)
         Dim adaptador13NPI As New SqlDataAdapter(cmd)
 
         Try
-            adaptador13NPI.Fill(dt3prp24)
+            adaptador13NPI.Fill(tablaDocumentos)
 
             ' A blob that Image.FromStream cannot decode is cleared only in this in-memory table.
             ' The viewer reads the file again from the database by its name.
-            For Each row As DataRow In dt3prp24.Rows
+            For Each row As DataRow In tablaDocumentos.Rows
                 If Not IsDBNull(row("doimagen")) Then
                     Try
                         Dim imageData As Byte() = DirectCast(row("doimagen"), Byte())
@@ -97,7 +97,7 @@ Public Class VerDocumentosNet4
                 End If
             Next
 
-            DataGridView1vll4.DataSource = dt3prp24
+            DataGridView1vll4.DataSource = tablaDocumentos
 
         Catch ex As Exception
             MessageBox.Show("Error al llenar el DataGridView: " & ex.Message & vbCrLf & ex.StackTrace, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -110,7 +110,7 @@ Public Class VerDocumentosNet4
         ' Clearing the columns also takes BotVER out of the grid. A column can belong to only one
         ' grid collection, so inserting it again without this would throw.
         DataGridView1vll4.Columns.Clear()
-        DataGridView1vll4.DataSource = dt3prp24
+        DataGridView1vll4.DataSource = tablaDocumentos
 
         ' The image column at index 0 shifts every query column by one. Column 7 is
         ' donombrefichero, which the cell click reads, and column 8 holds the raw image data.
@@ -145,7 +145,7 @@ Public Class VerDocumentosNet4
             cont = cont + 1
         Loop
 
-        Label3tfd.Text = dt3prp24.Rows.Count
+        Label3tfd.Text = tablaDocumentos.Rows.Count
 
         Cursor = Cursors.Default
 
@@ -249,12 +249,12 @@ Public Class VerDocumentosNet4
                     Exit Sub
                 End If
 
-                Dim mam1dp As New ProcessStartInfo()
-                Dim mam1r2p As New System.Diagnostics.Process
-                mam1dp.FileName = "\\" + rutacapIP + "\datos\fotos\TUFICHERO" + NOMBREACCESO.Trim + ".PDF"
+                Dim startinfos As New ProcessStartInfo()
+                Dim p As New System.Diagnostics.Process
+                startinfos.FileName = "\\" + rutacapIP + "\datos\fotos\TUFICHERO" + NOMBREACCESO.Trim + ".PDF"
                 ' Process.Start opens the PDF with the application Windows associates with that
                 ' file type.
-                mam1r2p = System.Diagnostics.Process.Start(mam1dp)
+                p = System.Diagnostics.Process.Start(startinfos)
 
             Catch ex As Exception
                 Dim myErrordp = ex
@@ -266,17 +266,17 @@ Public Class VerDocumentosNet4
     End Sub
     Private Sub TextBox6brll4_TextChanged(sender As Object, e As EventArgs) Handles TextBox6brll4.TextChanged
 
-        Dim dp As String = ""
+        Dim filtro As String = ""
         Dim accu As Integer = 0
 
         If TextBox6brll4.Text <> "" Then
-            dp = dp & " and  dotipodoc LIKE '%" & TextBox4brll4.Text & "%'"
+            filtro = filtro & " and  dotipodoc LIKE '%" & TextBox4brll4.Text & "%'"
         End If
 
         Try
-            ' The grid is bound to dt3prp24, so this filter decides which rows it shows. A quote
+            ' The grid is bound to tablaDocumentos, so this filter decides which rows it shows. A quote
             ' typed in either box can make the expression invalid; that error is ignored.
-            dt3prp24.DefaultView.RowFilter = " trnombrecompleto LIKE '%" & TextBox6brll4.Text & "%'" & dp
+            tablaDocumentos.DefaultView.RowFilter = " trnombrecompleto LIKE '%" & TextBox6brll4.Text & "%'" & filtro
         Catch myerror As Exception
 
         End Try
@@ -293,15 +293,15 @@ Public Class VerDocumentosNet4
 
     Private Sub TextBox4brll4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4brll4.TextChanged
 
-        Dim dp As String = ""
+        Dim filtro As String = ""
         Dim accu As Integer = 0
 
         If TextBox4brll4.Text <> "" Then
-            dp = dp & " and trnombrecompleto LIKE '%" & TextBox6brll4.Text & "%'"
+            filtro = filtro & " and trnombrecompleto LIKE '%" & TextBox6brll4.Text & "%'"
         End If
 
         Try
-            dt3prp24.DefaultView.RowFilter = "dotipodoc LIKE '%" & TextBox4brll4.Text & "%'" & dp
+            tablaDocumentos.DefaultView.RowFilter = "dotipodoc LIKE '%" & TextBox4brll4.Text & "%'" & filtro
         Catch myerror As Exception
 
         End Try
