@@ -257,8 +257,7 @@ Public Class VerDocumentosNet4
                 p = System.Diagnostics.Process.Start(startinfos)
 
             Catch ex As Exception
-                Dim myErrordp = ex
-                MessageBox.Show(myErrordp.Message, "xxx", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                MessageBox.Show(ex.Message, "xxx", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             End Try
 
         End If
