@@ -51,7 +51,7 @@ Public Class PendienteDeFirmaOtros
                 SiHayEmpresa = " and ctempresa = '" & valorEmpresa & "' and ctcentro = '" & valorCentro & "'"
                 SiHayEmpresado = " and trempresa = '" & valorEmpresa & "'"
             End If
-            Dim CADENAaaa = ""
+            Dim CONSULTA1 = ""
             If CheckBox2PFR.Checked = True Then
                 ' Each "top(1) ... order by rdempresa, rdcentro, rdcontrato, rdaccion, acffechaacc
                 ' desc" subquery is tied to the outer row on those four columns, so only
@@ -60,7 +60,7 @@ Public Class PendienteDeFirmaOtros
                 ' same latest action. If two actions share the same timestamp, which one is picked
                 ' is undefined. A document is dropped when its latest action is FIEMP, when
                 ' rdestado is 'R', when dofirmamanual is 'S', or when its type is N4MI or N4AF.
-                CADENAaaa = "SELECT 'N' as seleccion, doempresa,docentro,dotipoentidad,doentidad,trnombrecompleto as nombre,isnull(dofirmamanual,'N') as dofirmmanual ,
+                CONSULTA1 = "SELECT 'N' as seleccion, doempresa,docentro,dotipoentidad,doentidad,trnombrecompleto as nombre,isnull(dofirmamanual,'N') as dofirmmanual ,
  dotipodoc,docontador,dofecha,donombrefichero,tddescripcion,dodescripcion,cast(DATALENGTH(doimagen )/(1024.0 * 1024.0) as decimal(10,4))  as tamMB,doubicacion,
 rdempresa,rdcentro,rdestado,rdaccion,
 trtrabajador as entidad,
@@ -170,7 +170,7 @@ rdempanex =doempresa  and  rdsucanex=docentro  and rdentidad  =doentidad  and rd
                 ' ctestado <> 'E' test in WHERE also removes documents with no matching contra
                 ' row, because a NULL ctestado fails it. trtelefmovil ends up at position 39,
                 ' which DataGridVerfir_CellContentClick reads.
-                CADENAaaa = "SELECT  Case doempresa
+                CONSULTA1 = "SELECT  Case doempresa
 when '1' then 'ETT'
 when '3' then 'OUT'
 when '5' then 'ALD'
@@ -281,7 +281,7 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
             End If
             ' Reached when neither checkbox is checked. The cursor is reset here because Exit Sub
             ' skips the reset at the end.
-            If CADENAaaa = "" Then
+            If CONSULTA1 = "" Then
                 MsgBox("Selecciona que quieres ver")
                 Me.Cursor = Cursors.Default
                 cn.Close()
@@ -292,7 +292,7 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
             ' @centro is added even though the CheckBox3PFR text never uses it; SQL Server accepts
             ' declared parameters that a statement does not reference. All three values are sent
             ' as strings.
-            Dim com As New SqlCommand(CADENAaaa, cn)
+            Dim com As New SqlCommand(CONSULTA1, cn)
             com.Parameters.AddWithValue("@empresa", valorEmpresa)
             com.Parameters.AddWithValue("@centro", valorCentro)
             com.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
@@ -505,7 +505,7 @@ and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofir
         End If
         CadenaLista1n = ""
         ' Novation half of the UNION ALL. Its column list must keep the same count and order as
-        ' the first SELECT in ComandoBBB. str(ncnumrel,4,0) right-aligns the number in 4
+        ' the first SELECT in consulta2. str(ncnumrel,4,0) right-aligns the number in 4
         ' characters and ltrim strips the padding, so 12 becomes "12". The accctofirma join takes
         ' the latest action of each novation. Rows whose latest action date equals the latest
         ' FIEMP date are excluded, and isnull(..., getdate()) keeps rows that have no FIEMP at
@@ -564,8 +564,8 @@ Case acftipacc
  where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and acftipo=ncnumrel and acftipacc='FIEMP'),getdate())) 
  and rdestado is null " & CadenaLista1n & ""
         CadenaLista1 = ""
-        Dim oo = 0
-        Dim x = "Novación"
+        Dim CuantosEnc = 0
+        Dim TipoEncontrar = "Novación"
         Dim ValoresIddoc As New List(Of String)
         ' Every checked item must be a DataRowView, so CheckedListBox1 has to be bound to a
         ' DataTable with ValueMember and DisplayMember set before this runs.
@@ -575,14 +575,14 @@ Case acftipacc
                 ' line up with the loop that binds @iddoc0, @iddoc1 and so on.
                 CadenaLista1 = CadenaLista1 & " rdiddoc = @iddoc" & ValoresIddoc.Count
                 ValoresIddoc.Add(Convert.ToString(FilaFor(CheckedListBox1.ValueMember.ToString)))
-                If x.ToUpper.Contains(FilaFor(CheckedListBox1.DisplayMember.ToString)) Then
-                    oo = oo + 1
+                If TipoEncontrar.ToUpper.Contains(FilaFor(CheckedListBox1.DisplayMember.ToString)) Then
+                    CuantosEnc = CuantosEnc + 1
                 End If
             Else
                 CadenaLista1 = CadenaLista1 & " or rdiddoc = @iddoc" & ValoresIddoc.Count
                 ValoresIddoc.Add(Convert.ToString(FilaFor(CheckedListBox1.ValueMember.ToString)))
-                If x.ToUpper.Contains(FilaFor(CheckedListBox1.DisplayMember.ToString)) Then
-                    oo = oo + 1
+                If TipoEncontrar.ToUpper.Contains(FilaFor(CheckedListBox1.DisplayMember.ToString)) Then
+                    CuantosEnc = CuantosEnc + 1
                 End If
             End If
         Next
@@ -592,7 +592,7 @@ Case acftipacc
         CadenaLista1o = CadenaLista1o & CadenaLista1n
         ' DISTINCT applies to each half separately, UNION ALL keeps rows found in both halves, and
         ' the ORDER BY sorts the combined result by worker name.
-        Dim ComandoBBB As New SqlCommand("Select  distinct
+        Dim consulta2 As New SqlCommand("Select  distinct
 Case ctempresa
 when '1' then 'ETT'
 when '3' then 'OUT'
@@ -646,18 +646,18 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
  and ctrefcontratoanterior is null 
  and rdestado is null " & CadenaLista1 & " " & CadenaLista1o & " 
 ORDER BY prnombrecompleto,Empresa", cn)
-        ComandoBBB.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
-        ComandoBBB.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
-        ComandoBBB.Parameters.AddWithValue("@empresa", valorEmpresa)
-        ComandoBBB.Parameters.AddWithValue("@centro", valorCentro)
+        consulta2.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
+        consulta2.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
+        consulta2.Parameters.AddWithValue("@empresa", valorEmpresa)
+        consulta2.Parameters.AddWithValue("@centro", valorCentro)
         For n = 0 To ValoresIddoc.Count - 1
-            ComandoBBB.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
+            consulta2.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
         Next
-        Dim adAAA As New SqlDataAdapter(ComandoBBB)
-        Dim dtAAA As New DataTable
-        adAAA.Fill(dtAAA)
-        DataGridVerfir.DataSource = dtAAA
-        ' Indexes follow the SELECT in ComandoBBB: 8 is prtelefmovil, 9 enviofd, 10 rdiddoc, 11
+        Dim adapter2 As New SqlDataAdapter(consulta2)
+        Dim tabla2 As New DataTable
+        adapter2.Fill(tabla2)
+        DataGridVerfir.DataSource = tabla2
+        ' Indexes follow the SELECT in consulta2: 8 is prtelefmovil, 9 enviofd, 10 rdiddoc, 11
         ' rddescrip, 12 estadofd, 13 rdestado and 14 tipogrid.
         DataGridVerfir.Columns(0).HeaderText = "Emp"
         DataGridVerfir.Columns(0).Width = 35
@@ -716,7 +716,7 @@ Select count(distinct cttrabajador) as cuantos
         ' contract and a novation is counted twice: 3 workers plus 2 workers with one shared gives
         ' 5. CadenaLista1o2 must return a single count column for the UNION ALL inside the derived
         ' table.
-        Dim ComandoBBaaaB As New SqlCommand("Select  SUM(cuantos) as total from
+        Dim consultan4 As New SqlCommand("Select  SUM(cuantos) as total from
 (
 Select  count(distinct cttrabajador) as cuantos
 
@@ -738,20 +738,20 @@ where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and
  and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofirmadigitalctolab ='C' or cttipofirmadigitalctolab is null)
  and ctrefcontratoanterior is null 
  and rdestado is null " & CadenaLista1 & "  " & CadenaLista1o2 & ") as na", cn)
-        ComandoBBaaaB.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
-        ComandoBBaaaB.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
-        ComandoBBaaaB.Parameters.AddWithValue("@empresa", valorEmpresa)
-        ComandoBBaaaB.Parameters.AddWithValue("@centro", valorCentro)
+        consultan4.Parameters.AddWithValue("@fechaini", CStr(fechainipf))
+        consultan4.Parameters.AddWithValue("@fechasal", CStr(fechasalpf))
+        consultan4.Parameters.AddWithValue("@empresa", valorEmpresa)
+        consultan4.Parameters.AddWithValue("@centro", valorCentro)
         For n = 0 To ValoresIddoc.Count - 1
-            ComandoBBaaaB.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
+            consultan4.Parameters.AddWithValue("@iddoc" & n, ValoresIddoc(n))
         Next
-        Dim adBBB As New SqlDataAdapter(ComandoBBaaaB)
-        Dim dtBBB As New DataTable
-        adBBB.Fill(dtBBB)
+        Dim adapter4 As New SqlDataAdapter(consultan4)
+        Dim tabla4 As New DataTable
+        adapter4.Fill(tabla4)
         cn.Close()
         ' SUM over the count rows always yields exactly one row, and COUNT never returns NULL, so
         ' Rows(0) is present and "total" is a number.
-        Label5.Text = Convert.ToString(dtBBB.Rows(0).Item("total"))
+        Label5.Text = Convert.ToString(tabla4.Rows(0).Item("total"))
 
         Me.Cursor = Cursors.Default
     End Sub
