@@ -1193,7 +1193,7 @@ ORDER BY prnombrecompleto,Empresa", conn)
 
 
         ' Counting part for novation documents, added to the contract count by the SUM below.
-        Dim uabv = " union all
+        Dim CadenaLista1o2 = " union all
 Select count(distinct cttrabajador) as cuantos
  From  dbo.contra
  Left outer join dbo.novacioncontra on ncempresa=ctempresa and nccentro=ctcentro and nccontrato=ctcontrato
@@ -1238,7 +1238,7 @@ inner join  [no3" & ModoSG & "].[dbo].[reldocfol]  on ctempresa = rdempresa and 
 where acfempresa=ctempresa and acfcentro=ctcentro and acfcontrato=ctcontrato and acftipo=0 and acftipacc='FIEMP'),getdate()))
  and (cttipofirmadigitalctolab ='W' or cttipofirmadigitalctolab ='T' or cttipofirmadigitalctolab ='C' or cttipofirmadigitalctolab is null)
  and ctrefcontratoanterior is null 
- and rdestado is null " & CadenaLista1 & "  " & uabv & ") as na", conn)
+ and rdestado is null " & CadenaLista1 & "  " & CadenaLista1o2 & ") as na", conn)
         consultan4.Parameters.AddWithValue("@fechaini", fechainipf)
         consultan4.Parameters.AddWithValue("@fechasal", "" & fechasalpf)
         consultan4.Parameters.AddWithValue("@empresa", "" & valorEmpresa)
