@@ -306,7 +306,7 @@ Public Class ControlCambioContrato
     ''' <summary>
     ''' ID of the restauracion row to update, taken from the grid's ID column.
     ''' </summary>
-    Dim idSELECCC = 0
+    Dim idSeleccionado = 0
     ''' <summary>
     ''' Copies the SG values of the selected row into the edit boxes, and with several rows selected
     ''' the last one visited wins. Cell names are looked up without regard to case and must match
@@ -318,12 +318,12 @@ Public Class ControlCambioContrato
             TextBoxIdCat.Text = row.Cells("IDCATEGORIA").Value
             TextBoxcchoras.Text = row.Cells("HORAS").Value
             TextBoxNomCat.Text = row.Cells("CATEGORIA").Value
-            idSELECCC = row.Cells("ID").Value
+            idSeleccionado = row.Cells("ID").Value
         Next
     End Sub
     ''' <summary>
     ''' Works like the row header click but takes the SYDANIA values, so a following save writes the
-    ''' payroll data into restauracion. With no row selected, the boxes and idSELECCC keep their
+    ''' payroll data into restauracion. With no row selected, the boxes and idSeleccionado keep their
     ''' previous values.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -332,7 +332,7 @@ Public Class ControlCambioContrato
             TextBoxIdCat.Text = row.Cells("ctcatepuesto").Value
             TextBoxcchoras.Text = row.Cells("cthorasdia").Value
             TextBoxNomCat.Text = row.Cells("canombre").Value
-            idSELECCC = row.Cells("ID").Value
+            idSeleccionado = row.Cells("ID").Value
         Next
     End Sub
     ''' <summary>
@@ -353,19 +353,19 @@ Public Class ControlCambioContrato
                 Dim ComandoPrivavia As SqlCommand
                 Dim AdaptadorPrivavia As SqlDataAdapter
                 Dim TablaPrivavia As DataTable
-                Dim hediasemana
+                Dim sentencia
                 ConexionPrivavia.Open()
                 ' HORAS is sent as text with a decimal comma turned into a dot, so "7,5" becomes
                 ' "7.5". HORAS and HORAS2 both take this value.
                 Dim hsemana = Replace(TextBoxcchoras.Text.Trim, ",", ".")
                 ' Updates only the one restauracion row whose ID was taken from the grid.
-                ' idSELECCC is 0 until a row header or Button2 has been clicked.
+                ' idSeleccionado is 0 until a row header or Button2 has been clicked.
                 ComandoPrivavia = New SqlCommand("update restauracion set contrato = @contrato,CATEGORIA = @categoria,IDCATEGORIA = @idcategoria,HORAS = @param1
             ,HORAS2 = @param1 where id = @id", ConexionPrivavia)
                 ComandoPrivavia.Parameters.AddWithValue("@contrato", TextBoxcccontrato.Text.Trim)
                 ComandoPrivavia.Parameters.AddWithValue("@categoria", TextBoxNomCat.Text.Trim)
                 ComandoPrivavia.Parameters.AddWithValue("@idcategoria", TextBoxIdCat.Text.Trim)
-                ComandoPrivavia.Parameters.AddWithValue("@id", idSELECCC)
+                ComandoPrivavia.Parameters.AddWithValue("@id", idSeleccionado)
                 TablaPrivavia = New DataTable
                 AdaptadorPrivavia = New SqlDataAdapter(ComandoPrivavia)
                 Try
@@ -383,7 +383,7 @@ Public Class ControlCambioContrato
                 ' DateTimePickercc1 date onward, limited to the current empresa and centro codes.
                 ' The date is the first 10 characters of the picker value as text in the current
                 ' culture, so with a dd/MM/yyyy short date the time part is dropped.
-                hediasemana = "update restauracion set contrato = @contrato,CATEGORIA = @categoria,IDCATEGORIA = @idcategoria,HORAS = @param1
+                sentencia = "update restauracion set contrato = @contrato,CATEGORIA = @categoria,IDCATEGORIA = @idcategoria,HORAS = @param1
             ,HORAS2 = @param1 where fechainicio >= '" & Mid(DateTimePickercc1.Value, 1, 10) & "' and idTRABAJADOR = @idtrabajador and EMPRESA = '" & valorEmpresaacc1 & "' 
             and centro = '" & valorCentrocc1 & "'"
                 ' For empresa "1" the contract number is not overwritten. It is used as a filter
@@ -391,7 +391,7 @@ Public Class ControlCambioContrato
                 ' update above has already set the selected row's contrato to that value, so that
                 ' row is always matched.
                 If valorEmpresaacc1 = "1" Then
-                    hediasemana = "update restauracion set CATEGORIA = @categoria,IDCATEGORIA = @idcategoria,HORAS = @param1
+                    sentencia = "update restauracion set CATEGORIA = @categoria,IDCATEGORIA = @idcategoria,HORAS = @param1
             ,HORAS2 = @param1 where fechainicio >= '" & Mid(DateTimePickercc1.Value, 1, 10) & "' and idTRABAJADOR = @idtrabajador and EMPRESA = '" & valorEmpresaacc1 & "' 
             and centro = '" & valorCentrocc1 & "' and contrato = @contrato"
                 End If
@@ -400,12 +400,12 @@ Public Class ControlCambioContrato
                 Dim ComandoPrivavia29 As SqlCommand
                 Dim AdaptadorPrivavia29 As SqlDataAdapter
                 Dim TablaPrivavia29 As DataTable
-                ComandoPrivavia29 = New SqlCommand(hediasemana, ConexionPrivavia)
+                ComandoPrivavia29 = New SqlCommand(sentencia, ConexionPrivavia)
                 ComandoPrivavia29.Parameters.AddWithValue("@contrato", TextBoxcccontrato.Text.Trim)
                 ComandoPrivavia29.Parameters.AddWithValue("@categoria", TextBoxNomCat.Text.Trim)
                 ComandoPrivavia29.Parameters.AddWithValue("@idcategoria", TextBoxIdCat.Text.Trim)
                 ' The worker id comes from TextBoxcc1, not from the selected grid row, so the
-                ' worker box must hold the same worker as the row picked through idSELECCC.
+                ' worker box must hold the same worker as the row picked through idSeleccionado.
                 ComandoPrivavia29.Parameters.AddWithValue("@idtrabajador", TextBoxcc1.Text)
                 TablaPrivavia29 = New DataTable
                 AdaptadorPrivavia29 = New SqlDataAdapter(ComandoPrivavia29)
@@ -487,11 +487,11 @@ Public Class ControlCambioContrato
         If dtLimpia IsNot Nothing Then
             dtLimpia.Rows.Clear()
         End If
-        Dim trabaj24 = ""
+        Dim filtroTrabajador = ""
         If TextBoxcc1.Text.Trim <> "" Then
             ' The @idtrabajador parameter is added further down under the same test, so the clause
             ' and the parameter always go together.
-            trabaj24 = " and IDTRABAJADOR = @idtrabajador"
+            filtroTrabajador = " and IDTRABAJADOR = @idtrabajador"
         End If
         ' The contract is matched by worker, empresa and centro only, and ctfechafinreal is null
         ' keeps contracts with no real end. The inner join on catego needs ctcatepuesto, so
@@ -507,7 +507,7 @@ Public Class ControlCambioContrato
         FROM PRIVAVIA.dbo.RESTAURACION
         left join no3001.dbo.contra ct on cttrabajador = IDTRABAJADOR and ctempresa = empresa and ctcentro = centro and cttipcon <> 300
         inner join no3001.dbo.catego on ctcatepuesto = cacodigo
-        where empresa = '" & valorEmpresaacc1 & "' " & trabaj24 & " AND (TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN') and fechainicio >= '" & Mid(DateTimeDesCont.Value, 1, 10) & "'
+        where empresa = '" & valorEmpresaacc1 & "' " & filtroTrabajador & " AND (TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN') and fechainicio >= '" & Mid(DateTimeDesCont.Value, 1, 10) & "'
         and ctfechafinreal is null and centro = '" & valorCentrocc1 & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)"
         ' For empresa "1" the join also requires ctcontrato = CONTRATO, so each row is paired with
         ' its own contract and a contract-number mismatch cannot show. The filter on
@@ -522,7 +522,7 @@ Public Class ControlCambioContrato
         FROM PRIVAVIA.dbo.RESTAURACION
         left join no3001.dbo.contra ct on cttrabajador = IDTRABAJADOR and ctempresa = empresa and ctcentro = centro and ctcontrato = CONTRATO and cttipcon <> 300
         inner join no3001.dbo.catego on ctcatepuesto = cacodigo
-        where empresa = '" & valorEmpresaacc1 & "' " & trabaj24 & " AND (TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN') and fechainicio >= '" & Mid(DateTimeDesCont.Value, 1, 10) & "'
+        where empresa = '" & valorEmpresaacc1 & "' " & filtroTrabajador & " AND (TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN') and fechainicio >= '" & Mid(DateTimeDesCont.Value, 1, 10) & "'
         and ctcliente <> 999999 and centro = '" & valorCentrocc1 & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)"
         End If
         ComandoSYDANIA = New SqlCommand(comandotextcontraPrivavia, ConexionSYDANIA)
