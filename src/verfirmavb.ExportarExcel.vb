@@ -61,9 +61,9 @@ Partial Public Class verfirmavb
                     ' becomes "02:30". A value that is not a TimeSpan, such as an empty cell,
                     ' leaves the cell blank, but y still advances so later columns stay aligned.
                     If xx = 14 Or xx = 15 Then
-                        Dim celdaBota = DataGridView1VERF.Rows(f).Cells(xx).Value
-                        If TypeOf celdaBota Is System.TimeSpan Then
-                            Dim valor As System.TimeSpan = celdaBota
+                        Dim valorCelda = DataGridView1VERF.Rows(f).Cells(xx).Value
+                        If TypeOf valorCelda Is System.TimeSpan Then
+                            Dim valor As System.TimeSpan = valorCelda
                             Dim s As String = valor.ToString("hh\:mm")
                             ' Data starts at sheet row 8, right under the header row 7. Grid row 0
                             ' maps to sheet row 8.
@@ -156,11 +156,11 @@ Partial Public Class verfirmavb
 
             Dim boxFont1 As Font
             boxFont1 = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, boxFillColor)
-            Dim cbBBVAREC As PdfContentByte
-            cbBBVAREC = writer.DirectContent
+            Dim cbCabecera As PdfContentByte
+            cbCabecera = writer.DirectContent
 
             'CABECERA RECIBO TEXTO DERECHA
-            With cbBBVAREC
+            With cbCabecera
                 .BeginText()
                 ' Only the BaseFont is taken from GetFont. The size actually drawn is the 8 passed
                 ' here, not the 12.

@@ -95,16 +95,16 @@ Partial Public Class verfirmavb
                     Dim minutos = Convert.ToInt32((valor - hora) * 60)
                     Dim ts As TimeSpan = New TimeSpan(hora, minutos, 0)
                     Dim t1 As TimeSpan
-                    Dim tres As TimeSpan
+                    Dim dif As TimeSpan
                     Dim res As String
 
                     ' Only the time of day of the diferencia value is used, and the expected hours
                     ' are subtracted from it. For example, 06:45 minus 07:30 gives -00:45, so a
                     ' negative gap means less time was recorded than expected.
                     t1 = DataGridView1VERF.Rows(i).Cells("diferencia").Value.TimeOfDay
-                    tres = t1 - ts
-                    res = Mid(tres.ToString, 1, 5)
-                    DataGridView1VERF.Rows(i).Cells("dif").Value = tres
+                    dif = t1 - ts
+                    res = Mid(dif.ToString, 1, 5)
+                    DataGridView1VERF.Rows(i).Cells("dif").Value = dif
                 Else
                     ' A row with no recorded time shows a zero gap.
                     DataGridView1VERF.Rows(i).Cells("dif").Value = "00:00"
