@@ -426,24 +426,24 @@ Partial Public Class verfirmasconimagen
             Dim pdfheure As String
             Dim contadortabla As Integer
 
-            Dim cumentos As String
+            Dim fechaDia As String
 
             Dim fechaantes As String
             ' The first row's day is the first file's day.
-            cumentos = Mid(Convert.ToString(dt4b2q2.Rows.Item((0))("fechainicio")), 1, 10)
+            fechaDia = Mid(Convert.ToString(dt4b2q2.Rows.Item((0))("fechainicio")), 1, 10)
 
             cliente = Convert.ToString(dt4b2q2.Rows.Item((0))("cliente"))
             subcliente = Convert.ToString(dt4b2q2.Rows.Item((0))("subcliente"))
             PDFSUbcliente = Convert.ToString(dt4b2q2.Rows.Item((0))("SUBCLIENTE"))
 
-' Each pass from here writes one file holding the rows of the day in cumentos.
+' Each pass from here writes one file holding the rows of the day in fechaDia.
 WhileInicioPDF:
 
 
             PDFnumenvioF = PDFnumenvioF + 1
-            fechasuav = Mid(cumentos, 1, 2)
-            fechasuav2 = Mid(cumentos, 4, 2)
-            fechasuav3 = Mid(cumentos, 7, 4)
+            fechasuav = Mid(fechaDia, 1, 2)
+            fechasuav2 = Mid(fechaDia, 4, 2)
+            fechasuav3 = Mid(fechaDia, 7, 4)
 
             ' The per-day file name has no worker text. The day keeps files apart, and a second
             ' file for the same day overwrites the first.
@@ -548,8 +548,8 @@ WhileInicioPDF:
                 fechasuav4 = Mid(Convert.ToString(dt4b2q2.Rows.Item(indicefila)("fechainicio")), 1, 10)
 
                 ' The ten-character texts are compared as dates. Rows whose day
-                ' comes before cumentos are skipped.
-                If CDate(fechasuav4) < CDate(cumentos) Then
+                ' comes before fechaDia are skipped.
+                If CDate(fechasuav4) < CDate(fechaDia) Then
                     Continue For
                 End If
 
@@ -718,8 +718,8 @@ WhileInicioPDF:
 
             ' The next file starts at the day of row aviso. If the loop ended without meeting a
             ' new day, aviso keeps its previous value.
-            cumentos = Mid(Convert.ToString(dt4b2q2.Rows.Item((aviso))("fechainicio")), 1, 10)
-            fechainicioini = CDate(cumentos)
+            fechaDia = Mid(Convert.ToString(dt4b2q2.Rows.Item((aviso))("fechainicio")), 1, 10)
+            fechainicioini = CDate(fechaDia)
 
 
             defaultRow.Rows.Clear()
