@@ -9,9 +9,7 @@ Partial Public Class verfirmasconimagen
     ''' valorCentVF at its previous value.
     ''' </summary>
     Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5VFCI.SelectedIndexChanged
-        Dim f As Object
-        f = ComboBox5VFCI.SelectedItem
-        Select Case f
+        Select Case ComboBox5VFCI.SelectedItem
             Case "Madrid"
                 valorCentVF = "1"
             Case "Guadalajara"
@@ -39,9 +37,7 @@ Partial Public Class verfirmasconimagen
 
                 ' The company and centre codes are recomputed from the combos so the query uses
                 ' their current selection.
-                Dim g As Object
-                g = ComboBox5VFCI.SelectedItem
-                Select Case g
+                Select Case ComboBox5VFCI.SelectedItem
                     Case "Madrid"
                         valorCentVF = "1"
                     Case "Guadalajara"
@@ -57,9 +53,7 @@ Partial Public Class verfirmasconimagen
                     Case "Bilbao"
                         valorCentVF = "48"
                 End Select
-                Dim h As Object
-                h = ComboBox1VFCI.SelectedItem
-                Select Case h
+                Select Case ComboBox1VFCI.SelectedItem
                     Case "ETT"
                         valoremprVF = "1"
                     Case "OUTSOURCING"
@@ -287,9 +281,7 @@ Partial Public Class verfirmasconimagen
             Me.Cursor = Cursors.WaitCursor
             ListBox3VFCI.Visible = True
             Me.TopMost = True
-            Dim g As Object
-            g = ComboBox5VFCI.SelectedItem
-            Select Case g
+            Select Case ComboBox5VFCI.SelectedItem
                 Case "Madrid"
                     valorCentVF = "1"
                 Case "Guadalajara"
@@ -305,9 +297,7 @@ Partial Public Class verfirmasconimagen
                 Case "Bilbao"
                     valorCentVF = "48"
             End Select
-            Dim h As Object
-            h = ComboBox1VFCI.SelectedItem
-            Select Case h
+            Select Case ComboBox1VFCI.SelectedItem
                 Case "ETT"
                     valoremprVF = "1"
                 Case "OUTSOURCING"
@@ -426,9 +416,7 @@ Partial Public Class verfirmasconimagen
     ''' rest). It also sets which offices can be chosen.
     ''' </summary>
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1VFCI.SelectedIndexChanged
-        Dim h As String
-        h = ComboBox1VFCI.Text
-        Select Case h
+        Select Case ComboBox1VFCI.Text
             Case "ETT"
                 valoremprVF = "1"
                 Label5.Visible = True
