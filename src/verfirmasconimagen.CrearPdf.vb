@@ -132,9 +132,9 @@ Partial Public Class verfirmasconimagen
             ' The worker text box is appended right after the date with no separator. The per-day
             ' branch leaves it out.
             Dim ruta As String = carpeta & "\" & NombreEM & " Control de horas de " & cliente & " del dia " & fechasuav & TextBox1VFCI.Text & ".pdf"
-            Dim azulclaro As New iTextSharp.text.BaseColor(218, 141, 27)
-            Dim negro As New iTextSharp.text.BaseColor(0, 74, 75) '0,74,75
-            Dim rojito As New iTextSharp.text.BaseColor(139, 18, 2)
+            Dim naranja As New iTextSharp.text.BaseColor(218, 141, 27)
+            Dim verde As New iTextSharp.text.BaseColor(0, 74, 75) '0,74,75
+            Dim rojo As New iTextSharp.text.BaseColor(139, 18, 2)
 
             ' Rotated A4 is landscape, 842 x 595 pt.
             Dim doc As New Document(PageSize.A4.Rotate())
@@ -150,8 +150,8 @@ Partial Public Class verfirmasconimagen
             ' They are set before Open so the first page uses them.
             doc.SetMargins(28.5, 28.5, 90, 90)
             Dim font_Titulo_negro As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, BaseColor.BLACK)
-            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, rojito)
-            Dim font_Titulo_azulito As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, negro)
+            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, rojo)
+            Dim font_Titulo_verde As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, verde)
             Dim font_tabla As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 7, 0, BaseColor.BLACK)
             ' Ten columns. Every data row below adds exactly ten cells in the header's order, so
             ' adding or dropping one shifts every later row by a column.
@@ -448,9 +448,9 @@ WhileInicioPDF:
             ' The per-day file name has no worker text. The day keeps files apart, and a second
             ' file for the same day overwrites the first.
             Dim ruta As String = carpeta & "\" & NombreEM & " Control de horas de " & cliente & " del dia " & fechasuav & fechasuav2 & fechasuav3 & ".pdf"
-            Dim azulclaro As New iTextSharp.text.BaseColor(218, 141, 27)
-            Dim negro As New iTextSharp.text.BaseColor(0, 74, 75) '0,74,75
-            Dim rojito As New iTextSharp.text.BaseColor(139, 18, 2)
+            Dim naranja As New iTextSharp.text.BaseColor(218, 141, 27)
+            Dim verde As New iTextSharp.text.BaseColor(0, 74, 75) '0,74,75
+            Dim rojo As New iTextSharp.text.BaseColor(139, 18, 2)
             Dim doc As New Document(PageSize.A4.Rotate())
             Dim writer As PdfWriter = PdfWriter.GetInstance(doc, New System.IO.FileStream(ruta, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None))
 
@@ -460,8 +460,8 @@ WhileInicioPDF:
             doc.AddSubject("XXXXXX")
             doc.SetMargins(28.5, 28.5, 90, 90)
             Dim font_Titulo_negro As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, BaseColor.BLACK)
-            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, rojito)
-            Dim font_Titulo_azulito As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, negro)
+            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, rojo)
+            Dim font_Titulo_verde As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, verde)
             Dim font_tabla As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 7, 0, BaseColor.BLACK)
             Dim defaultRow = New PdfPTable(10)
             Dim rows = New Object(10) {}
