@@ -332,7 +332,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
 
             Dim naranja As New BaseColor(218, 141, 27)
-            Dim morado As New BaseColor(0, 74, 75)
+            Dim verde As New BaseColor(0, 74, 75)
             Dim marron As New BaseColor(139, 18, 2)
             Dim doc As New Document(PageSize.A4)
             Dim PrevLines(1) As stColumna
@@ -355,7 +355,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
             Dim fontTable As Font = FontFactory.GetFont("Helvetica", 8, 0, BaseColor.BLACK)
             Dim fontMarron As Font = FontFactory.GetFont("Helvetica", 8, 0, marron)
-            Dim fontMorado As Font = FontFactory.GetFont("Helvetica", 8, 0, morado)
+            Dim fontVerde As Font = FontFactory.GetFont("Helvetica", 8, 0, verde)
             Dim fontTablec As Font = FontFactory.GetFont("Helvetica", 7, 0, BaseColor.BLACK)
 
 
