@@ -353,10 +353,10 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             ' apply to the first page.
             doc.SetMargins(28.5, 28.5, 90, 57)
 
-            Dim fontTable As Font = FontFactory.GetFont("Helvetica", 8, 0, BaseColor.BLACK)
-            Dim fontMarron As Font = FontFactory.GetFont("Helvetica", 8, 0, marron)
-            Dim fontVerde As Font = FontFactory.GetFont("Helvetica", 8, 0, verde)
-            Dim fontTablec As Font = FontFactory.GetFont("Helvetica", 7, 0, BaseColor.BLACK)
+            Dim fontTable As Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
+            Dim fontMarron As Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, marron)
+            Dim fontVerde As Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, verde)
+            Dim fontTablec As Font = FontFactory.GetFont("Helvetica", 7, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
 
 
             Dim cabecera As New CClassPDFPagesatr
