@@ -24,7 +24,7 @@ Public Class CClassPDFPagesatr
         Dim PDFLinea1 As String = "C\ Calle Ejemplo, 1"
         Dim PDFLinea2 As String = "00000 Ciudad Ejemplo"
         Dim ELinea = New iTextSharp.text.BaseColor(0, 74, 75)
-        Dim fuenteAE As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8.0F, 0, ELinea)
+        Dim fuenteAE As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8.0F, iTextSharp.text.Font.NORMAL, ELinea)
         cb = writer.DirectContent
 
         With cb
@@ -32,7 +32,7 @@ Public Class CClassPDFPagesatr
             ' inside this pair.
             .BeginText()
             ' Only the BaseFont comes from the 12-point font. The text is drawn at size 7.
-            .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, 0).BaseFont, 7)
+            .SetFontAndSize(FontFactory.GetFont("Helvetica-Bold", 12, iTextSharp.text.Font.NORMAL).BaseFont, 7)
             .SetColorFill(iTextSharp.text.BaseColor.BLACK)
             .ShowTextAligned(PdfContentByte.ALIGN_LEFT, PDFEmpresa, 60, 760, 0)
             .ShowTextAligned(PdfContentByte.ALIGN_LEFT, PDFCIF, 60, 750, 0)
@@ -47,8 +47,8 @@ Public Class CClassPDFPagesatr
 
         textoInferior = writer.DirectContent
         textoInferior.BeginText()
-        textoInferior.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, 2, ELinea).BaseFont, 6)
-        textoInferior.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, 0).BaseFont, 10)
+        textoInferior.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.ITALIC, ELinea).BaseFont, 6)
+        textoInferior.SetFontAndSize(FontFactory.GetFont("Helvetica", 12, iTextSharp.text.Font.NORMAL).BaseFont, 10)
         textoInferior.SetColorFill(iTextSharp.text.BaseColor.BLACK)
         textoInferior.ShowTextAligned(PdfContentByte.ALIGN_CENTER, "Página " & writer.PageNumber.ToString() & " ", 550, 25, 0)
         textoInferior.EndText()
