@@ -405,9 +405,9 @@ Partial Public Class DocumentoLibre
             textoleerdoc = RichTextBoxcuerpo2.Text
             Dim documentotexto() As String = textoleerdoc.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
 
-            Dim body As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 10, 0)
+            Dim body As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 10, iTextSharp.text.Font.NORMAL)
             Dim _standardFont4 As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.WHITE)
-            Dim fnt1 As New iTextSharp.text.Font(iTextSharp.text.Font.HELVETICA, 10, 0, iTextSharp.text.BaseColor.BLUE)
+            Dim fnt1 As New iTextSharp.text.Font(iTextSharp.text.Font.HELVETICA, 10, iTextSharp.text.Font.NORMAL, iTextSharp.text.BaseColor.BLUE)
             Dim input As String = RichTextBoxcuerpo2.Text
             Dim pattern As String = "(http|https)://[^\s]+"
 
