@@ -149,10 +149,10 @@ Partial Public Class verfirmasconimagen
             ' Left, right, top and bottom in points: 28.5 pt is about 1 cm and 90 pt about 3.2 cm.
             ' They are set before Open so the first page uses them.
             doc.SetMargins(28.5, 28.5, 90, 90)
-            Dim font_Titulo_negro As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, BaseColor.BLACK)
-            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, rojo)
-            Dim font_Titulo_verde As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, verde)
-            Dim font_tabla As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 7, 0, BaseColor.BLACK)
+            Dim font_Titulo_negro As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
+            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, rojo)
+            Dim font_Titulo_verde As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, verde)
+            Dim font_tabla As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 7, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
             ' Ten columns. Every data row below adds exactly ten cells in the header's order, so
             ' adding or dropping one shifts every later row by a column.
             Dim defaultRow = New PdfPTable(10)
@@ -459,10 +459,10 @@ WhileInicioPDF:
             doc.AddCreationDate()
             doc.AddSubject("XXXXXX")
             doc.SetMargins(28.5, 28.5, 90, 90)
-            Dim font_Titulo_negro As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, BaseColor.BLACK)
-            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, rojo)
-            Dim font_Titulo_verde As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, 0, verde)
-            Dim font_tabla As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 7, 0, BaseColor.BLACK)
+            Dim font_Titulo_negro As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
+            Dim font_Titulo As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, rojo)
+            Dim font_Titulo_verde As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 8, iTextSharp.text.Font.NORMAL, verde)
+            Dim font_tabla As iTextSharp.text.Font = FontFactory.GetFont("Helvetica", 7, iTextSharp.text.Font.NORMAL, BaseColor.BLACK)
             Dim defaultRow = New PdfPTable(10)
             Dim rows = New Object(10) {}
             Dim pagina As New CClassPDFPage
