@@ -6,10 +6,10 @@ Imports System.Data.SqlClient
 Public Class ContratosRIA
     Private Sub ContratosRIA_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
-        Using Conexion As New SqlConnection(CadenaConexionSYDANIA)
-        Conexion.Open()
+        Using cnContratos As New SqlConnection(CadenaConexionSYDANIA)
+        cnContratos.Open()
         'Cargo la conexión con la tabla de condiciones laborales de GALVONOR mediante el numss del trabajador.
-        Dim consulta As New SqlClient.SqlCommand _
+        Dim cmContratos As New SqlClient.SqlCommand _
            ("SELECT        contra.cttrabajador, contra.ctcontrato, contra.ctfechaini, contra.ctfechafinprev, contra.ctfechafinreal, catego.canombre, clientes.clnombre, cencli.cclnombre, contra.ctdurcontra, trabajador.trnumss, contra.cthorassemana, 
                          contra.cthorasdia, contra.ctgrutar, contra.ctcpd
                          FROM            trabajador INNER JOIN
@@ -19,18 +19,18 @@ Public Class ContratosRIA
                          clientes ON contra.ctcliente = clientes.clcodigo AND contra.ctempresa = clientes.clempresa AND contra.ctcentro = clientes.clcentro ON contra.ctcencli = cencli.cclcentrocliente AND cencli.cclcodigo = clientes.clcodigo AND 
                          cencli.cclempresa = contra.ctempresa AND cencli.cclcentro = contra.ctcentro ON catego.cacodigo = contra.ctcatepuesto ON trabajador.trtrabajador = contra.cttrabajador
                                     WHERE (trabajador.trnumss = @NumSS) AND (contra.ctempresa = '6') and dbo.trabajador.trempresa = '6'
-                                    ORDER BY contra.ctfechaini DESC", Conexion)
+                                    ORDER BY contra.ctfechaini DESC", cnContratos)
         ' A missing NumSS is sent as an empty string, because a parameter left as Nothing counts
         ' as not supplied.
-        consulta.Parameters.Add("@NumSS", SqlDbType.NVarChar).Value = If(NumSS, String.Empty)
-        Dim adaptador As New SqlClient.SqlDataAdapter(consulta)
-        Dim ds As New DataTable
+        cmContratos.Parameters.Add("@NumSS", SqlDbType.NVarChar).Value = If(NumSS, String.Empty)
+        Dim dataadapterContratos As New SqlClient.SqlDataAdapter(cmContratos)
+        Dim tablaContratos As New DataTable
         ' With no matching contracts the table still gets every column, so the indexing below does
         ' not fail.
-        adaptador.Fill(ds)
+        dataadapterContratos.Fill(tablaContratos)
         ' The grid builds its columns from the table in SELECT order, so the indexes below follow
         ' that list. Adding or reordering query fields shifts them.
-        DataGridView1.DataSource = ds
+        DataGridView1.DataSource = tablaContratos
         End Using
         ' Worker code, planned end date, contract duration and social-security number (0, 3, 8, 9)
         ' are fetched but hidden.
