@@ -14,25 +14,25 @@ Public Class ControlContratos
     Private ConexionSYDANIA As New SqlConnection(AsignacionVariables.CadenaConexionSYDANIA)
     Private ConexionPrivavia As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
     ''' <summary>
-    ''' cUSUARIOTXT2 and cUSUARIOTXT hold the end and start dates as text. Both are rebuilt on every
+    ''' fechaHasta and fechaDesde hold the end and start dates as text. Both are rebuilt on every
     ''' click, so no value carries over between reports.
     ''' </summary>
-    Private cUSUARIOTXT2 As Object
-    Private cUSUARIOTXT As Object
+    Private fechaHasta As Object
+    Private fechaDesde As Object
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         Label1.Text = "Estamos viendo contratos que estan en SG y no en Net4"
 
         Me.Cursor = Cursors.WaitCursor
-        cUSUARIOTXT = ""
+        fechaDesde = ""
         ' Mid turns the DateTime into text in the current culture and keeps the first 10
         ' characters. With a dd/MM/yyyy culture, 05/03/2024 00:00:00 becomes "05/03/2024". The
         ' parameter is sent as VarChar, so SQL Server converts that text to a date according to
         ' the session's date format.
-        cUSUARIOTXT = Mid(DateTimePicker1VPETTc.Value, 1, 10)
+        fechaDesde = Mid(DateTimePicker1VPETTc.Value, 1, 10)
 
-        cUSUARIOTXT2 = ""
-        cUSUARIOTXT2 = Mid(DateTimePicker2VPETTc.Value, 1, 10)
+        fechaHasta = ""
+        fechaHasta = Mid(DateTimePicker2VPETTc.Value, 1, 10)
 
         ' Only @fecha1 takes part in the active SQL, since the @fecha2 range lines are commented
         ' out. A row is listed when that day lies between its start and end. It also needs its
@@ -62,8 +62,8 @@ Public Class ControlContratos
         Dim dataAdapterBuscarPE As SqlDataAdapter
         Dim comandoPE As SqlCommand
         comandoPE = New SqlCommand(cadenaSQLPE, ConexionPrivavia)
-        comandoPE.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = cUSUARIOTXT
-        comandoPE.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = cUSUARIOTXT2
+        comandoPE.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = fechaDesde
+        comandoPE.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = fechaHasta
         dataAdapterBuscarPE = New SqlDataAdapter(comandoPE)
         Dim dataTableBuscarPE = New DataTable
         ' 1000 seconds is about 16 minutes. Fill runs on the UI thread, so the form does not
@@ -148,11 +148,11 @@ Public Class ControlContratos
         Label1.Text = "Estamos viendo contratos que estan en Net4 y no en SG"
 
         Me.Cursor = Cursors.WaitCursor
-        cUSUARIOTXT = ""
-        cUSUARIOTXT = Mid(DateTimePicker1VPETTc.Value, 1, 10)
+        fechaDesde = ""
+        fechaDesde = Mid(DateTimePicker1VPETTc.Value, 1, 10)
 
-        cUSUARIOTXT2 = ""
-        cUSUARIOTXT2 = Mid(DateTimePicker2VPETTc.Value, 1, 10)
+        fechaHasta = ""
+        fechaHasta = Mid(DateTimePicker2VPETTc.Value, 1, 10)
 
         ' The CTE collects RESTAURACION rows that started in the range and have a contra match.
         ' The LEFT JOIN with rd.contrato IS NULL keeps only contra rows that match no such row by
@@ -217,8 +217,8 @@ ORDER BY
         Dim dataAdapterBuscarPE As SqlDataAdapter
         Dim comandoPE As SqlCommand
         comandoPE = New SqlCommand(cadenaSQLPE, ConexionSYDANIA)
-        comandoPE.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = cUSUARIOTXT
-        comandoPE.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = cUSUARIOTXT2
+        comandoPE.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = fechaDesde
+        comandoPE.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = fechaHasta
         dataAdapterBuscarPE = New SqlDataAdapter(comandoPE)
         Dim dataTableBuscarPE = New DataTable
         comandoPE.CommandTimeout = 1000
@@ -289,11 +289,11 @@ ORDER BY
         Label1.Text = "Estamos viendo peticiones que estan en SG y no en Net4"
 
         Me.Cursor = Cursors.WaitCursor
-        cUSUARIOTXT = ""
-        cUSUARIOTXT = Mid(DateTimePicker1VPETTc.Value, 1, 10)
+        fechaDesde = ""
+        fechaDesde = Mid(DateTimePicker1VPETTc.Value, 1, 10)
 
-        cUSUARIOTXT2 = ""
-        cUSUARIOTXT2 = Mid(DateTimePicker2VPETTc.Value, 1, 10)
+        fechaHasta = ""
+        fechaHasta = Mid(DateTimePicker2VPETTc.Value, 1, 10)
 
 
         ' Database names cannot be passed as parameters, so ModoSG2 and ModoSG are concatenated
@@ -310,8 +310,8 @@ ORDER BY
 
         Dim comandoSG As SqlCommand
         comandoSG = New SqlCommand(cadenaSQLSG, ConexionPrivavia)
-        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = cUSUARIOTXT
-        comandoSG.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = cUSUARIOTXT2
+        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = fechaDesde
+        comandoSG.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = fechaHasta
         Dim dataAdapterBuscarSG As SqlDataAdapter
 
         dataAdapterBuscarSG = New SqlDataAdapter(comandoSG)
@@ -384,11 +384,11 @@ ORDER BY
         Label1.Text = "Estamos viendo peticiones que estan en Net4 y no en SG"
 
         Me.Cursor = Cursors.WaitCursor
-        cUSUARIOTXT = ""
-        cUSUARIOTXT = Mid(DateTimePicker1VPETTc.Value, 1, 10)
+        fechaDesde = ""
+        fechaDesde = Mid(DateTimePicker1VPETTc.Value, 1, 10)
 
-        cUSUARIOTXT2 = ""
-        cUSUARIOTXT2 = Mid(DateTimePicker2VPETTc.Value, 1, 10)
+        fechaHasta = ""
+        fechaHasta = Mid(DateTimePicker2VPETTc.Value, 1, 10)
 
 
         ' DISTINCT collapses the repeated rows that the asignaciones and cpd joins give when a
@@ -412,8 +412,8 @@ AND (IDPETICIONN4 IS not NULL AND IDPETICIONN4 > '0' )) order by ptccodigo"
 
         Dim comandoSG As SqlCommand
         comandoSG = New SqlCommand(cadenaSQLSG, ConexionSYDANIA)
-        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = cUSUARIOTXT
-        comandoSG.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = cUSUARIOTXT2
+        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = fechaDesde
+        comandoSG.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = fechaHasta
         Dim dataAdapterBuscarSG As SqlDataAdapter
 
         dataAdapterBuscarSG = New SqlDataAdapter(comandoSG)
@@ -484,11 +484,11 @@ AND (IDPETICIONN4 IS not NULL AND IDPETICIONN4 > '0' )) order by ptccodigo"
         Label1.Text = "Si petición en net4 y no contrato en net4"
 
         Me.Cursor = Cursors.WaitCursor
-        cUSUARIOTXT = ""
-        cUSUARIOTXT = Mid(DateTimePicker1VPETTc.Value, 1, 10)
+        fechaDesde = ""
+        fechaDesde = Mid(DateTimePicker1VPETTc.Value, 1, 10)
 
-        cUSUARIOTXT2 = ""
-        cUSUARIOTXT2 = Mid(DateTimePicker2VPETTc.Value, 1, 10)
+        fechaHasta = ""
+        fechaHasta = Mid(DateTimePicker2VPETTc.Value, 1, 10)
 
 
         ' CONTRATO and cpd come from RESTAURACION, and the WHERE clause requires both to be NULL,
@@ -510,8 +510,8 @@ ptccatepuesto,'' as CATEGORIA,ptcfechaini,ptcfechafinprev,'' as [CONTABILIZADOPO
 
         Dim comandoSG As SqlCommand
         comandoSG = New SqlCommand(cadenaSQLSG, ConexionSYDANIA)
-        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = cUSUARIOTXT
-        comandoSG.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = cUSUARIOTXT2
+        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = fechaDesde
+        comandoSG.Parameters.Add("@fecha2", SqlDbType.VarChar).Value = fechaHasta
         Dim dataAdapterBuscarSG As SqlDataAdapter
 
         dataAdapterBuscarSG = New SqlDataAdapter(comandoSG)
@@ -582,11 +582,11 @@ ptccatepuesto,'' as CATEGORIA,ptcfechaini,ptcfechafinprev,'' as [CONTABILIZADOPO
         Label1.Text = "Estamos viendo trabajadores que no tienen contrato y si petición"
 
         Me.Cursor = Cursors.WaitCursor
-        cUSUARIOTXT = ""
-        cUSUARIOTXT = Mid(DateTimePicker1VPETTc.Value, 1, 10)
+        fechaDesde = ""
+        fechaDesde = Mid(DateTimePicker1VPETTc.Value, 1, 10)
 
-        cUSUARIOTXT2 = ""
-        cUSUARIOTXT2 = Mid(DateTimePicker2VPETTc.Value, 1, 10)
+        fechaHasta = ""
+        fechaHasta = Mid(DateTimePicker2VPETTc.Value, 1, 10)
 
         ' Only @fecha1 is passed. The query lists assignment workers whose petition covers that
         ' day but who have no contract covering it, ignoring contracts for client 999999.
@@ -598,7 +598,7 @@ ptccatepuesto,'' as CATEGORIA,ptcfechaini,ptcfechafinprev,'' as [CONTABILIZADOPO
         and ptcempresa = '1' order by asgtrabajador"
         Dim comandoSG As SqlCommand
         comandoSG = New SqlCommand(cadenaSQLSG, ConexionSYDANIA)
-        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = cUSUARIOTXT
+        comandoSG.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = fechaDesde
         Dim dataAdapterBuscarSG As SqlDataAdapter
         dataAdapterBuscarSG = New SqlDataAdapter(comandoSG)
         Dim dataTableBuscarSG = New DataTable
@@ -687,9 +687,9 @@ ptccatepuesto,'' as CATEGORIA,ptcfechaini,ptcfechafinprev,'' as [CONTABILIZADOPO
         Label1.Text = "Estamos viendo trabajadores que no tienen MA"
 
         Me.Cursor = Cursors.WaitCursor
-        cUSUARIOTXT = ""
+        fechaDesde = ""
         ' Only the start date is read; the end picker plays no part in this report.
-        cUSUARIOTXT = Mid(DateTimePicker1VPETTc.Value, 1, 10)
+        fechaDesde = Mid(DateTimePicker1VPETTc.Value, 1, 10)
 
 
         ' FECHAINICIO must equal the chosen day, so only contracts starting on it are checked.
@@ -712,7 +712,7 @@ ptccatepuesto,'' as CATEGORIA,ptcfechaini,ptcfechafinprev,'' as [CONTABILIZADOPO
 
         Dim comandoMA As SqlCommand
         comandoMA = New SqlCommand(cadenaSQLMA, ConexionPrivavia)
-        comandoMA.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = cUSUARIOTXT
+        comandoMA.Parameters.Add("@fecha1", SqlDbType.VarChar).Value = fechaDesde
         Dim dataAdapterBuscarMA As SqlDataAdapter
 
         dataAdapterBuscarMA = New SqlDataAdapter(comandoMA)
