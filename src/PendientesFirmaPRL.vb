@@ -425,11 +425,11 @@ Public Class PendientesFirmaPRL
                 End If
             Next
         Else
-            Dim condithermi
-            condithermi = "idempleado = '" & IDEmpleado & "' and"
+            Dim condicionEmpleado
+            condicionEmpleado = "idempleado = '" & IDEmpleado & "' and"
             Dim cadenaCLIENTESCENTROy = New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
-                where " & condithermi & " idcliente = @cli and CLEMPRESA = '" & valorEmpresap & "' AND CLCENTRO = '" & valorCentrop & "'", ConexionPrivavia)
+                where " & condicionEmpleado & " idcliente = @cli and CLEMPRESA = '" & valorEmpresap & "' AND CLCENTRO = '" & valorCentrop & "'", ConexionPrivavia)
             cadenaCLIENTESCENTROy.Parameters.AddWithValue("@cli", Cli & "")
             Dim AdaptadorCLIENTESCENTROy = New SqlDataAdapter(cadenaCLIENTESCENTROy)
             Dim TablaCLIENTESCENTROy = New DataTable
