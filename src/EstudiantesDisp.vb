@@ -35,7 +35,7 @@ Public Class EstudiantesDisp
         Try
             da2.Fill(dt2)
         Catch ex As Exception
-            MsgBox("No se ha podido encontrar los tipos de curso", 16)
+            MsgBox("No se ha podido encontrar los tipos de curso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -103,7 +103,7 @@ Public Class EstudiantesDisp
             ' Fill opens and closes the connection itself when it is closed.
             da.Fill(dt)
         Catch ex As Exception
-            MsgBox("No se ha podido encontrar los cursos de los alumnosr", 16)
+            MsgBox("No se ha podido encontrar los cursos de los alumnosr", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
