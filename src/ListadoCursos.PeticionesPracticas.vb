@@ -103,7 +103,7 @@ Partial Public Class ListadoCursos
 
 
                         Else
-                            MsgBox("No se ha podido conectar al servidor", 16)
+                            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End If
@@ -610,7 +610,7 @@ select '4'
                         dt6.Clear()
                         da6.Fill(dt6)
                         If dt6.Rows.Count = 0 Then
-                            MsgBox("No se ha encontrado el trabajador en la empresa 1", 16)
+                            MsgBox("No se ha encontrado el trabajador en la empresa 1", MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End If
@@ -641,7 +641,7 @@ select '4'
                     Try
                         da3.Fill(dt3)
                     Catch ex As Exception
-                        MsgBox("No se ha podido obtener el ID de peticion", 16)
+                        MsgBox("No se ha podido obtener el ID de peticion", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -758,7 +758,7 @@ select '4'
                     Try
                         danc.Fill(dtnc)
                     Catch ex As Exception
-                        MsgBox("No se ha podido añadir la petición en Net4" & vbNewLine & ex.Message, 16)
+                        MsgBox("No se ha podido añadir la petición en Net4" & vbNewLine & ex.Message, MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -776,7 +776,7 @@ select '4'
                     Try
                         daasig.Fill(dtasig)
                     Catch ex As Exception
-                        MsgBox("No se ha podido obtener el ID del TRABAJAJOR", 16)
+                        MsgBox("No se ha podido obtener el ID del TRABAJAJOR", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -794,7 +794,7 @@ select '4'
                     Try
                         danc4.Fill(dtnc4)
                     Catch ex As Exception
-                        MsgBox("No se ha podido ACTUALIZAR EL NUMERO DE PETICION EN DETALLE DEL CURSO" & ex.Message, 16)
+                        MsgBox("No se ha podido ACTUALIZAR EL NUMERO DE PETICION EN DETALLE DEL CURSO" & ex.Message, MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -817,7 +817,7 @@ select '4'
                     Try
                         dasig.Fill(nasig)
                     Catch ex As Exception
-                        MsgBox("No se ha podido añadir la asignacion", 16)
+                        MsgBox("No se ha podido añadir la asignacion", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End Try
@@ -877,7 +877,7 @@ select '4'
                     ' No Monday in the range, including an end date before the start, stops the
                     ' whole run. Rows handled before this one keep their requests.
                     If ContadorFechas = 0 Then
-                        MsgBox("Fechas de las practicas mal metidas", 16)
+                        MsgBox("Fechas de las practicas mal metidas", MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         Exit Sub
                     End If
@@ -908,7 +908,7 @@ select '4'
                         Try
                             da3.Fill(dt3)
                         Catch ex As Exception
-                            MsgBox("No se ha podido obtener el ID de peticion", 16)
+                            MsgBox("No se ha podido obtener el ID de peticion", MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -1001,7 +1001,7 @@ select '4'
                         Try
                             danc.Fill(dtnc)
                         Catch ex As Exception
-                            MsgBox("No se ha podido añadir la petición en Net4" & vbNewLine & ex.Message, 16)
+                            MsgBox("No se ha podido añadir la petición en Net4" & vbNewLine & ex.Message, MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -1016,7 +1016,7 @@ select '4'
                         Try
                             daasig.Fill(dtasig)
                         Catch ex As Exception
-                            MsgBox("No se ha podido obtener el ID del TRABAJAJOR", 16)
+                            MsgBox("No se ha podido obtener el ID del TRABAJAJOR", MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -1034,7 +1034,7 @@ select '4'
                         Try
                             danc4.Fill(dtnc4)
                         Catch ex As Exception
-                            MsgBox("No se ha podido ACTUALIZAR EL NUMERO DE PETICION EN DETALLE DEL CURSO", 16)
+                            MsgBox("No se ha podido ACTUALIZAR EL NUMERO DE PETICION EN DETALLE DEL CURSO", MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -1053,7 +1053,7 @@ select '4'
                         Try
                             dasig.Fill(nasig)
                         Catch ex As Exception
-                            MsgBox("No se ha podido añadir la asignacion", 16)
+                            MsgBox("No se ha podido añadir la asignacion", MsgBoxStyle.Critical)
                             Cursor = Cursors.Default
                             Exit Sub
                         End Try
@@ -1207,7 +1207,7 @@ select '4'
         Try
             danetut.Fill(dtnetut)
         Catch ex As Exception
-            MsgBox("No se ha podido encontrar los cursos de este trabajador", 16)
+            MsgBox("No se ha podido encontrar los cursos de este trabajador", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
             Exit Sub
 
