@@ -147,16 +147,16 @@ Partial Public Class ControlCursosPRL
                         Dim cursos As BuscarCurso() = Newtonsoft.Json.JsonConvert.DeserializeObject(Of BuscarCurso())(feedback)
 
                         Dim numerototal As Integer
-                        Dim porcentajeprueba As String
-                        Dim estadoprueba As String
-                        Dim idcursoprueba As String
+                        Dim porcentaje As String
+                        Dim estadoCurso As String
+                        Dim idcur As String
                         Dim fechaciertreprueba As DateTime
-                        Dim fechatodoprueba As DateTime
+                        Dim fEnvio As DateTime
                         Dim empresatrabaj As String
                         numerototal = DataGridViewCONTCUR.Rows.Count - 1
-                        porcentajeprueba = ""
-                        estadoprueba = ""
-                        idcursoprueba = ""
+                        porcentaje = ""
+                        estadoCurso = ""
+                        idcur = ""
                         Label1Totreg.Text = cursos.Length
 
                         Dim cursosint As Integer
@@ -165,10 +165,10 @@ Partial Public Class ControlCursosPRL
 
                             estadodecimal = CDec(Replace(cursos.ElementAt(cursosint).ESTADO, ".", ","))
                             fechaciertreprueba = CDate(Mid(cursos.ElementAt(cursosint).FECHA, 1, 10))
-                            porcentajeprueba = Replace(cursos.ElementAt(cursosint).PORCENTAJE, "'", "''")
-                            estadoprueba = Replace(cursos.ElementAt(cursosint).ESTADO, "'", "''")
-                            idcursoprueba = Replace(cursos.ElementAt(cursosint).IDCURSO, "'", "''")
-                            fechatodoprueba = CDate(Mid(cursos.ElementAt(cursosint).FECHAENVIO, 1, 10))
+                            porcentaje = Replace(cursos.ElementAt(cursosint).PORCENTAJE, "'", "''")
+                            estadoCurso = Replace(cursos.ElementAt(cursosint).ESTADO, "'", "''")
+                            idcur = Replace(cursos.ElementAt(cursosint).IDCURSO, "'", "''")
+                            fEnvio = CDate(Mid(cursos.ElementAt(cursosint).FECHAENVIO, 1, 10))
 
 
                             empresatrabaj = "1"
@@ -177,10 +177,10 @@ Partial Public Class ControlCursosPRL
                             End If
 
                             If contadorinsert = 0 Then
-                                consultainsert = "('" & Replace(cursos.ElementAt(cursosint).NIF, "'", "''") & "', '" & empresatrabaj & "', '" & fechaciertreprueba & "', '" & porcentajeprueba & "', '" & estadoprueba & "', '" & idcursoprueba & "', '" & fechatodoprueba & "')"
+                                consultainsert = "('" & Replace(cursos.ElementAt(cursosint).NIF, "'", "''") & "', '" & empresatrabaj & "', '" & fechaciertreprueba & "', '" & porcentaje & "', '" & estadoCurso & "', '" & idcur & "', '" & fEnvio & "')"
 
                             Else
-                                consultainsert = consultainsert & "," & "('" & Replace(cursos.ElementAt(cursosint).NIF, "'", "''") & "', '" & empresatrabaj & "', '" & fechaciertreprueba & "', '" & porcentajeprueba & "', '" & estadoprueba & "', '" & idcursoprueba & "', '" & fechatodoprueba & "')"
+                                consultainsert = consultainsert & "," & "('" & Replace(cursos.ElementAt(cursosint).NIF, "'", "''") & "', '" & empresatrabaj & "', '" & fechaciertreprueba & "', '" & porcentaje & "', '" & estadoCurso & "', '" & idcur & "', '" & fEnvio & "')"
 
                             End If
                             contadorinsert = 1

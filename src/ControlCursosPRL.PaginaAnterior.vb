@@ -122,26 +122,26 @@ Partial Public Class ControlCursosPRL
             datos = JsonConvert.DeserializeObject(Of BuscarCurso())(respuesta)
 
             Dim numerorow As Integer = DataGridViewCONTCUR.Rows.Count - 1
-            Dim VarPorcAval, Vcont, ValorObserv, VariableCodEmpresa As String
+            Dim VarPorcAval, estadoCurso, idcur, VariableCodEmpresa As String
             VarPorcAval = ""
-            Vcont = ""
-            ValorObserv = ""
+            estadoCurso = ""
+            idcur = ""
 
             Label1Totreg.Text = datos.Length
 
-            Dim VariableCodfecha As Decimal
+            Dim estadodecimal As Decimal
             Dim Varfecha, VariableCodfechaEnvio As Date
 
             For i = 1 To datos.Length - 1
 
                 'PASAMOS LOS DATOS DEL JSON A LAS VARIABLES PARA INSERTARLOS DESPUES AL DATAGRID
-                VariableCodfecha = Replace(datos.ElementAt(i).ESTADO, ".", ",")
+                estadodecimal = Replace(datos.ElementAt(i).ESTADO, ".", ",")
                 ' Only the first ten characters of the service timestamp are kept, which is the
                 ' date part. Converting them to Date follows the current culture.
                 Varfecha = Mid(datos.ElementAt(i).FECHA, 1, 10)
                 VarPorcAval = datos.ElementAt(i).PORCENTAJE
-                Vcont = datos.ElementAt(i).ESTADO
-                ValorObserv = datos.ElementAt(i).IDCURSO
+                estadoCurso = datos.ElementAt(i).ESTADO
+                idcur = datos.ElementAt(i).IDCURSO
                 VariableCodfechaEnvio = Mid(datos.ElementAt(i).FECHAENVIO, 1, 10)
 
                 ' A record with no company falls back to "1".
@@ -161,8 +161,8 @@ Partial Public Class ControlCursosPRL
                 ' text.
                 ParametrosFilas.Add(New SqlClient.SqlParameter("@fec" & i, Varfecha))
                 ParametrosFilas.Add(New SqlClient.SqlParameter("@por" & i, If(VarPorcAval, "")))
-                ParametrosFilas.Add(New SqlClient.SqlParameter("@est" & i, If(Vcont, "")))
-                ParametrosFilas.Add(New SqlClient.SqlParameter("@cur" & i, If(ValorObserv, "")))
+                ParametrosFilas.Add(New SqlClient.SqlParameter("@est" & i, If(estadoCurso, "")))
+                ParametrosFilas.Add(New SqlClient.SqlParameter("@cur" & i, If(idcur, "")))
                 ParametrosFilas.Add(New SqlClient.SqlParameter("@env" & i, VariableCodfechaEnvio))
 
                 If contador = 0 Then

@@ -120,7 +120,7 @@ Partial Public Class ControlCursosPRL
         End If
 
 
-        Dim mainobjectbloque As Integer = 0
+        Dim Coma As Integer = 0
 
         Dim serViciosWedCU As Object = New Collections.ArrayList
         Dim listaCursostodos As New List(Of String)
@@ -130,53 +130,53 @@ Partial Public Class ControlCursosPRL
 
         Dim respuestaCU As String = Await BuscarInscritosPag(dados)
 
-        Dim serViciosWedjsoncu As String = ""
-        Dim ValasiginstCU As String = ""
+        Dim consultainsert As String = ""
+        Dim estadoCurso As String = ""
 
         Dim buscarinscritosApi As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(respuestaCU)
         Dim filaErrasistencontCU As Integer = DataGridViewCONTCUR.Rows.Count - 1
-        Dim NHORASCU As String = ""
-        Dim empreschebuscarinsCU As String = ""
-        Dim trafectasCU As String = ""
+        Dim porcentaje As String = ""
+        Dim Emp1 As String = ""
+        Dim idcur As String = ""
 
         Label1Totreg.Text = buscarinscritosApi.Length
 
         For i As Integer = 1 To buscarinscritosApi.Length - 1
 
-            Dim CodpORCencursd As Decimal = Replace(buscarinscritosApi.ElementAt(i).ESTADO, ".", ",")
+            Dim estadodecimal As Decimal = Replace(buscarinscritosApi.ElementAt(i).ESTADO, ".", ",")
             Dim fechabd As Date
-            Dim ufechacurso As Date
+            Dim fEnvio As Date
 
             fechabd = Mid(buscarinscritosApi.ElementAt(i).FECHA, 1, 10)
-            NHORASCU = buscarinscritosApi.ElementAt(i).PORCENTAJE
-            ValasiginstCU = buscarinscritosApi.ElementAt(i).ESTADO
-            trafectasCU = buscarinscritosApi.ElementAt(i).IDCURSO
-            ufechacurso = Mid(buscarinscritosApi.ElementAt(i).FECHAENVIO, 1, 10)
+            porcentaje = buscarinscritosApi.ElementAt(i).PORCENTAJE
+            estadoCurso = buscarinscritosApi.ElementAt(i).ESTADO
+            idcur = buscarinscritosApi.ElementAt(i).IDCURSO
+            fEnvio = Mid(buscarinscritosApi.ElementAt(i).FECHAENVIO, 1, 10)
 
-            empreschebuscarinsCU = "1"
+            Emp1 = "1"
 
             If Not (buscarinscritosApi.ElementAt(i).EMPRESA Is DBNull.Value) And buscarinscritosApi.ElementAt(i).EMPRESA IsNot Nothing Then
-                empreschebuscarinsCU = buscarinscritosApi.ElementAt(i).EMPRESA
+                Emp1 = buscarinscritosApi.ElementAt(i).EMPRESA
             End If
 
 
-            If mainobjectbloque = 0 Then
+            If Coma = 0 Then
 
-                serViciosWedjsoncu = "('" & Replace(buscarinscritosApi.ElementAt(i).NIF, "'", "''") & "', '" & Replace(empreschebuscarinsCU, "'", "''") & "', '" & fechabd & "', '" & Replace(NHORASCU, "'", "''") & "', '" & Replace(ValasiginstCU, "'", "''") & "', '" & Replace(trafectasCU, "'", "''") & "', '" & ufechacurso & "')"
+                consultainsert = "('" & Replace(buscarinscritosApi.ElementAt(i).NIF, "'", "''") & "', '" & Replace(Emp1, "'", "''") & "', '" & fechabd & "', '" & Replace(porcentaje, "'", "''") & "', '" & Replace(estadoCurso, "'", "''") & "', '" & Replace(idcur, "'", "''") & "', '" & fEnvio & "')"
 
             Else
 
-                serViciosWedjsoncu = serViciosWedjsoncu & ",('" & Replace(buscarinscritosApi.ElementAt(i).NIF, "'", "''") & "', '" & Replace(empreschebuscarinsCU, "'", "''") & "', '" & fechabd & "', '" & Replace(NHORASCU, "'", "''") & "', '" & Replace(ValasiginstCU, "'", "''") & "', '" & Replace(trafectasCU, "'", "''") & "', '" & ufechacurso & "')"
+                consultainsert = consultainsert & ",('" & Replace(buscarinscritosApi.ElementAt(i).NIF, "'", "''") & "', '" & Replace(Emp1, "'", "''") & "', '" & fechabd & "', '" & Replace(porcentaje, "'", "''") & "', '" & Replace(estadoCurso, "'", "''") & "', '" & Replace(idcur, "'", "''") & "', '" & fEnvio & "')"
 
             End If
 
-            mainobjectbloque = 1
+            Coma = 1
         Next
 
 
         Dim vquerysCU = "CREATE TABLE #Criterios" & AsignacionVariables.IDEmpleado & " (CodigoTrabajador VARCHAR(12),CodigoEmpresa VARCHAR(2),Codfecha date,Codporcentaje VARCHAR(7),CodEstado VARCHAR(1),Codcurso VARCHAR(4),CodfechaEnvio date)
 
-        " & If(mainobjectbloque = 0, "", "INSERT INTO #Criterios" & AsignacionVariables.IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & serViciosWedjsoncu & ";") & "
+        " & If(Coma = 0, "", "INSERT INTO #Criterios" & AsignacionVariables.IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & consultainsert & ";") & "
 
 
         Select c.CodigoEmpresa,t.trtrabajador,t.trcodigo, t.trnombrecompleto,p.TCPNOMBRE,c.CodfechaEnvio,p.TCPCADUCIDAD - DATEDIFF(day, c.CodfechaEnvio,'" & Mid(Date.Now, 1, 10) & "') as Cad, 

@@ -97,40 +97,40 @@ Partial Public Class ControlCursosPRL
             Dim contador As Integer = 0
 
             Dim json As String = Await BuscarInscritosPag(myParams)
-            Dim fechafinalcopetin As String = ""
+            Dim consultainsert As String = ""
 
             Dim Cursos2 As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(json)
             Dim TotalRegistros As Integer = DataGridViewCONTCUR.Rows.Count - 1
-            Dim codigoTrabajador As String = ""
-            Dim codigoCentroTrabajo As String = ""
-            Dim codigoEmpresa As String = ""
+            Dim porcentaje As String = ""
+            Dim estadoCurso As String = ""
+            Dim idcur As String = ""
             Label1Totreg.Text = Cursos2.Length
             For i = 1 To Cursos2.Length - 1
 
                 Dim estado1 As Decimal = Replace(Cursos2.ElementAt(i).ESTADO, ".", ",")
-                Dim fechafinalcopetin2 As Date = CDate(Mid(Cursos2.ElementAt(i).FECHA, 1, 10))
-                codigoTrabajador = Replace(Cursos2.ElementAt(i).PORCENTAJE, "'", "''")
-                codigoCentroTrabajo = Replace(Cursos2.ElementAt(i).ESTADO, "'", "''")
-                codigoEmpresa = Replace(Cursos2.ElementAt(i).IDCURSO, "'", "''")
-                Dim fechaTopeEstado2 As Date = CDate(Mid(Cursos2.ElementAt(i).FECHAENVIO, 1, 10))
-                Dim TCP1 As String = "1"
+                Dim fechaDate As Date = CDate(Mid(Cursos2.ElementAt(i).FECHA, 1, 10))
+                porcentaje = Replace(Cursos2.ElementAt(i).PORCENTAJE, "'", "''")
+                estadoCurso = Replace(Cursos2.ElementAt(i).ESTADO, "'", "''")
+                idcur = Replace(Cursos2.ElementAt(i).IDCURSO, "'", "''")
+                Dim fEnvio As Date = CDate(Mid(Cursos2.ElementAt(i).FECHAENVIO, 1, 10))
+                Dim Emp1 As String = "1"
 
                 If Not (Cursos2.ElementAt(i).EMPRESA Is DBNull.Value) And Not (Cursos2.ElementAt(i).EMPRESA Is Nothing) Then
-                    TCP1 = Replace(Cursos2.ElementAt(i).EMPRESA, "'", "''")
+                    Emp1 = Replace(Cursos2.ElementAt(i).EMPRESA, "'", "''")
                 End If
 
                 If contar = 0 Then
 
-                    fechafinalcopetin = "('" & Replace(Cursos2.ElementAt(i).NIF, "'", "''") & "', '" & TCP1 & "', '" & fechafinalcopetin2 & "', '" & codigoTrabajador & "', '" & codigoCentroTrabajo & "', '" & codigoEmpresa & "', '" & fechaTopeEstado2 & "')"
+                    consultainsert = "('" & Replace(Cursos2.ElementAt(i).NIF, "'", "''") & "', '" & Emp1 & "', '" & fechaDate & "', '" & porcentaje & "', '" & estadoCurso & "', '" & idcur & "', '" & fEnvio & "')"
                 Else
-                    fechafinalcopetin = fechafinalcopetin & ",('" & Replace(Cursos2.ElementAt(i).NIF, "'", "''") & "', '" & TCP1 & "', '" & fechafinalcopetin2 & "', '" & codigoTrabajador & "', '" & codigoCentroTrabajo & "', '" & codigoEmpresa & "', '" & fechaTopeEstado2 & "')"
+                    consultainsert = consultainsert & ",('" & Replace(Cursos2.ElementAt(i).NIF, "'", "''") & "', '" & Emp1 & "', '" & fechaDate & "', '" & porcentaje & "', '" & estadoCurso & "', '" & idcur & "', '" & fEnvio & "')"
                 End If
                 contar = 1
 
             Next
-            Dim selzectmpostfechas As Object = "CREATE TABLE #Criterios" & IDEmpleado & " (CodigoTrabajador VARCHAR(12),CodigoEmpresa VARCHAR(2),Codfecha date,Codporcentaje VARCHAR(7),CodEstado VARCHAR(1),Codcurso VARCHAR(4),CodfechaEnvio date)
+            Dim consultacreatetable As Object = "CREATE TABLE #Criterios" & IDEmpleado & " (CodigoTrabajador VARCHAR(12),CodigoEmpresa VARCHAR(2),Codfecha date,Codporcentaje VARCHAR(7),CodEstado VARCHAR(1),Codcurso VARCHAR(4),CodfechaEnvio date)
 
-        " & If(contar = 0, "", "INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & fechafinalcopetin & ";") & "
+        " & If(contar = 0, "", "INSERT INTO #Criterios" & IDEmpleado & " (CodigoTrabajador, CodigoEmpresa,Codfecha ,Codporcentaje ,CodEstado ,Codcurso,CodfechaEnvio ) VALUES" & consultainsert & ";") & "
 
 
         Select c.CodigoEmpresa,t.trtrabajador,t.trcodigo, t.trnombrecompleto,p.TCPNOMBRE,c.CodfechaEnvio,p.TCPCADUCIDAD - DATEDIFF(day, c.CodfechaEnvio,'" & Mid(Date.Now, 1, 10) & "') as Cad,
@@ -145,7 +145,7 @@ Partial Public Class ControlCursosPRL
 
         -- Eliminar la tabla temporal
         DROP TABLE #Criterios" & IDEmpleado & ""
-            Dim mySqlCommsel As New SqlCommand(selzectmpostfechas, ConexionPrivavia)
+            Dim mySqlCommsel As New SqlCommand(consultacreatetable, ConexionPrivavia)
             Dim adapter As New SqlDataAdapter(mySqlCommsel)
             Dim tabla As New DataTable()
             Try

@@ -131,7 +131,7 @@ Partial Public Class ControlCursosPRL
             Dim fechaDate As DateTime
             Dim fEnvio As DateTime
             Dim porcentaje As String = ""
-            Dim estado As String = ""
+            Dim estadoCurso As String = ""
             Dim idcur As String = ""
 
             Dim resultado As BuscarCurso() = JsonConvert.DeserializeObject(Of BuscarCurso())(rptResponse)
@@ -142,12 +142,12 @@ Partial Public Class ControlCursosPRL
 
             Label1Totreg.Text = resultado.Length
             For i As Integer = 1 To (resultado.Length - 1)
-                Dim Dias As Decimal = CDec(Replace((resultado.ElementAt(i).ESTADO), ".", ","))
+                Dim estadodecimal As Decimal = CDec(Replace((resultado.ElementAt(i).ESTADO), ".", ","))
                 ' Only the first ten characters are parsed, which drops any time part after the
                 ' date.
                 fechaDate = CDate(Mid(resultado.ElementAt(i).FECHA, 1, 10))
                 porcentaje = resultado.ElementAt(i).PORCENTAJE
-                estado = resultado.ElementAt(i).ESTADO
+                estadoCurso = resultado.ElementAt(i).ESTADO
                 idcur = resultado.ElementAt(i).IDCURSO
                 fEnvio = CDate(Mid(resultado.ElementAt(i).FECHAENVIO, 1, 10))
 
@@ -161,9 +161,9 @@ Partial Public Class ControlCursosPRL
                     ' Each enrolment becomes one "(...)" tuple of a single VALUES list, and Coma
                     ' marks whether a tuple has been written yet. Single quotes are doubled so a
                     ' value cannot close its SQL string literal early.
-                    Consultasql = "('" & Replace(resultado.ElementAt(i).NIF, "'", "''") & "', '" & Replace(Emp1, "'", "''") & "', '" & fechaDate & "', '" & Replace(porcentaje, "'", "''") & "', '" & Replace(estado, "'", "''") & "', '" & Replace(idcur, "'", "''") & "', '" & fEnvio & "')"
+                    Consultasql = "('" & Replace(resultado.ElementAt(i).NIF, "'", "''") & "', '" & Replace(Emp1, "'", "''") & "', '" & fechaDate & "', '" & Replace(porcentaje, "'", "''") & "', '" & Replace(estadoCurso, "'", "''") & "', '" & Replace(idcur, "'", "''") & "', '" & fEnvio & "')"
                 Else
-                    Consultasql = Consultasql & ",('" & Replace(resultado.ElementAt(i).NIF, "'", "''") & "', '" & Replace(Emp1, "'", "''") & "', '" & fechaDate & "', '" & Replace(porcentaje, "'", "''") & "', '" & Replace(estado, "'", "''") & "', '" & Replace(idcur, "'", "''") & "', '" & fEnvio & "')"
+                    Consultasql = Consultasql & ",('" & Replace(resultado.ElementAt(i).NIF, "'", "''") & "', '" & Replace(Emp1, "'", "''") & "', '" & fechaDate & "', '" & Replace(porcentaje, "'", "''") & "', '" & Replace(estadoCurso, "'", "''") & "', '" & Replace(idcur, "'", "''") & "', '" & fEnvio & "')"
                 End If
 
                 Coma = 1
