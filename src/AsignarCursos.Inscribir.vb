@@ -251,7 +251,7 @@ Partial Public Class AsignarCursos
                                 VALUES(1,1,@observacion,@fecha,@empleado,@trabajador,@codigo ,@empresa)", ConexionPrivavia)
                                 consultainsertra3.Parameters.AddWithValue("@observacion", If(NOMBRECURSOemp, ""))
                                 consultainsertra3.Parameters.AddWithValue("@fecha", CStr(Date.Now))
-                                consultainsertra3.Parameters.AddWithValue("@empleado", CStr(IDEmpleado))
+                                consultainsertra3.Parameters.AddWithValue("@empleado", IDEmpleado)
                                 consultainsertra3.Parameters.AddWithValue("@trabajador", empresias)
                                 consultainsertra3.Parameters.AddWithValue("@codigo", codigocand)
                                 consultainsertra3.Parameters.AddWithValue("@empresa", If(EMPRESA, ""))
