@@ -497,10 +497,10 @@ Public Class CuadranteCursosPRL
                 cursosId.Add(Convert.ToString(row.Cells("TCPIDCURSO").Value))
                 If seguropcu = 1 Then
                     codtra = CStr(row.Cells("TCPIDCURSO").Value)
-                    vaxemp = CStr("CFIDCURSO = @idcurso" & (seguropcu - 1))
+                    vaxemp = "CFIDCURSO = @idcurso" & (seguropcu - 1)
                 Else
                     codtra = CStr(codtra & "," & row.Cells("TCPIDCURSO").Value)
-                    vaxemp = CStr(vaxemp & " or CFIDCURSO = @idcurso" & (seguropcu - 1))
+                    vaxemp = vaxemp & " or CFIDCURSO = @idcurso" & (seguropcu - 1)
                 End If
             End If
         Next
