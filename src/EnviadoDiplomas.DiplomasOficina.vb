@@ -459,7 +459,7 @@ Partial Public Class EnviadoDiplomas
             @FECHADOC)", ConexionPrivavia)
                 Coman2.Parameters.AddWithValue("@FECHADOC", fechadoc)
                 Coman2.Parameters.AddWithValue("@IDTRA", IDTRA)
-                Coman2.Parameters.AddWithValue("@IDEMPLEADO", CStr(IDEmpleado))
+                Coman2.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
                 Coman2.Parameters.AddWithValue("@NOMBDOC", CStr(Pdffinal))
                 Coman2.Parameters.AddWithValue("@EMPRESA", EMPRESA)
                 Dim SDA2 As New SqlDataAdapter(Coman2)
@@ -539,7 +539,7 @@ Partial Public Class EnviadoDiplomas
                 Coman6.Parameters.AddWithValue("@DSID", idocus)
                 Coman6.Parameters.AddWithValue("@IDTRA", IDTRA)
                 Coman6.Parameters.AddWithValue("@FECHADOC", fechadoc)
-                Coman6.Parameters.AddWithValue("@IDEMPLEADO", CStr(IDEmpleado))
+                Coman6.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
                 Dim SDA6 As New SqlDataAdapter(Coman6)
                 Dim dt6 As New DataTable
                 Try

@@ -448,7 +448,7 @@ Partial Public Class EnviadoDiplomas
                 @empresa,@fecha)", ConexionPrivavia)
                 GuardarDocumento.Parameters.AddWithValue("@fecha", fecha)
                 GuardarDocumento.Parameters.AddWithValue("@idtrabajador", If(CStr(IDTRABAJADOR), ""))
-                GuardarDocumento.Parameters.AddWithValue("@idempleado", If(CStr(IDEmpleado), ""))
+                GuardarDocumento.Parameters.AddWithValue("@idempleado", If(IDEmpleado, ""))
                 GuardarDocumento.Parameters.AddWithValue("@nombredoc", CStr(ItemEvenro))
                 GuardarDocumento.Parameters.AddWithValue("@empresa", EMPRESA)
                 Dim daIngresarDoc As New SqlClient.SqlDataAdapter(GuardarDocumento)
@@ -502,7 +502,7 @@ Partial Public Class EnviadoDiplomas
                 detalle.Parameters.AddWithValue("@id", ID)
                 detalle.Parameters.AddWithValue("@idtrabajador", If(CStr(IDTRABAJADOR), ""))
                 detalle.Parameters.AddWithValue("@fecha", fecha)
-                detalle.Parameters.AddWithValue("@idempleado", If(CStr(IDEmpleado), ""))
+                detalle.Parameters.AddWithValue("@idempleado", If(IDEmpleado, ""))
 
                 Dim daIngreCertSobraDetalle As New SqlClient.SqlDataAdapter(detalle)
                 Dim dtIngreCertSobraDetalle As New DataTable

@@ -144,7 +144,7 @@ Partial Public Class EnviadoDiplomas
                 ' worker on the same day can draw the same number, and FileMode.Create then
                 ' overwrites the earlier PDF.
                 Dim nombreImgma = Trim(NifTrabCu) + "1" + Trim(IDEmpleado) + Trim(Mes) + Trim(Ano) + Trim(Dia) & HorasCurso & numalazar
-                Dim RUTAPPRL As String = My.Application.Info.DirectoryPath.ToString()
+                Dim RUTAPPRL As String = My.Application.Info.DirectoryPath
                 Dim rutaimagenK As String = ("\\" & rutacapIP & "\datos\DiplomasPRL\") & nombreImgma & ".pdf"
                 Dim colorgris As New BaseColor(218, 141, 27)
                 Dim colorazul As New BaseColor(0, 74, 75)
@@ -373,7 +373,7 @@ Partial Public Class EnviadoDiplomas
                 @fecha)", ConexionPrivavia)
                 cadenaCa.Parameters.AddWithValue("@fecha", FECd)
                 cadenaCa.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
-                cadenaCa.Parameters.AddWithValue("@empleado", CStr(IDEmpleado))
+                cadenaCa.Parameters.AddWithValue("@empleado", IDEmpleado)
                 cadenaCa.Parameters.AddWithValue("@nombredoc", CStr(nombrepdf))
                 cadenaCa.Parameters.AddWithValue("@empresa", IDEMPRESA)
 
@@ -434,7 +434,7 @@ Partial Public Class EnviadoDiplomas
                 COMANDODETAA.Parameters.AddWithValue("@documento", IDDOCUMENTO)
                 COMANDODETAA.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
                 COMANDODETAA.Parameters.AddWithValue("@fecha", FECd)
-                COMANDODETAA.Parameters.AddWithValue("@empleado", CStr(IDEmpleado))
+                COMANDODETAA.Parameters.AddWithValue("@empleado", IDEmpleado)
                 Dim ADAPDETAA As New SqlClient.SqlDataAdapter(COMANDODETAA)
                 Dim TABDETAA As New DataTable
                 Try
