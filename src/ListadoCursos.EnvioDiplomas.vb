@@ -75,7 +75,7 @@ Partial Public Class ListadoCursos
                 ' and the random suffix. For example, NIF X, employee 7, 20 hours and suffix 345
                 ' give X17<ddMMyyyy>20345.
                 Dim archivo = Trim(NifTrabCu) & "1" & Trim(IDEmpleado) & Trim(Dia) & Trim(Mes) & Trim(Ano) & HorasCurso & randomarch
-                Dim rutadirectorio = My.Application.Info.DirectoryPath.ToString()
+                Dim rutadirectorio = My.Application.Info.DirectoryPath
                 Dim doc As Document
                 Dim pdfWrite As PdfWriter
                 Dim RUTA As String = "\\" & rutacapIP & "\datos\fotos\" & archivo & ".pdf"
