@@ -88,8 +88,8 @@ Partial Public Class AsignarCursos
             ' This connection serves the duplicate check and the enrolment insert, and the error
             ' exits below close it before leaving. The worker lookup and the trace use other
             ' connections.
-            Dim ConexionSYDANIA2 As New SqlConnection(CadenaConexionPrivavia)
-            ConexionSYDANIA2.Open()
+            Dim ConexionPrivavia2 As New SqlConnection(CadenaConexionPrivavia)
+            ConexionPrivavia2.Open()
 
             For Each fila1 As DataGridViewRow In DataGridViewtracur.Rows
                 ' A cell that was never ticked holds Nothing, which converts to False.
@@ -137,7 +137,7 @@ Partial Public Class AsignarCursos
                             Catch ex7 As Exception
                                 MsgBox("ERROR AL AÑADIR EL CURSO AL TRABAJADOR" & vbLf & ex7.Message, vbCritical)
                                 Me.Cursor = Cursors.Default
-                                ConexionSYDANIA2.Close()
+                                ConexionPrivavia2.Close()
                                 Exit Sub
                             End Try
                             Dim DNIemp, APEemp, fechacaduemp As String
@@ -172,7 +172,7 @@ Partial Public Class AsignarCursos
                             left join TIPOSCURSOSSHERCO on CFIDCURSO = TCPIDCURSO
                             where (CFCADUCIDAD - (DATEDIFF(day, CFFECHAENVIO, '" & Mid(Date.Now, 1, 10) & "'))) > 1
                             and CFCANDIDATO = @codigo and CFEMPRESA = @empresa and CFIDCURSO = @idcurso and CFcentro = @centro
-                            order by trtrabajador", ConexionSYDANIA2)
+                            order by trtrabajador", ConexionPrivavia2)
                             consultacompro.Parameters.AddWithValue("@codigo", codigocand)
                             consultacompro.Parameters.AddWithValue("@empresa", If(EMPRESA, ""))
                             consultacompro.Parameters.AddWithValue("@idcurso", If(TTIacurso, ""))
@@ -184,7 +184,7 @@ Partial Public Class AsignarCursos
                             Catch ex8 As Exception
                                 MsgBox("Error al comprobar si ya tiene el curso" & vbLf & ex8.Message, vbCritical)
                                 Me.Cursor = Cursors.Default
-                                ConexionSYDANIA2.Close()
+                                ConexionPrivavia2.Close()
                                 Exit Sub
                             End Try
                             '---------------------------------------FIN COMPROBAR--------------------------    
@@ -213,7 +213,7 @@ Partial Public Class AsignarCursos
                             If datariosacucom.Rows.Count = 0 And error33 = 0 Then
                                 Dim consultainser1 As New SqlCommand("INSERT INTO CURSOSPRL (CFCANDIDATO,CFFECHAENVIO,CFEMPLEADO,CFCURSO,CFIDCURSO,CFEMPRESA,CFPRESENCIAL,CFPROFESOR,CFFECHAINICU,CFFECHAFINCU,CFUBICACION,CFCENTRO) 
                                                     VALUES (@codigo,@fecha,@empleado,@curso,@idcurso,@empresa
-                                                    ,@presencial,@profesor,@fechaini,@fechafin,@ubicacion,@centro)", ConexionSYDANIA2)
+                                                    ,@presencial,@profesor,@fechaini,@fechafin,@ubicacion,@centro)", ConexionPrivavia2)
                                 consultainser1.Parameters.AddWithValue("@codigo", codigocand)
                                 consultainser1.Parameters.AddWithValue("@fecha", CStr(Date.Now))
                                 consultainser1.Parameters.AddWithValue("@empleado", IDEmpleado)
@@ -235,24 +235,24 @@ Partial Public Class AsignarCursos
                                 Catch ex9 As Exception
                                     MsgBox("ERROR AL AÑADIR EL CURSO AL TRABAJADOR" & vbLf & ex9.Message, vbCritical)
                                     Me.Cursor = Cursors.Default
-                                    ConexionSYDANIA2.Close()
+                                    ConexionPrivavia2.Close()
                                     Exit Sub
 
 
                                 End Try
                                 'INSERTAMOS TRAZAS
-                                Dim empresias As String = "0"
+                                Dim idtrabajador As String = "0"
                                 ' The trace stores "0" as the worker id when the grid cell is
                                 ' Nothing or DBNull.
                                 If Not (SYDANIA Is Nothing) AndAlso Not IsDBNull(SYDANIA) Then
-                                    empresias = SYDANIA
+                                    idtrabajador = SYDANIA
                                 End If
                                 Dim consultainsertra3 As New SqlCommand("INSERT INTO PRIVAVIA.dbo.TRAZAS (TRZTIPO,TRZTIPOACCION,TRZOBSERVACION,TRZFECHA,TRZIDEMPLEADO,TRZIDTRABAJADOR,TRZIDCANDIDATO,TRZEMPRESA) 
                                 VALUES(1,1,@observacion,@fecha,@empleado,@trabajador,@codigo ,@empresa)", ConexionPrivavia)
                                 consultainsertra3.Parameters.AddWithValue("@observacion", If(NOMBRECURSOemp, ""))
                                 consultainsertra3.Parameters.AddWithValue("@fecha", CStr(Date.Now))
                                 consultainsertra3.Parameters.AddWithValue("@empleado", IDEmpleado)
-                                consultainsertra3.Parameters.AddWithValue("@trabajador", empresias)
+                                consultainsertra3.Parameters.AddWithValue("@trabajador", idtrabajador)
                                 consultainsertra3.Parameters.AddWithValue("@codigo", codigocand)
                                 consultainsertra3.Parameters.AddWithValue("@empresa", If(EMPRESA, ""))
 
@@ -406,7 +406,7 @@ Partial Public Class AsignarCursos
             Next
 
             If Not BuscaCursos() Then Exit Sub
-            ConexionSYDANIA2.Close()
+            ConexionPrivavia2.Close()
 
             DataGridViewaccursos.ClearSelection()
             ' The count covers ticked workers, including those already enrolled in every course.

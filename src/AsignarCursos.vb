@@ -16,7 +16,7 @@ Partial Public Class AsignarCursos
 
 
     Private Sub ListBox3VPETT_Click(sender As Object, e As EventArgs) Handles ListBox3VPETTac.Click
-        Dim VARTRA = ListBox3VPETTac.SelectedValue
+        Dim codigoCliente = ListBox3VPETTac.SelectedValue
         Me.Cursor = Cursors.WaitCursor
 
         ' A centre name not listed here leaves valorCentroacu as it was. It is a form-level
@@ -62,7 +62,7 @@ Partial Public Class AsignarCursos
                 where  clcodigo = @clcodigo and CLEMPRESA = '" & valorEmpresaacu & "' AND CLCENTRO = '" & valorCentroacu & "'", ConexionPrivavia)
         ' Convert.ToString turns a missing selection into an empty string, so the query finds
         ' no client.
-        comando.Parameters.AddWithValue("@clcodigo", Convert.ToString(VARTRA))
+        comando.Parameters.AddWithValue("@clcodigo", Convert.ToString(codigoCliente))
         Dim adaptador = New SqlDataAdapter(comando)
         Dim tabla = New DataTable()
         Try
@@ -142,9 +142,9 @@ Partial Public Class AsignarCursos
         wwspcu = ""
         Dim parametroscursos As New System.Collections.Generic.List(Of SqlParameter)
         For Each fila As DataGridViewRow In DataGridViewaccursos.Rows
-            Dim mivariab = CBool(fila.Cells("Selpcu2c").Value)
+            Dim sel2 = CBool(fila.Cells("Selpcu2c").Value)
 
-            If mivariab = True Then
+            If sel2 = True Then
                 contarcursos = contarcursos + 1
                 ' Each ticked course gets its own numbered parameter, @cfcurso1, @cfcurso2 and
                 ' so on. The names must stay in step with contarcursos, or they would clash
