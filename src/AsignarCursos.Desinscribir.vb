@@ -47,8 +47,7 @@ Partial Public Class AsignarCursos
                 Try
                     Adaptadoraut.Fill(Dtaut)
                 Catch ex As Exception
-                    Dim errores = ex
-                    MsgBox("ERROR AL AÑADIR EL CURSO AL TRABAJADOR" & vbLf & errores.Message, MsgBoxStyle.Critical)
+                    MsgBox("ERROR AL AÑADIR EL CURSO AL TRABAJADOR" & vbLf & ex.Message, MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     conexionCursos.Close()
                     Exit Sub
@@ -77,9 +76,8 @@ Partial Public Class AsignarCursos
                 ' finishes before that worker's delete.
                 Dim strrespuesta As String = Await Mandacurso2(Trim(nifaut), Trim(fechanaut), Trim(nombretrabajadoraut), Trim(apetraut1), Trim(emailtraau), Trim(poblatraut), cursoanutti, estrabaau, trcodigorel, TipoAccion, valorCentroacu)
 
-                Dim data As String = strrespuesta
                 Dim alumnoaut As EnrolClass()
-                alumnoaut = Newtonsoft.Json.JsonConvert.DeserializeObject(Of EnrolClass())(data)
+                alumnoaut = Newtonsoft.Json.JsonConvert.DeserializeObject(Of EnrolClass())(strrespuesta)
                 Dim alum As EnrolClass()
                 alum = alumnoaut
                 Dim errono As String
@@ -116,8 +114,7 @@ Partial Public Class AsignarCursos
                 Try
                     AdaptadoraAUT1.Fill(DtAutt1)
                 Catch ex As Exception
-                    Dim errores = ex
-                    MsgBox("Error al comprobar si ya tiene el curso" & vbLf & errores.Message, MsgBoxStyle.Critical)
+                    MsgBox("Error al comprobar si ya tiene el curso" & vbLf & ex.Message, MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     conexionCursos.Close()
                     Exit Sub
@@ -136,8 +133,7 @@ Partial Public Class AsignarCursos
                         consultacursoAU.Fill(dtconsaut)
 
                     Catch ex As Exception
-                        Dim errores = ex
-                        MsgBox("ERROR AL ELIMINAR EL CURSO AL TRABAJADOR" & vbLf & errores.Message, MsgBoxStyle.Critical)
+                        MsgBox("ERROR AL ELIMINAR EL CURSO AL TRABAJADOR" & vbLf & ex.Message, MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                         conexionCursos.Close()
                         Exit Sub
@@ -156,8 +152,7 @@ Partial Public Class AsignarCursos
                     Try
                         adaptatracur.Fill(dtttraaut)
                     Catch ex As Exception
-                        Dim errores = ex
-                        MsgBox("No se ha podido meter la traza" & vbLf & errores.Message, MsgBoxStyle.Critical)
+                        MsgBox("No se ha podido meter la traza" & vbLf & ex.Message, MsgBoxStyle.Critical)
                         Cursor = Cursors.Default
                     End Try
                 End If
