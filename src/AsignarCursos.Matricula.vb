@@ -22,7 +22,7 @@ Partial Public Class AsignarCursos
         Dim jsonObject As New Dictionary(Of String, Object)()
         Dim encoding As New UTF8Encoding()
         Dim Token As String = "YOUR_API_TOKEN"
-        Dim r As String = New String(My.Settings.ApiTrainingPortal & "/Moodle/enrol.php")
+        Dim r As String = My.Settings.ApiTrainingPortal & "/Moodle/enrol.php"
         Try
 
             httpClient = New HttpClient()
