@@ -21,7 +21,7 @@ Partial Public Class ControlCursosPRL
         Dim utf8 As New UTF8Encoding()
         Dim token As String = "YOUR_API_TOKEN"
 
-        Dim urichar As String = New String(CType(My.Settings.ApiCompany & "/Moodle/load.php", Char()))
+        Dim urichar As String = My.Settings.ApiCompany & "/Moodle/load.php"
         Try
             Using httpClient = New HttpClient()
 
@@ -92,7 +92,7 @@ Partial Public Class ControlCursosPRL
         Dim utf8 As New UTF8Encoding()
         Dim token As String = "YOUR_API_TOKEN"
 
-        Dim urichar As String = New String(CType(My.Settings.ApiCompany & "/Moodle/consulta.php", Char()))
+        Dim urichar As String = My.Settings.ApiCompany & "/Moodle/consulta.php"
         Try
             Using httpClient = New HttpClient()
                 ' 900 seconds is fifteen minutes.
@@ -152,7 +152,7 @@ Partial Public Class ControlCursosPRL
         Dim utf8 As New UTF8Encoding()
         Dim token As String = "YOUR_API_TOKEN"
 
-        Dim urichar As String = New String(CType(My.Settings.ApiCompany & "/Moodle/load.php", Char()))
+        Dim urichar As String = My.Settings.ApiCompany & "/Moodle/load.php"
         Try
             Using httpClient = New HttpClient()
                 httpClient.Timeout = TimeSpan.FromSeconds(900)
