@@ -757,7 +757,7 @@ Public Class CuadranteCursosPRL
             Dim Body1 As New Dictionary(Of String, Object)
             Dim utf81 = New System.Text.UTF8Encoding
             Dim ValorToken = "YOUR_API_TOKEN"
-            Dim urlweb1VPETT = New String(My.Settings.ServidorWeb & "/Moodle/consulta.php")
+            Dim urlweb1VPETT = My.Settings.ServidorWeb & "/Moodle/consulta.php"
 
             Dim miDatosJson As Object
             Dim miconjsontext As String
