@@ -482,7 +482,7 @@ Public Class EntrevistaPro
         Dim jsonRequest As Dictionary(Of String, Object) = New Dictionary(Of String, Object)
         Dim encoding As New System.Text.UTF8Encoding()
         Dim UnHashcode As String = "TOKEN_API"
-        Dim postUrl As String = New String(CType(My.Settings.ApiEmpresa & "/Moodle/enrol.php", Char()))
+        Dim postUrl As String = My.Settings.ApiEmpresa & "/Moodle/enrol.php"
         Try
 
             Using httpClient = New HttpClient()
