@@ -825,7 +825,7 @@ Public Class Entrevista
         'necesitamos añadir un TOKEN de seguridad
         TOKEN2 = "YOUR_API_TOKEN"
 
-        Dim vardir2 As String = New String(My.Settings.ApiEmpresa & "/Moodle/enrol.php")
+        Dim vardir2 As String = My.Settings.ApiEmpresa & "/Moodle/enrol.php"
         Try
             Using clienteENROL2 = New HttpClient()
                 clienteENROL2.BaseAddress = New Uri(vardir2)
