@@ -28,7 +28,7 @@ Partial Public Class EnviadoDiplomas
         Dim Botoken As String = "API_TOKEN_PLACEHOLDER"
 
 
-        Dim baseUrl As String = New String(CType(My.Settings.ApiEmpresa & "/Moodle/consulta.php", Char()))
+        Dim baseUrl As String = My.Settings.ApiEmpresa & "/Moodle/consulta.php"
 
 
         Try
