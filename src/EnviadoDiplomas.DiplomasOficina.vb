@@ -112,18 +112,18 @@ Partial Public Class EnviadoDiplomas
             For i1 As Integer = 0 To TotalCursos
                 ' Val reads ESTADO with a dot as the decimal separator whatever the current culture,
                 ' so "1.5" reads as 1.5 and "2.0" as 2. An empty or non-numeric ESTADO reads as 0.
-                Dim hhf As Decimal = CDec(Val(Deserialized_Data_Curso.ElementAt(i2).ESTADO))
-                Dim Tipocur As String = Deserialized_Data_Curso.ElementAt(i2).NIF
+                Dim estadodecimal As Decimal = CDec(Val(Deserialized_Data_Curso.ElementAt(i2).ESTADO))
+                Dim nifCurso As String = Deserialized_Data_Curso.ElementAt(i2).NIF
                 Dim i21 As Integer
                 FechaCurso = Deserialized_Data_Curso.ElementAt(i2).FECHA
 
                 If DataGridEnvDip.Rows(i1).Cells("TRNIF").Value = Deserialized_Data_Curso.ElementAt(i2).NIF And DataGridEnvDip.Rows(i1).Cells("CFIDCURSO").Value = Deserialized_Data_Curso.ElementAt(i2).IDCURSO Then
-                    If Tipocur = "51" Then
+                    If nifCurso = "51" Then
                         i21 = 0
                     End If
 
                     ' Zero progress means the course was never started.
-                    If hhf = 0 Then
+                    If estadodecimal = 0 Then
                         DataGridEnvDip.Rows(i1).Cells("estado").Value = "Sin iniciar"
                         DataGridEnvDip.Rows(i1).Cells("estado").Style.BackColor = Color.Red
                         DataGridEnvDip.Rows(i1).Cells("estado").Style.ForeColor = Color.Black
@@ -134,7 +134,7 @@ Partial Public Class EnviadoDiplomas
 
                 ' Any value strictly between 0 and 2, or above 2, counts as in progress. For
                 ' example, 1.5 and 3 are both "En progreso".
-                If (hhf > 0 And hhf < 2) Or hhf > 2 Then
+                If (estadodecimal > 0 And estadodecimal < 2) Or estadodecimal > 2 Then
 
                     DataGridEnvDip.Rows(i1).Cells("estado").Value = "En progreso"
                     DataGridEnvDip.Rows(i1).Cells("estado").Style.BackColor = Color.Orange
@@ -146,7 +146,7 @@ Partial Public Class EnviadoDiplomas
                 ' Progress exactly 2 means finished. An in-person course (CFPRESENCIAL = "S") also
                 ' counts as finished whatever its progress value. This check runs after the
                 ' in-progress one, so "Finalizado" wins when both apply.
-                If hhf = 2 Or Convert.ToString(DataGridEnvDip.Rows(i1).Cells("CFPRESENCIAL").Value) = "S" Then
+                If estadodecimal = 2 Or Convert.ToString(DataGridEnvDip.Rows(i1).Cells("CFPRESENCIAL").Value) = "S" Then
                     DataGridEnvDip.Rows(i1).Cells("estado").Value = "Finalizado"
                     DataGridEnvDip.Rows(i1).Cells("estado").Style.BackColor = Color.Green
                     DataGridEnvDip.Rows(i1).Cells("estado").Style.ForeColor = Color.White

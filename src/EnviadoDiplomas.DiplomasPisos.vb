@@ -94,29 +94,29 @@ Partial Public Class EnviadoDiplomas
                     ' The service sends ESTADO with a dot as decimal separator. It is swapped for
                     ' a comma because CType parses with the current culture, which this code
                     ' expects to use comma decimals. With that culture "1.5" becomes 1.5.
-                    Dim NumeroREplace = CType(Replace(buscarCursos.ElementAt(CONTC).ESTADO, ".", ","), Decimal)
+                    Dim estadodecimal = CType(Replace(buscarCursos.ElementAt(CONTC).ESTADO, ".", ","), Decimal)
 
-                    Dim ElementoBusCurso = buscarCursos.ElementAt(CONTC).NIF
+                    Dim nifCurso = buscarCursos.ElementAt(CONTC).NIF
                     FechaCurso = buscarCursos.ElementAt(CONTC).FECHA
 
 
                     If DataGridEnvDip.Rows(j).Cells("TRNIF").Value = buscarCursos.ElementAt(CONTC).NIF And DataGridEnvDip.Rows(j).Cells("CFIDCURSO").Value = buscarCursos.ElementAt(CONTC).IDCURSO Then
                         ProgressBarevsip.Value = Math.Min(ProgressBarevsip.Value + 1, rows)
 
-                        If NumeroREplace = 0 Then
+                        If estadodecimal = 0 Then
                             DataGridEnvDip.Rows(j).Cells("estado").Value = "Sin iniciar"
                         End If
 
                         ' And binds tighter than Or, so this reads (value > 0 And value < 2) Or
                         ' value > 2.
-                        If NumeroREplace > 0 And NumeroREplace < 2 Or NumeroREplace > 2 Then
+                        If estadodecimal > 0 And estadodecimal < 2 Or estadodecimal > 2 Then
                             DataGridEnvDip.Rows(j).Cells("estado").Value = "En progreso"
                         End If
 
                         ' This check runs last, so it overrides the two states above. A value of
                         ' exactly 2, or CFPRESENCIAL = "S" on a matched row, always ends as
                         ' Finalizado. DplomasCrados counts distinct rows, not matches.
-                        If NumeroREplace = 2 Or Convert.ToString(DataGridEnvDip.Rows(j).Cells("CFPRESENCIAL").Value) = "S" Then
+                        If estadodecimal = 2 Or Convert.ToString(DataGridEnvDip.Rows(j).Cells("CFPRESENCIAL").Value) = "S" Then
                             DataGridEnvDip.Rows(j).Cells("estado").Value = "Finalizado"
                             If filasFinalizadas.Add(j) Then DplomasCrados += 1
                         End If

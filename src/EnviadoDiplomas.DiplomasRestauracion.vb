@@ -73,7 +73,7 @@ Partial Public Class EnviadoDiplomas
 
             Dim totales As Integer = DataGridEnvDip.Rows.Count - 1
             For Each objeto As BuscarCurso In items
-                Dim ESTADO As Decimal = objeto.ESTADO
+                Dim estadodecimal As Decimal = objeto.ESTADO
                 Dim NIF As String = objeto.NIF
                 Dim IDCURSO As String = objeto.IDCURSO
                 Dim FECHA As String = objeto.FECHA
@@ -82,17 +82,17 @@ Partial Public Class EnviadoDiplomas
                     ' Only the table side is trimmed, so the NIF and IDCURSO returned by the API
                     ' must come back without padding to match.
                     If Convert.ToString(tabla.Rows(x).Item("CFIDCURSO")).Trim = IDCURSO And Convert.ToString(tabla.Rows(x).Item("TRNIF")).Trim = NIF Then
-                        If ESTADO = 0 Then
+                        If estadodecimal = 0 Then
                             tabla.Rows(x)("estado") = "Sin iniciar"
                         End If
-                        If ESTADO = 3 Then
+                        If estadodecimal = 3 Then
                             tabla.Rows(x)("estado") = "En progreso"
                         End If
                         ' A CFPRESENCIAL of "S" makes the row Finalizado whatever ESTADO says, but
                         ' only for a row that matched an API item. Unmatched rows keep 'Sin
                         ' información' and get no certificate. FECHA must be non-null and parse as
                         ' a date under the current culture when it is read back as FECHAOK.
-                        If ESTADO = 2 Or (tabla.Rows(x)("CFPRESENCIAL") = "S") Then
+                        If estadodecimal = 2 Or (tabla.Rows(x)("CFPRESENCIAL") = "S") Then
                             tabla.Rows(x)("estado") = "Finalizado"
                             tabla.Rows(x)("CFFECHAENVIO") = FECHA.Trim
                         End If
