@@ -54,9 +54,7 @@ Partial Public Class EnviadoDiplomas
         Try
             sqldat.Fill(DT)
         Catch ex As Exception
-            Dim salir14 As Exception
-            salir14 = ex
-            MsgBox("No se han podido cargar los cursos" & vbLf & salir14.Message, MsgBoxStyle.Critical)
+            MsgBox("No se han podido cargar los cursos" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Exit Function
         End Try
 
@@ -216,7 +214,6 @@ Partial Public Class EnviadoDiplomas
 
 
                 Dim pdfDoc As New Document(iTextSharp.text.PageSize.A4.Rotate())
-                Dim salirv As Exception
                 Pdffinal = nombdoc & ".pdf"
                 Dim writer As PdfWriter
 
@@ -226,7 +223,6 @@ Partial Public Class EnviadoDiplomas
                     ' the page event is attached, with the connection message.
                     writer = PdfWriter.GetInstance(pdfDoc, New System.IO.FileStream(archivoDJ, System.IO.FileMode.Create, System.IO.FileAccess.Write, System.IO.FileShare.None))
                 Catch ex3 As Exception
-                    salirv = ex3
 
                 End Try
                 pdfDoc.AddTitle("Certificado")
@@ -252,8 +248,6 @@ Partial Public Class EnviadoDiplomas
                     ' document's opening and first page.
                     writer.PageEvent = NumPg
                 Catch ex1 As Exception
-                    Dim salirv1 As Exception
-                    salirv1 = ex1
                     MsgBox("No has puesto la VPN o no hay conexion a internet", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     GoTo salir12
@@ -441,8 +435,6 @@ Partial Public Class EnviadoDiplomas
                 Try
                     Sda11.Fill(das11)
                 Catch ex9 As Exception
-                    Dim sa521 As Exception
-                    sa521 = ex9
                     MsgBox("No se ha podido obtener la fecha del servidor", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     GoTo salir12
@@ -468,10 +460,8 @@ Partial Public Class EnviadoDiplomas
                     ' Fill executes the INSERT. No rows come back, so dt2 stays empty.
                     SDA2.Fill(dt2)
                 Catch ex2 As Exception
-                    Dim sa51 As Exception
-                    sa51 = ex2
                     Cursor = Cursors.Default
-                    MsgBox("Error al añadir los datos del documento" & vbLf & sa51.Message)
+                    MsgBox("Error al añadir los datos del documento" & vbLf & ex2.Message)
                     GoTo salir12
                 End Try
 
@@ -494,8 +484,6 @@ Partial Public Class EnviadoDiplomas
 
                     SDA3.Fill(dt3)
                 Catch ex4 As Exception
-                    Dim salir3 As Exception
-                    salir3 = ex4
                     MsgBox("No se ha podido obtener el ID DE DOCUMENTO", MsgBoxStyle.Critical)
                     Cursor = Cursors.Default
                     GoTo salir12
@@ -520,9 +508,7 @@ Partial Public Class EnviadoDiplomas
                 Try
                     SDA4.Fill(dt4)
                 Catch ex5 As Exception
-                    Dim sa520 As Exception
-                    sa520 = ex5
-                    MsgBox("No se ha podido añadir el DOCUMENTO. la ruta no es correcta" & vbLf & sa520.Message)
+                    MsgBox("No se ha podido añadir el DOCUMENTO. la ruta no es correcta" & vbLf & ex5.Message)
                     Cursor = Cursors.Default
                     GoTo salir12
                 End Try
@@ -545,8 +531,6 @@ Partial Public Class EnviadoDiplomas
                 Try
                     SDA6.Fill(dt6)
                 Catch ex6 As Exception
-                    Dim sa53 As Exception
-                    sa53 = ex6
                     Cursor = Cursors.Default
 
                     MsgBox("Error al insertr detalle del documento", MsgBoxStyle.OkOnly)
@@ -570,9 +554,7 @@ Partial Public Class EnviadoDiplomas
                 Try
                     SDA8.Fill(dt8)
                 Catch ex81 As Exception
-                    Dim sa54 As Exception
-                    sa54 = ex81
-                    MsgBox("No se ha podido actualizar el envio del curso" & vbLf & sa54.Message)
+                    MsgBox("No se ha podido actualizar el envio del curso" & vbLf & ex81.Message)
                     Cursor = Cursors.Default
 
                     GoTo salir12
