@@ -203,7 +203,7 @@ Partial Public Class EnviadoDiplomas
                 ' and the random suffix, concatenated with no separators.
                 Dim nombdoc As Object = Trim(NifTrabCu) & "1" & Trim(IDEmpleado) & Trim(diaActual) & Trim(mesActual) & Trim(anoActual) & HorasCurso & Aleatorio2
 
-                Dim rutaDPRL As String = My.Application.Info.DirectoryPath.ToString
+                Dim rutaDPRL As String = My.Application.Info.DirectoryPath
                 Dim archivoDJ As String = "\\" & rutacapIP & "\datos\DiplomasPRL\" & nombdoc & ".pdf"
 
                 Dim Pdffinal As Object

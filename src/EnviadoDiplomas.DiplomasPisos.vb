@@ -186,7 +186,7 @@ Partial Public Class EnviadoDiplomas
 
                 Dim PathCompleto As String
                 Dim pathIP As String
-                pathIP = My.Application.Info.DirectoryPath.ToString
+                pathIP = My.Application.Info.DirectoryPath
 
                 PathCompleto = "\\" & rutacapIP & "\datos\DiplomasPRL\" & NomDOc & ".pdf"
 
