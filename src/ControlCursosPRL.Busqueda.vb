@@ -17,26 +17,26 @@ Partial Public Class ControlCursosPRL
 
     Private Async Sub Button1VPETT_Click(sender As Object, e As EventArgs) Handles Button1VPETT.Click
 
-        Dim cont223 As Integer = 0
-        Dim iddel As String = ""
-        Dim iddel2 As String = ""
-        Dim iddel3 As String = ""
-        Dim chek123 As Boolean
+        Dim marcados As Integer = 0
+        Dim CursosCheck As String = ""
+        Dim CursosCheckBuscador As String = ""
+        Dim CursosCheckValor As String = ""
+        Dim checkboxValue As Boolean
 
         For Each row As DataGridViewRow In DataGridViewcntcurc.Rows
-            chek123 = CBool(row.Cells("Selcucc").Value)
+            checkboxValue = CBool(row.Cells("Selcucc").Value)
 
-            If chek123 = True Then
+            If checkboxValue = True Then
 
-                cont223 = cont223 + 1
-                If cont223 = 1 Then
-                    iddel3 = row.Cells("TCPIDCURSO").Value
-                    iddel = row.Cells("TCPIDCURSO").Value
-                    iddel2 = "CFIDCURSO = '" & row.Cells("TCPIDCURSO").Value & "'"
+                marcados = marcados + 1
+                If marcados = 1 Then
+                    CursosCheckValor = row.Cells("TCPIDCURSO").Value
+                    CursosCheck = row.Cells("TCPIDCURSO").Value
+                    CursosCheckBuscador = "CFIDCURSO = '" & row.Cells("TCPIDCURSO").Value & "'"
                 Else
-                    iddel = iddel & "," & row.Cells("TCPIDCURSO").Value
-                    iddel2 = iddel2 & " or CFIDCURSO = '" & row.Cells("TCPIDCURSO").Value & "'"
-                    iddel3 = iddel3 & "," & row.Cells("TCPIDCURSO").Value
+                    CursosCheck = CursosCheck & "," & row.Cells("TCPIDCURSO").Value
+                    CursosCheckBuscador = CursosCheckBuscador & " or CFIDCURSO = '" & row.Cells("TCPIDCURSO").Value & "'"
+                    CursosCheckValor = CursosCheckValor & "," & row.Cells("TCPIDCURSO").Value
                 End If
 
 
@@ -118,7 +118,7 @@ Partial Public Class ControlCursosPRL
                  " and cast(CFFECHAENVIO as date) <= '" & Mid(DateTimeenviofin.Value, 1, 10) & "')"
         End If
 
-        iddel2 = " and (" & iddel2 & ")"
+        CursosCheckBuscador = " and (" & CursosCheckBuscador & ")"
         Dim Consultacategorias = ""
         If CheckBoxigcatcu.Checked = False Then
             If ComboBoxcatcu.Text = "" Then
@@ -136,7 +136,7 @@ Partial Public Class ControlCursosPRL
         "        FROM PRIVAVIA.dbo.CURSOSPRL cr " & vbNewLine &
         vbTab & vbTab & "inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO" & vbNewLine &
         "        " & links & vbNewLine &
-        vbTab & vbTab & "where cfcentro = '" & valorCentroacut & "' " & iddel2 & " " & querios & "" & querytrabaja & "" & Consultacategorias & vbNewLine &
+        vbTab & vbTab & "where cfcentro = '" & valorCentroacut & "' " & CursosCheckBuscador & " " & querios & "" & querytrabaja & "" & Consultacategorias & vbNewLine &
         "        " & consultafechaenvio & vbNewLine &
         "        group by trempresa,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,trnif,cfidcurso,CFPRESENCIAL,trcentro,CFENVIADOCERTIFICADO" & vbNewLine &
         "        order by trnombrecompleto"
@@ -181,7 +181,7 @@ Partial Public Class ControlCursosPRL
         Dim coordenadasTrabajador2 As Object = New Collections.ArrayList
 
         Dim arraytraba As New List(Of String)
-        arraytraba.Add(iddel3)
+        arraytraba.Add(CursosCheckValor)
 
         Dim cont22 As Integer = 0
         Dim datostotales = ""

@@ -25,7 +25,7 @@ Partial Public Class ControlCursosPRL
 
         Dim Filas As DataGridViewRow
         Dim vSelec As Boolean
-        Dim seleccioMaxMin As Integer = 0
+        Dim marcados As Integer = 0
         Dim CursoBD As String = ""
         Dim OrCursoBD As String = ""
         Dim Criteriobd As String = ""
@@ -34,8 +34,8 @@ Partial Public Class ControlCursosPRL
         For Each Filas In Me.DataGridViewcntcurc.Rows
             vSelec = CBool(Filas.Cells("Selcucc").Value)
             If vSelec = True Then
-                seleccioMaxMin = seleccioMaxMin + 1
-                If seleccioMaxMin = 1 Then
+                marcados = marcados + 1
+                If marcados = 1 Then
                     Criteriobd = Filas.Cells("TCPIDCURSO").Value
                     CursoBD = Filas.Cells("TCPIDCURSO").Value
                     OrCursoBD = "CFIDCURSO = '" & Filas.Cells("TCPIDCURSO").Value & "'"
@@ -52,7 +52,7 @@ Partial Public Class ControlCursosPRL
 
         OrCursoBD = " and (" & OrCursoBD & ")"
 
-        If seleccioMaxMin = 0 Then
+        If marcados = 0 Then
             MsgBox("Falta seleccionar algun curso")
             GoTo salir
         End If
