@@ -485,29 +485,29 @@ Public Class CuadranteCursosPRL
     End Sub
 
     Private Async Sub Button1VPETT_Click(sender As Object, e As EventArgs) Handles Button1VPETT.Click
-        Dim seguropcu As Integer = 0
+        Dim marcados As Integer = 0
 
-        Dim codtra As String = ""
-        Dim vaxemp As String = ""
+        Dim CursosCheck As String = ""
+        Dim CursosCheckBuscador As String = ""
         Dim cursosId As New List(Of String)
         For Each row As DataGridViewRow In DataGridViewcntcurc.Rows
             Dim valorCheckBox As Boolean = CBool(row.Cells("Selcucc").Value)
             If valorCheckBox = True Then
-                seguropcu = seguropcu + 1
+                marcados = marcados + 1
                 cursosId.Add(Convert.ToString(row.Cells("TCPIDCURSO").Value))
-                If seguropcu = 1 Then
-                    codtra = CStr(row.Cells("TCPIDCURSO").Value)
-                    vaxemp = "CFIDCURSO = @idcurso" & (seguropcu - 1)
+                If marcados = 1 Then
+                    CursosCheck = CStr(row.Cells("TCPIDCURSO").Value)
+                    CursosCheckBuscador = "CFIDCURSO = @idcurso" & (marcados - 1)
                 Else
-                    codtra = CStr(codtra & "," & row.Cells("TCPIDCURSO").Value)
-                    vaxemp = vaxemp & " or CFIDCURSO = @idcurso" & (seguropcu - 1)
+                    CursosCheck = CStr(CursosCheck & "," & row.Cells("TCPIDCURSO").Value)
+                    CursosCheckBuscador = CursosCheckBuscador & " or CFIDCURSO = @idcurso" & (marcados - 1)
                 End If
             End If
         Next
 
-        vaxemp = " and (" & vaxemp & ")"
+        CursosCheckBuscador = " and (" & CursosCheckBuscador & ")"
 
-        If seguropcu = 0 Then
+        If marcados = 0 Then
             MsgBox("Falta seleccionar algun curso")
             Exit Sub
         End If
@@ -613,7 +613,7 @@ Public Class CuadranteCursosPRL
         where  (TIPOCONTRATO IN ('diario de contrato'))  " & varcategoria & " " & varemp & " " & varact & " " & varcentro & " " & varemptra & "
         --and EMPRESA = '" & valorEmpresaacut & "' 
         AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
-        " & vaxemp & "
+        " & CursosCheckBuscador & "
         AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa)
 
         group by EMPRESA,IDTRABAJADOR,trcodigo,TRABAJADOR,cfcurso,CFFECHAENVIO,CFCADUCIDAD,trnif,cfidcurso,trtelefmovil,CFPRESENCIAL" & variccltt & "
@@ -626,7 +626,7 @@ Public Class CuadranteCursosPRL
 		left join no3001.dbo.contra on trtrabajador = cttrabajador and ctempresa = trempresa
 		where  ('" & Mid(DateTime.Now, 1, 10) & "' between ctfechaini and isnull(ctfechafinreal,'" & Mid(DateTime.Now, 1, 10) & "'))   and ctcentro = '99'
         --and ctempresa = '" & valorEmpresaacut & "' 
-        " & vaxemp & "
+        " & CursosCheckBuscador & "
         AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa)
 		group by ctempresa,cttrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,CFCADUCIDAD,trnif,cfidcurso,trtelefmovil,CFPRESENCIAL" & variccltt & "
         order by trnombrecompleto"
@@ -637,7 +637,7 @@ Public Class CuadranteCursosPRL
         FROM PRIVAVIA.dbo.CURSOSPRL cr 
 		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO
 		where  trempresa = '" & valorEmpresaacut & "' " & varemptra & " 
-        AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where  CFCANDIDATO = trcodigo and CFEMPRESA = trempresa " & vaxemp & ")
+        AND CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where  CFCANDIDATO = trcodigo and CFEMPRESA = trempresa " & CursosCheckBuscador & ")
         and trtrabajador not in ( select cttrabajador from no3001.dbo.contra where  trtrabajador = cttrabajador and trempresa = ctempresa)
 		group by trempresa,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,CFCADUCIDAD,trnif,cfidcurso,trtelefmovil,CFPRESENCIAL" & variccltt & "
         --having COUNT(ID) = 0
