@@ -23,8 +23,8 @@ Public Class ModificarCurso
         ' Dots become commas so the implicit Decimal conversion reads "7.5" as 7,5 under a
         ' comma-decimal culture. Empty or non-numeric text throws here, before any connection
         ' opens.
-        Dim notaTeo As Decimal = Replace(TextBox2VPETTl.Text, ".", ",")
-        Dim notaPrac As Decimal = Replace(TextBox1VPETTl.Text, ".", ",")
+        Dim notaPrac As Decimal = Replace(TextBox2VPETTl.Text, ".", ",")
+        Dim notaTeo As Decimal = Replace(TextBox1VPETTl.Text, ".", ",")
         Using cn As New SqlConnection(CadenaConexionPrivavia)
         cn.Open()
         If cn.State = ConnectionState.Open Then
@@ -35,8 +35,8 @@ Public Class ModificarCurso
                                         where DCID = @param6", cn)
             Dim da As New SqlDataAdapter(comando)
             Dim dt As New DataTable()
-            comando.Parameters.AddWithValue("@param1", notaTeo)
-            comando.Parameters.AddWithValue("@param2", notaPrac)
+            comando.Parameters.AddWithValue("@param1", notaPrac)
+            comando.Parameters.AddWithValue("@param2", notaTeo)
             comando.Parameters.AddWithValue("@param3", Trim(TextBox3VPETTl.Text))
             comando.Parameters.AddWithValue("@param4", Trim(TextBox4VPETTl.Text))
             ' TextBox5 is hidden, so DCENVCONV gets back the value loaded from datolistcur11.
