@@ -267,152 +267,152 @@ Partial Public Class EnviadoDiplomas
 
 
                 Dim MyCelltt1 As Object = New iTextSharp.text.pdf.PdfPCell(New Phrase("Considerando que", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 ' A cell holding a single space is a vertical spacer, and its font size sets the
                 ' height of the gap.
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("D./DÑA. " & NomTrabCu, FontFactory.GetFont("Helvetica", 16, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("CON DNI/NIE: " & NifTrabCu, FontFactory.GetFont("Helvetica", 16, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("Ha superado satisfactoriamente los pertinentes estudios y con carácter de título propio le expide el mismo (1 hora a distancia):", FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("RIESGOS Y MEDIDAS PREVENTIVAS PARA EL PERSONAL DE OFICINAS Y DESPACHOS", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.Font.BOLD, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("En Madrid a " & fechaLarga, FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("CONTENIDO DEL CURSO", FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("1.- CONCEPTOS GENERALES DE PREVENCIÓN.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 0
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_LEFT
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("2.- DERECHOS Y OBLIGACIONES EN MATERIA PREVENTIVA.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 0
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_LEFT
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("3.- EMERGENCIAS Y PRIMEROS AUXILIOS.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 0
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_LEFT
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("4.-RIESGOS Y MEDIDAS PREVENTIVAS EN EL PERSONAL DE OFICINAS Y DESPACHOS.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 0
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_LEFT
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("5.-RIESGOS ASOCIADOS AL USO DE PANTALLAS DE VISUALIZACIÓN DE DATOS.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 0
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_LEFT
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("6.-MUJER EMBARAZADA Y LACTANTE.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 0
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_LEFT
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("7.- FACTORES PSICOSOCIALES, VOLENCIA Y ACOSO EN EL TRABAJO.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 0
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_LEFT
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("Laura Sánchez Romero", FontFactory.GetFont("Helvetica", 8, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 
                 MyCelltt1 = New iTextSharp.text.pdf.PdfPCell(New Phrase("Técnico en Prevención de Riesgos Laborales", FontFactory.GetFont("Helvetica", 8, iTextSharp.text.BaseColor.BLACK)))
-                MyCelltt1.HorizontalAlignment = 1
-                MyCelltt1.VerticalAlignment = 4
+                MyCelltt1.HorizontalAlignment = Element.ALIGN_CENTER
+                MyCelltt1.VerticalAlignment = Element.ALIGN_TOP
                 MyCelltt1.BorderWidth = 0
                 tb1.AddCell(MyCelltt1)
 

@@ -252,164 +252,164 @@ Partial Public Class EnviadoDiplomas
 
                 ' 1 and 0 are the values of Element.ALIGN_CENTER and Element.ALIGN_LEFT, and 4 is
                 ' Element.ALIGN_TOP.
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 ' Single-space cells act as vertical spacers, and their font size sets the gap.
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("D./DÑA. " & NomTrabCu, FontFactory.GetFont("Helvetica", 16, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("CON DNI/NIE: " & NifTrabCu, FontFactory.GetFont("Helvetica", 16, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("Ha superado satisfactoriamente los pertinentes estudios y con carácter de título propio le expide el mismo (1 hora a distancia):", FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
 
 
                 celda = New PdfPCell(New Phrase("RIESGOS Y MEDIDAS PREVENTIVAS PARA  EL PERSONAL DE LIMPIEZAS", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.Font.BOLD, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("En Madrid a " & fechaLarga, FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("CONTENIDO DEL CURSO", FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("1.- CONCEPTOS GENERALES DE PREVENCIÓN.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("2.- DERECHOS Y OBLIGACIONES EN MATERIA PREVENTIVA.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("3.- EMERGENCIAS Y PRIMEROS AUXILIOS.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("4.-RIESGOS Y MEDIDAS PREVENTIVAS EN EL PERSONAL DE LIMPIEZAS: LIMPIEZA DE PISOS, LIMPIEZA DE ZONA COMUNES, SUPERVSIÓN DE LIMPIEZAS.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("5.- HIGIENE POSTURAL.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("6.-RIESGOS Y MEDIDAS PREVENTIVAS DE LOS EQUIPOS DE TRABAJO.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("7.-MUJER EMBARAZADA Y LACTANTE.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("8.- FACTORES PSICOSOCIALES, VOLENCIA Y ACOSO EN EL TRABAJO.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 0
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_LEFT
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
 
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("Ana Torres Ruiz", FontFactory.GetFont("Helvetica", 8, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 
                 celda = New PdfPCell(New Phrase("Técnico en Prevención de Riesgos Laborales", FontFactory.GetFont("Helvetica", 8, iTextSharp.text.BaseColor.BLACK)))
-                celda.HorizontalAlignment = 1
-                celda.VerticalAlignment = 4
+                celda.HorizontalAlignment = Element.ALIGN_CENTER
+                celda.VerticalAlignment = Element.ALIGN_TOP
                 celda.BorderWidth = 0
                 table.AddCell(celda)
 

@@ -195,7 +195,7 @@ Partial Public Class EnviadoDiplomas
                 Dim Celda As Object = New PdfPCell(New Phrase("Considerando que", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
                 ' 1 centres the cell text. The course-content lines below use 0, which aligns
                 ' left.
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones = TABLACONTEN.AddCell(Celda)
@@ -204,37 +204,37 @@ Partial Public Class EnviadoDiplomas
                 ' Single-space cells act as vertical spacers, and their font size sets the gap
                 ' height.
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones2 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("D./DÑA. " & NomTrabCu, FontFactory.GetFont("Helvetica", 16, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones3 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("CON DNI/NIE: " & NifTrabCu, FontFactory.GetFont("Helvetica", 16, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones4 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones5 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("Ha superado satisfactoriamente los pertinentes estudios y con carácter de título propio le expide el mismo (1 hora a distancia):", FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones51 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones6 = TABLACONTEN.AddCell(Celda)
@@ -242,102 +242,102 @@ Partial Public Class EnviadoDiplomas
 
 
                 Celda = New PdfPCell(New Phrase("RIESGOS Y MEDIDAS PREVENTIVAS PARA EL PERSONAL DE RESTAURACIÓN", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.Font.BOLD, BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones7 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 12, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones8 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("En Madrid a " & fechaLarga, FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones61 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones9 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("CONTENIDO DEL CURSO", FontFactory.GetFont("Helvetica", 9, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones10 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("1.- CONCEPTOS GENERALES DE PREVENCIÓN.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 0
+                Celda.HorizontalAlignment = Element.ALIGN_LEFT
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones11 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("2.- DERECHOS Y OBLIGACIONES EN MATERIA PREVENTIVA.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 0
+                Celda.HorizontalAlignment = Element.ALIGN_LEFT
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones12 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("3.- EMERGENCIAS Y PRIMEROS AUXILIOS.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 0
+                Celda.HorizontalAlignment = Element.ALIGN_LEFT
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones13 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("4.-RIESGOS Y MEDIDAS PREVENTIVAS EN EL PERSONAL DE RESTAURACIÓN : COCINERO, PINCHE DE COCINA, CAMARERO, OFFICE, LIMPIEZA DE MARMITAS.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 0
+                Celda.HorizontalAlignment = Element.ALIGN_LEFT
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones14 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("5.-RIESGOS Y MEDIDAS PREVENTIVAS DE LOS EQUIPOS DE TRABAJO.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 0
+                Celda.HorizontalAlignment = Element.ALIGN_LEFT
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones15 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("6.-MUJER EMBARAZADA Y LACTANTE.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 0
+                Celda.HorizontalAlignment = Element.ALIGN_LEFT
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones16 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("7.- FACTORES PSICOSOCIALES, VOLENCIA Y ACOSO EN EL TRABAJO.", FontFactory.GetFont("Helvetica", 7, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 0
+                Celda.HorizontalAlignment = Element.ALIGN_LEFT
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones17 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones18 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones19 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase(" ", FontFactory.GetFont("Helvetica", 20, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones20 = TABLACONTEN.AddCell(Celda)
                 Celda = New PdfPCell(New Phrase("Laura Pérez Soto", FontFactory.GetFont("Helvetica", 8, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones21 = TABLACONTEN.AddCell(Celda)
 
                 Celda = New PdfPCell(New Phrase("Técnico en Prevención de Riesgos Laborales", FontFactory.GetFont("Helvetica", 8, iTextSharp.text.BaseColor.BLACK)))
-                Celda.HorizontalAlignment = 1
+                Celda.HorizontalAlignment = Element.ALIGN_CENTER
                 Celda.VerticalAlignment = Element.ALIGN_TOP
                 Celda.BorderWidth = 0
                 Dim tableAObservaciones22 = TABLACONTEN.AddCell(Celda)
