@@ -810,9 +810,9 @@ Public Class Cursos
                 If kk > 0 Then
                     For ll = 1 To kk
 
-                        Dim hola As Object = Mid(DataGridView3ASCU.Rows(i).Cells("fech").Value, ll, 1)
+                        Dim caracter As Object = Mid(DataGridView3ASCU.Rows(i).Cells("fech").Value, ll, 1)
 
-                        If ((hola < "0") Or (hola > "9")) And (hola <> "/") Then
+                        If ((caracter < "0") Or (caracter > "9")) And (caracter <> "/") Then
                             MsgBox("No has metido la fecha correctamente, hay que ponerlo en este formato:" & vbCrLf & "DD/MM/AAAA (ejmp:01/02/2020)",, )
                             Exit Sub
                         End If
