@@ -532,11 +532,11 @@ Public Class Entrevista
             Dim elem = 0
             Dim curso = ""
             Dim tit = ""
-            Dim profesor = ""
+            Dim cursosYaInscritos = ""
             Dim contnocu = 0
             Dim primcu = 0
             Dim emailcu = ""
-            Dim mailenv = ""
+            Dim nombrecu = ""
             Me.Cursor = Cursors.WaitCursor
             Dim conexServer2 As New SqlConnection(CadenaConexionPrivavia)
             conexServer2.Open()
@@ -574,7 +574,7 @@ Public Class Entrevista
                 Dim vartrfechanac2 = Mid(vartrfechanac, 1, 2) & Mid(vartrfechanac, 4, 2) & Mid(vartrfechanac, 7, 4)
                 Dim infoDNI2 As String = Trim(Convert.ToString(dbDataSet93.Rows(0)("trnif")))
                 Dim passFECHANAC As String = vartrfechanac2
-                mailenv = Trim(Convert.ToString(dbDataSet93.Rows(0)("trnombre")))
+                nombrecu = Trim(Convert.ToString(dbDataSet93.Rows(0)("trnombre")))
                 Dim apellidocu As String = Trim(Convert.ToString(dbDataSet93.Rows(0)("trapellido1")))
                 emailcu = Trim(Convert.ToString(dbDataSet93.Rows(0)("tremail")))
                 Dim Localidadcu As String = Trim(Convert.ToString(dbDataSet93.Rows(0)("trpoblacion")))
@@ -585,7 +585,7 @@ Public Class Entrevista
                 Dim CandSYDANIA As String = Trim(Convert.ToString(dbDataSet93.Rows(0)("trcodigo")))
                 Dim enrolOK As Boolean = True
                 Try
-                    Dim json As String = Await Mandacurso2(Trim(infoDNI2), Trim(passFECHANAC), Trim(mailenv), Trim(apellidocu), Trim(emailcu), Trim(Localidadcu), TCPID, EmpCur, CandSYDANIA, TipoAccion, CentroEntv)
+                    Dim json As String = Await Mandacurso2(Trim(infoDNI2), Trim(passFECHANAC), Trim(nombrecu), Trim(apellidocu), Trim(emailcu), Trim(Localidadcu), TCPID, EmpCur, CandSYDANIA, TipoAccion, CentroEntv)
 
                     ' Deserialización usando la clase en la carpeta Class
                     Dim resultados As EnrolClass() = JsonConvert.DeserializeObject(Of EnrolClass())(json)
@@ -679,7 +679,7 @@ Public Class Entrevista
                     End Try
 
                 Else
-                    profesor = profesor & vbLf & mailenv & " " & apellidocu & " - Curso " & Cursosele
+                    cursosYaInscritos = cursosYaInscritos & vbLf & nombrecu & " " & apellidocu & " - Curso " & Cursosele
                 End If
                 '--------------Mandar MAIL------------------------------
                 Dim error2 As Integer = 0
@@ -728,7 +728,7 @@ Public Class Entrevista
                     .Bcc.Add("rrhh@empresa.example")
                     .Subject = "¡Curso de Formación!"
                     .BodyEncoding = System.Text.Encoding.GetEncoding("iso-8859-1")
-                    .Body = "<strong>¡Bienvenido a la formación de <font color=""#008587"">Privavia</font>, " & Trim(mailenv) & "!<br/><br/>" &
+                    .Body = "<strong>¡Bienvenido a la formación de <font color=""#008587"">Privavia</font>, " & Trim(nombrecu) & "!<br/><br/>" &
                         "En el momento de realizar la formación.<br/><br/>" &
                         Trim(curso) & " <em>'duración por curso es de 1,30 horas' aprox.</em><br/><br/>Para acceder a tu cuenta privada de formación haz lo siguiente:<br/>" &
                         "     1º Pincha en el siguiente enlace " & vapicis222 & "<br/>" &
