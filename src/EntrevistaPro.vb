@@ -176,7 +176,7 @@ Public Class EntrevistaPro
             Dim aux1 As Integer = 0
             Dim CORREOSCU As String = ""
             Dim TABCUR As String = ""
-            Dim nombrecu As String = ""
+            Dim cursosYaInscritos As String = ""
             Dim contador As Integer = 0
             Dim pasa As Integer = 0
             Dim correocu As String = ""
@@ -234,11 +234,11 @@ Public Class EntrevistaPro
                         objects = New EnrolClass() {}
                     End If
                     For Each ENROLAMIENTOS As EnrolClass In objects
-                        Dim vm = ENROLAMIENTOS.errorno
-                        Dim vn = ENROLAMIENTOS.error_mensaje
+                        Dim errorno = ENROLAMIENTOS.errorno
+                        Dim error_mensaje = ENROLAMIENTOS.error_mensaje
 
-                        If vm <> 1 Then
-                            MsgBox($"Error {vm}: {vn}", MsgBoxStyle.Critical, "Error en respuesta")
+                        If errorno <> 1 Then
+                            MsgBox($"Error {errorno}: {error_mensaje}", MsgBoxStyle.Critical, "Error en respuesta")
                             enrolOk = False
                             Exit For
                         End If
@@ -337,7 +337,7 @@ Public Class EntrevistaPro
                         Me.Cursor = Cursors.Default
                     End Try
                 Else
-                    nombrecu = nombrecu & vbLf & nombrecompletocu & " " & Apecu & " - Curso " & NOMBRECURSO
+                    cursosYaInscritos = cursosYaInscritos & vbLf & nombrecompletocu & " " & Apecu & " - Curso " & NOMBRECURSO
                 End If
                 ' ENVIO DE CORREO CURSO
                 Dim aux As Integer = 0
