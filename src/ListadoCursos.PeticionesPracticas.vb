@@ -37,15 +37,15 @@ Partial Public Class ListadoCursos
                 Dim trabajador As Object = row.Cells("trnumss").Value
                 If trabajador <> "" Then
                     Cursor = Cursors.WaitCursor
-                    Dim ConexionPrivavia As New SqlConnection(CadenaConexionSYDANIA)
-                    ConexionPrivavia.Open()
-                    Dim comand6 As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @trnumss and trempresa = '4'", ConexionPrivavia)
+                    Dim ConexionSYDANIA2 As New SqlConnection(CadenaConexionSYDANIA)
+                    ConexionSYDANIA2.Open()
+                    Dim comand6 As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @trnumss and trempresa = '4'", ConexionSYDANIA2)
                     comand6.Parameters.AddWithValue("@trnumss", trabajador)
 
                     Dim da6 As New SqlDataAdapter(comand6)
                     Dim dt6 As New DataTable
                     da6.Fill(dt6)
-                    ConexionPrivavia.Close()
+                    ConexionSYDANIA2.Close()
 
                     ' Counts only workers with no company 4 record yet. This is the number shown
                     ' in Labelpend before any copying.
@@ -899,9 +899,8 @@ select '4'
                         Dim empresa As String = "10"
                         Dim nombreempresa As String = "MAN"
 
-                        ' The ConexionPrivavia declared in the first loop is out of scope here, so
-                        ' this name refers to one declared outside this method. Fill opens a
-                        ' closed connection and returns it to the state it found it in.
+                        ' ConexionPrivavia is the form's connection. Fill opens a closed
+                        ' connection and returns it to the state it found it in.
                         Dim comand As New SqlCommand(" SELECT MAX(ptccodigo) ptccodigo FROM no3001.dbo.peticion", ConexionPrivavia)
                         Dim da3 As New SqlDataAdapter(comand)
                         Dim dt3 As New DataTable
