@@ -13,9 +13,9 @@ Partial Public Class ControlCursosPRL
         Dim PaginaActual As Integer
         Dim PaginaFinal As Integer
         Dim contador As Integer
-        Dim idcursos As Integer
-        Dim subconstring As String
-        Dim subconstring2 As String
+        Dim Pagina As Integer
+        Dim CursosCheckBuscador As String
+        Dim CursosCheckValor As String
         Dim idcursossleccionados As String
 
 
@@ -36,32 +36,32 @@ Partial Public Class ControlCursosPRL
                 PaginaActual = TextBoxpAGaCTUAL.Text
                 PaginaFinal = TextBoxPaginasTotales.Text
                 If PaginaActual <= PaginaFinal And PaginaActual > 0 Then
-                    idcursos = TextBoxpAGaCTUAL.Text
+                    Pagina = TextBoxpAGaCTUAL.Text
 
 
                     contador = 0
                     idcursossleccionados = ""
-                    subconstring = ""
-                    subconstring2 = ""
+                    CursosCheckBuscador = ""
+                    CursosCheckValor = ""
                     For Each fila As DataGridViewRow In DataGridViewcntcurc.Rows
 
                         Dim sele As Boolean = CBool(fila.Cells("Selcucc").Value)
                         If sele = True Then
                             contador = contador + 1
                             If contador = 1 Then
-                                subconstring2 = fila.Cells("TCPIDCURSO").Value
+                                CursosCheckValor = fila.Cells("TCPIDCURSO").Value
                                 idcursossleccionados = fila.Cells("TCPIDCURSO").Value
-                                subconstring = "CFIDCURSO = '" & fila.Cells("TCPIDCURSO").Value & "'"
+                                CursosCheckBuscador = "CFIDCURSO = '" & fila.Cells("TCPIDCURSO").Value & "'"
                             Else
 
                                 idcursossleccionados = idcursossleccionados & "," & fila.Cells("TCPIDCURSO").Value
-                                subconstring = subconstring & " or CFIDCURSO = '" & fila.Cells("TCPIDCURSO").Value & "'"
-                                subconstring2 = subconstring2 & "," & fila.Cells("TCPIDCURSO").Value
+                                CursosCheckBuscador = CursosCheckBuscador & " or CFIDCURSO = '" & fila.Cells("TCPIDCURSO").Value & "'"
+                                CursosCheckValor = CursosCheckValor & "," & fila.Cells("TCPIDCURSO").Value
 
                             End If
                         End If
                     Next
-                    subconstring = " and " & "(" & subconstring & ")"
+                    CursosCheckBuscador = " and " & "(" & CursosCheckBuscador & ")"
 
                     If contador = 0 Then
                         MsgBox("Falta seleccionar algun curso")
@@ -114,8 +114,8 @@ Partial Public Class ControlCursosPRL
                             formContenido.Add("NIF", TextBoxtrnif.Text.Trim)
                             formContenido.Add("Empresa", valorEmpresaacut)
                         Else
-                            formContenido.Add("IDCurso", subconstring2)
-                            formContenido.Add("Pagina", (idcursos))
+                            formContenido.Add("IDCurso", CursosCheckValor)
+                            formContenido.Add("Pagina", (Pagina))
                             formContenido.Add("Empresa", valorEmpresaacut)
                         End If
 
@@ -131,7 +131,7 @@ Partial Public Class ControlCursosPRL
                         Dim CursosArray As Object = New Collections.ArrayList
                         Dim parametros As New List(Of String)
 
-                        parametros.Add(subconstring2)
+                        parametros.Add(CursosCheckValor)
 
                         Dim numcursos As Integer = 0
 
