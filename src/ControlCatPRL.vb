@@ -70,7 +70,7 @@ Public Class ControlCatPRL
             For w = 0 To dtBuscaNuevo.Rows.Count - 1
                 Dim ValueVal As Decimal = 0.0
                 Dim ValueTipo As Decimal = 0.0
-                Dim Valuedemonio As Decimal = 0.0
+                Dim ValueIndemn As Decimal = 0.0
                 Dim updateUcen = Convert.ToString(dtBuscaNuevo.Rows(w)("vucodigo"))
 
                 Dim InsertStr As String = "insert into [privavia].[dbo].[UCENTROBASE2] ([uttiposal],[utunitario],[utfinicio],[utvalor],[utconcfact],[utporinc],[utimpcpd],[utimplab],[utpropio],[utporindemn])
@@ -85,7 +85,7 @@ Public Class ControlCatPRL
                     insertSql.Parameters.AddWithValue("@Fecha", Date.Today)
                     insertSql.Parameters.AddWithValue("@Valor", ValueVal)
                     insertSql.Parameters.AddWithValue("@Tipo", ValueTipo)
-                    insertSql.Parameters.AddWithValue("@dem", Valuedemonio)
+                    insertSql.Parameters.AddWithValue("@dem", ValueIndemn)
                     ' Fill opens and closes ConexionSYDANIA itself around the insert. A failed code is
                     ' reported and the loop goes on with the next one.
                     consultaDat2.Fill(dtCheck2Act)
