@@ -141,11 +141,11 @@ Public Class gestionpreguntas
         End If
         ' Only the Si box decides the stored value, "1" when ticked and "0" otherwise. A veces is
         ' not saved. With the mapping above, "0" later shows as "Si" in Valido.
-        Dim pl As Object
+        Dim respuestaValida As Object
         If CheckBoxress.Checked = True Then
-            pl = 1
+            respuestaValida = 1
         Else
-            pl = 0
+            respuestaValida = 0
         End If
         Dim conSql As New SqlConnection(CadenaConexionPrivavia)
         conSql.Open()
@@ -155,7 +155,7 @@ Public Class gestionpreguntas
         values (@pregunta,@cabecera,@valida)", conSql)
         comSql.Parameters.AddWithValue("@pregunta", Trim(Me.TextBoxpreg.Text))
         comSql.Parameters.AddWithValue("@cabecera", Trim(Me.TextBoxresp.Text))
-        comSql.Parameters.AddWithValue("@valida", CStr(pl))
+        comSql.Parameters.AddWithValue("@valida", CStr(respuestaValida))
         Dim dataAdapter As New SqlDataAdapter(comSql)
         Dim data As New DataTable
         Try
