@@ -172,8 +172,8 @@ Public Class NuevoCurso
                     MsgBox("Falta poner el nombre del curso", MsgBoxStyle.Critical)
                     Me.Cursor = Cursors.Default
                 Else
-                    Dim dialogo1 As String = ""
-                    Dim dialogo2 As String = ""
+                    Dim fechaInicio As String = ""
+                    Dim fechaFin As String = ""
                     Dim dia1 As String = ""
                     Dim mes1 As String = ""
                     Dim anyo1 As String = ""
@@ -188,17 +188,17 @@ Public Class NuevoCurso
                     mes1 = Mid((DateTimePicker1ncu.Value), 4, 2)
                     anyo1 = Mid((DateTimePicker1ncu.Value), 7, 4)
 
-                    dialogo1 = dia1 & "/" & mes1 & "/" & anyo1
+                    fechaInicio = dia1 & "/" & mes1 & "/" & anyo1
 
                     dia2 = Mid((DateTimePicker2ncu.Value), 1, 2)
                     mes2 = Mid((DateTimePicker2ncu.Value), 4, 2)
                     anyo2 = Mid((DateTimePicker2ncu.Value), 7, 4)
 
-                    dialogo2 = dia2 & "/" & mes2 & "/" & anyo2
+                    fechaFin = dia2 & "/" & mes2 & "/" & anyo2
 
                     ' DateDiff parses both strings with the current culture. The end date may
                     ' equal the start date.
-                    If DateDiff("d", dialogo1, dialogo2) < 0 Then
+                    If DateDiff("d", fechaInicio, fechaFin) < 0 Then
                         MsgBox("Las fechas no estan correctas. revisalas por favor", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                     Else
@@ -256,14 +256,14 @@ Public Class NuevoCurso
                                         texto3 = "Ayudante de Camarero para Empresas de Restauracion, Bares y Cafeterías."
                                 End Select
 
-                                Dim morning1, morning2 As String
-                                morning1 = MaskedTextBox1NPIc.Text
-                                morning2 = MaskedTextBox2NPIc.Text
+                                Dim horaEntrada, horaSalida As String
+                                horaEntrada = MaskedTextBox1NPIc.Text
+                                horaSalida = MaskedTextBox2NPIc.Text
 
                                 ' Start and end times are stored with a dot, e.g. 08:30 becomes
                                 ' "08.30".
-                                morning1 = Replace(morning1, ":", ".")
-                                morning2 = Replace(morning2, ":", ".")
+                                horaEntrada = Replace(horaEntrada, ":", ".")
+                                horaSalida = Replace(horaSalida, ":", ".")
 
 
                                 ' The new id is the highest existing CUID plus one, e.g. MAX 57
@@ -275,9 +275,9 @@ Public Class NuevoCurso
                                 ' This is the TCID value, while the certificate texts below are
                                 ' chosen from the displayed name.
                                 Dim tipocurso As String = Trim(ComboBox2ncu.SelectedValue)
-                                Dim m, n
-                                m = ComboBox4ncu.SelectedValue
-                                n = ComboBox1ncu.SelectedValue
+                                Dim promo, prof
+                                promo = ComboBox4ncu.SelectedValue
+                                prof = ComboBox1ncu.SelectedValue
                                 Dim checkprac As String = ""
                                 Dim checkTeor As String = ""
                                 If CheckBox1ncu.Checked = True Then
@@ -307,13 +307,13 @@ Public Class NuevoCurso
                                     CORNOM1.Parameters.AddWithValue("@cuid", nuevonumero)
                                     CORNOM1.Parameters.AddWithValue("@tipo", tipocurso)
                                     CORNOM1.Parameters.AddWithValue("@nombre", Trim(TextBox1ncu.Text))
-                                    CORNOM1.Parameters.AddWithValue("@inicio", dialogo1)
-                                    CORNOM1.Parameters.AddWithValue("@fin", dialogo2)
+                                    CORNOM1.Parameters.AddWithValue("@inicio", fechaInicio)
+                                    CORNOM1.Parameters.AddWithValue("@fin", fechaFin)
                                     CORNOM1.Parameters.AddWithValue("@precio", CDec(Trim(TextBox2ncu.Text)))
-                                    CORNOM1.Parameters.AddWithValue("@promo", Convert.ToString(m))
+                                    CORNOM1.Parameters.AddWithValue("@promo", Convert.ToString(promo))
                                     CORNOM1.Parameters.AddWithValue("@practica", checkprac)
                                     CORNOM1.Parameters.AddWithValue("@teoria", checkTeor)
-                                    CORNOM1.Parameters.AddWithValue("@prof", Convert.ToString(n))
+                                    CORNOM1.Parameters.AddWithValue("@prof", Convert.ToString(prof))
                                     CORNOM1.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                                     ' The registration stamp is the local date and time as a
                                     ' current-culture string.
@@ -328,8 +328,8 @@ Public Class NuevoCurso
                                     CORNOM1.Parameters.AddWithValue("@texto2", texto2)
                                     CORNOM1.Parameters.AddWithValue("@texto3", texto3)
                                     CORNOM1.Parameters.AddWithValue("@horasdia", TextBox2NPIc.Text.Trim())
-                                    CORNOM1.Parameters.AddWithValue("@param2", morning1)
-                                    CORNOM1.Parameters.AddWithValue("@param3", morning2)
+                                    CORNOM1.Parameters.AddWithValue("@param2", horaEntrada)
+                                    CORNOM1.Parameters.AddWithValue("@param3", horaSalida)
                                     ' Fill runs the INSERT; no rows come back, so TABLAcurset
                                     ' stays empty.
                                     ADAPTERcurset.Fill(TABLAcurset)
