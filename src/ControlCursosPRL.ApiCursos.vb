@@ -59,8 +59,7 @@ Partial Public Class ControlCursosPRL
                         Dim responseContent = Await httpResponseMessage.Content.ReadAsStringAsync()
                         ' Parsing and re-printing reformats the reply. An empty body becomes "",
                         ' and a body that is not JSON throws.
-                        Dim otro_d = JsonConvert.DeserializeObject(responseContent)
-                        Result = Convert.ToString(otro_d)
+                        Result = Convert.ToString(JsonConvert.DeserializeObject(responseContent))
                     End If
                 Else
                     ' After this box the method still returns "", so callers cannot tell a failed
@@ -122,8 +121,7 @@ Partial Public Class ControlCursosPRL
                 If httpResponseMessage.StatusCode = System.Net.HttpStatusCode.OK Then
                     If Not httpResponseMessage.Content Is Nothing Then
                         Dim responseContent = Await httpResponseMessage.Content.ReadAsStringAsync()
-                        Dim otro_d = JsonConvert.DeserializeObject(responseContent)
-                        Result = Convert.ToString(otro_d)
+                        Result = Convert.ToString(JsonConvert.DeserializeObject(responseContent))
                     End If
                 Else
                     MsgBox("error al recibir el status code" & vbLf & httpResponseMessage.StatusCode)
@@ -181,8 +179,7 @@ Partial Public Class ControlCursosPRL
                 If httpResponseMessage.StatusCode = System.Net.HttpStatusCode.OK Then
                     If Not httpResponseMessage.Content Is Nothing Then
                         Dim responseContent = Await httpResponseMessage.Content.ReadAsStringAsync()
-                        Dim otro_d = JsonConvert.DeserializeObject(responseContent)
-                        Result = Convert.ToString(otro_d)
+                        Result = Convert.ToString(JsonConvert.DeserializeObject(responseContent))
                     End If
                 Else
                     MsgBox("error al recibir el status code" & vbLf & httpResponseMessage.StatusCode)
