@@ -168,8 +168,7 @@ Public Class EntrevistaPro
     Private Async Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
 
 
-        Dim mensaje As String = "¿Estas seguro de enviar el curso seleccionado?. Se le enviará un correo con los accesos"
-        Dim result As MsgBoxResult = MsgBox(mensaje, MsgBoxStyle.YesNo)
+        Dim result As MsgBoxResult = MsgBox("¿Estas seguro de enviar el curso seleccionado?. Se le enviará un correo con los accesos", MsgBoxStyle.YesNo)
         If result = MsgBoxResult.Yes Then
             TipoAccion = "I"
 
@@ -521,8 +520,7 @@ Public Class EntrevistaPro
                     If result.Content IsNot Nothing Then
                         ' Leer el contenido del cuerpo de la solicitud de forma asincrónica
                         jsonResponse = Await result.Content.ReadAsStringAsync()
-                        Dim preTag = Newtonsoft.Json.JsonConvert.DeserializeObject(jsonResponse)
-                        response = Convert.ToString(preTag)
+                        response = Convert.ToString(Newtonsoft.Json.JsonConvert.DeserializeObject(jsonResponse))
                     End If
                 Else
                     MsgBox("error al recibir el status code" & vbLf & result.StatusCode)
