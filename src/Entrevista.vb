@@ -860,8 +860,7 @@ Public Class Entrevista
                 If response2.StatusCode = HttpStatusCode.OK Then
                     If response2.Content IsNot Nothing Then
                         Dim json2 As String = Await response2.Content.ReadAsStringAsync()
-                        Dim result2 As Object = JsonConvert.DeserializeObject(json2)
-                        salyes2 = Convert.ToString(result2)
+                        salyes2 = Convert.ToString(JsonConvert.DeserializeObject(json2))
                     End If
                 Else
                     MsgBox("error al recibir el status code" & vbLf & response2.StatusCode)
