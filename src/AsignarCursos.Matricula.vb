@@ -77,9 +77,7 @@ Partial Public Class AsignarCursos
 
                         ' The reply must be valid JSON or this throws. The parsed value's ToString
                         ' returns re-formatted JSON text, not the bytes received.
-                        Dim objeto = JsonConvert.DeserializeObject(RecibidoJson)
-
-                        cursoasignado = Convert.ToString(objeto)
+                        cursoasignado = Convert.ToString(JsonConvert.DeserializeObject(RecibidoJson))
 
                     End If
                 Else
