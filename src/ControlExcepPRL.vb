@@ -354,8 +354,7 @@ Public Class ControlExcepPRL
         For Each filadelGrid As DataGridViewRow In DataGridViewexprl.SelectedRows
             conteoFilas += 1
         Next
-        Dim mensaje As Object = "¿Estas seguro de eliminar los trabajadores seleccionados?"
-        Dim result = MsgBox(mensaje, vbYesNo)
+        Dim result = MsgBox("¿Estas seguro de eliminar los trabajadores seleccionados?", vbYesNo)
         If result = MsgBoxResult.Yes Then
             Dim conn As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
             conn.Open()
