@@ -184,8 +184,7 @@ Public Class CClassPDFPagepcurso
         cb1.SetColorFill(BaseColor.BLACK)
         cb1.EndText()
 
-        Dim filename As String = ""
-        AsignacionVariables.PDFPorra = filename
+        AsignacionVariables.PDFPorra = ""
 
         ' Images with an absolute position are drawn at that spot and do not move the document's
         ' text flow.
