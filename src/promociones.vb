@@ -3,13 +3,13 @@ Imports System.Data.SqlClient
 Public Class promociones
     Private Sub promociones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Using CadenaConProverMant As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Using conexion As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
 
         Dim DTNOMBRE As DataTable
 
-        CadenaConProverMant.Open()
+        conexion.Open()
 
-        Dim ComandoplonMant As New SqlCommand(" SELECT PRONOMBRE FROM PROMOCIONES order by PRONOMBRE", CadenaConProverMant)
+        Dim ComandoplonMant As New SqlCommand(" SELECT PRONOMBRE FROM PROMOCIONES order by PRONOMBRE", conexion)
 
         Dim Dataplonsel As New SqlDataAdapter(ComandoplonMant)
         DTNOMBRE = New DataTable
@@ -40,21 +40,21 @@ Public Class promociones
 
         End If
 
-        Using CadenaConProverImport As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Using conexion As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
 
         Dim dtproid As DataTable
-        Dim abrir As Integer
+        Dim numeroinsert As Integer
 
         Dim DTplon As DataTable
 
-        CadenaConProverImport.Open()
+        conexion.Open()
 
-        If CadenaConProverImport.State = ConnectionState.Open Then
+        If conexion.State = ConnectionState.Open Then
 
             '   INSERTAMOS Los DATOS
 
-            Dim TransPROID As SqlTransaction = CadenaConProverImport.BeginTransaction()
-            Dim ComandoPROID As New SqlCommand(" SELECT MAX(PROID) PROID FROM PROMOCIONES WITH (UPDLOCK, HOLDLOCK)", CadenaConProverImport, TransPROID)
+            Dim TransPROID As SqlTransaction = conexion.BeginTransaction()
+            Dim ComandoPROID As New SqlCommand(" SELECT MAX(PROID) PROID FROM PROMOCIONES WITH (UPDLOCK, HOLDLOCK)", conexion, TransPROID)
 
             Dim DataPROID As New SqlDataAdapter(ComandoPROID)
             dtproid = New DataTable
@@ -64,15 +64,15 @@ Public Class promociones
             ' MAX returns NULL when the table is empty, so numbering starts at 1; otherwise the
             ' new id is the highest plus one, e.g. 7 gives 8.
             If IsDBNull(dtproid.Rows(0)("PROID")) Then
-                abrir = 0
+                numeroinsert = 0
             Else
-                abrir = CInt(Convert.ToString(dtproid.Rows(0)("PROID")))
+                numeroinsert = CInt(Convert.ToString(dtproid.Rows(0)("PROID")))
             End If
 
-            abrir = abrir + 1
+            numeroinsert = numeroinsert + 1
 
-            Dim ComandoplonimXT As New SqlCommand(" insert into PROMOCIONES (PROID,PRONOMBRE) values(@PROID,@PRONOMBRE)", CadenaConProverImport, TransPROID)
-            ComandoplonimXT.Parameters.AddWithValue("@PROID", CStr(abrir))
+            Dim ComandoplonimXT As New SqlCommand(" insert into PROMOCIONES (PROID,PRONOMBRE) values(@PROID,@PRONOMBRE)", conexion, TransPROID)
+            ComandoplonimXT.Parameters.AddWithValue("@PROID", CStr(numeroinsert))
             ComandoplonimXT.Parameters.AddWithValue("@PRONOMBRE", Trim(TextBox1nculp.Text))
 
             Dim DataplonimXT As New SqlDataAdapter(ComandoplonimXT)
@@ -91,7 +91,7 @@ Public Class promociones
         End If
 
         ' The refresh reuses the connection opened above, so it must run before Close.
-        Dim ComandoplonUPD As New SqlCommand(" SELECT PRONOMBRE FROM PROMOCIONES order by PRONOMBRE", CadenaConProverImport)
+        Dim ComandoplonUPD As New SqlCommand(" SELECT PRONOMBRE FROM PROMOCIONES order by PRONOMBRE", conexion)
 
         Dim Dataplon As New SqlDataAdapter(ComandoplonUPD)
         DTplon = New DataTable
@@ -104,7 +104,7 @@ Public Class promociones
         DataGridView2nculp.Columns(0).Width = 200
         DataGridView2nculp.Columns(0).HeaderCell.Style.BackColor = Color.Orange
 
-        CadenaConProverImport.Close()
+        conexion.Close()
 
         End Using
 
