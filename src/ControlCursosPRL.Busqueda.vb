@@ -82,7 +82,7 @@ Partial Public Class ControlCursosPRL
         If TextBox1VPETTact.Text.Trim <> "" Then
             querytrabaja = " and CFCANDIDATO = @candidato"
         End If
-        Dim numsiguiente1 = ""
+        Dim zona = ""
         Dim querios = " and trEMPRESA = '" & valorEmpresaacut & "'"
 
         Dim links As String = ""
@@ -92,13 +92,13 @@ Partial Public Class ControlCursosPRL
                 Exit Sub
             End If
             If Len(TextBox11VPETTt.Text) = 2 Then
-                numsiguiente1 = "0" & TextBox11VPETTt.Text.Trim
+                zona = "0" & TextBox11VPETTt.Text.Trim
             End If
             If Len(TextBox11VPETTt.Text) = 1 Then
-                numsiguiente1 = "00" & TextBox11VPETTt.Text.Trim
+                zona = "00" & TextBox11VPETTt.Text.Trim
             End If
             If Len(TextBox11VPETTt.Text) = 3 Then
-                numsiguiente1 = TextBox11VPETTt.Text.Trim
+                zona = TextBox11VPETTt.Text.Trim
             End If
             If TextBox11VPETTt.Text > "0" And TextBox11VPETTt.Text <= "999999" Then
                 If CheckBoxvertodoscu.Checked = True Or CheckBoxsincontra2.Checked = True Then
@@ -144,12 +144,12 @@ Partial Public Class ControlCursosPRL
         Dim command As New SqlClient.SqlCommand(Consultapro, ConexionPrivavia)
         command.Parameters.AddWithValue("@candidato", TextBox1VPETTact.Text.Trim)
         command.Parameters.AddWithValue("@cliente", TextBox11VPETTt.Text.Trim)
-        command.Parameters.AddWithValue("@zona", numsiguiente1)
+        command.Parameters.AddWithValue("@zona", zona)
         command.Parameters.AddWithValue("@categoria", Convert.ToString(ComboBoxcatcu.SelectedValue))
         Dim adapter As New SqlClient.SqlDataAdapter(command)
-        Dim resultadoimg As New DataTable
+        Dim resultado As New DataTable
         Try
-            adapter.Fill(resultadoimg)
+            adapter.Fill(resultado)
         Catch ex As Exception
         End Try
         Timer1.Enabled = True
@@ -162,11 +162,11 @@ Partial Public Class ControlCursosPRL
         Dim arraytrabajadores1 As New List(Of String)
         Dim arraycurso1 As New List(Of String)
         Dim arrayempresaApi1 = New List(Of String)
-        For index4 As Integer = 0 To resultadoimg.Rows.Count - 1
-            arraytrabajadores1.Add(Convert.ToString(resultadoimg.Rows(index4)("TRNIF")))
-            arraycurso1.Add(Convert.ToString(resultadoimg.Rows(index4)("CFIDCURSO")))
-            Dim empresaApi As String = Convert.ToString(resultadoimg.Rows(index4)("TREMPRESA"))
-            arrayempresaApi1.Add(Convert.ToString(resultadoimg.Rows(index4)("TREMPRESA")))
+        For index4 As Integer = 0 To resultado.Rows.Count - 1
+            arraytrabajadores1.Add(Convert.ToString(resultado.Rows(index4)("TRNIF")))
+            arraycurso1.Add(Convert.ToString(resultado.Rows(index4)("CFIDCURSO")))
+            Dim empresaApi As String = Convert.ToString(resultado.Rows(index4)("TREMPRESA"))
+            arrayempresaApi1.Add(Convert.ToString(resultado.Rows(index4)("TREMPRESA")))
         Next
 
         ' Proceso de enviar peticion API
@@ -268,22 +268,22 @@ Partial Public Class ControlCursosPRL
 
         End Select
 
-        numsiguiente1 = ""
+        zona = ""
         querios = ""
 
 
         If Len(TextBox11VPETTt.Text) = 2 Then
-            numsiguiente1 = "0" & TextBox11VPETTt.Text.Trim
+            zona = "0" & TextBox11VPETTt.Text.Trim
         End If
         If Len(TextBox11VPETTt.Text) = 1 Then
-            numsiguiente1 = "00" & TextBox11VPETTt.Text.Trim
+            zona = "00" & TextBox11VPETTt.Text.Trim
         End If
         If Len(TextBox11VPETTt.Text) = 3 Then
-            numsiguiente1 = TextBox11VPETTt.Text.Trim
+            zona = TextBox11VPETTt.Text.Trim
         End If
         If TextBox11VPETTt.Text > "0" And TextBox11VPETTt.Text <= "999999" Then
 
-            querios = " and ((IDCLIENTE = '" & TextBox11VPETTt.Text.Trim & "' and EMPRESA = '" & valorEmpresaacut & "' ) or (SUBSTRING(ZONA,1,1) = '" & valorEmpresaacut & "' AND SUBSTRING(zona,2,3) = '" & numsiguiente1 & "' and EMPRESA = 1) )"
+            querios = " and ((IDCLIENTE = '" & TextBox11VPETTt.Text.Trim & "' and EMPRESA = '" & valorEmpresaacut & "' ) or (SUBSTRING(ZONA,1,1) = '" & valorEmpresaacut & "' AND SUBSTRING(zona,2,3) = '" & zona & "' and EMPRESA = 1) )"
         Else
             querios = " and EMPRESA = '" & valorEmpresaacut & "'"
         End If
