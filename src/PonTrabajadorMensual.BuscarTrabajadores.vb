@@ -10,24 +10,24 @@ Partial Public Class PonTrabajadorMensual
         Cursor = Cursors.WaitCursor
 
 
-        Dim distpt As Object
+        Dim buscadpto As Object
         ' The department filter applies only while CheckBoxcatVPETT is unchecked. Any combo text
         ' other than the four listed gives no filter.
         If CheckBoxcatVPETT.Checked = False Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case "Sala"
-                    distpt = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case "Cocina"
-                    distpt = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case "Pisos"
-                    distpt = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case "Otros"
-                    distpt = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    distpt = ""
+                    buscadpto = ""
             End Select
         Else
-            distpt = ""
+            buscadpto = ""
         End If
 
         ' Empties the table currently bound to the grid before querying. When the grid has no
@@ -271,7 +271,7 @@ Partial Public Class PonTrabajadorMensual
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		and cdidcliente = @cliente " & horavp & "
-		" & diasvp & " " & dl & " " & vervacalibres & " " & verfd & " " & distpt & "
+		" & diasvp & " " & dl & " " & vervacalibres & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
@@ -290,7 +290,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & dl & "  " & vervacalibres & " " & verfd & " " & distpt & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -317,7 +317,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente  " & dl & "  " & vervacalibres & " " & verfd & " " & distpt & "
+		and cdidcliente = @cliente  " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -341,7 +341,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diasvp & " " & dl & "  " & vervacalibres & " " & verfd & " " & distpt & "
+		" & diasvp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -365,7 +365,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & distpt & "
+		" & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -391,7 +391,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente " & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & distpt & "
+		and cdidcliente = @cliente " & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		
@@ -415,7 +415,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diasvp & " " & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & distpt & "
+		" & diasvp & " " & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -439,7 +439,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente " & diasvp & " " & dl & " " & vervacalibres & " " & verfd & " " & distpt & "
+		and cdidcliente = @cliente " & diasvp & " " & dl & " " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
             cmdCPD.Parameters.AddWithValue("@empresa", EMPRESAPT & "")

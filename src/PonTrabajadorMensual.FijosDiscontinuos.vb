@@ -24,22 +24,22 @@ Partial Public Class PonTrabajadorMensual
             Case "Sevilla"
                 valorCentro = "3"
         End Select
-        Dim categoriaspuesto
+        Dim buscadpto
         If CheckBoxcatVPETT.Checked = False Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case "Sala"
-                    categoriaspuesto = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case "Cocina"
-                    categoriaspuesto = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case "Pisos"
-                    categoriaspuesto = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case "Otros"
-                    categoriaspuesto = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    categoriaspuesto = ""
+                    buscadpto = ""
             End Select
         Else
-            categoriaspuesto = ""
+            buscadpto = ""
         End If
 
         ' The previous result is emptied before the new query runs. If the query fails, the grid

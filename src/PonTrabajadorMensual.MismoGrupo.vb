@@ -30,24 +30,24 @@ Partial Public Class PonTrabajadorMensual
                 valorCentro = "3"
         End Select
 
-        Dim wherecpt
+        Dim buscadpto
         ' Checking CheckBoxcatVPETT drops the department filter; any text not listed also drops
         ' it.
         If CheckBoxcatVPETT.Checked = False Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case "Sala"
-                    wherecpt = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case "Cocina"
-                    wherecpt = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case "Pisos"
-                    wherecpt = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case "Otros"
-                    wherecpt = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    wherecpt = ""
+                    buscadpto = ""
             End Select
         Else
-            wherecpt = ""
+            buscadpto = ""
         End If
 
 
@@ -232,7 +232,7 @@ Partial Public Class PonTrabajadorMensual
         ' weekdays, libell for hours. It uses NOT IN to require no rows in the other tables. A
         ' worker with no rows in a table is unrestricted on that point and falls in exactly one
         ' branch. Adding a link table would double the branches, and every shared filter (var2,
-        ' query331, verfd, wherecpt, ttra1) must appear in all of them. The client NOT IN checks
+        ' query331, verfd, buscadpto, ttra1) must appear in all of them. The client NOT IN checks
         ' any client, so a worker linked only to other clients matches no branch. RowNum is ranked
         ' inside each branch, per category by contract start, so numbering restarts in each
         ' branch. The final ORDER BY ctfechaini sorts the whole union.
@@ -260,7 +260,7 @@ Partial Public Class PonTrabajadorMensual
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & wherecli1 & " " & libell & "
-		" & dsem & " " & var2 & " " & query331 & " " & verfd & " " & wherecpt & " " & ttra1 & "
+		" & dsem & " " & var2 & " " & query331 & " " & verfd & " " & buscadpto & " " & ttra1 & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -283,7 +283,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null)  and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & var2 & "  " & query331 & " " & verfd & " " & wherecpt & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -314,7 +314,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & var2 & "  " & query331 & " " & verfd & " " & wherecpt & "
+		" & wherecli1 & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -343,7 +343,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & dsem & " " & var2 & "  " & query331 & " " & verfd & " " & wherecpt & "
+		" & dsem & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -372,7 +372,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & libell & " " & var2 & "  " & query331 & " " & verfd & " " & wherecpt & "
+		" & libell & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -403,7 +403,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = @cliente
-		" & wherecli1 & " " & libell & " " & var2 & "  " & query331 & " " & verfd & " " & wherecpt & "
+		" & wherecli1 & " " & libell & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
 		
@@ -431,7 +431,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & dsem & " " & libell & " " & var2 & "  " & query331 & " " & verfd & " " & wherecpt & " 
+		" & dsem & " " & libell & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
 		
@@ -460,7 +460,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & dsem & " " & var2 & " " & query331 & " " & verfd & " " & wherecpt & "
+		" & wherecli1 & " " & dsem & " " & var2 & " " & query331 & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & " ORDER BY ctfechaini", ConexionSYDANIA)
         ' @trabajador is added even when var2 is empty, and an unused parameter is accepted. An

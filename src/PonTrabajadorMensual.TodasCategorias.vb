@@ -21,23 +21,23 @@ Partial Public Class PonTrabajadorMensual
             Case "Sevilla"
                 valorCentro = "3"
         End Select
-        Dim condsqs2, condsqs3 As Object
+        Dim buscadpto, condsqs3 As Object
         ' Ticking the box, or department text not listed below, drops the department filter.
         If CheckBoxcatVPETT.Checked = False Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case "Sala"
-                    condsqs2 = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case "Cocina"
-                    condsqs2 = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case "Pisos"
-                    condsqs2 = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case "Otros"
-                    condsqs2 = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    condsqs2 = ""
+                    buscadpto = ""
             End Select
         Else
-            condsqs2 = ""
+            buscadpto = ""
         End If
         ' The previously bound table is emptied; the new one is bound further down.
         dtLimpia = DataGridViewRPNPTM.DataSource
@@ -227,7 +227,7 @@ Partial Public Class PonTrabajadorMensual
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & cond1 & " " & condhours & "
-		" & fecha1semana & " " & condsqs3 & " " & validor & " " & verfd & " " & condsqs2 & "
+		" & fecha1semana & " " & condsqs3 & " " & validor & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -250,7 +250,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & condsqs3 & "  " & validor & " " & verfd & " " & condsqs2 & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -281,7 +281,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & cond1 & " " & condsqs3 & "  " & validor & " " & verfd & " " & condsqs2 & "
+		" & cond1 & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -310,7 +310,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & fecha1semana & " " & condsqs3 & "  " & validor & " " & verfd & " " & condsqs2 & "
+		" & fecha1semana & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -339,7 +339,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & condsqs2 & "
+		" & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -370,7 +370,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = @cliente
-		" & cond1 & " " & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & condsqs2 & "
+		" & cond1 & " " & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		
@@ -398,7 +398,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & fecha1semana & " " & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & condsqs2 & " 
+		" & fecha1semana & " " & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -427,7 +427,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & cond1 & " " & fecha1semana & " " & condsqs3 & " " & validor & " " & verfd & " " & condsqs2 & "
+		" & cond1 & " " & fecha1semana & " " & condsqs3 & " " & validor & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
         Db5.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
