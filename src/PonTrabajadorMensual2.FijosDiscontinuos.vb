@@ -23,24 +23,24 @@ Partial Public Class PonTrabajadorMensual2
                 AsignacionVariables.valorCentro = "3"
         End Select
 
-        Dim buscacat
+        Dim buscadpto
         ' When CheckBoxcatVPETT is checked, no department condition is built. Otherwise, "Otros"
         ' takes every department after the first three.
         If Not CheckBoxcatVPETT.Checked Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case "Sala"
-                    buscacat = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case "Cocina"
-                    buscacat = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case "Pisos"
-                    buscacat = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case "Otros"
-                    buscacat = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    buscacat = ""
+                    buscadpto = ""
             End Select
         Else
-            buscacat = ""
+            buscadpto = ""
         End If
 
 

@@ -19,22 +19,22 @@ Partial Public Class PonTrabajadorMensual2
                 valorCentro = "3"
         End Select
 
-        Dim ComCategoria As String
+        Dim buscadpto As String
         If CheckBoxcatVPETT.Checked = False Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case "Sala"
-                    ComCategoria = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case "Cocina"
-                    ComCategoria = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case "Pisos"
-                    ComCategoria = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case "Otros"
-                    ComCategoria = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    ComCategoria = ""
+                    buscadpto = ""
             End Select
         Else
-            ComCategoria = ""
+            buscadpto = ""
 
         End If
 
@@ -229,7 +229,7 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & Menganito3 & " " & respuestas & "
-		" & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & " " & Fulanito & "
+		" & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & " " & Fulanito & "
 UNION ALL
 		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -252,7 +252,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
-        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -283,7 +283,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
+		" & Menganito3 & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -312,7 +312,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & esteotrodia & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
+		" & esteotrodia & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -341,7 +341,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
+		" & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -372,7 +372,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = '" & CliTraMensual & "'
-		" & Menganito3 & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
+		" & Menganito3 & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 		
@@ -400,7 +400,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & esteotrodia & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & " 
+		" & esteotrodia & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 		
@@ -429,7 +429,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & ComCategoria & "
+		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & " ORDER BY ctfechaini", ConexionSYDANIA)
 

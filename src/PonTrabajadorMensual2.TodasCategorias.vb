@@ -29,24 +29,24 @@ Partial Public Class PonTrabajadorMensual2
             Case "Sevilla"
                 valorCentro = "3"
         End Select
-        Dim Xdptoptm As String
+        Dim buscadpto As String
         ' Ticking CheckBoxcatVPETT removes the department filter. Department text not listed below
         ' also gives no filter.
         If Not CheckBoxcatVPETT.Checked = True Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case Is = "Sala"
-                    Xdptoptm = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case Is = "Cocina"
-                    Xdptoptm = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case Is = "Pisos"
-                    Xdptoptm = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case Is = "Otros"
-                    Xdptoptm = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    Xdptoptm = ""
+                    buscadpto = ""
             End Select
         Else
-            Xdptoptm = ""
+            buscadpto = ""
         End If
 
         ' Empties the table currently bound to the grid; the new result table replaces it when it
@@ -80,7 +80,7 @@ Partial Public Class PonTrabajadorMensual2
             vermens = ""
             verfd = ""
         End If
-        Xdptoptm &= vermens
+        buscadpto &= vermens
 
         Dim Dif As Long
         ' The day count includes both ends: the 1st to the 7th of a month gives a DateDiff of 6,
@@ -250,7 +250,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) " & vbCrLf &
                               "        and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
                               "		" & FiltrocliQ & " " & WHF1 & vbCrLf &
-                              "		" & distdia & " " & xtrabajador & " " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
+                              "		" & distdia & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "UNION ALL" & vbCrLf &
                               "		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
@@ -273,7 +273,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		" & vbCrLf &
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND " & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
-                              "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & xtrabajador & "  " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
+                              "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "         and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
@@ -304,7 +304,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND " & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & FiltrocliQ & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
+                              "		" & FiltrocliQ & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
                               "		where DAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
@@ -333,7 +333,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and " & vbCrLf &
                               "        (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
-                              "		" & distdia & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
+                              "		" & distdia & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
@@ -362,7 +362,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and " & vbCrLf &
                               "        (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
-                              "		" & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
+                              "		" & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
@@ -393,7 +393,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null " & vbCrLf &
                               "        and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and cdidcliente = @cliente" & vbCrLf &
-                              "		" & FiltrocliQ & " " & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
+                              "		" & FiltrocliQ & " " & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
                               "		where DAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
@@ -421,7 +421,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND " & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & distdia & " " & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & Xdptoptm & " " & vbCrLf &
+                              "		" & distdia & " " & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & " " & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
@@ -450,7 +450,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null " & vbCrLf &
                               "        and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & FiltrocliQ & " " & distdia & " " & xtrabajador & " " & oLibre & " " & verfd & " " & Xdptoptm & vbCrLf &
+                              "		" & FiltrocliQ & " " & distdia & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
                               "		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
         ' This parameter is added even when the worker box is empty and the SQL never mentions
