@@ -38,13 +38,13 @@ Partial Public Class PonTrabajadorMensual
             dtLimpia.Rows.Clear()
         End If
 
-        Dim dl As Object
+        Dim vertrab As Object
         ' The worker code filter applies only when TextBox1ptm has text, and then both code and
         ' company must match.
         If Not TextBox1ptm.Text = "" Then
-            dl = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = @empresa)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = @empresa)"
         Else
-            dl = ""
+            vertrab = ""
         End If
 
 
@@ -202,7 +202,7 @@ Partial Public Class PonTrabajadorMensual
         FROM TRABAJADOR WHERE (trestructura = 'N' or trestructura is null) 
             AND (trTRABAJADOR is NOT null)  AND (trfijodiscontinuo is null or trfijodiscontinuo = 'N') and
             (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and trempresa = @empresa 
-            " & dl & " and trempresa = @empresa " & vervacalibres & "
+            " & vertrab & " and trempresa = @empresa " & vervacalibres & "
             ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
             ' Appending "" turns Nothing into an empty string, so the parameter is always sent
             ' with a value. The start and end dates go as text, and SQL Server converts them when
@@ -213,7 +213,7 @@ Partial Public Class PonTrabajadorMensual
             cmd.Parameters.AddWithValue("@ffin", ffinTraMensual & "")
             ' An empty name gives LIKE N'%%', which matches every non-null name.
             cmd.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
-            ' Added even when dl is empty; a declared parameter that the text never uses is simply
+            ' Added even when vertrab is empty; a declared parameter that the text never uses is simply
             ' ignored.
             cmd.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
             Dim dt As New DataTable()
@@ -271,7 +271,7 @@ Partial Public Class PonTrabajadorMensual
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		and cdidcliente = @cliente " & horavp & "
-		" & diasvp & " " & dl & " " & vervacalibres & " " & verfd & " " & buscadpto & "
+		" & diasvp & " " & vertrab & " " & vervacalibres & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
@@ -290,7 +290,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -317,7 +317,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente  " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cliente  " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -341,7 +341,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diasvp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		" & diasvp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -365,7 +365,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		" & horavp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -391,7 +391,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente " & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cliente " & horavp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		
@@ -415,7 +415,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diasvp & " " & horavp & " " & dl & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		" & diasvp & " " & horavp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -439,7 +439,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente " & diasvp & " " & dl & " " & vervacalibres & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cliente " & diasvp & " " & vertrab & " " & vervacalibres & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
             cmdCPD.Parameters.AddWithValue("@empresa", EMPRESAPT & "")

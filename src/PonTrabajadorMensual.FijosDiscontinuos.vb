@@ -11,7 +11,7 @@ Partial Public Class PonTrabajadorMensual
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4P4.Click
         Cursor = Cursors.WaitCursor
         paso4 = 1
-        Dim srtrab
+        Dim filtrolibre
         ' A branch not listed here, such as "Servicios internos", leaves valorCentro at whatever
         ' it held before.
         Select Case ComboBox2NPIpt.Text
@@ -50,12 +50,12 @@ Partial Public Class PonTrabajadorMensual
             dtLimpia.Rows.Clear()
 
         End If
-        Dim pp
+        Dim vertrab
         If TextBox1ptm.Text <> "" Then
             ' Searching by worker code also pins TREMPRESA to the chosen company.
-            pp = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = '" & EMPRESAPT & "')"
+            vertrab = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = '" & EMPRESAPT & "')"
         Else
-            pp = ""
+            vertrab = ""
         End If
 
         If CheckBox2ptm.Checked = True Then
@@ -74,19 +74,19 @@ Partial Public Class PonTrabajadorMensual
             verfd = ""
         End If
 
-        Dim iterador As Long
-        Dim iterador2
+        Dim diferenciaDias As Long
+        Dim lafecha
         ' Both ends of the range are counted. A range from 01/03 to 31/03 gives 30 + 1 = 31
         ' iterations.
-        iterador = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
-        iterador2 = finiTraMensual
+        diferenciaDias = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
+        lafecha = finiTraMensual
         Dim diaHora = ""
         Dim contIntDia = 0
         Dim wherehora = ""
         Dim diasemanaNum = ""
         Dim horiniejec = " and cdidcliente = '" & CliTraMensual & "'"
         Dim horfinejec = " and cdidcliente = '" & CliTraMensual & "'"
-        For i = 1 To iterador
+        For i = 1 To diferenciaDias
             ' lashoras is read from index 1 up to the day count, so it must hold at least that
             ' many entries.
             diaHora = lashoras(i)
@@ -147,7 +147,7 @@ Partial Public Class PonTrabajadorMensual
             ' With the default first day, Weekday returns 1 for Sunday through 7 for Saturday. A
             ' month repeats each weekday about four times, and the duplicate OR terms do not
             ' change the result.
-            contIntDia = Weekday(iterador2)
+            contIntDia = Weekday(lafecha)
             Select Case contIntDia
                 Case 1
                     diasemanaNum = diasemanaNum & " or DADIASSEMANA = '1'"
@@ -167,7 +167,7 @@ Partial Public Class PonTrabajadorMensual
 
             ' The date is kept as dd/MM/yyyy text and read back with CDate in the current culture.
             ' That culture must therefore read the day first, or later days shift.
-            iterador2 = CDate(iterador2).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
         Next
         ' Mid from position 4 drops the leading " or" (3 characters) of the first term. For
         ' example, " or DADIASSEMANA = '2' or DADIASSEMANA = '3'" becomes " and ( DADIASSEMANA =
@@ -180,13 +180,13 @@ Partial Public Class PonTrabajadorMensual
             ' SUM over no rows is NULL. Only workers with no open daily contract at this company
             ' and centre in the range pass this filter. ESTADO 'F' and 'C' do not count as open,
             ' and a NULL ESTADO does.
-            srtrab = " and (SELECT SUM(HORAS2) AS HORAS2       
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2       
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = '" & EMPRESAPT & "' and CENTRO = '" & valorCentro & "'and (fechainicio >= '" & finiTraMensual & "'" & "  and  fechainicio  <= '" & ffinTraMensual & "')   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = TRtrabajador  and EMPRESA = '" & EMPRESAPT & "') is null"
         Else
-            srtrab = ""
+            filtrolibre = ""
         End If
 
         ' The grid code below addresses columns 0 to 13 by position. Adding or reordering columns
@@ -207,7 +207,7 @@ Partial Public Class PonTrabajadorMensual
         FROM TRABAJADOR WHERE (trestructura = 'N' or trestructura is null) AND (trfijodiscontinuo IS NULL OR trfijodiscontinuo = 'N')
             AND (trTRABAJADOR is NOT null)  AND (trfijodiscontinuo is null or trfijodiscontinuo = 'N') and
             (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and trempresa = '" & EMPRESAPT & "' 
-            " & pp & " and trempresa = '" & EMPRESAPT & "' " & srtrab & "
+            " & vertrab & " and trempresa = '" & EMPRESAPT & "' " & filtrolibre & "
             ORDER BY TRNOMBRECOMPLETO "), ConexionSYDANIA)
         ' An empty name gives the pattern '%%', which matches every non-null name.
         cmd.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)

@@ -112,17 +112,17 @@ Partial Public Class PonTrabajadorMensual
         End If
 
         Dim dif = DateDiff(DateInterval.Day, CType(finiTraMensual, Date), CType(ffinTraMensual, Date), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
-        Dim fecun = finiTraMensual
+        Dim lafecha = finiTraMensual
         Dim NH As String = ""
         Dim dia_Sem As Integer
-        ' comllave starts as Nothing, and & treats Nothing as an empty string, so the first day
+        ' horascond starts as Nothing, and & treats Nothing as an empty string, so the first day
         ' appends cleanly.
-        Dim comllave
-        Dim comllavelibe As String = ""
+        Dim horascond
+        Dim diassemana As String = ""
         Dim clicon = " and cdidcliente = @cliente"
 
         ' dif counts both end dates, so 01/03 to 31/03 gives 30 + 1 = 31 passes. When ffin is
-        ' before fini the loop does not run, comllave and comllavelibe stay empty, and no hour or
+        ' before fini the loop does not run, horascond and diassemana stay empty, and no hour or
         ' weekday filter is applied.
         For b As Long = 1 To dif
             NH = lashoras(b)
@@ -131,108 +131,108 @@ Partial Public Class PonTrabajadorMensual
                 ' so a worker's HAHORA1..HAHORA2 range must contain the hour of every day in the
                 ' period. A value outside 0 to 24 adds nothing.
                 Case 0
-                    comllave = comllave & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
                 Case 1
-                    comllave = comllave & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                    horascond = horascond & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
                 Case 2
-                    comllave = comllave & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                    horascond = horascond & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
                 Case 3
-                    comllave = comllave & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                    horascond = horascond & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
                 Case 4
-                    comllave = comllave & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                    horascond = horascond & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
                 Case 5
-                    comllave = comllave & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                    horascond = horascond & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
                 Case 6
-                    comllave = comllave & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                    horascond = horascond & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
                 Case 7
-                    comllave = comllave & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                    horascond = horascond & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
                 Case 8
-                    comllave = comllave & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                    horascond = horascond & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
                 Case 9
-                    comllave = comllave & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                    horascond = horascond & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
                 Case 10
-                    comllave = comllave & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                    horascond = horascond & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
                 Case 11
-                    comllave = comllave & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                    horascond = horascond & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
                 Case 12
-                    comllave = comllave & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                    horascond = horascond & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
                 Case 13
-                    comllave = comllave & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                    horascond = horascond & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
                 Case 14
-                    comllave = comllave & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                    horascond = horascond & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
                 Case 15
-                    comllave = comllave & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                    horascond = horascond & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
                 Case 16
-                    comllave = comllave & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                    horascond = horascond & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
                 Case 17
-                    comllave = comllave & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                    horascond = horascond & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
                 Case 18
-                    comllave = comllave & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                    horascond = horascond & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
                 Case 19
-                    comllave = comllave & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                    horascond = horascond & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
                 Case 20
-                    comllave = comllave & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                    horascond = horascond & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
                 Case 21
-                    comllave = comllave & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                    horascond = horascond & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
                 Case 22
-                    comllave = comllave & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                    horascond = horascond & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
                 Case 23
-                    comllave = comllave & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                    horascond = horascond & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
                 Case 24
-                    comllave = comllave & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             End Select
 
             ' With FirstDayOfWeek.Sunday, Sunday is 1 and Saturday is 7, and DADIASSEMANA is
             ' matched using this numbering. Weekdays repeat within a month, so the OR list repeats
             ' terms without changing the result.
-            dia_Sem = Weekday(fecun, FirstDayOfWeek.Sunday)
+            dia_Sem = Weekday(lafecha, FirstDayOfWeek.Sunday)
             Select Case dia_Sem
                 Case 1
-                    comllavelibe = comllavelibe & " or DADIASSEMANA = '1'"
+                    diassemana = diassemana & " or DADIASSEMANA = '1'"
                 Case 2
-                    comllavelibe = comllavelibe & " or DADIASSEMANA = '2'"
+                    diassemana = diassemana & " or DADIASSEMANA = '2'"
                 Case 3
-                    comllavelibe = comllavelibe & " or DADIASSEMANA = '3'"
+                    diassemana = diassemana & " or DADIASSEMANA = '3'"
                 Case 4
-                    comllavelibe = comllavelibe & " or DADIASSEMANA = '4'"
+                    diassemana = diassemana & " or DADIASSEMANA = '4'"
                 Case 5
-                    comllavelibe = comllavelibe & " or DADIASSEMANA = '5'"
+                    diassemana = diassemana & " or DADIASSEMANA = '5'"
                 Case 6
-                    comllavelibe = comllavelibe & " or DADIASSEMANA = '6'"
+                    diassemana = diassemana & " or DADIASSEMANA = '6'"
                 Case 7
-                    comllavelibe = comllavelibe & " or DADIASSEMANA = '7'"
+                    diassemana = diassemana & " or DADIASSEMANA = '7'"
             End Select
-            ' fecun is kept as dd/MM/yyyy text and read back with CType, which parses using the
+            ' lafecha is kept as dd/MM/yyyy text and read back with CType, which parses using the
             ' current culture. The round trip therefore relies on that culture reading the day
             ' before the month.
-            fecun = CType(fecun, Date).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CType(lafecha, Date).AddDays(1).ToString("dd/MM/yyyy")
         Next
 
         ' Mid from position 4 drops the leading " or" so the list starts with a term. Each term is
         ' 22 characters long, so the 3000-character cap holds 136 days (22 * 136 - 3 = 2989). A
         ' longer period would cut a term in half.
-        If Not comllavelibe = "" Then
-            comllavelibe = " and ( " & Mid(comllavelibe, 4, 3000) & " )"
+        If Not diassemana = "" Then
+            diassemana = " and ( " & Mid(diassemana, 4, 3000) & " )"
         Else
-            comllavelibe = ""
+            diassemana = ""
         End If
-        Dim turnos
+        Dim filtrolibre
         ' SUM over no rows is NULL. Unless CheckBox1Libre is checked, only workers with no 'DIARIO
         ' DE CONTRATO' rows starting between @fini and @ffin (ESTADO other than F or C, or null)
         ' remain. A worker whose rows sum to 0 is still excluded.
         If Not CheckBox1Libre.Checked = True Then
-            turnos = " and (SELECT SUM(HORAS2) AS HORAS2       
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2       
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = @empresa and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa    ) is null"
         Else
-            turnos = ""
+            filtrolibre = ""
         End If
 
         ' Each UNION ALL branch covers one combination of the worker's rows in
         ' CLIENTESASOCIADOSTRA, DIASASOCIADOSTRA and HORASASOCIADASTRA. A joined table adds its
-        ' own filter (clicon, comllavelibe or comllave), and NOT IN drops workers who do have rows
+        ' own filter (clicon, diassemana or horascond), and NOT IN drops workers who do have rows
         ' in that table. UNION ALL keeps duplicates across branches, DISTINCT only acts inside one
         ' branch, and dense_rank restarts its numbering in each branch. Every branch must keep the
         ' same fifteen columns in the same order, because the grid below sets headers by position:
@@ -263,8 +263,8 @@ Partial Public Class PonTrabajadorMensual
         and ct.ctcentro = @centro AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & clicon & " " & comllave & "
-		" & comllavelibe & " " & vertrab & " " & turnos & " " & verfd & " " & verfd1 & "
+		" & clicon & " " & horascond & "
+		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & verfd1 & "
         " & existediariosart2 & " " & vrecha1 & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
@@ -288,7 +288,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null)  and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & turnos & " " & verfd & " " & verfd1 & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -320,7 +320,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null)  and ctCENTRO = @centro  AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & clicon & " " & vertrab & "  " & turnos & " " & verfd & " " & verfd1 & "
+		" & clicon & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -350,7 +350,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + N'%') 
-		" & comllavelibe & " " & vertrab & "  " & turnos & " " & verfd & " " & verfd1 & "
+		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -380,7 +380,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + N'%') 
-		" & comllave & " " & vertrab & "  " & turnos & " " & verfd & " " & verfd1 & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -411,7 +411,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and cdidcliente = @cliente
-		" & clicon & " " & comllave & " " & vertrab & "  " & turnos & " " & verfd & " " & verfd1 & "
+		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		" & existediariosart2 & " " & vrecha1 & "
@@ -439,7 +439,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null)  and ctCENTRO = @centro  AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & comllavelibe & " " & comllave & " " & vertrab & "  " & turnos & " " & verfd & " " & verfd1 & " 
+		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		" & existediariosart2 & " " & vrecha1 & "
@@ -468,7 +468,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & clicon & " " & comllavelibe & " " & vertrab & " " & turnos & " " & verfd & " " & verfd1 & "
+		" & clicon & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & verfd1 & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
 		" & existediariosart2 & " " & vrecha1 & "

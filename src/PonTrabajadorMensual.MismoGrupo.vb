@@ -15,7 +15,7 @@ Partial Public Class PonTrabajadorMensual
         Me.Cursor = Cursors.WaitCursor
 
         paso4 = 0
-        Dim libell, var2
+        Dim horascond, vertrab
 
         ' Any other text leaves valorCentro as it was from the previous run, since it is not reset
         ' here.
@@ -63,9 +63,9 @@ Partial Public Class PonTrabajadorMensual
 
         ' Restricts to one exact worker code at the current company.
         If Not TextBox1ptm.Text = "" Then
-            var2 = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = @empresa)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = @empresa)"
         Else
-            var2 = ""
+            vertrab = ""
         End If
 
         If CheckBox2ptm.Checked = True Then
@@ -103,11 +103,11 @@ Partial Public Class PonTrabajadorMensual
 
 
         ' Inclusive day count: a range from day 1 to day 30 gives 30.
-        Dim dtf As Long = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
-        Dim dtf2 = finiTraMensual
+        Dim diferenciaDias As Long = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
+        Dim lafecha = finiTraMensual
 
         Dim lashoras2 As String = ""
-        Dim tvsem As Integer = 0
+        Dim numdiadesemana As Integer = 0
         Dim dsem As String = ""
 
         ' Used only in branches that join CLIENTESASOCIADOSTRA, where it repeats the join's client
@@ -115,74 +115,74 @@ Partial Public Class PonTrabajadorMensual
         Dim wherecli1 = " and cdidcliente = @cliente"
 
         ' Builds two filters from every day of the inclusive range. Hour conditions are ANDed, so
-        ' one HORASASOCIADASTRA row must span every hour lashoras gives for days 1 to dtf. Weekday
+        ' one HORASASOCIADASTRA row must span every hour lashoras gives for days 1 to diferenciaDias. Weekday
         ' conditions are ORed, so a single DADIASSEMANA match on any day in the range is enough.
-        ' If ffin is before fini, dtf is zero or less, the loop does not run and neither filter is
+        ' If ffin is before fini, diferenciaDias is zero or less, the loop does not run and neither filter is
         ' applied.
-        For dtweek As Long = 1 To dtf
+        For dtweek As Long = 1 To diferenciaDias
 
             lashoras2 = lashoras(dtweek)
             ' A value of 0 is treated as hour 24. A value outside 0 to 24 adds no condition for
             ' that day.
             Select Case lashoras2
                 Case 0
-                    libell = libell & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
                 Case 1
-                    libell = libell & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                    horascond = horascond & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
                 Case 2
-                    libell = libell & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                    horascond = horascond & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
                 Case 3
-                    libell = libell & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                    horascond = horascond & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
                 Case 4
-                    libell = libell & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                    horascond = horascond & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
                 Case 5
-                    libell = libell & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                    horascond = horascond & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
                 Case 6
-                    libell = libell & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                    horascond = horascond & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
                 Case 7
-                    libell = libell & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                    horascond = horascond & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
                 Case 8
-                    libell = libell & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                    horascond = horascond & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
                 Case 9
-                    libell = libell & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                    horascond = horascond & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
                 Case 10
-                    libell = libell & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                    horascond = horascond & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
                 Case 11
-                    libell = libell & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                    horascond = horascond & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
                 Case 12
-                    libell = libell & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                    horascond = horascond & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
                 Case 13
-                    libell = libell & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                    horascond = horascond & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
                 Case 14
-                    libell = libell & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                    horascond = horascond & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
                 Case 15
-                    libell = libell & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                    horascond = horascond & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
                 Case 16
-                    libell = libell & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                    horascond = horascond & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
                 Case 17
-                    libell = libell & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                    horascond = horascond & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
                 Case 18
-                    libell = libell & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                    horascond = horascond & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
                 Case 19
-                    libell = libell & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                    horascond = horascond & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
                 Case 20
-                    libell = libell & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                    horascond = horascond & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
                 Case 21
-                    libell = libell & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                    horascond = horascond & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
                 Case 22
-                    libell = libell & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                    horascond = horascond & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
 
                 Case 23
-                    libell = libell & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                    horascond = horascond & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
                 Case 24
-                    libell = libell & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             End Select
 
 
             ' With vbSunday, Sunday is 1 and Saturday is 7; this numbering is what is compared
             ' with DADIASSEMANA.
-            tvsem = Weekday(dtf2, vbSunday)
-            Select Case tvsem
+            numdiadesemana = Weekday(lafecha, vbSunday)
+            Select Case numdiadesemana
                 Case 1
                     dsem = dsem & " or DADIASSEMANA = '1'"
                 Case 2
@@ -200,7 +200,7 @@ Partial Public Class PonTrabajadorMensual
             End Select
             ' The next date is written as dd/MM/yyyy text and read back by CDate on the next pass,
             ' so the current culture must read day before month.
-            dtf2 = CDate(dtf2).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
         Next
 
         ' Mid from position 4 drops the leading " or". A Monday-to-Wednesday range gives " and (
@@ -210,29 +210,29 @@ Partial Public Class PonTrabajadorMensual
             dsem = " and ( " & Mid(dsem, 4, 3000) & " )"
         End If
 
-        Dim query331
+        Dim filtrolibre
 
         ' Unless CheckBox1Libre is checked, a worker is kept only if the HORAS2 total is null.
         ' That means no open daily contract rows (ESTADO not F or C) starting in the range for
         ' this company and centre. SUM over no rows, or over rows with only null HORAS2, is null.
         If CheckBox1Libre.Checked = False Then
-            query331 = " and (SELECT SUM(HORAS2) AS HORAS2     
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2     
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = @empresa and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador    and EMPRESA = ct.ctempresa) is null"
         Else
-            query331 = ""
+            filtrolibre = ""
         End If
 
 
         ' The query is eight UNION ALL branches, one for each combination of the link tables
         ' CLIENTESASOCIADOSTRA, DIASASOCIADOSTRA and HORASASOCIADASTRA. Each branch joins the
         ' tables a worker has rows in and applies their filter: wherecli1 for the client, dsem for
-        ' weekdays, libell for hours. It uses NOT IN to require no rows in the other tables. A
+        ' weekdays, horascond for hours. It uses NOT IN to require no rows in the other tables. A
         ' worker with no rows in a table is unrestricted on that point and falls in exactly one
-        ' branch. Adding a link table would double the branches, and every shared filter (var2,
-        ' query331, verfd, buscadpto, ttra1) must appear in all of them. The client NOT IN checks
+        ' branch. Adding a link table would double the branches, and every shared filter (vertrab,
+        ' filtrolibre, verfd, buscadpto, ttra1) must appear in all of them. The client NOT IN checks
         ' any client, so a worker linked only to other clients matches no branch. RowNum is ranked
         ' inside each branch, per category by contract start, so numbering restarts in each
         ' branch. The final ORDER BY ctfechaini sorts the whole union.
@@ -259,8 +259,8 @@ Partial Public Class PonTrabajadorMensual
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = @empresa  and ct.ctcentro = @centro AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & libell & "
-		" & dsem & " " & var2 & " " & query331 & " " & verfd & " " & buscadpto & " " & ttra1 & "
+		" & wherecli1 & " " & horascond & "
+		" & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & " " & ttra1 & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -283,7 +283,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null)  and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -314,7 +314,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
+		" & wherecli1 & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -343,7 +343,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & dsem & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
+		" & dsem & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -372,7 +372,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & libell & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -403,7 +403,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = @cliente
-		" & wherecli1 & " " & libell & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & "
+		" & wherecli1 & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
 		
@@ -431,7 +431,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & dsem & " " & libell & " " & var2 & "  " & query331 & " " & verfd & " " & buscadpto & " 
+		" & dsem & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
 		
@@ -460,10 +460,10 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & dsem & " " & var2 & " " & query331 & " " & verfd & " " & buscadpto & "
+		" & wherecli1 & " " & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & " ORDER BY ctfechaini", ConexionSYDANIA)
-        ' @trabajador is added even when var2 is empty, and an unused parameter is accepted. An
+        ' @trabajador is added even when vertrab is empty, and an unused parameter is accepted. An
         ' empty name gives LIKE '%%', which matches every non-null name.
         comando11.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
         comando11.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)

@@ -21,7 +21,7 @@ Partial Public Class PonTrabajadorMensual
             Case "Sevilla"
                 valorCentro = "3"
         End Select
-        Dim buscadpto, condsqs3 As Object
+        Dim buscadpto, vertrab As Object
         ' Ticking the box, or department text not listed below, drops the department filter.
         If CheckBoxcatVPETT.Checked = False Then
             Select Case ComboBoxcatVPETTpt.Text
@@ -45,9 +45,9 @@ Partial Public Class PonTrabajadorMensual
         ' An empty code means no worker filter. A typed code matches only together with the
         ' company in EMPRESAPT.
         If TextBox1ptm.Text <> "" Then
-            condsqs3 = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = @empresa)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador AND TREMPRESA = @empresa)"
         Else
-            condsqs3 = ""
+            vertrab = ""
         End If
         If CheckBox2ptm.Checked = True Then vermens = " and (trfijodiscontinuo = 'N' or trfijodiscontinuo is null)" Else vermens = ""
         If CheckBox3ptm.Checked = True Then verfd = " and trfijodiscontinuo = 'S'" Else verfd = ""
@@ -74,17 +74,17 @@ Partial Public Class PonTrabajadorMensual
         verfd = verfd & vermens & condhoras
         Dim dias As Long
         Dim fecha1 As Object
-        Dim fecha1semana As String
-        Dim validor As Object
+        Dim diassemana As String
+        Dim filtrolibre As Object
         Dim valor, valor1 As String
-        Dim contahoras As Integer
+        Dim numdiadesemana As Integer
         Dim cond1, cond2 As Object
         ' The count includes both ends: a period from the 1st to the 30th gives 30 days.
         dias = DateDiff(DateInterval.Day, CDate(finiTraMensual), CDate(ffinTraMensual)) + 1
         fecha1 = finiTraMensual
         valor = ""
-        contahoras = 0
-        fecha1semana = ""
+        numdiadesemana = 0
+        diassemana = ""
         valor1 = ""
         cond1 = " and cdidcliente = @cliente"
         cond2 = " and cdidcliente = @cliente"
@@ -153,28 +153,28 @@ Partial Public Class PonTrabajadorMensual
             ' With vbSunday, Weekday gives Sunday = 1 through Saturday = 7, so DADIASSEMANA must
             ' use that numbering. The day terms are ORed, so a worker passes if any weekday in the
             ' period is among theirs, unlike the hours, which must all hold.
-            contahoras = Weekday(CDate(fecha1), vbSunday)
-            Select Case contahoras
+            numdiadesemana = Weekday(CDate(fecha1), vbSunday)
+            Select Case numdiadesemana
                 Case 1
-                    fecha1semana = fecha1semana & " or DADIASSEMANA = '1'"
+                    diassemana = diassemana & " or DADIASSEMANA = '1'"
 
                 Case 2
-                    fecha1semana = fecha1semana & " or DADIASSEMANA = '2'"
+                    diassemana = diassemana & " or DADIASSEMANA = '2'"
 
                 Case 3
-                    fecha1semana = fecha1semana & " or DADIASSEMANA = '3'"
+                    diassemana = diassemana & " or DADIASSEMANA = '3'"
 
                 Case 4
-                    fecha1semana = fecha1semana & " or DADIASSEMANA = '4'"
+                    diassemana = diassemana & " or DADIASSEMANA = '4'"
 
                 Case 5
-                    fecha1semana = fecha1semana & " or DADIASSEMANA = '5'"
+                    diassemana = diassemana & " or DADIASSEMANA = '5'"
 
                 Case 6
-                    fecha1semana = fecha1semana & " or DADIASSEMANA = '6'"
+                    diassemana = diassemana & " or DADIASSEMANA = '6'"
 
                 Case 7
-                    fecha1semana = fecha1semana & " or DADIASSEMANA = '7'"
+                    diassemana = diassemana & " or DADIASSEMANA = '7'"
 
             End Select
             ' The next date is kept as dd/MM/yyyy text and read back by CDate on the following
@@ -184,18 +184,18 @@ Partial Public Class PonTrabajadorMensual
         ' Mid from position 4 drops the leading " or" of the first term. A 31-day month gives 31
         ' terms of 22 characters, 682 in all, well under the 3000 taken, and 3000 covers up to 136
         ' days. The period needs at least one day, or the parentheses would be empty.
-        fecha1semana = " and ( " & Mid(fecha1semana, 4, 3000) & " )"
+        diassemana = " and ( " & Mid(diassemana, 4, 3000) & " )"
         ' When unticked, only workers with no active booked hours in the period at this company
         ' and centre pass. SUM is NULL when no row matches or every HORAS2 is NULL, and rows in
         ' state 'F' or 'C' are not counted as booked.
         If CheckBox1Libre.Checked = False Then
-            validor = " and (SELECT SUM(HORAS2) AS HORAS2      
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2      
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = @empresa and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador    and EMPRESA = ct.ctempresa) is null"
         Else
-            validor = ""
+            filtrolibre = ""
         End If
         ' The eight UNION ALL branches cover every mix of having rows or not in
         ' CLIENTESASOCIADOSTRA, DIASASOCIADOSTRA and HORASASOCIADASTRA. A table is inner-joined
@@ -227,7 +227,7 @@ Partial Public Class PonTrabajadorMensual
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & cond1 & " " & condhours & "
-		" & fecha1semana & " " & condsqs3 & " " & validor & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -250,7 +250,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -281,7 +281,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & cond1 & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
+		" & cond1 & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -310,7 +310,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & fecha1semana & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -339,7 +339,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
+		" & condhours & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -370,7 +370,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = @cliente
-		" & cond1 & " " & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & "
+		" & cond1 & " " & condhours & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		
@@ -398,7 +398,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & fecha1semana & " " & condhours & " " & condsqs3 & "  " & validor & " " & verfd & " " & buscadpto & " 
+		" & diassemana & " " & condhours & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -427,7 +427,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & cond1 & " " & fecha1semana & " " & condsqs3 & " " & validor & " " & verfd & " " & buscadpto & "
+		" & cond1 & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
         Db5.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
