@@ -14,8 +14,8 @@ Partial Public Class PonTrabajadorMensual2
         ' Every normal exit resets the cursor, including the two early exits after an empty
         ' result. Any new Exit Sub must reset it too.
         Cursor = Cursors.WaitCursor
-        Dim horascond, fechaus, buscardias, buscarhoras, buscadpto As Object
-        Dim daus As Long
+        Dim horascond, fechaus, filtrolibre, vertrab, buscadpto As Object
+        Dim diferenciaDias As Long
         ' The department filter applies only while CheckBoxcatVPETT is unchecked. Combo text
         ' outside the four listed values adds no department condition.
         If CheckBoxcatVPETT.Checked = False Then
@@ -46,9 +46,9 @@ Partial Public Class PonTrabajadorMensual2
         ' @trabajador is added to both commands even when this fragment is empty. SQL Server
         ' accepts a parameter the text never uses.
         If TextBox1ptm.Text <> "" Then
-            buscarhoras = " and (trabajador.trtrabajador = @trabajador)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador)"
         Else
-            buscarhoras = ""
+            vertrab = ""
         End If
 
         If CheckBox2ptm.Checked = True Then
@@ -73,11 +73,11 @@ Partial Public Class PonTrabajadorMensual2
 
         ' Counts the days of the period, both ends included. For example, the 1st to the 30th
         ' gives DateDiff 29, plus 1, so 30 days.
-        daus = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
+        diferenciaDias = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
 
         fechaus = finiTraMensual
 
-        Dim daws As Integer = 0
+        Dim numdiadesemana As Integer = 0
         Dim diassemext As String = ""
 
         ' HoraNuevPet 0 builds the same condition as 24, so midnight matches ranges ending at 24.
@@ -176,9 +176,9 @@ Partial Public Class PonTrabajadorMensual2
         ' so Sunday is 1 and Saturday is 7. A month repeats each weekday, so the same OR term
         ' appears several times, which does not change the result. Any period of 7 days or more
         ' covers all seven weekdays.
-        For diasxxx As Long = 1 To daus
-            daws = Weekday(fechaus)
-            Select Case daws
+        For diasxxx As Long = 1 To diferenciaDias
+            numdiadesemana = Weekday(fechaus)
+            Select Case numdiadesemana
                 Case 1
                     diassemext += " or DADIASSEMANA = '1'"
                 Case 2
@@ -215,14 +215,14 @@ Partial Public Class PonTrabajadorMensual2
             ' SUM over no rows yields NULL. The "is null" test therefore keeps only workers with
             ' no contract-diary hours at this centro inside the period.
             If CheckBox1Libre.Checked = True Then
-                buscardias = " and (SELECT SUM(HORAS2) AS HORAS2        
+                filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2        
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = '1' and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = trtrabajador    and EMPRESA = trempresa) is null"
 
             Else
-                buscardias = ""
+                filtrolibre = ""
             End If
 
             ' Horas2 sums the hours already recorded for the worker at this centro between @fini
@@ -240,7 +240,7 @@ Partial Public Class PonTrabajadorMensual2
         FROM TRABAJADOR WHERE (trestructura = 'N' or trestructura is null) 
             AND (trTRABAJADOR is NOT null)  AND (trfijodiscontinuo is null or trfijodiscontinuo = 'N') and
             (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and trempresa = '1' 
-            " & buscarhoras & " and trempresa = '1' " & buscardias & "
+            " & vertrab & " and trempresa = '1' " & filtrolibre & "
             ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
             ' Appending "" turns Nothing into an empty string, so every parameter gets a value.
             ' The dates go as text, and the server converts them to compare with fechainicio.
@@ -292,14 +292,14 @@ Partial Public Class PonTrabajadorMensual2
             ' Same free-hours test as above, but it matches RESTAURACION against the contract's
             ' worker and company.
             If CheckBox1Libre.Checked = True Then
-                buscardias = " and (SELECT SUM(HORAS2) AS HORAS2        
+                filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2        
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = '1' and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) AND IDTRABAJADOR = CT.cttrabajador and empresa = 1    and EMPRESA = ct.ctempresa) is null"
 
             Else
-                buscardias = ""
+                filtrolibre = ""
             End If
 
 
@@ -333,7 +333,7 @@ Partial Public Class PonTrabajadorMensual2
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		and cdidcliente = @cli " & horascond & "
-		" & diassemext & " " & buscarhoras & " " & buscardias & " " & verfd & " " & buscadpto & "
+		" & diassemext & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
@@ -352,7 +352,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
-        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & buscarhoras & "  " & buscardias & " " & verfd & " " & buscadpto & "
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -379,7 +379,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cli  " & buscarhoras & "  " & buscardias & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cli  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -403,7 +403,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diassemext & " " & buscarhoras & "  " & buscardias & " " & verfd & " " & buscadpto & "
+		" & diassemext & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -427,7 +427,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & horascond & " " & buscarhoras & "  " & buscardias & " " & verfd & " " & buscadpto & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -453,7 +453,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cli " & horascond & " " & buscarhoras & "  " & buscardias & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cli " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		
@@ -477,7 +477,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diassemext & " " & horascond & " " & buscarhoras & "  " & buscardias & " " & verfd & " " & buscadpto & "
+		" & diassemext & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -501,7 +501,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cli " & diassemext & " " & buscarhoras & " " & buscardias & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cli " & diassemext & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
             cmdvpp.Parameters.AddWithValue("@centro", valorCentro & "")

@@ -9,7 +9,7 @@ Partial Public Class PonTrabajadorMensual2
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Me.Cursor = Cursors.WaitCursor
-        Dim nexttt
+        Dim horascond
         ' If the combo text matches none of these centres, valorCentro keeps whatever value it
         ' already had.
         Select Case ComboBox2NPIpt.Text
@@ -50,11 +50,11 @@ Partial Public Class PonTrabajadorMensual2
         End If
 
         Dim nombre111
-        Dim buscador1
+        Dim vertrab
         If TextBox1ptm.Text <> "" Then
-            buscador1 = " and (trabajador.trtrabajador = @trabajador)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador)"
         Else
-            buscador1 = ""
+            vertrab = ""
         End If
 
         If CheckBox2ptm.Checked Then
@@ -81,8 +81,8 @@ Partial Public Class PonTrabajadorMensual2
         Dim diasFecha
         diasFecha = AsignacionVariables.finiTraMensual
         Dim salidas As String = ""
-        Dim diameslee As Integer = 0
-        Dim buscapor As String = ""
+        Dim numdiadesemana As Integer = 0
+        Dim diassemana As String = ""
         Dim sallidaas As String = ""
         Dim busclli111 = " and cdidcliente = '" & AsignacionVariables.CliTraMensual & "'"
         Dim busclli = " and cdidcliente = '" & AsignacionVariables.CliTraMensual & "'"
@@ -91,83 +91,83 @@ Partial Public Class PonTrabajadorMensual2
         ' Hour 0 builds the same condition as hour 24. A value outside 0 to 24 adds nothing.
         Select Case AsignacionVariables.HoraNuevPet
             Case 0
-                nexttt &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             Case 1
-                nexttt &= " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                horascond &= " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
             Case 2
-                nexttt &= " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                horascond &= " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
             Case 3
-                nexttt &= " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                horascond &= " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
             Case 4
-                nexttt &= " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                horascond &= " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
             Case 5
-                nexttt &= " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                horascond &= " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
             Case 6
-                nexttt &= " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                horascond &= " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
             Case 7
-                nexttt &= " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                horascond &= " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
             Case 8
-                nexttt &= " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                horascond &= " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
             Case 9
-                nexttt &= " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                horascond &= " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
             Case 10
-                nexttt &= " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                horascond &= " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
             Case 11
-                nexttt &= " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                horascond &= " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
             Case 12
-                nexttt &= " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                horascond &= " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
             Case 13
-                nexttt &= " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                horascond &= " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
             Case 14
-                nexttt &= " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                horascond &= " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
             Case 15
-                nexttt &= " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                horascond &= " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
             Case 16
-                nexttt &= " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                horascond &= " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
             Case 17
-                nexttt &= " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                horascond &= " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
             Case 18
-                nexttt &= " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                horascond &= " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
             Case 19
-                nexttt &= " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                horascond &= " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
             Case 20
-                nexttt &= " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                horascond &= " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
             Case 21
-                nexttt &= " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                horascond &= " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
             Case 22
-                nexttt &= " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                horascond &= " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
             Case 23
-                nexttt &= " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                horascond &= " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
             Case 24
-                nexttt &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
         End Select
 
         ' Adds one weekday condition per day in the range (Sunday = 1). Ranges longer than a week
         ' repeat weekdays, which makes no difference inside an OR list.
         For x = 1 To dias
-            diameslee = Weekday(CDate(diasFecha), FirstDayOfWeek.Sunday)
-            Select Case diameslee
+            numdiadesemana = Weekday(CDate(diasFecha), FirstDayOfWeek.Sunday)
+            Select Case numdiadesemana
                 Case 1
-                    buscapor += " or DADIASSEMANA = '1'"
+                    diassemana += " or DADIASSEMANA = '1'"
                 Case 2
-                    buscapor += " or DADIASSEMANA = '2'"
+                    diassemana += " or DADIASSEMANA = '2'"
                 Case 3
-                    buscapor += " or DADIASSEMANA = '3'"
+                    diassemana += " or DADIASSEMANA = '3'"
                 Case 4
-                    buscapor += " or DADIASSEMANA = '4'"
+                    diassemana += " or DADIASSEMANA = '4'"
                 Case 5
-                    buscapor += " or DADIASSEMANA = '5'"
+                    diassemana += " or DADIASSEMANA = '5'"
                 Case 6
-                    buscapor += " or DADIASSEMANA = '6'"
+                    diassemana += " or DADIASSEMANA = '6'"
                 Case 7
-                    buscapor += " or DADIASSEMANA = '7'"
+                    diassemana += " or DADIASSEMANA = '7'"
             End Select
             diasFecha = CDate(diasFecha).AddDays(1).ToString("dd/MM/yyyy")
         Next
         ' Mid from position 4 drops the leading " or". For example, " or DADIASSEMANA = '2' or
         ' DADIASSEMANA = '3'" becomes " DADIASSEMANA = '2' or DADIASSEMANA = '3'". This needs at
         ' least one day in the range.
-        buscapor = " and ( " & Mid(buscapor, 4, 3000) & " )"
+        diassemana = " and ( " & Mid(diassemana, 4, 3000) & " )"
 
         Dim filtrolibre
         ' Unless CheckBox1Libre is checked, only workers with no daily-contract hours in this
@@ -202,7 +202,7 @@ Partial Public Class PonTrabajadorMensual2
         FROM TRABAJADOR WHERE (trestructura = 'N' or trestructura is null) AND (trfijodiscontinuo IS NULL OR trfijodiscontinuo = 'N')
             AND (trTRABAJADOR is NOT null)  AND (trfijodiscontinuo is null or trfijodiscontinuo = 'N') and
             (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and trempresa = '1' 
-            " & buscador1 & " and trempresa = '1' " & filtrolibre & "
+            " & vertrab & " and trempresa = '1' " & filtrolibre & "
             ORDER BY TRNOMBRECOMPLETO ", ConexionSYDANIA)
         ' Appending "" turns a Nothing value into an empty string before it is passed as a
         ' parameter.
@@ -211,7 +211,7 @@ Partial Public Class PonTrabajadorMensual2
         buscar111.Parameters.AddWithValue("@ffin", AsignacionVariables.ffinTraMensual & "")
         buscar111.Parameters.AddWithValue("@cliente", AsignacionVariables.CliTraMensual & "")
         buscar111.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
-        ' This parameter is always added, but the query only refers to it when buscador1 adds the
+        ' This parameter is always added, but the query only refers to it when vertrab adds the
         ' worker-code condition.
         buscar111.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
 

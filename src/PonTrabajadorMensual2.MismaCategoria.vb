@@ -86,7 +86,7 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         ' The day count is inclusive. For 01/03 to 31/03, DateDiff gives 30, plus 1 makes 31
         ' passes of the loop.
         Dim diferenciaDias As Long = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
-        Dim DiaSemana = finiTraMensual
+        Dim lafecha = finiTraMensual
         Dim i = 0
         Dim SentBusRBDA = ""
         Dim SentBusRBHA = ""
@@ -156,7 +156,7 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         For countFecha As Long = 1 To diferenciaDias Step 1
 
             'A saber que fecha es cada dia
-            auxdiasemana = DateAndTime.Weekday(DiaSemana, FirstDayOfWeek.Sunday)
+            auxdiasemana = DateAndTime.Weekday(lafecha, FirstDayOfWeek.Sunday)
 
             'Monto el SQL con la condición de los días seleccionados
             Select Case auxdiasemana
@@ -182,7 +182,7 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
 
             ' The next date is stored as dd/MM/yyyy text and read back by CDate and Weekday under
             ' the current culture, so the loop depends on a day-first culture.
-            DiaSemana = CDate(DiaSemana).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
         Next
 
         ' Mid from position 4 drops the leading " or" of the first term. For example, " or

@@ -90,118 +90,118 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         End If
 
 
-        Dim respues, respuestas
+        Dim lafecha, horascond
         Dim ccc As Long
-        Dim respue As Long
+        Dim diferenciaDias As Long
         Dim diaFechini As String
         Dim Dia As Integer
-        Dim estedia As String
+        Dim diassemana As String
         Dim esteotrodia As String
 
         Dim Menganito3
 
-        respue = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
-        respues = finiTraMensual
+        diferenciaDias = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
+        lafecha = finiTraMensual
         diaFechini = ""
         Dia = 0
-        estedia = ""
+        diassemana = ""
         esteotrodia = ""
         Menganito3 = " and cdidcliente = '" & CliTraMensual & "'"
         Menganito = " and cdidcliente = '" & CliTraMensual & "'"
 
         Select Case HoraNuevPet
             Case 0
-                respuestas = respuestas & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             Case 1
-                respuestas = respuestas & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                horascond = horascond & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
             Case 2
-                respuestas = respuestas & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                horascond = horascond & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
             Case 3
-                respuestas = respuestas & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                horascond = horascond & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
             Case 4
-                respuestas = respuestas & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                horascond = horascond & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
             Case 5
-                respuestas = respuestas & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                horascond = horascond & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
             Case 6
-                respuestas = respuestas & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                horascond = horascond & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
             Case 7
-                respuestas = respuestas & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                horascond = horascond & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
             Case 8
-                respuestas = respuestas & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                horascond = horascond & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
             Case 9
-                respuestas = respuestas & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                horascond = horascond & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
             Case 10
-                respuestas = respuestas & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                horascond = horascond & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
             Case 11
-                respuestas = respuestas & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                horascond = horascond & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
             Case 12
-                respuestas = respuestas & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                horascond = horascond & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
             Case 13
-                respuestas = respuestas & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                horascond = horascond & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
             Case 14
-                respuestas = respuestas & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                horascond = horascond & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
             Case 15
-                respuestas = respuestas & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                horascond = horascond & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
             Case 16
-                respuestas = respuestas & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                horascond = horascond & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
             Case 17
-                respuestas = respuestas & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                horascond = horascond & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
             Case 18
-                respuestas = respuestas & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                horascond = horascond & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
             Case 19
-                respuestas = respuestas & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                horascond = horascond & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
             Case 20
-                respuestas = respuestas & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                horascond = horascond & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
             Case 21
-                respuestas = respuestas & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                horascond = horascond & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
             Case 22
-                respuestas = respuestas & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                horascond = horascond & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
             Case 23
-                respuestas = respuestas & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                horascond = horascond & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
             Case 24
-                respuestas = respuestas & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
         End Select
 
 
 
-        For ccc = 1 To respue
-            Dia = Weekday(respues)
+        For ccc = 1 To diferenciaDias
+            Dia = Weekday(lafecha)
 
             Select Case Dia
                 Case 1
-                    estedia = estedia & " or DADIASSEMANA = '1'"
+                    diassemana = diassemana & " or DADIASSEMANA = '1'"
                 Case 2
-                    estedia = estedia & " or DADIASSEMANA = '2'"
+                    diassemana = diassemana & " or DADIASSEMANA = '2'"
                 Case 3
-                    estedia = estedia & " or DADIASSEMANA = '3'"
+                    diassemana = diassemana & " or DADIASSEMANA = '3'"
                 Case 4
-                    estedia = estedia & " or DADIASSEMANA = '4'"
+                    diassemana = diassemana & " or DADIASSEMANA = '4'"
                 Case 5
-                    estedia = estedia & " or DADIASSEMANA = '5'"
+                    diassemana = diassemana & " or DADIASSEMANA = '5'"
                 Case 6
-                    estedia = estedia & " or DADIASSEMANA = '6'"
+                    diassemana = diassemana & " or DADIASSEMANA = '6'"
                 Case 7
-                    estedia = estedia & " or DADIASSEMANA = '7'"
+                    diassemana = diassemana & " or DADIASSEMANA = '7'"
             End Select
 
-            respues = CDate(respues).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
 
         Next
 
 
-        esteotrodia = " and ( " & Mid(estedia, 4, 3000) & " )"
+        esteotrodia = " and ( " & Mid(diassemana, 4, 3000) & " )"
 
 
-        Dim SinDoc
+        Dim filtrolibre
 
         If CheckBox1Libre.Checked = False Then
-            SinDoc = " and (SELECT SUM(HORAS2) AS HORAS2        
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2        
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = '1' and CENTRO = '" & valorCentro & "'and (fechainicio >= '" & finiTraMensual & "'  and  fechainicio  <= '" & ffinTraMensual & "')   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador    and EMPRESA = ct.ctempresa) is null"
         Else
-            SinDoc = ""
+            filtrolibre = ""
         End If
 
 
@@ -228,8 +228,8 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = '1'  and ct.ctcentro = '" & valorCentro & "'AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & respuestas & "
-		" & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & " " & Fulanito & "
+		" & Menganito3 & " " & horascond & "
+		" & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " " & Fulanito & "
 UNION ALL
 		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -252,7 +252,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
-        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -283,7 +283,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & Menganito3 & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -312,7 +312,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & esteotrodia & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & esteotrodia & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -341,7 +341,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -372,7 +372,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = '" & CliTraMensual & "'
-		" & Menganito3 & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & Menganito3 & " " & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 		
@@ -400,7 +400,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & esteotrodia & " " & respuestas & " " & ComTrabajador & "  " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & " 
+		" & esteotrodia & " " & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
 		
@@ -429,7 +429,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & SinDoc & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & " ORDER BY ctfechaini", ConexionSYDANIA)
 

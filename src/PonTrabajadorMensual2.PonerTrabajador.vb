@@ -91,8 +91,8 @@ Partial Public Class PonTrabajadorMensual2
 
         Dim trabajador As String
         trabajador = Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("TRTRABAJADOR").Value))
-        Dim numtrabajador As String
-        numtrabajador = Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("elnombre").Value))
+        Dim NOMTRABAJADOR As String
+        NOMTRABAJADOR = Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("elnombre").Value))
 
         ' With CheckBox1stra checked, the shared values are blanked instead of filled, but the
         ' success message and close still follow.

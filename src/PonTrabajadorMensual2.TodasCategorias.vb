@@ -85,12 +85,12 @@ Partial Public Class PonTrabajadorMensual2
         Dim Dif As Long
         ' The day count includes both ends: the 1st to the 7th of a month gives a DateDiff of 6,
         ' plus 1, so 7 passes. If the end date is before the start date, Dif is 0 or less, the
-        ' loop never runs and distdia stays empty.
+        ' loop never runs and diassemana stays empty.
         Dif = DateDiff(DateInterval.Day, CDate(finiTraMensual), CDate(ffinTraMensual)) + 1
 
         Dim fIni As Object = finiTraMensual
 
-        Dim distdia As String = ""
+        Dim diassemana As String = ""
         Dim muestraSemana As Integer = 0
 
         Dim muestradia As String = ""
@@ -103,61 +103,61 @@ Partial Public Class PonTrabajadorMensual2
         FiltrocliQ = " and cdidcliente = @cliente"
         xclientePT = " and cdidcliente = @cliente"
 
-        Dim WHF1 As Object
+        Dim horascond As Object
         ' Hour 0 is matched as 24, the same as hour 24. The worker's window from HAHORA1 to
         ' HAHORA2 must contain the hour, with both ends included. For a value outside 0 to 24,
-        ' WHF1 stays Nothing, which concatenates as an empty string, so no hour filter is applied.
+        ' horascond stays Nothing, which concatenates as an empty string, so no hour filter is applied.
         Select Case HoraNuevPet
             Case 0
-                WHF1 &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             Case 1
-                WHF1 &= " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                horascond &= " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
             Case 2
-                WHF1 &= " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                horascond &= " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
             Case 3
-                WHF1 &= " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                horascond &= " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
             Case 4
-                WHF1 &= " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                horascond &= " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
             Case 5
-                WHF1 &= " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                horascond &= " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
             Case 6
-                WHF1 &= " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                horascond &= " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
             Case 7
-                WHF1 &= " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                horascond &= " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
             Case 8
-                WHF1 &= " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                horascond &= " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
             Case 9
-                WHF1 &= " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                horascond &= " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
             Case 10
-                WHF1 &= " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                horascond &= " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
             Case 11
-                WHF1 &= " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                horascond &= " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
             Case 12
-                WHF1 &= " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                horascond &= " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
             Case 13
-                WHF1 &= " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                horascond &= " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
             Case 14
-                WHF1 &= " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                horascond &= " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
             Case 15
-                WHF1 &= " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                horascond &= " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
             Case 16
-                WHF1 &= " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                horascond &= " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
             Case 17
-                WHF1 &= " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                horascond &= " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
             Case 18
-                WHF1 &= " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                horascond &= " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
             Case 19
-                WHF1 &= " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                horascond &= " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
             Case 20
-                WHF1 &= " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                horascond &= " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
             Case 21
-                WHF1 &= " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                horascond &= " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
             Case 22
-                WHF1 &= " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                horascond &= " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
             Case 23
-                WHF1 &= " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                horascond &= " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
             Case 24
-                WHF1 &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond &= " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
         End Select
 
         ' Builds one weekday condition per day in the period, so only weekdays that fall inside
@@ -171,19 +171,19 @@ Partial Public Class PonTrabajadorMensual2
 
             Select Case muestraSemana
                 Case Is = 1
-                    distdia = distdia + " or DADIASSEMANA = '1'"
+                    diassemana = diassemana + " or DADIASSEMANA = '1'"
                 Case Is = 2
-                    distdia = distdia + " or DADIASSEMANA = '2'"
+                    diassemana = diassemana + " or DADIASSEMANA = '2'"
                 Case Is = 3
-                    distdia = distdia + " or DADIASSEMANA = '3'"
+                    diassemana = diassemana + " or DADIASSEMANA = '3'"
                 Case Is = 4
-                    distdia = distdia + " or DADIASSEMANA = '4'"
+                    diassemana = diassemana + " or DADIASSEMANA = '4'"
                 Case Is = 5
-                    distdia = distdia + " or DADIASSEMANA = '5'"
+                    diassemana = diassemana + " or DADIASSEMANA = '5'"
                 Case Is = 6
-                    distdia = distdia + " or DADIASSEMANA = '6'"
+                    diassemana = diassemana + " or DADIASSEMANA = '6'"
                 Case Is = 7
-                    distdia = distdia + " or DADIASSEMANA = '7'"
+                    diassemana = diassemana + " or DADIASSEMANA = '7'"
             End Select
 
             ' fIni is stored as day-first text and CDate parses it again on the next pass. This
@@ -197,7 +197,7 @@ Partial Public Class PonTrabajadorMensual2
         ' days. Example: a Tuesday and a Wednesday give " or DADIASSEMANA = '3' or DADIASSEMANA =
         ' '4'", which becomes " and (  DADIASSEMANA = '3' or DADIASSEMANA = '4' )". The loop must
         ' have added at least one term before this line.
-        distdia = " and ( " + Mid(distdia, 4, 3000) + " )"
+        diassemana = " and ( " + Mid(diassemana, 4, 3000) + " )"
 
 
         ' Unless CheckBox1Libre is ticked, a worker is kept only when this SUM is NULL. That
@@ -249,8 +249,8 @@ Partial Public Class PonTrabajadorMensual2
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = '1'  and ct.ctcentro = '" & valorCentro & "'AND" & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) " & vbCrLf &
                               "        and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & FiltrocliQ & " " & WHF1 & vbCrLf &
-                              "		" & distdia & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & FiltrocliQ & " " & horascond & vbCrLf &
+                              "		" & diassemana & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "UNION ALL" & vbCrLf &
                               "		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
@@ -333,7 +333,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and " & vbCrLf &
                               "        (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
-                              "		" & distdia & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & diassemana & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
@@ -362,7 +362,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and " & vbCrLf &
                               "        (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
-                              "		" & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & horascond & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
@@ -393,7 +393,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null " & vbCrLf &
                               "        and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and cdidcliente = @cliente" & vbCrLf &
-                              "		" & FiltrocliQ & " " & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & FiltrocliQ & " " & horascond & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
                               "		where DAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
@@ -421,7 +421,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND " & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & distdia & " " & WHF1 & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & " " & vbCrLf &
+                              "		" & diassemana & " " & horascond & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & " " & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
@@ -450,7 +450,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null " & vbCrLf &
                               "        and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & FiltrocliQ & " " & distdia & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & FiltrocliQ & " " & diassemana & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
                               "		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
         ' This parameter is added even when the worker box is empty and the SQL never mentions
