@@ -79,18 +79,18 @@ Partial Public Class PonTrabajadorMensual
         End If
 
         Dim LaFechaDiaA As String = "20000101"
-        Dim LaFechaDiaM As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("ctfechaini").Value)), 1, 2)
-        Dim LaFechaDiaD As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("ctfechaini").Value)), 4, 2)
+        Dim LaFechaDiaD As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("ctfechaini").Value)), 1, 2)
+        Dim LaFechaDiaM As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("ctfechaini").Value)), 4, 2)
         Dim LaFechaDiaY As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("ctfechaini").Value)), 7, 4)
-        Dim LaFechaDia As Object = LaFechaDiaY & LaFechaDiaD & LaFechaDiaM
+        Dim LaFechaDia As Object = LaFechaDiaY & LaFechaDiaM & LaFechaDiaD
 
         'establecemos la fecha inicio y fin de aquellos que no son contrato diario
         Dim FechaFinFila As Object
         For vv As Integer = 0 To DataGridViewRPNPTM.Rows.Count - 1
-            Dim FINidCLI As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.Rows(vv).Cells("ctfechaini").Value)), 1, 2)
-            Dim IDfFIN As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.Rows(vv).Cells("ctfechaini").Value)), 4, 2)
-            Dim IDfFINY As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.Rows(vv).Cells("ctfechaini").Value)), 7, 4)
-            FechaFinFila = IDfFINY & IDfFIN & FINidCLI
+            Dim DiaFila As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.Rows(vv).Cells("ctfechaini").Value)), 1, 2)
+            Dim MesFila As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.Rows(vv).Cells("ctfechaini").Value)), 4, 2)
+            Dim AnoFila As String = Mid(Trim(Convert.ToString(DataGridViewRPNPTM.Rows(vv).Cells("ctfechaini").Value)), 7, 4)
+            FechaFinFila = AnoFila & MesFila & DiaFila
         Next
         Dim IDTRABAJADOR As String = Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("TRTRABAJADOR").Value))
         Dim NOMTRABAJADOR As String = Trim(Convert.ToString(DataGridViewRPNPTM.CurrentRow.Cells("elnombre").Value))
