@@ -106,9 +106,8 @@ Partial Public Class PonTrabajadorMensual
         End If
         ' Only days in the year of stfechainicio are counted, for the same company, centre and
         ' client.
-        Dim ZafirCogeStringDia1 = stfechainicio
         Dim sqlcommandcDia1 As New SqlCommand("SELECT  DISTINCT  COUNT(distinct FECHAINICIO ) as TotalHoras2
-                                    FROM Restauracion WHERE year(fechainicio) = '" & Year(ZafirCogeStringDia1) & "'
+                                    FROM Restauracion WHERE year(fechainicio) = '" & Year(stfechainicio) & "'
                                     AND EMPRESA = @empresa AND CENTRO = @centro and tipocontrato = 'diario de contrato' and parteok = 'S'
                                     AND (ESTADO IS NULL OR ( ESTADO <> 'C' and ESTADO <> 'F' AND ESTADO <> 'P' ))  and idtrabajador = @idtrabajador
                                     and idcliente  = @idcliente", conection)
