@@ -435,9 +435,9 @@ UNION ALL
         ' not NULL.
         Db5.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
         Db5.Parameters.AddWithValue("@empresa", CStr(EMPRESAPT))
-        Db5.Parameters.AddWithValue("@centro", CStr(valorCentro))
-        Db5.Parameters.AddWithValue("@cliente", CStr(CliTraMensual))
-        Db5.Parameters.AddWithValue("@subcliente", CStr(SubTraMensual))
+        Db5.Parameters.AddWithValue("@centro", valorCentro)
+        Db5.Parameters.AddWithValue("@cliente", CliTraMensual)
+        Db5.Parameters.AddWithValue("@subcliente", SubTraMensual)
         ' The dates go as text. SQL Server converts them, like the date literals in the query,
         ' under the connection's date format.
         Db5.Parameters.AddWithValue("@fini", CStr(finiTraMensual))
