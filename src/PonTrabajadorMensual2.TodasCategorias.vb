@@ -461,7 +461,7 @@ Partial Public Class PonTrabajadorMensual2
         ' Appending "" turns Nothing into an empty string, so the parameter always carries a
         ' value. SqlClient does not send a parameter whose Value is Nothing, and the command would
         ' then fail.
-        cmd.Parameters.AddWithValue("@cliente", CStr(CliTraMensual & ""))
+        cmd.Parameters.AddWithValue("@cliente", CliTraMensual & "")
         ' Both dates are sent as text, so SQL Server converts them with the session's date format
         ' when comparing them with fechainicio.
         cmd.Parameters.AddWithValue("@fini", CStr(finiTraMensual & ""))
