@@ -210,16 +210,16 @@ Public Class Descansos
             ' Splitting by position assumes Value converts to text as dd/MM/yyyy: characters 1-2
             ' are the day, 4-5 the month and 7-10 the year. Under a culture with another short
             ' date order, or without leading zeros, these pieces come out wrong.
-            FechaIniDIA5 = CStr(Mid((Me.DateTimePicker1in.Value), 1, 2))
-            FechaIniMES5 = CStr(Mid((Me.DateTimePicker1in.Value), 4, 2))
-            fechaIniAno5 = CStr(Mid((Me.DateTimePicker1in.Value), 7, 4))
-            FechasalidaVP5 = CStr(Mid((Me.DateTimePicker2in.Value), 1, 2))
-            SalidaMesVP5 = CStr(Mid((Me.DateTimePicker2in.Value), 4, 2))
-            SalidaAnoVP5 = CStr(Mid((Me.DateTimePicker2in.Value), 7, 4))
+            FechaIniDIA5 = Mid((Me.DateTimePicker1in.Value), 1, 2)
+            FechaIniMES5 = Mid((Me.DateTimePicker1in.Value), 4, 2)
+            fechaIniAno5 = Mid((Me.DateTimePicker1in.Value), 7, 4)
+            FechasalidaVP5 = Mid((Me.DateTimePicker2in.Value), 1, 2)
+            SalidaMesVP5 = Mid((Me.DateTimePicker2in.Value), 4, 2)
+            SalidaAnoVP5 = Mid((Me.DateTimePicker2in.Value), 7, 4)
             ' The first ten characters are the date part as dd/MM/yyyy, used in the PDF text and
             ' in DSFECHAINI and DSFECHAFIN.
-            FechaIniT5 = CStr(Mid((Me.DateTimePicker1in.Value), 1, 10))
-            FechafinT5 = CStr(Mid((Me.DateTimePicker2in.Value), 1, 10))
+            FechaIniT5 = Mid((Me.DateTimePicker1in.Value), 1, 10)
+            FechafinT5 = Mid((Me.DateTimePicker2in.Value), 1, 10)
             Nombrefd = Trim(CStr(Me.DataGridViewRPNPTM.CurrentRow.Cells("trnombre").Value))
 
             ' The document name is built as worker id, "2", employee id, "INA", the start as
@@ -351,7 +351,7 @@ Public Class Descansos
             @fechafin,@fechaacc)", ConexionPrivavia)
             sasa1.Parameters.AddWithValue("@fechaini", FechaIniT5)
             sasa1.Parameters.AddWithValue("@trabajador", TrabajadorID)
-            sasa1.Parameters.AddWithValue("@empleado", CStr(AsignacionVariables.IDEmpleado))
+            sasa1.Parameters.AddWithValue("@empleado", AsignacionVariables.IDEmpleado)
             sasa1.Parameters.AddWithValue("@nombredoc", AsignacionVariables.PorraDoc & ".pdf")
             sasa1.Parameters.AddWithValue("@empresa", AsignacionVariables.valorEmpresa & "")
             sasa1.Parameters.AddWithValue("@fechafin", FechafinT5)
@@ -435,7 +435,7 @@ Public Class Descansos
             sasa4.Parameters.AddWithValue("@iddoc", iddoc)
             sasa4.Parameters.AddWithValue("@trabajador", TrabajadorID)
             sasa4.Parameters.AddWithValue("@fechamov", fechaServidor)
-            sasa4.Parameters.AddWithValue("@empleado", CStr(AsignacionVariables.IDEmpleado))
+            sasa4.Parameters.AddWithValue("@empleado", AsignacionVariables.IDEmpleado)
             sda4 = New SqlClient.SqlDataAdapter(sasa4)
             dbDataSet4 = New DataTable
             Try
@@ -457,12 +457,12 @@ Public Class Descansos
             Dim fesda As String
             Dim fesha As String
 
-            fesayz = CStr(Mid((Me.DateTimePicker1in.Value), 1, 2))
-            fesayz2 = CStr(Mid((Me.DateTimePicker2in.Value), 1, 2))
-            fesaym1 = CStr(Mid((Me.DateTimePicker1in.Value), 4, 2))
-            fesaym2 = CStr(Mid((Me.DateTimePicker2in.Value), 4, 2))
-            fesaya1 = CStr(Mid((Me.DateTimePicker1in.Value), 7, 4))
-            fesaya2 = CStr(Mid((Me.DateTimePicker2in.Value), 7, 4))
+            fesayz = Mid((Me.DateTimePicker1in.Value), 1, 2)
+            fesayz2 = Mid((Me.DateTimePicker2in.Value), 1, 2)
+            fesaym1 = Mid((Me.DateTimePicker1in.Value), 4, 2)
+            fesaym2 = Mid((Me.DateTimePicker2in.Value), 4, 2)
+            fesaya1 = Mid((Me.DateTimePicker1in.Value), 7, 4)
+            fesaya2 = Mid((Me.DateTimePicker2in.Value), 7, 4)
             ' Same dd/MM/yyyy text as FechaIniT5 and FechafinT5, rebuilt from the pickers.
             fesda = fesayz & "/" & fesaym1 & "/" & fesaya1
             fesha = fesayz2 & "/" & fesaym2 & "/" & fesaya2
@@ -549,7 +549,7 @@ Public Class Descansos
 
         ' Maps the delegation to its centre code. The combo accepts free text, and any other value
         ' leaves valorCentro as it was after the previous search.
-        Select Case CStr(ComboBox2NPIpt.Text)
+        Select Case ComboBox2NPIpt.Text
             Case "Madrid"
                 AsignacionVariables.valorCentro = "1"
             Case "Guadalajara"
@@ -704,12 +704,12 @@ Public Class Descansos
         Dim fesaya2
 
 
-        fesayz = CStr(Mid((Me.DateTimePicker1in.Value), 1, 2))
-        fesayz2 = CStr(Mid((Me.DateTimePicker2in.Value), 1, 2))
-        fesaym1 = CStr(Mid((Me.DateTimePicker1in.Value), 4, 2))
-        fesaym2 = CStr(Mid((Me.DateTimePicker2in.Value), 4, 2))
-        fesaya1 = CStr(Mid((Me.DateTimePicker1in.Value), 7, 4))
-        fesaya2 = CStr(Mid((Me.DateTimePicker2in.Value), 7, 4))
+        fesayz = Mid((Me.DateTimePicker1in.Value), 1, 2)
+        fesayz2 = Mid((Me.DateTimePicker2in.Value), 1, 2)
+        fesaym1 = Mid((Me.DateTimePicker1in.Value), 4, 2)
+        fesaym2 = Mid((Me.DateTimePicker2in.Value), 4, 2)
+        fesaya1 = Mid((Me.DateTimePicker1in.Value), 7, 4)
+        fesaya2 = Mid((Me.DateTimePicker2in.Value), 7, 4)
         ' The date is reordered as yyyyMMdd so that plain string comparison follows calendar
         ' order. Both strings always have eight digits, so comparing the text compares the dates.
         FechaSalida2 = fesaya1 & fesaym1 & fesayz
@@ -736,12 +736,12 @@ Public Class Descansos
         Dim fesaya1
         Dim fesaya2
 
-        fesayz = CStr(Mid((Me.DateTimePicker1in.Value), 1, 2))
-        fesayz2 = CStr(Mid((Me.DateTimePicker2in.Value), 1, 2))
-        fesaym1 = CStr(Mid((Me.DateTimePicker1in.Value), 4, 2))
-        fesaym2 = CStr(Mid((Me.DateTimePicker2in.Value), 4, 2))
-        fesaya1 = CStr(Mid((Me.DateTimePicker1in.Value), 7, 4))
-        fesaya2 = CStr(Mid((Me.DateTimePicker2in.Value), 7, 4))
+        fesayz = Mid((Me.DateTimePicker1in.Value), 1, 2)
+        fesayz2 = Mid((Me.DateTimePicker2in.Value), 1, 2)
+        fesaym1 = Mid((Me.DateTimePicker1in.Value), 4, 2)
+        fesaym2 = Mid((Me.DateTimePicker2in.Value), 4, 2)
+        fesaya1 = Mid((Me.DateTimePicker1in.Value), 7, 4)
+        fesaya2 = Mid((Me.DateTimePicker2in.Value), 7, 4)
         FechaSalida2 = fesaya1 & fesaym1 & fesayz
         fechasalida3 = fesaya2 & fesaym2 & fesayz2
 
