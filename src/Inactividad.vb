@@ -367,9 +367,9 @@ Public Class Inactividad
             @fechafin,@fechaacc)", ConexionPrivavia)
         nuevoBeneficiario3.Parameters.AddWithValue("@fechaini", CStr(venidaText))
         nuevoBeneficiario3.Parameters.AddWithValue("@trabajador", CStr(veltti))
-        nuevoBeneficiario3.Parameters.AddWithValue("@empleado", CStr(IDEmpleado))
+        nuevoBeneficiario3.Parameters.AddWithValue("@empleado", IDEmpleado)
         nuevoBeneficiario3.Parameters.AddWithValue("@nombredoc", CStr(PorraDoc & ".pdf"))
-        nuevoBeneficiario3.Parameters.AddWithValue("@empresa", CStr(valorEmpresa))
+        nuevoBeneficiario3.Parameters.AddWithValue("@empresa", valorEmpresa)
         nuevoBeneficiario3.Parameters.AddWithValue("@fechafin", CStr(salidaText))
         nuevoBeneficiario3.Parameters.AddWithValue("@fechaacc", fechaserver)
 
@@ -428,7 +428,7 @@ Public Class Inactividad
         nuevoDetalle.Parameters.AddWithValue("@iddoc", IDDOC)
         nuevoDetalle.Parameters.AddWithValue("@trabajador", CStr(veltti))
         nuevoDetalle.Parameters.AddWithValue("@fechamov", fechaserver)
-        nuevoDetalle.Parameters.AddWithValue("@empleado", CStr(IDEmpleado))
+        nuevoDetalle.Parameters.AddWithValue("@empleado", IDEmpleado)
         Dim sdpR As New SqlDataAdapter(nuevoDetalle)
         Dim dtnuevoDetalle As New DataTable
         Try
@@ -557,7 +557,7 @@ Public Class Inactividad
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		" & elqueseaSYDANIA & " " & verfd & " ORDER BY trnombrecompleto", ConexionSYDANIA)
-        comando6.Parameters.AddWithValue("@centro", CStr(valorCentro))
+        comando6.Parameters.AddWithValue("@centro", valorCentro)
         comando6.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
         comando6.Parameters.AddWithValue("@sydania", TextBox1ptm.Text)
 
