@@ -72,7 +72,7 @@ Partial Public Class INFORMACION
             @FECHA)", ConexionPrivavia)
         AñadeComando.Parameters.AddWithValue("@FECHA", FECHAACC)
         AñadeComando.Parameters.AddWithValue("@IDTRABAJADOR", CodigoSYDANIA)
-        AñadeComando.Parameters.AddWithValue("@IDEMPLEADO", CStr(IDEmpleado))
+        AñadeComando.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
         AñadeComando.Parameters.AddWithValue("@NOMBREDOC", NOMBREDOC)
         AñadeComando.Parameters.AddWithValue("@EMPRESA", emp)
         Dim AñadeAdaptador As New SqlDataAdapter(AñadeComando)
@@ -132,7 +132,7 @@ Partial Public Class INFORMACION
         ComandoCrear.Parameters.AddWithValue("@ID", ID)
         ComandoCrear.Parameters.AddWithValue("@IDTRABAJADOR", CodigoSYDANIA)
         ComandoCrear.Parameters.AddWithValue("@FECHA", FECHAACC)
-        ComandoCrear.Parameters.AddWithValue("@IDEMPLEADO", CStr(IDEmpleado))
+        ComandoCrear.Parameters.AddWithValue("@IDEMPLEADO", IDEmpleado)
         Dim AdaptadorCrear As New SqlDataAdapter(ComandoCrear)
         Dim TablaCrear As New DataTable
         Try
