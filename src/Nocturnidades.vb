@@ -139,7 +139,7 @@ Public Class Nocturnidades
         ' a click or Enter in the list. A code typed without pressing Enter is not used.
         comand.Parameters.AddWithValue("@cli", If(Cli, ""))
         ' TIPO goes in as text, which is why the grid loops match "0" to "5" as strings.
-        comand.Parameters.AddWithValue("@tipo", CStr(TIPONOC))
+        comand.Parameters.AddWithValue("@tipo", TIPONOC)
         comand.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
         comand.Parameters.AddWithValue("@centro", If(valorCentro, ""))
 
