@@ -632,7 +632,7 @@ select '6'
 
         ' This blocks a second instance of the absence dialog.
         If VerFormAbierto("NuevaAusencia") = True Then
-            MsgBox("Ya esta abierto este formulario", 64)
+            MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
         Else
             NuevaAusencia.ShowDialog()
         End If
@@ -645,7 +645,7 @@ select '6'
         ' The cursor is reset before the message, because the wait cursor was set above.
         If NumSS = "" Then Cursor = Cursors.Default : MsgBox("Selecciona un trabajador") : Exit Sub
         If VerFormAbierto("ComentariosTrabajador") = True Then
-            MsgBox("Ya esta abierto este formulario", 64)
+            MsgBox("Ya esta abierto este formulario", MsgBoxStyle.Information)
         Else
             ComentariosTrabajador.ShowDialog()
         End If
