@@ -52,12 +52,12 @@ Partial Public Class PonTrabajadorMensual2
             End If
         Next
         If contador = 0 Then
-            MsgBox("No se ha seleccionado ningun", 16)
+            MsgBox("No se ha seleccionado ningun", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
             Exit Sub
         End If
         If contador > 1 Then
-            MsgBox("Se han seleccionado varios trabajadores, solo uno por favor", 16)
+            MsgBox("Se han seleccionado varios trabajadores, solo uno por favor", MsgBoxStyle.Critical)
             Cursor = Cursors.Default
             Exit Sub
         End If
@@ -82,7 +82,7 @@ Partial Public Class PonTrabajadorMensual2
             ' "15/03/2019" becomes "20190315". Any row starting earlier than the selected one
             ' rejects the choice. The selected row and ties compare equal and pass.
             If fechaFinPonerNuevoTP > fechaFinPonerNuevoTP2 Then
-                MsgBox("Selecciona otro trabajados com mayor antiguedad", 16)
+                MsgBox("Selecciona otro trabajados com mayor antiguedad", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Exit Sub
             End If
@@ -111,7 +111,7 @@ Partial Public Class PonTrabajadorMensual2
         End If
 
 
-        MsgBox("Trabajador añadido con exito", 0 + 64)
+        MsgBox("Trabajador añadido con exito", MsgBoxStyle.OkOnly + MsgBoxStyle.Information)
         Cursor = Cursors.Default
         Me.Close()
 
