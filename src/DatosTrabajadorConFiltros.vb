@@ -68,7 +68,7 @@ Public Class DatosTrabajadorConFiltros
         If cn.State = ConnectionState.Open Then
             Me.Cursor = System.Windows.Forms.Cursors.Default
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
         End If
 
         ' The "b" flags are cleared on every click so a box unchecked since the last search drops
