@@ -28,7 +28,7 @@ Public Class TrabajadoresHoras
         If Conn3.State = ConnectionState.Open Then
             Cursor = Cursors.WaitCursor
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -121,7 +121,7 @@ Public Class TrabajadoresHoras
         Conn2.Open()
         If Conn2.State = ConnectionState.Open Then
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -223,7 +223,7 @@ Public Class TrabajadoresHoras
                 If Conn.State = ConnectionState.Open Then
                     Cursor = Cursors.WaitCursor
                 Else
-                    MsgBox("No se ha podido conectar al servidor", 16)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 End If
 
                 Try
@@ -304,7 +304,7 @@ Public Class TrabajadoresHoras
                 ListBox1.Visible = True
                 Conn2.Close()
             Else
-                MsgBox("No se ha podido conectar al servidor", 16)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Exit Sub
             End If
 
@@ -402,7 +402,7 @@ Public Class TrabajadoresHoras
             If Conn.State = ConnectionState.Open Then
                 Cursor = Cursors.WaitCursor
             Else
-                MsgBox("No se ha podido conectar al servidor", 16)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
 
 
@@ -441,7 +441,7 @@ Public Class TrabajadoresHoras
             If Conn.State = ConnectionState.Open Then
                 Cursor = Cursors.WaitCursor
             Else
-                MsgBox("No se ha podido conectar al servidor", 16)
+                MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Exit Sub
             End If
 
@@ -479,7 +479,7 @@ Public Class TrabajadoresHoras
         If Conn.State = ConnectionState.Open Then
             Cursor = Cursors.WaitCursor
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -539,7 +539,7 @@ Public Class TrabajadoresHoras
                 If Conn3.State = ConnectionState.Open Then
                     Cursor = Cursors.WaitCursor
                 Else
-                    MsgBox("No se ha podido conectar al servidor", 16)
+                    MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 End If
 
                 Try
