@@ -566,7 +566,7 @@ Public Class ControlAnticipos
         End If
 
         Dim textobox2 As String = "¿Estas seguro que quieres meter el anicipo en Net4 de los registros seleccionados?"
-        Dim res3 As MsgBoxResult = MsgBox(textobox2, 4)
+        Dim res3 As MsgBoxResult = MsgBox(textobox2, MsgBoxStyle.YesNo)
         If res3 = MsgBoxResult.Yes Then
             For x As Integer = 0 To DataGridViewanticipos.Rows.Count - 1
                 If DataGridViewanticipos.Rows(x).Selected = True Then
@@ -675,7 +675,7 @@ Public Class ControlAnticipos
                         sumo = System.Convert.ToInt32(adacmd9a.Rows(0).Item("vvvalor"))
                         MsgBox("Ya tiene anticipos el trabajador " & trabajadora & " de " & sumo, vbCritical)
                         Dim textobox3 As String = "¿Quieres sumarle este de " & cantidadd & "?"
-                        Dim res2 As MsgBoxResult = MsgBox(textobox3, 4)
+                        Dim res2 As MsgBoxResult = MsgBox(textobox3, MsgBoxStyle.YesNo)
                         If res2 = MsgBoxResult.No Then
                             Continue For
                         End If
@@ -819,7 +819,7 @@ Public Class ControlAnticipos
 
             '    fin rutina de meter anticipos
             Dim textobox1 As String = "¿Quieres mandar un correo a los trabajadores de los registros seleccionados diciendo que ya esta hecho?"
-            Dim res1b As MsgBoxResult = MsgBox(textobox1, 4)
+            Dim res1b As MsgBoxResult = MsgBox(textobox1, MsgBoxStyle.YesNo)
             If res1b = MsgBoxResult.Yes Then
                 For x As Integer = 0 To DataGridViewanticipos.Rows.Count - 1
                     If DataGridViewanticipos.Rows(x).Selected = True Then
