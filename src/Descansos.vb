@@ -188,20 +188,20 @@ Public Class Descansos
             End If
         Next
         If i = 0 Then
-            MsgBox("No se ha seleccionado ningun", 16)
+            MsgBox("No se ha seleccionado ningun", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
         If i > 1 Then
-            MsgBox("Se han seleccionado varios trabajadores, solo uno por favor", 16)
+            MsgBox("Se han seleccionado varios trabajadores, solo uno por favor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
         TrabajadorID = Trim(CStr(Me.DataGridViewRPNPTM.CurrentRow.Cells("TRTRABAJADOR").Value))
         NOM = Trim(CStr(Me.DataGridViewRPNPTM.CurrentRow.Cells("elnombre").Value))
         If Trim(Me.TextBox1in.Text) = "" Then
-            MsgBox("No has puesto la causa del descanso", 16)
+            MsgBox("No has puesto la causa del descanso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         Else
@@ -246,7 +246,7 @@ Public Class Descansos
             Try
                 reader = PdfWriter.GetInstance(WriteToPdfDoc, New FileStream(rutacapturas, FileMode.Create, FileAccess.Write, FileShare.None))
             Catch ex As Exception
-                MsgBox("No se ha podido crear el documento PDF" & vbLf & ex.Message, 16)
+                MsgBox("No se ha podido crear el documento PDF" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -332,7 +332,7 @@ Public Class Descansos
             Try
                 sda.Fill(dbDataSet)
             Catch exfecha As Exception
-                MsgBox("No se ha podido obtener la fecha del servidor", 16)
+                MsgBox("No se ha podido obtener la fecha del servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -389,7 +389,7 @@ Public Class Descansos
             Try
                 sda2.Fill(dbDataSet2)
             Catch exiddoc As Exception
-                MsgBox("No se ha podido obtener el ID DE DOCUMENTO", 16)
+                MsgBox("No se ha podido obtener el ID DE DOCUMENTO", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -418,7 +418,7 @@ Public Class Descansos
             Try
                 sda3.Fill(dbDataSet3)
             Catch excarg3 As Exception
-                MsgBox("No se ha podido añadir el DOCUMENTO" & vbLf & excarg3.Message, 16)
+                MsgBox("No se ha podido añadir el DOCUMENTO" & vbLf & excarg3.Message, MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
@@ -442,7 +442,7 @@ Public Class Descansos
                 sda4.Fill(dbDataSet4)
             Catch exdetajidoc As Exception
                 Me.Cursor = Cursors.Default
-                MsgBox("Error al insertr detalle del documento", 0)
+                MsgBox("Error al insertr detalle del documento", MsgBoxStyle.OkOnly)
                 Exit Sub
             End Try
 
@@ -519,7 +519,7 @@ Public Class Descansos
             Try
                 sda5.Fill(dbDataSet5)
             Catch exfechasasocia As Exception
-                MsgBox("No se ha podido añadir la fecha de inactivadad o esta ya metida", 16)
+                MsgBox("No se ha podido añadir la fecha de inactivadad o esta ya metida", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
