@@ -204,8 +204,8 @@ Public Class PonTrabajador
                         Dim cliente As String = Convert.ToString(dtDOBLE.Rows(0).Item("cliente"))
                         Dim categoria As String = Convert.ToString(dtDOBLE.Rows(0).Item("categoria"))
                         Dim idcliente As String = Convert.ToString(dtDOBLE.Rows(0).Item("idcliente"))
-                        Dim doc As String = Convert.ToString(dtDOBLE.Rows(0).Item("idcategoria"))
-                        Dim empresa As String = Trim(Convert.ToString(dtDOBLE.Rows(0).Item("TIPOCONTRATO")))
+                        Dim idcategoria As String = Convert.ToString(dtDOBLE.Rows(0).Item("idcategoria"))
+                        Dim tipocontrato As String = Trim(Convert.ToString(dtDOBLE.Rows(0).Item("TIPOCONTRATO")))
                         Dim horas As String = Convert.ToString(dtDOBLE.Rows(0).Item("HORAS"))
                         RESPUB = MsgBox("EL TRABAJADOR " & ResTrabajador & " YA TIENE UNA PETICION ASIGNADA EL MISMO DIA DE " & categoria & " EN " & cliente & ", CON " & horas & " HORAS ESTE DIA", MsgBoxStyle.YesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
                         ' Answering No cancels the whole assignment; nothing has been written yet.
