@@ -200,7 +200,7 @@ Public Class PonTrabajadorSinContrato
                         Dim delCat As String = Convert.ToString(dt8.Rows(0).Item("categoria"))
                         Dim idcliente As String = Convert.ToString(dt8.Rows(0).Item("idcliente"))
                         Dim idcategoria As String = Convert.ToString(dt8.Rows(0).Item("idcategoria"))
-                        Dim RespuPre As String = Trim(Convert.ToString(dt8.Rows(0).Item("TIPOCONTRATO")))
+                        Dim tipocontrato As String = Trim(Convert.ToString(dt8.Rows(0).Item("TIPOCONTRATO")))
                         Dim horaspeti As String = Convert.ToString(dt8.Rows(0).Item("HORAS"))
                         Dim Respu9 As MsgBoxResult = MsgBox("EL TRABAJADOR " + ResTrabajador + " YA TIENE UNA PETICION ASIGNADA EL MISMO DIA DE " + delCat + " EN " + delCli + ", CON " + horaspeti + " HORAS ESTE DIA",
                                                        MsgBoxStyle.YesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
