@@ -97,45 +97,45 @@ Public Class PonTrabajadorPC
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
-        Dim vatZ As New SqlClient.SqlCommand("SELECT TRNUMSS,TRNIF,trtelefmovil FROM dbo.Trabajador 
+        Dim cmdTrabajador As New SqlClient.SqlCommand("SELECT TRNUMSS,TRNIF,trtelefmovil FROM dbo.Trabajador 
         WHERE TRTRABAJADOR = @idtrabajador  and trempresa = '1' ", conection21)
-        vatZ.Parameters.AddWithValue("@idtrabajador", ValorSql(ResTrabajadorSYDANIA))
-        Dim vatZ2 As New SqlClient.SqlDataAdapter(vatZ)
-        Dim dataTevez As New DataTable
-        vatZ2.Fill(dataTevez)
-        If dataTevez.Rows.Count = 0 Then
+        cmdTrabajador.Parameters.AddWithValue("@idtrabajador", ValorSql(ResTrabajadorSYDANIA))
+        Dim daTrabajador As New SqlClient.SqlDataAdapter(cmdTrabajador)
+        Dim dtTrabajador As New DataTable
+        daTrabajador.Fill(dtTrabajador)
+        If dtTrabajador.Rows.Count = 0 Then
             conection21.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        DNI = Convert.ToString(dataTevez.Rows(0)("TRNIF"))
-        VarTelefMovil = Convert.ToString(dataTevez.Rows(0)("trtelefmovil"))
+        DNI = Convert.ToString(dtTrabajador.Rows(0)("TRNIF"))
+        VarTelefMovil = Convert.ToString(dtTrabajador.Rows(0)("trtelefmovil"))
         ' A worker without a social security number skips the incident lookup.
-        If IsDBNull(dataTevez.Rows(0)("TRNUMSS")) Then
+        If IsDBNull(dtTrabajador.Rows(0)("TRNUMSS")) Then
         Else
-            DNI = Convert.ToString(dataTevez.Rows(0)("TRNIF"))
-            NumSS = Convert.ToString(dataTevez.Rows(0)("TRNUMSS"))
+            DNI = Convert.ToString(dtTrabajador.Rows(0)("TRNIF"))
+            NumSS = Convert.ToString(dtTrabajador.Rows(0)("TRNUMSS"))
             ' Incidents live in the second database and are matched by social security number, not
             ' worker code.
-            Dim conection21CHERO As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionSYDANIA)
-            Dim conection22CHERO As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionPrivavia)
-            conection21CHERO.Open()
-            conection22CHERO.Open()
+            Dim cnTrabajadorSydaNia As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionSYDANIA)
+            Dim cnTrabajadorPrivavia As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionPrivavia)
+            cnTrabajadorSydaNia.Open()
+            cnTrabajadorPrivavia.Open()
             If conection21.State = ConnectionState.Open Then
                 Me.Cursor = Cursors.WaitCursor
             Else
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
-            Dim vatZCHERO As New SqlClient.SqlCommand(" SELECT FECHA, TIPOINCIDENCIA, DEPARTAMENTO, OBSERVACIONES, CLIENTE, USUARIO
+            Dim ComandoINC As New SqlClient.SqlCommand(" SELECT FECHA, TIPOINCIDENCIA, DEPARTAMENTO, OBSERVACIONES, CLIENTE, USUARIO
                                         FROM dbo.IncidenciasTrabajador
-                                        WHERE SSTRABAJADOR = @numss", conection22CHERO)
-            vatZCHERO.Parameters.AddWithValue("@numss", ValorSql(NumSS))
-            Dim vatZCHERO2 As New SqlClient.SqlDataAdapter(vatZCHERO)
-            Dim dataTevezCHERO As New DataTable
-            vatZCHERO2.Fill(dataTevezCHERO)
-            conection22CHERO.Close()
-            conection21CHERO.Close()
-            If dataTevezCHERO.Rows.Count() > 0 Then
+                                        WHERE SSTRABAJADOR = @numss", cnTrabajadorPrivavia)
+            ComandoINC.Parameters.AddWithValue("@numss", ValorSql(NumSS))
+            Dim daINC As New SqlClient.SqlDataAdapter(ComandoINC)
+            Dim dtINC As New DataTable
+            daINC.Fill(dtINC)
+            cnTrabajadorPrivavia.Close()
+            cnTrabajadorSydaNia.Close()
+            If dtINC.Rows.Count() > 0 Then
                 ' The incident dialog only informs; the assignment continues after it closes.
                 AlertaIncidencia.ShowDialog()
             End If
@@ -189,7 +189,7 @@ Public Class PonTrabajadorPC
                     Dim valorCAT = Convert.ToString(dataTrabaPC3.Rows(0)("categoria"))
                     Dim valorIDCLI = Convert.ToString(dataTrabaPC3.Rows(0)("idcliente"))
                     Dim valorIDCAT = Convert.ToString(dataTrabaPC3.Rows(0)("idcategoria"))
-                    Dim aaaCNP = Trim(Convert.ToString(dataTrabaPC3.Rows(0)("TIPOCONTRATO")))
+                    Dim tipocontrato = Trim(Convert.ToString(dataTrabaPC3.Rows(0)("TIPOCONTRATO")))
                     Dim valorHOR = Convert.ToString(dataTrabaPC3.Rows(0)("HORAS"))
                     Dim respuuestaHOY3 As MsgBoxResult = MsgBox("EL TRABAJADOR " & ResTrabajador & " YA TIENE UNA PETICION ASIGNADA EL MISMO DIA DE " & valorCAT & " EN " & valorCLI & ", CON " & valorHOR & " HORAS ESTE DIA", MsgBoxStyle.YesNo, "¿SE LA ASIGNAMOS TAMBIEN?")
                     ' Answering No cancels the whole assignment; the request is left unchanged.
@@ -216,20 +216,20 @@ Public Class PonTrabajadorPC
 
             ' Reassigning resets resuelta and confirmado to 'N' and cantidad to 1, so the request
             ' must be confirmed again.
-            Dim vatZDNI As New SqlClient.SqlCommand("update Restauracion
+            Dim Comando3 As New SqlClient.SqlCommand("update Restauracion
                                        set trabajador = @trabajador, idtrabajador = @idtrabajador, 
                                        resuelta='N', confirmado='N', cantidad = '1',  DNI = @dni
                                        from Restauracion where id = @id ", conection22)
-            vatZDNI.Parameters.AddWithValue("@trabajador", ValorSql(ResTrabajador))
-            vatZDNI.Parameters.AddWithValue("@idtrabajador", ValorSql(ResTrabajadorSYDANIA))
-            vatZDNI.Parameters.AddWithValue("@dni", ValorSql(DNI))
+            Comando3.Parameters.AddWithValue("@trabajador", ValorSql(ResTrabajador))
+            Comando3.Parameters.AddWithValue("@idtrabajador", ValorSql(ResTrabajadorSYDANIA))
+            Comando3.Parameters.AddWithValue("@dni", ValorSql(DNI))
             ' The request to update is identified by VatIDPC.
-            vatZDNI.Parameters.AddWithValue("@id", ValorSql(VatIDPC))
-            Dim vatZ2DNI As New SqlClient.SqlDataAdapter(vatZDNI)
-            Dim dataTevezDNI As New DataTable
+            Comando3.Parameters.AddWithValue("@id", ValorSql(VatIDPC))
+            Dim da3 As New SqlClient.SqlDataAdapter(Comando3)
+            Dim dt3 As New DataTable
             ' Fill is only used to execute the UPDATE. No rows come back, so the table stays
             ' empty.
-            vatZ2DNI.Fill(dataTevezDNI)
+            da3.Fill(dt3)
         Catch ex As Exception
             MsgBox("Error al asignar el trabajador a la peticion")
             conection22.Close()
@@ -263,14 +263,14 @@ Public Class PonTrabajadorPC
     ''' flags reset to 'N'.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim conection22CHERO As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionPrivavia)
-        conection22CHERO.Open()
+        Dim cnTrabajadorPrivavia As SqlClient.SqlConnection = New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        cnTrabajadorPrivavia.Open()
         Try
             Dim trabaPCBIS As New SqlClient.SqlCommand("update Restauracion
                                                     set trabajador = null, idtrabajador = '0', resuelta='N', confirmado='N', 
                                                     DNI = null
                                                     from Restauracion
-                                                    where id = @id ", conection22CHERO)
+                                                    where id = @id ", cnTrabajadorPrivavia)
             ' This uses ResID, while assignment uses VatIDPC. Both must name the same request.
             trabaPCBIS.Parameters.AddWithValue("@id", ValorSql(ResID))
             Dim trabaPCBIS2 As New SqlClient.SqlDataAdapter(trabaPCBIS)
@@ -280,7 +280,7 @@ Public Class PonTrabajadorPC
             MsgBox("Error al asignar el trabajador a la peticion")
             Exit Sub
         Finally
-            conection22CHERO.Close()
+            cnTrabajadorPrivavia.Close()
         End Try
         Me.Close()
     End Sub
