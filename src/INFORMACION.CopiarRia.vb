@@ -23,12 +23,12 @@ Partial Public Class INFORMACION
         Try
         ' Duplicates are detected by trnumss alone, so a worker already in company 6 under another
         ' number still blocks the copy.
-        Dim CefeConEmpresa6 As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @NumSS and trempresa = '6'", cnComp)
+        Dim cmdEmpresa6 As New SqlCommand("SELECT TRNUMSS FROM dbo.Trabajador WHERE trnumss = @NumSS and trempresa = '6'", cnComp)
         ' A Nothing NumSS is sent as an empty string, so the parameter always carries a value.
-        CefeConEmpresa6.Parameters.AddWithValue("@NumSS", If(NumSS, ""))
-        Dim ddbb6 As New SqlDataAdapter(CefeConEmpresa6)
+        cmdEmpresa6.Parameters.AddWithValue("@NumSS", If(NumSS, ""))
+        Dim da6 As New SqlDataAdapter(cmdEmpresa6)
         Dim dt6 As New DataTable
-        ddbb6.Fill(dt6)
+        da6.Fill(dt6)
         If dt6.Rows.Count = 0 Then
 
 
@@ -56,16 +56,16 @@ Partial Public Class INFORMACION
 
                 ' The maximum passes through a string before becoming an Integer. If company 6 has
                 ' no workers, ISNULL turns the NULL maximum into 0.
-                Dim codigo As Integer = Convert.ToString(dtcod.Rows(0).Item("trtrabajador6"))
-                codigo = codigo + 1
-                Dim cont_big As Integer = Convert.ToString(dtcod.Rows(0).Item("trcodigo6"))
-                cont_big = cont_big + 1
+                Dim Numero As Integer = Convert.ToString(dtcod.Rows(0).Item("trtrabajador6"))
+                Numero = Numero + 1
+                Dim Numero2 As Integer = Convert.ToString(dtcod.Rows(0).Item("trcodigo6"))
+                Numero2 = Numero2 + 1
 
                 MsgBox("Se va pasar el trabajar, este proceso va a tardar entre 10 y 15 minutos. Espera por favor.")
 
                 ' The column list and the SELECT list must stay in the same order and length. Each
                 ' value lands by position, not by name.
-                Dim Cod_Desde_No3002 As New SqlCommand("INSERT INTO [no3001].[dbo].[trabajador] ([trempresa]
+                Dim InsertaTrabajador As New SqlCommand("INSERT INTO [no3001].[dbo].[trabajador] ([trempresa]
       ,[trtrabajador]
       ,[TRCODIGO]
       ,[trapellido1]
@@ -300,8 +300,8 @@ Partial Public Class INFORMACION
       ,[PASADOTTI]
       ,[OKCONDICIONES]) 
 select '6'
-      ,'" & codigo & "'
-      ,'" & cont_big & "'
+      ,'" & Numero & "'
+      ,'" & Numero2 & "'
       ,[trapellido1]
       ,[trapellido2]
       ,[trnombre]
@@ -539,23 +539,23 @@ select '6'
     WHERE d.trnumss = t.trnumss AND d.trempresa = 6)", cnComp)
                 ' The copy reads only the company '1' row. NOT EXISTS repeats the company 6
                 ' duplicate check inside the insert itself.
-                Cod_Desde_No3002.Parameters.AddWithValue("@NumSS", If(NumSS, ""))
+                InsertaTrabajador.Parameters.AddWithValue("@NumSS", If(NumSS, ""))
 
 
                 ' ExecuteNonQuery runs the INSERT and returns the number of rows it added. dt1 is
                 ' not filled.
-                Dim Adaptervinpre As New SqlDataAdapter(Cod_Desde_No3002)
+                Dim da1 As New SqlDataAdapter(InsertaTrabajador)
                 Dim dt1 As New DataTable
                 ' 1000 seconds allows for the 10 to 15 minute run announced to the user. Any lower
                 ' value risks a timeout partway through.
-                Cod_Desde_No3002.CommandTimeout = 1000
-                Dim filas As Integer = Cod_Desde_No3002.ExecuteNonQuery()
+                InsertaTrabajador.CommandTimeout = 1000
+                Dim filas As Integer = InsertaTrabajador.ExecuteNonQuery()
                 cnComp.Close()
 
                 cnSYDANIA.Close()
-                ' codigo is shown only when the INSERT added a row; otherwise, for example when the
+                ' Numero is shown only when the INSERT added a row; otherwise, for example when the
                 ' worker does not exist in company '1', the user is told nothing was copied.
-                If filas = 0 Then MsgBox("No se ha copiado el trabajador", MsgBoxStyle.Exclamation) Else MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE GALVONOR: " & codigo)
+                If filas = 0 Then MsgBox("No se ha copiado el trabajador", MsgBoxStyle.Exclamation) Else MsgBox("A " & TRABAJADOR & " SE LE HA ASIGNADO EL NUEVO NUMERO DE TRABAJADOR DE GALVONOR: " & Numero)
 
             End If
         Else
@@ -611,17 +611,17 @@ select '6'
         cnComp.Open()
         ' An open contract is one with a NULL ctfechafinreal. The outer filters repeat NumSS and
         ' Fichero, so at most one row is returned.
-        Dim Evento As New SqlCommand("SELECT   distinct     trabajador.trnumss FROM trabajador 
+        Dim cmdContrato As New SqlCommand("SELECT   distinct     trabajador.trnumss FROM trabajador 
 						 where  EXISTS (select trnumss FROM contra INNER JOIN
                          trabajador ON contra.ctempresa = trabajador.trempresa AND contra.cttrabajador = trabajador.trtrabajador and ctfechafinreal is null and 
                          trnumss = @NumSS and ctempresa = @Fichero)
 						 and trnumss = @NumSS and trempresa = @Fichero", cnComp)
-        Evento.Parameters.AddWithValue("@NumSS", If(NumSS, ""))
-        Evento.Parameters.AddWithValue("@Fichero", If(Fichero, ""))
-        Dim Evento1 As New SqlDataAdapter(Evento)
-        Dim Evento2 As New DataTable
-        Evento1.Fill(Evento2)
-        If Evento2.Rows.Count = 0 Then
+        cmdContrato.Parameters.AddWithValue("@NumSS", If(NumSS, ""))
+        cmdContrato.Parameters.AddWithValue("@Fichero", If(Fichero, ""))
+        Dim daContrato As New SqlDataAdapter(cmdContrato)
+        Dim dtContrato As New DataTable
+        daContrato.Fill(dtContrato)
+        If dtContrato.Rows.Count = 0 Then
             MsgBox("No hay contrato compatible para crear ausencias")
             ' Every exit path must close cnComp and restore the cursor. The connection is only
             ' needed for this check.
