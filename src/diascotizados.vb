@@ -84,40 +84,40 @@ Public Class diascotizados
             dtLimpia.Rows.Clear()
         End If
 
-        Dim ss As String = ""
-        Dim psps As String = ""
-        Dim fin As String = ""
-        Dim av As String = ""
-        Dim asd As String = ""
-        Dim vnb As String = ""
-        Dim bmn As String = ""
-        Dim bnm As String = ""
-        Dim vcb As String = ""
+        Dim campodepartamento As String = ""
+        Dim innerdepartamento As String = ""
+        Dim grupodepartamento As String = ""
+        Dim aliasdepartamento As String = ""
+        Dim campocategoria As String = ""
+        Dim innercategoria As String = ""
+        Dim grupocategoria As String = ""
+        Dim aliascategoria As String = ""
+        Dim filtrodepartamento As String = ""
 
         ' Each optional fragment carries its own commas, so the select lists and both GROUP BY
-        ' clauses stay valid whether it is empty or filled. ss, fin and av must be set together,
-        ' or the grouping no longer matches the selected columns.
+        ' clauses stay valid whether it is empty or filled. campodepartamento, grupodepartamento and
+        ' aliasdepartamento must be set together, or the grouping no longer matches the selected columns.
         If ComboBoxDPTODZ.Text <> "" Then
-            vcb = " and c.ctcencli = @dpto"
-            ss = ",ccl.cclnombre"
-            psps = " INNER JOIN no3001.dbo.cencli ccl
+            filtrodepartamento = " and c.ctcencli = @dpto"
+            campodepartamento = ",ccl.cclnombre"
+            innerdepartamento = " INNER JOIN no3001.dbo.cencli ccl
         ON cl.clempresa = ccl.cclempresa 
         AND cl.clcentro = ccl.cclcentro 
         AND cl.clcodigo = ccl.cclcodigo
 		and c.ctcencli = ccl.cclcentrocliente"
-            fin = "cclnombre,"
-            av = "cclnombre as Departamento,"
+            grupodepartamento = "cclnombre,"
+            aliasdepartamento = "cclnombre as Departamento,"
         End If
         ' The category join is an inner join. With the box checked, contracts with no matching
         ' catego row drop out. A worker with several categories in a year gets one row per
         ' category, since canombre is part of every grouping.
         If Checkvercatego.Checked = True Then
 
-            asd = ",cat.canombre"
-            vnb = " INNER JOIN no3001.dbo.catego cat
+            campocategoria = ",cat.canombre"
+            innercategoria = " INNER JOIN no3001.dbo.catego cat
         ON c.ctcatepuesto = cat.cacodigo"
-            bmn = "canombre,"
-            bnm = "canombre as Categoría,"
+            grupocategoria = "canombre,"
+            aliascategoria = "canombre as Categoría,"
 
 
         End If
@@ -151,8 +151,8 @@ DiasUnicos AS (
         y.Año,
         d.FechaTrabajo,
         cl.clnombre
-        " & ss & "
-		" & asd & "
+        " & campodepartamento & "
+		" & campocategoria & "
     FROM contra c
     INNER JOIN no3001.dbo.trabajador t 
         ON c.cttrabajador = t.trtrabajador 
@@ -161,8 +161,8 @@ DiasUnicos AS (
         ON c.ctempresa = cl.clempresa 
         AND c.ctcentro = cl.clcentro 
         AND c.ctcliente = cl.clcodigo
-        " & psps & "
-		" & vnb & "
+        " & innerdepartamento & "
+		" & innercategoria & "
         
     INNER JOIN RangoAños y 
         ON c.ctfechaini <= y.FechaFinAnual
@@ -175,7 +175,7 @@ DiasUnicos AS (
               FROM sys.all_objects) AS x
         WHERE DATEADD(DAY, n, CASE WHEN c.ctfechaini > y.FechaInicioAnual THEN c.ctfechaini ELSE y.FechaInicioAnual END) BETWEEN y.FechaInicioAnual AND y.FechaFinAnual
     ) AS d
-    WHERE c.ctempresa = 1 " & vcb & "
+    WHERE c.ctempresa = 1 " & filtrodepartamento & "
      and c.ctcentro = '" & valorCentroVPPz & "' and c.ctcliente = @cliente  -- Filtro para el cliente específico
 ),
 DiasTrabajados AS (
@@ -185,13 +185,13 @@ DiasTrabajados AS (
         Nombre,
         Año,
         clnombre,
-        " & fin & "
-		" & bmn & "
+        " & grupodepartamento & "
+		" & grupocategoria & "
         MIN(FechaTrabajo) AS Primer_Contrato,  -- Fecha de inicio del primer día trabajado en el año
         MAX(FechaTrabajo) AS Ultimo_Contrato,     -- Fecha de fin del último día trabajado en el año
         COUNT(DISTINCT FechaTrabajo) AS Dias_Trabajados -- Cuenta días únicos trabajados
     FROM DiasUnicos
-    GROUP BY TrabajadorID, Nombre, Año," & fin & " " & bmn & " clnombre
+    GROUP BY TrabajadorID, Nombre, Año," & grupodepartamento & " " & grupocategoria & " clnombre
 )
 
 -- Pivote para mostrar los resultados por año
@@ -199,8 +199,8 @@ SELECT
     TrabajadorID,
     Nombre,
     clnombre as Cliente,
-    " & av & "
-	" & bnm & "
+    " & aliasdepartamento & "
+	" & aliascategoria & "
     MAX(CASE WHEN Año = 2023 THEN Dias_Trabajados ELSE NULL END) AS Dias_Trabajados_2023,
     MAX(CASE WHEN Año = 2023 THEN Primer_Contrato ELSE NULL END) AS Primer_Contrato_2023,
     MAX(CASE WHEN Año = 2023 THEN Ultimo_Contrato ELSE NULL END) AS Ultimo_Contrato_2023,
@@ -226,7 +226,7 @@ SELECT
     MAX(CASE WHEN Año = 2030 THEN Primer_Contrato ELSE NULL END) AS Primer_Contrato_2030,
     MAX(CASE WHEN Año = 2030 THEN Ultimo_Contrato ELSE NULL END) AS Ultimo_Contrato_2030
 FROM DiasTrabajados
-GROUP BY TrabajadorID, Nombre, " & fin & " " & bmn & " clnombre
+GROUP BY TrabajadorID, Nombre, " & grupodepartamento & " " & grupocategoria & " clnombre
 ORDER BY Nombre"
         Dim SqlCommand01 As New SqlCommand(sql003, ConexionSYDANIA)
         ' @cliente is the trimmed text of TextBox11PPz, not cliz. @dpto is always sent, but the
@@ -640,14 +640,14 @@ ORDER BY Nombre"
                 cent = 1
 
                 Dim Strempresa As String = ""
-                Dim qwe As String = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on clempresa = EMPRESA and clcentro = CENTRO and clcodigo = IDCLIENTE"
+                Dim cadenainner As String = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on clempresa = EMPRESA and clcentro = CENTRO and clcodigo = IDCLIENTE"
                 Strempresa = "AND clcentro = '" & valorCentroVPPz & "' and clempresa = 1"
-                qwe = ""
+                cadenainner = ""
 
                 ' The pattern has % on both sides, so it matches the text anywhere in the name. A
                 ' % or _ typed by the user also acts as a wildcard.
                 Dim sq = "SELECT distinct CLCODIGO, CLNOMBRE FROM CLIENTES 
-                                " & qwe & "
+                                " & cadenainner & "
                                 WHERE  (clientes.clbloqueado = N'N') AND CLEMPRESA = 1 AND CLCENTRO = '" & valorCentroVPPz & "' 
                                 AND CLNOMBRE  LIKE '%' + @nombre + '%' ORDER BY CLNOMBRE"
 
@@ -674,21 +674,21 @@ ORDER BY Nombre"
             Else
                 Dim sq = ""
                 Dim Strempresa As String = ""
-                Dim qwe As String = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on clempresa = EMPRESA and clcentro = CENTRO and clcodigo = IDCLIENTE"
-                Dim eee As String = "inner join PRIVAVIA.dbo.EMPLEADOS on IDEMPLEADO = ID"
-                Dim eee1 As String = ""
-                Dim eee2 As String = ""
-                eee = ""
-                eee2 = ""
+                Dim cadenainner As String = "inner join PRIVAVIA.dbo.DETALLEEMPLEADOS on clempresa = EMPRESA and clcentro = CENTRO and clcodigo = IDCLIENTE"
+                Dim innerempleado As String = "inner join PRIVAVIA.dbo.EMPLEADOS on IDEMPLEADO = ID"
+                Dim filtrodptousuario As String = ""
+                Dim wheredptousuario As String = ""
+                innerempleado = ""
+                wheredptousuario = ""
                 sq = vendedoresVP8
-                eee1 = " and DPTO = '" & Trim(AsignacionVariables.VarIDDPTOUsuario) & "'"
-                eee2 = "where DPTO = '" & Trim(AsignacionVariables.VarIDDPTOUsuario) & "'"
+                filtrodptousuario = " and DPTO = '" & Trim(AsignacionVariables.VarIDDPTOUsuario) & "'"
+                wheredptousuario = "where DPTO = '" & Trim(AsignacionVariables.VarIDDPTOUsuario) & "'"
 
                 Dim sq005 = "SELECT distinct CLCODIGO, CLNOMBRE, DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.centro from no3001.dbo.clientes 
                     inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = DETALLEEMPLEADOS.CENTRO
                     inner join PRIVAVIA.dbo.EMPLEADO on IDEMPLEADO = ID
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = '" & AsignacionVariables.valorEmpresaVPP & "' AND CLCENTRO = '" & valorCentroVPPz & "' 
-                                    AND CLNOMBRE  LIKE '%' + @nombre + '%' " & eee1 & " ORDER BY CLNOMBRE"
+                                    AND CLNOMBRE  LIKE '%' + @nombre + '%' " & filtrodptousuario & " ORDER BY CLNOMBRE"
 
                 Dim SqlCommand005 = New SqlCommand(sq005, ConexionPrivavia)
                 SqlCommand005.Parameters.AddWithValue("@nombre", TextBox8PPz.Text)
