@@ -239,9 +239,9 @@ Partial Public Class ControlEnvioSEPE
                             AgregarParametros(cmd3, nodoary, ElValorEmpresa, nodomes, nodoanno)
                             Dim dat_3 As SqlClient.SqlDataAdapter
                             dat_3 = New SqlClient.SqlDataAdapter(cmd3)
-                            Dim dni As New DataTable
+                            Dim dtcuantos As New DataTable
                             Try
-                                dat_3.Fill(dni)
+                                dat_3.Fill(dtcuantos)
                             Catch ex As Exception
                                 MsgBox("No se ha podido encontrar los datos del trabajador", MsgBoxStyle.Critical)
                                 Exit Sub
@@ -251,22 +251,22 @@ Partial Public Class ControlEnvioSEPE
                             Dim cmd10 As New SqlClient.SqlCommand("SELECT MAX(IDSEPE) IDSEPE FROM ENVIOSEPE", ConexionPrivavia)
                             Dim da_t10 As SqlClient.SqlDataAdapter
                             da_t10 = New SqlClient.SqlDataAdapter(cmd10)
-                            Dim relleno As New DataTable
+                            Dim dtmaxidsepe As New DataTable
                             Try
-                                da_t10.Fill(relleno)
+                                da_t10.Fill(dtmaxidsepe)
                             Catch ex As Exception
                                 MsgBox("No se ha podido conseguir un nuevo numero de registro de envios sepe", MsgBoxStyle.Critical)
                                 Cursor = Cursors.Default
                                 Exit Sub
                             End Try
 
-                            Dim doc As String
-                            ' The new IDSEPE is the current maximum plus one. doc is a String, and
+                            Dim idsepe As String
+                            ' The new IDSEPE is the current maximum plus one. idsepe is a String, and
                             ' the late-bound "+ 1" parses it as a number, so "41" becomes "42". On
                             ' an empty table, MAX returns NULL, which converts to "", and adding 1
                             ' to "" throws; the outer Try then ends the run.
-                            doc = Convert.ToString(relleno.Rows(0)("IDSEPE"))
-                            doc = doc + 1
+                            idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
+                            idsepe = idsepe + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -279,7 +279,7 @@ Partial Public Class ControlEnvioSEPE
                             ' representative's four children fill CIF through CIFAPE2, and the
                             ' company's three children fill EMPCIF, EMPCCC and EMPERE. Adding or
                             ' removing a column means shifting every later argument.
-                            AgregarParametros(cmd8, doc, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
+                            AgregarParametros(cmd8, idsepe, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
                                               nodorep, nodorep1, nodorep2, nodorep3, nodoemp, nodoemp1,
                                               nodoemp2, nodoary2, nodoary1, nodohuella, ELMail)
 
@@ -442,9 +442,9 @@ Partial Public Class ControlEnvioSEPE
                             AgregarParametros(cmd3, nodoary, ElValorEmpresa, nodomes, nodoanno)
                             Dim dat_3 As SqlClient.SqlDataAdapter
                             dat_3 = New SqlClient.SqlDataAdapter(cmd3)
-                            Dim dni As New DataTable
+                            Dim dtcuantos As New DataTable
                             Try
-                                dat_3.Fill(dni)
+                                dat_3.Fill(dtcuantos)
                             Catch ex As Exception
                                 MsgBox("No se ha podido encontrar los datos del trabajador", MsgBoxStyle.Critical)
                                 Exit Sub
@@ -453,18 +453,18 @@ Partial Public Class ControlEnvioSEPE
                             Dim cmd10 As New SqlClient.SqlCommand("SELECT MAX(IDSEPE) IDSEPE FROM ENVIOSEPE", ConexionPrivavia)
                             Dim da_t10 As SqlClient.SqlDataAdapter
                             da_t10 = New SqlClient.SqlDataAdapter(cmd10)
-                            Dim relleno As New DataTable
+                            Dim dtmaxidsepe As New DataTable
                             Try
-                                da_t10.Fill(relleno)
+                                da_t10.Fill(dtmaxidsepe)
                             Catch ex As Exception
                                 MsgBox("No se ha podido conseguir un nuevo numero de registro de envios sepe", MsgBoxStyle.Critical)
                                 Cursor = Cursors.Default
                                 Exit Sub
                             End Try
 
-                            Dim doc As String
-                            doc = Convert.ToString(relleno.Rows(0)("IDSEPE"))
-                            doc = doc + 1
+                            Dim idsepe As String
+                            idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
+                            idsepe = idsepe + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -475,7 +475,7 @@ Partial Public Class ControlEnvioSEPE
                             ' This insert fixes CODIGOERROR as '0' and RESULTADO as 'PROCESADO',
                             ' so there is one fewer parameter than in the incidence insert.
                             ' nodoary1 binds to @p15 (PERIODO) and nodoary2 is not passed.
-                            AgregarParametros(cmd8, doc, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
+                            AgregarParametros(cmd8, idsepe, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
                                               nodorep, nodorep1, nodorep2, nodorep3, nodoemp, nodoemp1,
                                               nodoemp2, nodoary1, nodohuella, ELMail)
                             Dim da_t2 As SqlClient.SqlDataAdapter
@@ -634,9 +634,9 @@ Partial Public Class ControlEnvioSEPE
                             AgregarParametros(cmd3, nodoary, ElValorEmpresa, nodomes, nodoanno)
                             Dim dat_3 As SqlClient.SqlDataAdapter
                             dat_3 = New SqlClient.SqlDataAdapter(cmd3)
-                            Dim dni As New DataTable
+                            Dim dtcuantos As New DataTable
                             Try
-                                dat_3.Fill(dni)
+                                dat_3.Fill(dtcuantos)
                             Catch ex As Exception
                                 MsgBox("No se ha podido encontrar los datos del trabajador", MsgBoxStyle.Critical)
                                 Exit Sub
@@ -645,18 +645,18 @@ Partial Public Class ControlEnvioSEPE
                             Dim cmd10 As New SqlClient.SqlCommand("SELECT MAX(IDSEPE) IDSEPE FROM ENVIOSEPE", ConexionPrivavia)
                             Dim da_t10 As SqlClient.SqlDataAdapter
                             da_t10 = New SqlClient.SqlDataAdapter(cmd10)
-                            Dim relleno As New DataTable
+                            Dim dtmaxidsepe As New DataTable
                             Try
-                                da_t10.Fill(relleno)
+                                da_t10.Fill(dtmaxidsepe)
                             Catch ex As Exception
                                 MsgBox("No se ha podido conseguir un nuevo numero de registro de envios sepe", MsgBoxStyle.Critical)
                                 Cursor = Cursors.Default
                                 Exit Sub
                             End Try
 
-                            Dim doc As String
-                            doc = Convert.ToString(relleno.Rows(0)("IDSEPE"))
-                            doc = doc + 1
+                            Dim idsepe As String
+                            idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
+                            idsepe = idsepe + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -664,7 +664,7 @@ Partial Public Class ControlEnvioSEPE
                         VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7
                         ,@p8,@p9,@p10,@p11,@p12,@p13
                         ,@p14,'0','PROCESADO',@p15,@p16,@p17)", ConexionPrivavia)
-                            AgregarParametros(cmd8, doc, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
+                            AgregarParametros(cmd8, idsepe, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
                                               nodorep, nodorep1, nodorep2, nodorep3, nodoemp, nodoemp1,
                                               nodoemp2, nodoary1, nodohuella, ELMail)
                             Dim da_t2 As SqlClient.SqlDataAdapter
@@ -811,9 +811,9 @@ Partial Public Class ControlEnvioSEPE
                             AgregarParametros(cmd3, nodoary, ElValorEmpresa, nodomes, nodoanno)
                             Dim dat_3 As SqlClient.SqlDataAdapter
                             dat_3 = New SqlClient.SqlDataAdapter(cmd3)
-                            Dim dni As New DataTable
+                            Dim dtcuantos As New DataTable
                             Try
-                                dat_3.Fill(dni)
+                                dat_3.Fill(dtcuantos)
                             Catch ex As Exception
                                 MsgBox("No se ha podido encontrar los datos del trabajador", MsgBoxStyle.Critical)
                                 Exit Sub
@@ -823,18 +823,18 @@ Partial Public Class ControlEnvioSEPE
                             Dim cmd10 As New SqlClient.SqlCommand("SELECT MAX(IDSEPE) IDSEPE FROM ENVIOSEPE", ConexionPrivavia)
                             Dim da_t10 As SqlClient.SqlDataAdapter
                             da_t10 = New SqlClient.SqlDataAdapter(cmd10)
-                            Dim relleno As New DataTable
+                            Dim dtmaxidsepe As New DataTable
                             Try
-                                da_t10.Fill(relleno)
+                                da_t10.Fill(dtmaxidsepe)
                             Catch ex As Exception
                                 MsgBox("No se ha podido conseguir un nuevo numero de registro de envios sepe", MsgBoxStyle.Critical)
                                 Cursor = Cursors.Default
                                 Exit Sub
                             End Try
 
-                            Dim doc As String
-                            doc = Convert.ToString(relleno.Rows(0)("IDSEPE"))
-                            doc = doc + 1
+                            Dim idsepe As String
+                            idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
+                            idsepe = idsepe + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -842,7 +842,7 @@ Partial Public Class ControlEnvioSEPE
                         VALUES (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7
                         ,@p8,@p9,@p10,@p11,@p12,@p13
                         ,@p14,@p15,'CON INCIDENCIA',@p16,@p17,@p18)", ConexionPrivavia)
-                            AgregarParametros(cmd8, doc, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
+                            AgregarParametros(cmd8, idsepe, CStr(Date.Now), nodoary, ElNombre, NOMBREACCESO, nodomes, nodoanno, ElValorEmpresa,
                                               nodorep, nodorep1, nodorep2, nodorep3, nodoemp, nodoemp1,
                                               nodoemp2, nodoary2, nodoary1, nodohuella, ELMail)
 
