@@ -168,9 +168,8 @@ Partial Public Class PonTrabajadorMensual
         If DataTableTraba6.Rows.Count > 0 Then
             ' Only the first matching row's NIF is used, and it is passed as both arguments.
             Dim PRLSDNI1 As String = Convert.ToString(DataTableTraba6.Rows(0).Item("TRNIF"))
-            Dim PRLSDNI2 As String = Convert.ToString(DataTableTraba6.Rows(0).Item("TRNIF"))
 
-            comprebaCurso(PRLSDNI1, PRLSDNI2)
+            comprebaCurso(PRLSDNI1, PRLSDNI1)
 
             ' puedehacercontrato is read right after comprebaCurso; a value of 0 blocks the choice
             ' just like having no course row.
