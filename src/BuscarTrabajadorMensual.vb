@@ -54,36 +54,36 @@ Public Class BuscarTrabajadorMensual
                 valorCentro = "46"
         End Select
 
-        Dim categoriaelegida
+        Dim buscadpto
         ' With "Ignorar categorías" checked, or an unlisted text in the combo, no department
         ' filter is added.
         If CheckBoxcatVPETT.Checked = False Then
             Select Case ComboBoxcatVPETTpt.Text
                 Case Is = "Sala"
-                    categoriaelegida = " and iddpto = '1'"
+                    buscadpto = " and iddpto = '1'"
                 Case Is = "Cocina"
-                    categoriaelegida = " and iddpto = '2'"
+                    buscadpto = " and iddpto = '2'"
                 Case Is = "Pisos"
-                    categoriaelegida = " and iddpto = '3'"
+                    buscadpto = " and iddpto = '3'"
                 Case Is = "Otros"
-                    categoriaelegida = " and iddpto > '3'"
+                    buscadpto = " and iddpto > '3'"
                 Case Else
-                    categoriaelegida = ""
+                    buscadpto = ""
             End Select
         Else
-            categoriaelegida = ""
+            buscadpto = ""
         End If
         ' Clears the table from the previous search before a new one is bound. On the first search
         ' DataSource is Nothing, so there is nothing to clear.
         dtLimpia = DataGridViewRPNPTM.DataSource
         If dtLimpia IsNot Nothing Then dtLimpia.Rows.Clear()
-        Dim elnombre
+        Dim vertrab
         ' The id filter is only added when the id box has text. The @trabajador parameter is still
         ' sent either way, and an unused parameter is accepted.
         If TextBox1ptm.Text <> "" Then
-            elnombre = " and (trabajador.trtrabajador = @trabajador)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador)"
         Else
-            elnombre = ""
+            vertrab = ""
         End If
         ' Every branch of the query appends this, so only fixed-discontinuous workers ever come
         ' back.
@@ -118,79 +118,79 @@ Public Class BuscarTrabajadorMensual
         ' runs 5 times.
         Dim diasdif = DateDiff(DateInterval.Day, d_start, d_end) + 1
         lafecha = FechaDesdeh
-        Dim lasformas = ""
+        Dim diaHora = ""
         Dim numdiadesemana = 0
-        Dim eldiac As String = ""
+        Dim diassemana As String = ""
         Dim diasemana = ""
-        Dim lasfiltrohp
-        Dim lasformas1
-        Dim lasformas11
+        Dim horascond
+        Dim clicon
+        Dim clicon2
 
         ' This limits the preferred-client join to CliTraMensual. It is only applied in branches
         ' that join CLIENTESASOCIADOSTRA.
-        lasformas1 = " and cdidcliente = '" & CliTraMensual & "'"
-        lasformas11 = " and cdidcliente = '" & CliTraMensual & "'"
+        clicon = " and cdidcliente = '" & CliTraMensual & "'"
+        clicon2 = " and cdidcliente = '" & CliTraMensual & "'"
         ' Runs once per day in the range. Each day adds one hour test and one weekday to the
         ' filters built below.
         For i As Long = 1 To diasdif
             ' The hour for day i comes from lashoras. Hour 0 and hour 24 both produce the '24'
             ' test, and a value outside 0 to 24 adds no test.
-            lasformas = lashoras(i)
+            diaHora = lashoras(i)
 
-            Select Case lasformas
+            Select Case diaHora
                 Case 0
-                    ' lasfiltrohp starts as Nothing, which & treats as an empty string. The tests
+                    ' horascond starts as Nothing, which & treats as an empty string. The tests
                     ' are joined with AND, so the worker's HAHORA1 to HAHORA2 span must cover the
                     ' hour of every day. With hours 9 and 14, the span must contain both 9 and 14.
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
                 Case 1
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                    horascond = horascond & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
                 Case 2
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                    horascond = horascond & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
                 Case 3
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                    horascond = horascond & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
                 Case 4
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                    horascond = horascond & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
                 Case 5
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                    horascond = horascond & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
                 Case 6
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                    horascond = horascond & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
                 Case 7
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                    horascond = horascond & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
                 Case 8
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                    horascond = horascond & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
                 Case 9
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                    horascond = horascond & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
                 Case 10
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                    horascond = horascond & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
                 Case 11
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                    horascond = horascond & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
                 Case 12
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                    horascond = horascond & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
                 Case 13
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                    horascond = horascond & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
                 Case 14
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                    horascond = horascond & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
                 Case 15
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                    horascond = horascond & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
                 Case 16
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                    horascond = horascond & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
                 Case 17
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                    horascond = horascond & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
                 Case 18
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                    horascond = horascond & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
                 Case 19
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                    horascond = horascond & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
                 Case 20
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                    horascond = horascond & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
                 Case 21
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                    horascond = horascond & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
                 Case 22
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                    horascond = horascond & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
                 Case 23
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                    horascond = horascond & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
                 Case 24
-                    lasfiltrohp = lasfiltrohp & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             End Select
             ' Weekday counts from Sunday by default: Sunday = 1 up to Saturday = 7. That is the
             ' numbering matched against DADIASSEMANA.
@@ -200,19 +200,19 @@ Public Class BuscarTrabajadorMensual
                 Case 1
                     ' Days are joined with OR, so a worker who accepts any one weekday of the
                     ' range qualifies. In ranges over 7 days the repeated weekdays are harmless.
-                    eldiac = eldiac + " or DADIASSEMANA = '1'"
+                    diassemana = diassemana + " or DADIASSEMANA = '1'"
                 Case 2
-                    eldiac = eldiac + " or DADIASSEMANA = '2'"
+                    diassemana = diassemana + " or DADIASSEMANA = '2'"
                 Case 3
-                    eldiac = eldiac + " or DADIASSEMANA = '3'"
+                    diassemana = diassemana + " or DADIASSEMANA = '3'"
                 Case 4
-                    eldiac = eldiac + " or DADIASSEMANA = '4'"
+                    diassemana = diassemana + " or DADIASSEMANA = '4'"
                 Case 5
-                    eldiac = eldiac + " or DADIASSEMANA = '5'"
+                    diassemana = diassemana + " or DADIASSEMANA = '5'"
                 Case 6
-                    eldiac = eldiac + " or DADIASSEMANA = '6'"
+                    diassemana = diassemana + " or DADIASSEMANA = '6'"
                 Case 7
-                    eldiac = eldiac + " or DADIASSEMANA = '7'"
+                    diassemana = diassemana + " or DADIASSEMANA = '7'"
 
 
 
@@ -226,17 +226,17 @@ Public Class BuscarTrabajadorMensual
         ' Drops the leading " or", which is the first 3 characters. Tuesday and Wednesday give "
         ' and (  DADIASSEMANA = '3' or DADIASSEMANA = '4' )". The two date handlers keep Hasta
         ' from falling before Desde, so normally at least one day is added.
-        eldiac = " and ( " + Mid(eldiac, 4, 3000) + " )"
-        Dim lastalspesadas
+        diassemana = " and ( " + Mid(diassemana, 4, 3000) + " )"
+        Dim filtrolibre
         If CheckBox1Libre.Checked = False Then
-            lastalspesadas = " and (SELECT SUM(HORAS2) AS HORAS2        
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2        
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = '1' and CENTRO = '" & valorCentro &
         "'and (fechainicio >= '" & FechaDesdeh & "'  and  fechainicio  <= '" & FechaHastah & "')   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador    and EMPRESA = ct.ctempresa) is null"
         Else
-            lastalspesadas = ""
+            filtrolibre = ""
         End If
 
 
@@ -274,8 +274,8 @@ Public Class BuscarTrabajadorMensual
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = '1'  and ct.ctcentro = '" & valorCentro & "'AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like '%' + @nombre + '%')
-		" & lasformas1 & " " & lasfiltrohp & "
-		" & eldiac & " " & elnombre & " " & lastalspesadas & " " & verfd & " " & categoriaelegida & " " & veirechazos & "
+		" & clicon & " " & horascond & "
+		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & " " & veirechazos & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre, ctcatepuesto,canombre, 
@@ -298,7 +298,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null)  and ctCENTRO = '" & valorCentro & "' AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
-        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & elnombre & "  " & lastalspesadas & " " & verfd & " " & categoriaelegida & "
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like '%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -329,7 +329,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = '" & valorCentro & "' AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like '%' + @nombre + '%')
-		" & lasformas1 & " " & elnombre & "  " & lastalspesadas & " " & verfd & " " & categoriaelegida & "
+		" & clicon & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -358,7 +358,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like '%' + @nombre + '%') 
-		" & eldiac & " " & elnombre & "  " & lastalspesadas & " " & verfd & " " & categoriaelegida & "
+		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -387,7 +387,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like '%' + @nombre + '%') 
-		" & lasfiltrohp & " " & elnombre & "  " & lastalspesadas & " " & verfd & " " & categoriaelegida & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -418,7 +418,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like '%' + @nombre + '%') and cdidcliente = '" & CliTraMensual & "'
-		" & lasformas1 & " " & lasfiltrohp & " " & elnombre & "  " & lastalspesadas & " " & verfd & " " & categoriaelegida & "
+		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
@@ -446,7 +446,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = '" & valorCentro & "' AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like '%' + @nombre + '%')
-		" & eldiac & " " & lasfiltrohp & " " & elnombre & "  " & lastalspesadas & " " & verfd & " " & categoriaelegida & " 
+		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
@@ -475,7 +475,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like '%' + @nombre + '%')
-		" & lasformas1 & " " & eldiac & " " & elnombre & " " & lastalspesadas & " " & verfd & " " & categoriaelegida & "
+		" & clicon & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & " ORDER BY ctfechaini", ConexionSYDANIA)
         CONSULTAAAATRABAJADOR.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
