@@ -94,21 +94,21 @@ Partial Public Class PonTrabajadorMensual
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) 
         AND @fini BETWEEN FECHAINICIO AND FECHAFIN)"
         End If
-        Dim vrecha1 As String = ""
-        Dim vrecha2 As String = ""
+        Dim veirechazos As String = ""
+        Dim mostrarechazo As String = ""
 
         ' The checkbox flips the same FECHASASOCIADASTRA test. Checked keeps only workers with a
         ' range covering @fini and marks them 'R'; unchecked excludes those workers. Either way
-        ' vrecha2 adds exactly one column, which the grid reads as column 14.
+        ' mostrarechazo adds exactly one column, which the grid reads as column 14.
         If CheckBox2vr.Checked = True Then
-            vrecha1 = " AND cttrabajador IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
+            veirechazos = " AND cttrabajador IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
 		where FIIDTRABAJADOR = CT.cttrabajador and @fini BETWEEN FIDESDE AND FIHASTA)"
-            vrecha2 = ", 'R' as rechazo"
+            mostrarechazo = ", 'R' as rechazo"
 
         Else
-            vrecha1 = " AND cttrabajador NOT IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
+            veirechazos = " AND cttrabajador NOT IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
 		where FIIDTRABAJADOR = CT.cttrabajador and @fini BETWEEN FIDESDE AND FIHASTA)"
-            vrecha2 = " ,'' as rechazo"
+            mostrarechazo = " ,'' as rechazo"
         End If
 
         Dim dif = DateDiff(DateInterval.Day, CType(finiTraMensual, Date), CType(ffinTraMensual, Date), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
@@ -251,7 +251,7 @@ Partial Public Class PonTrabajadorMensual
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -265,7 +265,7 @@ Partial Public Class PonTrabajadorMensual
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		" & clicon & " " & horascond & "
 		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & verfd1 & "
-        " & existediariosart2 & " " & vrecha1 & "
+        " & existediariosart2 & " " & veirechazos & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -280,7 +280,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -296,7 +296,7 @@ UNION ALL
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
-        " & existediariosart2 & " " & vrecha1 & "
+        " & existediariosart2 & " " & veirechazos & "
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
          trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -311,7 +311,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -325,7 +325,7 @@ UNION ALL
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
-        " & existediariosart2 & " " & vrecha1 & "
+        " & existediariosart2 & " " & veirechazos & "
 UNION ALL
 		SELECT distinct  dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -340,7 +340,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -355,7 +355,7 @@ UNION ALL
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
-        " & existediariosart2 & " " & vrecha1 & "
+        " & existediariosart2 & " " & veirechazos & "
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -370,7 +370,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -385,7 +385,7 @@ UNION ALL
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
-        " & existediariosart2 & " " & vrecha1 & "
+        " & existediariosart2 & " " & veirechazos & "
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -400,7 +400,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -414,7 +414,7 @@ UNION ALL
 		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
-		" & existediariosart2 & " " & vrecha1 & "
+		" & existediariosart2 & " " & veirechazos & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -429,7 +429,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -442,7 +442,7 @@ UNION ALL
 		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & verfd1 & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
-		" & existediariosart2 & " " & vrecha1 & "
+		" & existediariosart2 & " " & veirechazos & "
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -457,7 +457,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vrecha2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -471,7 +471,7 @@ UNION ALL
 		" & clicon & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & verfd1 & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
-		" & existediariosart2 & " " & vrecha1 & "
+		" & existediariosart2 & " " & veirechazos & "
         ORDER BY ctfechaini"
 
         Dim SQL1 As New Data.SqlClient.SqlCommand(condo1, ConexionSYDANIA)

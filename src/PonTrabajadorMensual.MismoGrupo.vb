@@ -86,19 +86,19 @@ Partial Public Class PonTrabajadorMensual
             verfd = ""
         End If
 
-        Dim ttra1 As String = "", ttra2 As String = ""
+        Dim veirechazos As String = "", mostrarechazo As String = ""
 
         ' A FECHASASOCIADASTRA row whose FIDESDE to FIHASTA span contains @fini marks a rejection.
         ' When checked, only those workers are listed, tagged 'R'; when unchecked, they are left
-        ' out. ttra2 adds the rechazo column in both cases, so the grid always has a column 14.
+        ' out. mostrarechazo adds the rechazo column in both cases, so the grid always has a column 14.
         If CheckBox2vr.Checked = True Then
-            ttra1 = " AND cttrabajador IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
+            veirechazos = " AND cttrabajador IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
 		where FIIDTRABAJADOR = CT.cttrabajador and @fini BETWEEN FIDESDE AND FIHASTA)"
-            ttra2 = ", 'R' as rechazo"
+            mostrarechazo = ", 'R' as rechazo"
         Else
-            ttra1 = " AND cttrabajador NOT IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
+            veirechazos = " AND cttrabajador NOT IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
 		where FIIDTRABAJADOR = CT.cttrabajador and @fini BETWEEN FIDESDE AND FIHASTA)"
-            ttra2 = " ,'' as rechazo"
+            mostrarechazo = " ,'' as rechazo"
         End If
 
 
@@ -112,7 +112,7 @@ Partial Public Class PonTrabajadorMensual
 
         ' Used only in branches that join CLIENTESASOCIADOSTRA, where it repeats the join's client
         ' condition.
-        Dim wherecli1 = " and cdidcliente = @cliente"
+        Dim clicon = " and cdidcliente = @cliente"
 
         ' Builds two filters from every day of the inclusive range. Hour conditions are ANDed, so
         ' one HORASASOCIADASTRA row must span every hour lashoras gives for days 1 to diferenciaDias. Weekday
@@ -228,11 +228,11 @@ Partial Public Class PonTrabajadorMensual
 
         ' The query is eight UNION ALL branches, one for each combination of the link tables
         ' CLIENTESASOCIADOSTRA, DIASASOCIADOSTRA and HORASASOCIADASTRA. Each branch joins the
-        ' tables a worker has rows in and applies their filter: wherecli1 for the client, dsem for
+        ' tables a worker has rows in and applies their filter: clicon for the client, dsem for
         ' weekdays, horascond for hours. It uses NOT IN to require no rows in the other tables. A
         ' worker with no rows in a table is unrestricted on that point and falls in exactly one
         ' branch. Adding a link table would double the branches, and every shared filter (vertrab,
-        ' filtrolibre, verfd, buscadpto, ttra1) must appear in all of them. The client NOT IN checks
+        ' filtrolibre, verfd, buscadpto, veirechazos) must appear in all of them. The client NOT IN checks
         ' any client, so a worker linked only to other clients matches no branch. RowNum is ranked
         ' inside each branch, per category by contract start, so numbering restarts in each
         ' branch. The final ORDER BY ctfechaini sorts the whole union.
@@ -248,7 +248,7 @@ Partial Public Class PonTrabajadorMensual
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -259,8 +259,8 @@ Partial Public Class PonTrabajadorMensual
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = @empresa  and ct.ctcentro = @centro AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & horascond & "
-		" & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & " " & ttra1 & "
+		" & clicon & " " & horascond & "
+		" & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & " " & veirechazos & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -275,7 +275,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -290,7 +290,7 @@ UNION ALL
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
          trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -305,7 +305,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -314,11 +314,11 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & clicon & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 UNION ALL
 		SELECT distinct  dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -333,7 +333,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -347,7 +347,7 @@ UNION ALL
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -362,7 +362,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -376,7 +376,7 @@ UNION ALL
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
-		where DAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
+		where DAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
@@ -392,7 +392,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -403,9 +403,9 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = @cliente
-		" & wherecli1 & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
-		where DAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
+		where DAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
@@ -421,7 +421,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -433,7 +433,7 @@ UNION ALL
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & dsem & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
-		where CDIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & "
+		where CDIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
 UNION ALL
 		SELECT  distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
@@ -449,7 +449,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & ttra2 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -460,9 +460,9 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & wherecli1 & " " & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & clicon & " " & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & ttra1 & " ORDER BY ctfechaini", ConexionSYDANIA)
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & " ORDER BY ctfechaini", ConexionSYDANIA)
         ' @trabajador is added even when vertrab is empty, and an unused parameter is accepted. An
         ' empty name gives LIKE '%%', which matches every non-null name.
         comando11.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
@@ -493,7 +493,7 @@ UNION ALL
         DataGridViewRPNPTM.DataSource = tablavacio2
         ' Column indexes follow the select list order. Column 8 is trtelefmovil, 10 trnif and 13
         ' trnombre, all hidden; 11 is ctfechaini and 12 is VECES. Reordering the select list or
-        ' dropping ttra2 shifts all of these.
+        ' dropping mostrarechazo shifts all of these.
         DataGridViewRPNPTM.Columns(0).HeaderText = "Num"
         DataGridViewRPNPTM.Columns(0).Width = 30
         DataGridViewRPNPTM.Columns(1).HeaderText = "FD"
@@ -526,7 +526,7 @@ UNION ALL
         DataGridViewRPNPTM.Columns(14).HeaderText = "Rechz"
         DataGridViewRPNPTM.Columns(14).Width = 40
 
-        ' Assumes exactly 15 columns, which holds because ttra2 always adds the last one.
+        ' Assumes exactly 15 columns, which holds because mostrarechazo always adds the last one.
         For emp = 0 To 14
             DataGridViewRPNPTM.Columns(emp).HeaderCell.Style.BackColor = Color.Orange
         Next

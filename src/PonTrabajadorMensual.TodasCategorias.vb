@@ -6,7 +6,7 @@ Partial Public Class PonTrabajadorMensual
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ' Starts as Nothing, which & treats as an empty string, so the first term begins with "
         ' AND".
-        Dim condhours As Object
+        Dim horascond As Object
         Cursor = Cursors.WaitCursor
         paso4 = 0
         ' Any other text leaves valorCentro holding whatever it held before, and the query uses
@@ -57,28 +57,28 @@ Partial Public Class PonTrabajadorMensual
             vermens = ""
             verfd = ""
         End If
-        Dim condhoras, vercontrato As String
-        condhoras = ""
-        vercontrato = ""
+        Dim veirechazos, mostrarechazo As String
+        veirechazos = ""
+        mostrarechazo = ""
         If CheckBox2vr.Checked = True Then
-            condhoras = " AND cttrabajador IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
+            veirechazos = " AND cttrabajador IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
 		where FIIDTRABAJADOR = CT.cttrabajador and @fini BETWEEN FIDESDE AND FIHASTA)"
             ' Every branch ends with this column, shown as column 14 (Rechz). All rows get 'R'
             ' when ticked and blank otherwise.
-            vercontrato = ", 'R' as rechazo"
+            mostrarechazo = ", 'R' as rechazo"
         Else
-            condhoras = " AND cttrabajador NOT IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
+            veirechazos = " AND cttrabajador NOT IN ( SELECT FIIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.FECHASASOCIADASTRA 
 		where FIIDTRABAJADOR = CT.cttrabajador and @fini BETWEEN FIDESDE AND FIHASTA)"
-            vercontrato = " ,'' as rechazo"
+            mostrarechazo = " ,'' as rechazo"
         End If
-        verfd = verfd & vermens & condhoras
+        verfd = verfd & vermens & veirechazos
         Dim dias As Long
         Dim fecha1 As Object
         Dim diassemana As String
         Dim filtrolibre As Object
         Dim valor, valor1 As String
         Dim numdiadesemana As Integer
-        Dim cond1, cond2 As Object
+        Dim clicon, clicon2 As Object
         ' The count includes both ends: a period from the 1st to the 30th gives 30 days.
         dias = DateDiff(DateInterval.Day, CDate(finiTraMensual), CDate(ffinTraMensual)) + 1
         fecha1 = finiTraMensual
@@ -86,8 +86,8 @@ Partial Public Class PonTrabajadorMensual
         numdiadesemana = 0
         diassemana = ""
         valor1 = ""
-        cond1 = " and cdidcliente = @cliente"
-        cond2 = " and cdidcliente = @cliente"
+        clicon = " and cdidcliente = @cliente"
+        clicon2 = " and cdidcliente = @cliente"
         Dim i As Long
         For i = 1 To dias
             ' lashoras is read from index 1 to dias, so it must hold one entry per day of the
@@ -100,55 +100,55 @@ Partial Public Class PonTrabajadorMensual
             Select Case valor
                 Case 0
                     ' Hour 0 is tested as 24, the same as Case 24.
-                    condhours = condhours & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
                 Case 1
-                    condhours = condhours & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                    horascond = horascond & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
                 Case 2
-                    condhours = condhours & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                    horascond = horascond & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
                 Case 3
-                    condhours = condhours & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                    horascond = horascond & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
                 Case 4
-                    condhours = condhours & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                    horascond = horascond & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
                 Case 5
-                    condhours = condhours & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                    horascond = horascond & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
                 Case 6
-                    condhours = condhours & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                    horascond = horascond & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
                 Case 7
-                    condhours = condhours & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                    horascond = horascond & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
                 Case 8
-                    condhours = condhours & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                    horascond = horascond & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
                 Case 9
-                    condhours = condhours & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                    horascond = horascond & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
                 Case 10
-                    condhours = condhours & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                    horascond = horascond & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
                 Case 11
-                    condhours = condhours & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                    horascond = horascond & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
                 Case 12
-                    condhours = condhours & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                    horascond = horascond & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
                 Case 13
-                    condhours = condhours & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                    horascond = horascond & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
                 Case 14
-                    condhours = condhours & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                    horascond = horascond & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
                 Case 15
-                    condhours = condhours & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                    horascond = horascond & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
                 Case 16
-                    condhours = condhours & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                    horascond = horascond & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
                 Case 17
-                    condhours = condhours & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                    horascond = horascond & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
                 Case 18
-                    condhours = condhours & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                    horascond = horascond & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
                 Case 19
-                    condhours = condhours & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                    horascond = horascond & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
                 Case 20
-                    condhours = condhours & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                    horascond = horascond & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
                 Case 21
-                    condhours = condhours & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                    horascond = horascond & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
                 Case 22
-                    condhours = condhours & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                    horascond = horascond & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
                 Case 23
-                    condhours = condhours & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                    horascond = horascond & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
                 Case 24
-                    condhours = condhours & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             End Select
             ' With vbSunday, Weekday gives Sunday = 1 through Saturday = 7, so DADIASSEMANA must
             ' use that numbering. The day terms are ORed, so a worker passes if any weekday in the
@@ -215,7 +215,7 @@ Partial Public Class PonTrabajadorMensual
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -226,7 +226,7 @@ Partial Public Class PonTrabajadorMensual
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = @empresa  and ct.ctcentro = @centro AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & cond1 & " " & condhours & "
+		" & clicon & " " & horascond & "
 		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
@@ -242,7 +242,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -272,7 +272,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -281,7 +281,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & cond1 & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & clicon & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -300,7 +300,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -329,7 +329,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -339,7 +339,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & condhours & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -359,7 +359,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -370,7 +370,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = @cliente
-		" & cond1 & " " & condhours & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		
@@ -388,7 +388,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -398,7 +398,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & diassemana & " " & condhours & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
+		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -416,7 +416,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cliente AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & vercontrato & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -427,7 +427,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & cond1 & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & clicon & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
         Db5.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
