@@ -44,7 +44,7 @@ Partial Public Class PonTrabajadorMensual2
         End If
 
 
-        Dim ComTrabajador, Fulanito, Menganito, Rechazo
+        Dim ComTrabajador, veirechazos, clicon2, mostrarechazo
 
         If TextBox1ptm.Text = "" Then
             ComTrabajador = ""
@@ -73,20 +73,20 @@ Partial Public Class PonTrabajadorMensual2
         End If
 
         If CheckBox2vr.Checked = True Then
-            Fulanito = "AND CT.cttrabajador IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+            veirechazos = "AND CT.cttrabajador IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
 left join  PRIVAVIA" & ModoSG2 & ".DBO.DOCUMENTOS on dsidtrabajador = idtrabajador and DSEMPRESA = EMPRESA 
 where(TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN')
 AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
 AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
-            Rechazo = ", 'R' as rechazo"
+            mostrarechazo = ", 'R' as rechazo"
 
         Else
-            Fulanito = "AND CT.cttrabajador not IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+            veirechazos = "AND CT.cttrabajador not IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
 left join  PRIVAVIA" & ModoSG2 & ".DBO.DOCUMENTOS on dsidtrabajador = idtrabajador and DSEMPRESA = EMPRESA 
 where(TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN')
 AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
 AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
-            Rechazo = ", '' as rechazo"
+            mostrarechazo = ", '' as rechazo"
         End If
 
 
@@ -98,7 +98,7 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         Dim diassemana As String
         Dim esteotrodia As String
 
-        Dim Menganito3
+        Dim clicon
 
         diferenciaDias = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
         lafecha = finiTraMensual
@@ -106,8 +106,8 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         Dia = 0
         diassemana = ""
         esteotrodia = ""
-        Menganito3 = " and cdidcliente = '" & CliTraMensual & "'"
-        Menganito = " and cdidcliente = '" & CliTraMensual & "'"
+        clicon = " and cdidcliente = '" & CliTraMensual & "'"
+        clicon2 = " and cdidcliente = '" & CliTraMensual & "'"
 
         Select Case HoraNuevPet
             Case 0
@@ -217,7 +217,7 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -228,8 +228,8 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = '1'  and ct.ctcentro = '" & valorCentro & "'AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & horascond & "
-		" & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " " & Fulanito & "
+		" & clicon & " " & horascond & "
+		" & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " " & veirechazos & "
 UNION ALL
 		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -244,7 +244,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -259,7 +259,7 @@ UNION ALL
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
          trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -274,7 +274,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -283,11 +283,11 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & clicon & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 UNION ALL
 		SELECT distinct  DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -302,7 +302,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -316,7 +316,7 @@ UNION ALL
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -331,7 +331,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -345,7 +345,7 @@ UNION ALL
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
-		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		where DAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
@@ -361,7 +361,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -372,9 +372,9 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = '" & CliTraMensual & "'
-		" & Menganito3 & " " & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & clicon & " " & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
-		where DAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		where DAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
 UNION ALL
 		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
@@ -390,7 +390,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -402,7 +402,7 @@ UNION ALL
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & esteotrodia & " " & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
-		where CDIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & "
+		where CDIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
@@ -418,7 +418,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = '" & CliTraMensual & "' AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022'
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & Rechazo & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -429,9 +429,9 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & Menganito3 & " " & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & clicon & " " & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
-		where HAIDTRABAJADOR = CT.cttrabajador ) " & Fulanito & " ORDER BY ctfechaini", ConexionSYDANIA)
+		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & " ORDER BY ctfechaini", ConexionSYDANIA)
 
         cmd.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
         cmd.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
