@@ -81,11 +81,11 @@ Partial Public Class PonTrabajadorMensual
         diferenciaDias = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
         lafecha = finiTraMensual
         Dim diaHora = ""
-        Dim contIntDia = 0
-        Dim wherehora = ""
-        Dim diasemanaNum = ""
-        Dim horiniejec = " and cdidcliente = '" & CliTraMensual & "'"
-        Dim horfinejec = " and cdidcliente = '" & CliTraMensual & "'"
+        Dim numdiadesemana = 0
+        Dim horascond = ""
+        Dim diassemana = ""
+        Dim clicon = " and cdidcliente = '" & CliTraMensual & "'"
+        Dim clicon2 = " and cdidcliente = '" & CliTraMensual & "'"
         For i = 1 To diferenciaDias
             ' lashoras is read from index 1 up to the day count, so it must hold at least that
             ' many entries.
@@ -94,75 +94,75 @@ Partial Public Class PonTrabajadorMensual
                 ' Hour 0 builds the same condition as hour 24, so midnight is checked against the
                 ' same range. Values outside 0 to 24 add no condition.
                 Case 0
-                    wherehora = wherehora & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
                 Case 1
-                    wherehora = wherehora & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                    horascond = horascond & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
                 Case 2
-                    wherehora = wherehora & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                    horascond = horascond & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
                 Case 3
-                    wherehora = wherehora & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                    horascond = horascond & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
                 Case 4
-                    wherehora = wherehora & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                    horascond = horascond & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
                 Case 5
-                    wherehora = wherehora & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                    horascond = horascond & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
                 Case 6
-                    wherehora = wherehora & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                    horascond = horascond & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
                 Case 7
-                    wherehora = wherehora & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                    horascond = horascond & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
                 Case 8
-                    wherehora = wherehora & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                    horascond = horascond & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
                 Case 9
-                    wherehora = wherehora & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                    horascond = horascond & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
                 Case 10
-                    wherehora = wherehora & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                    horascond = horascond & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
                 Case 11
-                    wherehora = wherehora & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                    horascond = horascond & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
                 Case 12
-                    wherehora = wherehora & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                    horascond = horascond & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
                 Case 13
-                    wherehora = wherehora & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                    horascond = horascond & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
                 Case 14
-                    wherehora = wherehora & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                    horascond = horascond & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
                 Case 15
-                    wherehora = wherehora & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                    horascond = horascond & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
                 Case 16
-                    wherehora = wherehora & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                    horascond = horascond & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
                 Case 17
-                    wherehora = wherehora & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                    horascond = horascond & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
                 Case 18
-                    wherehora = wherehora & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                    horascond = horascond & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
                 Case 19
-                    wherehora = wherehora & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                    horascond = horascond & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
                 Case 20
-                    wherehora = wherehora & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                    horascond = horascond & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
                 Case 21
-                    wherehora = wherehora & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                    horascond = horascond & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
                 Case 22
-                    wherehora = wherehora & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                    horascond = horascond & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
                 Case 23
-                    wherehora = wherehora & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                    horascond = horascond & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
                 Case 24
-                    wherehora = wherehora & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             End Select
             ' With the default first day, Weekday returns 1 for Sunday through 7 for Saturday. A
             ' month repeats each weekday about four times, and the duplicate OR terms do not
             ' change the result.
-            contIntDia = Weekday(lafecha)
-            Select Case contIntDia
+            numdiadesemana = Weekday(lafecha)
+            Select Case numdiadesemana
                 Case 1
-                    diasemanaNum = diasemanaNum & " or DADIASSEMANA = '1'"
+                    diassemana = diassemana & " or DADIASSEMANA = '1'"
                 Case 2
-                    diasemanaNum = diasemanaNum & " or DADIASSEMANA = '2'"
+                    diassemana = diassemana & " or DADIASSEMANA = '2'"
                 Case 3
-                    diasemanaNum = diasemanaNum & " or DADIASSEMANA = '3'"
+                    diassemana = diassemana & " or DADIASSEMANA = '3'"
                 Case 4
-                    diasemanaNum = diasemanaNum & " or DADIASSEMANA = '4'"
+                    diassemana = diassemana & " or DADIASSEMANA = '4'"
                 Case 5
-                    diasemanaNum = diasemanaNum & " or DADIASSEMANA = '5'"
+                    diassemana = diassemana & " or DADIASSEMANA = '5'"
                 Case 6
-                    diasemanaNum = diasemanaNum & " or DADIASSEMANA = '6'"
+                    diassemana = diassemana & " or DADIASSEMANA = '6'"
                 Case 7
-                    diasemanaNum = diasemanaNum & " or DADIASSEMANA = '7'"
+                    diassemana = diassemana & " or DADIASSEMANA = '7'"
             End Select
 
             ' The date is kept as dd/MM/yyyy text and read back with CDate in the current culture.
@@ -172,7 +172,7 @@ Partial Public Class PonTrabajadorMensual
         ' Mid from position 4 drops the leading " or" (3 characters) of the first term. For
         ' example, " or DADIASSEMANA = '2' or DADIASSEMANA = '3'" becomes " and ( DADIASSEMANA =
         ' '2' or DADIASSEMANA = '3' )".
-        diasemanaNum = " and ( " & Mid(diasemanaNum, 4, 3000) & " )"
+        diassemana = " and ( " & Mid(diassemana, 4, 3000) & " )"
 
         paso4 = 1
 
