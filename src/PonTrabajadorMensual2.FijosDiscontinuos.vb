@@ -75,17 +75,17 @@ Partial Public Class PonTrabajadorMensual2
         End If
 
         ''' No mostramos trabajadores de restaurante por días.
-        Dim dias As Long
+        Dim diferenciaDias As Long
         ' Day count includes both ends. For example, the 1st to the 7th gives 7 days.
-        dias = DateDiff(DateInterval.Day, AsignacionVariables.finiTraMensual, AsignacionVariables.ffinTraMensual) + 1
-        Dim diasFecha
-        diasFecha = AsignacionVariables.finiTraMensual
+        diferenciaDias = DateDiff(DateInterval.Day, AsignacionVariables.finiTraMensual, AsignacionVariables.ffinTraMensual) + 1
+        Dim lafecha
+        lafecha = AsignacionVariables.finiTraMensual
         Dim salidas As String = ""
         Dim numdiadesemana As Integer = 0
         Dim diassemana As String = ""
         Dim sallidaas As String = ""
-        Dim busclli111 = " and cdidcliente = '" & AsignacionVariables.CliTraMensual & "'"
-        Dim busclli = " and cdidcliente = '" & AsignacionVariables.CliTraMensual & "'"
+        Dim clicon = " and cdidcliente = '" & AsignacionVariables.CliTraMensual & "'"
+        Dim clicon2 = " and cdidcliente = '" & AsignacionVariables.CliTraMensual & "'"
         Dim buscapa1
 
         ' Hour 0 builds the same condition as hour 24. A value outside 0 to 24 adds nothing.
@@ -144,8 +144,8 @@ Partial Public Class PonTrabajadorMensual2
 
         ' Adds one weekday condition per day in the range (Sunday = 1). Ranges longer than a week
         ' repeat weekdays, which makes no difference inside an OR list.
-        For x = 1 To dias
-            numdiadesemana = Weekday(CDate(diasFecha), FirstDayOfWeek.Sunday)
+        For x = 1 To diferenciaDias
+            numdiadesemana = Weekday(CDate(lafecha), FirstDayOfWeek.Sunday)
             Select Case numdiadesemana
                 Case 1
                     diassemana += " or DADIASSEMANA = '1'"
@@ -162,7 +162,7 @@ Partial Public Class PonTrabajadorMensual2
                 Case 7
                     diassemana += " or DADIASSEMANA = '7'"
             End Select
-            diasFecha = CDate(diasFecha).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
         Next
         ' Mid from position 4 drops the leading " or". For example, " or DADIASSEMANA = '2' or
         ' DADIASSEMANA = '3'" becomes " DADIASSEMANA = '2' or DADIASSEMANA = '3'". This needs at
@@ -186,7 +186,7 @@ Partial Public Class PonTrabajadorMensual2
         ' Horas2 adds up daily-contract hours in the centre and date range. VECES counts this
         ' worker's daily-contract shifts with the client. An empty name box matches every name,
         ' because the pattern becomes '%%'.
-        Dim buscar111 As New SqlCommand("SELECT '1' AS num,'N' as trfijodiscontinuo,TRTRABAJADOR,TRNOMBRECOMPLETO as elnombre,
+        Dim cmd As New SqlCommand("SELECT '1' AS num,'N' as trfijodiscontinuo,TRTRABAJADOR,TRNOMBRECOMPLETO as elnombre,
             '' as ctcliente,'' as clnombre, '' as ctcatepuesto,'' as canombre, trtelefmovil  
         ,(SELECT SUM(HORAS2) AS HORAS2
         FROM PRIVAVIA" & AsignacionVariables.ModoSG2 & ".DBO.RESTAURACION
@@ -206,31 +206,31 @@ Partial Public Class PonTrabajadorMensual2
             ORDER BY TRNOMBRECOMPLETO ", ConexionSYDANIA)
         ' Appending "" turns a Nothing value into an empty string before it is passed as a
         ' parameter.
-        buscar111.Parameters.AddWithValue("@centro", AsignacionVariables.valorCentro & "")
-        buscar111.Parameters.AddWithValue("@fini", AsignacionVariables.finiTraMensual & "")
-        buscar111.Parameters.AddWithValue("@ffin", AsignacionVariables.ffinTraMensual & "")
-        buscar111.Parameters.AddWithValue("@cliente", AsignacionVariables.CliTraMensual & "")
-        buscar111.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
+        cmd.Parameters.AddWithValue("@centro", AsignacionVariables.valorCentro & "")
+        cmd.Parameters.AddWithValue("@fini", AsignacionVariables.finiTraMensual & "")
+        cmd.Parameters.AddWithValue("@ffin", AsignacionVariables.ffinTraMensual & "")
+        cmd.Parameters.AddWithValue("@cliente", AsignacionVariables.CliTraMensual & "")
+        cmd.Parameters.AddWithValue("@nombre", TextBox2ptm.Text)
         ' This parameter is always added, but the query only refers to it when vertrab adds the
         ' worker-code condition.
-        buscar111.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
+        cmd.Parameters.AddWithValue("@trabajador", TextBox1ptm.Text)
 
 
-        Dim tablarev As New DataTable
-        Dim a As New SqlDataAdapter(buscar111)
+        Dim dt As New DataTable
+        Dim da As New SqlDataAdapter(cmd)
         ' The timeout must be set before Fill, because Fill is what runs the command. The value is
         ' in seconds.
-        buscar111.CommandTimeout = 10000
-        a.Fill(tablarev)
-        Label7cant.Text = tablarev.Rows.Count
+        cmd.CommandTimeout = 10000
+        da.Fill(dt)
+        Label7cant.Text = dt.Rows.Count
         ' The next step is switched on automatically only when an empty result came from a search
         ' without a code or name filter.
-        If tablarev.Rows.Count = 0 And TextBox1ptm.Text = "" And TextBox2ptm.Text = "" Then
+        If dt.Rows.Count = 0 And TextBox1ptm.Text = "" And TextBox2ptm.Text = "" Then
             MsgBox("Se va a activar el 4º paso")
             Button3.Enabled = True
             CheckBox2ptm.Enabled = True
         End If
-        DataGridViewRPNPTM.DataSource = tablarev
+        DataGridViewRPNPTM.DataSource = dt
         ' Column indexes follow the SELECT column order. Index 12 is VECES, shown as "Turnos", so
         ' any change to the SELECT list shifts these settings.
         DataGridViewRPNPTM.Columns(0).HeaderText = "Num"
