@@ -32,8 +32,8 @@ Partial Public Class PonTrabajadorMensual2
             dtLimpia.Rows.Clear()
         End If
         Dim SentBusCandidatos1
-        Dim SentBusCandidatos2
-        Dim SentBusCandidatos3
+        Dim veirechazos
+        Dim mostrarechazo
 
         If CheckBox2IA.Checked = True Then
             SentBusCandidatos1 = ""
@@ -50,25 +50,25 @@ Partial Public Class PonTrabajadorMensual2
         If CheckBox2vr.Checked = True Then
             ' With the box ticked, only workers with a DOCUMENTOS period covering @fini are
             ' listed; unticked, those same workers are excluded.
-            SentBusCandidatos2 = "AND CT.cttrabajador IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+            veirechazos = "AND CT.cttrabajador IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
 left join  PRIVAVIA" & ModoSG2 & ".DBO.DOCUMENTOS on dsidtrabajador = idtrabajador and DSEMPRESA = EMPRESA 
 where(TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN')
 AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
 AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
             ' Every row in this mode gets 'R', since the list then holds only workers with such
             ' documents.
-            SentBusCandidatos3 = ", 'R' as rechazo"
+            mostrarechazo = ", 'R' as rechazo"
         Else
-            SentBusCandidatos2 = "AND CT.cttrabajador not IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
+            veirechazos = "AND CT.cttrabajador not IN ( SELECT dsIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
 left join  PRIVAVIA" & ModoSG2 & ".DBO.DOCUMENTOS on dsidtrabajador = idtrabajador and DSEMPRESA = EMPRESA 
 where(TIPOCONTRATO <> 'DIARIO DE CONTRATO' AND TIPOCONTRATO <> 'PRESENCIA SIN')
 AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
 AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
-            SentBusCandidatos3 = ", '' as rechazo"
+            mostrarechazo = ", '' as rechazo"
         End If
 
-        Dim SentBusPers
-        If TextBox1ptm.Text <> "" Then SentBusPers = " and (trabajador.trtrabajador = @trabajador)" Else SentBusPers = ""
+        Dim vertrab
+        If TextBox1ptm.Text <> "" Then vertrab = " and (trabajador.trtrabajador = @trabajador)" Else vertrab = ""
 
         If CheckBox2ptm.Checked = True Then vermens = " and (trfijodiscontinuo = 'N' or trfijodiscontinuo is null)" Else vermens = ""
         If CheckBox3ptm.Checked = True Then verfd = " and trfijodiscontinuo = 'S'" Else verfd = ""
@@ -80,8 +80,8 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         End If
         SentBusCategoMensual = SentBusCategoMensual & vermens
         'diferencia de días entre una fecha y otra
-        Dim auxdiasemana
-        Dim rellenodiasem = ""
+        Dim numdiadesemana
+        Dim diassemana = ""
         Dim rellenoHorasem = ""
         ' The day count is inclusive. For 01/03 to 31/03, DateDiff gives 30, plus 1 makes 31
         ' passes of the loop.
@@ -89,94 +89,94 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         Dim lafecha = finiTraMensual
         Dim i = 0
         Dim SentBusRBDA = ""
-        Dim SentBusRBHA = ""
+        Dim horascond = ""
 
         ' This filter goes only into branches that join CLIENTESASOCIADOSTRA, so workers without
         ' client rows are not tied to @cli.
-        Dim SentBusCli = " and cdidcliente = @cli"
-        Dim SentBusCli2 = " and cdidcliente = @cli"
+        Dim clicon = " and cdidcliente = @cli"
+        Dim clicon2 = " and cdidcliente = @cli"
 
         ' HoraNuevPet 0 is treated as hour 24, so midnight matches ranges that end at 24. Any
-        ' value outside 0 to 24 leaves SentBusRBHA empty, and the branches that join the hours
+        ' value outside 0 to 24 leaves horascond empty, and the branches that join the hours
         ' table then apply no hour filter. SentBusRBDA is still empty at this point, so the prefix
         ' adds nothing.
         Select Case HoraNuevPet
             Case 0
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             Case 1
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
             Case 2
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
             Case 3
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
             Case 4
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
             Case 5
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
             Case 6
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
             Case 7
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
             Case 8
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
             Case 9
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
             Case 10
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
             Case 11
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
             Case 12
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
             Case 13
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
             Case 14
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
             Case 15
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
             Case 16
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
             Case 17
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
             Case 18
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
             Case 19
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
             Case 20
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
             Case 21
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
             Case 22
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
             Case 23
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
             Case 24
-                SentBusRBHA = SentBusRBDA & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                horascond = SentBusRBDA & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
         End Select
 
         For countFecha As Long = 1 To diferenciaDias Step 1
 
             'A saber que fecha es cada dia
-            auxdiasemana = DateAndTime.Weekday(lafecha, FirstDayOfWeek.Sunday)
+            numdiadesemana = DateAndTime.Weekday(lafecha, FirstDayOfWeek.Sunday)
 
             'Monto el SQL con la condición de los días seleccionados
-            Select Case auxdiasemana
+            Select Case numdiadesemana
                 ' Weekday counted from Sunday gives Sunday 1 through Saturday 7, the values
                 ' DADIASSEMANA is compared with here. A month repeats each weekday about four
                 ' times; the duplicate OR terms don't change the result.
                 Case 1
-                    rellenodiasem = rellenodiasem & " or DADIASSEMANA = '1'"
+                    diassemana = diassemana & " or DADIASSEMANA = '1'"
                 Case 2
-                    rellenodiasem = rellenodiasem & " or DADIASSEMANA = '2'"
+                    diassemana = diassemana & " or DADIASSEMANA = '2'"
                 Case 3
-                    rellenodiasem = rellenodiasem & " or DADIASSEMANA = '3'"
+                    diassemana = diassemana & " or DADIASSEMANA = '3'"
                 Case 4
-                    rellenodiasem = rellenodiasem & " or DADIASSEMANA = '4'"
+                    diassemana = diassemana & " or DADIASSEMANA = '4'"
                 Case 5
-                    rellenodiasem = rellenodiasem & " or DADIASSEMANA = '5'"
+                    diassemana = diassemana & " or DADIASSEMANA = '5'"
                 Case 6
-                    rellenodiasem = rellenodiasem & " or DADIASSEMANA = '6'"
+                    diassemana = diassemana & " or DADIASSEMANA = '6'"
                 Case 7
-                    rellenodiasem = rellenodiasem & " or DADIASSEMANA = '7'"
+                    diassemana = diassemana & " or DADIASSEMANA = '7'"
 
             End Select
 
@@ -189,21 +189,21 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         ' DADIASSEMANA = '1' or DADIASSEMANA = '2'" becomes " and (  DADIASSEMANA = '1' or
         ' DADIASSEMANA = '2' )". If the range has no days the result is " and (  )", which SQL
         ' Server rejects. Each term is 22 characters, so 3000 holds about 136 days.
-        rellenodiasem = " and ( " & Mid(rellenodiasem, 4, 3000) & " )"
+        diassemana = " and ( " & Mid(diassemana, 4, 3000) & " )"
 
-        Dim SentBusCandidatos4
+        Dim filtrolibre
         If CheckBox1Libre.Checked <> True Then
             ' Unless Libre is ticked, a worker is dropped if they have any daily contract in this
             ' centre starting between @fini and @ffin. SUM is NULL only when no such row exists,
             ' so a row with 0 hours still excludes them. This is the same subquery as the Horas2
             ' column, so with Libre unticked that column is always empty.
-            SentBusCandidatos4 = " and (SELECT SUM(HORAS2) AS HORAS2        
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2        
         FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       
         WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      
         EMPRESA = '1' and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   
         AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) AND IDTRABAJADOR = CT.cttrabajador and empresa = 1    ) is null"
         Else
-            SentBusCandidatos4 = ""
+            filtrolibre = ""
         End If
 
         ' The eight UNION ALL branches cover every combination of whether a worker has rows in
@@ -227,7 +227,7 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -238,8 +238,8 @@ AND @fini BETWEEN DSFECHAINI AND DSFECHAFIN)"
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = '1'  and ct.ctcentro = @centro AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & SentBusCli & " " & SentBusRBHA & "
-		" & rellenodiasem & " " & SentBusPers & " " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & " " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+		" & clicon & " " & horascond & "
+		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & " " & SentBusCandidatos1 & " " & veirechazos & "
         
 UNION ALL
 		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
@@ -255,7 +255,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -263,7 +263,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
-        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & SentBusPers & "  " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & "
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -271,7 +271,7 @@ UNION ALL
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
-        " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+        " & SentBusCandidatos1 & " " & veirechazos & "
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
          trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -286,7 +286,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -295,12 +295,12 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & SentBusCli & " " & SentBusPers & "  " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & "
+		" & clicon & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
-        " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+        " & SentBusCandidatos1 & " " & veirechazos & "
 UNION ALL
 		SELECT distinct  DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -315,7 +315,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -325,12 +325,12 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & rellenodiasem & " " & SentBusPers & "  " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & "
+		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador )
-        " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+        " & SentBusCandidatos1 & " " & veirechazos & "
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -345,7 +345,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -355,12 +355,12 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and ctCENTRO = @centro  and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & SentBusRBHA & " " & SentBusPers & "  " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
-        " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+        " & SentBusCandidatos1 & " " & veirechazos & "
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -375,7 +375,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -386,10 +386,10 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = @cli
-		" & SentBusCli & " " & SentBusRBHA & " " & SentBusPers & "  " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & "
+		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
-        " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+        " & SentBusCandidatos1 & " " & veirechazos & "
 		
 UNION ALL
 		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
@@ -405,7 +405,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -415,10 +415,10 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & rellenodiasem & " " & SentBusRBHA & " " & SentBusPers & "  " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & " 
+		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
-        " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+        " & SentBusCandidatos1 & " " & veirechazos & "
 		
 UNION ALL
 		SELECT  distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
@@ -434,7 +434,7 @@ UNION ALL
         ) as Horas2, trnif, ctfechaini,(select COUNT (ID) from PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION
         where IDCLIENTE = @cli AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
         and TIPOCONTRATO = 'DIARIO DE CONTRATO' AND FECHAINICIO > '1/1/2022' and CENTRO = @centro 
-        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & SentBusCandidatos3 & "
+        AND IDTRABAJADOR = CT.cttrabajador and empresa = 1) AS VECES, trnombre " & mostrarechazo & "
         FROM TRABAJADOR inner join contra ct on trtrabajador = cttrabajador and ctempresa = trempresa
         inner join clientes on clempresa = ctempresa and ctcentro = clcentro and clcodigo = ctcliente
         inner join catego on ctcatepuesto = cacodigo
@@ -445,10 +445,10 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & SentBusCli & " " & rellenodiasem & " " & SentBusPers & " " & SentBusCandidatos4 & " " & verfd & " " & SentBusCategoMensual & "
+		" & clicon & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & SentBusCategoMensual & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) 
-        " & SentBusCandidatos1 & " " & SentBusCandidatos2 & "
+        " & SentBusCandidatos1 & " " & veirechazos & "
         ORDER BY ctfechaini"
 
         ' Only ModoSG2 is joined into the SQL text, because a database name can't be passed as a
@@ -463,7 +463,7 @@ UNION ALL
         SacarCandidatos.Parameters.AddWithValue("@fini", "" & finiTraMensual)
         SacarCandidatos.Parameters.AddWithValue("@ffin", "" & ffinTraMensual)
         SacarCandidatos.Parameters.AddWithValue("@cli", "" & CliTraMensual)
-        ' This parameter is added even when SentBusPers is empty; SQL Server ignores a parameter
+        ' This parameter is added even when vertrab is empty; SQL Server ignores a parameter
         ' the text doesn't use.
         SacarCandidatos.Parameters.AddWithValue("@trabajador", "" & TextBox1ptm.Text)
         ' An empty name box gives LIKE '%%', which matches every name that is not NULL.
