@@ -14,7 +14,7 @@ Partial Public Class PonTrabajadorMensual2
         ' Every normal exit resets the cursor, including the two early exits after an empty
         ' result. Any new Exit Sub must reset it too.
         Cursor = Cursors.WaitCursor
-        Dim horascond, fechaus, filtrolibre, vertrab, buscadpto As Object
+        Dim horascond, lafecha, filtrolibre, vertrab, buscadpto As Object
         Dim diferenciaDias As Long
         ' The department filter applies only while CheckBoxcatVPETT is unchecked. Combo text
         ' outside the four listed values adds no department condition.
@@ -75,10 +75,10 @@ Partial Public Class PonTrabajadorMensual2
         ' gives DateDiff 29, plus 1, so 30 days.
         diferenciaDias = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
 
-        fechaus = finiTraMensual
+        lafecha = finiTraMensual
 
         Dim numdiadesemana As Integer = 0
-        Dim diassemext As String = ""
+        Dim diassemana As String = ""
 
         ' HoraNuevPet 0 builds the same condition as 24, so midnight matches ranges ending at 24.
         ' A value outside 0 to 24 adds no hour condition. The comparisons are against string
@@ -177,34 +177,34 @@ Partial Public Class PonTrabajadorMensual2
         ' appears several times, which does not change the result. Any period of 7 days or more
         ' covers all seven weekdays.
         For diasxxx As Long = 1 To diferenciaDias
-            numdiadesemana = Weekday(fechaus)
+            numdiadesemana = Weekday(lafecha)
             Select Case numdiadesemana
                 Case 1
-                    diassemext += " or DADIASSEMANA = '1'"
+                    diassemana += " or DADIASSEMANA = '1'"
                 Case 2
-                    diassemext += " or DADIASSEMANA = '2'"
+                    diassemana += " or DADIASSEMANA = '2'"
                 Case 3
-                    diassemext += " or DADIASSEMANA = '3'"
+                    diassemana += " or DADIASSEMANA = '3'"
                 Case 4
-                    diassemext += " or DADIASSEMANA = '4'"
+                    diassemana += " or DADIASSEMANA = '4'"
                 Case 5
-                    diassemext += " or DADIASSEMANA = '5'"
+                    diassemana += " or DADIASSEMANA = '5'"
                 Case 6
-                    diassemext += " or DADIASSEMANA = '6'"
+                    diassemana += " or DADIASSEMANA = '6'"
                 Case 7
-                    diassemext += " or DADIASSEMANA = '7'"
+                    diassemana += " or DADIASSEMANA = '7'"
             End Select
 
-            ' fechaus goes back to text in dd/MM/yyyy form and is parsed again by CDate with the
+            ' lafecha goes back to text in dd/MM/yyyy form and is parsed again by CDate with the
             ' current culture. The date stays right only where the culture reads day first.
-            fechaus = CDate(fechaus).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
 
         Next
 
         ' Mid from position 4 drops the leading " or", so the group starts with the first
         ' condition. Each term is 22 characters, so 31 days give 682 characters. The 3000 limit
         ' holds about 136 days of terms.
-        diassemext = " and ( " + Mid(diassemext, 4, 3000) + " )"
+        diassemana = " and ( " + Mid(diassemana, 4, 3000) + " )"
 
 
         ' Mode without contracts. It returns one row per worker of empresa '1' who is not fijo
@@ -333,7 +333,7 @@ Partial Public Class PonTrabajadorMensual2
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		and cdidcliente = @cli " & horascond & "
-		" & diassemext & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
@@ -403,7 +403,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diassemext & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -477,7 +477,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diassemext & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -501,7 +501,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cli " & diassemext & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cli " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
             cmdvpp.Parameters.AddWithValue("@centro", valorCentro & "")

@@ -44,12 +44,12 @@ Partial Public Class PonTrabajadorMensual2
         End If
 
 
-        Dim ComTrabajador, veirechazos, clicon2, mostrarechazo
+        Dim vertrab, veirechazos, clicon2, mostrarechazo
 
         If TextBox1ptm.Text = "" Then
-            ComTrabajador = ""
+            vertrab = ""
         Else
-            ComTrabajador = " and (trabajador.trtrabajador = @trabajador)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador)"
         End If
 
 
@@ -94,7 +94,7 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         Dim ccc As Long
         Dim diferenciaDias As Long
         Dim diaFechini As String
-        Dim Dia As Integer
+        Dim numdiadesemana As Integer
         Dim diassemana As String
         Dim esteotrodia As String
 
@@ -103,7 +103,7 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         diferenciaDias = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
         lafecha = finiTraMensual
         diaFechini = ""
-        Dia = 0
+        numdiadesemana = 0
         diassemana = ""
         esteotrodia = ""
         clicon = " and cdidcliente = '" & CliTraMensual & "'"
@@ -165,9 +165,9 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
 
 
         For ccc = 1 To diferenciaDias
-            Dia = Weekday(lafecha)
+            numdiadesemana = Weekday(lafecha)
 
-            Select Case Dia
+            Select Case numdiadesemana
                 Case 1
                     diassemana = diassemana & " or DADIASSEMANA = '1'"
                 Case 2
@@ -229,7 +229,7 @@ AND '" & finiTraMensual & "' BETWEEN DSFECHAINI AND DSFECHAFIN)"
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & clicon & " " & horascond & "
-		" & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " " & veirechazos & "
+		" & esteotrodia & " " & vertrab & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " " & veirechazos & "
 UNION ALL
 		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -252,7 +252,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
-        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -283,7 +283,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & clicon & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & clicon & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -312,7 +312,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & esteotrodia & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & esteotrodia & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -341,7 +341,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -372,7 +372,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%') and cdidcliente = '" & CliTraMensual & "'
-		" & clicon & " " & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
@@ -400,7 +400,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & esteotrodia & " " & horascond & " " & ComTrabajador & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " 
+		" & esteotrodia & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
@@ -429,7 +429,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' 
         and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & clicon & " " & esteotrodia & " " & ComTrabajador & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
+		" & clicon & " " & esteotrodia & " " & vertrab & " " & filtrolibre & " " & verfd & " " & vermens & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & " ORDER BY ctfechaini", ConexionSYDANIA)
 

@@ -56,13 +56,13 @@ Partial Public Class PonTrabajadorMensual2
             dtLimpia.Rows.Clear()
         End If
 
-        Dim xtrabajador As String
+        Dim vertrab As String
         ' The condition refers only to @trabajador; the typed code always goes through the
         ' parameter, never into the SQL text.
         If Not TextBox1ptm.Text = "" Then
-            xtrabajador = " and (trabajador.trtrabajador = @trabajador)"
+            vertrab = " and (trabajador.trtrabajador = @trabajador)"
         Else
-            xtrabajador = ""
+            vertrab = ""
         End If
         If CheckBox2ptm.Checked = True Then
             vermens = " and (trfijodiscontinuo = 'N' or trfijodiscontinuo is null)"
@@ -82,26 +82,26 @@ Partial Public Class PonTrabajadorMensual2
         End If
         buscadpto &= vermens
 
-        Dim Dif As Long
+        Dim diferenciaDias As Long
         ' The day count includes both ends: the 1st to the 7th of a month gives a DateDiff of 6,
-        ' plus 1, so 7 passes. If the end date is before the start date, Dif is 0 or less, the
+        ' plus 1, so 7 passes. If the end date is before the start date, diferenciaDias is 0 or less, the
         ' loop never runs and diassemana stays empty.
-        Dif = DateDiff(DateInterval.Day, CDate(finiTraMensual), CDate(ffinTraMensual)) + 1
+        diferenciaDias = DateDiff(DateInterval.Day, CDate(finiTraMensual), CDate(ffinTraMensual)) + 1
 
-        Dim fIni As Object = finiTraMensual
+        Dim lafecha As Object = finiTraMensual
 
         Dim diassemana As String = ""
-        Dim muestraSemana As Integer = 0
+        Dim numdiadesemana As Integer = 0
 
         Dim muestradia As String = ""
         Dim trocear As String = ""
 
-        Dim FiltrocliQ As Object
-        Dim xclientePT As Object
+        Dim clicon As Object
+        Dim clicon2 As Object
         ' The client condition is used only in the branches that join the client association
         ' table. For workers with no client rows, the client limits only the VECES count.
-        FiltrocliQ = " and cdidcliente = @cliente"
-        xclientePT = " and cdidcliente = @cliente"
+        clicon = " and cdidcliente = @cliente"
+        clicon2 = " and cdidcliente = @cliente"
 
         Dim horascond As Object
         ' Hour 0 is matched as 24, the same as hour 24. The worker's window from HAHORA1 to
@@ -162,14 +162,14 @@ Partial Public Class PonTrabajadorMensual2
 
         ' Builds one weekday condition per day in the period, so only weekdays that fall inside
         ' the range are accepted.
-        For Contador = 1 To Dif
+        For Contador = 1 To diferenciaDias
 
             ' With Sunday as the first day, Sunday is 1 and Saturday is 7, so DADIASSEMANA must
             ' hold days in that numbering. A range longer than a week repeats terms, which does
             ' not change the result of the OR.
-            muestraSemana = Weekday(fIni, FirstDayOfWeek.Sunday)
+            numdiadesemana = Weekday(lafecha, FirstDayOfWeek.Sunday)
 
-            Select Case muestraSemana
+            Select Case numdiadesemana
                 Case Is = 1
                     diassemana = diassemana + " or DADIASSEMANA = '1'"
                 Case Is = 2
@@ -186,9 +186,9 @@ Partial Public Class PonTrabajadorMensual2
                     diassemana = diassemana + " or DADIASSEMANA = '7'"
             End Select
 
-            ' fIni is stored as day-first text and CDate parses it again on the next pass. This
+            ' lafecha is stored as day-first text and CDate parses it again on the next pass. This
             ' only walks the right days when the current culture reads dd/MM/yyyy day first.
-            fIni = CDate(fIni).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
 
         Next Contador
 
@@ -205,15 +205,15 @@ Partial Public Class PonTrabajadorMensual2
         ' or when all HORAS2 values in those rows are NULL. The explicit ESTADO IS NULL is needed
         ' because NULL <> 'F' is unknown in SQL, and rows without a status would otherwise drop
         ' out.
-        Dim oLibre As Object
+        Dim filtrolibre As Object
         If CheckBox1Libre.Checked = False Then
-            oLibre = " and (SELECT SUM(HORAS2) AS HORAS2        " & vbCrLf &
+            filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2        " & vbCrLf &
                     "        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       " & vbCrLf &
                     "        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      " & vbCrLf &
                     "        EMPRESA = '1' and CENTRO = '" & valorCentro & "'and (fechainicio >= @fini  and  fechainicio  <= @ffin)   " & vbCrLf &
                     "        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = ct.cttrabajador    and EMPRESA = ct.ctempresa) is null"
         Else
-            oLibre = ""
+            filtrolibre = ""
         End If
 
         ' Eight SELECT branches joined by UNION ALL cover every combination of the three
@@ -249,8 +249,8 @@ Partial Public Class PonTrabajadorMensual2
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = '1'  and ct.ctcentro = '" & valorCentro & "'AND" & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) " & vbCrLf &
                               "        and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & FiltrocliQ & " " & horascond & vbCrLf &
-                              "		" & diassemana & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & clicon & " " & horascond & vbCrLf &
+                              "		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "UNION ALL" & vbCrLf &
                               "		SELECT distinct DENSE_RANK() OVER(ORDER BY ctfechaini,TRTRABAJADOR,cthorhas1) AS RowNum," & vbCrLf &
                               "        trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, " & vbCrLf &
@@ -273,7 +273,7 @@ Partial Public Class PonTrabajadorMensual2
                               "		" & vbCrLf &
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND " & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
-                              "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "         and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
@@ -304,7 +304,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND " & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & FiltrocliQ & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & clicon & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
                               "		where DAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
@@ -333,7 +333,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and " & vbCrLf &
                               "        (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
-                              "		" & diassemana & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
@@ -362,7 +362,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and " & vbCrLf &
                               "        (trabajador.trnombrecompleto like N'%' + @nombre + N'%') " & vbCrLf &
-                              "		" & horascond & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
@@ -393,7 +393,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null " & vbCrLf &
                               "        and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and cdidcliente = @cliente" & vbCrLf &
-                              "		" & FiltrocliQ & " " & horascond & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & clicon & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA " & vbCrLf &
                               "		where DAIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
@@ -421,7 +421,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND " & vbCrLf &
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & diassemana & " " & horascond & " " & xtrabajador & "  " & oLibre & " " & verfd & " " & buscadpto & " " & vbCrLf &
+                              "		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " " & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA " & vbCrLf &
                               "		where CDIDTRABAJADOR = CT.cttrabajador )" & vbCrLf &
                               "		" & vbCrLf &
@@ -450,7 +450,7 @@ Partial Public Class PonTrabajadorMensual2
                               "        (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = '" & valorCentro & "' " & vbCrLf &
                               "        and trempresa = '1' and ctfechaini >= '31/3/2022' and ctcpd is null " & vbCrLf &
                               "        and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')" & vbCrLf &
-                              "		" & FiltrocliQ & " " & diassemana & " " & xtrabajador & " " & oLibre & " " & verfd & " " & buscadpto & vbCrLf &
+                              "		" & clicon & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & vbCrLf &
                               "		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA " & vbCrLf &
                               "		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
         ' This parameter is added even when the worker box is empty and the SQL never mentions
