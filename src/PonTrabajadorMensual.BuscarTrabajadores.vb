@@ -65,123 +65,123 @@ Partial Public Class PonTrabajadorMensual
             verfd = ""
         End If
         ' Inclusive day count, so day 1 to day 31 gives 30 + 1 = 31.
-        Dim xdias As Long = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
+        Dim diferenciaDias As Long = DateDiff(DateInterval.Day, finiTraMensual, ffinTraMensual) + 1
 
 
-        Dim xdia As Object = finiTraMensual
+        Dim lafecha As Object = finiTraMensual
         Dim lashorasvp As String = ""
-        Dim numdiavp As Integer = 0
-        Dim diasvp As String = ""
-        Dim horavp As Object
-        ' One pass per day of the range, reading lashoras at indexes 1 to xdias. Every hour adds
+        Dim numdiadesemana As Integer = 0
+        Dim diassemana As String = ""
+        Dim horascond As Object
+        ' One pass per day of the range, reading lashoras at indexes 1 to diferenciaDias. Every hour adds
         ' another AND, so a single HORASASOCIADASTRA row must pass the HAHORA1/HAHORA2 check for
         ' every requested hour. For hours 9 and 14, the same row must pass both the '9' and the
         ' '14' checks. Hour 0 is matched as 24. A value outside 0 to 24 adds nothing, and a
-        ' repeated hour only repeats a condition. If no hour matches at all, horavp stays Nothing
+        ' repeated hour only repeats a condition. If no hour matches at all, horascond stays Nothing
         ' and adds no text to the SQL.
-        For i = 1 To xdias
+        For i = 1 To diferenciaDias
             lashorasvp = lashoras(i)
             Select Case lashorasvp
                 Case 0
-                    horavp = horavp & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
                 Case 1
-                    horavp = horavp & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
+                    horascond = horascond & " AND (HAHORA1 <= '1' AND HAHORA2 >= '1')"
                 Case 2
-                    horavp = horavp & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
+                    horascond = horascond & " AND (HAHORA1 <= '2' AND HAHORA2 >= '2')"
                 Case 3
-                    horavp = horavp & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
+                    horascond = horascond & " AND (HAHORA1 <= '3' AND HAHORA2 >= '3')"
                 Case 4
-                    horavp = horavp & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
+                    horascond = horascond & " AND (HAHORA1 <= '4' AND HAHORA2 >= '4')"
                 Case 5
-                    horavp = horavp & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
+                    horascond = horascond & " AND (HAHORA1 <= '5' AND HAHORA2 >= '5')"
                 Case 6
-                    horavp = horavp & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
+                    horascond = horascond & " AND (HAHORA1 <= '6' AND HAHORA2 >= '6')"
                 Case 7
-                    horavp = horavp & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
+                    horascond = horascond & " AND (HAHORA1 <= '7' AND HAHORA2 >= '7')"
                 Case 8
-                    horavp = horavp & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
+                    horascond = horascond & " AND (HAHORA1 <= '8' AND HAHORA2 >= '8')"
                 Case 9
-                    horavp = horavp & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
+                    horascond = horascond & " AND (HAHORA1 <= '9' AND HAHORA2 >= '9')"
                 Case 10
-                    horavp = horavp & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
+                    horascond = horascond & " AND (HAHORA1 <= '10' AND HAHORA2 >= '10')"
                 Case 11
-                    horavp = horavp & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
+                    horascond = horascond & " AND (HAHORA1 <= '11' AND HAHORA2 >= '11')"
                 Case 12
-                    horavp = horavp & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
+                    horascond = horascond & " AND (HAHORA1 <= '12' AND HAHORA2 >= '12')"
                 Case 13
-                    horavp = horavp & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
+                    horascond = horascond & " AND (HAHORA1 <= '13' AND HAHORA2 >= '13')"
                 Case 14
-                    horavp = horavp & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
+                    horascond = horascond & " AND (HAHORA1 <= '14' AND HAHORA2 >= '14')"
                 Case 15
-                    horavp = horavp & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
+                    horascond = horascond & " AND (HAHORA1 <= '15' AND HAHORA2 >= '15')"
                 Case 16
-                    horavp = horavp & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
+                    horascond = horascond & " AND (HAHORA1 <= '16' AND HAHORA2 >= '16')"
                 Case 17
-                    horavp = horavp & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
+                    horascond = horascond & " AND (HAHORA1 <= '17' AND HAHORA2 >= '17')"
                 Case 18
-                    horavp = horavp & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
+                    horascond = horascond & " AND (HAHORA1 <= '18' AND HAHORA2 >= '18')"
                 Case 19
-                    horavp = horavp & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
+                    horascond = horascond & " AND (HAHORA1 <= '19' AND HAHORA2 >= '19')"
                 Case 20
-                    horavp = horavp & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
+                    horascond = horascond & " AND (HAHORA1 <= '20' AND HAHORA2 >= '20')"
                 Case 21
-                    horavp = horavp & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
+                    horascond = horascond & " AND (HAHORA1 <= '21' AND HAHORA2 >= '21')"
                 Case 22
-                    horavp = horavp & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
+                    horascond = horascond & " AND (HAHORA1 <= '22' AND HAHORA2 >= '22')"
                 Case 23
-                    horavp = horavp & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
+                    horascond = horascond & " AND (HAHORA1 <= '23' AND HAHORA2 >= '23')"
                 Case 24
-                    horavp = horavp & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
+                    horascond = horascond & " AND (HAHORA1 <= '24' AND HAHORA2 >= '24')"
             End Select
             ' Weekday with FirstDayOfWeek.Sunday gives 1 for Sunday through 7 for Saturday, which
             ' is the numbering DADIASSEMANA is compared against. Days are ORed, so one matching
             ' day row is enough. Once the range spans seven or more days, every value 1 to 7 is
             ' present and any day row passes.
-            numdiavp = Weekday(xdia, Microsoft.VisualBasic.FirstDayOfWeek.Sunday)
-            Select Case numdiavp
+            numdiadesemana = Weekday(lafecha, Microsoft.VisualBasic.FirstDayOfWeek.Sunday)
+            Select Case numdiadesemana
                 Case 1
-                    diasvp = diasvp + " or DADIASSEMANA = '1'"
+                    diassemana = diassemana + " or DADIASSEMANA = '1'"
                 Case 2
-                    diasvp = diasvp + " or DADIASSEMANA = '2'"
+                    diassemana = diassemana + " or DADIASSEMANA = '2'"
                 Case 3
-                    diasvp = diasvp + " or DADIASSEMANA = '3'"
+                    diassemana = diassemana + " or DADIASSEMANA = '3'"
                 Case 4
-                    diasvp = diasvp + " or DADIASSEMANA = '4'"
+                    diassemana = diassemana + " or DADIASSEMANA = '4'"
                 Case 5
-                    diasvp = diasvp + " or DADIASSEMANA = '5'"
+                    diassemana = diassemana + " or DADIASSEMANA = '5'"
                 Case 6
-                    diasvp = diasvp + " or DADIASSEMANA = '6'"
+                    diassemana = diassemana + " or DADIASSEMANA = '6'"
                 Case 7
-                    diasvp = diasvp + " or DADIASSEMANA = '7'"
+                    diassemana = diassemana + " or DADIASSEMANA = '7'"
             End Select
-            ' xdia goes back to text in dd/MM/yyyy form and is parsed again by CDate and Weekday
+            ' lafecha goes back to text in dd/MM/yyyy form and is parsed again by CDate and Weekday
             ' on the next pass, so the round trip relies on the current culture reading the day
             ' before the month.
-            xdia = CDate(xdia).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CDate(lafecha).AddDays(1).ToString("dd/MM/yyyy")
         Next
         ' Mid from position 4 drops the leading " or" of the first term, so " or DADIASSEMANA =
         ' '2' or DADIASSEMANA = '3'" becomes " and (  DADIASSEMANA = '2' or DADIASSEMANA = '3' )".
         ' Each term is 22 characters, so 3000 characters covers about 136 days. If the end date is
         ' before the start date, no term is added and the parentheses stay empty.
-        diasvp = " and ( " + Mid(diasvp, 4, 3000) + " )"
+        diassemana = " and ( " + Mid(diassemana, 4, 3000) + " )"
         ' CheckBox2ptm picks the query. When checked, workers are listed by name and code alone;
         ' when unchecked, contracts are searched against the client, days and hours of the
         ' assignment. The first query enforces trfijodiscontinuo 'N' or null itself.
         If CheckBox2ptm.Checked = True Then
-            Dim vervacalibres As Object
+            Dim filtrolibre As Object
             ' With CheckBox1Libre checked, only workers with no hours in the range pass. SUM over
             ' no matching RESTAURACION rows is NULL. So any such row at this centre with
             ' fechainicio between @fini and @ffin, in a state other than F or C or with no state,
             ' excludes the worker. Rows whose HORAS2 values are all NULL also sum to NULL and do
             ' not exclude.
             If CheckBox1Libre.Checked = True Then
-                vervacalibres = " and (SELECT SUM(HORAS2) AS HORAS2       " + vbCrLf +
+                filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2       " + vbCrLf +
                                 "        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       " + vbCrLf +
                                 "        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      " + vbCrLf +
                                 "        EMPRESA = @empresa and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   " + vbCrLf +
                                 "        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDTRABAJADOR = trtrabajador    and EMPRESA = trempresa) is null"
             Else
-                vervacalibres = ""
+                filtrolibre = ""
             End If
             ' Lists any worker of the company with trestructura and trbloqueado 'N' or null and
             ' trfijodiscontinuo 'N' or null, with no contract, client or category joins. FD comes
@@ -202,7 +202,7 @@ Partial Public Class PonTrabajadorMensual
         FROM TRABAJADOR WHERE (trestructura = 'N' or trestructura is null) 
             AND (trTRABAJADOR is NOT null)  AND (trfijodiscontinuo is null or trfijodiscontinuo = 'N') and
             (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and trempresa = @empresa 
-            " & vertrab & " and trempresa = @empresa " & vervacalibres & "
+            " & vertrab & " and trempresa = @empresa " & filtrolibre & "
             ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
             ' Appending "" turns Nothing into an empty string, so the parameter is always sent
             ' with a value. The start and end dates go as text, and SQL Server converts them when
@@ -227,22 +227,22 @@ Partial Public Class PonTrabajadorMensual
 
             ' Same free-hours test as above, but correlated on CT.cttrabajador, because every
             ' branch below reaches the worker through the contract.
-            Dim vervacalibres As Object
+            Dim filtrolibre As Object
 
             If CheckBox1Libre.Checked = True Then
-                vervacalibres = " and (SELECT SUM(HORAS2) AS HORAS2        " + vbCrLf +
+                filtrolibre = " and (SELECT SUM(HORAS2) AS HORAS2        " + vbCrLf +
                                 "        FROM PRIVAVIA" & ModoSG2 & ".DBO.RESTAURACION       " + vbCrLf +
                                 "        WHERE TIPOCONTRATO = 'DIARIO DE CONTRATO' AND      " + vbCrLf +
                                 "        EMPRESA = @empresa and CENTRO = @centro and (fechainicio >= @fini  and  fechainicio  <= @ffin)   " + vbCrLf +
                                 "        AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) AND IDTRABAJADOR = CT.cttrabajador and empresa = @empresa    and EMPRESA = ct.ctempresa) is null"
             Else
-                vervacalibres = ""
+                filtrolibre = ""
             End If
 
             ' Eight SELECTs joined by UNION ALL, one for each combination of the three tables
             ' CLIENTESASOCIADOSTRA, DIASASOCIADOSTRA and HORASASOCIADASTRA. For each table, a
-            ' branch either inner-joins it and applies its filter (client and subclient, diasvp,
-            ' horavp) or requires the worker to have no rows there through NOT IN. A worker
+            ' branch either inner-joins it and applies its filter (client and subclient, diassemana,
+            ' horascond) or requires the worker to have no rows there through NOT IN. A worker
             ' therefore lands in exactly one branch. A table with no rows for that worker leaves
             ' that dimension unrestricted. A worker whose client rows are only for other clients,
             ' or whose day or hour rows fail the filters, appears in no branch at all. DISTINCT
@@ -270,8 +270,8 @@ Partial Public Class PonTrabajadorMensual
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND CT.CTEMPRESA = @empresa  and ct.ctcentro = @centro AND
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador)  and ct.ctcentro = @centro 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente " & horavp & "
-		" & diasvp & " " & vertrab & " " & vervacalibres & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cliente " & horascond & "
+		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 UNION ALL
 		SELECT distinct trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
         trtelefmovil  
@@ -290,7 +290,7 @@ UNION ALL
 		
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
-        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+        and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
          and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
@@ -317,7 +317,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente  " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cliente  " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -341,7 +341,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diasvp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -365,7 +365,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & horavp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		" & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
@@ -391,7 +391,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente " & horavp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cliente " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT DAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.DIASASOCIADOSTRA 
 		where DAIDTRABAJADOR = CT.cttrabajador )
 		
@@ -415,7 +415,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		" & diasvp & " " & horavp & " " & vertrab & "  " & vervacalibres & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		
@@ -439,7 +439,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) and ct.ctcentro = @centro  
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + N'%')
-		and cdidcliente = @cliente " & diasvp & " " & vertrab & " " & vervacalibres & " " & verfd & " " & buscadpto & "
+		and cdidcliente = @cliente " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) ORDER BY ctfechaini", ConexionSYDANIA)
             cmdCPD.Parameters.AddWithValue("@empresa", EMPRESAPT & "")

@@ -111,20 +111,20 @@ Partial Public Class PonTrabajadorMensual
             mostrarechazo = " ,'' as rechazo"
         End If
 
-        Dim dif = DateDiff(DateInterval.Day, CType(finiTraMensual, Date), CType(ffinTraMensual, Date), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
+        Dim diferenciaDias = DateDiff(DateInterval.Day, CType(finiTraMensual, Date), CType(ffinTraMensual, Date), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) + 1
         Dim lafecha = finiTraMensual
         Dim NH As String = ""
-        Dim dia_Sem As Integer
+        Dim numdiadesemana As Integer
         ' horascond starts as Nothing, and & treats Nothing as an empty string, so the first day
         ' appends cleanly.
         Dim horascond
         Dim diassemana As String = ""
         Dim clicon = " and cdidcliente = @cliente"
 
-        ' dif counts both end dates, so 01/03 to 31/03 gives 30 + 1 = 31 passes. When ffin is
+        ' diferenciaDias counts both end dates, so 01/03 to 31/03 gives 30 + 1 = 31 passes. When ffin is
         ' before fini the loop does not run, horascond and diassemana stay empty, and no hour or
         ' weekday filter is applied.
-        For b As Long = 1 To dif
+        For b As Long = 1 To diferenciaDias
             NH = lashoras(b)
             Select Case NH
                 ' Hour 0 is tested as 24, the same as case 24. Each day's condition is ANDed on,
@@ -185,8 +185,8 @@ Partial Public Class PonTrabajadorMensual
             ' With FirstDayOfWeek.Sunday, Sunday is 1 and Saturday is 7, and DADIASSEMANA is
             ' matched using this numbering. Weekdays repeat within a month, so the OR list repeats
             ' terms without changing the result.
-            dia_Sem = Weekday(lafecha, FirstDayOfWeek.Sunday)
-            Select Case dia_Sem
+            numdiadesemana = Weekday(lafecha, FirstDayOfWeek.Sunday)
+            Select Case numdiadesemana
                 Case 1
                     diassemana = diassemana & " or DADIASSEMANA = '1'"
                 Case 2

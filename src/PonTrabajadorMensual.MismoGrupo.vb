@@ -108,7 +108,7 @@ Partial Public Class PonTrabajadorMensual
 
         Dim lashoras2 As String = ""
         Dim numdiadesemana As Integer = 0
-        Dim dsem As String = ""
+        Dim diassemana As String = ""
 
         ' Used only in branches that join CLIENTESASOCIADOSTRA, where it repeats the join's client
         ' condition.
@@ -184,19 +184,19 @@ Partial Public Class PonTrabajadorMensual
             numdiadesemana = Weekday(lafecha, vbSunday)
             Select Case numdiadesemana
                 Case 1
-                    dsem = dsem & " or DADIASSEMANA = '1'"
+                    diassemana = diassemana & " or DADIASSEMANA = '1'"
                 Case 2
-                    dsem = dsem & " or DADIASSEMANA = '2'"
+                    diassemana = diassemana & " or DADIASSEMANA = '2'"
                 Case 3
-                    dsem = dsem & " or DADIASSEMANA = '3'"
+                    diassemana = diassemana & " or DADIASSEMANA = '3'"
                 Case 4
-                    dsem = dsem & " or DADIASSEMANA = '4'"
+                    diassemana = diassemana & " or DADIASSEMANA = '4'"
                 Case 5
-                    dsem = dsem & " or DADIASSEMANA = '5'"
+                    diassemana = diassemana & " or DADIASSEMANA = '5'"
                 Case 6
-                    dsem = dsem & " or DADIASSEMANA = '6'"
+                    diassemana = diassemana & " or DADIASSEMANA = '6'"
                 Case 7
-                    dsem = dsem & " or DADIASSEMANA = '7'"
+                    diassemana = diassemana & " or DADIASSEMANA = '7'"
             End Select
             ' The next date is written as dd/MM/yyyy text and read back by CDate on the next pass,
             ' so the current culture must read day before month.
@@ -206,8 +206,8 @@ Partial Public Class PonTrabajadorMensual
         ' Mid from position 4 drops the leading " or". A Monday-to-Wednesday range gives " and (
         ' DADIASSEMANA = '2' or DADIASSEMANA = '3' or DADIASSEMANA = '4' )". Any range of seven
         ' days or more lists all seven codes, so the filter then only needs some weekday row.
-        If Not dsem = "" Then
-            dsem = " and ( " & Mid(dsem, 4, 3000) & " )"
+        If Not diassemana = "" Then
+            diassemana = " and ( " & Mid(diassemana, 4, 3000) & " )"
         End If
 
         Dim filtrolibre
@@ -228,7 +228,7 @@ Partial Public Class PonTrabajadorMensual
 
         ' The query is eight UNION ALL branches, one for each combination of the link tables
         ' CLIENTESASOCIADOSTRA, DIASASOCIADOSTRA and HORASASOCIADASTRA. Each branch joins the
-        ' tables a worker has rows in and applies their filter: clicon for the client, dsem for
+        ' tables a worker has rows in and applies their filter: clicon for the client, diassemana for
         ' weekdays, horascond for hours. It uses NOT IN to require no rows in the other tables. A
         ' worker with no rows in a table is unrestricted on that point and falls in exactly one
         ' branch. Adding a link table would double the branches, and every shared filter (vertrab,
@@ -260,7 +260,7 @@ Partial Public Class PonTrabajadorMensual
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and CT.ctfechaini >= '31/3/2022' and CT.ctcpd is null  and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
 		" & clicon & " " & horascond & "
-		" & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & " " & veirechazos & "
+		" & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & " " & veirechazos & "
 UNION ALL
 		SELECT distinct dense_rank() over(partition by ctcatepuesto order by ctfechaini ) AS RowNum,
         trfijodiscontinuo,TRTRABAJADOR,trnombrecompleto as elnombre,ctcliente,clnombre, ctcatepuesto,canombre, 
@@ -343,7 +343,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and 
         (trabajador.trnombrecompleto like N'%' + @nombre + '%') 
-		" & dsem & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & diassemana & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador )
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
@@ -431,7 +431,7 @@ UNION ALL
         WHERE  (trestructura = 'N'  or trestructura is null)  AND (trTRABAJADOR is NOT null) and ctCENTRO = @centro AND 
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & dsem & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
+		" & diassemana & " " & horascond & " " & vertrab & "  " & filtrolibre & " " & verfd & " " & buscadpto & " 
 		AND cttrabajador NOT IN ( SELECT CDIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.CLIENTESASOCIADOSTRA 
 		where CDIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & "
 		
@@ -460,7 +460,7 @@ UNION ALL
         (trbloqueado = 'N' or trbloqueado is null) and (trabajador.trtrabaJADOR = CT.cttrabajador) 
         and trempresa = @empresa and ctfechaini >= '31/3/2022' and ctcpd is null 
         and (trabajador.trnombrecompleto like N'%' + @nombre + '%')
-		" & clicon & " " & dsem & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
+		" & clicon & " " & diassemana & " " & vertrab & " " & filtrolibre & " " & verfd & " " & buscadpto & "
 		AND cttrabajador NOT IN ( SELECT HAIDTRABAJADOR from  PRIVAVIA" & ModoSG2 & ".DBO.HORASASOCIADASTRA 
 		where HAIDTRABAJADOR = CT.cttrabajador ) " & veirechazos & " ORDER BY ctfechaini", ConexionSYDANIA)
         ' @trabajador is added even when vertrab is empty, and an unused parameter is accepted. An

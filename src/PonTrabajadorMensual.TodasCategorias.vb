@@ -72,16 +72,16 @@ Partial Public Class PonTrabajadorMensual
             mostrarechazo = " ,'' as rechazo"
         End If
         verfd = verfd & vermens & veirechazos
-        Dim dias As Long
-        Dim fecha1 As Object
+        Dim diferenciaDias As Long
+        Dim lafecha As Object
         Dim diassemana As String
         Dim filtrolibre As Object
         Dim valor, valor1 As String
         Dim numdiadesemana As Integer
         Dim clicon, clicon2 As Object
         ' The count includes both ends: a period from the 1st to the 30th gives 30 days.
-        dias = DateDiff(DateInterval.Day, CDate(finiTraMensual), CDate(ffinTraMensual)) + 1
-        fecha1 = finiTraMensual
+        diferenciaDias = DateDiff(DateInterval.Day, CDate(finiTraMensual), CDate(ffinTraMensual)) + 1
+        lafecha = finiTraMensual
         valor = ""
         numdiadesemana = 0
         diassemana = ""
@@ -89,8 +89,8 @@ Partial Public Class PonTrabajadorMensual
         clicon = " and cdidcliente = @cliente"
         clicon2 = " and cdidcliente = @cliente"
         Dim i As Long
-        For i = 1 To dias
-            ' lashoras is read from index 1 to dias, so it must hold one entry per day of the
+        For i = 1 To diferenciaDias
+            ' lashoras is read from index 1 to diferenciaDias, so it must hold one entry per day of the
             ' period, in date order.
             valor = lashoras(i)
             ' Each day's hour is ANDed in, so one HORASASOCIADASTRA row must pass every hour test
@@ -153,7 +153,7 @@ Partial Public Class PonTrabajadorMensual
             ' With vbSunday, Weekday gives Sunday = 1 through Saturday = 7, so DADIASSEMANA must
             ' use that numbering. The day terms are ORed, so a worker passes if any weekday in the
             ' period is among theirs, unlike the hours, which must all hold.
-            numdiadesemana = Weekday(CDate(fecha1), vbSunday)
+            numdiadesemana = Weekday(CDate(lafecha), vbSunday)
             Select Case numdiadesemana
                 Case 1
                     diassemana = diassemana & " or DADIASSEMANA = '1'"
@@ -179,7 +179,7 @@ Partial Public Class PonTrabajadorMensual
             End Select
             ' The next date is kept as dd/MM/yyyy text and read back by CDate on the following
             ' pass, which needs a day-first culture to land on the right day.
-            fecha1 = CType(fecha1, Date).AddDays(1).ToString("dd/MM/yyyy")
+            lafecha = CType(lafecha, Date).AddDays(1).ToString("dd/MM/yyyy")
         Next
         ' Mid from position 4 drops the leading " or" of the first term. A 31-day month gives 31
         ' terms of 22 characters, 682 in all, well under the 3000 taken, and 3000 covers up to 136
