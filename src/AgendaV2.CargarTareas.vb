@@ -33,9 +33,9 @@ Partial Public Class AgendaV2
                     ' Only the first 5 characters of the department go into the LIKE, so every
                     ' department sharing that prefix is included, along with tasks created by
                     ' anyone in those departments.
-                    Dim vara = Mid(VarIDDPTOUsuario, 1, 5)
-                    vertodosag = " ((AG2PNOMBRE like '" & vara & "%') 
-                or ((SELECT DPTO FROM EMPLEADO WHERE ag.AG2IDEMPLEADO = id ) like '" & vara & "%') or (ag.AG2IDEMPLEADO = '" & Trim(IDEmpleado) & "'))"
+                    Dim departamento = Mid(VarIDDPTOUsuario, 1, 5)
+                    vertodosag = " ((AG2PNOMBRE like '" & departamento & "%') 
+                or ((SELECT DPTO FROM EMPLEADO WHERE ag.AG2IDEMPLEADO = id ) like '" & departamento & "%') or (ag.AG2IDEMPLEADO = '" & Trim(IDEmpleado) & "'))"
                 Else
                     ' An empty scope means no user or department restriction. The date clause
                     ' below checks for "" to decide whether it needs a leading "and".
@@ -62,15 +62,15 @@ Partial Public Class AgendaV2
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
 
-            Dim fechasag2 As String
+            Dim fechahasta As String
             ' One day is added to the end date because AG2FECHA carries a time. Comparing against
             ' the bare end date would match only up to midnight and drop that day's tasks. With
             ' the <= comparison, tasks stamped exactly at midnight of the following day also
             ' match.
-            fechasag2 = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
+            fechahasta = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
 
 
-            Dim TxtFecha1 As Object
+            Dim fechasag As Object
 
             If CheckBoxIGFechas.Checked = False Then
 
@@ -78,84 +78,84 @@ Partial Public Class AgendaV2
 
 
                     ' With no scope this is the first predicate after WHERE, so no "and".
-                    TxtFecha1 = " (AG2FECHA >= '" & USUARIOTXTg & "' " &
-        "and AG2FECHA <= '" & fechasag2 & "')"
+                    fechasag = " (AG2FECHA >= '" & USUARIOTXTg & "' " &
+        "and AG2FECHA <= '" & fechahasta & "')"
                 Else
 
-                    TxtFecha1 = " and (AG2FECHA >= '" & USUARIOTXTg & "' " &
-        "and AG2FECHA <= '" & fechasag2 & "')"
+                    fechasag = " and (AG2FECHA >= '" & USUARIOTXTg & "' " &
+        "and AG2FECHA <= '" & fechahasta & "')"
 
 
                 End If
             Else
 
-                TxtFecha1 = ""
+                fechasag = ""
 
             End If
 
             ' Status filters are joined with OR into one group: CR first, then NU, then PE. For
             ' CR+PE the group becomes "AG2ESTADO = 2 or AG2ESTADO = 1 and AGESCALADO = 0". SQL
             ' binds AND before OR, so the PE pair stays together without its own parentheses.
-            Dim ests As String
-            ests = ""
+            Dim estadosag As String
+            estadosag = ""
             If CheckBoxCR.Checked = True Then
-                ests = " AG2ESTADO = 2"
+                estadosag = " AG2ESTADO = 2"
             End If
-            Dim antis As String
-            antis = ""
+            Dim anticipos As String
+            anticipos = ""
             ' Always starts with "and", so it needs a predicate before it. It is never the reason
             ' WHERE is added.
             If CheckBoxant.Checked = True Then
-                antis = " and AG2TNOMBRE <> 'Anticipo'"
+                anticipos = " and AG2TNOMBRE <> 'Anticipo'"
             Else
-                antis = ""
+                anticipos = ""
             End If
             If CheckBoxNU.Checked = True Then
-                If ests = "" Then
+                If estadosag = "" Then
                     ' "Nuevas" also covers in-progress tasks that were escalated (estado 1,
                     ' escalado 1), so those never show under PE.
-                    ests = " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
+                    estadosag = " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
                 Else
-                    ests = ests & " or " & " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
+                    estadosag = estadosag & " or " & " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
                 End If
             End If
             If CheckBoxPE.Checked = True Then
-                If ests = "" Then
-                    ests = " AG2ESTADO = 1 and AGESCALADO = 0"
+                If estadosag = "" Then
+                    estadosag = " AG2ESTADO = 1 and AGESCALADO = 0"
                 Else
-                    ests = ests & " or " & " AG2ESTADO = 1 and AGESCALADO = 0"
+                    estadosag = estadosag & " or " & " AG2ESTADO = 1 and AGESCALADO = 0"
                 End If
             End If
             ' The whole OR group is wrapped in parentheses so it cannot escape the AND chain. It
             ' gets a leading "and" unless it is the very first predicate, which happens only when
             ' dates are ignored and there is no scope.
-            If TxtFecha1 = "" Then
-                If ests <> "" Then
+            If fechasag = "" Then
+                If estadosag <> "" Then
                     If vertodosag <> "" Then
-                        ests = " and (" & ests & ")"
+                        estadosag = " and (" & estadosag & ")"
                     Else
-                        ests = " (" & ests & ")"
+                        estadosag = " (" & estadosag & ")"
                     End If
                 End If
             Else
-                If ests <> "" Then
-                    ests = " and (" & ests & ")"
+                If estadosag <> "" Then
+                    estadosag = " and (" & estadosag & ")"
                 End If
             End If
-            Dim witi As String
-            witi = ""
+            Dim clausulawhere As String
+            clausulawhere = ""
             ' WHERE is added only when a date or status filter exists. If dates are ignored and no
             ' status box is ticked, the method stops here, even if a scope was built.
-            If ests = "" And TxtFecha1 = "" And TxtFecha1 = "" Then
-                witi = ""
+            If estadosag = "" And fechasag = "" And fechasag = "" Then
+                clausulawhere = ""
             Else
-                witi = "WHERE "
+                clausulawhere = "WHERE "
             End If
 
-            If witi = "" Then
+            If clausulawhere = "" Then
                 vertodosag = ""
-                TxtFecha1 = ""
-                ests = ""
+                fechasag = ""
+                estadosag = ""
                 MsgBox("Nada que mostrar", MsgBoxStyle.Critical)
                 cons.Close()
                 Exit Sub
@@ -195,7 +195,7 @@ Partial Public Class AgendaV2
         INNER JOIN AG2TIPOS ON AG2IDTIPO = AG2TID  
         INNER JOIN AG2TIPORECEPCION ON AG2IDRECEPCION = AG2RID
         inner join AG2PARAQUIEN on AG2IDPARAQUIEN = AG2PID
-        " & witi & " " & vertodosag & "  " & TxtFecha1 & " " & ests & " " & antis & "
+        " & clausulawhere & " " & vertodosag & "  " & fechasag & " " & estadosag & " " & anticipos & "
         ORDER BY AG2FECHA", cons)
 
             Dim adapter2 As New SqlDataAdapter(Cmd1)
@@ -366,85 +366,85 @@ Partial Public Class AgendaV2
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
 
-            Dim fechasag2 As String
+            Dim fechahasta As String
             ' As above: one day is added so the whole end day is included.
-            fechasag2 = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
+            fechahasta = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
 
 
-            Dim TxtFecha1 As Object
+            Dim fechasag As Object
 
             If CheckBoxIGFechas.Checked = False Then
 
                 If vertodosag = "" Then
 
 
-                    TxtFecha1 = " (AG2FECHA >= '" & USUARIOTXTg & "' " &
-        "and AG2FECHA <= '" & fechasag2 & "')"
+                    fechasag = " (AG2FECHA >= '" & USUARIOTXTg & "' " &
+        "and AG2FECHA <= '" & fechahasta & "')"
                 Else
 
-                    TxtFecha1 = " and (AG2FECHA >= '" & USUARIOTXTg & "' " &
-        "and AG2FECHA <= '" & fechasag2 & "')"
+                    fechasag = " and (AG2FECHA >= '" & USUARIOTXTg & "' " &
+        "and AG2FECHA <= '" & fechahasta & "')"
 
 
                 End If
             Else
 
-                TxtFecha1 = ""
+                fechasag = ""
 
             End If
 
-            Dim ests As String
-            ests = ""
+            Dim estadosag As String
+            estadosag = ""
             If CheckBoxCR.Checked = True Then
-                ests = " AG2ESTADO = 2"
+                estadosag = " AG2ESTADO = 2"
             End If
-            Dim antis As String
-            antis = ""
+            Dim anticipos As String
+            anticipos = ""
             If CheckBoxant.Checked = True Then
-                antis = " and AG2TNOMBRE <> 'Anticipo'"
+                anticipos = " and AG2TNOMBRE <> 'Anticipo'"
             Else
-                antis = ""
+                anticipos = ""
             End If
             If CheckBoxNU.Checked = True Then
-                If ests = "" Then
-                    ests = " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
+                If estadosag = "" Then
+                    estadosag = " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
                 Else
-                    ests = ests & " or " & " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
+                    estadosag = estadosag & " or " & " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
                 End If
             End If
             If CheckBoxPE.Checked = True Then
-                If ests = "" Then
-                    ests = " AG2ESTADO = 1 and AGESCALADO = 0"
+                If estadosag = "" Then
+                    estadosag = " AG2ESTADO = 1 and AGESCALADO = 0"
                 Else
-                    ests = ests & " or " & " AG2ESTADO = 1 and AGESCALADO = 0"
+                    estadosag = estadosag & " or " & " AG2ESTADO = 1 and AGESCALADO = 0"
                 End If
             End If
-            If TxtFecha1 = "" Then
-                If ests <> "" Then
+            If fechasag = "" Then
+                If estadosag <> "" Then
                     If vertodosag <> "" Then
-                        ests = " and (" & ests & ")"
+                        estadosag = " and (" & estadosag & ")"
                     Else
-                        ests = " (" & ests & ")"
+                        estadosag = " (" & estadosag & ")"
                     End If
                 End If
             Else
-                If ests <> "" Then
-                    ests = " and (" & ests & ")"
+                If estadosag <> "" Then
+                    estadosag = " and (" & estadosag & ")"
                 End If
             End If
-            Dim witi As String
-            witi = ""
+            Dim clausulawhere As String
+            clausulawhere = ""
             ' As above: stops without querying when neither dates nor any status filter apply.
-            If ests = "" And TxtFecha1 = "" And TxtFecha1 = "" Then
-                witi = ""
+            If estadosag = "" And fechasag = "" And fechasag = "" Then
+                clausulawhere = ""
             Else
-                witi = "WHERE "
+                clausulawhere = "WHERE "
             End If
 
-            If witi = "" Then
+            If clausulawhere = "" Then
                 vertodosag = ""
-                TxtFecha1 = ""
-                ests = ""
+                fechasag = ""
+                estadosag = ""
                 MsgBox("Nada que mostrar", MsgBoxStyle.Critical)
                 cons.Close()
                 Exit Sub
@@ -477,7 +477,7 @@ Partial Public Class AgendaV2
         INNER JOIN AG2TIPOS ON AG2IDTIPO = AG2TID  
         INNER JOIN AG2TIPORECEPCION ON AG2IDRECEPCION = AG2RID
         inner join AG2PARAQUIEN on AG2IDPARAQUIEN = AG2PID
-        " & witi & " " & vertodosag & "  " & TxtFecha1 & " " & ests & " " & antis & "
+        " & clausulawhere & " " & vertodosag & "  " & fechasag & " " & estadosag & " " & anticipos & "
         ORDER BY AG2FECHA", cons)
 
             Dim adapter2 As New SqlDataAdapter(Cmd1)

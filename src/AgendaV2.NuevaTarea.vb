@@ -178,7 +178,7 @@ Partial Public Class AgendaV2
             If imgCargada IsNot Nothing Then imgCargada.Dispose()
             PictureBoxIMG2.BackgroundImage = Nothing
 
-            Dim fechadesde
+            Dim fechasag
             Dim fechahasta As String
 
             USUARIOTXTg = ""
@@ -217,23 +217,23 @@ Partial Public Class AgendaV2
                 ' fragment decides this from the ones built earlier, so the order of these blocks
                 ' matters.
                 If vertodosag = "" Then
-                    fechadesde = " (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
+                    fechasag = " (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
                 Else
-                    fechadesde = " and (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
+                    fechasag = " and (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
                 End If
 
             Else
-                fechadesde = ""
+                fechasag = ""
             End If
 
 
-            Dim ListaCreditosRaul As String = ""
+            Dim estadosag As String = ""
 
             ' Status choices are joined with "or". For example, checking CR and NU gives "
             ' AG2ESTADO = 2 or (AG2ESTADO = 0 or ...)". Later it is wrapped in parentheses so the
             ' "or" cannot escape the date and department clauses.
             If CheckBoxCR.Checked = True Then
-                ListaCreditosRaul = " AG2ESTADO = 2"
+                estadosag = " AG2ESTADO = 2"
             End If
             Dim anticipos As String = ""
 
@@ -247,47 +247,47 @@ Partial Public Class AgendaV2
             End If
 
             If CheckBoxNU.Checked = True Then
-                If ListaCreditosRaul = "" Then
-                    ListaCreditosRaul = " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
+                If estadosag = "" Then
+                    estadosag = " (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
                 Else
-                    ListaCreditosRaul = ListaCreditosRaul + " or (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
+                    estadosag = estadosag + " or (AG2ESTADO = 0 or (AG2ESTADO = 1 and AGESCALADO = 1))"
                 End If
             End If
 
             If CheckBoxPE.Checked = True Then
-                If ListaCreditosRaul = "" Then
-                    ListaCreditosRaul = " AG2ESTADO = 1 and AGESCALADO = 0"
+                If estadosag = "" Then
+                    estadosag = " AG2ESTADO = 1 and AGESCALADO = 0"
                 Else
-                    ListaCreditosRaul = ListaCreditosRaul + " or AG2ESTADO = 1 and AGESCALADO = 0"
+                    estadosag = estadosag + " or AG2ESTADO = 1 and AGESCALADO = 0"
                 End If
             End If
 
 
 
 
-            If fechadesde = "" Then
-                If ListaCreditosRaul <> "" Then
+            If fechasag = "" Then
+                If estadosag <> "" Then
                     If vertodosag <> "" Then
-                        ListaCreditosRaul = " and (" + ListaCreditosRaul + ")"
+                        estadosag = " and (" + estadosag + ")"
                     Else
-                        ListaCreditosRaul = " (" + ListaCreditosRaul + ")"
+                        estadosag = " (" + estadosag + ")"
                     End If
 
                 End If
             Else
-                If ListaCreditosRaul <> "" Then
-                    ListaCreditosRaul = " and (" + ListaCreditosRaul + ")"
+                If estadosag <> "" Then
+                    estadosag = " and (" + estadosag + ")"
                 End If
             End If
 
-            Dim concretofg As String = ""
+            Dim clausulawhere As String = ""
 
             ' WHERE is emitted only if at least one of the department, date or status fragments is
             ' non-empty.
-            If ListaCreditosRaul = "" And fechadesde = "" And vertodosag = "" Then
-                concretofg = ""
+            If estadosag = "" And fechasag = "" And vertodosag = "" Then
+                clausulawhere = ""
             Else
-                concretofg = "WHERE "
+                clausulawhere = "WHERE "
 
             End If
 
@@ -317,7 +317,7 @@ Partial Public Class AgendaV2
         INNER JOIN AG2TIPOS ON AG2IDTIPO = AG2TID  
         INNER JOIN AG2TIPORECEPCION ON AG2IDRECEPCION = AG2RID
         inner join AG2PARAQUIEN on AG2IDPARAQUIEN = AG2PID
-        " + concretofg + " " & vertodosag & "  " & fechadesde & " " & ListaCreditosRaul & " " & anticipos & "
+        " + clausulawhere + " " & vertodosag & "  " & fechasag & " " & estadosag & " " & anticipos & "
         ORDER BY AG2FECHA", conn)
 
 

@@ -313,15 +313,15 @@ Partial Public Class AgendaV2
 
 
         ' The filter is built from fragments: department (vertodosag), dates (fechasag), states
-        ' (estadosag) and the Anticipo exclusion (anti). A fragment starts with " and " only when
+        ' (estadosag) and the Anticipo exclusion (anticipos). A fragment starts with " and " only when
         ' an earlier one is non-empty, so the order of these blocks matters.
         If CheckBoxtodos.Checked = True Then
             ' With the all-tasks box ticked, only employee 292 gets a filter, on the first five
             ' characters of the department. Everyone else gets no department filter.
             If AsignacionVariables.IDEmpleado = "292" Then
-                Dim suc3 As String = Mid(AsignacionVariables.VarIDDPTOUsuario, 1, 5)
-                vertodosag = " ((AG2PNOMBRE like '" & suc3 & "%') 
-                or ((SELECT DPTO FROM EMPLEADO WHERE ag.AG2IDEMPLEADO = id ) like '" & suc3 & "%') or (ag.AG2IDEMPLEADO = '" & Trim(AsignacionVariables.IDEmpleado) & "'))"
+                Dim departamento As String = Mid(AsignacionVariables.VarIDDPTOUsuario, 1, 5)
+                vertodosag = " ((AG2PNOMBRE like '" & departamento & "%') 
+                or ((SELECT DPTO FROM EMPLEADO WHERE ag.AG2IDEMPLEADO = id ) like '" & departamento & "%') or (ag.AG2IDEMPLEADO = '" & Trim(AsignacionVariables.IDEmpleado) & "'))"
             Else
                 vertodosag = ""
             End If
@@ -358,11 +358,11 @@ Partial Public Class AgendaV2
             estadosag = " AG2ESTADO = 2"
 
         End If
-        Dim anti As String = ""
+        Dim anticipos As String = ""
         If CheckBoxant.Checked = True Then
-            anti = " and AG2TNOMBRE <> 'Anticipo'"
+            anticipos = " and AG2TNOMBRE <> 'Anticipo'"
         Else
-            anti = ""
+            anticipos = ""
         End If
         If CheckBoxNU.Checked = True Then
             If estadosag = "" Then
@@ -399,12 +399,12 @@ Partial Public Class AgendaV2
             End If
         End If
 
-        Dim cva34 As String = ""
+        Dim clausulawhere As String = ""
         ' WHERE is added only when a department, date or state fragment exists.
         If estadosag = "" And fechasag = "" And vertodosag = "" Then
-            cva34 = ""
+            clausulawhere = ""
         Else
-            cva34 = "WHERE "
+            clausulawhere = "WHERE "
         End If
 
         ' SqlDataAdapter.Fill appends to an existing table, and the grid stays bound to dtag from
@@ -431,7 +431,7 @@ Partial Public Class AgendaV2
         INNER JOIN AG2TIPOS ON AG2IDTIPO = AG2TID  
         INNER JOIN AG2TIPORECEPCION ON AG2IDRECEPCION = AG2RID
         inner join AG2PARAQUIEN on AG2IDPARAQUIEN = AG2PID
-        " & cva34 & " " & vertodosag & "  " & fechasag & " " & estadosag & " " & anti & "
+        " & clausulawhere & " " & vertodosag & "  " & fechasag & " " & estadosag & " " & anticipos & "
         ORDER BY AG2FECHA", con)
         Dim daag = New SqlDataAdapter(cmdag)
         daag.Fill(dtag)
