@@ -19,13 +19,13 @@ Partial Public Class AgendaV2
         If VarAcceso <> "7" Then
 
             Labelagid.Text = "0"
-            USUARIOTXTg = ""
+            fechainicioag = ""
             ' Keeps the first 10 characters of the picker's date text, the date part when the
             ' culture writes dates as dd/mm/yyyy. The value is later spliced into SQL as a
             ' literal, so it must parse on the server too.
-            USUARIOTXTg = Mid(DateTimePicker1AG2.Value, 1, 10)
-            USUARIOTXT2g = ""
-            USUARIOTXT2g = Mid(DateTimePicker2AG2.Value, 1, 10)
+            fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+            fechafinag = ""
+            fechafinag = Mid(DateTimePicker2AG2.Value, 1, 10)
 
             If CheckBoxtodos.Checked = True Then
                 If IDEmpleado = "292" Then
@@ -67,7 +67,7 @@ Partial Public Class AgendaV2
             ' the bare end date would match only up to midnight and drop that day's tasks. With
             ' the <= comparison, tasks stamped exactly at midnight of the following day also
             ' match.
-            fechahasta = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
+            fechahasta = Mid(DateAdd("d", 1, fechafinag), 1, 10)
 
 
             Dim fechasag As Object
@@ -78,11 +78,11 @@ Partial Public Class AgendaV2
 
 
                     ' With no scope this is the first predicate after WHERE, so no "and".
-                    fechasag = " (AG2FECHA >= '" & USUARIOTXTg & "' " &
+                    fechasag = " (AG2FECHA >= '" & fechainicioag & "' " &
         "and AG2FECHA <= '" & fechahasta & "')"
                 Else
 
-                    fechasag = " and (AG2FECHA >= '" & USUARIOTXTg & "' " &
+                    fechasag = " and (AG2FECHA >= '" & fechainicioag & "' " &
         "and AG2FECHA <= '" & fechahasta & "')"
 
 
@@ -344,10 +344,10 @@ Partial Public Class AgendaV2
             ' Same load as above, but scope is never empty here, so the date clause always takes
             ' its leading "and".
             Labelagid.Text = "0"
-            USUARIOTXTg = ""
-            USUARIOTXTg = Mid(DateTimePicker1AG2.Value, 1, 10)
-            USUARIOTXT2g = ""
-            USUARIOTXT2g = Mid(DateTimePicker2AG2.Value, 1, 10)
+            fechainicioag = ""
+            fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+            fechafinag = ""
+            fechafinag = Mid(DateTimePicker2AG2.Value, 1, 10)
 
             If CheckBoxescaladas.Checked = True Then
                 vertodosag = " ((AG2PNOMBRE = '" & Trim(VarIDDPTOUsuario) & "') or ((SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID) = '" & Trim(VarIDDPTOUsuario) & "')
@@ -368,7 +368,7 @@ Partial Public Class AgendaV2
 
             Dim fechahasta As String
             ' As above: one day is added so the whole end day is included.
-            fechahasta = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
+            fechahasta = Mid(DateAdd("d", 1, fechafinag), 1, 10)
 
 
             Dim fechasag As Object
@@ -378,11 +378,11 @@ Partial Public Class AgendaV2
                 If vertodosag = "" Then
 
 
-                    fechasag = " (AG2FECHA >= '" & USUARIOTXTg & "' " &
+                    fechasag = " (AG2FECHA >= '" & fechainicioag & "' " &
         "and AG2FECHA <= '" & fechahasta & "')"
                 Else
 
-                    fechasag = " and (AG2FECHA >= '" & USUARIOTXTg & "' " &
+                    fechasag = " and (AG2FECHA >= '" & fechainicioag & "' " &
         "and AG2FECHA <= '" & fechahasta & "')"
 
 

@@ -181,13 +181,13 @@ Partial Public Class AgendaV2
             Dim fechasag
             Dim fechahasta As String
 
-            USUARIOTXTg = ""
-            USUARIOTXTg = Mid(DateTimePicker1AG2.Value, 1, 10)
-            USUARIOTXT2g = ""
-            USUARIOTXT2g = Mid(DateTimePicker2AG2.Value, 1, 10)
+            fechainicioag = ""
+            fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+            fechafinag = ""
+            fechafinag = Mid(DateTimePicker2AG2.Value, 1, 10)
             ' The day after the end date, as in the list's refresh: AG2FECHA carries a time, so the
             ' task just saved today stays in the list.
-            fechahasta = Mid(DateAdd("d", 1, USUARIOTXT2g), 1, 10)
+            fechahasta = Mid(DateAdd("d", 1, fechafinag), 1, 10)
             If CheckBoxtodos.Checked = True Then
 
                 ' Only this employee ID gets the "all" view restricted to the first 5 characters
@@ -217,9 +217,9 @@ Partial Public Class AgendaV2
                 ' fragment decides this from the ones built earlier, so the order of these blocks
                 ' matters.
                 If vertodosag = "" Then
-                    fechasag = " (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
+                    fechasag = " (AG2FECHA >= '" & fechainicioag & "' and AG2FECHA <= '" & fechahasta & "')"
                 Else
-                    fechasag = " and (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & fechahasta & "')"
+                    fechasag = " and (AG2FECHA >= '" & fechainicioag & "' and AG2FECHA <= '" & fechahasta & "')"
                 End If
 
             Else

@@ -302,14 +302,14 @@ Partial Public Class AgendaV2
 
         Catch ex As Exception : MsgBox("Error al insertar la nueva tarea" & vbLf & ex.Message) : Exit Sub : End Try
 
-        USUARIOTXTg = ""
+        fechainicioag = ""
         ' Mid keeps the first ten characters, which is the date part when the culture writes dates
         ' as dd/MM/yyyy. The result is spliced into the date filter.
-        USUARIOTXTg = Mid(DateTimePicker1AG2.Value, 1, 10)
-        USUARIOTXT2g = ""
+        fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+        fechafinag = ""
         ' The day after the end date, as in the list's refresh: AG2FECHA carries a time, so the
         ' request just saved today stays in the list.
-        USUARIOTXT2g = Mid(DateAdd("d", 1, DateTimePicker2AG2.Value), 1, 10)
+        fechafinag = Mid(DateAdd("d", 1, DateTimePicker2AG2.Value), 1, 10)
 
 
         ' The filter is built from fragments: department (vertodosag), dates (fechasag), states
@@ -342,9 +342,9 @@ Partial Public Class AgendaV2
             ' The date fragment needs a leading " and " only when a department fragment comes
             ' before it.
             If vertodosag = "" Then
-                fechasag = " (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & USUARIOTXT2g & "')"
+                fechasag = " (AG2FECHA >= '" & fechainicioag & "' and AG2FECHA <= '" & fechafinag & "')"
             Else
-                fechasag = " and (AG2FECHA >= '" & USUARIOTXTg & "' and AG2FECHA <= '" & USUARIOTXT2g & "')"
+                fechasag = " and (AG2FECHA >= '" & fechainicioag & "' and AG2FECHA <= '" & fechafinag & "')"
             End If
 
         Else

@@ -31,7 +31,7 @@ Partial Public Class AgendaV2
     ''' with Option Strict Off, so a wrong type shows up as a run-time error rather than a build
     ''' error. Dim at class level makes them Private to AgendaV2 and its partial parts.
     ''' </summary>
-    Dim USUARIOTXTg, USUARIOTXT2g
+    Dim fechainicioag, fechafinag
     Dim vardestino
     Dim estadoag
 
