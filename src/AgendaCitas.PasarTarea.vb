@@ -189,7 +189,7 @@ Partial Public Class AgendaCitas
         ,AG2IDRECEPCION,AG2OBSERVACION,AG2IDORIGEN,AG2FECHA,AG2CENTRO " & nombreimagen & ")
         values (@idempleado,'13',@trabajador,@empresa,'4',
         '8',@observacion,'13',@fecha,@centro " & nombreimagen2 & ")", conn)
-        sqlcomm.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        sqlcomm.Parameters.AddWithValue("@idempleado", IDEmpleado)
         sqlcomm.Parameters.AddWithValue("@trabajador", trabajc)
         sqlcomm.Parameters.AddWithValue("@empresa", empresac)
         sqlcomm.Parameters.AddWithValue("@observacion", obsc)
