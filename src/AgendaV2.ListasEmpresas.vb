@@ -138,7 +138,7 @@ Partial Public Class AgendaV2
         Dim sqlCommand As New SqlCommand(consulta, sqlConnection)
         AgregarParametrosEmpresa(sqlCommand, empresasText)
         ' This is added in both branches, but only the restricted query refers to @idEmpleado.
-        sqlCommand.Parameters.AddWithValue("@idEmpleado", CStr(IDEmpleado))
+        sqlCommand.Parameters.AddWithValue("@idEmpleado", IDEmpleado)
         Dim miEspacion As New DataTable
         Dim sqlDataAdapter As New SqlDataAdapter(sqlCommand)
         Try
@@ -236,7 +236,7 @@ Partial Public Class AgendaV2
         End If
         Dim sqlCommand As New SqlCommand(consulta, sqlConnection)
         AgregarParametrosEmpresa(sqlCommand, empresasText)
-        sqlCommand.Parameters.AddWithValue("@idEmpleado", CStr(IDEmpleado))
+        sqlCommand.Parameters.AddWithValue("@idEmpleado", IDEmpleado)
         Dim miEspacion As New DataTable
         Dim sqlDataAdapter As New SqlDataAdapter(sqlCommand)
         Try

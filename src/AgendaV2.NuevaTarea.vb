@@ -139,7 +139,7 @@ Partial Public Class AgendaV2
         ,AG2IDRECEPCION,AG2OBSERVACION,AG2IDORIGEN,AG2FECHA,AGIDCANDIDATO,AG2CENTRO " + concreto2 + " " + img + ")
         values (@empleado,@paraquien,@trabajador,@empresa,@tipo,@cantidad,
         @recepcion,@observacion,@origen,@fecha,@candidato,@centro " + concreto3 + " " + img2 + ")", conn)
-            strSql.Parameters.AddWithValue("@empleado", CStr(IDEmpleado))
+            strSql.Parameters.AddWithValue("@empleado", IDEmpleado)
             strSql.Parameters.AddWithValue("@paraquien", Convert.ToString(AG2PARAQUIEN))
             strSql.Parameters.AddWithValue("@trabajador", AG2IDTRABAJADOR)
             strSql.Parameters.AddWithValue("@empresa", Convert.ToString(varagempresa2))

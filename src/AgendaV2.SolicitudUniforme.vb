@@ -269,7 +269,7 @@ Partial Public Class AgendaV2
         @recepcion,@observacion,@origen,@fecha,@prenda,@sexo,@talla
         ,@cantprenda,@sincoste,@codalmacen,@idprenda,@idtalla,@idsexo,@nuevo,
         @escurso,@centro,@idmarca)", con)
-        cmduftt.Parameters.AddWithValue("@idempleado", CStr(AsignacionVariables.IDEmpleado))
+        cmduftt.Parameters.AddWithValue("@idempleado", AsignacionVariables.IDEmpleado)
         cmduftt.Parameters.AddWithValue("@paraquien", borreto)
         cmduftt.Parameters.AddWithValue("@trabajador", borreto2)
         cmduftt.Parameters.AddWithValue("@empresa", CStr(varagempresau))

@@ -115,7 +115,7 @@ Partial Public Class AgendaV2
         group by epempresa,epnombre order by epempresa desc"
         End If
         Dim cme As New SqlCommand(sentencia, cn)
-        cme.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        cme.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dte As New DataTable
         Dim cmF As New SqlCommand("SELECT [IDPRENDA],[PRENDA] FROM [PRIVAVIA].[dbo].[PRENDAS] 
             where IDPRENDA in (select skidproducto from STOCKROPA)
