@@ -23,7 +23,7 @@ Public Class ControlCumple
         End If
         Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
         Dim comando As New SqlCommand(sentencia, ConexionPrivavia)
-        comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim da As New SqlDataAdapter(comando)
         Dim dt As New DataTable
         Try
