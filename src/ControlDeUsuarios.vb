@@ -19,7 +19,7 @@ Public Class ControlDeUsuarios
         inner join no3001.dbo.empres on EMPRESA = epempresa
         where EMPRESA not in (2,7,8) " & autorizados & " 
          group by EMPRESA,epnombre order by epnombre", ConexionPrivavia)
-        cmd8.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        cmd8.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt8 As New DataTable
         Dim sda8 As New SqlDataAdapter(cmd8)
 
@@ -624,7 +624,7 @@ Public Class ControlDeUsuarios
 
         Dim cmd6 As New SqlCommand("SELECT ID, NOMBRE, PASS, NivelAcceso,correo,autorizado,dpto,idcliente,convenio,SYDANIA FROM EMPLEADO " & cadenita & " ORDER BY NOMBRE", ConexionPrivavia)
         cmd6.Parameters.AddWithValue("@grado", Convert.ToString(VarGrado))
-        cmd6.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+        cmd6.Parameters.AddWithValue("@idusuario", IDEmpleado)
         Dim dt6 As New DataTable
         Dim sda6 As New SqlDataAdapter(cmd6)
         sda6.Fill(dt6)
@@ -689,7 +689,7 @@ Public Class ControlDeUsuarios
             End Try
             Dim cmd8 As New SqlCommand("SELECT ID, NOMBRE, PASS, NivelAcceso,correo,autorizado,dpto,idcliente,convenio,SYDANIA FROM EMPLEADO " & cadenita & " ORDER BY NOMBRE", ConexionPrivavia)
             cmd8.Parameters.AddWithValue("@grado", Convert.ToString(VarGrado))
-            cmd8.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+            cmd8.Parameters.AddWithValue("@idusuario", IDEmpleado)
             Dim dt8 As New DataTable
             Dim sda8 As New SqlDataAdapter(cmd8)
             sda8.Fill(dt8)
@@ -855,7 +855,7 @@ Public Class ControlDeUsuarios
 
         Dim cmd6 As New SqlCommand("SELECT ID, NOMBRE, PASS, NivelAcceso,correo,autorizado,dpto,idcliente,convenio,SYDANIA FROM EMPLEADO " & cadenita & " ORDER BY NOMBRE", ConexionPrivavia)
         cmd6.Parameters.AddWithValue("@grado", Convert.ToString(VarGrado))
-        cmd6.Parameters.AddWithValue("@idusuario", Convert.ToString(IDEmpleado))
+        cmd6.Parameters.AddWithValue("@idusuario", IDEmpleado)
         Dim dt6 As New DataTable
         Dim sda6 As New SqlDataAdapter(cmd6)
         sda6.Fill(dt6)
