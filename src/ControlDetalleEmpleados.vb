@@ -706,7 +706,7 @@ Public Class ControlDetalleEmpleados
 
 		Dim Sqlduplicidad2 As New SqlClient.SqlCommand("SELECT ID, NOMBRE, PASS, NivelAcceso,correo,autorizado,dpto,idcliente,convenio,SYDANIA FROM EMPLEADO " & cadenita & " ORDER BY NOMBRE", ConexionPrivavia)
 		Sqlduplicidad2.Parameters.AddWithValue("@grado", Convert.ToString(VarGrado))
-		Sqlduplicidad2.Parameters.AddWithValue("@idempleado", If(Convert.ToString(IDEmpleado), ""))
+		Sqlduplicidad2.Parameters.AddWithValue("@idempleado", If(IDEmpleado, ""))
 		Dim TablaPostesDuplicidad2 As New DataTable
 		Dim AdaptadorPostesduplicidad2 As New SqlClient.SqlDataAdapter(Sqlduplicidad2)
 		AdaptadorPostesduplicidad2.Fill(TablaPostesDuplicidad2)
@@ -775,7 +775,7 @@ Public Class ControlDetalleEmpleados
 			End Try
 			Dim Sqlduplicidad3 As New SqlClient.SqlCommand("SELECT ID, NOMBRE, PASS, NivelAcceso,correo,autorizado,dpto,idcliente,convenio,SYDANIA FROM EMPLEADO " & cadenita & " ORDER BY NOMBRE", ConexionPrivavia)
 			Sqlduplicidad3.Parameters.AddWithValue("@grado", Convert.ToString(VarGrado))
-			Sqlduplicidad3.Parameters.AddWithValue("@idempleado", If(Convert.ToString(IDEmpleado), ""))
+			Sqlduplicidad3.Parameters.AddWithValue("@idempleado", If(IDEmpleado, ""))
 			Dim TablaPostesDuplicidad3 As New DataTable
 			Dim AdaptadorPostesduplicidad3 As New SqlClient.SqlDataAdapter(Sqlduplicidad3)
 			AdaptadorPostesduplicidad3.Fill(TablaPostesDuplicidad3)
@@ -959,7 +959,7 @@ Public Class ControlDetalleEmpleados
 
 		Dim Sqlduplicidad3 As New SqlClient.SqlCommand("SELECT ID, NOMBRE, PASS, NivelAcceso,correo,autorizado,dpto,idcliente,convenio,SYDANIA FROM EMPLEADO " & cadenita & " ORDER BY NOMBRE", ConexionPrivavia)
 		Sqlduplicidad3.Parameters.AddWithValue("@grado", Convert.ToString(VarGrado))
-		Sqlduplicidad3.Parameters.AddWithValue("@idempleado", If(Convert.ToString(IDEmpleado), ""))
+		Sqlduplicidad3.Parameters.AddWithValue("@idempleado", If(IDEmpleado, ""))
 		Dim TablaPostesDuplicidad3 As New DataTable
 		Dim AdaptadorPostesduplicidad3 As New SqlClient.SqlDataAdapter(Sqlduplicidad3)
 		AdaptadorPostesduplicidad3.Fill(TablaPostesDuplicidad3)
