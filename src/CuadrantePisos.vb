@@ -28,7 +28,7 @@ Public Class CuadrantePisos
         group by epempresa,epnombre order by epempresa desc"
         End If
         Dim COMANDOCO As New SqlCommand(consulta, ConexionPrivavia)
-        COMANDOCO.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        COMANDOCO.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
         Dim DATATABLECO As New DataTable
         Try
             Dim DAco As New SqlDataAdapter(COMANDOCO)
@@ -70,7 +70,7 @@ Public Class CuadrantePisos
         End If
         Dim COMANDO As New SqlCommand(consulta2, ConexionPrivavia)
         COMANDO.Parameters.AddWithValue("@EMPRESA", Convert.ToString(ComboBox1CUPIS.SelectedValue))
-        COMANDO.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        COMANDO.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
         Dim DATATABLEC As New DataTable
         Try
             Dim DAc2 As New SqlDataAdapter(COMANDO)
