@@ -30,7 +30,7 @@ Public Class GestionUsuariosCliente
         Dim comando As New SqlCommand("select distinct clcodigo,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
                 where idempleado = @idempleado", ConexionPrivavia)
-        comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim da As New SqlDataAdapter(comando)
         Dim dt As New DataTable
 
@@ -46,7 +46,7 @@ Public Class GestionUsuariosCliente
         Dim comando4 As New SqlCommand("select distinct clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
                 where idempleado = @idempleado order by CLNOMBRE", ConexionPrivavia)
-        comando4.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando4.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim da3 As New SqlDataAdapter(comando4)
         Dim dt3 As New DataTable
         Try
@@ -224,7 +224,7 @@ Public Class GestionUsuariosCliente
             Dim comandoEC As New SqlCommand("select distinct EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
                 where idempleado = @idempleado and clcodigo = @cli", ConexionPrivavia)
-            comandoEC.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            comandoEC.Parameters.AddWithValue("@idempleado", IDEmpleado)
             comandoEC.Parameters.AddWithValue("@cli", If(Cli, ""))
             Dim dtEC As New DataTable
             Dim daEC As New SqlDataAdapter(comandoEC)
@@ -613,7 +613,7 @@ Public Class GestionUsuariosCliente
         Dim comando As New SqlCommand("select distinct clcodigo,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
                 where idempleado = @idempleado", ConexionPrivavia)
-        comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim da As New SqlDataAdapter(comando)
         Dim dt As New DataTable
 
@@ -629,7 +629,7 @@ Public Class GestionUsuariosCliente
         Dim comando4 As New SqlCommand("select distinct clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente and cclcentro = centro
                 where idempleado = @idempleado order by CLNOMBRE", ConexionPrivavia)
-        comando4.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comando4.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim da3 As New SqlDataAdapter(comando4)
         Dim dt3 As New DataTable
         Try
