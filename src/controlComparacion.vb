@@ -71,7 +71,7 @@ Public Class controlComparacion
         ' branch may be compared, as the Enter on the client code checks; an empty code is refused.
         If varAutorizado <> "S" Then
             Dim SqlComandoAsig As New SqlCommand("select IDCLIENTE from DETALLEEMPLEADOS where IDEMPLEADO = @idempleado and IDCLIENTE = @cli and EMPRESA = @empresa and centro = @centro", ConexionPrivavia)
-            SqlComandoAsig.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            SqlComandoAsig.Parameters.AddWithValue("@idempleado", IDEmpleado)
             SqlComandoAsig.Parameters.AddWithValue("@cli", TextBox11VPETT.Text)
             SqlComandoAsig.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
             SqlComandoAsig.Parameters.AddWithValue("@centro", If(valorCentro, ""))
@@ -568,7 +568,7 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
                     Dim SqlComandoTodos As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    SqlComandoTodos.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    SqlComandoTodos.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                     Dim resultadoTodos As New SqlDataAdapter(SqlComandoTodos)
                     Dim dtTodos As New DataTable
@@ -709,7 +709,7 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
             SqlComandoCli = New SqlClient.SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & sqlEmpleaado & " idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            SqlComandoCli.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            SqlComandoCli.Parameters.AddWithValue("@idempleado", IDEmpleado)
             SqlComandoCli.Parameters.AddWithValue("@cli", If(Cli, ""))
             SqlComandoCli.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
             SqlComandoCli.Parameters.AddWithValue("@centro", If(valorCentro, ""))
