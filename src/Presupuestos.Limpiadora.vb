@@ -18,7 +18,7 @@ Partial Public Class Presupuestos
             If CheckBVacSusLimp.Checked Then
                 ' The cover is one eleventh of the salary. For example, 1,100 gives 100, making a
                 ' total of 1,200.
-                vacaclislimp = vacaclislimp + (totalsalariolimp / 11)
+                vacaclislimp = vacaclislimp + (totalsalariolimp / DIV_VACACIONES)
                 LblVacSustLimp.Text = FormatearMoneda(vacaclislimp)
                 sunmvacsuslimp = totalsalariolimp + vacaclislimp
                 LblSumSalarioVacaLimp.Text = FormatearMoneda(sunmvacsuslimp)
@@ -53,7 +53,7 @@ Partial Public Class Presupuestos
                 ' Working 56 hours instead of 40 adds 16/40 of the base, that is 40%. For example,
                 ' 1,200 × 56 / 40 − 1,200 = 480. The base is sunmvacsuslimp, so vacation cover
                 ' must be settled first; vacacionessustitucion runs this again when it changes.
-                sumcal56hrslimp = sumcal56hrslimp + ((sunmvacsuslimp * 56) / 40 - sunmvacsuslimp)
+                sumcal56hrslimp = sumcal56hrslimp + ((sunmvacsuslimp * C56horas) / 40 - sunmvacsuslimp)
                 Lbl56HSemLimp.Text = FormatearMoneda(sumcal56hrslimp)
             Else
                 Lbl56HSemLimp.Text = FormatearMoneda(0)
@@ -85,7 +85,7 @@ Partial Public Class Presupuestos
             ausentismobajaslimp = ausentismobajaslimp + ObtenerValorDecimal(TBAusentbajasLimp, LblAbsentBajasLimp)
             ' Absence is a percentage of salary plus vacation cover, not of the 56-hour extra. For
             ' example, 5% of 1,200 is 60.
-            sumausbsallimpia = (sunmvacsuslimp * ausentismobajaslimp) / 100
+            sumausbsallimpia = (sunmvacsuslimp * ausentismobajaslimp) / DIV_porcentaje
 
             LblAbsentBajasLimp.Text = FormatearMoneda(sumausbsallimpia)
             LblASumAbsBajLimp.Text = FormatearMoneda(sumausbsallimpia)
@@ -123,15 +123,15 @@ Partial Public Class Presupuestos
         Dim sumcalabsbaj As Decimal = 0
         Try
             'Calcular coste seguridad social, Limpiadora
-            sumseglimp = (sunmvacsuslimp + sumcal56hrslimp) * 0.3408D
+            sumseglimp = (sunmvacsuslimp + sumcal56hrslimp) * Seguridad_Social
             LblCISegSocialLimp.Text = FormatearMoneda(sumseglimp)
 
             'Calcular seguro vacaciones, Limpiadora
-            sumsegurovac = vacasustlimp * 0.3528D
+            sumsegurovac = vacasustlimp * Seguridad_social_vacaciones
             LblCISegSocVacLimp.Text = FormatearMoneda(sumsegurovac)
 
             'Calcular absentimo y bajas, Limpiadora
-            sumcalabsbaj = sumausbsallimpia * 0.4691D
+            sumcalabsbaj = sumausbsallimpia * Bajas_Absentismo
             LblCIAbsentBajasLimp.Text = FormatearMoneda(sumcalabsbaj)
             cilimptotal = sumseglimp + sumsegurovac + sumcalabsbaj
 
@@ -186,23 +186,23 @@ Partial Public Class Presupuestos
             If CheckBComVSLimp.Checked Then
                 ' Each fixed amount appears twice, in the sum and in its label, so change both
                 ' together. All three boxes plus a free 10 give 208.
-                calccomplimp += 68
-                LblCompVSLim.Text = FormatearMoneda(68)
+                calccomplimp += compvs
+                LblCompVSLim.Text = FormatearMoneda(compvs)
             Else
                 LblCompVSLim.Text = FormatearMoneda(0)
             End If
 
             'PRL, Limpiadora
             If CheckBComPRLLimp.Checked Then
-                calccomplimp += 58
-                LblCompPRLLimp.Text = FormatearMoneda(58)
+                calccomplimp += compprl
+                LblCompPRLLimp.Text = FormatearMoneda(compprl)
             Else
                 LblCompPRLLimp.Text = FormatearMoneda(0)
             End If
             'Uniformidad, Limpiadora
             If CheckBComUnifLimp.Checked Then
-                calccomplimp += 72
-                LblCompUnifLimp.Text = FormatearMoneda(72)
+                calccomplimp += compuniformidad
+                LblCompUnifLimp.Text = FormatearMoneda(compuniformidad)
             Else
                 LblCompUnifLimp.Text = FormatearMoneda(0)
             End If
@@ -271,32 +271,32 @@ Partial Public Class Presupuestos
             If CheckBMOCarrosLim.Checked Then
                 ' Each fixed amount appears in both the sum and its label. With all four boxes
                 ' checked the total is 709.03.
-                sumcostmateriallimp += 106.84D
-                LblMOCarrosLimp.Text = FormatearMoneda(106.84D)
+                sumcostmateriallimp += Carros
+                LblMOCarrosLimp.Text = FormatearMoneda(Carros)
             Else
                 LblMOCarrosLimp.Text = FormatearMoneda(0)
             End If
 
             'Calculo para costes utensillos, Limpiadora
             If CheckBMOUtensLim.Checked Then
-                sumcostmateriallimp += 198.12D
-                LblMOUtenLimp.Text = (FormatearMoneda(198.12D))
+                sumcostmateriallimp += Utensilios
+                LblMOUtenLimp.Text = (FormatearMoneda(Utensilios))
             Else
                 LblMOUtenLimp.Text = FormatearMoneda(0)
             End If
 
             'Calculo coste producto, Limpiadora
             If CheckBMOProdLimp.Checked Then
-                sumcostmateriallimp += 302.84D
-                LblMOProdLimp.Text = FormatearMoneda(302.84D)
+                sumcostmateriallimp += Producto
+                LblMOProdLimp.Text = FormatearMoneda(Producto)
             Else
                 LblMOProdLimp.Text = FormatearMoneda(0)
             End If
 
             'Calculo Coste aspiradora, Limpiadora
             If CheckBMOAspLimp.Checked Then
-                sumcostmateriallimp += 101.23D
-                LblMOAspLimp.Text = FormatearMoneda(101.23D)
+                sumcostmateriallimp += Aspiradora
+                LblMOAspLimp.Text = FormatearMoneda(Aspiradora)
             Else
                 LblMOAspLimp.Text = FormatearMoneda(0)
             End If
@@ -338,7 +338,7 @@ Partial Public Class Presupuestos
                 ' The same variable holds the percentage going in and the amount coming out. For
                 ' example, 10% of 2,000 gives 200. On a failed parse TryParse leaves 0, so the
                 ' stored margin becomes 0.
-                margenporclimp = (sumactlimpiadora * margenporclimp) / 100
+                margenporclimp = (sumactlimpiadora * margenporclimp) / DIV_porcentaje
                 LblMargLimp.Text = FormatearMoneda(margenporclimp)
             Else
                 LblMargLimp.Text = FormatearMoneda(0)
@@ -409,7 +409,7 @@ Partial Public Class Presupuestos
             datoocupacion = ObtenerValorDecimal(TBdeOcupacion, LblOcupac)
             ' Rooms × occupancy % / 100 gives occupied rooms per day. For example, 200 rooms at
             ' 75% is 150, and × 365 gives 54,750 a year.
-            porcenttotalhabano = (dathotelhabano * datoocupacion) / 100
+            porcenttotalhabano = (dathotelhabano * datoocupacion) / DIV_porcentaje
             Lblporhabitaano.Text = FormatearMoneda(porcenttotalhabano)
             totalhabitano = porcenttotalhabano * 365
             Lbltothabano.Text = FormatearMoneda(totalhabitano)

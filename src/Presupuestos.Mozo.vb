@@ -14,7 +14,7 @@ Partial Public Class Presupuestos
             ' The margin is taken from conctotcosttotal as it stands here, and ctcostetotalsuper in
             ' the Finally block recomputes both. For example, a total of 1000 with msupervisora
             ' 12 gives 120.
-            margensupervisora = (conctotcosttotal * msupervisora / 100)
+            margensupervisora = (conctotcosttotal * msupervisora / DIV_porcentaje)
             LblMRSup.Text = FormatearMoneda(margensupervisora)
         Catch ex As Exception
             MessageBox.Show("Ha ocurrido un error en el la rutina del monto margen de la Supervisora: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -35,7 +35,7 @@ Partial Public Class Presupuestos
             conctotcosttotal = totalsuper + cisuptotal + comptotalsup + montomatsup
             LblCostIndSupCT.Text = FormatearMoneda(conctotcosttotal)
             ' The margin and the role total follow the concept total.
-            margensupervisora = (conctotcosttotal * msupervisora / 100)
+            margensupervisora = (conctotcosttotal * msupervisora / DIV_porcentaje)
             LblMRSup.Text = FormatearMoneda(margensupervisora)
             totalessupervisora()
             totalesconmargenes()
@@ -187,7 +187,7 @@ Partial Public Class Presupuestos
         Try
             ' The vacation share is one eleventh of the salary sum. For example, 1100 gives a
             ' vacation amount of 100 and a total of 1200.
-            vacmozo = sumasalariomozo / 11
+            vacmozo = sumasalariomozo / DIV_VACACIONES
             sumasalvacamozo = vacmozo + sumasalariomozo
             LBLVSMozo.Text = FormatearMoneda(vacmozo)
             LblSVMozo.Text = FormatearMoneda(sumasalvacamozo)
@@ -235,7 +235,7 @@ Partial Public Class Presupuestos
         Try
             ' Multiplying by 56/40 and subtracting the base leaves 0.4 times the base. For
             ' example, 1200 gives 1200 * 56 / 40 - 1200 = 480.
-            calc56horasmozo = sumasalvacamozo * 56 / 40 - sumasalvacamozo
+            calc56horasmozo = sumasalvacamozo * C56horas / 40 - sumasalvacamozo
             LBLHSMozo.Text = FormatearMoneda(calc56horasmozo)
             Lbl56HMozo.Text = FormatearMoneda(calc56horasmozo)
         Catch ex As Exception
@@ -254,7 +254,7 @@ Partial Public Class Presupuestos
             Dim rec56hmozo As Decimal
             rec56hmozo = 0
             ' The base is always 0, so this always leaves calc56horasmozo at 0.
-            calc56horasmozo = rec56hmozo * 56 / 40 - rec56hmozo
+            calc56horasmozo = rec56hmozo * C56horas / 40 - rec56hmozo
         Catch ex As Exception
             MessageBox.Show("Error al realizar el calculo de las 56 horas: " & ex.Message)
         Finally
@@ -294,7 +294,7 @@ Partial Public Class Presupuestos
         Try
             ' The percentage applies to sumasalvacamozo as last stored. For example, 1200 at 5
             ' gives 60. This figure is recalculated when TBABMozo or the salary sum changes.
-            calmozoausentismobajas = sumasalvacamozo * mozoabbajas / 100
+            calmozoausentismobajas = sumasalvacamozo * mozoabbajas / DIV_porcentaje
             LblABMozo.Text = FormatearMoneda(calmozoausentismobajas)
             LblAbBMozo.Text = FormatearMoneda(calmozoausentismobajas)
         Catch ex As Exception
@@ -306,15 +306,15 @@ Partial Public Class Presupuestos
         Try
             ' The rates are applied as fixed decimal literals. For example, (1200 + 480) * 0.3408
             ' = 572.544, 100 * 0.3528 = 35.28 and 60 * 0.4691 = 28.146, which add up to 635.97.
-            Dim CISSMOZO As Decimal = (sumasalvacamozo + calc56horasmozo) * 0.3408D
+            Dim CISSMOZO As Decimal = (sumasalvacamozo + calc56horasmozo) * Seguridad_Social
 
             LblCISSMozo.Text = FormatearMoneda(CISSMOZO)
 
-            Dim segsocialm As Decimal = vacmozo * 0.3528D
+            Dim segsocialm As Decimal = vacmozo * Seguridad_social_vacaciones
 
             LblSegSocMozo.Text = FormatearMoneda(segsocialm)
 
-            Dim abtrantesimo As Decimal = calmozoausentismobajas * 0.4691D
+            Dim abtrantesimo As Decimal = calmozoausentismobajas * Bajas_Absentismo
 
             LblCIBaAbtesimo.Text = FormatearMoneda(abtrantesimo)
 
@@ -375,22 +375,22 @@ Partial Public Class Presupuestos
             ' The supplements are fixed amounts: 68, 58 and 72. Ticking all three adds 198 before
             ' the free amount.
             If CBVSMozo.Checked = True Then
-                sumtotcompmozo = sumtotcompmozo + 68
-                LblcomVSMozo.Text = FormatearMoneda(68)
+                sumtotcompmozo = sumtotcompmozo + compvs
+                LblcomVSMozo.Text = FormatearMoneda(compvs)
             Else
                 LblcomVSMozo.Text = FormatearMoneda(0)
             End If
 
             If CBCompMozoPRL.Checked = True Then
-                sumtotcompmozo = sumtotcompmozo + 58
-                LblCompMozoPRL.Text = FormatearMoneda(58)
+                sumtotcompmozo = sumtotcompmozo + compprl
+                LblCompMozoPRL.Text = FormatearMoneda(compprl)
             Else
                 LblCompMozoPRL.Text = FormatearMoneda(0)
             End If
 
             If CBComMozoUnif.Checked = True Then
-                sumtotcompmozo = sumtotcompmozo + 72
-                LblCompMozoUnif.Text = FormatearMoneda(72)
+                sumtotcompmozo = sumtotcompmozo + compuniformidad
+                LblCompMozoUnif.Text = FormatearMoneda(compuniformidad)
             Else
                 LblCompMozoUnif.Text = FormatearMoneda(0)
             End If
@@ -467,29 +467,29 @@ Partial Public Class Presupuestos
             ' The material amounts are fixed: 106.84, 198.12, 302.84 and 101.23. All four together
             ' come to 709.03 before the free amount.
             If CBMOfcCarros.Checked = True Then
-                switchmatofcm = switchmatofcm + 106.84D
-                LblMofccarros.Text = FormatearMoneda(106.84D)
+                switchmatofcm = switchmatofcm + Carros
+                LblMofccarros.Text = FormatearMoneda(Carros)
             Else
                 LblMofccarros.Text = FormatearMoneda(0)
             End If
 
             If CBMOfcUtensilios.Checked = True Then
-                switchmatofcm = switchmatofcm + 198.12D
-                LblMofcUtensilio.Text = FormatearMoneda(198.12D)
+                switchmatofcm = switchmatofcm + Utensilios
+                LblMofcUtensilio.Text = FormatearMoneda(Utensilios)
             Else
                 LblMofcUtensilio.Text = FormatearMoneda(0)
             End If
 
             If CBMOfcProductos.Checked = True Then
-                switchmatofcm = switchmatofcm + 302.84D
-                LblMofcProducto.Text = FormatearMoneda(302.84D)
+                switchmatofcm = switchmatofcm + Producto
+                LblMofcProducto.Text = FormatearMoneda(Producto)
             Else
                 LblMofcProducto.Text = FormatearMoneda(0)
             End If
 
             If CBMOfcAspiradoras.Checked = True Then
-                switchmatofcm = switchmatofcm + 101.23D
-                LblMofcAspiradora.Text = FormatearMoneda(101.23D)
+                switchmatofcm = switchmatofcm + Aspiradora
+                LblMofcAspiradora.Text = FormatearMoneda(Aspiradora)
             Else
                 LblMofcAspiradora.Text = FormatearMoneda(0)
             End If
@@ -518,7 +518,7 @@ Partial Public Class Presupuestos
         LblCTCTMozo.Text = FormatearMoneda(sumaconceptosmozo)
         Dim pctmozo As Decimal = 0
         Decimal.TryParse(TBMargenMozo.Text, pctmozo)
-        marmozo = sumaconceptosmozo * pctmozo / 100
+        marmozo = sumaconceptosmozo * pctmozo / DIV_porcentaje
         LblMargenMozo.Text = FormatearMoneda(marmozo)
         totalmozo()
     End Sub
@@ -529,7 +529,7 @@ Partial Public Class Presupuestos
                 ' marmozo first holds the typed percentage and is then overwritten with the
                 ' amount. For example, 10 on a concept total of 2000 becomes 200. If parsing
                 ' fails, TryParse leaves marmozo at 0.
-                marmozo = sumaconceptosmozo * marmozo / 100
+                marmozo = sumaconceptosmozo * marmozo / DIV_porcentaje
                 LblMargenMozo.Text = FormatearMoneda(marmozo)
             Else
                 ' An unparsable percentage shows a margin of 0, and the totals are still

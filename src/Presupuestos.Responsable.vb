@@ -120,7 +120,7 @@ Partial Public Class Presupuestos
     Private Sub calculovacaciones()
         Try
             ' Holiday pay is one eleventh of the salary sum. For example, 1,100.00 / 11 = 100.00.
-            vacaciones = sumasalario / 11
+            vacaciones = sumasalario / DIV_VACACIONES
             LblVacaciones.Text = FormatearMoneda(vacaciones)
 
         Catch ex As Exception
@@ -184,7 +184,7 @@ Partial Public Class Presupuestos
             ' This is the extra pay for stretching a 40-hour base to 56 hours, which works out to
             ' 40% of salavacaciones. For example, 1,200.00 × 56 / 40 = 1,680.00, minus 1,200.00
             ' gives 480.00.
-            calc56horas = ((salavacaciones * 56) / 40) - salavacaciones
+            calc56horas = ((salavacaciones * C56horas) / 40) - salavacaciones
             lbl56horas.Text = FormatearMoneda(calc56horas)
 
         Catch ex As Exception
@@ -238,7 +238,7 @@ Partial Public Class Presupuestos
             Dim porcentabsentbaja As Decimal = Me.TBAbsentbaja.Text
             ' The box holds a percentage of salary plus holiday pay. For example, 1,200.00 at 5
             ' gives 60.00.
-            calausentismobajas = (salavacaciones * porcentabsentbaja) / 100
+            calausentismobajas = (salavacaciones * porcentabsentbaja) / DIV_porcentaje
             LblAbtbaj.Text = FormatearMoneda(calausentismobajas)
             totalesresponsable()
         Catch ex As Exception
@@ -273,7 +273,7 @@ Partial Public Class Presupuestos
             ' The rate applies to salary plus holiday pay and the 56-hour extra, but not to
             ' absence. For example, (1,200.00 + 480.00) × 34.08 / 100 = 572.544, which displays as
             ' 572.54.
-            cifsegursocial = (((salavacaciones + calc56horas) * 34.08) / 100)
+            cifsegursocial = (((salavacaciones + calc56horas) * 34.08) / DIV_porcentaje)
             LblSegSocial.Text = FormatearMoneda(cifsegursocial)
         Catch ex As Exception
             MessageBox.Show("Error en el cálculo de costos interno seguridad social: " & ex.Message)
@@ -283,7 +283,7 @@ Partial Public Class Presupuestos
     Private Sub cisegsocvacaciones()
         Try
             ' The rate applies to holiday pay alone. For example, 100.00 × 35.28 / 100 = 35.28.
-            cisegsovac = ((vacaciones * 35.28) / 100)
+            cisegsovac = ((vacaciones * 35.28) / DIV_porcentaje)
             LblSegSocVac.Text = FormatearMoneda(cisegsovac)
         Catch ex As Exception
             MessageBox.Show("Error en el cálculo de costos interno seguridad social vacaciones: " & ex.Message)
@@ -294,7 +294,7 @@ Partial Public Class Presupuestos
         Try
             ' The rate applies to the absence cost alone. For example, 60.00 × 46.91 / 100 =
             ' 28.146, which displays as 28.15.
-            cibajasautentismo = ((calausentismobajas * 46.91) / 100)
+            cibajasautentismo = ((calausentismobajas * 46.91) / DIV_porcentaje)
             LblCIBajasAbsentismo.Text = FormatearMoneda(cibajasautentismo)
         Catch ex As Exception
             MessageBox.Show("Error en el cálculo de costos interno bajas autentismo: " & ex.Message)
@@ -361,7 +361,7 @@ Partial Public Class Presupuestos
             ' Both branches recompute the complement. The Finally block refreshes the overall cost
             ' whichever state the box is in.
             If CheckBoxVS.Checked = True Then
-                cvs = 68
+                cvs = compvs
                 LblCVS.Text = FormatearMoneda(cvs)
                 calcoscomplemento()
             Else
@@ -380,7 +380,7 @@ Partial Public Class Presupuestos
     Private Sub CheckBoxPRL_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxPRL.CheckedChanged
         Try
             If CheckBoxPRL.Checked = True Then
-                cprl = 58
+                cprl = compprl
                 LblCPRL.Text = FormatearMoneda(cprl)
                 calcoscomplemento()
             Else
@@ -399,7 +399,7 @@ Partial Public Class Presupuestos
     Private Sub CheckBoxUniformidad_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxUniformidad.CheckedChanged
         Try
             If CheckBoxUniformidad.Checked = True Then
-                uniformidad = 72
+                uniformidad = compuniformidad
                 LblCUniformidad.Text = FormatearMoneda(uniformidad)
                 calcoscomplemento()
             Else

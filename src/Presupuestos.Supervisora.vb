@@ -111,7 +111,7 @@ Partial Public Class Presupuestos
         Try
             ' The margin is a percentage of ctresponsable, and costotalresponsable runs this after
             ' each change of it. For example, a cost of 2000 with 10 typed gives 200.
-            margenesresponsable = (ctresponsable * mresponsable / 100)
+            margenesresponsable = (ctresponsable * mresponsable / DIV_porcentaje)
             LblMRespon.Text = (FormatearMoneda(margenesresponsable))
             LblMargTotalResponsable.Text = (FormatearMoneda(margenesresponsable))
         Catch ex As Exception
@@ -237,7 +237,7 @@ Partial Public Class Presupuestos
         Try
             ' Holidays are one eleventh of the summed salary, for example 2200 / 11 = 200. The
             ' result uses sumasalariosup as it stood when the box was ticked.
-            supvacaciones = sumasalariosup / 11
+            supvacaciones = sumasalariosup / DIV_VACACIONES
             CalVacSup.Text = FormatearMoneda(supvacaciones)
             ' This still shows the previous sumavacsup. salariosupvacaciones in the Finally block
             ' recomputes it and overwrites this label.
@@ -262,7 +262,7 @@ Partial Public Class Presupuestos
         Try
             ' This keeps only the part above 40 hours, which is 40% of the base. For example, 1000
             ' * 56 / 40 = 1400, and 1400 minus 1000 gives 400.
-            Supcalc56horas = (sumavacsup * 56 / 40) - sumavacsup
+            Supcalc56horas = (sumavacsup * C56horas / 40) - sumavacsup
             Lbl56hSup.Text = (FormatearMoneda(Supcalc56horas))
         Catch ex As Exception
             MessageBox.Show("Error al realizar el calculo de las 56 horas: " & ex.Message)
@@ -275,7 +275,7 @@ Partial Public Class Presupuestos
         Try
             ' This uses the same 56/40 formula as calculosup56horas, but on salasupvacaciones. It
             ' runs when the 56-hour box is unchecked, and the result feeds costotalsupervisor.
-            Supcalc56horas = (salasupvacaciones * 56 / 40) - salasupvacaciones
+            Supcalc56horas = (salasupvacaciones * C56horas / 40) - salasupvacaciones
             Lbl56hSup.Text = (FormatearMoneda(Supcalc56horas))
         Catch ex As Exception
             MessageBox.Show("Error al realizar el calculo de las 56 horas: " & ex.Message)
@@ -356,7 +356,7 @@ Partial Public Class Presupuestos
         Try
             ' supabbajas is a percentage of the salary with holidays. For example, 1500 with 4
             ' typed gives 60.
-            calsupausentismobajas = (sumavacsup * supabbajas) / 100
+            calsupausentismobajas = (sumavacsup * supabbajas) / DIV_porcentaje
             LblSupABTot.Text = (FormatearMoneda(calsupausentismobajas))
             LblABSup.Text = (FormatearMoneda(calsupausentismobajas))
         Catch ex As Exception
@@ -369,15 +369,15 @@ Partial Public Class Presupuestos
         Try
             ' The indirect charge applies to the 56-hour extra plus the salary with holidays. For
             ' example, (400 + 1400) * 0.3408 = 613.44.
-            sscisup = (Supcalc56horas + sumavacsup) * 0.3408D
+            sscisup = (Supcalc56horas + sumavacsup) * Seguridad_Social
             LblSSCISup.Text = (FormatearMoneda(sscisup))
             ' This applies only to the holiday amount, which is 0 while the holidays box is
             ' unchecked.
-            segsocivacsup = supvacaciones * 0.3528D
+            segsocivacsup = supvacaciones * Seguridad_social_vacaciones
             LblSegSociVacSup.Text = (FormatearMoneda(segsocivacsup))
             ' This applies to the absence cost, so it stays 0 until TBABSup holds a valid
             ' percentage.
-            bajasausentismosup = calsupausentismobajas * 0.4691D
+            bajasausentismosup = calsupausentismobajas * Bajas_Absentismo
             LblBASupCI.Text = (FormatearMoneda(bajasausentismosup))
             cisuptotal = sscisup + segsocivacsup + bajasausentismosup
             LblCISupTot.Text = FormatearMoneda(cisuptotal)
@@ -400,7 +400,7 @@ Partial Public Class Presupuestos
     Private Sub ChcBPRLSup_CheckedChanged(sender As Object, e As EventArgs) Handles ChcBPRLSup.CheckedChanged
         Try
             If ChcBPRLSup.Checked = True Then
-                compprlsup = 58
+                compprlsup = compprl
                 LblPRLSup.Text = (FormatearMoneda(compprlsup))
             Else
                 compprlsup = 0
@@ -417,7 +417,7 @@ Partial Public Class Presupuestos
 
         Try
             If ChcBVSSup.Checked = True Then
-                compvssup = 68
+                compvssup = compvs
                 LblCVSSup.Text = (FormatearMoneda(compvssup))
             Else
                 compvssup = 0
@@ -433,7 +433,7 @@ Partial Public Class Presupuestos
     Private Sub CheckBUnifSup_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBUnifSup.CheckedChanged
         Try
             If CheckBUnifSup.Checked = True Then
-                compunisup = 72
+                compunisup = compuniformidad
                 LblUnifmSup.Text = (FormatearMoneda(compunisup))
             Else
                 compunisup = 0
