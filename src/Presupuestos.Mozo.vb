@@ -65,9 +65,7 @@ Partial Public Class Presupuestos
             ' 0 and shows the message on every such keystroke. Parsing follows the current
             ' culture's number format.
             If Decimal.TryParse(TBSalM.Text, SalMozo) Then
-                Dim textosalM As String
-                textosalM = FormatearMoneda(SalMozo)
-                LBSMozo.Text = textosalM
+                LBSMozo.Text = FormatearMoneda(SalMozo)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
             End If
@@ -89,9 +87,7 @@ Partial Public Class Presupuestos
         Try
             If Decimal.TryParse(TBPMozo.Text, plusesmozo) Then
 
-                Dim textopmozo As String
-                textopmozo = FormatearMoneda(plusesmozo)
-                LblPlusesMozo.Text = textopmozo
+                LblPlusesMozo.Text = FormatearMoneda(plusesmozo)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
             End If
@@ -111,9 +107,7 @@ Partial Public Class Presupuestos
         Try
             If Decimal.TryParse(TBVrsSalM.Text, vsmozo) Then
 
-                Dim textovsm As String
-                textovsm = FormatearMoneda(vsmozo)
-                LbVSMozo.Text = textovsm
+                LbVSMozo.Text = FormatearMoneda(vsmozo)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
             End If
@@ -267,8 +261,6 @@ Partial Public Class Presupuestos
     Private Sub TBABMozo_TextChanged(sender As Object, e As EventArgs) Handles TBABMozo.TextChanged
         Try
             If Decimal.TryParse(TBABMozo.Text, mozoabbajas) Then
-                Dim textomozoabbajas As String
-                textomozoabbajas = FormatearMoneda(mozoabbajas)
                 ' CDec reads the same text that TryParse has just accepted, so both yield the same
                 ' value. On a failed parse mozoabbajas is 0, and the empty Catch discards any
                 ' exception without a message.

@@ -50,8 +50,7 @@ Partial Public Class Presupuestos
             ' On a failed parse, TryParse leaves salario at 0. Clearing the box therefore zeroes
             ' the salary and also shows the message, because empty text does not parse.
             If Decimal.TryParse(TBSalario.Text, salario) Then
-                Dim salarioFormateado As String = FormatearMoneda(salario)
-                LblSalario.Text = salarioFormateado
+                LblSalario.Text = FormatearMoneda(salario)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
             End If
@@ -68,8 +67,7 @@ Partial Public Class Presupuestos
     Private Sub TBpluses_TextChanged(sender As Object, e As EventArgs) Handles TBpluses.TextChanged
         Try
             If Decimal.TryParse(TBpluses.Text, pluses) Then
-                Dim plusesformateado As String = FormatearMoneda(pluses)
-                LBLMPluses.Text = plusesformateado
+                LBLMPluses.Text = FormatearMoneda(pluses)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
             End If
@@ -86,8 +84,7 @@ Partial Public Class Presupuestos
     Private Sub TBVSalario_TextChanged(sender As Object, e As EventArgs) Handles TBVSalario.TextChanged
         Try
             If Decimal.TryParse(TBVSalario.Text, vsalarios) Then
-                Dim vsalarioFormateado As String = FormatearMoneda(vsalarios)
-                LBLVSMonto.Text = vsalarioFormateado
+                LBLVSMonto.Text = FormatearMoneda(vsalarios)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
             End If
@@ -216,7 +213,6 @@ Partial Public Class Presupuestos
         Try
             Dim totalabsentbaja As Decimal
             If Decimal.TryParse(TBAbsentbaja.Text, totalabsentbaja) Then
-                Dim absentbajaFormateado As String = FormatearMoneda(totalabsentbaja)
                 LblAbstBajas.Text = FormatearMoneda(totalabsentbaja)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
@@ -524,7 +520,6 @@ Partial Public Class Presupuestos
     Private Sub TextBoxMOlibre1_TextChanged(sender As Object, e As EventArgs) Handles TextBoxMOlibre1.TextChanged
         Try
             If Decimal.TryParse(TextBoxMOlibre1.Text, molibre1) Then
-                Dim molibre1Formateado As String = FormatearMoneda(molibre1)
                 LblCostLibre1.Text = FormatearMoneda(molibre1)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)

@@ -13,8 +13,6 @@ Partial Public Class Presupuestos
             ' Finally block. So an empty or invalid box shows the message and then recalculates
             ' office materials with a zero amount.
             If Decimal.TryParse(TextBoxMOlibre2.Text, molibre2) Then
-                Dim CostMLibre2 As String
-                CostMLibre2 = FormatearMoneda(molibre2)
                 LblCostLibre2.Text = FormatearMoneda(molibre2)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
@@ -38,8 +36,6 @@ Partial Public Class Presupuestos
     Private Sub TextBoxMOlibre3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxMOlibre3.TextChanged
         Try
             If Decimal.TryParse(TextBoxMOlibre3.Text, molibre3) Then
-                Dim CostMLibre3 As String
-                CostMLibre3 = FormatearMoneda(molibre3)
                 LblCostLibre3.Text = FormatearMoneda(molibre3)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
@@ -84,8 +80,6 @@ Partial Public Class Presupuestos
     Private Sub TBMResponsable_TextChanged(sender As Object, e As EventArgs) Handles TBMResponsable.TextChanged
         Try
             If Decimal.TryParse(TBMResponsable.Text, mresponsable) Then
-                Dim MRespon As String
-                MRespon = FormatearMoneda(mresponsable)
                 LblMRespon.Text = FormatearMoneda(mresponsable)
             Else
                 ' This handler has no Exit Sub, but the Finally block runs either way. A failed
@@ -125,8 +119,6 @@ Partial Public Class Presupuestos
     Private Sub costotal()
         '----NUEVO CALCULO DE MARGENES Y COSTES COMPLETO------------
         CTRIResponsable = totalrespon + calculocosteindirecto + cccomplemento + costomatofic + margenesresponsable
-        Dim LaPalabra As String
-        LaPalabra = FormatearMoneda(CTRIResponsable)
         LblCTIRespon.Text = (FormatearMoneda(CTRIResponsable))
     End Sub
 
@@ -134,9 +126,7 @@ Partial Public Class Presupuestos
     Private Sub TBSBSup_TextChanged(sender As Object, e As EventArgs) Handles TBSBSup.TextChanged
         Try
             If Decimal.TryParse(TBSBSup.Text, SalSup) Then
-                Dim SalSupervisora As String
-                SalSupervisora = FormatearMoneda(SalSup)
-                LblSalSup.Text = SalSupervisora
+                LblSalSup.Text = FormatearMoneda(SalSup)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
                 Exit Sub
@@ -156,9 +146,7 @@ Partial Public Class Presupuestos
     Private Sub TBSPluses_TextChanged(sender As Object, e As EventArgs) Handles TBSPluses.TextChanged
         Try
             If Decimal.TryParse(TBSPluses.Text, Supplus) Then
-                Dim SupPluses As String
-                SupPluses = FormatearMoneda(Supplus)
-                LblSupPluses.Text = SupPluses
+                LblSupPluses.Text = FormatearMoneda(Supplus)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
                 Exit Sub
@@ -185,9 +173,7 @@ Partial Public Class Presupuestos
     Private Sub TBSVSalar_TextChanged(sender As Object, e As EventArgs) Handles TBSVSalar.TextChanged
         Try
             If Decimal.TryParse(TBSVSalar.Text, suvrssalarios) Then
-                Dim suvsalario As String
-                suvsalario = FormatearMoneda(suvrssalarios)
-                LblSVSalarios.Text = suvsalario
+                LblSVSalarios.Text = FormatearMoneda(suvrssalarios)
             Else
                 MsgBox("Debe indicar un numero valido", MsgBoxStyle.Critical)
                 Exit Sub
@@ -332,8 +318,6 @@ Partial Public Class Presupuestos
     Private Sub TBABSup_TextChanged(sender As Object, e As EventArgs) Handles TBABSup.TextChanged
         Try
             If Decimal.TryParse(TBABSup.Text, supabbajas) Then
-                Dim AusentismoTextBox As String
-                AusentismoTextBox = FormatearMoneda(supabbajas)
                 supabbajas = CDec(TBABSup.Text)
                 supcalausentismobajas()
             Else
