@@ -192,7 +192,7 @@ Partial Public Class Presupuestos
             End If
             ' Yearly cost to monthly, then to daily, then per unit of the ratio. For example,
             ' 24000 / 12 = 2000, 2000 / 20 days = 100, and 100 / 5 = 20.
-            prexconceplimpiad = CDec(CDec(CDec(costeperalimpiad / 12) / diasTrab2) / calratioLimpiadora)
+            prexconceplimpiad = costeperalimpiad / 12 / diasTrab2 / calratioLimpiadora
             LblPreXConcepLimpiadora.Text = FormatearMoneda(prexconceplimpiad)
 
         Catch ex As Exception
