@@ -226,12 +226,12 @@ Partial Public Class AgendaV2
                 Exit Sub
             End If
         End If
-        Dim borreto As String = "11"
-        Dim borreto2 As String = TextBoxUFTTI.Text.Trim
-        Dim borreto22 As String = "14"
-        Dim borreto3 As String = TextBoxufcant.Text.Trim
-        Dim borreto4 As String = TextBoxufobserva.Text.Trim
-        Dim borreto5 As Date = Date.Now
+        Dim AG2PARAQUIEN As String = "11"
+        Dim AG2IDTRABAJADOR As String = TextBoxUFTTI.Text.Trim
+        Dim AG2IDTIPO As String = "14"
+        Dim AG2CANTIDAD As String = TextBoxufcant.Text.Trim
+        Dim observaciones As String = TextBoxufobserva.Text.Trim
+        Dim AG2FECHA As Date = Date.Now
         Dim borreto6 As String = "0"
         Dim borreto7 As String = ""
         Dim borreto8 As String = ""
@@ -242,24 +242,24 @@ Partial Public Class AgendaV2
         Else
             IDSEXOX2 = 1
         End If
-        Dim borreto10 As String = "0"
+        Dim AG2NUEVO As String = "0"
         ' AG2NUEVO is the inverse of the checkbox: unticked stores 1, ticked stores 0.
         If CheckBoxnuevoAG.Checked = False Then
-            borreto10 = "1"
+            AG2NUEVO = "1"
         End If
         Dim borreto11 As String = "11"
-        Dim borreto12 As String = "6"
-        Dim borreto13 As Integer
+        Dim AG2IDRECEPCION As String = "6"
+        Dim AG2ESCURSO As Integer
 
-        borreto13 = 0
+        AG2ESCURSO = 0
         If CheckBoxcurso.Checked = True Then
-            borreto13 = 1
+            AG2ESCURSO = 1
         End If
-        Dim borreto91 As String = "Solicidud de uniforme" & vbLf & ComboBoxgtprenda.Text.Trim & vbLf & ComboBoxufsexo.Text.Trim & vbLf & "Talla: " & ComboBoxuftalla.Text.Trim & vbLf & "Cantidad: " & TextBoxufcant.Text.Trim & vbLf & vsincoste2 & vbLf & borreto4
+        Dim AG2OBSERVACION As String = "Solicidud de uniforme" & vbLf & ComboBoxgtprenda.Text.Trim & vbLf & ComboBoxufsexo.Text.Trim & vbLf & "Talla: " & ComboBoxuftalla.Text.Trim & vbLf & "Cantidad: " & TextBoxufcant.Text.Trim & vbLf & vsincoste2 & vbLf & observaciones
 
         ' This code holds garment, sex and size only; the stock query's cod also appends the
         ' brand.
-        Dim borreto92 As String = ComboBoxgtprenda.Text.Trim & ComboBoxufsexo.Text.Trim & ComboBoxuftalla.Text.Trim
+        Dim AG2CODALMACEN As String = ComboBoxgtprenda.Text.Trim & ComboBoxufsexo.Text.Trim & ComboBoxuftalla.Text.Trim
 
         ' The insert runs through Fill. A failure shows the message and ends the request, so the
         ' list refresh and notification do not run.
@@ -270,29 +270,29 @@ Partial Public Class AgendaV2
         ,@cantprenda,@sincoste,@codalmacen,@idprenda,@idtalla,@idsexo,@nuevo,
         @escurso,@centro,@idmarca)", con)
         cmduftt.Parameters.AddWithValue("@idempleado", AsignacionVariables.IDEmpleado)
-        cmduftt.Parameters.AddWithValue("@paraquien", borreto)
-        cmduftt.Parameters.AddWithValue("@trabajador", borreto2)
+        cmduftt.Parameters.AddWithValue("@paraquien", AG2PARAQUIEN)
+        cmduftt.Parameters.AddWithValue("@trabajador", AG2IDTRABAJADOR)
         cmduftt.Parameters.AddWithValue("@empresa", CStr(varagempresau))
-        cmduftt.Parameters.AddWithValue("@tipo", borreto22)
-        cmduftt.Parameters.AddWithValue("@cantidad", borreto3)
-        cmduftt.Parameters.AddWithValue("@recepcion", borreto12)
-        cmduftt.Parameters.AddWithValue("@observacion", borreto91)
-        cmduftt.Parameters.AddWithValue("@origen", Trim(borreto))
+        cmduftt.Parameters.AddWithValue("@tipo", AG2IDTIPO)
+        cmduftt.Parameters.AddWithValue("@cantidad", AG2CANTIDAD)
+        cmduftt.Parameters.AddWithValue("@recepcion", AG2IDRECEPCION)
+        cmduftt.Parameters.AddWithValue("@observacion", AG2OBSERVACION)
+        cmduftt.Parameters.AddWithValue("@origen", Trim(AG2PARAQUIEN))
         ' CStr formats the timestamp in the current culture.
-        cmduftt.Parameters.AddWithValue("@fecha", CStr(borreto5))
+        cmduftt.Parameters.AddWithValue("@fecha", CStr(AG2FECHA))
         cmduftt.Parameters.AddWithValue("@prenda", ComboBoxgtprenda.Text.Trim)
         cmduftt.Parameters.AddWithValue("@sexo", ComboBoxufsexo.Text.Trim)
         cmduftt.Parameters.AddWithValue("@talla", ComboBoxuftalla.Text.Trim)
         cmduftt.Parameters.AddWithValue("@cantprenda", TextBoxufcant.Text.Trim)
         cmduftt.Parameters.AddWithValue("@sincoste", CStr(vsincoste))
-        cmduftt.Parameters.AddWithValue("@codalmacen", borreto92)
+        cmduftt.Parameters.AddWithValue("@codalmacen", AG2CODALMACEN)
         ' IDPRENDAX2, IDTALLAX2 and IDMarcaAG are not set in this method, so the insert uses
         ' whatever values they hold.
         cmduftt.Parameters.AddWithValue("@idprenda", CStr(IDPRENDAX2))
         cmduftt.Parameters.AddWithValue("@idtalla", CStr(IDTALLAX2))
         cmduftt.Parameters.AddWithValue("@idsexo", CStr(IDSEXOX2))
-        cmduftt.Parameters.AddWithValue("@nuevo", borreto10)
-        cmduftt.Parameters.AddWithValue("@escurso", CStr(borreto13))
+        cmduftt.Parameters.AddWithValue("@nuevo", AG2NUEVO)
+        cmduftt.Parameters.AddWithValue("@escurso", CStr(AG2ESCURSO))
         cmduftt.Parameters.AddWithValue("@centro", CStr(primercentroAG))
         cmduftt.Parameters.AddWithValue("@idmarca", CStr(IDMarcaAG))
         Dim dtuftt As New DataTable()
