@@ -232,9 +232,6 @@ Partial Public Class AgendaV2
         Dim AG2CANTIDAD As String = TextBoxufcant.Text.Trim
         Dim observaciones As String = TextBoxufobserva.Text.Trim
         Dim AG2FECHA As Date = Date.Now
-        Dim borreto6 As String = "0"
-        Dim borreto7 As String = ""
-        Dim borreto8 As String = ""
         ' Any sex other than FEMENINO is stored as 1, matching the 0/1 mapping of sksexo in the
         ' stock query.
         If ComboBoxufsexo.Text = "FEMENINO" Then
@@ -247,7 +244,6 @@ Partial Public Class AgendaV2
         If CheckBoxnuevoAG.Checked = False Then
             AG2NUEVO = "1"
         End If
-        Dim borreto11 As String = "11"
         Dim AG2IDRECEPCION As String = "6"
         Dim AG2ESCURSO As Integer
 
