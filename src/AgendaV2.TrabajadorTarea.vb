@@ -78,23 +78,23 @@ Partial Public Class AgendaV2
                             Exit Sub
                         End If
 
-                        Dim ctx20, ctx21, ctx22 As Object
+                        Dim ctxcliente, ctxsubcliente, ctxcategoria As Object
                         Dim sumunitario As Decimal = 0
                         ' Each grouped row is priced with its own client, subclient, category,
                         ' company and centre, then added to sumunitario.
                         For i = 0 To dt60.Rows.Count - 1
-                            ctx20 = Convert.ToString(dt60.Rows(i)("IDCLIENTE"))
-                            ctx21 = Convert.ToString(dt60.Rows(i)("IDSUBCLIENTE"))
-                            ctx22 = Convert.ToString(dt60.Rows(i)("IDCATEGORIA"))
+                            ctxcliente = Convert.ToString(dt60.Rows(i)("IDCLIENTE"))
+                            ctxsubcliente = Convert.ToString(dt60.Rows(i)("IDSUBCLIENTE"))
+                            ctxcategoria = Convert.ToString(dt60.Rows(i)("IDCATEGORIA"))
                             Dim ctxempresa As Object = Convert.ToString(dt60.Rows(i)("EMPRESA"))
-                            Dim ctxempresa2 As Object = Convert.ToString(dt60.Rows(i)("CENTRO"))
+                            Dim ctxcentro As Object = Convert.ToString(dt60.Rows(i)("CENTRO"))
                             Dim ctxhoras2 As Object = Convert.ToString(dt60.Rows(i)("horas"))
                             ' For these client and centre pairs, the hours come from HORASTOTAL on
                             ' RESTAURACION joined to PISOS instead of horas2. The first row of
                             ' that result replaces the hours of this group.
-                            If ctx20 = "520" Or ctx20 = "199" Or ctx20 = "268" Or
-                                ctx20 = "1000" Or (ctx20 = "268" And ctxempresa2 = 3) Or (ctx20 = "1" And ctxempresa2 = 8) Or
-                               (ctx20 = "1" And ctxempresa2 = 46) Or (ctx20 = "1" And ctxempresa2 = 48) Then
+                            If ctxcliente = "520" Or ctxcliente = "199" Or ctxcliente = "268" Or
+                                ctxcliente = "1000" Or (ctxcliente = "268" And ctxcentro = 3) Or (ctxcliente = "1" And ctxcentro = 8) Or
+                               (ctxcliente = "1" And ctxcentro = 46) Or (ctxcliente = "1" And ctxcentro = 48) Then
                                 Dim CmdMG As New SqlCommand("select  EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE,IDCATEGORIA, IDTRABAJADOR,IDDPTO,SUM(HORASTOTAL) as horas
                                 FROM [PRIVAVIA].[dbo].[RESTAURACION] inner join PRIVAVIA.dbo.PISOS on ID= IDPETICION
                                 where month(FECHAINICIO) = @mes and YEAR(fechainicio) = @ano and idcliente = @cliente and idsubcliente = @subcliente
@@ -103,11 +103,11 @@ Partial Public Class AgendaV2
                                 group by EMPRESA, CENTRO, IDCLIENTE, IDSUBCLIENTE,IDCATEGORIA, IDTRABAJADOR,IDDPTO", SqlAgendaanticipo)
                                 CmdMG.Parameters.AddWithValue("@mes", anticipomes)
                                 CmdMG.Parameters.AddWithValue("@ano", anticipoano)
-                                CmdMG.Parameters.AddWithValue("@cliente", ctx20)
-                                CmdMG.Parameters.AddWithValue("@subcliente", ctx21)
+                                CmdMG.Parameters.AddWithValue("@cliente", ctxcliente)
+                                CmdMG.Parameters.AddWithValue("@subcliente", ctxsubcliente)
                                 CmdMG.Parameters.AddWithValue("@trabajador", TextBoxAGTTINT.Text)
                                 CmdMG.Parameters.AddWithValue("@empresa", Convert.ToString(varagempresa2))
-                                CmdMG.Parameters.AddWithValue("@centro", ctxempresa2)
+                                CmdMG.Parameters.AddWithValue("@centro", ctxcentro)
                                 Dim dtMG As New DataTable
                                 Dim daMG As New SqlDataAdapter(CmdMG)
                                 daMG.Fill(dtMG)
@@ -130,11 +130,11 @@ Partial Public Class AgendaV2
                                 where utcliente = @cliente and utcencli = @subcliente and ftcategoria = @categoria and utempresa = @empresa
                                 and utcentro = @centro and ftconcfact = 1 and utunitario = 1
                                 and ([utffinal] is null or [utffinal] >= @fecha)", SqlAgendaanticipo)
-                            cmc66.Parameters.AddWithValue("@cliente", ctx20)
-                            cmc66.Parameters.AddWithValue("@subcliente", ctx21)
-                            cmc66.Parameters.AddWithValue("@categoria", ctx22)
+                            cmc66.Parameters.AddWithValue("@cliente", ctxcliente)
+                            cmc66.Parameters.AddWithValue("@subcliente", ctxsubcliente)
+                            cmc66.Parameters.AddWithValue("@categoria", ctxcategoria)
                             cmc66.Parameters.AddWithValue("@empresa", ctxempresa)
-                            cmc66.Parameters.AddWithValue("@centro", ctxempresa2)
+                            cmc66.Parameters.AddWithValue("@centro", ctxcentro)
                             ' The current date is passed as @fecha. Price rows count when they
                             ' have no end date or end on or after that value.
                             cmc66.Parameters.AddWithValue("@fecha", Date.Today)
