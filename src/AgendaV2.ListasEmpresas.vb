@@ -139,10 +139,10 @@ Partial Public Class AgendaV2
         AgregarParametrosEmpresa(sqlCommand, empresasText)
         ' This is added in both branches, but only the restricted query refers to @idEmpleado.
         sqlCommand.Parameters.AddWithValue("@idEmpleado", IDEmpleado)
-        Dim miEspacion As New DataTable
+        Dim centros As New DataTable
         Dim sqlDataAdapter As New SqlDataAdapter(sqlCommand)
         Try
-            sqlDataAdapter.Fill(miEspacion)
+            sqlDataAdapter.Fill(centros)
         Catch ex As Exception
             ' The cursor is restored here because this early return skips the reset at the end of
             ' the handler.
@@ -152,7 +152,7 @@ Partial Public Class AgendaV2
             Return
         End Try
         With ComboBoxDelSel
-            .DataSource = miEspacion
+            .DataSource = centros
             .DisplayMember = "ctrcentro"
             .ValueMember = "CENTRO"
             .Select()
@@ -160,7 +160,7 @@ Partial Public Class AgendaV2
         ' Both selectors share one DataTable within the form's BindingContext, so they share a
         ' position. Choosing a centre in one moves the other.
         With ComboBoxdelunf
-            .DataSource = miEspacion
+            .DataSource = centros
             .DisplayMember = "ctrcentro"
             .ValueMember = "CENTRO"
             .Select()
@@ -237,10 +237,10 @@ Partial Public Class AgendaV2
         Dim sqlCommand As New SqlCommand(consulta, sqlConnection)
         AgregarParametrosEmpresa(sqlCommand, empresasText)
         sqlCommand.Parameters.AddWithValue("@idEmpleado", IDEmpleado)
-        Dim miEspacion As New DataTable
+        Dim centros As New DataTable
         Dim sqlDataAdapter As New SqlDataAdapter(sqlCommand)
         Try
-            sqlDataAdapter.Fill(miEspacion)
+            sqlDataAdapter.Fill(centros)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", vbCritical)
             sqlConnection.Close()
@@ -248,7 +248,7 @@ Partial Public Class AgendaV2
             Return
         End Try
         With ComboBoxdelunf
-            .DataSource = miEspacion
+            .DataSource = centros
             .DisplayMember = "ctrcentro"
             .ValueMember = "CENTRO"
             .Select()
