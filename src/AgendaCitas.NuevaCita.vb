@@ -335,7 +335,7 @@ Partial Public Class AgendaCitas
     ''' focus to the subject box.
     ''' </summary>
     Private Sub TextBoxnctra_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxnctra.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             ListBox1ag.Visible = False
             Dim ConexionSYDANIA As New SqlConnection(CadenaConexionSYDANIA)
             ConexionSYDANIA.Open()

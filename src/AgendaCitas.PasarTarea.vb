@@ -248,7 +248,7 @@ Partial Public Class AgendaCitas
     Private Sub MaskedTextBoxnchora_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBoxnchora.KeyPress
         ' Only the Enter key triggers validation. Handled stops the key from going on to the
         ' control.
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ChrW(Keys.Return)) Then
             e.Handled = True
             Dim horai As String
             horai = Trim(MaskedTextBoxnchora.Text)
@@ -300,7 +300,7 @@ Partial Public Class AgendaCitas
     Private Sub MaskedTextBoxnchoraf_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBoxnchoraf.KeyPress
 
 
-        If (e.KeyChar = Chr(13)) Then
+        If (e.KeyChar = ChrW(Keys.Return)) Then
             e.Handled = True
 
 
