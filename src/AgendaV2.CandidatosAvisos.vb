@@ -272,8 +272,8 @@ Partial Public Class AgendaV2
 	End Sub
 
 	Private Sub TextBoxcanditti_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxcanditti.KeyPress
-		' ChrW(13) is the Enter key. Any other key is left to the text box.
-		If e.KeyChar = ChrW(13) Then
+		' ChrW(Keys.Return) is the Enter key. Any other key is left to the text box.
+		If e.KeyChar = ChrW(Keys.Return) Then
 			' The bounds are compared as strings, character by character, not as numbers: numeric
 			' text such as "10" passes, while an empty box or any non-numeric text gets "Solo numeros".
 			If IsNumeric(TextBoxcanditti.Text) AndAlso TextBoxcanditti.Text > "0" And TextBoxcanditti.Text < "999999999" Then

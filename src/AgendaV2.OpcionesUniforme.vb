@@ -21,7 +21,7 @@ Partial Public Class AgendaV2
 
 
     Private Sub TextBoxUFTTI_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxUFTTI.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
 
             ' Fires only on Enter. The office name is mapped to its centre code again here, so the
             ' lookup uses the office shown even if its change event never ran.
