@@ -25,7 +25,7 @@ Public Class AltaClienteSGM
 
         ' Enter in the result list confirms the selected client, the same as a click. The
         ' sub-centres are not reloaded here.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             e.Handled = True
             Cli = ListBox3.SelectedValue
 
@@ -71,7 +71,7 @@ Public Class AltaClienteSGM
     Private Sub TextBox11_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox11.KeyPress
 
 
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             ' Pressing Enter with an empty code sends focus to the name box so the client can be
             ' found by name instead.
             If TextBox11.Text = "" Then
