@@ -528,7 +528,7 @@ Public Class ConfigCliente
     ''' to the name box instead.
     ''' </summary>
     Private Sub TextBox11NPI_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox11NPI.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             Cursor = Cursors.WaitCursor
 
             If TextBox11NPI.Text = "" Then
