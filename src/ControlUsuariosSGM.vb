@@ -275,7 +275,7 @@ Public Class ControlUsuariosSGM
     End Sub
 
     Private Sub TextBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox4CUSGM.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             If TextBox4CUSGM.Text = "" Then
                 e.Handled = True
                 Me.ActiveControl = TextBox8CUSGM
