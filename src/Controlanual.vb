@@ -886,7 +886,7 @@ Public Class Controlanual
         Dim empantc As Object
 
         ' Acts only on the Enter key.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             ' Both tests compare text, not numbers. A blank entry or "0" fails, while "12345"
             ' passes.
             If TextBoxTTIrta.Text > "0" And TextBoxTTIrta.Text < "999999999" Then
