@@ -204,7 +204,7 @@ Public Class DisponibilidadCitas
     Private Sub MaskedTextBoxdcthi_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBoxdcthi.KeyPress
         ' Enter is swallowed, and it moves focus to the end time only once the start time is
         ' complete.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             e.Handled = True
             Dim hora As String
             hora = Trim(MaskedTextBoxdcthi.Text)
@@ -223,7 +223,7 @@ Public Class DisponibilidadCitas
     End Sub
     Private Sub MaskedTextBoxdcthf_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBoxdcthf.KeyPress
         ' On a complete end time, Enter moves focus to the save image. It does not save.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             e.Handled = True
             Dim hora As String
             hora = Trim(MaskedTextBoxdcthf.Text)
