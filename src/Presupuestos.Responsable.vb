@@ -32,7 +32,7 @@ Partial Public Class Presupuestos
         End If
 
         'Si se pulsa intro manda al siguiente textbox
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             Me.SelectNextControl(cuadroTexto, True, True, True, True)
             e.Handled = True
         End If
