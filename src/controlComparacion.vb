@@ -523,7 +523,7 @@ GROUP BY xx.vvcodigo, contra.ctcliente,clnombre, contra.ctcencli,cclnombre,contr
     ''' up the unblocked client name. An empty code moves focus to the name box instead.
     ''' </summary>
     Private Sub TextBox11_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox11VPETT.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Return) Then
             Me.Cursor = Cursors.WaitCursor
 
             If TextBox11VPETT.Text = "" Then
