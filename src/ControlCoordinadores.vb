@@ -21,7 +21,7 @@ Public Class ControlCoordinadores
         If sqlconection.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
         Dim sqlcon As SqlCommand = New SqlCommand("SELECT Id,Nombre,Correo,DPTO
@@ -33,7 +33,7 @@ Public Class ControlCoordinadores
         Try
             daSql.Fill(dt52co)
         Catch ex As Exception
-            MsgBox("No se ha podido obtener los coordinadores", 16)
+            MsgBox("No se ha podido obtener los coordinadores", MsgBoxStyle.Critical)
             sqlconection.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -88,7 +88,7 @@ Public Class ControlCoordinadores
         If sqlconection.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -129,7 +129,7 @@ Public Class ControlCoordinadores
         Try
             daSql.Fill(dt52coc)
         Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, MsgBoxStyle.Critical)
             sqlconection.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -196,7 +196,7 @@ Public Class ControlCoordinadores
         Try
             daSqlg.Fill(dt52cocg)
         Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, MsgBoxStyle.Critical)
             sqlconection.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -272,7 +272,7 @@ Public Class ControlCoordinadores
         If sqlconectionPrivavia.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -282,7 +282,7 @@ Public Class ControlCoordinadores
         If sqlconection.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -313,7 +313,7 @@ Public Class ControlCoordinadores
                 ' Fill only runs the INSERT here; it returns no rows, and dt stays empty.
                 daSqlv.Fill(dt)
             Catch ex As Exception
-                MsgBox("No se ha podido añadir a los clientes asignados" & vbLf & ex.Message, 16)
+                MsgBox("No se ha podido añadir a los clientes asignados" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 sqlconectionPrivavia.Close()
                 sqlconection.Close()
                 Me.Cursor = Cursors.Default
@@ -352,7 +352,7 @@ Public Class ControlCoordinadores
         Try
             daSql.Fill(dt52coc)
         Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -411,7 +411,7 @@ Public Class ControlCoordinadores
         Try
             daSqlg.Fill(dt52cocg)
         Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -484,7 +484,7 @@ Public Class ControlCoordinadores
         If sqlconectionPrivavia.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -494,7 +494,7 @@ Public Class ControlCoordinadores
         If sqlconection.State = ConnectionState.Open Then
             Me.Cursor = Cursors.Default
         Else
-            MsgBox("No se ha podido conectar al servidor", 16)
+            MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
 
@@ -512,7 +512,7 @@ Public Class ControlCoordinadores
             Try
                 daSqlv.Fill(dt)
             Catch ex As Exception
-                MsgBox("No se ha podido eliminar de los clientes asignados" & vbLf & ex.Message, 16)
+                MsgBox("No se ha podido eliminar de los clientes asignados" & vbLf & ex.Message, MsgBoxStyle.Critical)
                 sqlconectionPrivavia.Close()
                 sqlconection.Close()
                 Me.Cursor = Cursors.Default
@@ -547,7 +547,7 @@ Public Class ControlCoordinadores
         Try
             daSql.Fill(dt52coc)
         Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -606,7 +606,7 @@ Public Class ControlCoordinadores
         Try
             daSqlg.Fill(dt52cocg)
         Catch ex As Exception
-            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, 16)
+            MsgBox("No se ha podido obtener los clientes disponibles" & vbLf & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
