@@ -162,23 +162,23 @@ Partial Public Class AgendaV2
                 ' action text and the selected task are kept.
                 If variableSeleccion9 = MsgBoxResult.Yes Then
 
-                    Dim booo As String
-                    Dim boooo As String
-                    booo = ""
-                    boooo = ""
+                    Dim img As String
+                    Dim img2 As String
+                    img = ""
+                    img2 = ""
                     ' The column name and the parameter name are added as a pair, so the insert
                     ' names DAG2IMAGEN only when a picture is attached. The @Imagen2 value is
                     ' attached later, inside the Try, under the same test.
                     If PictureBoxIMG2.BackgroundImage Is Nothing Then
-                        boooo = ""
-                        booo = ""
+                        img2 = ""
+                        img = ""
                     Else
-                        boooo = ",@Imagen2"
-                        booo = ",DAG2IMAGEN"
+                        img2 = ",@Imagen2"
+                        img = ",DAG2IMAGEN"
                     End If
                     consult = "update agenda2 set AG2IDPARAQUIEN = @paraquien where AG2ID = @idagenda"
-                    Dim CMD2 As New SqlCommand("insert into DETALLEAGENDA2 ([DAG2IDAGENDA],[DAG2IDEMPLEADO],[DAG2FECHA],[DAG2ACCION] " & booo & ") 
-                    values (@idagenda, @idempleado, @fecha, @accion " & boooo & ")", CONAGE)
+                    Dim CMD2 As New SqlCommand("insert into DETALLEAGENDA2 ([DAG2IDAGENDA],[DAG2IDEMPLEADO],[DAG2FECHA],[DAG2ACCION] " & img & ") 
+                    values (@idagenda, @idempleado, @fecha, @accion " & img2 & ")", CONAGE)
                     CMD2.Parameters.AddWithValue("@idagenda", Labelagid.Text)
                     CMD2.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     CMD2.Parameters.AddWithValue("@fecha", CStr(Date.Now))
@@ -252,18 +252,18 @@ Partial Public Class AgendaV2
                         CONAGE.Close()
                         Exit Sub
                     End If
-                    Dim booo2 As String
-                    Dim boooo2 As String
-                    booo2 = ""
-                    boooo2 = ""
+                    Dim img As String
+                    Dim img2 As String
+                    img = ""
+                    img2 = ""
                     ' Same pairing as in the escalation path: DAG2IMAGEN and @Imagen2 appear
                     ' together or not at all.
                     If PictureBoxIMG2.BackgroundImage Is Nothing Then
-                        boooo2 = ""
-                        booo2 = ""
+                        img2 = ""
+                        img = ""
                     Else
-                        boooo2 = ",@Imagen2"
-                        booo2 = ",DAG2IMAGEN"
+                        img2 = ",@Imagen2"
+                        img = ",DAG2IMAGEN"
                     End If
                     ' The state is set to 2 before the closing trace is inserted. If the insert
                     ' below fails, the task stays closed with no closing entry.
@@ -278,8 +278,8 @@ Partial Public Class AgendaV2
                         CONAGE.Close()
                         Exit Sub
                     End Try
-                    Dim CMD3 As New SqlCommand("insert into DETALLEAGENDA2 ([DAG2IDAGENDA],[DAG2IDEMPLEADO],[DAG2FECHA],[DAG2ACCION] " & booo2 & ") 
-                    values (@idagenda, @idempleado, @fecha, @accion " & boooo2 & ")", CONAGE)
+                    Dim CMD3 As New SqlCommand("insert into DETALLEAGENDA2 ([DAG2IDAGENDA],[DAG2IDEMPLEADO],[DAG2FECHA],[DAG2ACCION] " & img & ") 
+                    values (@idagenda, @idempleado, @fecha, @accion " & img2 & ")", CONAGE)
                     CMD3.Parameters.AddWithValue("@idagenda", Labelagid.Text)
                     CMD3.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     CMD3.Parameters.AddWithValue("@fecha", CStr(Date.Now))
@@ -309,20 +309,20 @@ Partial Public Class AgendaV2
             Else
 
 
-                Dim booo5 As String
-                Dim boooo5 As String
-                booo5 = ""
-                boooo5 = ""
+                Dim img As String
+                Dim img2 As String
+                img = ""
+                img2 = ""
                 ' Same pairing of DAG2IMAGEN and @Imagen2, used only when a picture is attached.
                 If PictureBoxIMG2.BackgroundImage Is Nothing Then
-                    boooo5 = ""
-                    booo5 = ""
+                    img2 = ""
+                    img = ""
                 Else
-                    boooo5 = ",@Imagen2"
-                    booo5 = ",DAG2IMAGEN"
+                    img2 = ",@Imagen2"
+                    img = ",DAG2IMAGEN"
                 End If
-                Dim CMD3 As New SqlCommand("insert into DETALLEAGENDA2 ([DAG2IDAGENDA],[DAG2IDEMPLEADO],[DAG2FECHA],[DAG2ACCION] " & booo5 & ") 
-                values (@idagenda, @idempleado, @fecha, @accion " & boooo5 & ")", CONAGE)
+                Dim CMD3 As New SqlCommand("insert into DETALLEAGENDA2 ([DAG2IDAGENDA],[DAG2IDEMPLEADO],[DAG2FECHA],[DAG2ACCION] " & img & ") 
+                values (@idagenda, @idempleado, @fecha, @accion " & img2 & ")", CONAGE)
                 CMD3.Parameters.AddWithValue("@idagenda", Labelagid.Text)
                 CMD3.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 CMD3.Parameters.AddWithValue("@fecha", CStr(Date.Now))
