@@ -28,7 +28,6 @@ Partial Public Class AgendaCitas
         mes1 = Mid(DateTimePickercbct.Value, 4, 2)
         ano1 = Mid(DateTimePickercbct.Value, 7, 4)
         nuevafecha = dia1 + "/" + mes1 + "/" + ano1
-        Dim fechacigarro As Date = dia1 + "/" + mes1 + "/" + ano1
 
 
         ' The rebuilt date has no time, so today at midnight is already <= Now. Only later days
