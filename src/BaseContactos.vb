@@ -24,45 +24,45 @@ Public Class BaseContactos
                     MsgBox("Falta el correo electronico", MsgBoxStyle.Information)
                 Else
                     ' añade el contacto para la posterior seleccion desde outlook para enviar correos
-                    Dim sqq As New SqlCommand(" insert into BASECONTACTOS ([BCCLIENTE]
+                    Dim sqlInsert As New SqlCommand(" insert into BASECONTACTOS ([BCCLIENTE]
       ,[BCCATEGORIA] ,[BCDIRECCION] ,[BCCONTACTO] ,[BCTELEFONO] ,[BCCARGO] ,[BCEMAIL] ,[BCFECHA]
       ,[BCOBSERVACIONES],BCTELEFONOCONTACTO)
         values (@cliente, @categoria, @direccion,
         @contacto, @telefono, @cargo, @email,
         @fecha, @observaciones, @telefonocontacto) ", ConexionPrivavia)
-                    sqq.Parameters.AddWithValue("@cliente", TextBox1bc.Text)
-                    sqq.Parameters.AddWithValue("@categoria", TextBox4bc.Text)
-                    sqq.Parameters.AddWithValue("@direccion", TextBox6bc.Text)
-                    sqq.Parameters.AddWithValue("@contacto", TextBox2bc.Text)
-                    sqq.Parameters.AddWithValue("@telefono", TextBox7bc.Text)
-                    sqq.Parameters.AddWithValue("@cargo", TextBox8bc.Text)
-                    sqq.Parameters.AddWithValue("@email", TextBox3bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@cliente", TextBox1bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@categoria", TextBox4bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@direccion", TextBox6bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@contacto", TextBox2bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@telefono", TextBox7bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@cargo", TextBox8bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@email", TextBox3bc.Text)
                     ' The time goes as a date value, so BCFECHA does not depend on the machine's
                     ' regional settings.
-                    sqq.Parameters.AddWithValue("@fecha", Date.Now)
-                    sqq.Parameters.AddWithValue("@observaciones", TextBox5bc.Text)
-                    sqq.Parameters.AddWithValue("@telefonocontacto", TextBox9bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@fecha", Date.Now)
+                    sqlInsert.Parameters.AddWithValue("@observaciones", TextBox5bc.Text)
+                    sqlInsert.Parameters.AddWithValue("@telefonocontacto", TextBox9bc.Text)
 
-                    Dim sdasss As New SqlDataAdapter(sqq)
+                    Dim daInsert As New SqlDataAdapter(sqlInsert)
                     Dim dtt As New DataTable
                     Try
                         ' Fill runs the insert and returns no rows, so dtt stays empty. The
                         ' adapter opens the shared connection if it is closed and closes it again
                         ' afterwards.
-                        sdasss.Fill(dtt)
+                        daInsert.Fill(dtt)
                     Catch ex As Exception
                         MsgBox("Error al guadar el contacto", vbCritical)
                         Exit Sub
                     End Try
                     ' lista los contactos
-                    Dim sqlPay As New SqlCommand("SELECT  [BCCLIENTE],[BCDIRECCION],[BCCATEGORIA],[BCTELEFONO],
+                    Dim sqlContactos As New SqlCommand("SELECT  [BCCLIENTE],[BCDIRECCION],[BCCATEGORIA],[BCTELEFONO],
         [BCEMAIL],[BCCONTACTO],[BCCARGO],[BCTELEFONOCONTACTO],[BCOBSERVACIONES]
         FROM [PRIVAVIA].[dbo].[BASECONTACTOS]
 		order by [BCCLIENTE] ", ConexionPrivavia)
-                    Dim sdasdPay As New SqlDataAdapter(sqlPay)
-                    Dim dtPay As New DataTable
+                    Dim daContactos As New SqlDataAdapter(sqlContactos)
+                    Dim dtContactos As New DataTable
                     Try
-                        sdasdPay.Fill(dtPay)
+                        daContactos.Fill(dtContactos)
                     Catch ex As Exception
                         MsgBox("Error al listar los contactos", vbCritical)
                         ' Reaching this exit means the contact is already saved. The grid stays as
@@ -70,12 +70,12 @@ Public Class BaseContactos
                         Exit Sub
                     End Try
 
-                    ' Clearing the columns first makes the grid rebuild them from dtPay. Indexes 0
+                    ' Clearing the columns first makes the grid rebuild them from dtContactos. Indexes 0
                     ' to 8 below then follow the column order of the SELECT, so changing that
                     ' order or adding a column means updating the headers, the widths and this
                     ' loop.
                     DataGridView1bc.Columns.Clear()
-                    DataGridView1bc.DataSource = dtPay
+                    DataGridView1bc.DataSource = dtContactos
 
                     DataGridView1bc.Columns(0).HeaderText = "Cliente"
                     DataGridView1bc.Columns(0).Width = 150
@@ -184,21 +184,21 @@ Public Class BaseContactos
     ''' </summary>
     Private Sub BaseContactos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' lista los contactos
-        Dim sqlPay As New SqlCommand("SELECT  [BCCLIENTE],[BCDIRECCION],[BCCATEGORIA],[BCTELEFONO],
+        Dim sqlContactos As New SqlCommand("SELECT  [BCCLIENTE],[BCDIRECCION],[BCCATEGORIA],[BCTELEFONO],
         [BCEMAIL],[BCCONTACTO],[BCCARGO],[BCTELEFONOCONTACTO],[BCOBSERVACIONES]
         FROM [PRIVAVIA].[dbo].[BASECONTACTOS]
 		order by [BCCLIENTE] ", ConexionPrivavia)
-        Dim sdasdPay As New SqlDataAdapter(sqlPay)
-        Dim dtPay As New DataTable
+        Dim daContactos As New SqlDataAdapter(sqlContactos)
+        Dim dtContactos As New DataTable
         Try
-            sdasdPay.Fill(dtPay)
+            daContactos.Fill(dtContactos)
         Catch ex As Exception
             MsgBox("Error al listar los contactos", vbCritical)
             Exit Sub
         End Try
 
         DataGridView1bc.Columns.Clear()
-        DataGridView1bc.DataSource = dtPay
+        DataGridView1bc.DataSource = dtContactos
 
         DataGridView1bc.Columns(0).HeaderText = "Cliente"
         DataGridView1bc.Columns(0).Width = 150
