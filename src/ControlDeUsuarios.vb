@@ -376,8 +376,8 @@ Public Class ControlDeUsuarios
                 Dim sda14 As New SqlDataAdapter(cmd14)
                 Dim dt14 As New DataTable
                 sda14.Fill(dt14)
-                Dim idEmpelao As Integer = Convert.ToString(dt14.Rows(0).Item("IDTETALLEEMPEADO"))
-                idEmpelao = idEmpelao + 1
+                Dim idDetalleNuevo As Integer = Convert.ToString(dt14.Rows(0).Item("IDTETALLEEMPEADO"))
+                idDetalleNuevo = idDetalleNuevo + 1
                 Dim empresa = Trim(FILA.Cells("clempresa").Value)
                 Dim centro = Trim(FILA.Cells("clcentro").Value)
                 Dim codigo = Trim(FILA.Cells("clcodigo").Value)
@@ -386,7 +386,7 @@ Public Class ControlDeUsuarios
 
                     Dim cmd12 As New SqlCommand("INSERT INTO DETALLEEMPLEADOS (IDTETALLEEMPEADO, idempleado,  empresa,centro,idcliente,idsubcliente) 
                                                     VALUES(@id,@idempleado,@empresa,@centro,@cliente,@subcliente )", ConexionPrivavia)
-                    cmd12.Parameters.AddWithValue("@id", idEmpelao.ToString())
+                    cmd12.Parameters.AddWithValue("@id", idDetalleNuevo.ToString())
                     cmd12.Parameters.AddWithValue("@idempleado", Convert.ToString(LaID))
                     cmd12.Parameters.AddWithValue("@empresa", empresa)
                     cmd12.Parameters.AddWithValue("@centro", centro)
@@ -444,10 +444,10 @@ Public Class ControlDeUsuarios
             Dim seleccion = CType(FILA.Cells("Del").Value, Boolean)
 
             If seleccion Then
-                Dim hh = Trim(FILA.Cells("IDTETALLEEMPEADO").Value)
+                Dim idDetalle = Trim(FILA.Cells("IDTETALLEEMPEADO").Value)
                 Try
                     Dim cmd13 As New SqlCommand("delete from DETALLEEMPLEADOS where IDTETALLEEMPEADO = @id", ConexionPrivavia)
-                    cmd13.Parameters.AddWithValue("@id", hh)
+                    cmd13.Parameters.AddWithValue("@id", idDetalle)
                     Dim sd8 As New SqlDataAdapter(cmd13)
                     Dim dt8 As New DataTable
                     sd8.Fill(dt8)
@@ -524,8 +524,8 @@ Public Class ControlDeUsuarios
         Dim sda14 As New SqlDataAdapter(cmd14)
         Dim dt14 As New DataTable
         sda14.Fill(dt14)
-        Dim idEmpelao As String = Convert.ToString(dt14.Rows(0).Item("ID"))
-        idEmpelao = idEmpelao + 1
+        Dim idEmpleadoNuevo As String = Convert.ToString(dt14.Rows(0).Item("ID"))
+        idEmpleadoNuevo = idEmpleadoNuevo + 1
 
 
         Dim lA = ""
@@ -593,7 +593,7 @@ Public Class ControlDeUsuarios
         Dim cmd11 As New SqlCommand("INSERT INTO EMPLEADO (ID, NOMBRE,PASS,NivelAcceso,correo,autorizado,idcliente,idsubcliente,empresa,centro,dpto,convenio, SYDANIA,grado ) 
         VALUES(@id,@nombre,@pass,@nivel,@correo,@autorizado,@cliente,
         @subcliente,'1',@centro,@dpto,@convenio,@sydania,@grado)", ConexionPrivavia)
-        cmd11.Parameters.AddWithValue("@id", If(idEmpelao, ""))
+        cmd11.Parameters.AddWithValue("@id", If(idEmpleadoNuevo, ""))
         cmd11.Parameters.AddWithValue("@nombre", TextBox11CDEM.Text)
         cmd11.Parameters.AddWithValue("@pass", TextBox1CDEM.Text)
         cmd11.Parameters.AddWithValue("@nivel", lA)
