@@ -460,8 +460,8 @@ Public Class GestionUsuariosCliente
                 Dim da3 As New SqlDataAdapter(comando3)
                 Dim dt3 As New DataTable
                 da3.Fill(dt3)
-                Dim uaa As Integer = Convert.ToString(dt3.Rows(0).Item("IDTETALLEEMPEADO"))
-                uaa = uaa + 1
+                Dim idDetalleNuevo As Integer = Convert.ToString(dt3.Rows(0).Item("IDTETALLEEMPEADO"))
+                idDetalleNuevo = idDetalleNuevo + 1
 
 
                 idempr = Trim(row.Cells("clempresa").Value)
@@ -473,7 +473,7 @@ Public Class GestionUsuariosCliente
                 Try
                     Dim comando As New SqlCommand("INSERT INTO DETALLEEMPLEADOS (IDTETALLEEMPEADO, idempleado,  empresa,centro,idcliente,idsubcliente) 
                                                     VALUES(@id, @idempleado, @empresa, @centro, @cliente, @subcliente)", ConexionPrivavia)
-                    comando.Parameters.AddWithValue("@id", uaa)
+                    comando.Parameters.AddWithValue("@id", idDetalleNuevo)
                     comando.Parameters.AddWithValue("@idempleado", Convert.ToString(LaID))
                     comando.Parameters.AddWithValue("@empresa", idempr)
                     comando.Parameters.AddWithValue("@centro", idcen)
@@ -542,10 +542,10 @@ Public Class GestionUsuariosCliente
         For Each row As DataGridViewRow In DataGridView2GCGSH.Rows
             Dim isChecked As Boolean = CBool(row.Cells("Del").Value)
             If isChecked Then
-                Dim eliminaos = Trim(row.Cells("IDTETALLEEMPEADO").Value)
+                Dim idDetalle = Trim(row.Cells("IDTETALLEEMPEADO").Value)
                 Try
                     Dim comando As New SqlCommand("delete from DETALLEEMPLEADOS where IDTETALLEEMPEADO = @id", ConexionPrivavia)
-                    comando.Parameters.AddWithValue("@id", eliminaos)
+                    comando.Parameters.AddWithValue("@id", idDetalle)
                     Dim da As New SqlDataAdapter(comando)
                     Dim dt As New DataTable
                     da.Fill(dt)
