@@ -431,9 +431,9 @@ Public Class ControlDetalleEmpleados
 				Dim AdaptadorDuplicidad As New SqlClient.SqlDataAdapter(Sqlduplicidad)
 				AdaptadorDuplicidad.Fill(TablaDuplicidad)
 
-				Dim VALORDUPLICIDAD As Integer
-				VALORDUPLICIDAD = If(IsDBNull(TablaDuplicidad.Rows(0).Item("IDTETALLEEMPEADO")), 0, Convert.ToInt32(TablaDuplicidad.Rows(0).Item("IDTETALLEEMPEADO")))
-				VALORDUPLICIDAD = VALORDUPLICIDAD + 1
+				Dim idDetalleNuevo As Integer
+				idDetalleNuevo = If(IsDBNull(TablaDuplicidad.Rows(0).Item("IDTETALLEEMPEADO")), 0, Convert.ToInt32(TablaDuplicidad.Rows(0).Item("IDTETALLEEMPEADO")))
+				idDetalleNuevo = idDetalleNuevo + 1
 
 				Dim empresa = Trim(row.Cells("clempresa").Value)
 				Dim centro = Trim(row.Cells("clcentro").Value)
@@ -444,7 +444,7 @@ Public Class ControlDetalleEmpleados
 
 					Dim Sqlduplicidadma = New SqlClient.SqlCommand("INSERT INTO DETALLEEMPLEADOS (IDTETALLEEMPEADO, idempleado,  empresa,centro,idcliente,idsubcliente) 
                                                     VALUES(@id, @idempleado, @empresa, @centro, @cliente, @subcliente )", ConexionPrivavia)
-					Sqlduplicidadma.Parameters.AddWithValue("@id", VALORDUPLICIDAD)
+					Sqlduplicidadma.Parameters.AddWithValue("@id", idDetalleNuevo)
 					Sqlduplicidadma.Parameters.AddWithValue("@idempleado", Convert.ToString(LaID))
 					Sqlduplicidadma.Parameters.AddWithValue("@empresa", empresa)
 					Sqlduplicidadma.Parameters.AddWithValue("@centro", centro)
@@ -510,12 +510,12 @@ Public Class ControlDetalleEmpleados
 
 			Dim con As Boolean = row.Cells("Del").Value
 			If con Then
-				Dim Codigoduplicidad As String
-				Codigoduplicidad = Trim(row.Cells("IDTETALLEEMPEADO").Value)
+				Dim idDetalle As String
+				idDetalle = Trim(row.Cells("IDTETALLEEMPEADO").Value)
 
 				Try
 					Dim Sqlduplicidadma2 = New SqlClient.SqlCommand("delete from DETALLEEMPLEADOS where IDTETALLEEMPEADO = @id", ConexionPrivavia)
-					Sqlduplicidadma2.Parameters.AddWithValue("@id", Codigoduplicidad)
+					Sqlduplicidadma2.Parameters.AddWithValue("@id", idDetalle)
 					Dim TablaDuplicidadma2 As New DataTable
 					Dim AdaptadorDuplicidadma2 As New SqlClient.SqlDataAdapter(Sqlduplicidadma2)
 					AdaptadorDuplicidadma2.Fill(TablaDuplicidadma2)
@@ -601,8 +601,8 @@ Public Class ControlDetalleEmpleados
 		Dim TablaDuplicidad As New DataTable
 		Dim AdaptadorDuplicidad As New SqlClient.SqlDataAdapter(Sqlduplicidad)
 		AdaptadorDuplicidad.Fill(TablaDuplicidad)
-		Dim VALORDUPLICIDAD As String = Convert.ToString(TablaDuplicidad.Rows(0).Item("ID"))
-		VALORDUPLICIDAD = VALORDUPLICIDAD + 1
+		Dim idEmpleadoNuevo As String = Convert.ToString(TablaDuplicidad.Rows(0).Item("ID"))
+		idEmpleadoNuevo = idEmpleadoNuevo + 1
 		Dim nivelacceso As String = ""
 
 		Select Case ComboBox1CDEM.SelectedItem
@@ -672,7 +672,7 @@ Public Class ControlDetalleEmpleados
 		Dim INSERTSQL = New SqlClient.SqlCommand("INSERT INTO EMPLEADO (ID, NOMBRE,PASS,NivelAcceso,correo,autorizado,idcliente,idsubcliente,empresa,centro,dpto,convenio, SYDANIA,grado ) 
         VALUES(@id,@nombre,@pass,@nivel,@correo,@autorizado,@cli,
         @cli2,'1',@centro,@dpto,@convenio,@sydania,@grado)", ConexionPrivavia)
-		INSERTSQL.Parameters.AddWithValue("@id", VALORDUPLICIDAD)
+		INSERTSQL.Parameters.AddWithValue("@id", idEmpleadoNuevo)
 		INSERTSQL.Parameters.AddWithValue("@nombre", TextBox11CDEM.Text)
 		INSERTSQL.Parameters.AddWithValue("@pass", TextBox1CDEM.Text)
 		INSERTSQL.Parameters.AddWithValue("@nivel", nivelacceso)
