@@ -35,62 +35,62 @@ Public Class ControlPresenciasComparavb
         End If
         Cursor = Cursors.WaitCursor
         Dim x As String
-        Dim ccv As String
-        Dim ncc As String
-        Dim cat As String
-        Dim val As String
-        Dim cues As String
-        Dim ay As String
-        Dim ccs As String
-        Dim hore As String
-        Dim q As String
-        Dim bbc As String
-        Dim oty As String
-        Dim p1 As String
-        Dim bbb As String
-        Dim w As String
-        Dim ccd As String
-        Dim h As String
-        Dim aby As String
+        Dim clientecoma As String
+        Dim USUARIO As String
+        Dim clientepivot As String
+        Dim USUARIOCOMA As String
+        Dim cliente As String
+        Dim SUBCLIENTECOMA As String
+        Dim SUBCLIENTE As String
+        Dim subclientepivot As String
+        Dim CATEGORIA2 As String
+        Dim CATEGORIA As String
+        Dim categoriapivot As String
+        Dim DPTO2 As String
+        Dim DPTOCOMA As String
+        Dim EMPRESA3 As String
+        Dim EMPRESA As String
+        Dim DELEGACION2 As String
+        Dim DELEGACIONCOMA As String
         Dim cd As String
         If CheckBoxCliente.Checked = True Then
-            cues = " cliente"
-            ccv = ",cliente  "
-            cat = ",PivotTable.cliente"
+            cliente = " cliente"
+            clientecoma = ",cliente  "
+            clientepivot = ",PivotTable.cliente"
         Else
-            cues = ""
-            ccv = ""
-            cat = ""
+            cliente = ""
+            clientecoma = ""
+            clientepivot = ""
         End If
         If CheckBoXusuario.Checked = True Then
-            ncc = " RECIBIDOPOR"
-            val = ",RECIBIDOPOR"
+            USUARIO = " RECIBIDOPOR"
+            USUARIOCOMA = ",RECIBIDOPOR"
         Else
-            ncc = ""
-            val = ""
+            USUARIO = ""
+            USUARIOCOMA = ""
         End If
         If CheckBoxSubcliente.Checked = True Then
-            ay = " ,SuBCLIENTE "
-            ccs = " subcliente"
-            hore = ",PivotTable.SuBCLIENTE"
+            SUBCLIENTECOMA = " ,SuBCLIENTE "
+            SUBCLIENTE = " subcliente"
+            subclientepivot = ",PivotTable.SuBCLIENTE"
         Else
-            ccs = ""
-            ay = ""
-            hore = ""
+            SUBCLIENTE = ""
+            SUBCLIENTECOMA = ""
+            subclientepivot = ""
         End If
 
         If CheckBoxCategoria.Checked = True Then
-            q = " CATEGORIA"
-            bbc = ",CATEGORIA"
-            oty = ",PivotTable.CATEGORIA"
+            CATEGORIA2 = " CATEGORIA"
+            CATEGORIA = ",CATEGORIA"
+            categoriapivot = ",PivotTable.CATEGORIA"
         Else
-            q = ""
-            bbc = ""
-            oty = ""
+            CATEGORIA2 = ""
+            CATEGORIA = ""
+            categoriapivot = ""
         End If
 
         If CheckBoxdpto.Checked = True Then
-            p1 = " CASE 
+            DPTO2 = " CASE 
            WHEN IDDPTO = 1 THEN 'Sala'
            WHEN IDDPTO = 2 THEN 'Cocina'
            WHEN IDDPTO = 3 THEN 'Pisos'
@@ -100,14 +100,14 @@ Public Class ControlPresenciasComparavb
            WHEN IDDPTO = 8 THEN 'Aux. Admin'
            ELSE 'Otros'
        END AS DPTO"
-            bbb = ",IDDPTO"
+            DPTOCOMA = ",IDDPTO"
         Else
-            p1 = ""
-            bbb = ""
+            DPTO2 = ""
+            DPTOCOMA = ""
 
         End If
         If CheckBoxempresa.Checked = True Then
-            w = " CASE 
+            EMPRESA3 = " CASE 
            WHEN empresa = 1 THEN 'ETT'
            WHEN empresa = 3 THEN 'OUT'
            WHEN empresa = 5 THEN 'ALD'
@@ -115,13 +115,13 @@ Public Class ControlPresenciasComparavb
            WHEN empresa = 9 THEN 'HOR'
            ELSE 'DES'
        END AS EMP"
-            ccd = ",EMPRESA"
+            EMPRESA = ",EMPRESA"
         Else
-            w = ""
-            ccd = ""
+            EMPRESA3 = ""
+            EMPRESA = ""
         End If
         If CheckBoxdelegacion.Checked = True Then
-            h = " CASE 
+            DELEGACION2 = " CASE 
            WHEN centro = 1 THEN 'Madrid'
            WHEN centro = 2 THEN 'Málaga'
            WHEN centro = 3 THEN 'Sevilla'
@@ -131,64 +131,64 @@ Public Class ControlPresenciasComparavb
            WHEN centro = 48 THEN 'Bilbao'
            ELSE 'DES'
        END AS CENT"
-            aby = ",CENTRO"
+            DELEGACIONCOMA = ",CENTRO"
         Else
-            h = ""
-            aby = ""
+            DELEGACION2 = ""
+            DELEGACIONCOMA = ""
         End If
 
         ' The order of these blocks fixes the order of label columns in the result. The header
         ' renaming below assigns titles by position in this same order, so both must change
         ' together.
-        If w <> "" Then
+        If EMPRESA3 <> "" Then
             If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & w
+                cadenaselect = cadenaselect & "," & EMPRESA3
             Else
-                cadenaselect = w
+                cadenaselect = EMPRESA3
             End If
         End If
-        If h <> "" Then
+        If DELEGACION2 <> "" Then
             If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & h
+                cadenaselect = cadenaselect & "," & DELEGACION2
             Else
-                cadenaselect = h
-            End If
-        End If
-
-        If p1 <> "" Then
-            If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & p1
-            Else
-                cadenaselect = p1
+                cadenaselect = DELEGACION2
             End If
         End If
 
-        If cues <> "" Then
+        If DPTO2 <> "" Then
             If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & cues
+                cadenaselect = cadenaselect & "," & DPTO2
             Else
-                cadenaselect = cues
+                cadenaselect = DPTO2
             End If
         End If
-        If ccs <> "" Then
+
+        If cliente <> "" Then
             If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & ccs
+                cadenaselect = cadenaselect & "," & cliente
             Else
-                cadenaselect = ccs
+                cadenaselect = cliente
             End If
         End If
-        If q <> "" Then
+        If SUBCLIENTE <> "" Then
             If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & q
+                cadenaselect = cadenaselect & "," & SUBCLIENTE
             Else
-                cadenaselect = q
+                cadenaselect = SUBCLIENTE
             End If
         End If
-        If ncc <> "" Then
+        If CATEGORIA2 <> "" Then
             If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & ncc
+                cadenaselect = cadenaselect & "," & CATEGORIA2
             Else
-                cadenaselect = ncc
+                cadenaselect = CATEGORIA2
+            End If
+        End If
+        If USUARIO <> "" Then
+            If Not cadenaselect = "" Then
+                cadenaselect = cadenaselect & "," & USUARIO
+            Else
+                cadenaselect = USUARIO
             End If
         End If
         ' At least one grouping must be chosen, or the final SELECT list would begin with a comma.
@@ -271,7 +271,7 @@ Public Class ControlPresenciasComparavb
                 consultaSQL3 = "WITH PivotData AS (
     SELECT YEAR(FECHAINICIO) AS Año, 
            DATEPART(MONTH, FECHAINICIO) AS Mes, 
-           1 AS cuenta " & cd & " " & bbc & " " & val & " " & ay & " " & ccv & " " & ccd & " " & aby & " " & bbb & "
+           1 AS cuenta " & cd & " " & CATEGORIA & " " & USUARIOCOMA & " " & SUBCLIENTECOMA & " " & clientecoma & " " & EMPRESA & " " & DELEGACIONCOMA & " " & DPTOCOMA & "
            
     FROM RESTAURACION
     WHERE  " & cadena1CPED & "
@@ -287,9 +287,9 @@ Public Class ControlPresenciasComparavb
         FOR Año IN (" & YearCols & ") 
     ) AS pvt
     )
-    SELECT " & cadenaselect & ", DATENAME(MONTH, DATEADD(MONTH, Mes - 1, '2000-01-01')) AS NombreMes, " & SelectCols & " " & cd & " " & bbc & " " & val & " " & ay & " " & ccv & " " & ccd & " " & aby & " " & bbb & ",mes
+    SELECT " & cadenaselect & ", DATENAME(MONTH, DATEADD(MONTH, Mes - 1, '2000-01-01')) AS NombreMes, " & SelectCols & " " & cd & " " & CATEGORIA & " " & USUARIOCOMA & " " & SUBCLIENTECOMA & " " & clientecoma & " " & EMPRESA & " " & DELEGACIONCOMA & " " & DPTOCOMA & ",mes
     FROM PivotTable
-    ORDER BY Mes" & ccd & " " & aby & " " & cd & " " & oty & " " & val & " " & hore & " " & cat & " " & bbb & ""
+    ORDER BY Mes" & EMPRESA & " " & DELEGACIONCOMA & " " & cd & " " & categoriapivot & " " & USUARIOCOMA & " " & subclientepivot & " " & clientepivot & " " & DPTOCOMA & ""
                 ' The adapter opens and closes this form-level connection itself during Fill.
                 Dim cmd4 As New SqlCommand(consultaSQL3, ConexionPrivavia)
                 Dim adapter4 As New SqlDataAdapter(cmd4)
@@ -312,27 +312,27 @@ Public Class ControlPresenciasComparavb
                     cadenaselect = ""
                     cadena1CPED = ""
                     x = ""
-                    ncc = ""
-                    cues = ""
-                    ccs = ""
-                    q = ""
+                    USUARIO = ""
+                    cliente = ""
+                    SUBCLIENTE = ""
+                    CATEGORIA2 = ""
                     cd = ""
-                    ccv = ""
-                    ay = ""
-                    val = ""
-                    bbc = ""
-                    bbb = ""
-                    ccd = ""
-                    aby = ""
-                    w = ""
-                    h = ""
-                    p1 = ""
+                    clientecoma = ""
+                    SUBCLIENTECOMA = ""
+                    USUARIOCOMA = ""
+                    CATEGORIA = ""
+                    DPTOCOMA = ""
+                    EMPRESA = ""
+                    DELEGACIONCOMA = ""
+                    EMPRESA3 = ""
+                    DELEGACION2 = ""
+                    DPTO2 = ""
                     Exit Sub
                 End Try
                 Dim valconsulta As Integer
                 valconsulta = -1
                 Dim conteo1 As Integer = 0
-                If Not w = "" Then
+                If Not EMPRESA3 = "" Then
                     valconsulta = valconsulta + 1
 
                     ' Header texts are assigned by position, matching the order the label
@@ -341,42 +341,42 @@ Public Class ControlPresenciasComparavb
                     DataGridViewCPETAC.Columns(valconsulta).Width = 80
                     conteo1 = conteo1 + 1
                 End If
-                If Not h = "" Then
+                If Not DELEGACION2 = "" Then
                     valconsulta = valconsulta + 1
 
                     DataGridViewCPETAC.Columns(valconsulta).HeaderText = "Centro"
                     DataGridViewCPETAC.Columns(valconsulta).Width = 80
                     conteo1 = conteo1 + 1
                 End If
-                If Not p1 = "" Then
+                If Not DPTO2 = "" Then
                     valconsulta = valconsulta + 1
 
                     DataGridViewCPETAC.Columns(valconsulta).HeaderText = "Dpto"
                     DataGridViewCPETAC.Columns(valconsulta).Width = 120
                     conteo1 = conteo1 + 1
                 End If
-                If Not cues = "" Then
+                If Not cliente = "" Then
                     valconsulta = valconsulta + 1
 
                     DataGridViewCPETAC.Columns(valconsulta).HeaderText = "Cliente"
                     DataGridViewCPETAC.Columns(valconsulta).Width = 160
                     conteo1 = conteo1 + 1
                 End If
-                If Not ccs = "" Then
+                If Not SUBCLIENTE = "" Then
                     valconsulta = valconsulta + 1
 
                     DataGridViewCPETAC.Columns(valconsulta).HeaderText = "Subcliente"
                     DataGridViewCPETAC.Columns(valconsulta).Width = 150
                     conteo1 = conteo1 + 1
                 End If
-                If Not q = "" Then
+                If Not CATEGORIA2 = "" Then
                     valconsulta = valconsulta + 1
 
                     DataGridViewCPETAC.Columns(valconsulta).HeaderText = "Categoría"
                     DataGridViewCPETAC.Columns(valconsulta).Width = 170
                     conteo1 = conteo1 + 1
                 End If
-                If Not ncc = "" Then
+                If Not USUARIO = "" Then
                     valconsulta = valconsulta + 1
 
                     DataGridViewCPETAC.Columns(valconsulta).HeaderText = "Usuario"
@@ -401,7 +401,7 @@ Public Class ControlPresenciasComparavb
 
                 ' Labels written here overwrite, for every row, the department names the query
                 ' produced. Rows with an empty or non-numeric iddpto get "Desconocido".
-                If CheckBoxdpto.Checked = True Or p1 <> "" Then
+                If CheckBoxdpto.Checked = True Or DPTO2 <> "" Then
                     ' Asegúrate de que la columna "dpto" exista antes de intentar acceder a ella
                     If Not DataGridViewCPETAC.Columns.Contains("dpto") Then
                         MessageBox.Show("La columna 'dpto' no existe en el DataGridView.")
@@ -463,21 +463,21 @@ Public Class ControlPresenciasComparavb
                 cadenaselect = ""
                 cadena1CPED = ""
                 x = ""
-                ncc = ""
-                cues = ""
-                ccs = ""
-                q = ""
+                USUARIO = ""
+                cliente = ""
+                SUBCLIENTE = ""
+                CATEGORIA2 = ""
                 cd = ""
-                ccv = ""
-                ay = ""
-                val = ""
-                bbc = ""
-                bbb = ""
-                ccd = ""
-                aby = ""
-                w = ""
-                h = ""
-                p1 = ""
+                clientecoma = ""
+                SUBCLIENTECOMA = ""
+                USUARIOCOMA = ""
+                CATEGORIA = ""
+                DPTOCOMA = ""
+                EMPRESA = ""
+                DELEGACIONCOMA = ""
+                EMPRESA3 = ""
+                DELEGACION2 = ""
+                DPTO2 = ""
                 conexion.Close()
                 Cursor = Cursors.Default
             End If
