@@ -81,13 +81,13 @@ Public Class ControlPedidos
                 SUBCLIENTECOMA = ""
             End If
 
-            Dim CATEGORIAÇ As String
+            Dim CATEGORIA2 As String
             Dim CATEGORIA As String
             If CheckBoxCategoria.Checked = True Then
-                CATEGORIAÇ = " CATEGORIA"
+                CATEGORIA2 = " CATEGORIA"
                 CATEGORIA = ",CATEGORIA"
             Else
-                CATEGORIAÇ = ""
+                CATEGORIA2 = ""
                 CATEGORIA = ""
             End If
 
@@ -184,11 +184,11 @@ Public Class ControlPedidos
                 End If
             End If
 
-            If CATEGORIAÇ <> "" Then
+            If CATEGORIA2 <> "" Then
                 If cadenaselect <> "" Then
-                    cadenaselect = cadenaselect + "," & CATEGORIAÇ
+                    cadenaselect = cadenaselect + "," & CATEGORIA2
                 Else
-                    cadenaselect = CATEGORIAÇ
+                    cadenaselect = CATEGORIA2
                 End If
             End If
 
@@ -468,7 +468,7 @@ Public Class ControlPedidos
                 USUARIO = ""
                 cliente = ""
                 SUBCLIENTE = ""
-                CATEGORIAÇ = ""
+                CATEGORIA2 = ""
                 USUARIO2 = ""
                 clientecoma = ""
                 SUBCLIENTECOMA = ""
@@ -528,7 +528,7 @@ Public Class ControlPedidos
                 contacolum = contacolum + 1
 
             End If
-            If CATEGORIAÇ <> "" Then
+            If CATEGORIA2 <> "" Then
                 indexCP = indexCP + 1
                 DataGridViewCPET.Columns(indexCP).HeaderText = "Categoría"
                 DataGridViewCPET.Columns(indexCP).Width = 120
@@ -788,7 +788,7 @@ Public Class ControlPedidos
             USUARIO = ""
             cliente = ""
             SUBCLIENTE = ""
-            CATEGORIAÇ = ""
+            CATEGORIA2 = ""
             USUARIO2 = ""
             clientecoma = ""
             SUBCLIENTECOMA = ""
