@@ -48,7 +48,7 @@ Public Class ControlPedidosAño
         Dim verfecha As Integer = 0
 
         Dim cadena2CPED As String
-        Dim Vdp, Vcl, Vsuc, Vcat, Vdel, Vemp, Vcent As String
+        Dim Vcent1, Vcl, Vsuc, Vcat, Vemp1, Vemp, Vcent As String
 
         Dim Vusu As String
 
@@ -114,16 +114,16 @@ Public Class ControlPedidosAño
 
         If CheckBoxempresa.Checked = True Then
             Vemp = " '' as EMP"
-            Vdel = ",EMPRESA"
+            Vemp1 = ",EMPRESA"
         Else
             Vemp = ""
-            Vdel = ""
+            Vemp1 = ""
         End If
         If CheckBoxdelegacion.Checked = True Then
-            Vdp = " '' as CENT"
+            Vcent1 = " '' as CENT"
             Vcent = ",CENTRO"
         Else
-            Vdp = ""
+            Vcent1 = ""
             Vcent = ""
         End If
 
@@ -137,11 +137,11 @@ Public Class ControlPedidosAño
                 cadenaselect = Vemp
             End If
         End If
-        If Not Vdp = "" Then
+        If Not Vcent1 = "" Then
             If Not cadenaselect = "" Then
-                cadenaselect = cadenaselect & "," & Vdp
+                cadenaselect = cadenaselect & "," & Vcent1
             Else
-                cadenaselect = Vdp
+                cadenaselect = Vcent1
             End If
         End If
 
@@ -217,9 +217,9 @@ Public Class ControlPedidosAño
             ' their column count and order always match. Cliente, subcliente, categoría and
             ' usuario appear twice; the trailing copy is one of the hidden key columns.
             cadenatotcli = "SELECT  año," & cadenaselect & ",'Activas' as Activas,'0' as total,  [01] as Mes1,[02] as Mes2,[03] as Mes3,
-        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12 " & Vdel & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
+        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12 " & Vemp1 & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
         from (select datepart(MONTH,FECHAINICIO) as Mes,1 as cuenta,YEAR(FECHAINICIO) as año
-        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdel & " " & Vcent & " " & Vdpto1 & "
+        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vemp1 & " " & Vcent & " " & Vdpto1 & "
         FROM            RESTAURACION 
         where " & cadena1CPED & "
 		 AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDDPTO > 0
@@ -228,10 +228,10 @@ Public Class ControlPedidosAño
         [11], [12] )) as pvb
 		union all
 		SELECT año, " & cadenaselect & ",'Canceladas' as Activas,'0' as total,  [01] as Mes1,[02] as Mes2,[03] as Mes3,
-        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12 " & Vdel & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
+        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12 " & Vemp1 & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
 
         from (select datepart(MONTH,FECHAINICIO) as Mes,1 as cuenta,YEAR(FECHAINICIO) as año
-        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdel & " " & Vcent & " " & Vdpto1 & "
+        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vemp1 & " " & Vcent & " " & Vdpto1 & "
         FROM            RESTAURACION 
         where " & cadena1CPED & "
 		and (ESTADO ='C' or ESTADO = 'F') and IDDPTO > 0
@@ -246,9 +246,9 @@ Public Class ControlPedidosAño
         If CheckBoxAceptadas.Checked = True And CheckBoxCanceladas.Checked = False Then
 
             cadenatotcli = "SELECT año, " & cadenaselect & ",'Activas' as Activas,'0' as total,  [01] as Mes1,[02] as Mes2,[03] as Mes3,
-        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12" & Vdel & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
+        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12" & Vemp1 & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
         from (select datepart(MONTH,FECHAINICIO) as Mes,1 as cuenta,YEAR(FECHAINICIO) as año
-        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdel & " " & Vcent & " " & Vdpto1 & "
+        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vemp1 & " " & Vcent & " " & Vdpto1 & "
         FROM            RESTAURACION 
         where " & cadena1CPED & "
 		 AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL) and IDDPTO > 0
@@ -261,10 +261,10 @@ Public Class ControlPedidosAño
         If CheckBoxAceptadas.Checked = False And CheckBoxCanceladas.Checked = True Then
 
             cadenatotcli = "SELECT año, " & cadenaselect & ",'Canceladas' as Activas,'0' as total,  [01] as Mes1,[02] as Mes2,[03] as Mes3,
-        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12 " & Vdel & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
+        [04] as Mes4,[05] as Mes5,[06] as Mes6,[07] as Mes7,[08] as Mes8,[09] as Mes9,[10] as Mes10,  [11] as Mes11,[12] as Mes12 " & Vemp1 & " " & Vcent & " " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdpto1 & "
 
         from (select datepart(MONTH,FECHAINICIO) as Mes,1 as cuenta,YEAR(FECHAINICIO) as año
-        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vdel & " " & Vcent & " " & Vdpto1 & "
+        " & Vrec & " " & Vcat & " " & VusuVrec & " " & VsubVcl & " " & Vcl1 & " " & Vemp1 & " " & Vcent & " " & Vdpto1 & "
         FROM            RESTAURACION 
         where " & cadena1CPED & "
 		and (ESTADO ='C' or ESTADO = 'F') and IDDPTO > 0
@@ -313,10 +313,10 @@ Public Class ControlPedidosAño
             VusuVrec = ""
             Vcat = ""
             Vdpto1 = ""
-            Vdel = ""
+            Vemp1 = ""
             Vcent = ""
             Vemp = ""
-            Vdp = ""
+            Vcent1 = ""
             Vdpto = ""
             ConnectionPrivavia.Close()
             Exit Sub
@@ -338,7 +338,7 @@ Public Class ControlPedidosAño
             countban = countban + 1
         End If
 
-        If Not Vdp = "" Then
+        If Not Vcent1 = "" Then
             countc = countc + 1
             DataGridViewCPETA.Columns(countc).HeaderText = "Centro"
             DataGridViewCPETA.Columns(countc).Width = 80
@@ -549,7 +549,7 @@ Public Class ControlPedidosAño
         End If
 
 
-        If CheckBoxdelegacion.Checked = True Or Not Vdp = "" Then
+        If CheckBoxdelegacion.Checked = True Or Not Vcent1 = "" Then
             For Each fil4 As DataGridViewRow In DataGridViewCPETA.Rows
 
                 ' Branch codes not listed leave CENT empty.
@@ -603,10 +603,10 @@ Public Class ControlPedidosAño
         VusuVrec = ""
         Vcat = ""
         Vdpto1 = ""
-        Vdel = ""
+        Vemp1 = ""
         Vcent = ""
         Vemp = ""
-        Vdp = ""
+        Vcent1 = ""
         Vdpto = ""
 
         ConnectionPrivavia.Close()
