@@ -64,20 +64,20 @@ Public Class LeyendaExcel
         Cn.Close()
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim VERDE, rojo, AZUL As Object
+        Dim rojo, verde, AZUL As Object
         Dim TOTAL As Integer
         TOTAL = DataGridViewLTU.Rows.Count
         For i As Integer = 0 To TOTAL - 1
             ' The column indexes follow the field order of the SELECT. Reordering that query
             ' changes which value lands in which colour channel.
-            VERDE = DataGridViewLTU.Rows(i).Cells(2).Value
-            rojo = DataGridViewLTU.Rows(i).Cells(3).Value
+            rojo = DataGridViewLTU.Rows(i).Cells(2).Value
+            verde = DataGridViewLTU.Rows(i).Cells(3).Value
             AZUL = DataGridViewLTU.Rows(i).Cells(4).Value
             ' Cells 2, 3 and 4 hold CULYRGB1, CULYRGB2 and CULYRGB3, which the insert fills with
             ' red, green and blue in that order. They are passed to FromArgb positionally, so a
             ' colour saved as "255","165","0" paints the sigla cell orange again. Each value must
             ' convert to 0–255.
-            DataGridViewLTU.Rows(i).Cells(0).Style.BackColor = Color.FromArgb(VERDE, rojo, AZUL)
+            DataGridViewLTU.Rows(i).Cells(0).Style.BackColor = Color.FromArgb(rojo, verde, AZUL)
 
         Next
 
@@ -120,7 +120,7 @@ Public Class LeyendaExcel
             Exit Sub
         End If
         Dim TOTA As Integer
-        Dim VERDE, rojo, AZUL As Object
+        Dim rojo, verde, AZUL As Object
         Dim TOTA2 As Integer
 
         TOTA = DataGridViewLTU.Rows.Count
@@ -198,10 +198,10 @@ Public Class LeyendaExcel
         Next
         TOTA2 = DataGridViewLTU.Rows.Count
         For II As Integer = 0 To TOTA2 - 1
-            VERDE = DataGridViewLTU.Rows(II).Cells(2).Value
-            rojo = DataGridViewLTU.Rows(II).Cells(3).Value
+            rojo = DataGridViewLTU.Rows(II).Cells(2).Value
+            verde = DataGridViewLTU.Rows(II).Cells(3).Value
             AZUL = DataGridViewLTU.Rows(II).Cells(4).Value
-            DataGridViewLTU.Rows(II).Cells(0).Style.BackColor = Color.FromArgb(VERDE, rojo, AZUL)
+            DataGridViewLTU.Rows(II).Cells(0).Style.BackColor = Color.FromArgb(rojo, verde, AZUL)
 
         Next
 
@@ -214,7 +214,7 @@ Public Class LeyendaExcel
         Dim SELEC As Integer
         SELEC = 0
 
-        Dim VERDE, rojo, AZUL As Object
+        Dim rojo, verde, AZUL As Object
         Dim TOTA As Integer
         Dim CnELTUT As SqlConnection
         ' SelectedRows holds only fully selected rows. Selecting single cells leaves it empty and
@@ -282,10 +282,10 @@ Public Class LeyendaExcel
         Next
         TOTA = DataGridViewLTU.Rows.Count
         For I As Integer = 0 To TOTA - 1
-            VERDE = DataGridViewLTU.Rows(I).Cells(2).Value
-            rojo = DataGridViewLTU.Rows(I).Cells(3).Value
+            rojo = DataGridViewLTU.Rows(I).Cells(2).Value
+            verde = DataGridViewLTU.Rows(I).Cells(3).Value
             AZUL = DataGridViewLTU.Rows(I).Cells(4).Value
-            DataGridViewLTU.Rows(I).Cells(0).Style.BackColor = Color.FromArgb(VERDE, rojo, AZUL)
+            DataGridViewLTU.Rows(I).Cells(0).Style.BackColor = Color.FromArgb(rojo, verde, AZUL)
 
         Next
 
