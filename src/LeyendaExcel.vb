@@ -83,7 +83,7 @@ Public Class LeyendaExcel
 
     End Sub
     Private Sub PictureBox3PREP_Click(sender As Object, e As EventArgs) Handles PictureBox3PREP.Click
-        Dim OFFICIAL, DIApuesto, libranza, habita As Integer
+        Dim horas, DIApuesto, libranza, habita As Integer
         Dim CnselectTMP As SqlConnection
 
         ' The colour is read from the panel, not from the dialog. If no colour was picked, the
@@ -94,9 +94,9 @@ Public Class LeyendaExcel
 
 
         If CheckBoxLHo.Checked = True Then
-            OFFICIAL = 1
+            horas = 1
         Else
-            OFFICIAL = 0
+            horas = 0
         End If
         If CheckBoxDia.Checked = True Then
             DIApuesto = 1
@@ -115,7 +115,7 @@ Public Class LeyendaExcel
         End If
         ' A code may count as hours or as rooms, but not both. Working day and day off can combine
         ' freely.
-        If habita = 1 And OFFICIAL = 1 Then
+        If habita = 1 And horas = 1 Then
             MsgBox("No puede ser horas y habitaciones a la vez", MsgBoxStyle.Critical)
             Exit Sub
         End If
@@ -147,7 +147,7 @@ Public Class LeyendaExcel
         InsertTudt.Parameters.AddWithValue("@rgb1", CStr(RGBLR))
         InsertTudt.Parameters.AddWithValue("@rgb2", CStr(RGBLG))
         InsertTudt.Parameters.AddWithValue("@rgb3", CStr(RGBLB))
-        InsertTudt.Parameters.AddWithValue("@conthor", CStr(OFFICIAL))
+        InsertTudt.Parameters.AddWithValue("@conthor", CStr(horas))
         InsertTudt.Parameters.AddWithValue("@conthabita", CStr(habita))
         InsertTudt.Parameters.AddWithValue("@contdias", CStr(DIApuesto))
         InsertTudt.Parameters.AddWithValue("@contlib", CStr(libranza))
