@@ -250,10 +250,6 @@ Partial Public Class AgendaCitas
 
         DataGridViewcitas.DefaultCellStyle.WrapMode = DataGridViewTriState.True
 
-        Dim yu As Integer
-
-        yu = dtSGv.Rows.Count
-
         DataGridViewcitas.DataSource = dtSGv
 
         ' These column indexes follow the SELECT order: 0 is datos, 11 is CTRESULTADO and 12 is
