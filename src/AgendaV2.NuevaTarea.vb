@@ -12,7 +12,6 @@ Partial Public Class AgendaV2
     Private Sub PictureBoxagbnp_Click(sender As Object, e As EventArgs) Handles PictureBoxagbnp.Click
 
 
-        Dim Canti As Double = 0
 
         Dim concreto2 As String = ""
         Dim concreto3 As String = ""

@@ -12,10 +12,6 @@ Partial Public Class AgendaV2
     ''' the chosen department. Every failed check ends with a message, and nothing is inserted.
     ''' </summary>
     Private Sub PictureBoxufsolicita_Click(sender As Object, e As EventArgs) Handles PictureBoxufsolicita.Click
-        Dim diasajus As Double = 0
-        Dim dtarea As String = ""
-        Dim dtarea2 As String = ""
-        Dim ufhoy As String = Mid(Date.Now, 1, 10)
         If TextBoxUFTTI.Text.Trim = "" Then
             MsgBox("Tienes que seleccionar un trabajador")
             Exit Sub
@@ -68,10 +64,6 @@ Partial Public Class AgendaV2
         End If
         Dim con As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
         Dim cmd As SqlCommand
-        Dim dr As SqlDataReader
-        Dim idcontra As String
-        Dim fechainicontra As String
-        Dim fechafincontra As String
         con.Open()
         Try
         ' In this single-line If, the Exit Sub belongs to the Else branch only.

@@ -6,7 +6,6 @@ Partial Public Class AgendaV2
         ' This skips the placeholder, empty text and the "System.Data.DataRowView" text a
         ' data-bound item shows when no display member applies.
         If ComboBoxagnptp.Text <> "Selecciona acción" And ComboBoxagnptp.Text <> "System.Data.DataRowView" And ComboBoxagnptp.Text <> "" Then
-            Dim varagmaxat As Double = 0
             ' Every action listed here needs a worker number first. Without one, the typed action
             ' text is cleared and nothing is queried.
             Select Case ComboBoxagnptp.Text
