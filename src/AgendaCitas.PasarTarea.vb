@@ -124,8 +124,6 @@ Partial Public Class AgendaCitas
     ''' </summary>
     Private Sub DataGridViewcitas_RowHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridViewcitas.RowHeaderMouseClick
         Dim dia
-        Dim mes
-        Dim ano
         Dim hora
         For Each fila As DataGridViewRow In DataGridViewcitas.SelectedRows         'Recorremos las  filas seleccionadas y comprobamos si hay alguna linea marcada
             dia = Trim(fila.Cells("ctfecha").Value)
