@@ -49,9 +49,7 @@ Public Class ControlPedidos
             If Not dt8 Is Nothing Then
                 dt8.Rows.Clear()
             End If
-            Dim contador As Integer = 0
 
-            Dim cadenaCP As String
             Dim cliente As String
             Dim clientecoma As String
             If CheckBoxCliente.Checked = True Then
@@ -464,7 +462,6 @@ Public Class ControlPedidos
                 Me.Cursor = Cursors.Default
                 cadenaselect = ""
                 cadena1CPED = ""
-                cadenaCP = ""
                 USUARIO = ""
                 cliente = ""
                 SUBCLIENTE = ""
@@ -784,7 +781,6 @@ Public Class ControlPedidos
             End If
             cadenaselect = ""
             cadena1CPED = ""
-            cadenaCP = ""
             USUARIO = ""
             cliente = ""
             SUBCLIENTE = ""
