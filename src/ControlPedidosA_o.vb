@@ -45,9 +45,6 @@ Public Class ControlPedidosAño
             dt8.Rows.Clear()
         End If
         Cursor = Cursors.WaitCursor
-        Dim verfecha As Integer = 0
-
-        Dim cadena2CPED As String
         Dim Vcent1, Vcl, Vsuc, Vcat, Vemp1, Vemp, Vcent As String
 
         Dim Vusu As String
@@ -56,18 +53,13 @@ Public Class ControlPedidosAño
 
         Dim Vcl1 As String
 
-        Dim VsubVcl1 As String
-
         Dim Vrec As String
 
         Dim VusuVrec As String
 
         Dim Vcat1 As String
 
-        Dim Vdpto, VsubVdpto, Vdpto1 As String
-
-
-        Dim VsubVdpto1 As String
+        Dim Vdpto, Vdpto1 As String
 
         If CheckBoxCliente.Checked = True Then
             Vcl = " cliente"
@@ -302,7 +294,6 @@ Public Class ControlPedidosAño
             Cursor = Cursors.Default
             cadenaselect = ""
             cadena1CPED = ""
-            cadena2CPED = ""
             Vusu = ""
             Vcl = ""
             Vsuc = ""
@@ -592,7 +583,6 @@ Public Class ControlPedidosAño
 
         cadenaselect = ""
         cadena1CPED = ""
-        cadena2CPED = ""
         Vusu = ""
         Vcl = ""
         Vsuc = ""
