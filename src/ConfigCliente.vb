@@ -535,7 +535,6 @@ Public Class ConfigCliente
                 e.Handled = True
                 ActiveControl = TextBox8NPI
             Else
-                Dim CODIGOMAC1 As Integer = 0
                 Try
 
                     Dim ConsultaDesbloquear As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
