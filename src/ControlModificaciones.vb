@@ -8,7 +8,7 @@ Public Class ControlModificaciones
         fecha1 = Mid(DateTimePicker1.Value, 1, 10)
         Dim fecha2 As String = ""
         fecha2 = Mid(DateTimePicker2.Value, 1, 10)
-        Dim ignorarfecham, c
+        Dim ignorarfecham
         ' At least one text filter is required. With the date check ignored, all-empty filters
         ' would leave the WHERE clause with no condition.
         If Trim(TextBoxPet.Text) = "" And Trim(TextBoxOberva.Text) = "" And Trim(TextBoxusu.Text) = "" Then
