@@ -655,11 +655,6 @@ Public Class Controlanual
     ''' </summary>
     Private Sub DataGridViewratios_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridViewratiosa.ColumnHeaderMouseClick
 
-        Dim largo As String
-
-        largo = ""
-
-        Dim contar = 0
         Dim HORASTOTAS As String = "0"
 
         Dim contrato As String = "0"
