@@ -25,8 +25,6 @@ Public Class DisponibilidadCitas
             ConexionPrivavia.Close()
             Exit Sub
         End Try
-        Dim NumeroRegistros As Integer
-        NumeroRegistros = TablaLEER.Rows.Count
         DataGridViewDCT.DataSource = TablaLEER
         DataGridViewDCT.Columns(0).HeaderText = "Inicio"
         DataGridViewDCT.Columns(0).Width = 100
@@ -183,8 +181,6 @@ Public Class DisponibilidadCitas
             ConexionPrivavia.Close()
             Exit Sub
         End Try
-        Dim NumeroRegistros As Integer
-        NumeroRegistros = TablaLEER2.Rows.Count
         DataGridViewDCT.DataSource = TablaLEER2
         DataGridViewDCT.Columns(0).HeaderText = "Inicio"
         DataGridViewDCT.Columns(0).Width = 100
@@ -291,8 +287,6 @@ Public Class DisponibilidadCitas
                 ConexionPrivavia.Close()
                 Exit Sub
             End Try
-            Dim NumeroRegistros As Integer
-            NumeroRegistros = TablaLEER2.Rows.Count
             DataGridViewDCT.DataSource = TablaLEER2
             DataGridViewDCT.Columns(0).HeaderText = "Inicio"
             DataGridViewDCT.Columns(0).Width = 100
