@@ -29,7 +29,6 @@ Public Class LeyendaExcel
         FROM PRIVAVIA.dbo.CUADRANTELEYENDA order by CULYNOMBRE", Cn)
         Dim DAleyenda As New SqlDataAdapter(Selectleyenda)
         Dim DTleyenda As New DataTable
-        Dim FilasL As Integer
         Try
 
             ' On failure the grid stays unbound. Every other index-based column access is skipped
@@ -43,7 +42,6 @@ Public Class LeyendaExcel
 
         End Try
 
-        FilasL = DTleyenda.Rows.Count
         DataGridViewLTU.DataSource = DTleyenda
         DataGridViewLTU.Columns(0).HeaderText = "Sigla"
         DataGridViewLTU.Columns(0).Width = 50
