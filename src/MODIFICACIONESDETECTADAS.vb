@@ -259,7 +259,6 @@ Public Class Modificacionesdetectadas
                 ' Name and SYDANIA number exclude each other. A name clears the SYDANIA box first, so the
                 ' name wins when both are filled.
                 CADENADNI = ""
-                Dim IDCLI As String = ""
                 If TextBox1MODDT.Text <> "" Then
                     TextBox3MODDT.Text = ""
                     CADENADNI = "TRABAJADOR like @TRABAJADOR"
