@@ -184,8 +184,8 @@ Partial Public Class Presupuestos
         Try
             'Visitas Supervisoras, Limpiadora
             If CheckBComVSLimp.Checked Then
-                ' Each fixed amount appears twice, in the sum and in its label, so change both
-                ' together. All three boxes plus a free 10 give 208.
+                ' Each fixed amount is one constant, used both in the sum and in its label.
+                ' All three boxes plus a free 10 give 208.
                 calccomplimp += compvs
                 LblCompVSLim.Text = FormatearMoneda(compvs)
             Else

@@ -296,7 +296,7 @@ Partial Public Class Presupuestos
 
     Private Sub costeindmozo()
         Try
-            ' The rates are applied as fixed decimal literals. For example, (1200 + 480) * 0.3408
+            ' The rates are the class's Decimal constants. For example, (1200 + 480) * 0.3408
             ' = 572.544, 100 * 0.3528 = 35.28 and 60 * 0.4691 = 28.146, which add up to 635.97.
             Dim CISSMOZO As Decimal = (sumasalvacamozo + calc56horasmozo) * Seguridad_Social
 
