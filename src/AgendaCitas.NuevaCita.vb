@@ -102,9 +102,9 @@ Partial Public Class AgendaCitas
         Dim m2
         Dim m3
 
-        Dim ConexionSYDANIA As New SqlConnection(CadenaConexionPrivavia)
+        Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
 
-        ConexionSYDANIA.Open()
+        ConexionPrivavia.Open()
 
         Dim horafin As String
 
@@ -114,7 +114,7 @@ Partial Public Class AgendaCitas
         Dim sqlhora As New SqlCommand("SELECT * FROM PRIVAVIA.dbo.DISPONIBILIDADCITAS
             where ((@horainicio between DCTHORAINICIO and DCTHORAFIN ) 
             and (@horafin between DCTHORAINICIO and DCTHORAFIN)) and
-            @fecha between DCTFECHAINICIO and DCTFECHAFIN", ConexionSYDANIA)
+            @fecha between DCTFECHAINICIO and DCTFECHAFIN", ConexionPrivavia)
         sqlhora.Parameters.AddWithValue("@horainicio", MaskedTextBoxnchora.Text)
         sqlhora.Parameters.AddWithValue("@horafin", horafin)
         sqlhora.Parameters.AddWithValue("@fecha", FechaSalidaNC)
@@ -127,7 +127,7 @@ Partial Public Class AgendaCitas
         Catch ex As Exception
             MsgBox("No se ha podido ver si la hora esta disponible", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
-            ConexionSYDANIA.Close()
+            ConexionPrivavia.Close()
             Exit Sub
         End Try
 
@@ -135,7 +135,7 @@ Partial Public Class AgendaCitas
         If dthoraap.Rows.Count = 0 Then
             MsgBox("La hora NO esta disponible", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
-            ConexionSYDANIA.Close()
+            ConexionPrivavia.Close()
             Exit Sub
 
         End If
@@ -183,7 +183,7 @@ Partial Public Class AgendaCitas
         Dim sqlhora2 As New SqlCommand("SELECT * FROM PRIVAVIA.dbo.CITASAGENDA         
         where ((@horafinsol between CTHORAINICIO and CTHORAFIN )    
         or (@horainisol between CTHORAINICIO and CTHORAFIN)) and    
-        CTFECHA =@fecha or (CTHORAINICIO between @horainisol and @horafinsol and CTFECHA =@fecha)", ConexionSYDANIA)
+        CTFECHA =@fecha or (CTHORAINICIO between @horainisol and @horafinsol and CTFECHA =@fecha)", ConexionPrivavia)
         sqlhora2.Parameters.AddWithValue("@horafinsol", horafinsol)
         sqlhora2.Parameters.AddWithValue("@horainisol", horainisol)
         sqlhora2.Parameters.AddWithValue("@fecha", FechaSalidaNC)
@@ -196,14 +196,14 @@ Partial Public Class AgendaCitas
         Catch ex As Exception
             MsgBox("No se ha podido ver si la hora esta disponible", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
-            ConexionSYDANIA.Close()
+            ConexionPrivavia.Close()
             Exit Sub
         End Try
 
         If dthoraap2.Rows.Count > 0 Then
             MsgBox("La hora NO esta disponible", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
-            ConexionSYDANIA.Close()
+            ConexionPrivavia.Close()
             Exit Sub
         End If
 
@@ -211,7 +211,7 @@ Partial Public Class AgendaCitas
         ' the appointment was not saved.
         Dim sqlfecha As New SqlCommand("insert into CITASAGENDA (CTFECHA,CTHORAINICIO,CTHORAFIN,CTOBSERVACION,CTIDTRABAJADOR ,CTEMPRESA,CTPROCEDENCIA,CTFECHACREACION,ctcentro)
         values (@fecha,@horainicio,@horafin,@observacion,@trabajador,
-        @empresa,@procedencia,@fechacreacion,@centro)", ConexionSYDANIA)
+        @empresa,@procedencia,@fechacreacion,@centro)", ConexionPrivavia)
         sqlfecha.Parameters.AddWithValue("@fecha", FechaSalidaNC)
         sqlfecha.Parameters.AddWithValue("@horainicio", MaskedTextBoxnchora.Text)
         sqlfecha.Parameters.AddWithValue("@horafin", horafin)
@@ -230,7 +230,7 @@ Partial Public Class AgendaCitas
         Catch ex As Exception
             MsgBox("No se ha podido añadir la cita", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
-            ConexionSYDANIA.Close()
+            ConexionPrivavia.Close()
             Exit Sub
         End Try
 
@@ -245,7 +245,7 @@ Partial Public Class AgendaCitas
         DateTimePickerfcitanueva.Value = Now
         TextBoxNOMTRA.Text = ""
 
-        ConexionSYDANIA.Close()
+        ConexionPrivavia.Close()
 
 
     End Sub
@@ -409,10 +409,10 @@ Partial Public Class AgendaCitas
             MsgBox("Selecciona solo una cita", MsgBoxStyle.Critical)
             Exit Sub
         End If
-        Dim ConexionSYDANIA As New SqlConnection(CadenaConexionPrivavia)
-        ConexionSYDANIA.Open()
+        Dim ConexionPrivavia As New SqlConnection(CadenaConexionPrivavia)
+        ConexionPrivavia.Open()
 
-        If ConexionSYDANIA.State = ConnectionState.Open Then
+        If ConexionPrivavia.State = ConnectionState.Open Then
             Me.Cursor = Cursors.WaitCursor
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -428,7 +428,7 @@ Partial Public Class AgendaCitas
         End If
 
         Dim sqlfichatext As New SqlCommand("update CITASAGENDA set CTRESULTADO = @resultado, CTRESUELTA = @resuelta 
-        where CTID = @ctid", ConexionSYDANIA)
+        where CTID = @ctid", ConexionPrivavia)
         sqlfichatext.Parameters.AddWithValue("@resultado", Trim(TextBoxobservaag.Text))
         sqlfichatext.Parameters.AddWithValue("@resuelta", valorchedk)
         sqlfichatext.Parameters.AddWithValue("@ctid", If(cita, ""))
@@ -442,7 +442,7 @@ Partial Public Class AgendaCitas
         Catch ex As Exception
             MsgBox("Error al guardar el resultado: " & ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
-            ConexionSYDANIA.Close()
+            ConexionPrivavia.Close()
             Exit Sub
         End Try
 
@@ -451,7 +451,7 @@ Partial Public Class AgendaCitas
         Me.Cursor = Cursors.Default
         TextBoxobservaag.Text = ""
         LabelCitaSeleccb2.Text = "Ninguna"
-        ConexionSYDANIA.Close()
+        ConexionPrivavia.Close()
     End Sub
 
 
