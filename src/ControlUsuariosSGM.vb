@@ -301,16 +301,16 @@ Public Class ControlUsuariosSGM
                 End Select
 
 
-                Dim ConexionPrivavia As SqlConnection = New SqlConnection(CadenaConexionSYDANIA)
-                ConexionPrivavia.Open()
-                If ConexionPrivavia.State = System.Data.ConnectionState.Open Then
+                Dim ConexionLocal As SqlConnection = New SqlConnection(CadenaConexionSYDANIA)
+                ConexionLocal.Open()
+                If ConexionLocal.State = System.Data.ConnectionState.Open Then
                     Cursor = Cursors.WaitCursor
                 Else
                     MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 End If
                 Try
                     Dim cmd As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '1' AND CLCENTRO = @centro 
-                                    AND CLCODIGO = @codigo", ConexionPrivavia)
+                                    AND CLCODIGO = @codigo", ConexionLocal)
                     cmd.Parameters.AddWithValue("@centro", valorCentro & "")
                     cmd.Parameters.AddWithValue("@codigo", TextBox4CUSGM.Text)
                     Dim dt As New DataTable
@@ -322,11 +322,11 @@ Public Class ControlUsuariosSGM
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                     Cursor = Cursors.Default
-                    ConexionPrivavia.Close()
+                    ConexionLocal.Close()
                     Exit Sub
                 End Try
                 Cursor = Cursors.Default
-                ConexionPrivavia.Close()
+                ConexionLocal.Close()
                 e.Handled = True
                 Me.ActiveControl = ListBox3CUSGM
 
@@ -360,16 +360,16 @@ Public Class ControlUsuariosSGM
             End Select
 
 
-            Dim ConexionPrivavia As SqlConnection = New SqlConnection(CadenaConexionSYDANIA)
-            ConexionPrivavia.Open()
-            If ConexionPrivavia.State = System.Data.ConnectionState.Open Then
+            Dim ConexionLocal As SqlConnection = New SqlConnection(CadenaConexionSYDANIA)
+            ConexionLocal.Open()
+            If ConexionLocal.State = System.Data.ConnectionState.Open Then
                 Cursor = Cursors.WaitCursor
             Else
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             End If
 
             Dim cmd As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '1' AND CLCENTRO = @centro 
-                                    AND CLNOMBRE  LIKE @nombre ORDER BY CLNOMBRE", ConexionPrivavia)
+                                    AND CLNOMBRE  LIKE @nombre ORDER BY CLNOMBRE", ConexionLocal)
             cmd.Parameters.AddWithValue("@centro", valorCentro & "")
             cmd.Parameters.AddWithValue("@nombre", "%" & TextBox8CUSGM.Text & "%")
             Dim dt As New DataTable
@@ -381,7 +381,7 @@ Public Class ControlUsuariosSGM
                 .ValueMember = "CLCODIGO"
             End With
             Cursor = Cursors.Default
-            ConexionPrivavia.Close()
+            ConexionLocal.Close()
 
         End If
 
@@ -389,9 +389,9 @@ Public Class ControlUsuariosSGM
 
     Private Sub ListBox3_Click(sender As Object, e As EventArgs) Handles ListBox3CUSGM.Click
         Cli = ListBox3CUSGM.SelectedValue
-        Dim ConexionPrivavia As SqlConnection = New SqlConnection(CadenaConexionSYDANIA)
-        ConexionPrivavia.Open()
-        If ConexionPrivavia.State = System.Data.ConnectionState.Open Then
+        Dim ConexionLocal As SqlConnection = New SqlConnection(CadenaConexionSYDANIA)
+        ConexionLocal.Open()
+        If ConexionLocal.State = System.Data.ConnectionState.Open Then
             Cursor = Cursors.WaitCursor
         Else
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
@@ -400,7 +400,7 @@ Public Class ControlUsuariosSGM
         End If
 
         Dim cmd As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = '1' AND CLCENTRO = @centro 
-                                    AND CLCODIGO  = @codigo", ConexionPrivavia)
+                                    AND CLCODIGO  = @codigo", ConexionLocal)
         cmd.Parameters.AddWithValue("@centro", valorCentro & "")
         cmd.Parameters.AddWithValue("@codigo", Cli & "")
         Dim sa As New SqlDataAdapter(cmd)
@@ -409,7 +409,7 @@ Public Class ControlUsuariosSGM
 
         If dt.Rows.Count = 0 Then
             Cursor = Cursors.Default
-            ConexionPrivavia.Close()
+            ConexionLocal.Close()
             Exit Sub
         End If
         TextBox8CUSGM.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
@@ -418,7 +418,7 @@ Public Class ControlUsuariosSGM
 
         ListBox3CUSGM.Visible = False
         Cursor = Cursors.Default
-        ConexionPrivavia.Close()
+        ConexionLocal.Close()
 
 
     End Sub
