@@ -61,18 +61,18 @@ Partial Public Class AgendaV2
         For cv = 0 To 5
             DataGridViewAG2D.Columns(cv).HeaderCell.Style.BackColor = Color.Orange
         Next
-        For Each dt As DataGridViewRow In DataGridViewAG2D.Rows
+        For Each row As DataGridViewRow In DataGridViewAG2D.Rows
             ' Rows with a stored picture get the lupaag icon; rows without one get llamadox.
-            If Not dt.Cells("DAG2IMAGEN").Value Is DBNull.Value Then
-                dt.Cells(0).Value = New Bitmap(My.Resources.lupaag)
+            If Not row.Cells("DAG2IMAGEN").Value Is DBNull.Value Then
+                row.Cells(0).Value = New Bitmap(My.Resources.lupaag)
             Else
-                dt.Cells(0).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(0).Value = New Bitmap(My.Resources.llamadox)
             End If
             ' Builds a three-line cell, "De: …", "Fecha: …", "Acción: …", joined by Chr(10).
             ' WrapMode True lets the cell show all three lines.
-            dt.Cells("Nombre").Value = "De: " & Trim(dt.Cells("Nombre").Value) & Chr(10) &
-                "Fecha: " & Trim(dt.Cells("DAG2FECHA").Value) & Chr(10) &
-                "Acción: " & Trim(dt.Cells("DAG2ACCION").Value)
+            row.Cells("Nombre").Value = "De: " & Trim(row.Cells("Nombre").Value) & Chr(10) &
+                "Fecha: " & Trim(row.Cells("DAG2FECHA").Value) & Chr(10) &
+                "Acción: " & Trim(row.Cells("DAG2ACCION").Value)
         Next
         CONA.Close()
     End Sub
@@ -390,15 +390,15 @@ Partial Public Class AgendaV2
             For cv = 0 To 5
                 DataGridViewAG2D.Columns(cv).HeaderCell.Style.BackColor = Color.Orange
             Next
-            For Each dt As DataGridViewRow In DataGridViewAG2D.Rows
-                If Not dt.Cells("DAG2IMAGEN").Value Is DBNull.Value Then
-                    dt.Cells(0).Value = New Bitmap(My.Resources.lupaag)
+            For Each row As DataGridViewRow In DataGridViewAG2D.Rows
+                If Not row.Cells("DAG2IMAGEN").Value Is DBNull.Value Then
+                    row.Cells(0).Value = New Bitmap(My.Resources.lupaag)
                 Else
-                    dt.Cells(0).Value = New Bitmap(My.Resources.llamadox)
+                    row.Cells(0).Value = New Bitmap(My.Resources.llamadox)
                 End If
-                dt.Cells("Nombre").Value = "De: " & Trim(dt.Cells("Nombre").Value) & Chr(10) &
-                    "Fecha: " & Trim(dt.Cells("DAG2FECHA").Value) & Chr(10) &
-                    "Acción: " & Trim(dt.Cells("DAG2ACCION").Value)
+                row.Cells("Nombre").Value = "De: " & Trim(row.Cells("Nombre").Value) & Chr(10) &
+                    "Fecha: " & Trim(row.Cells("DAG2FECHA").Value) & Chr(10) &
+                    "Acción: " & Trim(row.Cells("DAG2ACCION").Value)
             Next
             CONAGE.Close()
             ' This reset runs only after a save. Validation messages and the Exit Sub paths leave
