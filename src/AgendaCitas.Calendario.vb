@@ -281,9 +281,9 @@ Partial Public Class AgendaCitas
             ' The first five characters of the time text give hours and minutes.
             horaini = Mid(Linea.Cells("CTHORAINICIO").Value.ToString, 1, 5)
             horafin = Mid(Linea.Cells("CTHORAFIN").Value.ToString, 1, 5)
-            ' Chr(10) breaks the cell into lines, and these only show because WrapMode was set to
+            ' vbLf breaks the cell into lines, and these only show because WrapMode was set to
             ' True above.
-            Linea.Cells("datos").Value = "Fecha: " & Trim(Linea.Cells("CTFECHA").Value) & Chr(10) & "Hora: " & horaini & " hasta " & horafin & Chr(10) & "Trabajador: " & Trim(Linea.Cells("CTIDTRABAJADOR").Value) & "-" & Trim(Linea.Cells("trnombrecompleto").Value) & Chr(10) & "Empresa: " & Trim(Linea.Cells("CTEMPRESA").Value) & Chr(10) & "Asunto: " & Trim(Linea.Cells("CTOBSERVACION").Value)
+            Linea.Cells("datos").Value = "Fecha: " & Trim(Linea.Cells("CTFECHA").Value) & vbLf & "Hora: " & horaini & " hasta " & horafin & vbLf & "Trabajador: " & Trim(Linea.Cells("CTIDTRABAJADOR").Value) & "-" & Trim(Linea.Cells("trnombrecompleto").Value) & vbLf & "Empresa: " & Trim(Linea.Cells("CTEMPRESA").Value) & vbLf & "Asunto: " & Trim(Linea.Cells("CTOBSERVACION").Value)
         Next
 
         cn.Close()
