@@ -68,10 +68,10 @@ Partial Public Class AgendaV2
             Else
                 row.Cells(0).Value = New Bitmap(My.Resources.llamadox)
             End If
-            ' Builds a three-line cell, "De: …", "Fecha: …", "Acción: …", joined by Chr(10).
+            ' Builds a three-line cell, "De: …", "Fecha: …", "Acción: …", joined by vbLf.
             ' WrapMode True lets the cell show all three lines.
-            row.Cells("Nombre").Value = "De: " & Trim(row.Cells("Nombre").Value) & Chr(10) &
-                "Fecha: " & Trim(row.Cells("DAG2FECHA").Value) & Chr(10) &
+            row.Cells("Nombre").Value = "De: " & Trim(row.Cells("Nombre").Value) & vbLf &
+                "Fecha: " & Trim(row.Cells("DAG2FECHA").Value) & vbLf &
                 "Acción: " & Trim(row.Cells("DAG2ACCION").Value)
         Next
         CONA.Close()
@@ -396,8 +396,8 @@ Partial Public Class AgendaV2
                 Else
                     row.Cells(0).Value = New Bitmap(My.Resources.llamadox)
                 End If
-                row.Cells("Nombre").Value = "De: " & Trim(row.Cells("Nombre").Value) & Chr(10) &
-                    "Fecha: " & Trim(row.Cells("DAG2FECHA").Value) & Chr(10) &
+                row.Cells("Nombre").Value = "De: " & Trim(row.Cells("Nombre").Value) & vbLf &
+                    "Fecha: " & Trim(row.Cells("DAG2FECHA").Value) & vbLf &
                     "Acción: " & Trim(row.Cells("DAG2ACCION").Value)
             Next
             CONAGE.Close()
