@@ -315,7 +315,7 @@ Public Class Controlanual
             Try
                 da.Fill(dt)
             Catch ex As Exception
-                MsgBox("No se ha podido obtener los datos disponibles" & Chr(10) & ex.Message, vbCritical)
+                MsgBox("No se ha podido obtener los datos disponibles" & vbLf & ex.Message, vbCritical)
                 Me.Cursor = Cursors.Default
                 cn.Close()
                 Exit Sub
@@ -509,7 +509,7 @@ Public Class Controlanual
             Try
                 db.Fill(dt1)
             Catch ex As Exception
-                MsgBox("No se ha podido obtener los datos disponibles" & Chr(10) & ex.Message, vbCritical)
+                MsgBox("No se ha podido obtener los datos disponibles" & vbLf & ex.Message, vbCritical)
                 Me.Cursor = Cursors.Default
                 cn.Close()
                 Exit Sub
