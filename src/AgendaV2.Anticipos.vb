@@ -45,8 +45,7 @@ Partial Public Class AgendaV2
 
                 ' Nothing is written before this confirmation. Answering No also skips the mail
                 ' question, because that part runs only inside this branch.
-                Dim q2 As String = "¿Estas seguro que quieres meter el anicipo en Net4 de los registros seleccionados?"
-                Dim msm As MsgBoxResult = MsgBox(q2, MsgBoxStyle.YesNo)
+                Dim msm As MsgBoxResult = MsgBox("¿Estas seguro que quieres meter el anicipo en Net4 de los registros seleccionados?", MsgBoxStyle.YesNo)
                 Try
                 If msm = MsgBoxResult.Yes Then
                     Dim procesados As New System.Collections.Generic.List(Of Integer)
@@ -161,8 +160,7 @@ Partial Public Class AgendaV2
                             If dt13cxagc.Rows.Count > 0 Then
                                 dni = Convert.ToString(dt13cxagc.Rows(0).Item("vvvalor"))
                                 MsgBox("Ya tiene anticipos el trabajador " & idtrabajador & " de " & dni, vbCritical)
-                                Dim q17 As String = "¿Quieres añadirle otro de " & cantidad & "?"
-                                Dim s17 As MsgBoxResult = MsgBox(q17, MsgBoxStyle.YesNo)
+                                Dim s17 As MsgBoxResult = MsgBox("¿Quieres añadirle otro de " & cantidad & "?", MsgBoxStyle.YesNo)
                                 ' Answering No skips only this worker. The other selected rows are
                                 ' still processed.
                                 If s17 = MsgBoxResult.No Then
@@ -278,8 +276,7 @@ Partial Public Class AgendaV2
                     ' The mail loop walks the selection again. It sends only for selected rows
                     ' whose advance was entered above; rows skipped for having no contract or for
                     ' a declined extra advance get no mail.
-                    Dim q3 As String = "¿Quieres mandar un correo a los trabajadores de los registros seleccionados diciendo que ya esta hecho?"
-                    Dim msg3 As MsgBoxResult = MsgBox(q3, MsgBoxStyle.YesNo)
+                    Dim msg3 As MsgBoxResult = MsgBox("¿Quieres mandar un correo a los trabajadores de los registros seleccionados diciendo que ya esta hecho?", MsgBoxStyle.YesNo)
                     If msg3 = MsgBoxResult.Yes Then
                         For q = 0 To DataGridViewAG2.Rows.Count - 1
                             If DataGridViewAG2.Rows(q).Selected = True AndAlso procesados.Contains(q) Then

@@ -200,9 +200,7 @@ Partial Public Class AgendaV2
 
             stockac = Convert.ToString(dtag22A.Rows(0).Item("en_Stock"))
             If Val(stockac) < vcant Then
-                Dim mensaje12 As Object
-                mensaje12 = "Actualmente no hay disponibilidad de esta prenda. ¿quieres solicitarla de todas formas?"
-                Dim result8 = MsgBox(mensaje12, vbYesNo)
+                Dim result8 = MsgBox("Actualmente no hay disponibilidad de esta prenda. ¿quieres solicitarla de todas formas?", vbYesNo)
                 If result8 = vbNo Then
                     MsgBox("Solicitud cancelada")
                     Exit Sub
@@ -210,9 +208,7 @@ Partial Public Class AgendaV2
             End If
 
         Else
-            Dim mensaje221 As Object
-            mensaje221 = "Actualmente no hay disponibilidad de esta prenda. ¿quieres solicitarla de todas formas?"
-            Dim result88 = MsgBox(mensaje221, vbYesNo)
+            Dim result88 = MsgBox("Actualmente no hay disponibilidad de esta prenda. ¿quieres solicitarla de todas formas?", vbYesNo)
             If result88 = vbNo Then
                 MsgBox("Solicitud cancelada")
                 Exit Sub
