@@ -673,8 +673,7 @@ Public Class Controlanual
             Dim items(2) As String
 
             If HORASTOTAS > 0 Then
-                Dim old As String = Convert.ToString(HORASTOTAS)
-                items = Split(old, ",")
+                items = Split(HORASTOTAS, ",")
                 Dim horas As String = items(0)
                 Dim finhoras As Object
                 Try
