@@ -207,8 +207,7 @@ Partial Public Class AgendaV2
             adapter2.Fill(dtag)
 
 
-            Dim Conte As Integer = dtag.Rows.Count
-            labelagcant.Text = Conte
+            labelagcant.Text = dtag.Rows.Count
 
             DataGridViewAG2.DefaultCellStyle.WrapMode = DataGridViewTriState.True
 
@@ -487,8 +486,7 @@ Partial Public Class AgendaV2
             adapter2.Fill(dtag)
 
 
-            Dim Conte As Integer = dtag.Rows.Count
-            labelagcant.Text = Conte
+            labelagcant.Text = dtag.Rows.Count
 
             DataGridViewAG2.DefaultCellStyle.WrapMode = DataGridViewTriState.True
 

@@ -329,9 +329,7 @@ Partial Public Class AgendaV2
                 Throw
             End Try
 
-            Dim totalfilas As Integer
-            totalfilas = dtag.Rows.Count
-            labelagcant.Text = (totalfilas)
+            labelagcant.Text = dtag.Rows.Count
 
             DataGridViewAG2.DefaultCellStyle.WrapMode = DataGridViewTriState.True
             DataGridViewAG2.DataSource = dtag
