@@ -7,38 +7,38 @@ Partial Public Class AgendaV2
     ''' here must be changed in all four.
     ''' </summary>
     Private Sub TextBoxemp_TextChanged(sender As Object, e As EventArgs) Handles TextBoxemp.TextChanged
-        Dim mfil As String
-        ' Every clause added to mfil starts with " and", so it can only follow the leading clause
+        Dim filtroadd As String
+        ' Every clause added to filtroadd starts with " and", so it can only follow the leading clause
         ' set below. That clause is always present, even when its own box is empty.
-        mfil = ""
+        filtroadd = ""
         ' Only this box and the detail and responsible boxes are trimmed. Spaces typed in the
         ' other boxes stay part of the pattern.
         If TextBoxusu.Text <> "" Then
-            mfil = mfil & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
+            filtroadd = filtroadd & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
         End If
         If TextBoxorg.Text <> "" Then
-            mfil = mfil & " And origen LIKE '%" & TextBoxorg.Text & "%'"
+            filtroadd = filtroadd & " And origen LIKE '%" & TextBoxorg.Text & "%'"
         End If
         If TextBoxtti.Text <> "" Then
             ' SYDANIA is the only exact match. Every other box matches a substring through LIKE with %
             ' on both sides.
-            mfil = mfil & " And SYDANIA = '" & TextBoxtti.Text & "'"
+            filtroadd = filtroadd & " And SYDANIA = '" & TextBoxtti.Text & "'"
         End If
         If TextBoxact.Text <> "" Then
-            mfil = mfil & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
+            filtroadd = filtroadd & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
 
         End If
         If TextBoxtra.Text <> "" Then
-            mfil = mfil & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
+            filtroadd = filtroadd & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
         End If
         If TextBoxtip.Text <> "" Then
-            mfil = mfil & " And AG2TNOMBRE Like '%" & TextBoxtip.Text & "%'"
+            filtroadd = filtroadd & " And AG2TNOMBRE Like '%" & TextBoxtip.Text & "%'"
         End If
         If TextBoxdet.Text <> "" Then
-            mfil = mfil & " and AG2OBSERVACION LIKE '%" & Trim(TextBoxdet.Text) & "%'"
+            filtroadd = filtroadd & " and AG2OBSERVACION LIKE '%" & Trim(TextBoxdet.Text) & "%'"
         End If
         If TextBoxrec.Text <> "" Then
-            mfil = mfil & " and AG2RNOMBRE LIKE '%" & Trim(TextBoxrec.Text) & "%'"
+            filtroadd = filtroadd & " and AG2RNOMBRE LIKE '%" & Trim(TextBoxrec.Text) & "%'"
         End If
 
         ' An exception from the filter expression is caught and ignored, so typing is not
@@ -47,7 +47,7 @@ Partial Public Class AgendaV2
             ' Example: company "AB" and user " Ana " give "IsNull(empresa, '') LIKE '%AB%' and
             ' Nombre LIKE '%Ana%'". The expression's AND is case-insensitive, so mixed "and" and
             ' "And" both work.
-            dtag.DefaultView.RowFilter = "IsNull(empresa, '') LIKE '%" & TextBoxemp.Text & "%'" & mfil
+            dtag.DefaultView.RowFilter = "IsNull(empresa, '') LIKE '%" & TextBoxemp.Text & "%'" & filtroadd
         Catch ex As Exception
         End Try
 
@@ -109,38 +109,38 @@ Partial Public Class AgendaV2
     ''' joins as an optional clause.
     ''' </summary>
     Private Sub TextBoxtip_TextChanged(sender As Object, e As EventArgs) Handles TextBoxtip.TextChanged
-        Dim mfil As String
-        mfil = ""
+        Dim filtroadd As String
+        filtroadd = ""
         If TextBoxusu.Text <> "" Then
-            mfil = mfil & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
+            filtroadd = filtroadd & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
         End If
         If TextBoxorg.Text <> "" Then
-            mfil = mfil & " And origen LIKE '%" & TextBoxorg.Text & "%'"
+            filtroadd = filtroadd & " And origen LIKE '%" & TextBoxorg.Text & "%'"
         End If
         If TextBoxtti.Text <> "" Then
-            mfil = mfil & " And SYDANIA = '" & TextBoxtti.Text & "'"
+            filtroadd = filtroadd & " And SYDANIA = '" & TextBoxtti.Text & "'"
         End If
         If TextBoxact.Text <> "" Then
-            mfil = mfil & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
+            filtroadd = filtroadd & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
 
         End If
         If TextBoxtra.Text <> "" Then
-            mfil = mfil & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
+            filtroadd = filtroadd & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
         End If
         If TextBoxemp.Text <> "" Then
-            mfil = mfil & " And empresa LIKE '%" & TextBoxemp.Text & "%'"
+            filtroadd = filtroadd & " And empresa LIKE '%" & TextBoxemp.Text & "%'"
         End If
         If TextBoxdet.Text <> "" Then
-            mfil = mfil & " And AG2OBSERVACION Like '%" & Trim(TextBoxdet.Text) & "%'"
+            filtroadd = filtroadd & " And AG2OBSERVACION Like '%" & Trim(TextBoxdet.Text) & "%'"
         End If
         If TextBoxrec.Text <> "" Then
-            mfil = mfil & " and AG2RNOMBRE LIKE '%" & Trim(TextBoxrec.Text) & "%'"
+            filtroadd = filtroadd & " and AG2RNOMBRE LIKE '%" & Trim(TextBoxrec.Text) & "%'"
         End If
 
         Try
             ' The type box leads here. When it is empty the pattern is '%%', which does not narrow
             ' the rows by text.
-            dtag.DefaultView.RowFilter = "IsNull(AG2TNOMBRE, '') Like '%" & TextBoxtip.Text & "%'" & mfil
+            dtag.DefaultView.RowFilter = "IsNull(AG2TNOMBRE, '') Like '%" & TextBoxtip.Text & "%'" & filtroadd
         Catch ex As Exception
         End Try
         For Each dgvr As DataGridViewRow In DataGridViewAG2.Rows
@@ -189,32 +189,32 @@ Partial Public Class AgendaV2
     ''' Same filter and redraw, led by the detail box on AG2OBSERVACION.
     ''' </summary>
     Private Sub TextBoxdet_TextChanged(sender As Object, e As EventArgs) Handles TextBoxdet.TextChanged
-        Dim mfil As String
-        mfil = ""
+        Dim filtroadd As String
+        filtroadd = ""
         If TextBoxusu.Text <> "" Then
-            mfil = mfil & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
+            filtroadd = filtroadd & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
         End If
         If TextBoxorg.Text <> "" Then
-            mfil = mfil & " And origen LIKE '%" & TextBoxorg.Text & "%'"
+            filtroadd = filtroadd & " And origen LIKE '%" & TextBoxorg.Text & "%'"
         End If
         If TextBoxtti.Text <> "" Then
-            mfil = mfil & " And SYDANIA = '" & TextBoxtti.Text & "'"
+            filtroadd = filtroadd & " And SYDANIA = '" & TextBoxtti.Text & "'"
         End If
         If TextBoxact.Text <> "" Then
-            mfil = mfil & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
+            filtroadd = filtroadd & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
 
         End If
         If TextBoxtra.Text <> "" Then
-            mfil = mfil & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
+            filtroadd = filtroadd & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
         End If
         If TextBoxemp.Text <> "" Then
-            mfil = mfil & " And empresa LIKE '%" & TextBoxemp.Text & "%'"
+            filtroadd = filtroadd & " And empresa LIKE '%" & TextBoxemp.Text & "%'"
         End If
         If TextBoxtip.Text <> "" Then
-            mfil = mfil & " And AG2TNOMBRE Like '%" & TextBoxtip.Text & "%'"
+            filtroadd = filtroadd & " And AG2TNOMBRE Like '%" & TextBoxtip.Text & "%'"
         End If
         If TextBoxrec.Text <> "" Then
-            mfil = mfil & " And AG2RNOMBRE Like '%" & Trim(TextBoxrec.Text) & "%'"
+            filtroadd = filtroadd & " And AG2RNOMBRE Like '%" & Trim(TextBoxrec.Text) & "%'"
         End If
 
 
@@ -222,7 +222,7 @@ Partial Public Class AgendaV2
         Try
             ' The detail box is trimmed both here and where the other handlers add it, so all four
             ' handlers build the same pattern from it.
-            dtag.DefaultView.RowFilter = "IsNull(AG2OBSERVACION, '') Like '%" & Trim(TextBoxdet.Text) & "%'" & mfil
+            dtag.DefaultView.RowFilter = "IsNull(AG2OBSERVACION, '') Like '%" & Trim(TextBoxdet.Text) & "%'" & filtroadd
         Catch ex As Exception
         End Try
 
@@ -274,37 +274,37 @@ Partial Public Class AgendaV2
     ''' Same filter and redraw, led by the responsible box on AG2RNOMBRE.
     ''' </summary>
     Private Sub TextBoxrec_TextChanged(sender As Object, e As EventArgs) Handles TextBoxrec.TextChanged
-        Dim mfil As String
-        mfil = ""
+        Dim filtroadd As String
+        filtroadd = ""
         If TextBoxusu.Text <> "" Then
-            mfil = mfil & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
+            filtroadd = filtroadd & " and Nombre LIKE '%" & Trim(TextBoxusu.Text) & "%'"
         End If
         If TextBoxorg.Text <> "" Then
-            mfil = mfil & " And origen LIKE '%" & TextBoxorg.Text & "%'"
+            filtroadd = filtroadd & " And origen LIKE '%" & TextBoxorg.Text & "%'"
         End If
         If TextBoxtti.Text <> "" Then
-            mfil = mfil & " And SYDANIA = '" & TextBoxtti.Text & "'"
+            filtroadd = filtroadd & " And SYDANIA = '" & TextBoxtti.Text & "'"
         End If
         If TextBoxact.Text <> "" Then
-            mfil = mfil & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
+            filtroadd = filtroadd & " and AG2PNOMBRE Like '%" & TextBoxact.Text & "%'"
 
         End If
         If TextBoxtra.Text <> "" Then
-            mfil = mfil & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
+            filtroadd = filtroadd & " and TRABAJADOR LIKE '%" & TextBoxtra.Text & "%'"
         End If
         If TextBoxemp.Text <> "" Then
-            mfil = mfil & " And empresa LIKE '%" & TextBoxemp.Text & "%'"
+            filtroadd = filtroadd & " And empresa LIKE '%" & TextBoxemp.Text & "%'"
         End If
         If TextBoxtip.Text <> "" Then
-            mfil = mfil & " And AG2TNOMBRE Like '%" & TextBoxtip.Text & "%'"
+            filtroadd = filtroadd & " And AG2TNOMBRE Like '%" & TextBoxtip.Text & "%'"
         End If
         If TextBoxdet.Text <> "" Then
-            mfil = mfil & " And AG2OBSERVACION Like '%" & Trim(TextBoxdet.Text) & "%'"
+            filtroadd = filtroadd & " And AG2OBSERVACION Like '%" & Trim(TextBoxdet.Text) & "%'"
         End If
         Try
             ' The responsible box is trimmed here as in the other handlers, so the rows shown do
             ' not depend on which box changed last.
-            dtag.DefaultView.RowFilter = "IsNull(AG2RNOMBRE, '') Like '%" & Trim(TextBoxrec.Text) & "%'" & mfil
+            dtag.DefaultView.RowFilter = "IsNull(AG2RNOMBRE, '') Like '%" & Trim(TextBoxrec.Text) & "%'" & filtroadd
         Catch ex As Exception
         End Try
 
