@@ -62,18 +62,18 @@ Partial Public Class AgendaCitas
             Exit Sub
         End If
 
-        Dim dest01 As String
-        Dim dest02 As String
-        Dim dest03 As String
+        Dim dia1 As String
+        Dim mes1 As String
+        Dim ano1 As String
         Dim datedest00 As Date
 
         ' Positions 1, 4 and 7 assume the current culture prints dates as dd/MM/yyyy. Any time
         ' part is dropped.
-        dest01 = Mid(DateTimePickerfcitanueva.Value, 1, 2)
-        dest02 = Mid(DateTimePickerfcitanueva.Value, 4, 2)
-        dest03 = Mid(DateTimePickerfcitanueva.Value, 7, 4)
-        FechaSalidaNC = dest01 & "/" & dest02 & "/" & dest03
-        datedest00 = CDate(dest01 & "/" & dest02 & "/" & dest03)
+        dia1 = Mid(DateTimePickerfcitanueva.Value, 1, 2)
+        mes1 = Mid(DateTimePickerfcitanueva.Value, 4, 2)
+        ano1 = Mid(DateTimePickerfcitanueva.Value, 7, 4)
+        FechaSalidaNC = dia1 & "/" & mes1 & "/" & ano1
+        datedest00 = CDate(dia1 & "/" & mes1 & "/" & ano1)
 
         ' The date is at midnight, so today always counts as not later than Now. The earliest
         ' accepted day is tomorrow.
