@@ -65,7 +65,7 @@ Partial Public Class AgendaCitas
         Dim dia1 As String
         Dim mes1 As String
         Dim ano1 As String
-        Dim datedest00 As Date
+        Dim fechacita As Date
 
         ' Positions 1, 4 and 7 assume the current culture prints dates as dd/MM/yyyy. Any time
         ' part is dropped.
@@ -73,7 +73,7 @@ Partial Public Class AgendaCitas
         mes1 = Mid(DateTimePickerfcitanueva.Value, 4, 2)
         ano1 = Mid(DateTimePickerfcitanueva.Value, 7, 4)
         FechaSalidaNC = dia1 & "/" & mes1 & "/" & ano1
-        datedest00 = CDate(dia1 & "/" & mes1 & "/" & ano1)
+        fechacita = CDate(dia1 & "/" & mes1 & "/" & ano1)
 
         ' The date is at midnight, so today always counts as not later than Now. The earliest
         ' accepted day is tomorrow.
