@@ -80,12 +80,12 @@ Partial Public Class AgendaV2
                     where cttrabajador = @trabajador and ctempresa = @empresa AND CTCENTRO = @centro
                     and   @fecha22 <= ctfechafinprev
                     order by ctcontrato"
-                                Dim sqlcnn36 As New SqlClient.SqlCommand(cs2, sqlcnnasp)
-                                sqlcnn36.Parameters.AddWithValue("@trabajador", idtrabajador)
-                                sqlcnn36.Parameters.AddWithValue("@empresa", empresa)
-                                sqlcnn36.Parameters.AddWithValue("@centro", Trim(centro))
-                                sqlcnn36.Parameters.AddWithValue("@fecha22", CStr(fecha22))
-                                Dim ada36 As New SqlClient.SqlDataAdapter(sqlcnn36)
+                                Dim cmd36 As New SqlClient.SqlCommand(cs2, sqlcnnasp)
+                                cmd36.Parameters.AddWithValue("@trabajador", idtrabajador)
+                                cmd36.Parameters.AddWithValue("@empresa", empresa)
+                                cmd36.Parameters.AddWithValue("@centro", Trim(centro))
+                                cmd36.Parameters.AddWithValue("@fecha22", CStr(fecha22))
+                                Dim ada36 As New SqlClient.SqlDataAdapter(cmd36)
                                 Try
                                     ' The table is a form field and Fill appends rows, so it is
                                     ' cleared first. Otherwise row 0 could belong to a previous
@@ -113,13 +113,13 @@ Partial Public Class AgendaV2
                     where cttrabajador = @trabajador and ctempresa = @empresa AND CTCENTRO = @centro
                     and (ctfechaini >= @fecha11 and ctfechafinprev <= @fecha22)
                     order by ctcontrato"
-                                Dim sqlcnn36 As New SqlClient.SqlCommand(cs2, sqlcnnasp)
-                                sqlcnn36.Parameters.AddWithValue("@trabajador", idtrabajador)
-                                sqlcnn36.Parameters.AddWithValue("@empresa", empresa)
-                                sqlcnn36.Parameters.AddWithValue("@centro", Trim(centro))
-                                sqlcnn36.Parameters.AddWithValue("@fecha11", fecha11)
-                                sqlcnn36.Parameters.AddWithValue("@fecha22", CStr(fecha22))
-                                Dim ada36 As New SqlClient.SqlDataAdapter(sqlcnn36)
+                                Dim cmd36 As New SqlClient.SqlCommand(cs2, sqlcnnasp)
+                                cmd36.Parameters.AddWithValue("@trabajador", idtrabajador)
+                                cmd36.Parameters.AddWithValue("@empresa", empresa)
+                                cmd36.Parameters.AddWithValue("@centro", Trim(centro))
+                                cmd36.Parameters.AddWithValue("@fecha11", fecha11)
+                                cmd36.Parameters.AddWithValue("@fecha22", CStr(fecha22))
+                                Dim ada36 As New SqlClient.SqlDataAdapter(cmd36)
                                 Try
                                     dt52cxagc.Clear()
                                     ada36.Fill(dt52cxagc)
@@ -142,13 +142,13 @@ Partial Public Class AgendaV2
                     where vvtrabajador = @trabajador and vvempresa = @empresa and vvcentro = @centro
                     and (vvfecha >= @fecha11 and vvfecha <= @fecha22) and vvcodigo = '103'"
                             Dim dt13cxagc As New DataTable
-                            Dim sqlcnn37 As New SqlClient.SqlCommand(cs32, sqlcnnasp)
-                            sqlcnn37.Parameters.AddWithValue("@trabajador", idtrabajador)
-                            sqlcnn37.Parameters.AddWithValue("@empresa", empresa)
-                            sqlcnn37.Parameters.AddWithValue("@centro", Trim(centro))
-                            sqlcnn37.Parameters.AddWithValue("@fecha11", fecha11)
-                            sqlcnn37.Parameters.AddWithValue("@fecha22", CStr(fecha22))
-                            Dim ada37 As New SqlClient.SqlDataAdapter(sqlcnn37)
+                            Dim cmd37 As New SqlClient.SqlCommand(cs32, sqlcnnasp)
+                            cmd37.Parameters.AddWithValue("@trabajador", idtrabajador)
+                            cmd37.Parameters.AddWithValue("@empresa", empresa)
+                            cmd37.Parameters.AddWithValue("@centro", Trim(centro))
+                            cmd37.Parameters.AddWithValue("@fecha11", fecha11)
+                            cmd37.Parameters.AddWithValue("@fecha22", CStr(fecha22))
+                            Dim ada37 As New SqlClient.SqlDataAdapter(cmd37)
                             Try
                                 ada37.Fill(dt13cxagc)
                             Catch erra As Exception
@@ -182,14 +182,14 @@ Partial Public Class AgendaV2
                     (vvempresa,vvcentro,vvcontrato,vvfecha,vvtipo,vvcodigo,vvvalor,vvtrabajador) 
                     VALUES (@empresa,@centro,@contrato,@fecha,'U',00108,@valor,@trabajador)"
                             Dim dt29cxagc As New DataTable
-                            Dim sqlcnn13 As New SqlClient.SqlCommand(cs13, sqlcnnasp)
-                            sqlcnn13.Parameters.AddWithValue("@empresa", empresa)
-                            sqlcnn13.Parameters.AddWithValue("@centro", centro1)
-                            sqlcnn13.Parameters.AddWithValue("@contrato", contrato)
-                            sqlcnn13.Parameters.AddWithValue("@fecha", fechaini2)
-                            sqlcnn13.Parameters.AddWithValue("@valor", cantidad)
-                            sqlcnn13.Parameters.AddWithValue("@trabajador", idtrabajador)
-                            Dim ada13 As New SqlClient.SqlDataAdapter(sqlcnn13)
+                            Dim cmd13 As New SqlClient.SqlCommand(cs13, sqlcnnasp)
+                            cmd13.Parameters.AddWithValue("@empresa", empresa)
+                            cmd13.Parameters.AddWithValue("@centro", centro1)
+                            cmd13.Parameters.AddWithValue("@contrato", contrato)
+                            cmd13.Parameters.AddWithValue("@fecha", fechaini2)
+                            cmd13.Parameters.AddWithValue("@valor", cantidad)
+                            cmd13.Parameters.AddWithValue("@trabajador", idtrabajador)
+                            Dim ada13 As New SqlClient.SqlDataAdapter(cmd13)
                             Try
                                 ' Fill runs the INSERT; no result set comes back, so the table
                                 ' stays empty.
@@ -206,14 +206,14 @@ Partial Public Class AgendaV2
                     (vvempresa,vvcentro,vvcontrato,vvfecha,vvtipo,vvcodigo,vvvalor,vvtrabajador) 
                     VALUES (@empresa,@centro,@contrato,@fecha,'U',00103,@valor,@trabajador)"
                             Dim dt29cxagca As New DataTable
-                            Dim sqlcnn36a As New SqlClient.SqlCommand(cs2a, sqlcnnasp)
-                            sqlcnn36a.Parameters.AddWithValue("@empresa", empresa)
-                            sqlcnn36a.Parameters.AddWithValue("@centro", centro1)
-                            sqlcnn36a.Parameters.AddWithValue("@contrato", contrato)
-                            sqlcnn36a.Parameters.AddWithValue("@fecha", fechaini2)
-                            sqlcnn36a.Parameters.AddWithValue("@valor", cantidad)
-                            sqlcnn36a.Parameters.AddWithValue("@trabajador", idtrabajador)
-                            Dim ada36a As New SqlClient.SqlDataAdapter(sqlcnn36a)
+                            Dim cmd36a As New SqlClient.SqlCommand(cs2a, sqlcnnasp)
+                            cmd36a.Parameters.AddWithValue("@empresa", empresa)
+                            cmd36a.Parameters.AddWithValue("@centro", centro1)
+                            cmd36a.Parameters.AddWithValue("@contrato", contrato)
+                            cmd36a.Parameters.AddWithValue("@fecha", fechaini2)
+                            cmd36a.Parameters.AddWithValue("@valor", cantidad)
+                            cmd36a.Parameters.AddWithValue("@trabajador", idtrabajador)
+                            Dim ada36a As New SqlClient.SqlDataAdapter(cmd36a)
                             Try
                                 ada36a.Fill(dt29cxagca)
                             Catch erra As Exception
@@ -227,13 +227,13 @@ Partial Public Class AgendaV2
                     SELECT ISNULL(MAX(IDMODIFICACION), 0) + 1,@usuario,@fechamod,
                     @modificacion FROM MODIFPETICIONES WITH (UPDLOCK, HOLDLOCK)"
                             '16/11/2021
-                            Dim sqlcnn16 As New SqlClient.SqlCommand(cs16, sqlcnnasp)
+                            Dim cmd16 As New SqlClient.SqlCommand(cs16, sqlcnnasp)
                             ' A null user name is logged as an empty string.
-                            sqlcnn16.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
+                            cmd16.Parameters.AddWithValue("@usuario", If(NOMBREACCESO, ""))
                             ' The timestamp is stored as text in the local date format.
-                            sqlcnn16.Parameters.AddWithValue("@fechamod", Convert.ToString(Date.Now))
-                            sqlcnn16.Parameters.AddWithValue("@modificacion", "Anticipo añadido a Net4 del trabajador " & Trim(idtrabajador) & " de " & Trim(cantidad))
-                            Dim ada16 As New SqlClient.SqlDataAdapter(sqlcnn16)
+                            cmd16.Parameters.AddWithValue("@fechamod", Convert.ToString(Date.Now))
+                            cmd16.Parameters.AddWithValue("@modificacion", "Anticipo añadido a Net4 del trabajador " & Trim(idtrabajador) & " de " & Trim(cantidad))
+                            Dim ada16 As New SqlClient.SqlDataAdapter(cmd16)
                             Dim dt16 As New DataTable
                             ada16.Fill(dt16)
 
@@ -256,12 +256,12 @@ Partial Public Class AgendaV2
                             ' ran it.
                             csred = "insert into DETALLEAGENDA2 ([DAG2IDAGENDA],[DAG2IDEMPLEADO],[DAG2FECHA],[DAG2ACCION]) 
                     values (@idagenda, @idempleado,@fecha,'Añadido anticipo a Net4' )"
-                            Dim sqlcnred As New SqlClient.SqlCommand(csred, sqlcnnasp)
-                            sqlcnred.Parameters.AddWithValue("@idagenda", idagenda)
-                            sqlcnred.Parameters.AddWithValue("@idempleado", IDEmpleado)
-                            sqlcnred.Parameters.AddWithValue("@fecha", Convert.ToString(Date.Now))
+                            Dim cmdred As New SqlClient.SqlCommand(csred, sqlcnnasp)
+                            cmdred.Parameters.AddWithValue("@idagenda", idagenda)
+                            cmdred.Parameters.AddWithValue("@idempleado", IDEmpleado)
+                            cmdred.Parameters.AddWithValue("@fecha", Convert.ToString(Date.Now))
                             Dim dtred As New DataTable
-                            Dim adared As New SqlClient.SqlDataAdapter(sqlcnred)
+                            Dim adared As New SqlClient.SqlDataAdapter(cmdred)
 
                             Try
                                 adared.Fill(dtred)
@@ -290,12 +290,12 @@ Partial Public Class AgendaV2
                         and trempresa  = @empresa"
                                 ' A failed lookup is reported and the loop continues. The empty
                                 ' result is caught below and the worker is skipped.
-                                Dim sqlcnnmail137 As New SqlClient.SqlDataAdapter(csemail, sqlcnnasp)
-                                sqlcnnmail137.SelectCommand.Parameters.AddWithValue("@trabajador", idtrabajador)
-                                sqlcnnmail137.SelectCommand.Parameters.AddWithValue("@empresa", empresa)
+                                Dim adamail137 As New SqlClient.SqlDataAdapter(csemail, sqlcnnasp)
+                                adamail137.SelectCommand.Parameters.AddWithValue("@trabajador", idtrabajador)
+                                adamail137.SelectCommand.Parameters.AddWithValue("@empresa", empresa)
                                 Dim dtmail16191 As New DataTable
                                 Try
-                                    sqlcnnmail137.Fill(dtmail16191)
+                                    adamail137.Fill(dtmail16191)
                                 Catch ex As Exception
                                     MsgBox("No se ha podido buscar el correo del trabajador" & vbLf & ex.Message, vbCritical)
                                 End Try

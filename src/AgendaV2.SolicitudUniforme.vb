@@ -191,8 +191,8 @@ Partial Public Class AgendaV2
         cmd.Parameters.AddWithValue("@talla", ComboBoxuftalla.Text.Trim)
         cmd.Parameters.AddWithValue("@sexo", ComboBoxufsexo.Text.Trim)
         Dim dtag22A As New DataTable()
-        Dim cmdag2t As New SqlDataAdapter(cmd)
-        cmdag2t.Fill(dtag22A)
+        Dim daag2t As New SqlDataAdapter(cmd)
+        daag2t.Fill(dtag22A)
         Dim stockac As String = "0"
         ' Rows are grouped by brand, so only the first brand's stock is compared. With no row at
         ' all, the user gets the same prompt and can still request the garment.
