@@ -9,8 +9,7 @@ Partial Public Class presenciassincontrato
         Me.Cursor = Cursors.WaitCursor
         If CheckBoxguardia.Checked Then
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
-            ' 6 is the Yes result of MsgBox, the same as MsgBoxResult.Yes.
-            If valor3 = 6 Then
+            If valor3 = MsgBoxResult.Yes Then
                 Dim input As String = InputBox("Escribe el motivo de porque pinchas guardia")
                 If input = "" Then
                     CheckBoxguardia.Checked = False
