@@ -56,23 +56,23 @@ Partial Public Class presenciassincontrato
 
         End Try
 
-        Dim paco As Integer = 0
-        Dim paco2 As Integer = 0
-        Dim un As String = ""
-        Dim un2 As String = ""
-        Dim uncell As DataGridViewRow
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
+        Dim fechaAnterior As String = ""
+        Dim padreAnterior As String = ""
+        Dim row As DataGridViewRow
         ' Totals and colours are recomputed from the grid rows after each filter change.
-        For Each uncell In DataGridView1VPETTSC.Rows
-            If Not uncell.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
-                If Trim(uncell.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
+        For Each row In DataGridView1VPETTSC.Rows
+            If Not row.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
                     ' Sums the places still needed over "PRESENCIA SIN" rows. CDbl's result is
                     ' stored in an Integer, so a fractional value is rounded.
-                    paco = paco + CDbl(Trim(uncell.Cells("faltan").Value))
+                    plazasTotal = plazasTotal + CDbl(Trim(row.Cells("faltan").Value))
                 End If
-                If Not uncell.Cells("TRABAJADOR").Value Is DBNull.Value Then
+                If Not row.Cells("TRABAJADOR").Value Is DBNull.Value Then
                     ' A "PRESENCIA SIN" row with a non-blank worker counts as one filled place.
-                    If Trim(uncell.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(uncell.Cells("TRABAJADOR").Value) <> "" Then
-                        paco2 = paco2 + 1
+                    If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row.Cells("TRABAJADOR").Value) <> "" Then
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
 
@@ -84,29 +84,29 @@ Partial Public Class presenciassincontrato
             ' LightSalmon.
             If CheckBoxAgrup.Checked = True Then
                 ' A row with a null idpadre2 is left uncoloured and does not end the current run.
-                If Not uncell.Cells("idpadre2").Value Is DBNull.Value Then
-                    If Trim(uncell.Cells("idpadre2").Value) <> un2 Then
-                        uncell.Cells("cliente").Style.BackColor = Color.LightCoral
-                        uncell.Cells("subcliente").Style.BackColor = Color.LightCoral
-                        uncell.Cells("faltan").Style.BackColor = Color.LightCoral
-                        uncell.Cells("categoria").Style.BackColor = Color.LightCoral
-                        uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
-                        uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
-                        un2 = Trim(uncell.Cells("idpadre2").Value)
+                If Not row.Cells("idpadre2").Value Is DBNull.Value Then
+                    If Trim(row.Cells("idpadre2").Value) <> padreAnterior Then
+                        row.Cells("cliente").Style.BackColor = Color.LightCoral
+                        row.Cells("subcliente").Style.BackColor = Color.LightCoral
+                        row.Cells("faltan").Style.BackColor = Color.LightCoral
+                        row.Cells("categoria").Style.BackColor = Color.LightCoral
+                        row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
+                        row.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     Else
-                        un2 = Trim(uncell.Cells("idpadre2").Value)
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     End If
                 End If
             Else
-                If Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value)) <> un Then
-                    uncell.Cells("cliente").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("subcliente").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("faltan").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("categoria").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
+                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) <> fechaAnterior Then
+                    row.Cells("cliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("subcliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("faltan").Style.BackColor = Color.LightSalmon
+                    row.Cells("categoria").Style.BackColor = Color.LightSalmon
+                    row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
+                    row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
 
-                    un = Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value))
+                    fechaAnterior = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
 
 
                 End If
@@ -114,46 +114,46 @@ Partial Public Class presenciassincontrato
 
             ' Ticks selpc on rows with BBDD "2" that are reserved by the logged-in user, after
             ' trimming both names. This step only sets the tick and never clears it.
-            If uncell.Cells("BBDD").Value Is DBNull.Value = False And uncell.Cells("USUARIORESERVA").Value Is DBNull.Value = False Then
-                If Trim(uncell.Cells("BBDD").Value) = "2" And Trim(uncell.Cells("USUARIORESERVA").Value) = Trim(AsignacionVariables.NOMBREACCESO) Then
-                    uncell.Cells("selpc").Value = True
+            If row.Cells("BBDD").Value Is DBNull.Value = False And row.Cells("USUARIORESERVA").Value Is DBNull.Value = False Then
+                If Trim(row.Cells("BBDD").Value) = "2" And Trim(row.Cells("USUARIORESERVA").Value) = Trim(AsignacionVariables.NOMBREACCESO) Then
+                    row.Cells("selpc").Value = True
                 End If
             End If
             ' H is rewritten to R and F to A before the colour checks run, so H rows turn red and
             ' F rows green on this same pass. Moving the rewrites below the checks would leave
             ' those rows uncoloured.
-            If uncell.Cells("ESTADODOCUMENTO").Value Is DBNull.Value = False Then
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "H" Then
-                    uncell.Cells("ESTADODOCUMENTO").Value = "R"
+            If row.Cells("ESTADODOCUMENTO").Value Is DBNull.Value = False Then
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "H" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "R"
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "F" Then
-                    uncell.Cells("ESTADODOCUMENTO").Value = "A"
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "F" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "A"
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "R" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "R" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "A" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "A" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "E" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "E" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
                 End If
             End If
 
         Next
 
-        Dim paco3 As Integer
+        Dim plazasSinCubrir As Integer
         ' Open places are the needed places minus the filled ones. For example, two rows with
         ' faltan 3 and 2, both with a worker, give 5 - 2 = 3 open.
-        paco3 = paco - paco2
+        plazasSinCubrir = plazasTotal - plazasCubiertas
         ' Filled places go to Label13VPETTSC, open places to Label15VPETTSC and their sum to
         ' Label11VPETTSC. That sum always equals the total of needed places.
-        Label13VPETTSC.Text = paco2
-        Label15VPETTSC.Text = paco3
-        Label11VPETTSC.Text = paco2 + paco3
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
     End Sub
 
     ''' <summary>
@@ -192,85 +192,85 @@ Partial Public Class presenciassincontrato
 
         End Try
 
-        Dim paco As Integer = 0
-        Dim paco2 As Integer = 0
-        Dim un As String = ""
-        Dim un2 As String = ""
-        Dim uncell As DataGridViewRow
-        For Each uncell In DataGridView1VPETTSC.Rows
-            If Not uncell.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
-                If Trim(uncell.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
-                    paco = paco + CDbl(Trim(uncell.Cells("faltan").Value))
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
+        Dim fechaAnterior As String = ""
+        Dim padreAnterior As String = ""
+        Dim row As DataGridViewRow
+        For Each row In DataGridView1VPETTSC.Rows
+            If Not row.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
+                    plazasTotal = plazasTotal + CDbl(Trim(row.Cells("faltan").Value))
                 End If
-                If Not uncell.Cells("TRABAJADOR").Value Is DBNull.Value Then
-                    If Trim(uncell.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(uncell.Cells("TRABAJADOR").Value) <> "" Then
-                        paco2 = paco2 + 1
+                If Not row.Cells("TRABAJADOR").Value Is DBNull.Value Then
+                    If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row.Cells("TRABAJADOR").Value) <> "" Then
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
 
             End If
 
             If CheckBoxAgrup.Checked = True Then
-                If Not uncell.Cells("idpadre2").Value Is DBNull.Value Then
-                    If Trim(uncell.Cells("idpadre2").Value) <> un2 Then
-                        uncell.Cells("cliente").Style.BackColor = Color.LightCoral
-                        uncell.Cells("subcliente").Style.BackColor = Color.LightCoral
-                        uncell.Cells("faltan").Style.BackColor = Color.LightCoral
-                        uncell.Cells("categoria").Style.BackColor = Color.LightCoral
-                        uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
-                        uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
-                        un2 = Trim(uncell.Cells("idpadre2").Value)
+                If Not row.Cells("idpadre2").Value Is DBNull.Value Then
+                    If Trim(row.Cells("idpadre2").Value) <> padreAnterior Then
+                        row.Cells("cliente").Style.BackColor = Color.LightCoral
+                        row.Cells("subcliente").Style.BackColor = Color.LightCoral
+                        row.Cells("faltan").Style.BackColor = Color.LightCoral
+                        row.Cells("categoria").Style.BackColor = Color.LightCoral
+                        row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
+                        row.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     Else
-                        un2 = Trim(uncell.Cells("idpadre2").Value)
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     End If
                 End If
             Else
-                If Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value)) <> un Then
-                    uncell.Cells("cliente").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("subcliente").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("faltan").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("categoria").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
-                    un = Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value))
+                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) <> fechaAnterior Then
+                    row.Cells("cliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("subcliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("faltan").Style.BackColor = Color.LightSalmon
+                    row.Cells("categoria").Style.BackColor = Color.LightSalmon
+                    row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
+                    row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
+                    fechaAnterior = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
 
 
                 End If
             End If
 
-            If uncell.Cells("BBDD").Value Is DBNull.Value = False And uncell.Cells("USUARIORESERVA").Value Is DBNull.Value = False Then
-                If Trim(uncell.Cells("BBDD").Value) = "2" And Trim(uncell.Cells("USUARIORESERVA").Value) = Trim(AsignacionVariables.NOMBREACCESO) Then
-                    uncell.Cells("selpc").Value = True
+            If row.Cells("BBDD").Value Is DBNull.Value = False And row.Cells("USUARIORESERVA").Value Is DBNull.Value = False Then
+                If Trim(row.Cells("BBDD").Value) = "2" And Trim(row.Cells("USUARIORESERVA").Value) = Trim(AsignacionVariables.NOMBREACCESO) Then
+                    row.Cells("selpc").Value = True
                 End If
             End If
-            If uncell.Cells("ESTADODOCUMENTO").Value Is DBNull.Value = False Then
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "H" Then
-                    uncell.Cells("ESTADODOCUMENTO").Value = "R"
+            If row.Cells("ESTADODOCUMENTO").Value Is DBNull.Value = False Then
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "H" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "R"
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "F" Then
-                    uncell.Cells("ESTADODOCUMENTO").Value = "A"
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "F" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "A"
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "R" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "R" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "A" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "A" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "E" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "E" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
                 End If
             End If
 
         Next
 
-        Dim paco3 As Integer
-        paco3 = paco - paco2
-        Label13VPETTSC.Text = paco2
-        Label15VPETTSC.Text = paco3
-        Label11VPETTSC.Text = paco2 + paco3
+        Dim plazasSinCubrir As Integer
+        plazasSinCubrir = plazasTotal - plazasCubiertas
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
     End Sub
 
     ''' <summary>
@@ -310,85 +310,85 @@ Partial Public Class presenciassincontrato
 
         End Try
 
-        Dim paco As Integer = 0
-        Dim paco2 As Integer = 0
-        Dim un As String = ""
-        Dim un2 As String = ""
-        Dim uncell As DataGridViewRow
-        For Each uncell In DataGridView1VPETTSC.Rows
-            If Not uncell.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
-                If Trim(uncell.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
-                    paco = paco + CDbl(Trim(uncell.Cells("faltan").Value))
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
+        Dim fechaAnterior As String = ""
+        Dim padreAnterior As String = ""
+        Dim row As DataGridViewRow
+        For Each row In DataGridView1VPETTSC.Rows
+            If Not row.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
+                    plazasTotal = plazasTotal + CDbl(Trim(row.Cells("faltan").Value))
                 End If
-                If Not uncell.Cells("TRABAJADOR").Value Is DBNull.Value Then
-                    If Trim(uncell.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(uncell.Cells("TRABAJADOR").Value) <> "" Then
-                        paco2 = paco2 + 1
+                If Not row.Cells("TRABAJADOR").Value Is DBNull.Value Then
+                    If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row.Cells("TRABAJADOR").Value) <> "" Then
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
 
             End If
 
             If CheckBoxAgrup.Checked = True Then
-                If Not uncell.Cells("idpadre2").Value Is DBNull.Value Then
-                    If Trim(uncell.Cells("idpadre2").Value) <> un2 Then
-                        uncell.Cells("cliente").Style.BackColor = Color.LightCoral
-                        uncell.Cells("subcliente").Style.BackColor = Color.LightCoral
-                        uncell.Cells("faltan").Style.BackColor = Color.LightCoral
-                        uncell.Cells("categoria").Style.BackColor = Color.LightCoral
-                        uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
-                        uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
-                        un2 = Trim(uncell.Cells("idpadre2").Value)
+                If Not row.Cells("idpadre2").Value Is DBNull.Value Then
+                    If Trim(row.Cells("idpadre2").Value) <> padreAnterior Then
+                        row.Cells("cliente").Style.BackColor = Color.LightCoral
+                        row.Cells("subcliente").Style.BackColor = Color.LightCoral
+                        row.Cells("faltan").Style.BackColor = Color.LightCoral
+                        row.Cells("categoria").Style.BackColor = Color.LightCoral
+                        row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
+                        row.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     Else
-                        un2 = Trim(uncell.Cells("idpadre2").Value)
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     End If
                 End If
             Else
-                If Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value)) <> un Then
-                    uncell.Cells("cliente").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("subcliente").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("faltan").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("categoria").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
-                    uncell.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
-                    un = Trim(Convert.ToString(uncell.Cells("FECHAINICIO").Value))
+                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) <> fechaAnterior Then
+                    row.Cells("cliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("subcliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("faltan").Style.BackColor = Color.LightSalmon
+                    row.Cells("categoria").Style.BackColor = Color.LightSalmon
+                    row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
+                    row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
+                    fechaAnterior = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
 
 
                 End If
             End If
 
-            If uncell.Cells("BBDD").Value Is DBNull.Value = False And uncell.Cells("USUARIORESERVA").Value Is DBNull.Value = False Then
-                If Trim(uncell.Cells("BBDD").Value) = "2" And Trim(uncell.Cells("USUARIORESERVA").Value) = Trim(AsignacionVariables.NOMBREACCESO) Then
-                    uncell.Cells("selpc").Value = True
+            If row.Cells("BBDD").Value Is DBNull.Value = False And row.Cells("USUARIORESERVA").Value Is DBNull.Value = False Then
+                If Trim(row.Cells("BBDD").Value) = "2" And Trim(row.Cells("USUARIORESERVA").Value) = Trim(AsignacionVariables.NOMBREACCESO) Then
+                    row.Cells("selpc").Value = True
                 End If
             End If
-            If uncell.Cells("ESTADODOCUMENTO").Value Is DBNull.Value = False Then
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "H" Then
-                    uncell.Cells("ESTADODOCUMENTO").Value = "R"
+            If row.Cells("ESTADODOCUMENTO").Value Is DBNull.Value = False Then
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "H" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "R"
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "F" Then
-                    uncell.Cells("ESTADODOCUMENTO").Value = "A"
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "F" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "A"
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "R" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "R" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "A" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "A" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(uncell.Cells("ESTADODOCUMENTO").Value) = "E" Then
-                    uncell.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
-                    uncell.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "E" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
                 End If
             End If
 
         Next
 
-        Dim paco3 As Integer
-        paco3 = paco - paco2
-        Label13VPETTSC.Text = paco2
-        Label15VPETTSC.Text = paco3
-        Label11VPETTSC.Text = paco2 + paco3
+        Dim plazasSinCubrir As Integer
+        plazasSinCubrir = plazasTotal - plazasCubiertas
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
     End Sub
 
 End Class

@@ -55,10 +55,10 @@ Partial Public Class presenciassincontrato
         Catch ex As Exception
         End Try
 
-        Dim suma1 As Integer = 0
-        Dim suma2 As Integer = 0
-        Dim a1 As String = ""
-        Dim a2 As String = ""
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
+        Dim fechaAnterior As String = ""
+        Dim padreAnterior As String = ""
 
         For Each row As DataGridViewRow In DataGridView1VPETTSC.Rows
 
@@ -68,7 +68,7 @@ Partial Public Class presenciassincontrato
                 If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
                     ' On "PRESENCIA SIN" rows, faltan must hold a number. A null value cannot be
                     ' trimmed and throws. The total is kept as an Integer.
-                    suma1 = suma1 + CDbl(Trim(row.Cells("faltan").Value))
+                    plazasTotal = plazasTotal + CDbl(Trim(row.Cells("faltan").Value))
                 End If
 
                 If row.Cells("TRABAJADOR").Value Is DBNull.Value Then
@@ -76,7 +76,7 @@ Partial Public Class presenciassincontrato
                     ' Counts one filled position per "PRESENCIA SIN" row whose worker is not
                     ' blank.
                     If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row.Cells("TRABAJADOR").Value) <> "" Then
-                        suma2 = suma2 + 1
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
 
@@ -88,10 +88,10 @@ Partial Public Class presenciassincontrato
                 Else
 
                     ' Only the first row of each run of equal idpadre2 values is shaded, so the
-                    ' grouping depends on the grid's row order. Because a2 starts empty, the first
+                    ' grouping depends on the grid's row order. Because padreAnterior starts empty, the first
                     ' non-blank id always starts a new group.
-                    If Trim(row.Cells("idpadre2").Value) = a2 Then
-                        a2 = Trim(row.Cells("idpadre2").Value)
+                    If Trim(row.Cells("idpadre2").Value) = padreAnterior Then
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     Else
                         row.Cells("cliente").Style.BackColor = Color.LightCoral()
                         row.Cells("subcliente").Style.BackColor = Color.LightCoral()
@@ -99,7 +99,7 @@ Partial Public Class presenciassincontrato
                         row.Cells("categoria").Style.BackColor = Color.LightCoral()
                         row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral()
                         row.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral()
-                        a2 = Trim(row.Cells("idpadre2").Value)
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     End If
 
                 End If
@@ -107,7 +107,7 @@ Partial Public Class presenciassincontrato
             Else
                 ' Without grouping, the first row of each run of equal FECHAINICIO values is
                 ' shaded. This step reads FECHAINICIO on every row.
-                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) = a1 Then
+                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) = fechaAnterior Then
                 Else
                     row.Cells("cliente").Style.BackColor = Color.LightSalmon()
                     row.Cells("subcliente").Style.BackColor = Color.LightSalmon()
@@ -116,7 +116,7 @@ Partial Public Class presenciassincontrato
                     row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon()
                     row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon()
 
-                    a1 = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
+                    fechaAnterior = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
                 End If
 
             End If
@@ -159,17 +159,17 @@ Partial Public Class presenciassincontrato
 
         Next
 
-        Dim suma3 As Integer
+        Dim plazasSinCubrir As Integer
 
         ' Unfilled positions are the total minus the filled ones. For example, two rows with
-        ' faltan 3 and 2, one of them with a worker, give suma1 = 5, suma2 = 1 and suma3 = 4.
-        suma3 = suma1 - suma2
+        ' faltan 3 and 2, one of them with a worker, give plazasTotal = 5, plazasCubiertas = 1 and plazasSinCubrir = 4.
+        plazasSinCubrir = plazasTotal - plazasCubiertas
 
-        Label13VPETTSC.Text = suma2
-        Label15VPETTSC.Text = suma3
-        ' This equals suma1, the total number of positions. The labels show 1, 4 and 5 in the
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        ' This equals plazasTotal, the total number of positions. The labels show 1, 4 and 5 in the
         ' example above.
-        Label11VPETTSC.Text = suma2 + suma3
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
 
     End Sub
 
@@ -218,10 +218,10 @@ Partial Public Class presenciassincontrato
         Catch ex As Exception
         End Try
 
-        Dim suma1 As Integer = 0
-        Dim suma2 As Integer = 0
-        Dim a1 As String = ""
-        Dim a2 As String = ""
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
+        Dim fechaAnterior As String = ""
+        Dim padreAnterior As String = ""
 
         For Each row As DataGridViewRow In DataGridView1VPETTSC.Rows
 
@@ -229,13 +229,13 @@ Partial Public Class presenciassincontrato
             Else
 
                 If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
-                    suma1 = suma1 + CDbl(Trim(row.Cells("faltan").Value))
+                    plazasTotal = plazasTotal + CDbl(Trim(row.Cells("faltan").Value))
                 End If
 
                 If row.Cells("TRABAJADOR").Value Is DBNull.Value Then
                 Else
                     If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row.Cells("TRABAJADOR").Value) <> "" Then
-                        suma2 = suma2 + 1
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
 
@@ -243,8 +243,8 @@ Partial Public Class presenciassincontrato
             If CheckBoxAgrup.Checked = True Then
                 If row.Cells("idpadre2").Value Is DBNull.Value Then
                 Else
-                    If Trim(row.Cells("idpadre2").Value) = a2 Then
-                        a2 = Trim(row.Cells("idpadre2").Value)
+                    If Trim(row.Cells("idpadre2").Value) = padreAnterior Then
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     Else
                         row.Cells("cliente").Style.BackColor = Color.LightCoral()
                         row.Cells("subcliente").Style.BackColor = Color.LightCoral()
@@ -252,13 +252,13 @@ Partial Public Class presenciassincontrato
                         row.Cells("categoria").Style.BackColor = Color.LightCoral()
                         row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral()
                         row.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral()
-                        a2 = Trim(row.Cells("idpadre2").Value)
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     End If
 
                 End If
 
             Else
-                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) = a1 Then
+                If Trim(Convert.ToString(row.Cells("FECHAINICIO").Value)) = fechaAnterior Then
                 Else
                     row.Cells("cliente").Style.BackColor = Color.LightSalmon()
                     row.Cells("subcliente").Style.BackColor = Color.LightSalmon()
@@ -267,7 +267,7 @@ Partial Public Class presenciassincontrato
                     row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon()
                     row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon()
 
-                    a1 = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
+                    fechaAnterior = Trim(Convert.ToString(row.Cells("FECHAINICIO").Value))
                 End If
             End If
             If row.Cells("BBDD").Value IsNot DBNull.Value And row.Cells("USUARIORESERVA").Value IsNot DBNull.Value Then
@@ -303,13 +303,13 @@ Partial Public Class presenciassincontrato
 
         Next
 
-        Dim suma3 As Integer
+        Dim plazasSinCubrir As Integer
 
-        suma3 = suma1 - suma2
+        plazasSinCubrir = plazasTotal - plazasCubiertas
 
-        Label13VPETTSC.Text = suma2
-        Label15VPETTSC.Text = suma3
-        Label11VPETTSC.Text = suma2 + suma3
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
 
     End Sub
 
