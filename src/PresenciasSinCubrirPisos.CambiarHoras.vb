@@ -26,64 +26,64 @@ Partial Public Class PresenciasSinCubrirPisos
         ' becomes "83:"), which the length checks below reject.
         entrada = Mid(entrada, 1, 2) & ":" & Mid(entrada, 3, 2)
         salida = Mid(salida, 1, 2) & ":" & Mid(salida, 3, 2)
-        Dim quees As String
-        Dim cuanto As Integer
-        Dim quees2 As String
-        Dim cuanto2 As Integer
-        quees = Trim(entrada)
-        cuanto = Len(quees)
+        Dim manual As String
+        Dim largo As Integer
+        Dim manual2 As String
+        Dim largo2 As Integer
+        manual = Trim(entrada)
+        largo = Len(manual)
         ' After the colon is added, any input of 4 or more digits is exactly 5 characters long, so
         ' only shorter input fails. Empty input becomes ":", which is 1 character.
-        If cuanto < "5" Or cuanto = "1" Then
+        If largo < "5" Or largo = "1" Then
             MsgBox("LA HORA DEBE TENER 4 CIFRAS")
             Exit Sub
         End If
-        quees2 = Trim(salida)
-        cuanto2 = Len(quees2)
-        If cuanto2 < "5" Or cuanto2 = "1" Then
+        manual2 = Trim(salida)
+        largo2 = Len(manual2)
+        If largo2 < "5" Or largo2 = "1" Then
             MsgBox("LA HORA DEBE TENER 4 CIFRAS")
             Exit Sub
         End If
-        Dim tope As String
-        Dim tope2 As String
-        Dim horas As String
-        Dim miau As Date
-        Dim miau2 As Date
-        tope = Mid(entrada, 1, 2)
-        tope2 = Mid(salida, 1, 2)
-        horas = Mid(entrada, 4, 2)
-        miau = Format(entrada, "Short Time")
-        miau2 = Format(salida, "Short Time")
+        Dim h1 As String
+        Dim h2 As String
+        Dim minutosEntrada As String
+        Dim horaEntrada As Date
+        Dim horaSalida As Date
+        h1 = Mid(entrada, 1, 2)
+        h2 = Mid(salida, 1, 2)
+        minutosEntrada = Mid(entrada, 4, 2)
+        horaEntrada = Format(entrada, "Short Time")
+        horaSalida = Format(salida, "Short Time")
         ' Same-day span. For example, 08:00 to 14:00 is 360 minutes, which is 6 hours. REVISA keeps
         ' the fraction: 4.5 stays 4.5.
-        If miau2 > miau Then
-            REVISA = DateDiff(DateInterval.Minute, miau, miau2) / 60
+        If horaSalida > horaEntrada Then
+            REVISA = DateDiff(DateInterval.Minute, horaEntrada, horaSalida) / 60
         Else
             ' An end at or before the start runs past midnight. When the start hour is after 12, the
             ' hours up to midnight (24 minus the start hour) are added to the time from 00:mm to the
             ' end. For example, 22:00 to 06:00 gives 2 + 6 = 8.
-            If tope > "12" Then
-                Dim tope3 As Double
-                tope3 = 24 - tope
-                ' horas holds the minute digits of the start time.
-                If horas = "00" Then
-                    miau = "00:00"
+            If h1 > "12" Then
+                Dim horasHastaMedianoche As Double
+                horasHastaMedianoche = 24 - h1
+                ' minutosEntrada holds the minute digits of the start time.
+                If minutosEntrada = "00" Then
+                    horaEntrada = "00:00"
                 End If
-                If horas = "15" Then
-                    miau = "00:15"
+                If minutosEntrada = "15" Then
+                    horaEntrada = "00:15"
                 End If
-                If horas = "30" Then
-                    miau = "00:30"
+                If minutosEntrada = "30" Then
+                    horaEntrada = "00:30"
                 End If
-                If horas = "45" Then
-                    miau = "00:45"
+                If minutosEntrada = "45" Then
+                    horaEntrada = "00:45"
                 End If
-                If horas <> "00" And horas <> "15" And horas <> "30" And horas <> "45" Then
-                    miau = "00:" & horas
+                If minutosEntrada <> "00" And minutosEntrada <> "15" And minutosEntrada <> "30" And minutosEntrada <> "45" Then
+                    horaEntrada = "00:" & minutosEntrada
                 End If
-                REVISA = DateDiff(DateInterval.Minute, miau, miau2) / 60 + tope3
+                REVISA = DateDiff(DateInterval.Minute, horaEntrada, horaSalida) / 60 + horasHastaMedianoche
             Else
-                REVISA = DateDiff(DateInterval.Minute, miau, miau2.AddDays(1)) / 60
+                REVISA = DateDiff(DateInterval.Minute, horaEntrada, horaSalida.AddDays(1)) / 60
             End If
         End If
         ' Eight hours is the upper limit for a request.
@@ -91,17 +91,17 @@ Partial Public Class PresenciasSinCubrirPisos
             MsgBox("NO SE PUEDEN PONER MAS DE 8 HORAS")
             Exit Sub
         End If
-        Dim rss As String
-        rss = "¿Quieres hacer un cambio masivo de hora de " & entrada & " a " & salida & " con " & REVISA & " horas de las peticiones seleccionadas?"
-        Dim musi As MsgBoxResult = MsgBox(rss, vbYesNo)
+        Dim pregunta As String
+        pregunta = "¿Quieres hacer un cambio masivo de hora de " & entrada & " a " & salida & " con " & REVISA & " horas de las peticiones seleccionadas?"
+        Dim respuesta As MsgBoxResult = MsgBox(pregunta, vbYesNo)
         ' The update runs only if both confirmations are answered Yes.
-        If musi = vbNo Then
+        If respuesta = vbNo Then
 
         Else
-            Dim jmv As String
-            jmv = "¿Quieres hacer un cambio masivo de hora de las peticiones seleccionadas?"
-            Dim mansol2 As MsgBoxResult = MsgBox(jmv, vbYesNo)
-            If mansol2 = vbNo Then
+            Dim pregunta2 As String
+            pregunta2 = "¿Quieres hacer un cambio masivo de hora de las peticiones seleccionadas?"
+            Dim respuesta2 As MsgBoxResult = MsgBox(pregunta2, vbYesNo)
+            If respuesta2 = vbNo Then
 
             Else
                 Dim SELECCION As String = ""
