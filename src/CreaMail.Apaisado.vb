@@ -11,7 +11,7 @@ Partial Public Class CreaMail
     ''' <summary>
     ''' Runs once per printed page. Row position (posi1), rows on the page (maspag) and page number
     ''' (pag) live outside this method, so the next call resumes where this one stopped.
-    ''' UBICACIONMAIL1 and maspag1 are local and restart on every page.
+    ''' UBICACIONMAIL1 and primeraFila are local and restart on every page.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
@@ -27,16 +27,16 @@ Partial Public Class CreaMail
         Dim UBICACIONMAIL1 As String = ""
         ' "1" lets the first row of every page through the page-break test, since this local is
         ' reset on each call.
-        Dim maspag1 As String = "1"
+        Dim primeraFila As String = "1"
         Dim Tabla1 As DataTable
 
-        Dim txt1 As Font
-        Dim txt2 As Font
-        Dim txt0 As Font
-        Dim txt3 As Font
-        Dim txt4 As Font
-        Dim txt5 As Font
-        Dim txt6 As Font
+        Dim fuente1 As Font
+        Dim fuente2 As Font
+        Dim fuente0 As Font
+        Dim fuente3 As Font
+        Dim fuente4 As Font
+        Dim fuente5 As Font
+        Dim fuente6 As Font
 
         ' The query runs again on every page call. The row set and its order must not change
         ' between pages, or posi1 would point at a different row.
@@ -98,31 +98,31 @@ Partial Public Class CreaMail
             TextBox4CREM.Text = TextBox4CREM.Text.ToUpper
             TextBox2CREM.Text = TextBox2CREM.Text.ToUpper
 
-            txt1 = New Font("arial", 6)
-            txt2 = New Font("arial", 18)
-            txt0 = New Font("arial", 10, FontStyle.Bold)
-            txt6 = New Font("arial", 7)
-            txt3 = New Font("arial", 12, FontStyle.Bold)
-            txt4 = New Font("arial", 8, FontStyle.Bold)
-            txt5 = New Font("arial", 11, FontStyle.Bold)
+            fuente1 = New Font("arial", 6)
+            fuente2 = New Font("arial", 18)
+            fuente0 = New Font("arial", 10, FontStyle.Bold)
+            fuente6 = New Font("arial", 7)
+            fuente3 = New Font("arial", 12, FontStyle.Bold)
+            fuente4 = New Font("arial", 8, FontStyle.Bold)
+            fuente5 = New Font("arial", 11, FontStyle.Bold)
 
             ' The header and column titles are redrawn on every call, so each page carries them.
-            e.Graphics.DrawString(TextBox1CREM.Text, txt2, Brushes.Black, 350, 40)
-            e.Graphics.DrawString("Fecha: " & FECHAMAIL, txt2, Brushes.Black, 890, 40)
-            e.Graphics.DrawString("Cliente: " & ClienteASacar, txt3, Brushes.Black, 10, 100)
-            e.Graphics.DrawString("A la Atencion: " & TextBox4CREM.Text, txt3, Brushes.Black, 800, 100)
+            e.Graphics.DrawString(TextBox1CREM.Text, fuente2, Brushes.Black, 350, 40)
+            e.Graphics.DrawString("Fecha: " & FECHAMAIL, fuente2, Brushes.Black, 890, 40)
+            e.Graphics.DrawString("Cliente: " & ClienteASacar, fuente3, Brushes.Black, 10, 100)
+            e.Graphics.DrawString("A la Atencion: " & TextBox4CREM.Text, fuente3, Brushes.Black, 800, 100)
 
 
-            e.Graphics.DrawString("Fecha", txt3, Brushes.Black, z - 5, 130)
-            e.Graphics.DrawString("Trabajador", txt3, Brushes.Black, z + 100, 130)
-            e.Graphics.DrawString("Categoria", txt3, Brushes.Black, z + 450, 130)
-            e.Graphics.DrawString("Entada", txt0, Brushes.Black, z + 615, 130)
-            e.Graphics.DrawString("Salida", txt0, Brushes.Black, z + 670, 115)
-            e.Graphics.DrawString("Prevista", txt0, Brushes.Black, z + 670, 130)
-            e.Graphics.DrawString("Total", txt4, Brushes.Black, z + 730, 120)
-            e.Graphics.DrawString("Horas", txt4, Brushes.Black, z + 730, 135)
-            e.Graphics.DrawString("Ubicación/Grupo", txt3, Brushes.Black, z + 775, 130)
-            e.Graphics.DrawString("Firma", txt3, Brushes.Black, z + 1030, 130)
+            e.Graphics.DrawString("Fecha", fuente3, Brushes.Black, z - 5, 130)
+            e.Graphics.DrawString("Trabajador", fuente3, Brushes.Black, z + 100, 130)
+            e.Graphics.DrawString("Categoria", fuente3, Brushes.Black, z + 450, 130)
+            e.Graphics.DrawString("Entada", fuente0, Brushes.Black, z + 615, 130)
+            e.Graphics.DrawString("Salida", fuente0, Brushes.Black, z + 670, 115)
+            e.Graphics.DrawString("Prevista", fuente0, Brushes.Black, z + 670, 130)
+            e.Graphics.DrawString("Total", fuente4, Brushes.Black, z + 730, 120)
+            e.Graphics.DrawString("Horas", fuente4, Brushes.Black, z + 730, 135)
+            e.Graphics.DrawString("Ubicación/Grupo", fuente3, Brushes.Black, z + 775, 130)
+            e.Graphics.DrawString("Firma", fuente3, Brushes.Black, z + 1030, 130)
 
             ' PictureBox1 must hold an image; the logo is scaled into 150 x 75.
             e.Graphics.DrawImage(PictureBox1.Image, 10, 10, 150, 75)
@@ -179,11 +179,11 @@ Partial Public Class CreaMail
                 ' A page keeps taking rows while maspag stays at 12 or below and the location
                 ' matches the page's previous row. The test runs before drawing, so the row that
                 ' fails it is neither drawn nor counted in posi1, and it opens the next page.
-                If (maspag <= 12 And UBICACIONMAIL = UBICACIONMAIL1) Or maspag1 = "1" Then
+                If (maspag <= 12 And UBICACIONMAIL = UBICACIONMAIL1) Or primeraFila = "1" Then
 
                 Else
                     pag = pag + 1
-                    e.Graphics.DrawString("Pagina: " & pag, txt4, Brushes.Black, 600, 810)
+                    e.Graphics.DrawString("Pagina: " & pag, fuente4, Brushes.Black, 600, 810)
                     ' Leaves maspag at 1 for the next page.
                     maspag = 0
                     y = 200
@@ -200,7 +200,7 @@ Partial Public Class CreaMail
                 e.HasMorePages = False
                 maspag = maspag + 1
                 UBICACIONMAIL1 = UBICACIONMAIL
-                maspag1 = "2"
+                primeraFila = "2"
 
                 Dim dia11ss As String = Convert.ToString(dtsImp.Rows(i).Item("fechainicio"))
                 Dim diaInicio As String = Mid(dia11ss, 1, 2)
@@ -210,19 +210,19 @@ Partial Public Class CreaMail
                 USUARIOTXT = diaInicio & "/" & mesInicio & "/" & anoInicio
 
 
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("TRABAJADOR"), txt5, Brushes.Black, z + 100, y - 20)
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("CATEGORIA"), txt4, Brushes.Black, z + 450, y - 20)
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORAENTRADA"), txt3, Brushes.Black, z + 615, y - 24)
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORASALIDA"), txt3, Brushes.Black, z + 670, y - 24)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("TRABAJADOR"), fuente5, Brushes.Black, z + 100, y - 20)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("CATEGORIA"), fuente4, Brushes.Black, z + 450, y - 20)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORAENTRADA"), fuente3, Brushes.Black, z + 615, y - 24)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORASALIDA"), fuente3, Brushes.Black, z + 670, y - 24)
 
                 If CheckBox8.Checked = True Then
                     ' The ID number prints inside the signature box, in its lower half, and only
                     ' when CheckBox8 is checked.
-                    e.Graphics.DrawString(dtsImp.Rows(i).Item("DNI"), txt6, Brushes.Black, z + 1030, y - 15)
+                    e.Graphics.DrawString(dtsImp.Rows(i).Item("DNI"), fuente6, Brushes.Black, z + 1030, y - 15)
                 End If
 
-                e.Graphics.DrawString(USUARIOTXT, txt0, Brushes.Black, z - 5, y - 20)
-                e.Graphics.DrawString(sal, txt6, Brushes.Black, z + 775, y - 20)
+                e.Graphics.DrawString(USUARIOTXT, fuente0, Brushes.Black, z - 5, y - 20)
+                e.Graphics.DrawString(sal, fuente6, Brushes.Black, z + 775, y - 20)
 
                 ' The signature box runs from z + 990 = 1020 to 1145, flush with the right end of
                 ' the rules.
@@ -273,23 +273,23 @@ Partial Public Class CreaMail
             End If
 
             ' Total rows in the query, not rows on this page.
-            e.Graphics.DrawString(FilasImp, txt1, Brushes.Black, 40, y + 20)
+            e.Graphics.DrawString(FilasImp, fuente1, Brushes.Black, 40, y + 20)
 
             ' Long notes are cut into lines of 130, 141 and 129 characters (positions 1-130,
             ' 131-271, 272-400). The first line is shortest because it follows the "Observaciones:
             ' " label. Text past 400 characters is not printed.
             If Len(TextBox2CREM.Text) > 130 Then
-                e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), txt4, Brushes.Black, 40, y + 30)
-                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), txt4, Brushes.Black, 40, y + 50)
-                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 129), txt4, Brushes.Black, 40, y + 70)
-                e.Graphics.DrawString("CPD/Cont: " & sal2, txt0, Brushes.Black, 40, y + 90)
+                e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), fuente4, Brushes.Black, 40, y + 30)
+                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente4, Brushes.Black, 40, y + 50)
+                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 129), fuente4, Brushes.Black, 40, y + 70)
+                e.Graphics.DrawString("CPD/Cont: " & sal2, fuente0, Brushes.Black, 40, y + 90)
 
             Else
-                e.Graphics.DrawString("Observaciones: " & TextBox2CREM.Text, txt4, Brushes.Black, 40, y + 30)
-                e.Graphics.DrawString("CPD/Cont: " & sal2, txt0, Brushes.Black, 40, y + 50)
+                e.Graphics.DrawString("Observaciones: " & TextBox2CREM.Text, fuente4, Brushes.Black, 40, y + 30)
+                e.Graphics.DrawString("CPD/Cont: " & sal2, fuente0, Brushes.Black, 40, y + 50)
             End If
 
-            e.Graphics.DrawString("Pagina: " & pag, txt4, Brushes.Black, 600, 810)
+            e.Graphics.DrawString("Pagina: " & pag, fuente4, Brushes.Black, 600, 810)
             ' Skips the date modes and the clearing of cadenaUbicaciones at the end.
             Exit Sub
 
@@ -344,29 +344,29 @@ Partial Public Class CreaMail
             TextBox4CREM.Text = TextBox4CREM.Text.ToUpper
             TextBox2CREM.Text = TextBox2CREM.Text.ToUpper
 
-            txt1 = New Font("arial", 6)
-            txt2 = New Font("arial", 18)
-            txt0 = New Font("arial", 10, FontStyle.Bold)
-            txt6 = New Font("arial", 7)
-            txt3 = New Font("arial", 12, FontStyle.Bold)
-            txt4 = New Font("arial", 8, FontStyle.Bold)
-            txt5 = New Font("arial", 11, FontStyle.Bold)
+            fuente1 = New Font("arial", 6)
+            fuente2 = New Font("arial", 18)
+            fuente0 = New Font("arial", 10, FontStyle.Bold)
+            fuente6 = New Font("arial", 7)
+            fuente3 = New Font("arial", 12, FontStyle.Bold)
+            fuente4 = New Font("arial", 8, FontStyle.Bold)
+            fuente5 = New Font("arial", 11, FontStyle.Bold)
 
-            e.Graphics.DrawString(TextBox1CREM.Text, txt2, Brushes.Black, 350, 40)
-            e.Graphics.DrawString("Fecha: " & FECHAMAIL, txt2, Brushes.Black, 890, 40)
-            e.Graphics.DrawString("Cliente: " & ClienteASacar, txt3, Brushes.Black, 10, 100)
-            e.Graphics.DrawString("A la Atencion: " & TextBox4CREM.Text, txt3, Brushes.Black, 800, 100)
-            e.Graphics.DrawString("Nº/Cod", txt3, Brushes.Black, z - 5, 130)
+            e.Graphics.DrawString(TextBox1CREM.Text, fuente2, Brushes.Black, 350, 40)
+            e.Graphics.DrawString("Fecha: " & FECHAMAIL, fuente2, Brushes.Black, 890, 40)
+            e.Graphics.DrawString("Cliente: " & ClienteASacar, fuente3, Brushes.Black, 10, 100)
+            e.Graphics.DrawString("A la Atencion: " & TextBox4CREM.Text, fuente3, Brushes.Black, 800, 100)
+            e.Graphics.DrawString("Nº/Cod", fuente3, Brushes.Black, z - 5, 130)
 
-            e.Graphics.DrawString("Trabajador", txt3, Brushes.Black, z + 100, 130)
-            e.Graphics.DrawString("Categoria", txt3, Brushes.Black, z + 450, 130)
-            e.Graphics.DrawString("Entada", txt0, Brushes.Black, z + 615, 130)
-            e.Graphics.DrawString("Salida", txt0, Brushes.Black, z + 670, 115)
-            e.Graphics.DrawString("Prevista", txt0, Brushes.Black, z + 670, 130)
-            e.Graphics.DrawString("Total", txt4, Brushes.Black, z + 730, 120)
-            e.Graphics.DrawString("Horas", txt4, Brushes.Black, z + 730, 135)
-            e.Graphics.DrawString("Ubicación/Grupo", txt3, Brushes.Black, z + 775, 130)
-            e.Graphics.DrawString("Firma", txt3, Brushes.Black, z + 1030, 130)
+            e.Graphics.DrawString("Trabajador", fuente3, Brushes.Black, z + 100, 130)
+            e.Graphics.DrawString("Categoria", fuente3, Brushes.Black, z + 450, 130)
+            e.Graphics.DrawString("Entada", fuente0, Brushes.Black, z + 615, 130)
+            e.Graphics.DrawString("Salida", fuente0, Brushes.Black, z + 670, 115)
+            e.Graphics.DrawString("Prevista", fuente0, Brushes.Black, z + 670, 130)
+            e.Graphics.DrawString("Total", fuente4, Brushes.Black, z + 730, 120)
+            e.Graphics.DrawString("Horas", fuente4, Brushes.Black, z + 730, 135)
+            e.Graphics.DrawString("Ubicación/Grupo", fuente3, Brushes.Black, z + 775, 130)
+            e.Graphics.DrawString("Firma", fuente3, Brushes.Black, z + 1030, 130)
 
             e.Graphics.DrawImage(PictureBox1.Image, 10, 10, 150, 75)
 
@@ -394,11 +394,11 @@ Partial Public Class CreaMail
                     UBICACIONMAIL = sal
                 End If
 
-                If (maspag <= 12 And UBICACIONMAIL = UBICACIONMAIL1) Or maspag1 = "1" Then
+                If (maspag <= 12 And UBICACIONMAIL = UBICACIONMAIL1) Or primeraFila = "1" Then
 
                 Else
                     pag = pag + 1
-                    e.Graphics.DrawString("Pagina: " & pag, txt4, Brushes.Black, 600, 810)
+                    e.Graphics.DrawString("Pagina: " & pag, fuente4, Brushes.Black, 600, 810)
                     maspag = 0
                     y = 200
                     e.HasMorePages = True
@@ -410,7 +410,7 @@ Partial Public Class CreaMail
                 e.HasMorePages = False
                 maspag = maspag + 1
                 UBICACIONMAIL1 = UBICACIONMAIL
-                maspag1 = "2"
+                primeraFila = "2"
 
                 ' Code shown per row: the trimmed CPD, or the fixed prefix when CPD is null or
                 ' blank, followed by "-" and IDTRABAJADOR.
@@ -420,29 +420,29 @@ Partial Public Class CreaMail
                     dato2 = Trim(dato2)
                     If dato2 = "" Then
                         sal2 = "38315678" & "-" & Convert.ToString(dtsImp.Rows(i).Item("IDTRABAJADOR"))
-                        e.Graphics.DrawString(sal2, txt0, Brushes.Black, z - 15, y - 20)
+                        e.Graphics.DrawString(sal2, fuente0, Brushes.Black, z - 15, y - 20)
                     Else
                         sal2 = Trim(Convert.ToString(dtsImp.Rows(i).Item("CPD"))) & "-" & Convert.ToString(dtsImp.Rows(i).Item("IDTRABAJADOR"))
-                        e.Graphics.DrawString(sal2, txt0, Brushes.Black, z - 15, y - 20)
+                        e.Graphics.DrawString(sal2, fuente0, Brushes.Black, z - 15, y - 20)
                     End If
                 Else
                     sal2 = "38315678" & "-" & Convert.ToString(dtsImp.Rows(i).Item("IDTRABAJADOR"))
-                    e.Graphics.DrawString(sal2, txt0, Brushes.Black, z - 15, y - 20)
+                    e.Graphics.DrawString(sal2, fuente0, Brushes.Black, z - 15, y - 20)
                 End If
 
                 ' Cleared so the value does not carry into the next row.
                 sal2 = ""
 
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("TRABAJADOR"), txt5, Brushes.Black, z + 100, y - 30)
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("CATEGORIA"), txt4, Brushes.Black, z + 450, y - 30)
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORAENTRADA"), txt3, Brushes.Black, z + 615, y - 30)
-                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORASALIDA"), txt3, Brushes.Black, z + 670, y - 30)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("TRABAJADOR"), fuente5, Brushes.Black, z + 100, y - 30)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("CATEGORIA"), fuente4, Brushes.Black, z + 450, y - 30)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORAENTRADA"), fuente3, Brushes.Black, z + 615, y - 30)
+                e.Graphics.DrawString(dtsImp.Rows(i).Item("HORASALIDA"), fuente3, Brushes.Black, z + 670, y - 30)
 
                 If CheckBox8.Checked = True Then
-                    e.Graphics.DrawString(dtsImp.Rows(i).Item("DNI"), txt6, Brushes.Black, z + 1030, y - 15)
+                    e.Graphics.DrawString(dtsImp.Rows(i).Item("DNI"), fuente6, Brushes.Black, z + 1030, y - 15)
                 End If
 
-                e.Graphics.DrawString(sal, txt6, Brushes.Black, z + 775, y - 30)
+                e.Graphics.DrawString(sal, fuente6, Brushes.Black, z + 775, y - 30)
 
                 e.Graphics.DrawRectangle(Pens.Black, z + 990, y - 50, 125, 50)
 
@@ -462,18 +462,18 @@ Partial Public Class CreaMail
 
 
             pag = pag + 1
-            e.Graphics.DrawString(FilasImp, txt1, Brushes.Black, 40, y + 20)
+            e.Graphics.DrawString(FilasImp, fuente1, Brushes.Black, 40, y + 20)
 
             If Len(TextBox2CREM.Text) > 130 Then
-                e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), txt4, Brushes.Black, 40, y + 30)
-                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), txt4, Brushes.Black, 40, y + 50)
-                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 129), txt4, Brushes.Black, 40, y + 70)
+                e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), fuente4, Brushes.Black, 40, y + 30)
+                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente4, Brushes.Black, 40, y + 50)
+                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 129), fuente4, Brushes.Black, 40, y + 70)
 
             Else
-                e.Graphics.DrawString("Observaciones: " & TextBox2CREM.Text, txt4, Brushes.Black, 40, y + 30)
+                e.Graphics.DrawString("Observaciones: " & TextBox2CREM.Text, fuente4, Brushes.Black, 40, y + 30)
             End If
 
-            e.Graphics.DrawString("Pagina: " & pag, txt4, Brushes.Black, 600, 810)
+            e.Graphics.DrawString("Pagina: " & pag, fuente4, Brushes.Black, 600, 810)
 
         Else
 
@@ -519,29 +519,29 @@ Partial Public Class CreaMail
             TextBox4CREM.Text = TextBox4CREM.Text.ToUpper
             TextBox2CREM.Text = TextBox2CREM.Text.ToUpper
 
-            txt1 = New Font("arial", 6)
-            txt2 = New Font("arial", 18)
-            txt0 = New Font("arial", 10, FontStyle.Bold)
-            txt6 = New Font("arial", 7)
-            txt3 = New Font("arial", 12, FontStyle.Bold)
-            txt4 = New Font("arial", 8, FontStyle.Bold)
-            txt5 = New Font("arial", 11, FontStyle.Bold)
+            fuente1 = New Font("arial", 6)
+            fuente2 = New Font("arial", 18)
+            fuente0 = New Font("arial", 10, FontStyle.Bold)
+            fuente6 = New Font("arial", 7)
+            fuente3 = New Font("arial", 12, FontStyle.Bold)
+            fuente4 = New Font("arial", 8, FontStyle.Bold)
+            fuente5 = New Font("arial", 11, FontStyle.Bold)
 
-            e.Graphics.DrawString(TextBox1CREM.Text, txt2, Brushes.Black, 350, 40)
-            e.Graphics.DrawString("Fecha: " & FECHAMAIL, txt2, Brushes.Black, 890, 40)
-            e.Graphics.DrawString("Cliente: " & ClienteASacar, txt3, Brushes.Black, 10, 100)
-            e.Graphics.DrawString("A la Atencion: " & TextBox4CREM.Text, txt3, Brushes.Black, 800, 100)
-            e.Graphics.DrawString("Nº/Cod", txt3, Brushes.Black, z - 5, 130)
+            e.Graphics.DrawString(TextBox1CREM.Text, fuente2, Brushes.Black, 350, 40)
+            e.Graphics.DrawString("Fecha: " & FECHAMAIL, fuente2, Brushes.Black, 890, 40)
+            e.Graphics.DrawString("Cliente: " & ClienteASacar, fuente3, Brushes.Black, 10, 100)
+            e.Graphics.DrawString("A la Atencion: " & TextBox4CREM.Text, fuente3, Brushes.Black, 800, 100)
+            e.Graphics.DrawString("Nº/Cod", fuente3, Brushes.Black, z - 5, 130)
 
-            e.Graphics.DrawString("Trabajador", txt3, Brushes.Black, z + 100, 130)
-            e.Graphics.DrawString("Categoria", txt3, Brushes.Black, z + 450, 130)
-            e.Graphics.DrawString("Entada", txt0, Brushes.Black, z + 615, 130)
-            e.Graphics.DrawString("Salida", txt0, Brushes.Black, z + 670, 115)
-            e.Graphics.DrawString("Prevista", txt0, Brushes.Black, z + 670, 130)
-            e.Graphics.DrawString("Total", txt4, Brushes.Black, z + 730, 120)
-            e.Graphics.DrawString("Horas", txt4, Brushes.Black, z + 730, 135)
-            e.Graphics.DrawString("Ubicación/Grupo", txt3, Brushes.Black, z + 775, 130)
-            e.Graphics.DrawString("Firma", txt3, Brushes.Black, z + 1030, 130)
+            e.Graphics.DrawString("Trabajador", fuente3, Brushes.Black, z + 100, 130)
+            e.Graphics.DrawString("Categoria", fuente3, Brushes.Black, z + 450, 130)
+            e.Graphics.DrawString("Entada", fuente0, Brushes.Black, z + 615, 130)
+            e.Graphics.DrawString("Salida", fuente0, Brushes.Black, z + 670, 115)
+            e.Graphics.DrawString("Prevista", fuente0, Brushes.Black, z + 670, 130)
+            e.Graphics.DrawString("Total", fuente4, Brushes.Black, z + 730, 120)
+            e.Graphics.DrawString("Horas", fuente4, Brushes.Black, z + 730, 135)
+            e.Graphics.DrawString("Ubicación/Grupo", fuente3, Brushes.Black, z + 775, 130)
+            e.Graphics.DrawString("Firma", fuente3, Brushes.Black, z + 1030, 130)
 
             e.Graphics.DrawImage(PictureBox1.Image, 10, 10, 150, 75)
 
@@ -574,7 +574,7 @@ Partial Public Class CreaMail
 
                 Else
                     pag = pag + 1
-                    e.Graphics.DrawString("Pagina: " & pag, txt4, Brushes.Black, 600, 810)
+                    e.Graphics.DrawString("Pagina: " & pag, fuente4, Brushes.Black, 600, 810)
                     maspag = 0
                     y = 200
                     e.HasMorePages = True
@@ -586,7 +586,7 @@ Partial Public Class CreaMail
                 e.HasMorePages = False
                 maspag = maspag + 1
                 UBICACIONMAIL1 = UBICACIONMAIL
-                maspag1 = "2"
+                primeraFila = "2"
 
 
                 If dtsImp12.Rows(i).Item("CPD") Is DBNull.Value = False Then
@@ -595,29 +595,29 @@ Partial Public Class CreaMail
                     dato2 = Trim(dato2)
                     If dato2 = "" Then
                         sal2 = "38315678" & "-" & Convert.ToString(dtsImp12.Rows(i).Item("IDTRABAJADOR"))
-                        e.Graphics.DrawString(sal2, txt0, Brushes.Black, z - 15, y - 20)
+                        e.Graphics.DrawString(sal2, fuente0, Brushes.Black, z - 15, y - 20)
                     Else
                         sal2 = Trim(Convert.ToString(dtsImp12.Rows(i).Item("CPD"))) & "-" & Convert.ToString(dtsImp12.Rows(i).Item("IDTRABAJADOR"))
-                        e.Graphics.DrawString(sal2, txt0, Brushes.Black, z - 15, y - 20)
+                        e.Graphics.DrawString(sal2, fuente0, Brushes.Black, z - 15, y - 20)
                     End If
                 Else
                     sal2 = "38315678" & "-" & Convert.ToString(dtsImp12.Rows(i).Item("IDTRABAJADOR"))
-                    e.Graphics.DrawString(sal2, txt0, Brushes.Black, z - 15, y - 20)
+                    e.Graphics.DrawString(sal2, fuente0, Brushes.Black, z - 15, y - 20)
                 End If
 
                 sal2 = ""
 
 
-                e.Graphics.DrawString(dtsImp12.Rows(i).Item("TRABAJADOR"), txt5, Brushes.Black, z + 100, y - 20)
-                e.Graphics.DrawString(dtsImp12.Rows(i).Item("CATEGORIA"), txt4, Brushes.Black, z + 450, y - 18)
-                e.Graphics.DrawString(dtsImp12.Rows(i).Item("HORAENTRADA"), txt3, Brushes.Black, z + 615, y - 20)
-                e.Graphics.DrawString(dtsImp12.Rows(i).Item("HORASALIDA"), txt3, Brushes.Black, z + 670, y - 20)
+                e.Graphics.DrawString(dtsImp12.Rows(i).Item("TRABAJADOR"), fuente5, Brushes.Black, z + 100, y - 20)
+                e.Graphics.DrawString(dtsImp12.Rows(i).Item("CATEGORIA"), fuente4, Brushes.Black, z + 450, y - 18)
+                e.Graphics.DrawString(dtsImp12.Rows(i).Item("HORAENTRADA"), fuente3, Brushes.Black, z + 615, y - 20)
+                e.Graphics.DrawString(dtsImp12.Rows(i).Item("HORASALIDA"), fuente3, Brushes.Black, z + 670, y - 20)
 
                 If CheckBox8.Checked = True Then
-                    e.Graphics.DrawString(dtsImp12.Rows(i).Item("DNI"), txt6, Brushes.Black, z + 1030, y - 15)
+                    e.Graphics.DrawString(dtsImp12.Rows(i).Item("DNI"), fuente6, Brushes.Black, z + 1030, y - 15)
                 End If
 
-                e.Graphics.DrawString(sal, txt6, Brushes.Black, z + 775, y - 18)
+                e.Graphics.DrawString(sal, fuente6, Brushes.Black, z + 775, y - 18)
 
                 e.Graphics.DrawRectangle(Pens.Black, z + 990, y - 50, 125, 50)
 
@@ -636,17 +636,17 @@ Partial Public Class CreaMail
             Next
 
             pag = pag + 1
-            e.Graphics.DrawString(FilasImp12, txt1, Brushes.Black, 40, y + 20)
+            e.Graphics.DrawString(FilasImp12, fuente1, Brushes.Black, 40, y + 20)
             If Len(TextBox2CREM.Text) > 130 Then
-                e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), txt4, Brushes.Black, 40, y + 30)
-                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), txt4, Brushes.Black, 40, y + 50)
-                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 129), txt4, Brushes.Black, 40, y + 70)
+                e.Graphics.DrawString("Observaciones: " & Mid(TextBox2CREM.Text, 1, 130), fuente4, Brushes.Black, 40, y + 30)
+                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 131, 141), fuente4, Brushes.Black, 40, y + 50)
+                e.Graphics.DrawString(Mid(TextBox2CREM.Text, 272, 129), fuente4, Brushes.Black, 40, y + 70)
 
             Else
-                e.Graphics.DrawString("Observaciones: " & TextBox2CREM.Text, txt4, Brushes.Black, 40, y + 30)
+                e.Graphics.DrawString("Observaciones: " & TextBox2CREM.Text, fuente4, Brushes.Black, 40, y + 30)
             End If
 
-            e.Graphics.DrawString("Pagina: " & pag, txt4, Brushes.Black, 600, 810)
+            e.Graphics.DrawString("Pagina: " & pag, fuente4, Brushes.Black, 600, 810)
 
         End If
 
@@ -656,7 +656,7 @@ Partial Public Class CreaMail
 
         Finally
             con2Imp.Dispose()
-            LiberarFuentes(txt1, txt2, txt0, txt3, txt4, txt5, txt6)
+            LiberarFuentes(fuente1, fuente2, fuente0, fuente3, fuente4, fuente5, fuente6)
         End Try
     End Sub
 

@@ -40,7 +40,7 @@ Partial Public Class CreaMail
 
         Dim salon As String = ""
         Dim salon2 As String = ""
-        Dim activador As String = "1"
+        Dim primeraFila As String = "1"
         Dim fuente1 As Font
         Dim fuente2 As Font
         Dim fuente3 As Font
@@ -199,10 +199,10 @@ Partial Public Class CreaMail
             End If
 
             If CheckBox2CREM.Checked = True Then
-                ' activador stays "1" until the first row of this call has passed, so the first
+                ' primeraFila stays "1" until the first row of this call has passed, so the first
                 ' row on a page never triggers a break. A break happens once maspag exceeds 12,
                 ' and with CheckBox2CREM also when the location/group changes.
-                If (maspag > 12 Or salon <> salon2) And activador <> "1" Then
+                If (maspag > 12 Or salon <> salon2) And primeraFila <> "1" Then
                     pag = pag + 1
                     e.Graphics.DrawString("Pagina: " & pag, fuente6, Brushes.Black, 600, 810)
                     maspag = 0
@@ -216,10 +216,10 @@ Partial Public Class CreaMail
                     e.HasMorePages = False
                     maspag = maspag + 1
                     salon2 = salon
-                    activador = "2"
+                    primeraFila = "2"
                 End If
             Else
-                If maspag > 12 And activador <> "1" Then
+                If maspag > 12 And primeraFila <> "1" Then
                     pag = pag + 1
                     e.Graphics.DrawString("Pagina: " & pag, fuente6, Brushes.Black, 600, 810)
                     maspag = 0
@@ -231,7 +231,7 @@ Partial Public Class CreaMail
                 Else
                     e.HasMorePages = False
                     maspag = maspag + 1
-                    activador = "2"
+                    primeraFila = "2"
                 End If
             End If
 

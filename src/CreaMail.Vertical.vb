@@ -18,9 +18,9 @@ Partial Public Class CreaMail
         ' only tracked within one page.
         Dim ht As String = ""
         Dim ht2 As String = ""
-        ' pp is reset to "1" on every call, so the first row drawn on a page can never trigger a
+        ' primeraFila is reset to "1" on every call, so the first row drawn on a page can never trigger a
         ' page break; it becomes "2" after that row.
-        Dim pp As String = "1"
+        Dim primeraFila As String = "1"
 
         Dim fuente3 As Font
         Dim fuente1 As Font
@@ -143,7 +143,7 @@ Partial Public Class CreaMail
                 ' A new page starts when the row count passes 12 or the venue/group text changes,
                 ' but never on a page's first row. After a break, maspag is 1, so the next page
                 ' takes 12 rows before the count check breaks.
-                If (maspag > 12 Or ht <> ht2) And pp <> "1" Then
+                If (maspag > 12 Or ht <> ht2) And primeraFila <> "1" Then
                     pag = pag + 1
                     e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 600, 810)
                     'Avanzar a la página siguiente
@@ -161,7 +161,7 @@ Partial Public Class CreaMail
                     e.HasMorePages = False
                     maspag = maspag + 1
                     ht2 = ht
-                    pp = "2"
+                    primeraFila = "2"
                 End If
                 ' The date column comes from each row's own fechainicio, since mode 1 spans
                 ' several dates.
@@ -295,7 +295,7 @@ Partial Public Class CreaMail
                     End If
                     ' This uses the same break rule as mode 1: more than 12 rows, or a change of
                     ' venue/group.
-                    If (maspag > 12 Or ht <> ht2) And pp <> "1" Then
+                    If (maspag > 12 Or ht <> ht2) And primeraFila <> "1" Then
                         pag = pag + 1
                         e.Graphics.DrawString("Pagina: " & pag, fuente7, Brushes.Black, 600, 810)
                         'Avanzar a la página siguiente
@@ -309,7 +309,7 @@ Partial Public Class CreaMail
                         e.HasMorePages = False
                         maspag = maspag + 1
                         ht2 = ht
-                        pp = "2"
+                        primeraFila = "2"
                     End If
                     sal2 = ""
                     e.Graphics.DrawString(tb22.Rows(i)("TRABAJADOR"), fuente9, Brushes.Black, z + 70, y - 20)
@@ -433,7 +433,7 @@ Partial Public Class CreaMail
                         e.HasMorePages = False
                         maspag = maspag + 1
                         ht2 = ht
-                        pp = "2"
+                        primeraFila = "2"
                     End If
                     sal2 = ""
 

@@ -31,7 +31,7 @@ Partial Public Class CreaMail
         FECHAMAIL2 = dia2 & "/" & mes2 & "/" & ano2
         Dim grupo As String = ""
         Dim grupoAnterior As String = ""
-        Dim cadinaumero As String = "1"
+        Dim primeraFila As String = "1"
         Dim miConexion As New SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
         miConexion.Open()
         Dim cadinavacia As String = ""
@@ -72,10 +72,10 @@ Partial Public Class CreaMail
         comandoFIJOmes.Parameters.AddWithValue("@cli", If(CStr(CLI), ""))
         comandoFIJOmes.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresa), ""))
         comandoFIJOmes.Parameters.AddWithValue("@centro", If(CStr(valorCentro), ""))
-        Dim dataApaaaa As New SqlDataAdapter(comandoFIJOmes)
-        Dim Tablaaaaaa As New DataTable()
-        dataApaaaa.Fill(Tablaaaaaa)
-        dataApaaaa.Dispose()
+        Dim dataApaImpreso As New SqlDataAdapter(comandoFIJOmes)
+        Dim TablaImpreso As New DataTable()
+        dataApaImpreso.Fill(TablaImpreso)
+        dataApaImpreso.Dispose()
         miConexion.Dispose()
         ' z is the left edge that all column positions are offset from.
         x = 30
@@ -129,12 +129,12 @@ Partial Public Class CreaMail
                 grupo = sal
             End If
             If CheckBox2CREM.Checked = True Then
-                ' cadinaumero = "1" blocks a break on the first row of each call, so every page
+                ' primeraFila = "1" blocks a break on the first row of each call, so every page
                 ' prints at least one row. A break happens when a page has more than 12 rows or,
                 ' with grouping checked, when the location/group changes. For example, the first
                 ' page holds 13 rows (maspag 0 to 12 before the check). Later pages start at
                 ' maspag = 1, so they hold 12.
-                If (maspag > 12 Or grupo <> grupoAnterior) And Not cadinaumero = "1" Then
+                If (maspag > 12 Or grupo <> grupoAnterior) And Not primeraFila = "1" Then
                     pag = pag + 1
                     e.Graphics.DrawString("Pagina: " & pag, fuente18, Brushes.Black, 600, 810)
                     maspag = 0
@@ -153,10 +153,10 @@ Partial Public Class CreaMail
                     e.HasMorePages = False
                     maspag = maspag + 1
                     grupoAnterior = grupo
-                    cadinaumero = "2"
+                    primeraFila = "2"
                 End If
             Else
-                If maspag > 12 And Not cadinaumero = "1" Then
+                If maspag > 12 And Not primeraFila = "1" Then
                     pag = pag + 1
                     e.Graphics.DrawString("Pagina: " & pag, fuente18, Brushes.Black, 600, 810)
                     maspag = 0
@@ -168,7 +168,7 @@ Partial Public Class CreaMail
                 Else
                     e.HasMorePages = False
                     maspag = maspag + 1
-                    cadinaumero = "2"
+                    primeraFila = "2"
                 End If
             End If
             e.Graphics.DrawString(TablaCPD.Rows(i)("TRABAJADOR"), fuente22, Brushes.Black, (z + 70), (y - 20))
