@@ -52,10 +52,10 @@ Partial Public Class VerificarPeticiones
         End Select
 
 
-        Dim button As MsgBoxResult = MsgBox("SE VA A ASIGNAR COMO ** PEDAL ** ESTA PETICION DE " + ResTrabajador, MsgBoxStyle.YesNo, "¿ ESTA SEGURO ?")
+        Dim msg As MsgBoxResult = MsgBox("SE VA A ASIGNAR COMO ** PEDAL ** ESTA PETICION DE " + ResTrabajador, MsgBoxStyle.YesNo, "¿ ESTA SEGURO ?")
 
         ' Nothing is read or written unless the user confirms with Yes.
-        If button = MsgBoxResult.Yes Then
+        If msg = MsgBoxResult.Yes Then
 
             Dim servidor3 As SqlConnection
             servidor3 = New SqlConnection(CadenaConexionSYDANIA)

@@ -315,8 +315,8 @@ Partial Public Class VerificarPeticiones
     End Sub
 
     Private Sub Button6_Click_1(sender As Object, e As EventArgs) Handles Button6VPADM.Click
-        Dim NOKEY2 As MsgBoxResult = MsgBox("SE VA A DESPUNTEAR TODAS ESTAS PETICIONES COMO NO RECIBIDAS", MsgBoxStyle.YesNo, "¿ ESTA SEGURO ?")
-        If NOKEY2 = vbYes Then
+        Dim msg As MsgBoxResult = MsgBox("SE VA A DESPUNTEAR TODAS ESTAS PETICIONES COMO NO RECIBIDAS", MsgBoxStyle.YesNo, "¿ ESTA SEGURO ?")
+        If msg = vbYes Then
             If ComboBox3VPADM.SelectedValue IsNot Nothing Then
                 ' An index of -1 means nothing is selected.
                 If ComboBox3VPADM.SelectedIndex.ToString <> "-1" Then
