@@ -84,7 +84,7 @@ Partial Public Class PresenciasSinCubrirPisos
                 Dim Micomando1 As SqlCommand = New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                Micomando1.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                Micomando1.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                 Dim da1 As SqlDataAdapter = New SqlDataAdapter(Micomando1)
                 Dim dt1 As DataTable = New DataTable()
@@ -114,7 +114,7 @@ Partial Public Class PresenciasSinCubrirPisos
                     Micomando.Parameters.AddWithValue("@empresa", valorEmpresa)
                     Micomando.Parameters.AddWithValue("@centro", valorCentro)
                     Micomando.Parameters.AddWithValue("@nombre", "%" & TextBox8VPETTSC.Text & "%")
-                    Micomando.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                    Micomando.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                     Dim dt As DataTable = New DataTable()
 

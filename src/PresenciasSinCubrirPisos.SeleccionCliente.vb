@@ -66,7 +66,7 @@ Partial Public Class PresenciasSinCubrirPisos
                     Dim comand As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    comand.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    comand.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     Dim dad As New SqlDataAdapter(comand)
                     Dim dtk As New DataTable()
                     Try
@@ -222,7 +222,7 @@ Partial Public Class PresenciasSinCubrirPisos
             Dim comand999 As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & where999 & " idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            comand999.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            comand999.Parameters.AddWithValue("@idempleado", IDEmpleado)
             comand999.Parameters.AddWithValue("@cli", If(Cli, ""))
             comand999.Parameters.AddWithValue("@empresa", If(valorEmpresa, ""))
             comand999.Parameters.AddWithValue("@centro", If(valorCentro, ""))
