@@ -342,7 +342,7 @@ Partial Public Class presenciassincontrato
                 cmd3c.Parameters.AddWithValue("@idcliente", TextBox11VPETTSC.Text)
             End If
             If ComboBox3VPETTSC.Text <> "" Then
-                cmd3c.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+                cmd3c.Parameters.AddWithValue("@idsubcliente", CLI2)
             End If
 
             Dim dac As New SqlDataAdapter(cmd3c)
@@ -700,12 +700,12 @@ Partial Public Class presenciassincontrato
                                                     where id = @id ", ConexionPrivavia)
                         Dim da5 As New SqlDataAdapter(cmd5)
                         Dim dt5 As New DataTable
-                        cmd5.Parameters.AddWithValue("@trabajador", Convert.ToString(ResTraPeticion))
-                        cmd5.Parameters.AddWithValue("@idtrabajador", Convert.ToString(ResIdTraPeticion))
+                        cmd5.Parameters.AddWithValue("@trabajador", ResTraPeticion)
+                        cmd5.Parameters.AddWithValue("@idtrabajador", ResIdTraPeticion)
                         cmd5.Parameters.AddWithValue("@dni", If(DNI, ""))
-                        cmd5.Parameters.AddWithValue("@antiguedad", Convert.ToString(VarAntiguedad))
+                        cmd5.Parameters.AddWithValue("@antiguedad", VarAntiguedad)
                         cmd5.Parameters.AddWithValue("@codigoorden", Convert.ToString(Varcodigonum))
-                        cmd5.Parameters.AddWithValue("@codigonfc", Convert.ToString(stcodigoNFC))
+                        cmd5.Parameters.AddWithValue("@codigonfc", stcodigoNFC)
                         cmd5.Parameters.AddWithValue("@id", Convert.ToString(IDpc))
                         cmd5.Parameters.AddWithValue("@param1", numOrden0)
                         da5.Fill(dt5)
@@ -738,7 +738,7 @@ Partial Public Class presenciassincontrato
                     Dim cmd3 As New SqlCommand("SELECT CSEMPRESA,CSIDCLIENTE,CSCENTRO FROM PRIVAVIA.dbo.CONSUBCLIENTE
                     where CSIDCLIENTE = @idcliente and CSCENTRO = @centro and CSEMPRESA = @empresa",
                                  ConexionPrivavia)
-                    cmd3.Parameters.AddWithValue("@idcliente", Convert.ToString(CliTraMensual))
+                    cmd3.Parameters.AddWithValue("@idcliente", CliTraMensual)
                     cmd3.Parameters.AddWithValue("@centro", rescentro)
                     cmd3.Parameters.AddWithValue("@empresa", resempresa)
                     Dim da3 As New SqlDataAdapter(cmd3)
@@ -784,8 +784,8 @@ Partial Public Class presenciassincontrato
             Dim cmd3X1 As New SqlCommand("select trtelefmovil,trnombre,trnif from trabajador
                                                     where trtrabajador = @trabajador and trempresa = @empresa",
                                  ConexionSYDANIA)
-            cmd3X1.Parameters.AddWithValue("@trabajador", Convert.ToString(ResIdTraPeticion))
-            cmd3X1.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
+            cmd3X1.Parameters.AddWithValue("@trabajador", ResIdTraPeticion)
+            cmd3X1.Parameters.AddWithValue("@empresa", valorEmpresaPS)
             Dim da3X1 As New SqlDataAdapter(cmd3X1)
             Dim dt3X1 As New DataTable
             da3X1.Fill(dt3X1)
@@ -954,7 +954,7 @@ tacahtml:
                 cmd3p.Parameters.AddWithValue("@idcliente", TextBox11VPETTSC.Text)
             End If
             If ComboBox3VPETTSC.Text <> "" Then
-                cmd3p.Parameters.AddWithValue("@idsubcliente", Convert.ToString(CLI2))
+                cmd3p.Parameters.AddWithValue("@idsubcliente", CLI2)
             End If
 
             Dim dap As New SqlDataAdapter(cmd3p)

@@ -30,8 +30,8 @@ Partial Public Class presenciassincontrato
                 Dim cmd As SqlCommand = New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES
                                     WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' ORDER BY CLNOMBRE", ConexionSYDANIA)
-                cmd.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                cmd.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                cmd.Parameters.AddWithValue("@centro", valorCentroPS)
                 cmd.Parameters.AddWithValue("@texto", TextBox8VPETTSC.Text)
 
                 Dim cargalistbox As DataTable = New DataTable
@@ -72,7 +72,7 @@ Partial Public Class presenciassincontrato
                     ' at least one assigned client before the name search runs.
                     Dim cmd As SqlCommand = New SqlCommand("select clcodigo,clcentro, EMPRESA,centro from PRIVAVIA.dbo.DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo and clcentro = CENTRO 
                     where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    cmd.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    cmd.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     Dim adapter As SqlDataAdapter = New SqlDataAdapter(cmd)
                     Dim DTclientes As DataTable = New DataTable
 
@@ -99,10 +99,10 @@ Partial Public Class presenciassincontrato
                     inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' and IDEMPLEADO = @idempleado ORDER BY CLNOMBRE", ConexionPrivavia)
-                    cmd2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                    cmd2.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                    cmd2.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                    cmd2.Parameters.AddWithValue("@centro", valorCentroPS)
                     cmd2.Parameters.AddWithValue("@texto", TextBox8VPETTSC.Text)
-                    cmd2.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    cmd2.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                     Dim DT2 As DataTable = New DataTable
                     Dim DA2 As SqlDataAdapter = New SqlDataAdapter(cmd2)
@@ -130,8 +130,8 @@ Partial Public Class presenciassincontrato
                 where (clientes.clbloqueado = N'N') and CLEMPRESA = @empresa AND CLCENTRO = @centro
                                 and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
                     Dim cmd = New SqlCommand(comand, ConexionPrivavia)
-                    cmd.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                    cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                    cmd.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                    cmd.Parameters.AddWithValue("@centro", valorCentroPS)
                     ' The department id is trimmed so stray spaces do not break the equality
                     ' match.
                     cmd.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
@@ -158,8 +158,8 @@ Partial Public Class presenciassincontrato
 				        inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) ORDER BY CLNOMBRE", ConexionPrivavia)
-                    cmd2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                    cmd2.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                    cmd2.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                    cmd2.Parameters.AddWithValue("@centro", valorCentroPS)
                     cmd2.Parameters.AddWithValue("@texto", TextBox8VPETTSC.Text)
                     cmd2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
 

@@ -155,7 +155,7 @@ Partial Public Class presenciassincontrato
         ' simply leaves it unused.
         Dim Comando As New SqlClient.SqlCommand(sentencia, ConnectionBBDD)
         Comando.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        Comando.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        Comando.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt As New DataTable
         Dim da As New SqlClient.SqlDataAdapter(Comando)
         Try
@@ -263,7 +263,7 @@ Partial Public Class presenciassincontrato
         ' centres listed are those of the first company in the list.
         Comando2.Parameters.AddWithValue("@empresa", Convert.ToString(empresaSeleccionada))
         Comando2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        Comando2.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        Comando2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt2 As New DataTable
         Dim da2 As New SqlClient.SqlDataAdapter(Comando2)
         Try
@@ -375,9 +375,9 @@ Partial Public Class presenciassincontrato
         Me.Cursor = Cursors.WaitCursor
         Dim sentencia As String = "SELECT TRNUMSS,TRNOMBRECOMPLETO,trnif FROM dbo.Trabajador WHERE TRTRABAJADOR = @trabajador and trEMPRESA = @empresa AND trCENTRO = @centro"
         Dim Comando As New SqlClient.SqlCommand(sentencia, ConexionSYDANIA)
-        Comando.Parameters.AddWithValue("@trabajador", Convert.ToString(ResIdTraPeticion))
-        Comando.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-        Comando.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+        Comando.Parameters.AddWithValue("@trabajador", ResIdTraPeticion)
+        Comando.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+        Comando.Parameters.AddWithValue("@centro", valorCentroPS)
         Dim dt As New DataTable
         Dim da As New SqlClient.SqlDataAdapter(Comando)
         Try

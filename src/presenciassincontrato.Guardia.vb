@@ -70,7 +70,7 @@ Partial Public Class presenciassincontrato
         ' Both parameters are added to every command, and each query text uses at most one of
         ' them.
         cm.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cm.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cm.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dbd As New DataTable
         Dim da2 As New SqlDataAdapter(cm)
         Try
@@ -172,7 +172,7 @@ Partial Public Class presenciassincontrato
 
         Dim cm2 As New SqlCommand(candw, ctw)
         cm2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cm2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cm2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dba As New DataTable
         Dim da2a As New SqlDataAdapter(cm2)
         Try
@@ -316,7 +316,7 @@ Partial Public Class presenciassincontrato
         End If
         Dim cm2 As New SqlCommand(cand, ctw)
         cm2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cm2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cm2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dba As New DataTable
         Dim da2a As New SqlDataAdapter(cm2)
         Try

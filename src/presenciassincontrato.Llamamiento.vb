@@ -384,8 +384,8 @@ Partial Public Class presenciassincontrato
          AND fechainicio = @desde and TIPOCONTRATO = 'DIARIO DE CONTRATO' 
          AND IDTRABAJADOR = @idtrabajador
          AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
-                                sentenciaPCT.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                                sentenciaPCT.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                                sentenciaPCT.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                                sentenciaPCT.Parameters.AddWithValue("@centro", valorCentroPS)
                                 sentenciaPCT.Parameters.AddWithValue("@desde", Convert.ToString(desde))
                                 sentenciaPCT.Parameters.AddWithValue("@idtrabajador", idtra)
                                 adaptadorPCT = New SqlDataAdapter(sentenciaPCT)
@@ -528,7 +528,7 @@ Partial Public Class presenciassincontrato
                             MsgBox("No se ha seleccionado ninguna petición con trabajador", MsgBoxStyle.Critical)
                             Me.Cursor = Cursors.Default
                         Else
-                            Dim elfecha As DateTime = Convert.ToDateTime(fechaminima)
+                            Dim elfecha As DateTime = fechaminima
                             ' Mid converts the DateTime to text with the current culture.
                             ' Positions 1–2, 4–5 and 7–10 are day, month and year only under a
                             ' dd/MM/yyyy culture.
@@ -547,8 +547,8 @@ Partial Public Class presenciassincontrato
                             Dim adaptadorempresa As SqlDataAdapter
                             sentenciaEmpresa = New SqlCommand("SELECT trnombre FROM trabajador where trempresa = @empresa  AND trCENTRO = @centro
         and trtrabajador = @idtrabajador", ConexionSYDANIA)
-                            sentenciaEmpresa.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                            sentenciaEmpresa.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                            sentenciaEmpresa.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                            sentenciaEmpresa.Parameters.AddWithValue("@centro", valorCentroPS)
                             sentenciaEmpresa.Parameters.AddWithValue("@idtrabajador", idtra)
                             tablaempresa = New DataTable
                             adaptadorempresa = New SqlDataAdapter(sentenciaEmpresa)
@@ -737,7 +737,7 @@ Partial Public Class presenciassincontrato
                                 ' deleted before the new row is inserted. Fill is used only to
                                 ' execute the statement.
                                 sentenciaEliminarDuplicadoDocs = New SqlCommand("DELETE FROM DOCUMENTOS WHERE DSDOCUMENTO IS NULL and DSNOMBREDOC = @nombredoc", ConexionPrivavia)
-                                sentenciaEliminarDuplicadoDocs.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
+                                sentenciaEliminarDuplicadoDocs.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
                                 adaptadorELiminarDuplicadoDocs = New SqlDataAdapter(sentenciaEliminarDuplicadoDocs)
                                 tablaEliminarDuplicadoDocs = New DataTable
                                 adaptadorELiminarDuplicadoDocs.Fill(tablaEliminarDuplicadoDocs)
@@ -755,7 +755,7 @@ Partial Public Class presenciassincontrato
                             Dim tablaNonedoc As DataTable
                             Dim AldorNonedoc As SqlDataAdapter
                             sentenciaNoneDoc = New SqlCommand("select * from  documentos  where DSNOMBREDOC = @nombredoc", ConexionPrivavia)
-                            sentenciaNoneDoc.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
+                            sentenciaNoneDoc.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
                             AldorNonedoc = New SqlDataAdapter(sentenciaNoneDoc)
                             tablaNonedoc = New DataTable
 
@@ -775,7 +775,7 @@ Partial Public Class presenciassincontrato
                                 Dim adaptador_PRIMERUPDATE As SqlDataAdapter
 
                                 sentencia_PRIMERUPDATE = New SqlCommand("UPDATE  documentos SET DSCONTADOR = '1' where DSNOMBREDOC = @nombredoc", ConexionPrivavia)
-                                sentencia_PRIMERUPDATE.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
+                                sentencia_PRIMERUPDATE.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
                                 adaptador_PRIMERUPDATE = New SqlDataAdapter(sentencia_PRIMERUPDATE)
                                 tabla_PRIMERUPDATE = New DataTable
 
@@ -798,11 +798,11 @@ Partial Public Class presenciassincontrato
             ,@idcliente,@fechafin,@fechaacc)", ConexionPrivavia)
                             sentenciaInsertDocumento.Parameters.AddWithValue("@fechaini", fechainicio)
                             sentenciaInsertDocumento.Parameters.AddWithValue("@idtrabajador", idtra)
-                            sentenciaInsertDocumento.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
-                            sentenciaInsertDocumento.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
-                            sentenciaInsertDocumento.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                            sentenciaInsertDocumento.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
-                            sentenciaInsertDocumento.Parameters.AddWithValue("@idcliente", Convert.ToString(CliTraMensual))
+                            sentenciaInsertDocumento.Parameters.AddWithValue("@idempleado", IDEmpleado)
+                            sentenciaInsertDocumento.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
+                            sentenciaInsertDocumento.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                            sentenciaInsertDocumento.Parameters.AddWithValue("@centro", valorCentroPS)
+                            sentenciaInsertDocumento.Parameters.AddWithValue("@idcliente", CliTraMensual)
                             sentenciaInsertDocumento.Parameters.AddWithValue("@fechafin", fechafin)
                             sentenciaInsertDocumento.Parameters.AddWithValue("@fechaacc", Convert.ToString(fechaDoc))
 
@@ -825,7 +825,7 @@ Partial Public Class presenciassincontrato
                             ' again by its file name, among the rows with no stored PDF yet.
                             sentenciaRecogeIdDocumento = New SqlCommand("SELECT DSID FROM DOCUMENTOS
         WHERE DSNOMBREDOC = @nombredoc AND DSDOCUMENTO IS NULL ", ConexionPrivavia)
-                            sentenciaRecogeIdDocumento.Parameters.AddWithValue("@nombredoc", Convert.ToString(PorraDoc) & ".pdf")
+                            sentenciaRecogeIdDocumento.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
                             adaptadorRecogeIdDocumento = New SqlDataAdapter(sentenciaRecogeIdDocumento)
                             tablaRecogerIdDocumento = New DataTable
                             Try
@@ -876,7 +876,7 @@ Partial Public Class presenciassincontrato
                                 sentenciaDetalle.Parameters.AddWithValue("@idpeticion", Convert.ToString(estepc))
                                 sentenciaDetalle.Parameters.AddWithValue("@idtrabajador", idtra)
                                 sentenciaDetalle.Parameters.AddWithValue("@fechamov", Convert.ToString(fechaDoc))
-                                sentenciaDetalle.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                                sentenciaDetalle.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                                 adaptadorDetlle = New SqlDataAdapter(sentenciaDetalle)
                                 tablaDetalle = New DataTable

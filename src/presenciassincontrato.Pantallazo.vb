@@ -266,7 +266,7 @@ Partial Public Class presenciassincontrato
             Next
 
 
-            Dim dias As Long = DateDiff(DateInterval.Day, CDate(primerdiasc), CDate(ultimodiasc)) + 1
+            Dim dias As Long = DateDiff(DateInterval.Day, primerdiasc, ultimodiasc) + 1
             If dias <= 0 Or dias > 31 Then
                 MsgBox("Las fechas no son correctas", vbCritical)
                 VarDeVuelta = 0
@@ -334,8 +334,8 @@ Partial Public Class presenciassincontrato
          AND fechainicio = @fecha and TIPOCONTRATO = 'DIARIO DE CONTRATO' 
          AND IDTRABAJADOR = @trabajador
          AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)", ConexionPrivavia)
-                    sqlCommand001.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                    sqlCommand001.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                    sqlCommand001.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                    sqlCommand001.Parameters.AddWithValue("@centro", valorCentroPS)
                     sqlCommand001.Parameters.AddWithValue("@fecha", Convert.ToString(ll0))
                     sqlCommand001.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
                     Dim sqlDaa001 As New SqlClient.SqlDataAdapter(sqlCommand001)
@@ -452,7 +452,7 @@ Partial Public Class presenciassincontrato
                 Return
             End If
 
-            Dim fechaauxiliar As Date = CDate(primerdiasc)
+            Dim fechaauxiliar As Date = primerdiasc
             Dim FSINICIO2 As String = Mid(primerdiasc, 1, 2)
             Dim FSINICIO3 As String = Mid(primerdiasc, 4, 2)
             Dim FSINICIO4 As String = Mid(primerdiasc, 7, 4)
@@ -466,8 +466,8 @@ Partial Public Class presenciassincontrato
             'saco el nombre del trabajador
             Dim sqlCommand010 As New SqlClient.SqlCommand("SELECT trnombre FROM trabajador where trempresa = @empresa  AND trCENTRO = @centro
             and trtrabajador = @trabajador", ConexionSYDANIA)
-            sqlCommand010.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-            sqlCommand010.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+            sqlCommand010.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+            sqlCommand010.Parameters.AddWithValue("@centro", valorCentroPS)
             sqlCommand010.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
             Dim sqlTable010 As New System.Data.DataTable
             Dim sqlDaa010 As New SqlClient.SqlDataAdapter(sqlCommand010)
@@ -633,11 +633,11 @@ Partial Public Class presenciassincontrato
             ,@cliente,@fechafin,@fechaacc,@whatsapp)", ConexionPrivavia)
             sqlComando3.Parameters.AddWithValue("@fechaini", fechacabecera)
             sqlComando3.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
-            sqlComando3.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+            sqlComando3.Parameters.AddWithValue("@empleado", IDEmpleado)
             sqlComando3.Parameters.AddWithValue("@nombredoc", PorraDoc & ".pdf")
-            sqlComando3.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-            sqlComando3.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
-            sqlComando3.Parameters.AddWithValue("@cliente", Convert.ToString(CliTraMensual))
+            sqlComando3.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+            sqlComando3.Parameters.AddWithValue("@centro", valorCentroPS)
+            sqlComando3.Parameters.AddWithValue("@cliente", CliTraMensual)
             sqlComando3.Parameters.AddWithValue("@fechafin", fechacabecerafinal)
             sqlComando3.Parameters.AddWithValue("@fechaacc", LaFechaServer)
             sqlComando3.Parameters.AddWithValue("@whatsapp", respuesta)
@@ -670,12 +670,12 @@ Partial Public Class presenciassincontrato
             Dim nfirma As String = ""
             If respuesta = "0" Then
                 Dim respons As System.Net.HttpWebRequest
-                respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=A")
+                respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(valorEmpresaPS) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=A")
                 nfirma = "A"
                 respons.GetResponse().Close()
             Else
                 Dim respons As System.Net.HttpWebRequest
-                respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(Convert.ToString(valorEmpresaPS)) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=R")
+                respons = System.Net.WebRequest.Create(My.Settings.ServidorWeb & "/Trabajador/uploadfirmawhatsapp_empresa.php?debug&Empresa=" & Uri.EscapeDataString(valorEmpresaPS) & "&IDDocumento=" & Uri.EscapeDataString(ID_Documento) & "&IDTrabajador=" & Uri.EscapeDataString(IDTRABAJADOR) & "&Estado=R")
                 nfirma = "R"
                 respons.GetResponse().Close()
             End If
@@ -693,7 +693,7 @@ Partial Public Class presenciassincontrato
                 sqlComando4.Parameters.AddWithValue("@idpeticion", Convert.ToString(DATE_PASA))
                 sqlComando4.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
                 sqlComando4.Parameters.AddWithValue("@fechamov", LaFechaServer)
-                sqlComando4.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+                sqlComando4.Parameters.AddWithValue("@empleado", IDEmpleado)
                 Dim sqlDaa4 As New SqlClient.SqlDataAdapter(sqlComando4)
                 Dim sqlTabla4 As New System.Data.DataTable
                 Try
@@ -722,7 +722,7 @@ Partial Public Class presenciassincontrato
                     Dim sqlComandod As New SqlClient.SqlCommand("insert into FECHASASOCIADASTRA ( FIIDTRABAJADOR,FIEMPRESA,fidesde,fihasta,ficausa )
                     values (@trabajador,@empresa,@desde,@hasta,'RECHAZO DE LLAMAMIENTO')", ConexionPrivavia)
                     sqlComandod.Parameters.AddWithValue("@trabajador", IDTRABAJADOR)
-                    sqlComandod.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
+                    sqlComandod.Parameters.AddWithValue("@empresa", valorEmpresaPS)
                     sqlComandod.Parameters.AddWithValue("@desde", fechacabecera)
                     sqlComandod.Parameters.AddWithValue("@hasta", fechacabecerafinal)
                     Dim sqlDaad As New SqlClient.SqlDataAdapter(sqlComandod)

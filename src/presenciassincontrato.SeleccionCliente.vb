@@ -51,12 +51,10 @@ Partial Public Class presenciassincontrato
                     inner join PRIVAVIA.dbo.DETALLEEMPLEADOS On EMPRESA = clempresa And IDCLIENTE = clcodigo And clcentro = CENTRO
                     WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                                     AND CLCODIGO = @codigo and IDEMPLEADO = @empleado ORDER BY CLNOMBRE", ConexionPrivavia)
-                        ' Convert.ToString turns Nothing into an empty string, so the parameter
-                        ' always has a value.
-                        sqll.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                        sqll.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                        sqll.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                        sqll.Parameters.AddWithValue("@centro", valorCentroPS)
                         sqll.Parameters.AddWithValue("@codigo", TextBox11VPETTSC.Text)
-                        sqll.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+                        sqll.Parameters.AddWithValue("@empleado", IDEmpleado)
                         Dim dt As New DataTable
                         Dim da As New SqlDataAdapter(sqll)
                         Try
@@ -88,8 +86,8 @@ Partial Public Class presenciassincontrato
                                 and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)"
 
                         Dim sqllcond As New SqlCommand(dptocond, ConexionPrivavia)
-                        sqllcond.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                        sqllcond.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                        sqllcond.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                        sqllcond.Parameters.AddWithValue("@centro", valorCentroPS)
                         ' The department id is trimmed so padding does not stop DPTO from
                         ' matching.
                         sqllcond.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
@@ -122,8 +120,8 @@ Partial Public Class presenciassincontrato
 				        inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                         WHERE (clientes.clbloqueado = N'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                         AND CLCODIGO = @codigo and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) ORDER BY CLNOMBRE", ConexionPrivavia)
-                        sqllconda.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                        sqllconda.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                        sqllconda.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                        sqllconda.Parameters.AddWithValue("@centro", valorCentroPS)
                         sqllconda.Parameters.AddWithValue("@codigo", TextBox11VPETTSC.Text)
                         sqllconda.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
                         Dim dtconda As New DataTable
@@ -156,8 +154,8 @@ Partial Public Class presenciassincontrato
 				        inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
                         WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @empresa AND CLCENTRO = @centro 
                         AND CLCODIGO = @codigo and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) ", ConexionSYDANIA)
-                        sql1.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-                        sql1.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+                        sql1.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+                        sql1.Parameters.AddWithValue("@centro", valorCentroPS)
                         sql1.Parameters.AddWithValue("@codigo", TextBox11VPETTSC.Text)
                         sql1.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
 
@@ -202,8 +200,8 @@ Partial Public Class presenciassincontrato
             ' A null Cli is sent as an empty string. A parameter whose value is Nothing would
             ' count as not supplied and make the command fail.
             sqla.Parameters.AddWithValue("@cli", If(Cli, ""))
-            sqla.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-            sqla.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+            sqla.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+            sqla.Parameters.AddWithValue("@centro", valorCentroPS)
             Dim daa As New SqlDataAdapter(sqla)
             Dim dta As New DataTable
 
@@ -247,8 +245,8 @@ Partial Public Class presenciassincontrato
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where  idcliente = @cli and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
             sqll.Parameters.AddWithValue("@cli", If(Cli, ""))
-            sqll.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-            sqll.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+            sqll.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+            sqll.Parameters.AddWithValue("@centro", valorCentroPS)
             Dim da As New SqlDataAdapter(sqll)
             Dim dt As New DataTable
             Try
@@ -299,8 +297,8 @@ Partial Public Class presenciassincontrato
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
         sql.Parameters.AddWithValue("@cli", If(Cli, ""))
-        sql.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-        sql.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+        sql.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+        sql.Parameters.AddWithValue("@centro", valorCentroPS)
         Dim da1 As New SqlDataAdapter(sql)
         Dim dt1 As New DataTable
         Try
@@ -341,8 +339,8 @@ Partial Public Class presenciassincontrato
             (trabajador.trnombrecompleto like N'%' + @nombre + N'%') and trempresa = @empresa  AND trCENTRO = @centro
             ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
             sqla.Parameters.AddWithValue("@nombre", TextBox2VPETTSC.Text)
-            sqla.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaPS))
-            sqla.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroPS))
+            sqla.Parameters.AddWithValue("@empresa", valorEmpresaPS)
+            sqla.Parameters.AddWithValue("@centro", valorCentroPS)
 
             Dim dta As New DataTable
             Dim daa As New SqlDataAdapter(sqla)
