@@ -341,7 +341,7 @@ cyway:
             TOTALHORAS = "0"
         End If
 
-        Label12PREP.Text = Convert.ToString(TOTALHORAS)
+        Label12PREP.Text = TOTALHORAS
 
         Dim hor(2) As String
         Dim decimales As Object
@@ -352,7 +352,7 @@ cyway:
         ' from stopping the load.
         If TOTALHORAS > 0 Then
             Dim ss As String
-            ss = Convert.ToString(TOTALHORAS)
+            ss = TOTALHORAS
 
             hor = Split(ss, ",")
             Dim hor1 As String = hor(0)

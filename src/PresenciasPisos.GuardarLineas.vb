@@ -325,7 +325,7 @@ Partial Public Class PresenciasPisos
                     dgcm.Parameters.AddWithValue("@idpeticion", ResID)
                     dgcm.Parameters.AddWithValue("@observaciones", Convert.ToString(Varobserva))
                     dgcm.Parameters.AddWithValue("@conciliado", Convert.ToString(vliCR))
-                    dgcm.Parameters.AddWithValue("@plinea", Convert.ToString(VarLinea))
+                    dgcm.Parameters.AddWithValue("@plinea", VarLinea)
                     dgcm.Parameters.AddWithValue("@anovacaciones", Convert.ToString(anovacas))
                     dgcm.Parameters.AddWithValue("@param1", vcvmt)
                     dgcm.Parameters.AddWithValue("@param2", cpd)
@@ -470,12 +470,12 @@ Partial Public Class PresenciasPisos
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        Label12PREP.Text = Convert.ToString(sumahoras)
+        Label12PREP.Text = sumahoras
         ' Rounds the hours to a quarter, splitting on a comma as the decimal separator. "7,33"
         ' gives 7.25 and "7,95" gives 8.0.
         If sumahoras > 0 Then
             Dim val111 As String
-            val111 = Convert.ToString(sumahoras)
+            val111 = sumahoras
             Dim horas() As String = Split(val111, ",")
             Dim parteEntera As String = horas(0)
             Dim parteDecimal As Object
