@@ -704,7 +704,7 @@ Partial Public Class presenciassincontrato
                         cmd5.Parameters.AddWithValue("@idtrabajador", ResIdTraPeticion)
                         cmd5.Parameters.AddWithValue("@dni", If(DNI, ""))
                         cmd5.Parameters.AddWithValue("@antiguedad", VarAntiguedad)
-                        cmd5.Parameters.AddWithValue("@codigoorden", Convert.ToString(Varcodigonum))
+                        cmd5.Parameters.AddWithValue("@codigoorden", Varcodigonum)
                         cmd5.Parameters.AddWithValue("@codigonfc", stcodigoNFC)
                         cmd5.Parameters.AddWithValue("@id", Convert.ToString(IDpc))
                         cmd5.Parameters.AddWithValue("@param1", numOrden0)

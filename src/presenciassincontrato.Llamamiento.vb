@@ -804,7 +804,7 @@ Partial Public Class presenciassincontrato
                             sentenciaInsertDocumento.Parameters.AddWithValue("@centro", valorCentroPS)
                             sentenciaInsertDocumento.Parameters.AddWithValue("@idcliente", CliTraMensual)
                             sentenciaInsertDocumento.Parameters.AddWithValue("@fechafin", fechafin)
-                            sentenciaInsertDocumento.Parameters.AddWithValue("@fechaacc", Convert.ToString(fechaDoc))
+                            sentenciaInsertDocumento.Parameters.AddWithValue("@fechaacc", fechaDoc)
 
                             adaptadorInsertDocumento = New SqlDataAdapter(sentenciaInsertDocumento)
                             tablaInsertDocumento = New DataTable
@@ -875,7 +875,7 @@ Partial Public Class presenciassincontrato
                                 sentenciaDetalle.Parameters.AddWithValue("@iddocumento", IdDocInsertado)
                                 sentenciaDetalle.Parameters.AddWithValue("@idpeticion", Convert.ToString(estepc))
                                 sentenciaDetalle.Parameters.AddWithValue("@idtrabajador", idtra)
-                                sentenciaDetalle.Parameters.AddWithValue("@fechamov", Convert.ToString(fechaDoc))
+                                sentenciaDetalle.Parameters.AddWithValue("@fechamov", fechaDoc)
                                 sentenciaDetalle.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                                 adaptadorDetlle = New SqlDataAdapter(sentenciaDetalle)
