@@ -210,7 +210,7 @@ Public Class ImortarPedido
                         Case "PisosETT"
                             Dpto = "PisosETT"
                     End Select
-                    Dim Fecha_Hoy = CStr(Mid(DateTime.Now, 1, 10))
+                    Dim Fecha_Hoy = Mid(DateTime.Now, 1, 10)
                     TextBox5.Text = TextBox5.Text.ToUpper
                     For ccc As Object = 1 To NOVOCANTIDAD Step 1
                         Dim buscadorNUEVA As New SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", conexion, transaccion)
