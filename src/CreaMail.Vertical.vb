@@ -107,14 +107,14 @@ Partial Public Class CreaMail
             e.Graphics.DrawImage(PictureBox1.Image, 10, 10, 150, 75)
 
             If tb.Rows.Count > 0 Then
-            Dim cvx3 As String = Mid(tb.Rows(0)("fechainicio"), 1, 2)
-            Dim mex3 As String = Mid(tb.Rows(0)("fechainicio"), 4, 2)
-            Dim anx3 As String = Mid(tb.Rows(0)("fechainicio"), 7, 4)
-            USUARIOTXT = cvx3 & "/" & mex3 & "/" & anx3
-            Dim dni2 As String = Mid(tb.Rows(0)("fechafin"), 1, 2)
-            Dim doc2 As String = Mid(tb.Rows(0)("fechafin"), 4, 2)
-            Dim emp2 As String = Mid(tb.Rows(0)("fechafin"), 7, 4)
-            USUARIOTXT2 = dni2 & "/" & doc2 & "/" & emp2
+            Dim dia11 As String = Mid(tb.Rows(0)("fechainicio"), 1, 2)
+            Dim mes11 As String = Mid(tb.Rows(0)("fechainicio"), 4, 2)
+            Dim ano11 As String = Mid(tb.Rows(0)("fechainicio"), 7, 4)
+            USUARIOTXT = dia11 & "/" & mes11 & "/" & ano11
+            Dim dia22 As String = Mid(tb.Rows(0)("fechafin"), 1, 2)
+            Dim mes22 As String = Mid(tb.Rows(0)("fechafin"), 4, 2)
+            Dim ano22 As String = Mid(tb.Rows(0)("fechafin"), 7, 4)
+            USUARIOTXT2 = dia22 & "/" & mes22 & "/" & ano22
 
             ' DiasSemanal is the number of day boundaries from USUARIOTXT to USUARIOTXT2. For
             ' example, the 1st to the 3rd of the same month gives 2.
@@ -165,10 +165,10 @@ Partial Public Class CreaMail
                 End If
                 ' The date column comes from each row's own fechainicio, since mode 1 spans
                 ' several dates.
-                Dim cvx31 As String = Mid(tb.Rows(i)("fechainicio"), 1, 2)
-                Dim mex31 As String = Mid(tb.Rows(i)("fechainicio"), 4, 2)
-                Dim anx31 As String = Mid(tb.Rows(i)("fechainicio"), 7, 4)
-                USUARIOTXT = cvx31 & "/" & mex31 & "/" & anx31
+                Dim diaInicio As String = Mid(tb.Rows(i)("fechainicio"), 1, 2)
+                Dim mesInicio As String = Mid(tb.Rows(i)("fechainicio"), 4, 2)
+                Dim anoInicio As String = Mid(tb.Rows(i)("fechainicio"), 7, 4)
+                USUARIOTXT = diaInicio & "/" & mesInicio & "/" & anoInicio
                 e.Graphics.DrawString(tb.Rows(i)("TRABAJADOR"), fuente9, Brushes.Black, z + 70, y - 20)
                 e.Graphics.DrawString(tb.Rows(i)("CATEGORIA"), fuente4, Brushes.Black, z + 340, y - 20)
                 e.Graphics.DrawString(tb.Rows(i)("HORAENTRADA"), fuente9, Brushes.Black, z + 450, y - 20)
