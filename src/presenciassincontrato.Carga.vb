@@ -148,7 +148,7 @@ Partial Public Class presenciassincontrato
         End If
 
 
-        Dim empleadosautorizados As String = ""
+        Dim empresasAutorizadas As String = ""
 
 
         ' Both parameters are added whichever query was chosen. A query that does not use one
@@ -170,10 +170,10 @@ Partial Public Class presenciassincontrato
         If varAutorizado = "N" Then
             If dt.Rows.Count > 1 Then
                 For CAV = 0 To dt.Rows.Count - 1
-                    If empleadosautorizados = "" Then
-                        empleadosautorizados = Convert.ToString(dt.Rows(CAV)("EMPRESA"))
+                    If empresasAutorizadas = "" Then
+                        empresasAutorizadas = Convert.ToString(dt.Rows(CAV)("EMPRESA"))
                     Else
-                        empleadosautorizados = empleadosautorizados + "," + Convert.ToString(dt.Rows(CAV)("EMPRESA"))
+                        empresasAutorizadas = empresasAutorizadas + "," + Convert.ToString(dt.Rows(CAV)("EMPRESA"))
                     End If
                 Next
             End If

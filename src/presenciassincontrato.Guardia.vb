@@ -39,7 +39,7 @@ Partial Public Class presenciassincontrato
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        Dim ddd As String = ""
+        Dim sentencia As String = ""
         'miramos si el empleado es coordinador
         If varAutorizado = "N" Then
             ' With guard on, users with varAutorizado "N" get every company held by anyone in
@@ -47,26 +47,26 @@ Partial Public Class presenciassincontrato
             ' only their own companies. Any other varAutorizado value sees all companies.
             ' Companies 2, 7, 8 and 0 are always left out.
             If CheckBoxguardia.Checked Then
-                ddd = "SELECT DETALLEEMPLEADOS.EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                sentencia = "SELECT DETALLEEMPLEADOS.EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on DETALLEEMPLEADOS.EMPRESA = epempresa
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA not in (2,7,8,0) and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
          group by DETALLEEMPLEADOS.EMPRESA,epnombre order by DETALLEEMPLEADOS.EMPRESA desc"
             Else
-                ddd = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                sentencia = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on EMPRESA = epempresa
         where EMPRESA not in (2,7,8,0) and IDEMPLEADO = @idempleado 
          group by EMPRESA,epnombre order by EMPRESA desc"
             End If
 
         Else
-            ddd = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
+            sentencia = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
         where epempresa not in (2,7,8,0) 
         group by epempresa,epnombre order by epempresa desc"
         End If
 
-        Dim motivoparo As String = ""
-        Dim cm As New SqlCommand(ddd, ctw)
+        Dim empresasAutorizadas As String = ""
+        Dim cm As New SqlCommand(sentencia, ctw)
         ' Both parameters are added to every command, and each query text uses at most one of
         ' them.
         cm.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
@@ -88,10 +88,10 @@ Partial Public Class presenciassincontrato
             ' 9, 5 and 1 give "9,5,1".
             If dbd.Rows.Count > 1 Then
                 For x = 0 To dbd.Rows.Count - 1
-                    If motivoparo = "" Then
-                        motivoparo = Convert.ToString(dbd.Rows(x).Item("EMPRESA"))
+                    If empresasAutorizadas = "" Then
+                        empresasAutorizadas = Convert.ToString(dbd.Rows(x).Item("EMPRESA"))
                     Else
-                        motivoparo = motivoparo & "," & Convert.ToString(dbd.Rows(x).Item("EMPRESA"))
+                        empresasAutorizadas = empresasAutorizadas & "," & Convert.ToString(dbd.Rows(x).Item("EMPRESA"))
                     End If
                 Next
             End If
@@ -99,10 +99,10 @@ Partial Public Class presenciassincontrato
         ListBoxempguvPS.Items.Clear()
         ListBoxempguvPS.ForeColor = Color.White
         For x As Integer = 0 To dbd.Rows.Count - 1
-            Dim solitos As New listavvr()
-            solitos.CampoVisible = Convert.ToString(dbd.Rows(x).Item("epnombre"))
-            solitos.CampoOculto = Convert.ToString(dbd.Rows(x).Item("EMPRESA"))
-            ListBoxempguvPS.Items.Add(solitos)
+            Dim ListEmpGVar As New listavvr()
+            ListEmpGVar.CampoVisible = Convert.ToString(dbd.Rows(x).Item("epnombre"))
+            ListEmpGVar.CampoOculto = Convert.ToString(dbd.Rows(x).Item("EMPRESA"))
+            ListBoxempguvPS.Items.Add(ListEmpGVar)
 
             ' Row 0 is read on every pass, so the company and colour always follow the first row.
             ' Because of the descending order, that is the highest company number. With no rows,
@@ -146,31 +146,31 @@ Partial Public Class presenciassincontrato
         AddHandler ListBoxempguvPS.DrawItem, AddressOf ListBoxempguvGC_DrawItem
 
         'llamamos a los centros
-        Dim contehcvv As Object = valorEmpresaPS
+        Dim empresaSeleccionada As Object = valorEmpresaPS
         'miramos si el empleado es coordinador
-        Dim candw As String = ""
+        Dim sentenciactr As String = ""
         If varAutorizado = "N" Then
             If CheckBoxguardia.Checked Then
-                candw = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                sentenciactr = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = DETALLEEMPLEADOS.CENTRO
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA in (" & valorEmpresaPS & ") and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7) 
         group by DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.CENTRO, ctrcentro order by ctrcentro desc"
             Else
-                candw = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                sentenciactr = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = CENTRO
         where EMPRESA in (" & valorEmpresaPS & ") and IDEMPLEADO = @idempleado 
         group by empresa,CENTRO,ctrcentro order by ctrcentro desc"
             End If
 
         Else
-            candw = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+            sentenciactr = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
         inner join DETALLECENTROS ON DETCCENTRO = ctrid
-        where DETCEMPRESA in (" & contehcvv & ") 
+        where DETCEMPRESA in (" & empresaSeleccionada & ") 
         group by ctrid,ctrcentro order by ctrcentro desc"
         End If
 
-        Dim cm2 As New SqlCommand(candw, ctw)
+        Dim cm2 As New SqlCommand(sentenciactr, ctw)
         cm2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         cm2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dba As New DataTable
@@ -185,7 +185,7 @@ Partial Public Class presenciassincontrato
         End Try
         'cargamos la variable que luego usamos en la busqueda de trabajadores 
         Dim matrizcentros(dba.Rows.Count, 10)
-        Dim jls As String = ""
+        Dim varEmpresaSel As String = ""
         Dim fil As Integer = 0
         Dim col As Integer = 0
         ' Centres go into rows 1 upward of matrizcentros, with the company in column 1 and the
@@ -204,16 +204,16 @@ Partial Public Class presenciassincontrato
 
         For y As Integer = 1 To fil Step 1
             If matrizcentros(y, 1) <> "" Then
-                If jls = "" Then
-                    jls = " (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
+                If varEmpresaSel = "" Then
+                    varEmpresaSel = " (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
                 Else
-                    jls = jls & " or (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
+                    varEmpresaSel = varEmpresaSel & " or (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
                 End If
             End If
         Next
         ' For example, two centres give " AND ( (idempleado = '12' and centro = '3' and empresa =
         ' '5') or (idempleado = '12' and centro = '4' and empresa = '5'))".
-        jls = " AND (" & jls & ")"
+        varEmpresaSel = " AND (" & varEmpresaSel & ")"
 
         With ComboBox2VPETTSC
             .DataSource = dba
@@ -246,8 +246,8 @@ Partial Public Class presenciassincontrato
         End If
         valorEmpresaPS = elidPS.CampoOculto
 
-        Dim contehc As String = elidPS.CampoOculto
-        Dim contehcvv As String = elidPS.CampoOculto
+        Dim empresaPulsada As String = elidPS.CampoOculto
+        Dim empresaSeleccionada As String = elidPS.CampoOculto
 
         ComboBox2VPETTSC.Select()
 
@@ -285,25 +285,25 @@ Partial Public Class presenciassincontrato
         End Select
 
         '----------------llamamos a los centros--------------
-        Dim cand As String = ""
+        Dim sentenciactr As String = ""
         If varAutorizado = "N" Then
             If CheckBoxguardia.Checked Then
-                cand = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                sentenciactr = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = DETALLEEMPLEADOS.CENTRO
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
-        where DETALLEEMPLEADOS.EMPRESA in (" & contehc & ") and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
+        where DETALLEEMPLEADOS.EMPRESA in (" & empresaPulsada & ") and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
         group by DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.CENTRO, ctrcentro order by ctrcentro desc"
             Else
-                cand = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                sentenciactr = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = CENTRO
-        where EMPRESA in (" & contehc & ") and IDEMPLEADO = @idempleado 
+        where EMPRESA in (" & empresaPulsada & ") and IDEMPLEADO = @idempleado 
         group by empresa,CENTRO,ctrcentro order by ctrcentro desc"
             End If
 
         Else
-            cand = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+            sentenciactr = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
         inner join DETALLECENTROS ON DETCCENTRO = ctrid
-        where DETCEMPRESA in (" & contehcvv & ") 
+        where DETCEMPRESA in (" & empresaSeleccionada & ") 
         group by ctrid,ctrcentro order by ctrcentro desc"
         End If
 
@@ -314,7 +314,7 @@ Partial Public Class presenciassincontrato
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Exit Sub
         End If
-        Dim cm2 As New SqlCommand(cand, ctw)
+        Dim cm2 As New SqlCommand(sentenciactr, ctw)
         cm2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         cm2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dba As New DataTable
@@ -329,7 +329,7 @@ Partial Public Class presenciassincontrato
         End Try
         'cargamos la variable que luego usamos en la busqueda de trabajadores 
         Dim matrizcentros(dba.Rows.Count, 10)
-        Dim jls As String = ""
+        Dim varEmpresaSel As String = ""
         Dim fil As Integer = 0
         Dim col As Integer = 0
         If varAutorizado = "N" Then
@@ -345,14 +345,14 @@ Partial Public Class presenciassincontrato
         End If
         For y As Integer = 1 To fil Step 1
             If matrizcentros(y, 1) <> "" Then
-                If jls = "" Then
-                    jls = " (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
+                If varEmpresaSel = "" Then
+                    varEmpresaSel = " (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
                 Else
-                    jls = jls & " or (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
+                    varEmpresaSel = varEmpresaSel & " or (idempleado = '" & IDEmpleado & "' and centro = '" & matrizcentros(y, 2) & "' and empresa = '" & matrizcentros(y, 1) & "')"
                 End If
             End If
         Next
-        jls = " AND (" & jls & ")"
+        varEmpresaSel = " AND (" & varEmpresaSel & ")"
 
         With ComboBox2VPETTSC
             .DataSource = dba
@@ -361,7 +361,7 @@ Partial Public Class presenciassincontrato
 
             ' For company 1 the centre is forced to 1 and shown as "Madrid", and valorCentroNP
             ' follows it. Otherwise valorCentroNP takes the first bound centre.
-            If contehc = 1 Then
+            If empresaPulsada = 1 Then
                 .Text = "Madrid"
                 valorCentroNP = "1"
                 ComboBox2VPETTSC.SelectedValue = 1
