@@ -15,7 +15,7 @@ Partial Public Class presenciassincontrato
             ' The centre is read again on every keystroke, so changing the combo box takes effect
             ' on the next character typed.
             valorCentroPS = ComboBox2VPETTSC.SelectedValue
-            Dim parados As Integer = 0
+            Dim primera As Integer = 0
             cadenitaA = ""
 
             ' There are three ways to build the list. Authorised users query all active clients
@@ -23,7 +23,7 @@ Partial Public Class presenciassincontrato
             ' assigned clients or, when CheckBoxguardia is checked, the clients of their
             ' department.
             If varAutorizado = "S" Then
-                parados = 1
+                primera = 1
 
                 ' The typed text is wrapped in % on both sides, so it matches anywhere in the
                 ' name. Any %, _ or [ the user types still acts as a LIKE wildcard.

@@ -35,13 +35,13 @@ Partial Public Class presenciassincontrato
                 ' The centre is reread from the combo, so the lookup uses the current selection
                 ' even if SelectedIndexChanged has not run.
                 valorCentroPS = ComboBox2VPETTSC.SelectedValue
-                Dim cteA As Integer = 0
+                Dim rtdo As Integer = 0
                 cadenitaA = ""
 
                 ' Authorized users skip the list-filling queries and go straight to the direct
                 ' lookup below.
                 If varAutorizado = "S" Then
-                    cteA = 1
+                    rtdo = 1
                 Else
                     If CheckBoxguardia.Checked = False Then
 
@@ -143,9 +143,9 @@ Partial Public Class presenciassincontrato
 
                     End If
                 End If
-                ' cteA is set only when varAutorizado = "S". The other branches only fill ListBox3
+                ' rtdo is set only when varAutorizado = "S". The other branches only fill ListBox3
                 ' and leave TextBox8 and Cli unchanged.
-                If cteA > 0 Then
+                If rtdo > 0 Then
                     Try
                         ' Unlike the other lookups, this runs on ConexionSYDANIA, so CLIENTES resolves
                         ' in that connection's database.
