@@ -234,16 +234,16 @@ Partial Public Class PresenciasSinCubrirPisos
                     SDAaa100.Fill(dbDataSetaa100)
 
                     ' An empty MODIFPETICIONES counts as 0.
-                    Dim lista170 As Integer = Convert.ToString(dbDataSetaa100.Rows(0)("IDMODIFICACION"))
+                    Dim idmod As Integer = Convert.ToString(dbDataSetaa100.Rows(0)("IDMODIFICACION"))
 
-                    lista170 = lista170 + 1
+                    idmod = idmod + 1
 
                     ' FECHAMOD is sent as the text of DateTime.Now in the machine's culture, so
                     ' the server must accept that format. The audit row is written before the
                     ' state change, so a failure in the update leaves an audit row for a request
                     ' that is still open.
                     Dim MiConsultaaa2p As New SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES('" & lista170 & "',@idpeticion,@usuario,'" & DateTime.Now & "','Presencia eliminada' )", ConexionPrivavia)
+                    VALUES('" & idmod & "',@idpeticion,@usuario,'" & DateTime.Now & "','Presencia eliminada' )", ConexionPrivavia)
                     MiConsultaaa2p.Parameters.AddWithValue("@idpeticion", ResID)
                     MiConsultaaa2p.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
                     Dim SDAaa2p As New SqlDataAdapter(MiConsultaaa2p)
@@ -536,7 +536,7 @@ Partial Public Class PresenciasSinCubrirPisos
             Dim contapresencias9 As Integer = 0
             Dim contapresencias92 As Integer = 0
 
-            Dim lista178sinD As String = ""
+            Dim fechaAnterior As String = ""
 
             For Each fila As DataGridViewRow In DataGridView1VPETTSC.Rows
 
@@ -571,10 +571,10 @@ Partial Public Class PresenciasSinCubrirPisos
 
                 ' The rows arrive ordered by FECHAINICIO, so coloring the first row of each new
                 ' start date marks where each day begins.
-                If Trim(fila.Cells("FECHAINICIO").Value) <> lista178sinD Then
+                If Trim(fila.Cells("FECHAINICIO").Value) <> fechaAnterior Then
 
                     fila.DefaultCellStyle.BackColor = Color.LightSalmon
-                    lista178sinD = Trim(fila.Cells("FECHAINICIO").Value)
+                    fechaAnterior = Trim(fila.Cells("FECHAINICIO").Value)
 
                 Else
 
@@ -649,7 +649,7 @@ Partial Public Class PresenciasSinCubrirPisos
             mensajeContrat = ""
 
             Dim cliename As String = ""
-            Dim lunes23 As Object
+            Dim idFila As Object
 
             ' Every checked row gets the same worker, not just the clicked one. Checked rows are
             ' the ones this user holds reserved.
@@ -658,7 +658,7 @@ Partial Public Class PresenciasSinCubrirPisos
                 Dim chek100 As Boolean = fila.Cells("Selpc").Value
                 If chek100 = True Then
 
-                    lunes23 = Trim(fila.Cells("ID").Value)
+                    idFila = Trim(fila.Cells("ID").Value)
 
                     Try
                         ' Assigning resets resuelta and confirmado to 'N' and sets cantidad to
@@ -673,7 +673,7 @@ Partial Public Class PresenciasSinCubrirPisos
                         MiConsultaaa3.Parameters.AddWithValue("@trabajador", If(ResTrabajador, ""))
                         MiConsultaaa3.Parameters.AddWithValue("@idtrabajador", If(ResTrabajadorSYDANIA, ""))
                         MiConsultaaa3.Parameters.AddWithValue("@dni", If(DNI, ""))
-                        MiConsultaaa3.Parameters.AddWithValue("@id", lunes23)
+                        MiConsultaaa3.Parameters.AddWithValue("@id", idFila)
                         Dim SDAaa3 As New SqlDataAdapter(MiConsultaaa3)
                         Dim dbDataSetaa3 As New DataTable
                         SDAaa3.Fill(dbDataSetaa3)
@@ -685,16 +685,16 @@ Partial Public Class PresenciasSinCubrirPisos
                     ' Each checked row adds one segment to the message. An entry at 08:00, an exit
                     ' at 16:00 and horas 8 give " -*- <date> de 08:00 hasta las 16:00 de 8 horas.
                     ' -*- ".
-                    Dim lunes24 As String = Mid(Trim(fila.Cells("fechainicio").Value), 1, 10)
-                    Dim lunes24salida As String = Mid(Trim(fila.Cells("fechafin").Value), 1, 10)
-                    Dim lunes25 As String = Trim(fila.Cells("horaentrada").Value)
-                    Dim lunes25salida As String = Trim(fila.Cells("horasalida").Value)
-                    Dim lunes26 As String = Trim(fila.Cells("horas").Value)
+                    Dim mensajeccont1 As String = Mid(Trim(fila.Cells("fechainicio").Value), 1, 10)
+                    Dim mensajeccont2 As String = Mid(Trim(fila.Cells("fechafin").Value), 1, 10)
+                    Dim mensajeccohi As String = Trim(fila.Cells("horaentrada").Value)
+                    Dim mensajeccohf As String = Trim(fila.Cells("horasalida").Value)
+                    Dim mensajeccoht As String = Trim(fila.Cells("horas").Value)
 
                     ' Only the client of the last checked row ends up in the greeting.
                     cliename = Trim(fila.Cells("cliente2").Value)
 
-                    textocliente = textocliente + " -*- " + lunes24 + " de " + lunes25 + " hasta las " + lunes25salida + " de " + lunes26 + " horas. -*- "
+                    textocliente = textocliente + " -*- " + mensajeccont1 + " de " + mensajeccohi + " hasta las " + mensajeccohf + " de " + mensajeccoht + " horas. -*- "
 
                 Else
 
@@ -973,7 +973,7 @@ Partial Public Class PresenciasSinCubrirPisos
             Dim contapresencias923 As Integer = 0
             Dim contapresencias9223 As Integer = 0
 
-            Dim lista178aaa As String = ""
+            Dim fechaAnterior As String = ""
 
             For Each fila As DataGridViewRow In DataGridView1VPETTSC.Rows
 
@@ -1002,10 +1002,10 @@ Partial Public Class PresenciasSinCubrirPisos
 
                 End If
 
-                If Trim(fila.Cells("FECHAINICIO").Value) <> lista178aaa Then
+                If Trim(fila.Cells("FECHAINICIO").Value) <> fechaAnterior Then
 
                     fila.DefaultCellStyle.BackColor = Color.LightSalmon
-                    lista178aaa = Trim(fila.Cells("FECHAINICIO").Value)
+                    fechaAnterior = Trim(fila.Cells("FECHAINICIO").Value)
 
                 Else
 
