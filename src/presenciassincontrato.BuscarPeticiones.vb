@@ -191,9 +191,9 @@ Partial Public Class presenciassincontrato
         AgregarParametro(instruc1, "@centro", valorCentroPS)
         instruc1.CommandText = Listacon
         instruc1.Connection = ConexionPrivavia
-        Dim LECTORTICKETTOT As SqlDataAdapter
-        LECTORTICKETTOT = New SqlDataAdapter(instruc1)
-        LECTORTICKETTOT.Fill(dt8p4)
+        Dim da As SqlDataAdapter
+        da = New SqlDataAdapter(instruc1)
+        da.Fill(dt8p4)
         ' Per-cell colours set in the loop below override these row defaults.
         DataGridView1VPETTSC.RowsDefaultCellStyle.BackColor = Color.LightGray
         DataGridView1VPETTSC.AlternatingRowsDefaultCellStyle.BackColor = Color.White
@@ -294,29 +294,29 @@ Partial Public Class presenciassincontrato
         ' which start at zero on every call.
         SUMA = 0
         SUMA2 = 0
-        Dim numerotra As Integer
-        Dim numerotra2 As Integer
+        Dim plazasTotal As Integer
+        Dim plazasCubiertas As Integer
 
-        Dim fechaold As String
-        fechaold = ""
+        Dim fechaAnterior As String
+        fechaAnterior = ""
 
-        Dim clienteold As String
-        clienteold = ""
+        Dim padreAnterior As String
+        padreAnterior = ""
 
-        For Each ROWS As DataGridViewRow In DataGridView1VPETTSC.Rows
+        For Each row As DataGridViewRow In DataGridView1VPETTSC.Rows
 
-            ' numerotra adds up FALTAN for PRESENCIA SIN rows. numerotra2 counts those rows that
+            ' plazasTotal adds up FALTAN for PRESENCIA SIN rows. plazasCubiertas counts those rows that
             ' have a non-blank worker name. Rows with a null TIPOCONTRATO count in neither total.
-            If Not ROWS.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
+            If Not row.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
 
-                If Trim(ROWS.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
-                    numerotra = numerotra + Trim(ROWS.Cells("faltan").Value)
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
+                    plazasTotal = plazasTotal + Trim(row.Cells("faltan").Value)
                 End If
 
-                If Not ROWS.Cells("TRABAJADOR").Value Is DBNull.Value Then
+                If Not row.Cells("TRABAJADOR").Value Is DBNull.Value Then
 
-                    If Trim(ROWS.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(ROWS.Cells("TRABAJADOR").Value) <> "" Then
-                        numerotra2 = numerotra2 + 1
+                    If Trim(row.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row.Cells("TRABAJADOR").Value) <> "" Then
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
             End If
@@ -325,39 +325,39 @@ Partial Public Class presenciassincontrato
             ' highlighted. Rows with a null idpadre2 leave the current group unchanged.
             If CheckBoxAgrup.Checked = True Then
 
-                If Not ROWS.Cells("idpadre2").Value Is DBNull.Value Then
+                If Not row.Cells("idpadre2").Value Is DBNull.Value Then
 
-                    If Trim(ROWS.Cells("idpadre2").Value) <> clienteold Then
-
-
-                        ROWS.Cells("cliente").Style.BackColor = Color.LightCoral
-                        ROWS.Cells("subcliente").Style.BackColor = Color.LightCoral
-                        ROWS.Cells("faltan").Style.BackColor = Color.LightCoral
-                        ROWS.Cells("categoria").Style.BackColor = Color.LightCoral
-                        ROWS.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
-                        ROWS.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
+                    If Trim(row.Cells("idpadre2").Value) <> padreAnterior Then
 
 
-                        clienteold = Trim(ROWS.Cells("idpadre2").Value)
+                        row.Cells("cliente").Style.BackColor = Color.LightCoral
+                        row.Cells("subcliente").Style.BackColor = Color.LightCoral
+                        row.Cells("faltan").Style.BackColor = Color.LightCoral
+                        row.Cells("categoria").Style.BackColor = Color.LightCoral
+                        row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightCoral
+                        row.Cells("TRABAJADOR").Style.BackColor = Color.LightCoral
+
+
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
                     Else
 
-                        clienteold = Trim(ROWS.Cells("idpadre2").Value)
+                        padreAnterior = Trim(row.Cells("idpadre2").Value)
 
                     End If
                 End If
             Else
 
-                If Trim(ROWS.Cells("FECHAINICIO").Value) <> fechaold Then
+                If Trim(row.Cells("FECHAINICIO").Value) <> fechaAnterior Then
 
-                    ROWS.Cells("cliente").Style.BackColor = Color.LightSalmon
-                    ROWS.Cells("subcliente").Style.BackColor = Color.LightSalmon
-                    ROWS.Cells("faltan").Style.BackColor = Color.LightSalmon
-                    ROWS.Cells("categoria").Style.BackColor = Color.LightSalmon
-                    ROWS.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
-                    ROWS.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
+                    row.Cells("cliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("subcliente").Style.BackColor = Color.LightSalmon
+                    row.Cells("faltan").Style.BackColor = Color.LightSalmon
+                    row.Cells("categoria").Style.BackColor = Color.LightSalmon
+                    row.Cells("IDTRABAJADOR").Style.BackColor = Color.LightSalmon
+                    row.Cells("TRABAJADOR").Style.BackColor = Color.LightSalmon
 
 
-                    fechaold = Trim(ROWS.Cells("FECHAINICIO").Value)
+                    fechaAnterior = Trim(row.Cells("FECHAINICIO").Value)
                 Else
 
                 End If
@@ -365,48 +365,48 @@ Partial Public Class presenciassincontrato
 
             ' PRESENCIA SIN rows from bbdd '2' reserved by the current user are pre-ticked in the
             ' selpc column.
-            If Not ROWS.Cells("BBDD").Value Is DBNull.Value And Not ROWS.Cells("USUARIORESERVA").Value Is DBNull.Value Then
+            If Not row.Cells("BBDD").Value Is DBNull.Value And Not row.Cells("USUARIORESERVA").Value Is DBNull.Value Then
 
-                If Trim(ROWS.Cells("BBDD").Value) = "2" And Trim(ROWS.Cells("USUARIORESERVA").Value) = Trim(NOMBREACCESO) Then
-                    ROWS.Cells("selpc").Value = True
+                If Trim(row.Cells("BBDD").Value) = "2" And Trim(row.Cells("USUARIORESERVA").Value) = Trim(NOMBREACCESO) Then
+                    row.Cells("selpc").Value = True
                 End If
             End If
 
             'ESTADODOCUMENTO
 
-            If Not ROWS.Cells("ESTADODOCUMENTO").Value Is DBNull.Value Then
+            If Not row.Cells("ESTADODOCUMENTO").Value Is DBNull.Value Then
                 ' H is shown as R and F as A. The mapping runs before the colour checks so H turns
                 ' red and F green. It overwrites the value in the bound table, not only the
                 ' display.
-                If Trim(ROWS.Cells("ESTADODOCUMENTO").Value) = "H" Then
-                    ROWS.Cells("ESTADODOCUMENTO").Value = "R"
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "H" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "R"
                 End If
-                If Trim(ROWS.Cells("ESTADODOCUMENTO").Value) = "F" Then
-                    ROWS.Cells("ESTADODOCUMENTO").Value = "A"
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "F" Then
+                    row.Cells("ESTADODOCUMENTO").Value = "A"
                 End If
-                If Trim(ROWS.Cells("ESTADODOCUMENTO").Value) = "R" Then
-                    ROWS.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
-                    ROWS.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "R" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Red
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(ROWS.Cells("ESTADODOCUMENTO").Value) = "A" Then
-                    ROWS.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
-                    ROWS.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "A" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Green
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.White
                 End If
-                If Trim(ROWS.Cells("ESTADODOCUMENTO").Value) = "E" Then
-                    ROWS.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
-                    ROWS.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
+                If Trim(row.Cells("ESTADODOCUMENTO").Value) = "E" Then
+                    row.Cells("ESTADODOCUMENTO").Style.BackColor = Color.Yellow
+                    row.Cells("ESTADODOCUMENTO").Style.ForeColor = Color.Black
                 End If
             End If
         Next
 
         ' Example: three rows with FALTAN 3, 1 and 2, two of them with a worker. That gives total
         ' 6 (Label11), covered 2 (Label13) and pending 4 (Label15).
-        Dim resultaa As Integer
+        Dim plazasSinCubrir As Integer
 
-        resultaa = numerotra - numerotra2
-        Label13VPETTSC.Text = numerotra2
-        Label15VPETTSC.Text = resultaa
-        Label11VPETTSC.Text = numerotra2 + resultaa
+        plazasSinCubrir = plazasTotal - plazasCubiertas
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
 
         Cursor = Cursors.Default
 
