@@ -533,14 +533,14 @@ Partial Public Class PresenciasSinCubrirPisos
             ResTrabajador = ""
             DNI = "0"
 
-            Dim contapresencias9 As Integer = 0
-            Dim contapresencias92 As Integer = 0
+            Dim plazasTotal As Integer = 0
+            Dim plazasCubiertas As Integer = 0
 
             Dim fechaAnterior As String = ""
 
             For Each fila As DataGridViewRow In DataGridView1VPETTSC.Rows
 
-                ' contapresencias9 adds up FALTAN over 'PRESENCIA SIN' rows. contapresencias92
+                ' plazasTotal adds up FALTAN over 'PRESENCIA SIN' rows. plazasCubiertas
                 ' counts those rows that already name a worker. Rows with FALTAN 3, 1 and 2, one
                 ' of them with a worker, give 6 and 1, so 5 are still to confirm. A grouped row
                 ' with a worker adds 1, however large its FALTAN.
@@ -548,7 +548,7 @@ Partial Public Class PresenciasSinCubrirPisos
 
                     If Trim(fila.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
 
-                        contapresencias9 = contapresencias9 + Trim(fila.Cells("faltan").Value)
+                        plazasTotal = plazasTotal + Trim(fila.Cells("faltan").Value)
 
                     Else
 
@@ -559,7 +559,7 @@ Partial Public Class PresenciasSinCubrirPisos
 
                         If Trim(fila.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(fila.Cells("TRABAJADOR").Value) <> "" Then
 
-                            contapresencias92 = contapresencias92 + 1
+                            plazasCubiertas = plazasCubiertas + 1
 
                         Else
 
@@ -597,14 +597,14 @@ Partial Public Class PresenciasSinCubrirPisos
 
             Next
 
-            Dim trabajadoresaconfirmar11 As Integer
+            Dim plazasSinCubrir As Integer
 
-            trabajadoresaconfirmar11 = contapresencias9 - contapresencias92
+            plazasSinCubrir = plazasTotal - plazasCubiertas
 
             ' Label13 and Label11 both show the number of rows that already have a worker.
-            Label13VPETTSC.Text = contapresencias92
-            Label15VPETTSC.Text = trabajadoresaconfirmar11
-            Label11VPETTSC.Text = contapresencias92
+            Label13VPETTSC.Text = plazasCubiertas
+            Label15VPETTSC.Text = plazasSinCubrir
+            Label11VPETTSC.Text = plazasCubiertas
 
             Me.Cursor = Cursors.Default
 
@@ -970,8 +970,8 @@ Partial Public Class PresenciasSinCubrirPisos
             ' not "".
             DNI = "0"
 
-            Dim contapresencias923 As Integer = 0
-            Dim contapresencias9223 As Integer = 0
+            Dim plazasTotal As Integer = 0
+            Dim plazasCubiertas As Integer = 0
 
             Dim fechaAnterior As String = ""
 
@@ -981,7 +981,7 @@ Partial Public Class PresenciasSinCubrirPisos
 
                     If Trim(fila.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
 
-                        contapresencias923 = contapresencias923 + Trim(fila.Cells("faltan").Value)
+                        plazasTotal = plazasTotal + Trim(fila.Cells("faltan").Value)
 
                     Else
 
@@ -992,7 +992,7 @@ Partial Public Class PresenciasSinCubrirPisos
 
                         If Trim(fila.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(fila.Cells("TRABAJADOR").Value) <> "" Then
 
-                            contapresencias9223 = contapresencias9223 + 1
+                            plazasCubiertas = plazasCubiertas + 1
 
                         Else
 
@@ -1026,13 +1026,13 @@ Partial Public Class PresenciasSinCubrirPisos
 
             Next
 
-            Dim trabajadoresaconfirmar1123 As Integer
+            Dim plazasSinCubrir As Integer
 
-            trabajadoresaconfirmar1123 = contapresencias923 - contapresencias9223
+            plazasSinCubrir = plazasTotal - plazasCubiertas
 
-            Label13VPETTSC.Text = contapresencias9223
-            Label15VPETTSC.Text = trabajadoresaconfirmar1123
-            Label11VPETTSC.Text = contapresencias9223
+            Label13VPETTSC.Text = plazasCubiertas
+            Label15VPETTSC.Text = plazasSinCubrir
+            Label11VPETTSC.Text = plazasCubiertas
 
             '   TERMINA LO DE SACAR EL TEXTO PARA EL CLIENTE.
 

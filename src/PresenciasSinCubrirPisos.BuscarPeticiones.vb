@@ -277,22 +277,22 @@ Partial Public Class PresenciasSinCubrirPisos
         SUMA = 0
         SUMA2 = 0
 
-        Dim sumalinea As Integer = 0
-        Dim sumaestado As Integer = 0
-        Dim TOTAL1 As Integer
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
+        Dim plazasSinCubrir As Integer
         Dim FECHAcomprobacion As String = ""
 
-        ' Totals only count PRESENCIA SIN rows. sumalinea adds up F, while sumaestado adds one per
+        ' Totals only count PRESENCIA SIN rows. plazasTotal adds up F, while plazasCubiertas adds one per
         ' row that has a worker, whatever its F. For example, rows with F = 2, 1, 1, one of them
         ' with a worker, give 4 in total, 1 filled and 3 missing.
         For Each cat3 As DataGridViewRow In DataGridView1VPETTSC.Rows
             If Not cat3.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
                 If Trim(cat3.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
-                    sumalinea = sumalinea + Trim(cat3.Cells("faltan").Value)
+                    plazasTotal = plazasTotal + Trim(cat3.Cells("faltan").Value)
                 End If
                 If Not cat3.Cells("TRABAJADOR").Value Is DBNull.Value Then
                     If Trim(cat3.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(cat3.Cells("TRABAJADOR").Value) <> "" Then
-                        sumaestado = sumaestado + 1
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
             End If
@@ -314,12 +314,12 @@ Partial Public Class PresenciasSinCubrirPisos
             End If
         Next
 
-        TOTAL1 = sumalinea - sumaestado
+        plazasSinCubrir = plazasTotal - plazasCubiertas
 
         ' Label13 and Label11 both show the filled count, and Label15 shows the missing count.
-        Label13VPETTSC.Text = sumaestado
-        Label15VPETTSC.Text = TOTAL1
-        Label11VPETTSC.Text = sumaestado
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas
 
         Cursor = Cursors.Default
 
