@@ -438,21 +438,21 @@ Partial Public Class presenciassincontrato
 
             DNI = "0"
 
-            Dim salido As Integer
-            salido = 0
-            Dim cuentamodif As Integer
-            cuentamodif = 0
+            Dim plazasTotal As Integer
+            plazasTotal = 0
+            Dim plazasCubiertas As Integer
+            plazasCubiertas = 0
             Dim finiTratx As String
             finiTratx = ""
             For Each fila5 As DataGridViewRow In DataGridView1VPETTSC.Rows
                 If fila5.Cells("TIPOCONTRATO").Value IsNot DBNull.Value Then
                     If Trim(fila5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
-                        salido = salido + Trim(fila5.Cells("faltan").Value)
+                        plazasTotal = plazasTotal + Trim(fila5.Cells("faltan").Value)
                     End If
                     If fila5.Cells("TRABAJADOR").Value IsNot DBNull.Value Then
                         If Trim(fila5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And
                             Trim(fila5.Cells("TRABAJADOR").Value) <> "" Then
-                            cuentamodif = cuentamodif + 1
+                            plazasCubiertas = plazasCubiertas + 1
                         End If
                     End If
                 End If
@@ -514,11 +514,11 @@ Partial Public Class presenciassincontrato
                 End If
 
             Next
-            Dim faltan As Integer
-            faltan = salido - cuentamodif
-            Label13VPETTSC.Text = cuentamodif
-            Label15VPETTSC.Text = faltan
-            Label11VPETTSC.Text = cuentamodif + faltan
+            Dim plazasSinCubrir As Integer
+            plazasSinCubrir = plazasTotal - plazasCubiertas
+            Label13VPETTSC.Text = plazasCubiertas
+            Label15VPETTSC.Text = plazasSinCubrir
+            Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
 
             Me.Cursor = Cursors.Default
         End If
@@ -1051,22 +1051,22 @@ tacahtml:
 
             DNI = "0"
 
-            Dim salido As Integer
-            salido = 0
-            Dim cuentamodif As Integer
-            cuentamodif = 0
+            Dim plazasTotal As Integer
+            plazasTotal = 0
+            Dim plazasCubiertas As Integer
+            plazasCubiertas = 0
             Dim finiTratx As String
             finiTratx = ""
             For Each fila5 As DataGridViewRow In DataGridView1VPETTSC.Rows
                 stiddpto = fila5.Cells("IDDPTO").Value
                 If fila5.Cells("TIPOCONTRATO").Value IsNot DBNull.Value Then
                     If Trim(fila5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then
-                        salido = salido + Trim(fila5.Cells("faltan").Value)
+                        plazasTotal = plazasTotal + Trim(fila5.Cells("faltan").Value)
                     End If
                     If fila5.Cells("TRABAJADOR").Value IsNot DBNull.Value Then
                         If Trim(fila5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And
                             Trim(fila5.Cells("TRABAJADOR").Value) <> "" Then
-                            cuentamodif = cuentamodif + 1
+                            plazasCubiertas = plazasCubiertas + 1
                         End If
                     End If
                 End If
@@ -1124,11 +1124,11 @@ tacahtml:
                 End If
 
             Next
-            Dim faltan As Integer
-            faltan = salido - cuentamodif
-            Label13VPETTSC.Text = cuentamodif
-            Label15VPETTSC.Text = faltan
-            Label11VPETTSC.Text = cuentamodif + faltan
+            Dim plazasSinCubrir As Integer
+            plazasSinCubrir = plazasTotal - plazasCubiertas
+            Label13VPETTSC.Text = plazasCubiertas
+            Label15VPETTSC.Text = plazasSinCubrir
+            Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
         End If
 
         Me.Cursor = Cursors.Default

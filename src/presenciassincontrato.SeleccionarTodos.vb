@@ -213,19 +213,19 @@ Partial Public Class presenciassincontrato
     End Sub
 
     Private Sub DataGridView1VPETTSC_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1VPETTSC.ColumnHeaderMouseClick
-        Dim total As Integer = 0
-        Dim totalcub As Integer = 0
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
         Dim idunic As String = ""
 
 
         For Each row5 As DataGridViewRow In DataGridView1VPETTSC.Rows
             If row5.Cells("TIPOCONTRATO").Value IsNot DBNull.Value Then
                 If Trim(row5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then ' contrato
-                    total = total + Trim(row5.Cells("faltan").Value)
+                    plazasTotal = plazasTotal + Trim(row5.Cells("faltan").Value)
                 End If
                 If row5.Cells("TRABAJADOR").Value IsNot DBNull.Value Then
                     If Trim(row5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row5.Cells("TRABAJADOR").Value) <> "" Then
-                        totalcub = totalcub + 1
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
             End If
@@ -288,13 +288,13 @@ Partial Public Class presenciassincontrato
             End If
         Next
         ' For example, three PRESENCIA SIN rows with faltan 1, 1 and 2, two of them with a worker,
-        ' give total 4, totalcub 2 and resta 2. Label11 then shows 4, since totalcub + resta
-        ' always equals total.
-        Dim resta As Integer
-        resta = total - totalcub
-        Label13VPETTSC.Text = totalcub
-        Label15VPETTSC.Text = resta
-        Label11VPETTSC.Text = totalcub + resta
+        ' give plazasTotal 4, plazasCubiertas 2 and plazasSinCubrir 2. Label11 then shows 4, since plazasCubiertas + plazasSinCubrir
+        ' always equals plazasTotal.
+        Dim plazasSinCubrir As Integer
+        plazasSinCubrir = plazasTotal - plazasCubiertas
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         TextBox3br.Text = ""
@@ -341,8 +341,8 @@ Partial Public Class presenciassincontrato
 
         ' The totals and colours are recomputed over the grid's current rows after the filter is
         ' set.
-        Dim total As Integer = 0
-        Dim totalcub As Integer = 0
+        Dim plazasTotal As Integer = 0
+        Dim plazasCubiertas As Integer = 0
         Dim idunic As String = ""
         ' idunicc tracks idpadre2 and idunic tracks FECHAINICIO, so the two grouping modes never
         ' compare against each other's values.
@@ -351,11 +351,11 @@ Partial Public Class presenciassincontrato
         For Each row5 As DataGridViewRow In DataGridView1VPETTSC.Rows
             If row5.Cells("TIPOCONTRATO").Value IsNot DBNull.Value Then
                 If Trim(row5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" Then ' contrato
-                    total = total + Trim(row5.Cells("faltan").Value)
+                    plazasTotal = plazasTotal + Trim(row5.Cells("faltan").Value)
                 End If
                 If row5.Cells("TRABAJADOR").Value IsNot DBNull.Value Then
                     If Trim(row5.Cells("TIPOCONTRATO").Value) = "PRESENCIA SIN" And Trim(row5.Cells("TRABAJADOR").Value) <> "" Then
-                        totalcub = totalcub + 1
+                        plazasCubiertas = plazasCubiertas + 1
                     End If
                 End If
             End If
@@ -418,11 +418,11 @@ Partial Public Class presenciassincontrato
 
             End If
         Next
-        Dim resta As Integer
-        resta = total - totalcub
-        Label13VPETTSC.Text = totalcub
-        Label15VPETTSC.Text = resta
-        Label11VPETTSC.Text = totalcub + resta
+        Dim plazasSinCubrir As Integer
+        plazasSinCubrir = plazasTotal - plazasCubiertas
+        Label13VPETTSC.Text = plazasCubiertas
+        Label15VPETTSC.Text = plazasSinCubrir
+        Label11VPETTSC.Text = plazasCubiertas + plazasSinCubrir
     End Sub
 
 End Class
