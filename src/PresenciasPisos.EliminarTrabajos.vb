@@ -40,9 +40,8 @@ Partial Public Class PresenciasPisos
                 Dim dta As New Data.DataTable
                 dsp.Fill(dta)
                 Try
-                    Dim vartarab As String = varidlabor
                     Dim nqtpi As New Data.SqlClient.SqlCommand("delete from PISOS where idpisos = @idpisos", conn)
-                    nqtpi.Parameters.AddWithValue("@idpisos", vartarab)
+                    nqtpi.Parameters.AddWithValue("@idpisos", varidlabor)
                     Dim dspi As New Data.SqlClient.SqlDataAdapter(nqtpi)
                     Dim dtapi As New Data.DataTable
                     dspi.Fill(dtapi)
