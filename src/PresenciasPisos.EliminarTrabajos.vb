@@ -26,11 +26,11 @@ Partial Public Class PresenciasPisos
                 dsip1.Fill(dt)
                 ' The next IDMODIFICACION is the current maximum plus one. It is read again for
                 ' every selected row, so each removal gets its own number.
-                Dim varcontper As Integer = Convert.ToString(dt.Rows(0)("IDMODIFICACION"))
-                varcontper = varcontper + 1
+                Dim idmod As Integer = Convert.ToString(dt.Rows(0)("IDMODIFICACION"))
+                idmod = idmod + 1
                 ' The removal is logged before the delete runs.
                 Dim nqt As New Data.SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
-                    VALUES('" & varcontper & "',@idpeticion,@usuario,
+                    VALUES('" & idmod & "',@idpeticion,@usuario,
                     @fechamod,@modificacion)", conn)
                 nqt.Parameters.AddWithValue("@idpeticion", id)
                 nqt.Parameters.AddWithValue("@usuario", AsignacionVariables.NOMBREACCESO & "")
@@ -155,14 +155,14 @@ Partial Public Class PresenciasPisos
         Catch ex As Exception
 
         End Try
-        Dim minu As Integer
-        ' Example: HORASTOTAL 7.30 gives minu 7, operando 0.30, operando1 30 and operando2 0.5, so
+        Dim horasEnteras As Integer
+        ' Example: HORASTOTAL 7.30 gives horasEnteras 7, operando 0.30, operando1 30 and operando2 0.5, so
         ' the fraction is read as minutes.
-        minu = System.Math.Truncate(HORASTOT)
+        horasEnteras = System.Math.Truncate(HORASTOT)
         Dim operando As Decimal
         Dim operando1 As Decimal
         Dim operando2 As Decimal
-        operando = HORASTOT - minu
+        operando = HORASTOT - horasEnteras
         operando1 = operando * 100
         operando2 = operando1 / 60
 
@@ -188,15 +188,15 @@ Partial Public Class PresenciasPisos
                 Exit Sub
             Else
                 Dim lon As Integer
-                Dim oo
+                Dim caracter
                 lon = Len(DataGridView1PREP.Rows(varRowi).Cells("observaciones").Value)
                 If lon > 0 Then
 
                     ' Observaciones may contain only digits and commas, as in "101,210,315". Any
                     ' other character, including a space, stops here.
                     For i = 1 To lon
-                        oo = Mid(DataGridView1PREP.Rows(varRowi).Cells("observaciones").Value, i, 1)
-                        If (oo < "0" Or oo > "9") And oo <> "," Then
+                        caracter = Mid(DataGridView1PREP.Rows(varRowi).Cells("observaciones").Value, i, 1)
+                        If (caracter < "0" Or caracter > "9") And caracter <> "," Then
                             MsgBox("No has metidos las observaciones correctamente, hay que ponerlo en este formato:
 101,210,315")
                             Me.Cursor = Cursors.Default
