@@ -30,9 +30,9 @@ Partial Public Class PresenciasPisos
                     ' Each character must be a digit or a comma, so "101,210,315" passes and "101
                     ' 210" stops at the space; an empty list skips this loop.
                     For posicion As Integer = 1 To valorobser
-                        Dim var As Object
-                        var = Mid(DataGridView3PREP.Rows(con).Cells("observaciones").Value, posicion, 1)
-                        If (var < "0" Or var > "9") And var <> "," Then
+                        Dim caracter As Object
+                        caracter = Mid(DataGridView3PREP.Rows(con).Cells("observaciones").Value, posicion, 1)
+                        If (caracter < "0" Or caracter > "9") And caracter <> "," Then
                             MsgBox("No has metidos las observaciones correctamente, hay que ponerlo en este formato:" & vbCrLf & "101,210,315")
                             Sqlconex3.Close()
                             Me.Cursor = Cursors.Default
