@@ -433,22 +433,22 @@ Public Class ExportarParteNorvivia
         Next
 
         Dim RANGOI1 As Object
-        Dim MINNI1 As Double
-        Dim MINNI2 As Double
+        Dim anchoCelda1 As Double
+        Dim altoCelda1 As Double
 
         RANGOI1 = NuevLibroHoja.Cells(1, 1)
 
-        MINNI1 = RANGOI1.Offset(0, 1).Left - RANGOI1.Left
+        anchoCelda1 = RANGOI1.Offset(0, 1).Left - RANGOI1.Left
 
         Dim Left01 As Single
         Dim Top01 As Single
 
-        Left01 = CSng(RANGOI1.Left + (MINNI1 / 2) - 120.0)
+        Left01 = CSng(RANGOI1.Left + (anchoCelda1 / 2) - 120.0)
         If Left01 < 1 Then Left01 = 1
 
-        MINNI2 = RANGOI1.Offset(1, 0).Top - RANGOI1.Top
+        altoCelda1 = RANGOI1.Offset(1, 0).Top - RANGOI1.Top
 
-        Top01 = CSng(RANGOI1.Top + (MINNI2 / 2) - 77.5)
+        Top01 = CSng(RANGOI1.Top + (altoCelda1 / 2) - 77.5)
         If Top01 < 1 Then Top01 = 1
 
         Dim RUTALOGO01 As String = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "RUI.JPG")
@@ -456,22 +456,22 @@ Public Class ExportarParteNorvivia
         My.Resources.norvivia.Save(RUTALOGO01)
 
         Dim RANGOI2 As Object
-        Dim MINNI3 As Double
-        Dim MINNI4 As Double
+        Dim anchoCelda2 As Double
+        Dim altoCelda2 As Double
 
         RANGOI2 = NuevLibroHoja.Cells(1, 5)
 
-        MINNI3 = RANGOI2.Offset(0, 1).Left - RANGOI2.Left
+        anchoCelda2 = RANGOI2.Offset(0, 1).Left - RANGOI2.Left
 
         Dim Left02 As Single
         Dim Top02 As Single
 
-        Left01 = CSng(RANGOI2.Left + (MINNI1 / 2) - 120.0)
+        Left01 = CSng(RANGOI2.Left + (anchoCelda1 / 2) - 120.0)
         If Left02 < 1 Then Left01 = 1
 
-        MINNI4 = RANGOI2.Offset(1, 0).Top - RANGOI2.Top
+        altoCelda2 = RANGOI2.Offset(1, 0).Top - RANGOI2.Top
 
-        Top02 = CSng(RANGOI2.Top + (MINNI4 / 2) - 77.5)
+        Top02 = CSng(RANGOI2.Top + (altoCelda2 / 2) - 77.5)
         If Top02 < 1 Then Top02 = 1
 
         Dim RUTALOGO02 As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
