@@ -355,7 +355,7 @@ Public Class ImortarPedido
     End Sub
 
     Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             TextBox5.Text = TextBox5.Text.ToUpper
             e.Handled = True
             Me.ActiveControl = Button1
