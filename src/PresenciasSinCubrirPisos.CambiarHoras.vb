@@ -141,7 +141,7 @@ Partial Public Class PresenciasSinCubrirPisos
     End Sub
     Private Sub MaskedTextBox1RNPESC3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox1RNPESC3.KeyPress
         ' Enter moves focus to the second box. Setting Handled stops the default key handling.
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
             Me.ActiveControl = MaskedTextBox2RNPESC3
             MaskedTextBox2RNPESC3.Select()
