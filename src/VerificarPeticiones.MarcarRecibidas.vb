@@ -292,7 +292,7 @@ Partial Public Class VerificarPeticiones
         ComboBox4VPADM.Text = ""
         ComboBox4VPADM.SelectedItem = ""
         ' Only Enter runs the lookup. Handled stops the key from reaching the text box.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
             ' With empty text, Cli keeps its previous value, and the queries below still run with
             ' it.
