@@ -417,7 +417,7 @@ Partial Public Class presenciassincontrato
 
         ' Enter moves focus to the end date. Marking it handled stops the key being processed
         ' further.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
             Me.ActiveControl = DateTimePicker2VPETTSC
         End If

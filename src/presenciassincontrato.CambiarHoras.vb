@@ -314,7 +314,7 @@ Partial Public Class presenciassincontrato
     Private Sub MaskedTextBox1RNPESC3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox1RNPESC3.KeyPress
         ' Enter moves focus to the second box. Setting Handled stops the key from being processed
         ' further.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             e.Handled = True
             Me.ActiveControl = MaskedTextBox2RNPESC3
             MaskedTextBox2RNPESC3.Select()

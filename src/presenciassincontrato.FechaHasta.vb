@@ -8,7 +8,7 @@ Partial Public Class presenciassincontrato
 
 
     Private Sub DateTimePicker2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker2VPETTSC.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' Marking Enter as handled stops the picker from processing the key further.
             e.Handled = True
             Dim DiaHISTINI1 As String = ""

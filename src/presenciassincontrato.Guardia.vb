@@ -76,7 +76,7 @@ Partial Public Class presenciassincontrato
         Try
             da2.Fill(dbd)
         Catch ex As Exception
-            MsgBox("No se ha podido ver a que empresas tienes acceso" + Chr(10) + ex.Message, MsgBoxStyle.Critical)
+            MsgBox("No se ha podido ver a que empresas tienes acceso" + vbLf + ex.Message, MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             ctw.Close()
             Exit Sub
