@@ -328,14 +328,14 @@ Partial Public Class PresenciasSinCubrirPisos
     Private Sub DateTimePicker1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker1VPETTSC.KeyPress
         ' Enter moves focus to the end date picker, and Handled stops the key from going any
         ' further.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             e.Handled = True
             Me.ActiveControl = DateTimePicker2VPETTSC
         End If
     End Sub
 
     Private Sub DateTimePicker2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles DateTimePicker2VPETTSC.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             e.Handled = True
             'calculamos dias transcurridos entre fecha de inicio y fecha fin
 
