@@ -54,8 +54,8 @@ Partial Public Class presenciassincontrato
             Dim Idsubcliente As Object
             Dim Idcategoria As Object
             Dim id As Object
-            Dim lv As Object
-            Dim rm As Object
+            Dim horainicioP As Object
+            Dim horafinP As Object
             Dim fechafin As Object
             Dim ffin As Object
             Dim horafin As Object
@@ -106,7 +106,7 @@ Partial Public Class presenciassincontrato
                 If row.Cells("Selpc").Value Then
                     ll4 = Trim(row.Cells("fechainicio").Value)
                     ll5 = Trim(row.Cells("horaentrada").Value)
-                    If ll4 = id And ll5 = lv Then
+                    If ll4 = id And ll5 = horainicioP Then
                         MsgBox("Ya has seleccionada una peticion igual", vbCritical)
                         VarDeVuelta = 0
                         Return
@@ -120,7 +120,7 @@ Partial Public Class presenciassincontrato
                     Else
                         horasgenerales = Trim(row.Cells("horas").Value)
                     End If
-                    lv = ll5
+                    horainicioP = ll5
                     id = ll4
                 End If
             Next
@@ -181,8 +181,8 @@ Partial Public Class presenciassincontrato
                     Categoria = Trim(row.Cells("IDCATEGORIA").Value)
                     id = Trim(row.Cells("FECHAINICIO").Value)
                     fechafin = Trim(row.Cells("FECHAFIN").Value)
-                    lv = Trim(row.Cells("HORAENTRADA").Value)
-                    rm = Trim(row.Cells("HORASALIDA").Value)
+                    horainicioP = Trim(row.Cells("HORAENTRADA").Value)
+                    horafinP = Trim(row.Cells("HORASALIDA").Value)
                     totalhoras = Trim(row.Cells("HORAS").Value)
                     horas = Trim(row.Cells("HORAS").Value)
                     Dpto = Trim(row.Cells("Iddpto").Value)
@@ -246,16 +246,16 @@ Partial Public Class presenciassincontrato
                         VarDeVuelta = 0
                         Return
                     End If
-                    If (ll5 < rm Or horafin > lv) And ll4 = id Then
+                    If (ll5 < horafinP Or horafin > horainicioP) And ll4 = id Then
                         contador = contador - 1
                     End If
-                    If ll4 = id And ((ll5 = lv Or horafin = rm) Or (ll5 > lv And rm > ll5)) Then
+                    If ll4 = id And ((ll5 = horainicioP Or horafin = horafinP) Or (ll5 > horainicioP And horafinP > ll5)) Then
                         MsgBox("Se solapan las fechas o las horas en las presencias, haz la selección correcta", vbCritical)
                         VarDeVuelta = 0
                         Return
                     End If
-                    lv = ll5
-                    rm = horafin
+                    horainicioP = ll5
+                    horafinP = horafin
                     id = ll4
                     client = Idcliente
                     idsub = Idsubcliente
@@ -532,16 +532,16 @@ Partial Public Class presenciassincontrato
             table.WidthPercentage = 100
             Dim anchos() As Single = {20, 12, 80, 50, 16, 30, 15, 30, 15, 60}
             table.SetWidths(anchos)
-            Dim varxd As New iTextSharp.text.Chunk("Android")
-            varxd.SetAnchor("https://play.google.com/store/apps/details?id=APP_ID_PLACEHOLDER")
-            Dim varxd2 As New iTextSharp.text.Chunk("Iphone")
-            varxd2.SetAnchor("https://apps.apple.com/es/app/shercontrol/idAPP_ID_PLACEHOLDER")
-            varxd.Font.IsItalic()
-            varxd2.Font.IsItalic()
-            varxd.Font.Size = 8
-            varxd2.Font.Size = 8
-            varxd2.Font.Color = iTextSharp.text.BaseColor.BLUE
-            varxd.Font.Color = iTextSharp.text.BaseColor.BLUE
+            Dim chunkAndroid As New iTextSharp.text.Chunk("Android")
+            chunkAndroid.SetAnchor("https://play.google.com/store/apps/details?id=APP_ID_PLACEHOLDER")
+            Dim chunkIphone As New iTextSharp.text.Chunk("Iphone")
+            chunkIphone.SetAnchor("https://apps.apple.com/es/app/shercontrol/idAPP_ID_PLACEHOLDER")
+            chunkAndroid.Font.IsItalic()
+            chunkIphone.Font.IsItalic()
+            chunkAndroid.Font.Size = 8
+            chunkIphone.Font.Size = 8
+            chunkIphone.Font.Color = iTextSharp.text.BaseColor.BLUE
+            chunkAndroid.Font.Color = iTextSharp.text.BaseColor.BLUE
 
             Dim varCliente As String = ""
             If AsignacionVariables.CliTraMensual <> "199" And AsignacionVariables.CliTraMensual <> "520" And
