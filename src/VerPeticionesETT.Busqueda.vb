@@ -163,23 +163,23 @@ Partial Public Class VerPeticionesETT
     Private Sub DataGridView1_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1VPETT.ColumnHeaderMouseClick
         For Each row As DataGridViewRow In DataGridView1VPETT.Rows
             'Ponemos en verde los estados confirmados
-            Dim estado As Object
+            Dim status As Object
             If row.Cells("STATUS").Value IsNot DBNull.Value Then
-                estado = row.Cells("STATUS").Value
+                status = row.Cells("STATUS").Value
             Else
                 ' A missing STATUS counts as unconfirmed, so the TIPO cell is painted red. Any
                 ' value other than "N" or "S" leaves TIPO unpainted.
-                estado = "N"
+                status = "N"
             End If
 
 
             'para pintar en tipo
             If row.Cells("TIPOCONTRATO").Value IsNot DBNull.Value Then
                 'COMPRUEBO QUE SEA DE TIPO "DIARIO DE CONTRATO" (contrato)
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And estado = "N" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "N" Then
                     row.Cells("TIPO").Style.BackColor = Color.IndianRed
                 End If
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And estado = "S" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "S" Then
                     row.Cells("TIPO").Style.BackColor = Color.LightSeaGreen
                 End If
             End If

@@ -5,37 +5,37 @@ Partial Public Class VerPeticionesETT
 
     Private Sub TextBox7_TextChanged(sender As Object, e As EventArgs) Handles TextBox7.TextChanged
 
-        Dim strin2 As String
+        Dim filtro As String
 
-        strin2 = ""
+        filtro = ""
 
         ' Each non-empty box adds an AND clause, so every filled box narrows the list.
         If TextBox3.Text <> "" Then
-            strin2 = strin2 & " and subcliente LIKE '%" & TextBox3.Text & "%'"
+            filtro = filtro & " and subcliente LIKE '%" & TextBox3.Text & "%'"
         End If
         If TextBox4.Text <> "" Then
-            strin2 = strin2 & " and cliente LIKE '%" & TextBox4.Text & "%'"
+            filtro = filtro & " and cliente LIKE '%" & TextBox4.Text & "%'"
         End If
         If TextBoxbproyvp.Text <> "" Then
-            strin2 = strin2 & " and proyecto LIKE '%" & TextBoxbproyvp.Text & "%'"
+            filtro = filtro & " and proyecto LIKE '%" & TextBoxbproyvp.Text & "%'"
         End If
         If TextBox5.Text <> "" Then
             ' Worker id matches exactly, unlike the other boxes, which match any substring.
-            strin2 = strin2 & " and  idtrabajador = '" & TextBox5.Text & "'"
+            filtro = filtro & " and  idtrabajador = '" & TextBox5.Text & "'"
         End If
 
         If TextBox6.Text <> "" Then
-            strin2 = strin2 & " and trabajador LIKE '%" & TextBox6.Text & "%'"
+            filtro = filtro & " and trabajador LIKE '%" & TextBox6.Text & "%'"
         End If
 
-        Dim stado
+        Dim status
         Try
 
 
             ' An invalid filter expression raises here and is swallowed, so the previous filter
             ' stays in force. An empty category box gives LIKE '%%', which still excludes rows
             ' with a null categoria.
-            dt8p4.DefaultView.RowFilter = "categoria LIKE '%" & TextBox7.Text & "%'" & strin2
+            dt8p4.DefaultView.RowFilter = "categoria LIKE '%" & TextBox7.Text & "%'" & filtro
 
         Catch ex As Exception
 
@@ -49,18 +49,18 @@ Partial Public Class VerPeticionesETT
 
             ' A null STATUS counts as "N", so an unmarked daily contract shows in red.
             If Fila.Cells("STATUS").Value IsNot DBNull.Value Then
-                stado = Fila.Cells("STATUS").Value
+                status = Fila.Cells("STATUS").Value
             Else
-                stado = "N"
+                status = "N"
             End If
 
 
             If Fila.Cells("TIPOCONTRATO").Value IsNot DBNull.Value Then
-                If Trim(Fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And stado = "N" Then
+                If Trim(Fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "N" Then
                     Fila.Cells("TIPO").Style.BackColor = Color.IndianRed
 
                 End If
-                If Trim(Fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And stado = "S" Then
+                If Trim(Fila.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "S" Then
                     Fila.Cells("TIPO").Style.BackColor = Color.LightSeaGreen
 
                 End If

@@ -6,49 +6,49 @@ Partial Public Class VerPeticionesETT
     ''' the next TextBox4 change.
     ''' </summary>
     Private Sub TextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox4.TextChanged
-        Dim dvBusquedaME As String = ""
-        Dim ic As Object
+        Dim filtro As String = ""
+        Dim status As Object
 
         If TextBox3.Text <> "" Then
-            dvBusquedaME = dvBusquedaME + " and subcliente LIKE '%" + TextBox3.Text + "%'"
+            filtro = filtro + " and subcliente LIKE '%" + TextBox3.Text + "%'"
         End If
         If TextBoxbproyvp.Text <> "" Then
-            dvBusquedaME = dvBusquedaME + " and proyecto LIKE '%" + TextBoxbproyvp.Text + "%'"
+            filtro = filtro + " and proyecto LIKE '%" + TextBoxbproyvp.Text + "%'"
         End If
 
         If TextBox5.Text <> "" Then
             ' This is an exact text match, unlike the other boxes, which match substrings.
-            dvBusquedaME = dvBusquedaME + " and idtrabajador = '" + TextBox5.Text + "'"
+            filtro = filtro + " and idtrabajador = '" + TextBox5.Text + "'"
         End If
         If TextBox6.Text <> "" Then
-            dvBusquedaME = dvBusquedaME + " and  trabajador LIKE '%" + TextBox6.Text + "%'"
+            filtro = filtro + " and  trabajador LIKE '%" + TextBox6.Text + "%'"
         End If
         If TextBox7.Text <> "" Then
-            dvBusquedaME = dvBusquedaME + " and categoria LIKE '%" + TextBox7.Text + "%'"
+            filtro = filtro + " and categoria LIKE '%" + TextBox7.Text + "%'"
         End If
 
         Try
             ' The cliente term is always present, so an empty TextBox4 gives LIKE '%%' and matches
             ' every row. The other clauses each start with " and " and append after it. A filter
             ' that fails to parse is swallowed, and the previous filter stays in force.
-            dt8p4.DefaultView.RowFilter = "cliente LIKE '%" + TextBox4.Text + "%'" + dvBusquedaME
+            dt8p4.DefaultView.RowFilter = "cliente LIKE '%" + TextBox4.Text + "%'" + filtro
         Catch ex As Exception
         End Try
         ' The loop visits the grid rows left by the new filter. It repaints and recounts them on
         ' every keystroke.
         For Each row As DataGridViewRow In DataGridView1VPETT.Rows
             If (row.Cells("STATUS").Value IsNot DBNull.Value) Then
-                ic = row.Cells("STATUS").Value
+                status = row.Cells("STATUS").Value
             Else
                 ' A missing STATUS counts as "N", so such DIARIO DE CONTRATO rows are painted
                 ' IndianRed.
-                ic = "N"
+                status = "N"
             End If
             If (row.Cells("TIPOCONTRATO").Value IsNot DBNull.Value) Then
-                If (Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And ic = "N") Then
+                If (Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "N") Then
                     row.Cells("TIPO").Style.BackColor = Color.IndianRed
                 End If
-                If (Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And ic = "S") Then
+                If (Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "S") Then
                     row.Cells("TIPO").Style.BackColor = Color.LightSeaGreen
                 End If
 

@@ -5,22 +5,22 @@ Partial Public Class VerPeticionesETT
 
 #Region "Filtros"
     Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs) Handles TextBox6.TextChanged
-        Dim filtroadd As String = ""
+        Dim filtro As String = ""
         If TextBox3.Text <> "" Then
-            filtroadd = filtroadd + " and subcliente LIKE '%" + TextBox3.Text + "%'"
+            filtro = filtro + " and subcliente LIKE '%" + TextBox3.Text + "%'"
         End If
         If TextBoxbproyvp.Text <> "" Then
-            filtroadd = filtroadd + " and proyecto LIKE '%" + TextBoxbproyvp.Text + "%'"
+            filtro = filtro + " and proyecto LIKE '%" + TextBoxbproyvp.Text + "%'"
         End If
         If TextBox4.Text <> "" Then
-            filtroadd = filtroadd + " and cliente LIKE '%" + TextBox4.Text + "%'"
+            filtro = filtro + " and cliente LIKE '%" + TextBox4.Text + "%'"
         End If
         If TextBox5.Text <> "" Then
             ' The worker id is matched exactly, not with LIKE, so a partial id matches no rows.
-            filtroadd = filtroadd + " and  idtrabajador = '" + TextBox5.Text + "'"
+            filtro = filtro + " and  idtrabajador = '" + TextBox5.Text + "'"
         End If
         If TextBox7.Text <> "" Then
-            filtroadd = filtroadd + " and categoria LIKE '%" + TextBox7.Text + "%'"
+            filtro = filtro + " and categoria LIKE '%" + TextBox7.Text + "%'"
         End If
 
         Dim status As Object
@@ -30,7 +30,7 @@ Partial Public Class VerPeticionesETT
             ' in TextBox4 gives "ISNULL(trabajador, '') LIKE '%ana%' and cliente LIKE '%sur%'", and
             ' an empty box keeps the requests without a worker. If the expression fails to parse,
             ' the exception is discarded and the previous filter stays.
-            dt8p4.DefaultView.RowFilter = "ISNULL(trabajador, '') LIKE '%" & TextBox6.Text & "%'" & filtroadd
+            dt8p4.DefaultView.RowFilter = "ISNULL(trabajador, '') LIKE '%" & TextBox6.Text & "%'" & filtro
         Catch ex As Exception
 
         End Try

@@ -4,36 +4,36 @@ Partial Public Class VerPeticionesETT
     Inherits System.Windows.Forms.Form
 
     Private Sub TextBoxbproyvp_TextChanged(sender As Object, e As EventArgs) Handles TextBoxbproyvp.TextChanged
-        Dim condi As String = ""
-        If TextBox3.Text <> "" Then condi = condi + " and subcliente LIKE '%" + TextBox3.Text + "%'"
-        If TextBox4.Text <> "" Then condi = condi + " and cliente LIKE '%" + TextBox4.Text + "%'"
-        If TextBoxbproyvp.Text <> "" Then condi = condi + " and proyecto LIKE '%" + TextBoxbproyvp.Text + "%'"
-        If TextBox5.Text <> "" Then condi = condi + " and  idtrabajador = '" + TextBox5.Text + "'"
-        If TextBox6.Text <> "" Then condi = condi + " and trabajador LIKE '%" + TextBox6.Text + "%'"
+        Dim filtro As String = ""
+        If TextBox3.Text <> "" Then filtro = filtro + " and subcliente LIKE '%" + TextBox3.Text + "%'"
+        If TextBox4.Text <> "" Then filtro = filtro + " and cliente LIKE '%" + TextBox4.Text + "%'"
+        If TextBoxbproyvp.Text <> "" Then filtro = filtro + " and proyecto LIKE '%" + TextBoxbproyvp.Text + "%'"
+        If TextBox5.Text <> "" Then filtro = filtro + " and  idtrabajador = '" + TextBox5.Text + "'"
+        If TextBox6.Text <> "" Then filtro = filtro + " and trabajador LIKE '%" + TextBox6.Text + "%'"
         Try
             ' The condition always starts with the category clause, so the extra filters can be
             ' prefixed with " and ". If the expression fails to parse, the exception is swallowed
             ' and the view keeps its previous filter.
-            dt8p4.DefaultView.RowFilter = "categoria LIKE '%" + TextBox7.Text + "%'" + condi
+            dt8p4.DefaultView.RowFilter = "categoria LIKE '%" + TextBox7.Text + "%'" + filtro
         Catch ex As Exception
         End Try
-        Dim estc
+        Dim status
         ' Styling runs over the grid rows on every keystroke. Later steps overwrite earlier
         ' colours on the same cell, so the order of the blocks below decides which colour wins.
         For Each row As DataGridViewRow In DataGridView1VPETT.Rows
             If Not row.Cells("STATUS").Value Is DBNull.Value Then
-                estc = row.Cells("STATUS").Value
+                status = row.Cells("STATUS").Value
             Else
                 ' A null STATUS counts as "N", so those daily-contract rows get the IndianRed TIPO
                 ' cell.
-                estc = "N"
+                status = "N"
             End If
 
             If Not row.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And estc = "N" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "N" Then
                     row.Cells("TIPO").Style.BackColor = Color.IndianRed
                 End If
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And estc = "S" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "S" Then
                     row.Cells("TIPO").Style.BackColor = Color.LightSeaGreen
                 End If
             End If

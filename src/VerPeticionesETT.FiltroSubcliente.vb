@@ -27,42 +27,42 @@ Partial Public Class VerPeticionesETT
     ''' the colours always match the filtered set.
     ''' </summary>
     Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
-        Dim st As Object
-        Dim fil As String = ""
+        Dim status As Object
+        Dim filtro As String = ""
         If TextBox4.Text <> "" Then
             ' Quotes are doubled for the DataView filter syntax, so typing O'Neil becomes
             ' 'O''Neil' and does not break the expression.
-            fil = fil & " and cliente LIKE '%" & TextBox4.Text.Replace("'", "''") & "%'"
+            filtro = filtro & " and cliente LIKE '%" & TextBox4.Text.Replace("'", "''") & "%'"
         End If
         If TextBox5.Text <> "" Then
             ' The worker ID is matched exactly, while the other boxes match any substring.
-            fil = fil & " and idtrabajador = '" & TextBox5.Text.Replace("'", "''") & "'"
+            filtro = filtro & " and idtrabajador = '" & TextBox5.Text.Replace("'", "''") & "'"
         End If
         If TextBoxbproyvp.Text <> "" Then
-            fil = fil & " and proyecto LIKE '%" & TextBoxbproyvp.Text.Replace("'", "''") & "%'"
+            filtro = filtro & " and proyecto LIKE '%" & TextBoxbproyvp.Text.Replace("'", "''") & "%'"
         End If
         If TextBox6.Text <> "" Then
-            fil = fil & " and  trabajador LIKE '%" & TextBox6.Text.Replace("'", "''") & "%'"
+            filtro = filtro & " and  trabajador LIKE '%" & TextBox6.Text.Replace("'", "''") & "%'"
         End If
         If TextBox7.Text <> "" Then
-            fil = fil & " and categoria LIKE '%" & TextBox7.Text.Replace("'", "''") & "%'"
+            filtro = filtro & " and categoria LIKE '%" & TextBox7.Text.Replace("'", "''") & "%'"
         End If
         ' The subclient clause is always present and comes first, because every other clause
         ' starts with " and ". An empty TextBox3 gives LIKE '%%', which keeps every row.
-        dt8p4.DefaultView.RowFilter = "subcliente LIKE '%" & TextBox3.Text.Replace("'", "''") & "%'" & fil
+        dt8p4.DefaultView.RowFilter = "subcliente LIKE '%" & TextBox3.Text.Replace("'", "''") & "%'" & filtro
         For Each row As DataGridViewRow In DataGridView1VPETT.Rows
             ' A null STATUS counts as "N", so a DIARIO DE CONTRATO row with no status is shown
             ' red.
             If Not row.Cells("STATUS").Value Is DBNull.Value Then
-                st = row.Cells("STATUS").Value
+                status = row.Cells("STATUS").Value
             Else
-                st = "N"
+                status = "N"
             End If
             If Not row.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And st = "N" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "N" Then
                     row.Cells("TIPO").Style.BackColor = Color.IndianRed
                 End If
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And st = "S" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "S" Then
                     row.Cells("TIPO").Style.BackColor = Color.LightSeaGreen
                 End If
             End If
