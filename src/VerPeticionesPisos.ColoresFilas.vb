@@ -8,7 +8,7 @@ Partial Public Class VerPeticionesPisos
     ''' pass stays unless a later rule in this loop overwrites it.
     ''' </summary>
     Private Sub DataGridView1_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewVerPetPis.ColumnHeaderMouseClick
-        Dim value As Object
+        Dim status As Object
 
         For Each row As DataGridViewRow In DataGridViewVerPetPis.Rows
             If row.Cells("ESTADO").Value Is DBNull.Value Then
@@ -29,16 +29,16 @@ Partial Public Class VerPeticionesPisos
             ' A missing STATUS counts as "N", so a DIARIO DE CONTRATO row with no status gets the
             ' IndianRed marking.
             If row.Cells("STATUS").Value Is DBNull.Value Then
-                value = "N"
+                status = "N"
             Else
-                value = row.Cells("STATUS").Value
+                status = row.Cells("STATUS").Value
             End If
             If row.Cells("TIPOCONTRATO").Value Is DBNull.Value Then
             Else
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And value = "N" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "N" Then
                     row.Cells("TIPO").Style.BackColor = Color.IndianRed
                 End If
-                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And value = "S" Then
+                If Trim(row.Cells("TIPOCONTRATO").Value) = "DIARIO DE CONTRATO" And status = "S" Then
                     row.Cells("TIPO").Style.BackColor = Color.LightSeaGreen
                 End If
 

@@ -13,28 +13,28 @@ Partial Public Class VerPeticionesPisos
     Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4.TextChanged
 
         ' Each optional condition starts with " and " so it can follow the client clause directly.
-        Dim cadenaext As String = ""
+        Dim filtro As String = ""
         If TextBox3.Text <> "" Then
-            cadenaext = cadenaext & " and subcliente LIKE '%" & TextBox3.Text & "%'"
+            filtro = filtro & " and subcliente LIKE '%" & TextBox3.Text & "%'"
         End If
         If TextBox5.Text <> "" Then
             ' The worker id is an exact match, while the other boxes match any substring.
-            cadenaext = cadenaext & " and idtrabajador = '" & TextBox5.Text & "'"
+            filtro = filtro & " and idtrabajador = '" & TextBox5.Text & "'"
         End If
 
         If TextBox6.Text <> "" Then
-            cadenaext = cadenaext & " and  trabajador LIKE '%" & TextBox6.Text & "%'"
+            filtro = filtro & " and  trabajador LIKE '%" & TextBox6.Text & "%'"
         End If
 
         If TextBox7.Text <> "" Then
-            cadenaext = cadenaext & " and categoria LIKE '%" & TextBox7.Text & "%'"
+            filtro = filtro & " and categoria LIKE '%" & TextBox7.Text & "%'"
         End If
 
         Try
             ' If the expression fails to parse, the exception is dropped and the grid keeps
             ' whatever filter was set before. An empty client box gives LIKE '%%', so the client
             ' clause is always present and the other conditions can be appended to it.
-            dt8p4.DefaultView.RowFilter = "cliente LIKE '%" & TextBox4.Text & "%'" & cadenaext
+            dt8p4.DefaultView.RowFilter = "cliente LIKE '%" & TextBox4.Text & "%'" & filtro
         Catch ex As Exception
         End Try
 

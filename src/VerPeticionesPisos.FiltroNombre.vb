@@ -6,18 +6,18 @@ Partial Public Class VerPeticionesPisos
     ''' and action icons to every row in the grid.
     ''' </summary>
     Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs) Handles TextBox6.TextChanged
-        Dim fi As String = ""
+        Dim filtro As String = ""
         ' Conditions are joined with AND, so each non-empty box narrows the result further. Worker
         ' id is matched exactly; the other boxes match substrings.
-        If TextBox3.Text <> "" Then fi = fi & " and subcliente LIKE '%" & TextBox3.Text & "%'"
-        If TextBox4.Text <> "" Then fi = fi & " and cliente LIKE '%" & TextBox4.Text & "%'"
-        If TextBox5.Text <> "" Then fi = fi & " and  idtrabajador = '" & TextBox5.Text & "'"
-        If TextBox7.Text <> "" Then fi = fi & " and categoria LIKE '%" & TextBox7.Text & "%'"
+        If TextBox3.Text <> "" Then filtro = filtro & " and subcliente LIKE '%" & TextBox3.Text & "%'"
+        If TextBox4.Text <> "" Then filtro = filtro & " and cliente LIKE '%" & TextBox4.Text & "%'"
+        If TextBox5.Text <> "" Then filtro = filtro & " and  idtrabajador = '" & TextBox5.Text & "'"
+        If TextBox7.Text <> "" Then filtro = filtro & " and categoria LIKE '%" & TextBox7.Text & "%'"
 
         Try
             ' Box text goes straight into the expression, so input such as a single quote makes it
             ' invalid and it throws. The exception is ignored and recolouring still runs.
-            dt8p4.DefaultView.RowFilter = "trabajador like '%" & TextBox6.Text & "%'" & fi
+            dt8p4.DefaultView.RowFilter = "trabajador like '%" & TextBox6.Text & "%'" & filtro
         Catch s As Exception
         End Try
 

@@ -10,24 +10,24 @@ Partial Public Class VerPeticionesPisos
 
     Private Sub TextBox3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox3.TextChanged
         ' Each non-empty box appends one " and ..." condition and an empty box adds nothing. The
-        ' subcliente clause is always written first, so busq can start with "and".
-        Dim busq As String = ""
+        ' subcliente clause is always written first, so filtro can start with "and".
+        Dim filtro As String = ""
         'Aplicado el filtrado
 
         'aqui esta ya el textbox filtrando 
-        If TextBox4.Text <> "" Then busq += " and cliente LIKE '%" + Replace(TextBox4.Text, "'", "''") + "%'"
+        If TextBox4.Text <> "" Then filtro += " and cliente LIKE '%" + Replace(TextBox4.Text, "'", "''") + "%'"
         ' Worker id is an exact match, unlike the LIKE conditions on the other boxes.
-        If TextBox5.Text <> "" Then busq += " and idtrabajador = '" + Replace(TextBox5.Text, "'", "''") + "'"
+        If TextBox5.Text <> "" Then filtro += " and idtrabajador = '" + Replace(TextBox5.Text, "'", "''") + "'"
 
-        If TextBox6.Text <> "" Then busq += " and  trabajador like '%" + Replace(TextBox6.Text, "'", "''") + "%'"
+        If TextBox6.Text <> "" Then filtro += " and  trabajador like '%" + Replace(TextBox6.Text, "'", "''") + "%'"
 
-        If TextBox7.Text <> "" Then busq += " and categoria LIKE '%" + Replace(TextBox7.Text, "'", "''") + "%'"
+        If TextBox7.Text <> "" Then filtro += " and categoria LIKE '%" + Replace(TextBox7.Text, "'", "''") + "%'"
         Try
             ' Single quotes are doubled so input like O'Neil stays inside the filter literal as
             ' O''Neil. With TextBox3 "ab" and TextBox5 "12" the filter is: subcliente LIKE '%ab%'
             ' and idtrabajador = '12'. An unparsable filter is swallowed and the row styling below
             ' still runs.
-            DirectCast(dt8p4, DataTable).DefaultView.RowFilter = "subcliente LIKE '%" + Replace(TextBox3.Text, "'", "''") & "%'" + busq
+            DirectCast(dt8p4, DataTable).DefaultView.RowFilter = "subcliente LIKE '%" + Replace(TextBox3.Text, "'", "''") & "%'" + filtro
         Catch ex As Exception
 
         End Try

@@ -10,26 +10,26 @@ Partial Public Class VerPeticionesPisos
     ''' </summary>
     Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
         ''BUSQUEDA MULTIPLE, SI HAS RELLENADO UN CAMPO BUSCA POR ESE, SI TIENEN MAS DE UNO, HAY QUE CONCATENARLOS
-        Dim buscarfiltro = ""
+        Dim filtro = ""
         ''SUBCLIENTE
         If TextBox3.Text = "" Then
         Else
-            buscarfiltro += " and subcliente LIKE '%" & TextBox3.Text & "%'"
+            filtro += " and subcliente LIKE '%" & TextBox3.Text & "%'"
         End If
         ''CLIENTE
         If TextBox4.Text = "" Then
         Else
-            buscarfiltro += " and cliente LIKE '%" & TextBox4.Text & "%'"
+            filtro += " and cliente LIKE '%" & TextBox4.Text & "%'"
         End If
         ''TRABAJADOR
         If TextBox6.Text = "" Then
         Else
-            buscarfiltro += " and  trabajador LIKE '%" & TextBox6.Text & "%'"
+            filtro += " and  trabajador LIKE '%" & TextBox6.Text & "%'"
         End If
         ''CATEGORIA
         If TextBox7.Text = "" Then
         Else
-            buscarfiltro += " and categoria LIKE '%" & TextBox7.Text & "%'"
+            filtro += " and categoria LIKE '%" & TextBox7.Text & "%'"
         End If
 
         Try
@@ -37,9 +37,9 @@ Partial Public Class VerPeticionesPisos
             ' result further with a contains match. If the expression is rejected, the previous
             ' filter stays and the rows are still recoloured.
             If TextBox5.Text = "" Then
-                dt8p4.DefaultView.RowFilter = Mid(buscarfiltro, 6)
+                dt8p4.DefaultView.RowFilter = Mid(filtro, 6)
             Else
-                dt8p4.DefaultView.RowFilter = "idtrabajador = '" & TextBox5.Text & "'" + buscarfiltro
+                dt8p4.DefaultView.RowFilter = "idtrabajador = '" & TextBox5.Text & "'" + filtro
             End If
 
         Catch ex As Exception
