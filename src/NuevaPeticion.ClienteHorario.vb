@@ -294,18 +294,18 @@ Partial Public Class NuevaPeticion
             End If
             ' The name is matched as a substring through the @Nombre parameter. Only active
             ' workers of the current company are listed.
-            Dim IrpError As New SqlCommand("SELECT TRNOMBRECOMPLETO, TRTRABAJADOR FROM TRABAJADOR WHERE (trestructura <> 'S' or trestructura is null)  AND
+            Dim comandoTrabajador As New SqlCommand("SELECT TRNOMBRECOMPLETO, TRTRABAJADOR FROM TRABAJADOR WHERE (trestructura <> 'S' or trestructura is null)  AND
             (trTRABAJADOR is NOT null) AND (trbloqueado = 'N' or trbloqueado is null) and 
             (trabajador.trnombrecompleto like N'%' + @Nombre + N'%') 
             and trempresa = @Empresa " & concat & "
             ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
-            IrpError.Parameters.AddWithValue("@Nombre", TextBox7NPI.Text)
-            IrpError.Parameters.AddWithValue("@Empresa", Convert.ToString(ValorEmpresaNP))
-            Dim ERRORDA As New DataTable
-            Dim ERRORADP As New SqlDataAdapter(IrpError)
+            comandoTrabajador.Parameters.AddWithValue("@Nombre", TextBox7NPI.Text)
+            comandoTrabajador.Parameters.AddWithValue("@Empresa", Convert.ToString(ValorEmpresaNP))
+            Dim Tablatrabajador As New DataTable
+            Dim adaptadorTrabajador As New SqlDataAdapter(comandoTrabajador)
 
             Try
-                ERRORADP.Fill(ERRORDA)
+                adaptadorTrabajador.Fill(Tablatrabajador)
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", vbCritical)
                 Me.Cursor = Cursors.Default
@@ -313,7 +313,7 @@ Partial Public Class NuevaPeticion
             End Try
 
             With ListBox1NPI
-                .DataSource = ERRORDA
+                .DataSource = Tablatrabajador
                 .DisplayMember = "TRNOMBRECOMPLETO"
                 .ValueMember = "TRTRABAJADOR"
                 .Text = "Selecciona Trabajador"

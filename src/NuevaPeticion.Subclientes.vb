@@ -22,18 +22,18 @@ Partial Public Class NuevaPeticion
         ' Authorised users ("S") get every centre the client has in the company tables. Everyone
         ' else is limited to the sub-clients assigned in DETALLEEMPLEADOS.
         If varAutorizado = "S" Then
-            Dim Programacion As New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3001.dbo.clientes
+            Dim cliente As New SqlCommand("select clcodigo,cclcentrocliente, CLNOMBRE,CLEMPRESA,CLCENTRO from no3001.dbo.clientes
                 inner join no3001.dbo.cencli on clEMPRESA = cclempresa and clcodigo = cclcodigo 
                 where  clcodigo = @cliente and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
             ' A null selection is sent as an empty string, so the query returns no rows and the
             ' user sees the message below.
-            Programacion.Parameters.AddWithValue("@cliente", If(CliNP, ""))
-            Programacion.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
-            Programacion.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
-            Dim ProgramacionAdaptador As New SqlDataAdapter(Programacion)
-            Dim ProgramacionTabla As New DataTable
+            cliente.Parameters.AddWithValue("@cliente", If(CliNP, ""))
+            cliente.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
+            cliente.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
+            Dim clienteAdaptador As New SqlDataAdapter(cliente)
+            Dim clienteTabla As New DataTable
             Try
-                ProgramacionAdaptador.Fill(ProgramacionTabla)
+                clienteAdaptador.Fill(clienteTabla)
             Catch ex As Exception
                 ' A query failure gets its own message, so the user can tell a database error
                 ' from having no assigned clients.
@@ -41,23 +41,23 @@ Partial Public Class NuevaPeticion
                 Cursor = Cursors.Default
                 Return
             End Try
-            If ProgramacionTabla.Rows.Count = 0 Then
+            If clienteTabla.Rows.Count = 0 Then
                 MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Return
             End If
-            TextBox8NPI.Text = Convert.ToString(ProgramacionTabla.Rows(0)("CLNOMBRE"))
-            TextBox11NPI.Text = Convert.ToString(ProgramacionTabla.Rows(0)("CLCODIGO"))
+            TextBox8NPI.Text = Convert.ToString(clienteTabla.Rows(0)("CLNOMBRE"))
+            TextBox11NPI.Text = Convert.ToString(clienteTabla.Rows(0)("CLCODIGO"))
             ListBox3NPI.Visible = False
             ' Every matching row adds its centre to an OR list. If no row matches, cadenitaA stays
             ' empty and no centre filter is applied.
-            For index01 As Integer = 0 To ProgramacionTabla.Rows.Count - 1
+            For index01 As Integer = 0 To clienteTabla.Rows.Count - 1
 
-                If TextBox11NPI.Text = Convert.ToString(ProgramacionTabla.Rows(index01)("clcodigo")) And ValorEmpresaNP = Convert.ToString(ProgramacionTabla.Rows(index01)("CLEMPRESA")) And valorCentroNP = Convert.ToString(ProgramacionTabla.Rows(index01)("CLCENTRO")) Then
+                If TextBox11NPI.Text = Convert.ToString(clienteTabla.Rows(index01)("clcodigo")) And ValorEmpresaNP = Convert.ToString(clienteTabla.Rows(index01)("CLEMPRESA")) And valorCentroNP = Convert.ToString(clienteTabla.Rows(index01)("CLCENTRO")) Then
                     If cadenitaA = "" Then
-                        cadenitaA = " cclCENTROCLIENTE = '" & Convert.ToString(ProgramacionTabla.Rows(index01)("cclcentrocliente")) & "' "
+                        cadenitaA = " cclCENTROCLIENTE = '" & Convert.ToString(clienteTabla.Rows(index01)("cclcentrocliente")) & "' "
                     Else
-                        cadenitaA = cadenitaA & " or cclCENTROCLIENTE = '" & Convert.ToString(ProgramacionTabla.Rows(index01)("cclcentrocliente")) & "' "
+                        cadenitaA = cadenitaA & " or cclCENTROCLIENTE = '" & Convert.ToString(clienteTabla.Rows(index01)("cclcentrocliente")) & "' "
                     End If
                 End If
 
@@ -71,37 +71,37 @@ Partial Public Class NuevaPeticion
                 condiguardia = "idempleado = @empleado and"
 
             End If
-            Dim Programacion As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
+            Dim cliente As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & condiguardia & " idcliente = @cliente and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            Programacion.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
-            Programacion.Parameters.AddWithValue("@cliente", If(CliNP, ""))
-            Programacion.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
-            Programacion.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
-            Dim ProgramacionAdaptador As New SqlDataAdapter(Programacion)
-            Dim ProgramacionTabla As New DataTable
+            cliente.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+            cliente.Parameters.AddWithValue("@cliente", If(CliNP, ""))
+            cliente.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
+            cliente.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
+            Dim clienteAdaptador As New SqlDataAdapter(cliente)
+            Dim clienteTabla As New DataTable
             Try
-                ProgramacionAdaptador.Fill(ProgramacionTabla)
+                clienteAdaptador.Fill(clienteTabla)
             Catch ex As Exception
                 MsgBox("No se han podido consultar los clientes: " & ex.Message, MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Return
             End Try
-            If ProgramacionTabla.Rows.Count = 0 Then
+            If clienteTabla.Rows.Count = 0 Then
                 MsgBox("No tienes clientes asociados, habla con tus coordinadores para que te los asignen", MsgBoxStyle.Critical)
                 Cursor = Cursors.Default
                 Return
             End If
-            TextBox8NPI.Text = Convert.ToString(ProgramacionTabla.Rows(0)("CLNOMBRE"))
-            TextBox11NPI.Text = Convert.ToString(ProgramacionTabla.Rows(0)("CLCODIGO"))
+            TextBox8NPI.Text = Convert.ToString(clienteTabla.Rows(0)("CLNOMBRE"))
+            TextBox11NPI.Text = Convert.ToString(clienteTabla.Rows(0)("CLCODIGO"))
             ListBox3NPI.Visible = False
-            For index01 As Integer = 0 To ProgramacionTabla.Rows.Count - 1
+            For index01 As Integer = 0 To clienteTabla.Rows.Count - 1
 
-                If TextBox11NPI.Text = Convert.ToString(ProgramacionTabla.Rows(index01)("clcodigo")) And ValorEmpresaNP = Convert.ToString(ProgramacionTabla.Rows(index01)("EMPRESA")) And valorCentroNP = Convert.ToString(ProgramacionTabla.Rows(index01)("centro")) Then
+                If TextBox11NPI.Text = Convert.ToString(clienteTabla.Rows(index01)("clcodigo")) And ValorEmpresaNP = Convert.ToString(clienteTabla.Rows(index01)("EMPRESA")) And valorCentroNP = Convert.ToString(clienteTabla.Rows(index01)("centro")) Then
                     If cadenitaA = "" Then
-                        cadenitaA = " cclCENTROCLIENTE = '" & Convert.ToString(ProgramacionTabla.Rows(index01)("cclcentrocliente")) & "' "
+                        cadenitaA = " cclCENTROCLIENTE = '" & Convert.ToString(clienteTabla.Rows(index01)("cclcentrocliente")) & "' "
                     Else
-                        cadenitaA = cadenitaA & " or cclCENTROCLIENTE = '" & Convert.ToString(ProgramacionTabla.Rows(index01)("cclcentrocliente")) & "' "
+                        cadenitaA = cadenitaA & " or cclCENTROCLIENTE = '" & Convert.ToString(clienteTabla.Rows(index01)("cclcentrocliente")) & "' "
                     End If
                 End If
 
