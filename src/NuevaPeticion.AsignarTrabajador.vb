@@ -386,8 +386,7 @@ Partial Public Class NuevaPeticion
     ''' </summary>
     Private Sub ListBox2_Click(sender As Object, e As EventArgs) Handles ListBox2NPI.Click
 
-        Dim ListBox8 = ListBox2NPI.SelectedValue
-        ResSalon = ListBox8
+        ResSalon = ListBox2NPI.SelectedValue
         Dim sqldirectSH = New SqlCommand("SELECT UBICACION FROM UBICACIONES WHERE IDCLIENTE = @cliente AND IDEMPRESA = @empresa AND IDCENTRO = @centro AND 
         UBICACION = @ubicacion", ConexionPrivavia)
         sqldirectSH.Parameters.AddWithValue("@cliente", CliNP & "")
