@@ -28,7 +28,7 @@ Partial Public Class PeticionesCliente
             AsignacionVariables.CliE = ComboBox1NPC.Text
             cadenitaA = " ( clientes.clcodigo = @cli
                             and clempresa = @empresa and cclcentro = @centro)"
-            Dim Turnos1 = New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
+            Dim subclientes = New SqlCommand("SELECT cencli.cclnombre, cencli.cclCENTROCLIENTE FROM clientes INNER JOIN
                       cencli ON clientes.clempresa = cencli.cclempresa AND clientes.clcentro = cencli.cclcentro AND clientes.clcodigo = cencli.cclcodigo
                         WHERE " & cadenitaA & "  AND 
                         CCLNOMBRE <> '.' AND CCLNOMBRE <> ',' AND CCLNOMBRE <> '0'  AND CCLNOMBRE <> '1'    and (cencli.cclbloqueado = 'N' or cencli.cclbloqueado is null)
@@ -37,13 +37,13 @@ Partial Public Class PeticionesCliente
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
             ' AddWithValue with Nothing would leave the parameter without a value and the command
             ' would fail, so an empty string is sent instead.
-            Turnos1.Parameters.AddWithValue("@cli", If(AsignacionVariables.Cli, ""))
-            Turnos1.Parameters.AddWithValue("@empresa", If(AsignacionVariables.valorEmpresa, ""))
-            Turnos1.Parameters.AddWithValue("@centro", If(AsignacionVariables.valorCentro, ""))
-            Dim Turnos1Adaptador = New SqlDataAdapter(Turnos1)
-            Dim Turnos1Tabla = New DataTable
+            subclientes.Parameters.AddWithValue("@cli", If(AsignacionVariables.Cli, ""))
+            subclientes.Parameters.AddWithValue("@empresa", If(AsignacionVariables.valorEmpresa, ""))
+            subclientes.Parameters.AddWithValue("@centro", If(AsignacionVariables.valorCentro, ""))
+            Dim subclientesAdaptador = New SqlDataAdapter(subclientes)
+            Dim subclientesTabla = New DataTable
             Try
-                Turnos1Adaptador.Fill(Turnos1Tabla)
+                subclientesAdaptador.Fill(subclientesTabla)
             Catch ex As Exception
                 MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
@@ -55,7 +55,7 @@ Partial Public Class PeticionesCliente
             cadenacliysub = ""
             cadenacliysub2 = ""
             valoresCentros.Clear()
-            For i As Integer = 0 To Turnos1Tabla.Rows.Count - 1
+            For i As Integer = 0 To subclientesTabla.Rows.Count - 1
                 Dim Subclienteparacadena As String
                 Dim Clienteparacadena As String
                 Dim Empresaparacadena As String
@@ -63,7 +63,7 @@ Partial Public Class PeticionesCliente
 
                 ' Values are pasted into SQL literals, so single quotes are doubled; O'Neil
                 ' becomes O''Neil.
-                Subclienteparacadena = Replace(Convert.ToString(Turnos1Tabla.Rows(i).Item("cclcentrocliente")), "'", "''")
+                Subclienteparacadena = Replace(Convert.ToString(subclientesTabla.Rows(i).Item("cclcentrocliente")), "'", "''")
                 Clienteparacadena = Replace(AsignacionVariables.Cli, "'", "''")
                 Empresaparacadena = Replace(AsignacionVariables.valorEmpresa, "'", "''")
                 Centroparacadena = Replace(AsignacionVariables.valorCentro, "'", "''")
@@ -87,7 +87,7 @@ Partial Public Class PeticionesCliente
             End If
 
             With ComboBox2NPC
-                .DataSource = Turnos1Tabla
+                .DataSource = subclientesTabla
                 .DisplayMember = "CCLNOMBRE"
                 .ValueMember = "cclCENTROCLIENTE"
                 .Select()
@@ -116,7 +116,7 @@ Partial Public Class PeticionesCliente
         ' REPLICATE return NULL, which turns the whole value NULL. Column order here fixes the
         ' grid indexes 0 to 22 used below. PCCANTIDAD is selected twice, and the adapter gives the
         ' second copy a distinct column name.
-        Dim Turnos = New SqlCommand("SELECT 
+        Dim solicitados = New SqlCommand("SELECT 
             replicate ('0',(8 - len(IDPETCLI))) + convert(varchar, IDPETCLI) as IDPETCLI
             ,[PCLIENTE]
             ,[PCSUBCLIENTE]
@@ -131,21 +131,21 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-        Turnos.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
-        Turnos.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
-        Turnos.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
-        Dim Turnos11 = New SqlDataAdapter(Turnos)
-        Dim Turnos111 = New DataTable
+        solicitados.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
+        solicitados.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
+        solicitados.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
+        Dim solicitadosAdaptador = New SqlDataAdapter(solicitados)
+        Dim solicitadosTabla = New DataTable
         Try
-            Turnos11.Fill(Turnos111)
+            solicitadosAdaptador.Fill(solicitadosTabla)
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
         ' Shows the number of validated open requests.
-        Label3NPC.Text = Turnos111.Rows.Count
-        DataGridsolicitados.DataSource = Turnos111
+        Label3NPC.Text = solicitadosTabla.Rows.Count
+        DataGridsolicitados.DataSource = solicitadosTabla
 
 
         ' Indexes follow the SELECT column order. Reordering the query changes which header lands
@@ -226,7 +226,7 @@ Partial Public Class PeticionesCliente
 
         ' Same column list and order as the validated query, so the index layout below matches.
         ' Only pcvalidado = 'N' differs.
-        Dim Turnos2 = New SqlCommand("SELECT 
+        Dim pendientes = New SqlCommand("SELECT 
             replicate ('0',(8 - len(IDPETCLI))) + convert(varchar, IDPETCLI) as IDPETCLI
             ,[PCLIENTE]
             ,[PCSUBCLIENTE]
@@ -241,20 +241,20 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-        Turnos2.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
-        Turnos2.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
-        Turnos2.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
-        Dim Turnos12 = New SqlDataAdapter(Turnos2)
-        Dim Turnos112 = New DataTable
+        pendientes.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
+        pendientes.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
+        pendientes.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
+        Dim pendientesAdaptador = New SqlDataAdapter(pendientes)
+        Dim pendientesTabla = New DataTable
         Try
-            Turnos12.Fill(Turnos112)
+            pendientesAdaptador.Fill(pendientesTabla)
         Catch ex As Exception
             MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
-        Dim profundidad1 As Integer = Turnos112.Rows.Count
-        DataGridViewPC.DataSource = Turnos112
+        Dim profundidad1 As Integer = pendientesTabla.Rows.Count
+        DataGridViewPC.DataSource = pendientesTabla
 
         DataGridViewPC.Columns(0).HeaderText = "Nº"
         DataGridViewPC.Columns(0).Width = 60
