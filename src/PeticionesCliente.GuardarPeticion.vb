@@ -327,7 +327,7 @@ Partial Public Class PeticionesCliente
         cmd21.Parameters.AddWithValue("@fecha", CStr(Fecha3dateime))
         cmd21.Parameters.AddWithValue("@horaentrada", MaskedTextBox1NPC.Text)
         cmd21.Parameters.AddWithValue("@horasalida", MaskedTextBox2NPC.Text)
-        cmd21.Parameters.AddWithValue("@idemp", If(CStr(IDEmpleado), ""))
+        cmd21.Parameters.AddWithValue("@idemp", If(IDEmpleado, ""))
         cmd21.Parameters.AddWithValue("@idcliente", If(cli, ""))
         cmd21.Parameters.AddWithValue("@idsubcliente", If(Cli2, ""))
         cmd21.Parameters.AddWithValue("@idcategoria", If(CAT, ""))
