@@ -69,7 +69,7 @@ Partial Public Class RecepcionNuevaPeticion
                 Dim conse As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                conse.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                conse.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim da As New SqlDataAdapter(conse)
                 Dim dt As New DataTable
                 Try
@@ -95,7 +95,7 @@ Partial Public Class RecepcionNuevaPeticion
                     conse2.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresacpcl))
                     conse2.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroCPcl))
                     conse2.Parameters.AddWithValue("@nombre", TextBox8RNPE.Text)
-                    conse2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                    conse2.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     Dim dt2 As New DataTable
                     Dim da2 As New SqlDataAdapter(conse2)
                     Try
