@@ -128,9 +128,9 @@ Partial Public Class VerPeticionesETT
 
         ' Aquí obtenemos el resultado de la conexión
         Dim aTrabajador As New SqlCommand("SELECT TRNUMSS,trtrabajador,TRNOMBRECOMPLETO FROM dbo.Trabajador WHERE TRTRABAJADOR = @trabajador and trEMPRESA = @empresa", ConexionSYDANIA)
-        aTrabajador.Parameters.AddWithValue("@trabajador", CStr(ResTrabajadorTTIVPE))
+        aTrabajador.Parameters.AddWithValue("@trabajador", ResTrabajadorTTIVPE)
         ' The worker is only found under the company in valorEmpresaVPE, which Load sets to "1".
-        aTrabajador.Parameters.AddWithValue("@empresa", CStr(valorEmpresaVPE))
+        aTrabajador.Parameters.AddWithValue("@empresa", valorEmpresaVPE)
         ' Fill opens ConexionSYDANIA if it is closed and closes it again afterwards, leaving the
         ' connection in the state it was found.
         Dim invR As New SqlDataAdapter(aTrabajador)
@@ -441,7 +441,7 @@ Partial Public Class VerPeticionesETT
                 Dim cmdClientes As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3" & ModoSG & ".dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3" & ModoSG & ".dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                cmdClientes.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                cmdClientes.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 Dim daClientes As New SqlDataAdapter(cmdClientes)
                 Dim dtClientes As New DataTable
                 Try
@@ -511,7 +511,7 @@ Partial Public Class VerPeticionesETT
             cmd.Parameters.AddWithValue("@empresa", valorEmpresaVPE & "")
             cmd.Parameters.AddWithValue("@centro", valorCentroVPE & "")
             cmd.Parameters.AddWithValue("@nombre", TextBox8VPETT.Text)
-            cmd.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+            cmd.Parameters.AddWithValue("@idempleado", IDEmpleado)
             Dim tabla As New DataTable
             Dim adaptador As New SqlDataAdapter(cmd)
             Try
@@ -552,7 +552,7 @@ Partial Public Class VerPeticionesETT
         cmd.Parameters.AddWithValue("@cli", CLIVPE & "")
         cmd.Parameters.AddWithValue("@empresa", valorEmpresaVPE & "")
         cmd.Parameters.AddWithValue("@centro", valorCentroVPE & "")
-        cmd.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cmd.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim adp As New SqlDataAdapter(cmd)
         Dim dt As New DataTable
         Try

@@ -291,7 +291,7 @@ Partial Public Class VerPeticionesETT
          AND IDTRABAJADOR = @idtrabajador
          AND ((ESTADO <> 'F' and ESTADO <> 'C' and ESTADO <> 'P')  OR ESTADO IS NULL)
          and id <> @id", ConexionPrivavia)
-            vercontpresdia02.Parameters.AddWithValue("@centro", CStr(valorCentroVPE))
+            vercontpresdia02.Parameters.AddWithValue("@centro", valorCentroVPE)
             vercontpresdia02.Parameters.AddWithValue("@fechainicio", fechinciosolapa)
             vercontpresdia02.Parameters.AddWithValue("@idtrabajador", idtrabajadorsolapa)
             vercontpresdia02.Parameters.AddWithValue("@id", idpeticionespasadas)

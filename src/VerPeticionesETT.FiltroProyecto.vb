@@ -266,7 +266,7 @@ Partial Public Class VerPeticionesETT
                     Dim cmd3 As SqlCommand = New SqlCommand("insert into EXCEPCIONESFIRMA (EXIDEMPLEADO,EXFECHAINI,EXFECHAFIN,EXFECHA,EXCONTRATO,EXOBSERVACION,EXEMPRESA,EXCENTRO,exidtrabajador,exsolicitado)
                 values (@idempleado,@fechaini,@fechafin,@fecha,@contrato,@observacion,@empresa,
                 @centro,@idtrabajador,@solicitado)", conn)
-                    cmd3.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+                    cmd3.Parameters.AddWithValue("@idempleado", IDEmpleado)
                     cmd3.Parameters.AddWithValue("@fechaini", fd)
                     cmd3.Parameters.AddWithValue("@fechafin", fh)
                     ' The timestamp is passed as text formatted with the current culture.

@@ -33,7 +33,7 @@ Partial Public Class VerPeticionesETT
                     Dim cmdR As New SqlClient.SqlCommand("INSERT INTO MODIFPETICIONES (IDMODIFICACION, IDPETICION,USUARIO, FECHAMOD,MODIFICACION) 
                     VALUES(@IDMODIFICACION,'0',@USUARIO,@FECHAMOD,'ENTRADA EN GUARDIA')", ConexionPrivavia)
                     cmdR.Parameters.AddWithValue("@IDMODIFICACION", CStr(contarop))
-                    cmdR.Parameters.AddWithValue("@USUARIO", If(CStr(NOMBREACCESO), ""))
+                    cmdR.Parameters.AddWithValue("@USUARIO", If(NOMBREACCESO, ""))
                     ' CStr formats the date and time in the current culture, so the stored text
                     ' follows the machine's regional settings.
                     cmdR.Parameters.AddWithValue("@FECHAMOD", CStr(Date.Now))
