@@ -459,7 +459,7 @@ Partial Public Class VerPeticionesPisos
 
             ' One pass per day, starting the day after the current end. USUARIOTXT advances at A2
             ' on every path that does not exit, including refused or failed days.
-            For I As Integer = 1 To CInt(DiasSemanal)
+            For I As Integer = 1 To DiasSemanal
                 '** Monto el SELECT para ver si lleva gente
                 Dim selecdiario2 As New SqlCommand _
                         ("SELECT  idtrabajador, FECHAINICIO, sum(horas) as totalhoras,cliente FROM Restauracion WHERE 
@@ -650,7 +650,7 @@ Partial Public Class VerPeticionesPisos
                 AñadeRegINICIOFIN.Parameters.AddWithValue("@idpadre", ResIDPadrePP)
                 AñadeRegINICIOFIN.Parameters.AddWithValue("@empresa", valorEmpresaVPP)
                 AñadeRegINICIOFIN.Parameters.AddWithValue("@centro", valorCentroVPP)
-                AñadeRegINICIOFIN.Parameters.AddWithValue("@horascontrato", CStr(HorasContrato))
+                AñadeRegINICIOFIN.Parameters.AddWithValue("@horascontrato", HorasContrato)
                 AñadeRegINICIOFIN.Parameters.AddWithValue("@departamento", Trim(Dpto))
                 AñadeRegINICIOFIN.Parameters.AddWithValue("@idtrabajador", ResTrabajadorTTIVPP)
                 AñadeRegINICIOFIN.Parameters.AddWithValue("@trabajador", Trim(ResTrabajadorVPP))
@@ -852,7 +852,7 @@ A2:
                 ConexionPrivavia.Close()
                 Exit Sub
             End Try
-            For I As Integer = 1 To CInt(DiasSemanal)
+            For I As Integer = 1 To DiasSemanal
                 Dim scommand As New SqlCommand(" SELECT MAX(ID) ID FROM Restauracion", ConexionPrivavia)
 
                 Dim sadapter As New SqlDataAdapter(scommand)

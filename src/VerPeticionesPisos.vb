@@ -196,7 +196,7 @@ Partial Public Class VerPeticionesPisos
         ' Both parameters are added every time so one command serves all three query texts. A text
         ' that doesn't name @dpto or @idempleado simply doesn't use it.
         cn.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cn.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cn.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim adap As SqlDataAdapter
         Dim dt As DataTable
         dt = New DataTable()
@@ -324,7 +324,7 @@ Partial Public Class VerPeticionesPisos
         ' list.
         cn2.Parameters.AddWithValue("@empresa", empresaen)
         cn2.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cn2.Parameters.AddWithValue("@idempleado", CStr(IDEmpleado))
+        cn2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim ds As DataTable
         ds = New DataTable()
         Dim data2 As SqlDataAdapter = New SqlDataAdapter(cn2)
@@ -427,8 +427,8 @@ Partial Public Class VerPeticionesPisos
         ' highlighted in ListBoxempguvpp.
         valorEmpresaVPP = empseleccionadaguvpp
         Dim cmdSYDANIA = New SqlCommand("SELECT TRNUMSS,TRNOMBRECOMPLETO FROM dbo.Trabajador WHERE TRTRABAJADOR = @trabajador and trEMPRESA = @empresa", ConexionSYDANIA)
-        cmdSYDANIA.Parameters.AddWithValue("@trabajador", CStr(ResTrabajadorTTIVPP))
-        cmdSYDANIA.Parameters.AddWithValue("@empresa", CStr(valorEmpresaVPP))
+        cmdSYDANIA.Parameters.AddWithValue("@trabajador", ResTrabajadorTTIVPP)
+        cmdSYDANIA.Parameters.AddWithValue("@empresa", valorEmpresaVPP)
         Dim daSYDANIA As New SqlDataAdapter(cmdSYDANIA)
         Dim dtSYDANIA As New DataTable
         Try
