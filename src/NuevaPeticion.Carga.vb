@@ -125,7 +125,7 @@ Partial Public Class NuevaPeticion
         End If
 
         Dim cmd As SqlCommand = New SqlCommand(mempgcst, ConexionCarga)
-        cmd.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        cmd.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt As DataTable = New DataTable()
         Dim da As SqlDataAdapter = New SqlDataAdapter(cmd)
         Try
@@ -237,7 +237,7 @@ Partial Public Class NuevaPeticion
 
         Dim cmdmcenac As SqlCommand = New SqlCommand(mempac, ConexionCarga)
         cmdmcenac.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        cmdmcenac.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        cmdmcenac.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dtmcenac As DataTable = New DataTable()
         Dim damcenac As SqlDataAdapter = New SqlDataAdapter(cmdmcenac)
         Try

@@ -49,7 +49,7 @@ Partial Public Class NuevaPeticion
                     Dim conautorizado As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @IDEmpleado ", ConexionPrivavia)
-                    conautorizado.Parameters.AddWithValue("@IDEmpleado", Convert.ToString(IDEmpleado))
+                    conautorizado.Parameters.AddWithValue("@IDEmpleado", IDEmpleado)
                     Dim AutorizadoAdp As New SqlDataAdapter(conautorizado)
                     Dim Autorizadodh As New DataTable
 
@@ -108,8 +108,8 @@ Partial Public Class NuevaPeticion
                     Try
                         Dim buscacliente As New SqlCommand("SELECT CLCODIGO, CLNOMBRE FROM CLIENTES WHERE (CLBLOQUEADO = 'N') AND CLEMPRESA = @Empresa AND CLCENTRO = @Centro 
                                     AND CLCODIGO = @Codigo ", ConexionSYDANIA)
-                        buscacliente.Parameters.AddWithValue("@Empresa", Convert.ToString(ValorEmpresaNP))
-                        buscacliente.Parameters.AddWithValue("@Centro", Convert.ToString(valorCentroNP))
+                        buscacliente.Parameters.AddWithValue("@Empresa", ValorEmpresaNP)
+                        buscacliente.Parameters.AddWithValue("@Centro", valorCentroNP)
                         buscacliente.Parameters.AddWithValue("@Codigo", TextBox11NPI.Text)
                         Dim buscaclientedh As New DataTable
                         Dim buscaclienteadp As New SqlDataAdapter(buscacliente)
@@ -300,7 +300,7 @@ Partial Public Class NuevaPeticion
             and trempresa = @Empresa " & concat & "
             ORDER BY TRNOMBRECOMPLETO", ConexionSYDANIA)
             comandoTrabajador.Parameters.AddWithValue("@Nombre", TextBox7NPI.Text)
-            comandoTrabajador.Parameters.AddWithValue("@Empresa", Convert.ToString(ValorEmpresaNP))
+            comandoTrabajador.Parameters.AddWithValue("@Empresa", ValorEmpresaNP)
             Dim Tablatrabajador As New DataTable
             Dim adaptadorTrabajador As New SqlDataAdapter(comandoTrabajador)
 

@@ -28,8 +28,8 @@ Partial Public Class NuevaPeticion
             ' A null selection is sent as an empty string, so the query returns no rows and the
             ' user sees the message below.
             cliente.Parameters.AddWithValue("@cliente", If(CliNP, ""))
-            cliente.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
-            cliente.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
+            cliente.Parameters.AddWithValue("@empresa", ValorEmpresaNP)
+            cliente.Parameters.AddWithValue("@centro", valorCentroNP)
             Dim clienteAdaptador As New SqlDataAdapter(cliente)
             Dim clienteTabla As New DataTable
             Try
@@ -74,10 +74,10 @@ Partial Public Class NuevaPeticion
             Dim cliente As New SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro,CLNOMBRE from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where " & condiguardia & " idcliente = @cliente and CLEMPRESA = @empresa AND CLCENTRO = @centro", ConexionPrivavia)
-            cliente.Parameters.AddWithValue("@empleado", Convert.ToString(IDEmpleado))
+            cliente.Parameters.AddWithValue("@empleado", IDEmpleado)
             cliente.Parameters.AddWithValue("@cliente", If(CliNP, ""))
-            cliente.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
-            cliente.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
+            cliente.Parameters.AddWithValue("@empresa", ValorEmpresaNP)
+            cliente.Parameters.AddWithValue("@centro", valorCentroNP)
             Dim clienteAdaptador As New SqlDataAdapter(cliente)
             Dim clienteTabla As New DataTable
             Try
@@ -126,8 +126,8 @@ Partial Public Class NuevaPeticion
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.'", ConexionSYDANIA)
         subcliente.Parameters.AddWithValue("@cliente", If(CliNP, ""))
-        subcliente.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
-        subcliente.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
+        subcliente.Parameters.AddWithValue("@empresa", ValorEmpresaNP)
+        subcliente.Parameters.AddWithValue("@centro", valorCentroNP)
         Dim subclienteAdaptador As New SqlDataAdapter(subcliente)
         Dim subclienteTable As New DataTable
         Try
@@ -196,8 +196,8 @@ Partial Public Class NuevaPeticion
                         AND CCLNOMBRE <> 'CENTRO' AND CCLNOMBRE <> 'CENTRO 1' AND CCLNOMBRE <> 'CENTRO 3' AND CCLNOMBRE NOT LIKE  '%NOOO%' 
                         AND CCLNOMBRE <> 'R.' and CCLNOMBRE  LIKE '%' + @texto + '%' ORDER BY CCLNOMBRE", ConexionSYDANIA)
             subcliente.Parameters.AddWithValue("@cliente", If(CliNP, ""))
-            subcliente.Parameters.AddWithValue("@empresa", Convert.ToString(ValorEmpresaNP))
-            subcliente.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroNP))
+            subcliente.Parameters.AddWithValue("@empresa", ValorEmpresaNP)
+            subcliente.Parameters.AddWithValue("@centro", valorCentroNP)
             subcliente.Parameters.AddWithValue("@texto", TextBox9NPI.Text)
             Dim subclienteAdaptador As New SqlDataAdapter(subcliente)
             Dim subclienteTable As New DataTable
