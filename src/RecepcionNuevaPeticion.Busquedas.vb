@@ -275,8 +275,8 @@ Partial Public Class RecepcionNuevaPeticion
             Cmd.Parameters.AddWithValue("@cliente", If(Cli, ""))
             Cmd.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresacpcl))
             Cmd.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroCPcl))
-            Cmd.Parameters.AddWithValue("@subcliente", Convert.ToString(CLI2))
-            Cmd.Parameters.AddWithValue("@linea", Convert.ToString(VarLinea))
+            Cmd.Parameters.AddWithValue("@subcliente", CLI2)
+            Cmd.Parameters.AddWithValue("@linea", VarLinea)
             Dim da1 As New SqlDataAdapter(Cmd)
             Dim dt1 As New DataTable
             Try

@@ -82,7 +82,7 @@ Partial Public Class RecepcionNuevaPeticion
                     Dim comandot As New SqlClient.SqlCommand("select clcodigo,cclcentrocliente, EMPRESA,centro from DETALLEEMPLEADOS inner join no3001.dbo.clientes on EMPRESA = clempresa and IDCLIENTE = clcodigo
                 inner join no3001.dbo.cencli on EMPRESA = cclempresa and IDCLIENTE = cclcodigo and IDSUBCLIENTE =  cclcentrocliente
                 where IDEMPLEADO = @idempleado ", ConexionPrivavia)
-                    comandot.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                    comandot.Parameters.AddWithValue("@idempleado", IDEmpleado)
 
                     Dim adaptadort As New SqlClient.SqlDataAdapter(comandot)
                     Dim t As New DataTable

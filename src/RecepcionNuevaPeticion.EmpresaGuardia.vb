@@ -103,7 +103,7 @@ Partial Public Class RecepcionNuevaPeticion
         Dim command2 As SqlCommand
         Dim consultalistacentros As String = consultaempresas
         command2 = New SqlCommand(consultalistacentros, cn1)
-        command2.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        command2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         For p As Integer = 0 To valoresEmpresas.Length - 1
             command2.Parameters.AddWithValue(parametrosEmpresas(p), valoresEmpresas(p).Trim())
         Next
