@@ -52,7 +52,7 @@ Partial Public Class VerPeticionesPisos
             ' one the text does not use.
             Dim comandomat3 = New SqlCommand(textomaterial, ConexionPrivavia)
             comandomat3.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-            comandomat3.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+            comandomat3.Parameters.AddWithValue("@idempleado", IDEmpleado)
             Dim tablemat3 = New DataTable
             Dim sdamat3 = New SqlDataAdapter(comandomat3)
 
@@ -120,8 +120,8 @@ Partial Public Class VerPeticionesPisos
                                 AND CLNOMBRE  LIKE '%' + @texto + '%' ORDER BY CLNOMBRE"
 
                 Dim comando11x = New SqlCommand(consultareal, ConexionSYDANIA)
-                comando11x.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaVPP))
-                comando11x.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroVPP))
+                comando11x.Parameters.AddWithValue("@empresa", valorEmpresaVPP)
+                comando11x.Parameters.AddWithValue("@centro", valorCentroVPP)
                 comando11x.Parameters.AddWithValue("@texto", TextBox8PP.Text)
 
                 Dim table11 = New DataTable
@@ -179,10 +179,10 @@ Partial Public Class VerPeticionesPisos
                                     AND CLNOMBRE  LIKE '%' + @texto + '%' " & textoadicionalgv & " ORDER BY CLNOMBRE"
 
                 Dim comando11gu = New SqlCommand(consultarealguvpp, ConexionPrivavia)
-                comando11gu.Parameters.AddWithValue("@empresa", Convert.ToString(valorEmpresaVPP))
-                comando11gu.Parameters.AddWithValue("@centro", Convert.ToString(valorCentroVPP))
+                comando11gu.Parameters.AddWithValue("@empresa", valorEmpresaVPP)
+                comando11gu.Parameters.AddWithValue("@centro", valorCentroVPP)
                 comando11gu.Parameters.AddWithValue("@texto", TextBox8PP.Text)
-                comando11gu.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+                comando11gu.Parameters.AddWithValue("@idempleado", IDEmpleado)
                 comando11gu.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
 
                 Dim table11gu = New DataTable
@@ -278,7 +278,7 @@ Partial Public Class VerPeticionesPisos
         Dim textomaterial2 As String = ""
         Dim comandomat = New SqlCommand(textomaterial, ConexionPrivavia)
         comandomat.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        comandomat.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comandomat.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim tablemat = New DataTable
         Dim sdamat = New SqlDataAdapter(comandomat)
 
@@ -395,7 +395,7 @@ Partial Public Class VerPeticionesPisos
 
         Dim comandomat32 = New SqlCommand(textomaterialgu, ConexionPrivavia)
         comandomat32.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
-        comandomat32.Parameters.AddWithValue("@idempleado", Convert.ToString(IDEmpleado))
+        comandomat32.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim tablemat32 = New DataTable
         Dim sdamat32 = New SqlDataAdapter(comandomat32)
 
