@@ -14,8 +14,7 @@ Partial Public Class VerPeticionesETT
         Me.Cursor = Cursors.WaitCursor 'PONEMOS EL CURSOR COMO UNA FECHA DE RELOJ EN EL FORMULARIO
         If (Me.CheckBox6VPETT.Checked = True) Then
             valor3 = MsgBox("ZONA AMPLIADA: SE REGISTRAN TODOS LOS MOVIMIENTOS EN ESTE AREA", MsgBoxStyle.YesNo, "ESTA SEGURO ?")
-            ' MsgBox returns 6 (MsgBoxResult.Yes) when the operator confirms.
-            If (valor3 = 6) Then
+            If (valor3 = MsgBoxResult.Yes) Then
                 Me.CheckBox6VPETT.Text = "Guardia Acceso " & NOMBREACCESO
                 Me.CheckBox6VPETT.ForeColor = Color.White
                 ' The log row is written only while varAutorizado is "N" and VarAcceso is not "7".
