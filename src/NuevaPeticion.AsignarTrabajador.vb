@@ -69,8 +69,7 @@ Partial Public Class NuevaPeticion
     ''' </summary>
     Private Sub ListBox1_Click(sender As Object, e As EventArgs) Handles ListBox1NPI.Click
         TextBox16NPI.Text = ListBox1NPI.SelectedValue
-        Dim ListBox1SVNP = ListBox1NPI.SelectedValue
-        ResTrabajadorTTINP = ListBox1SVNP
+        ResTrabajadorTTINP = ListBox1NPI.SelectedValue
 
         ' Warns only when both request dates fall inside one open contract. It skips states F and
         ' C, daily and "PRESENCIA SIN" contracts, cttipcon 75 and 76, and contracts that have a
