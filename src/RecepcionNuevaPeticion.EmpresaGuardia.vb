@@ -101,8 +101,7 @@ Partial Public Class RecepcionNuevaPeticion
             Exit Sub
         End If
         Dim command2 As SqlCommand
-        Dim consultalistacentros As String = consultaempresas
-        command2 = New SqlCommand(consultalistacentros, cn1)
+        command2 = New SqlCommand(consultaempresas, cn1)
         command2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         For p As Integer = 0 To valoresEmpresas.Length - 1
             command2.Parameters.AddWithValue(parametrosEmpresas(p), valoresEmpresas(p).Trim())
