@@ -307,9 +307,8 @@ Partial Public Class VerPeticionesPisos
         ' The list is rebuilt from scratch on each change of mode.
         ListBoxempguvpp.Items.Clear()
         ListBoxempguvpp.ForeColor = Color.White
-        Dim v = tablemat.Rows.Count - 1
 
-        For i = 0 To v
+        For i = 0 To tablemat.Rows.Count - 1
             Dim list As New listavpp
             list.CampoVisible = Convert.ToString(tablemat.Rows(i).Item("epnombre"))
             list.CampoOculto = Convert.ToString(tablemat.Rows(i).Item("EMPRESA")) 'campo oculto.

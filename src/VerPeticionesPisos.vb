@@ -239,9 +239,8 @@ Partial Public Class VerPeticionesPisos
             ' is being added. With no rows the loop never runs and empseleccionadaguvpp stays
             ' unset.
             empseleccionadaguvpp = Convert.ToString(dt.Rows(0)("EMPRESA"))
-            Dim empseleccionadaguvppmio = empseleccionadaguvpp
             ' These colours match the ones in ListBox1_DrawItem, so both must change together.
-            Select Case empseleccionadaguvppmio
+            Select Case empseleccionadaguvpp
                 Case 1
                     Labelselecemp.Text = "Trabajadores externos"
                     Labelselecemp.BackColor = Color.DarkGreen
