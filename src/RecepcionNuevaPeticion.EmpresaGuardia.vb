@@ -70,7 +70,7 @@ Partial Public Class RecepcionNuevaPeticion
                 Panel3.BackColor = Color.White
                 Panel5.BackColor = Color.White
         End Select
-        Dim consultaempresas As String = ""
+        Dim consultalistacentros As String = ""
         ' The hidden field may hold a comma-separated list of companies, and each one gets its own
         ' parameter. For example, "1, 3" becomes @empresa0,@empresa1 with the values "1" and "3",
         ' trimmed at binding.
@@ -83,12 +83,12 @@ Partial Public Class RecepcionNuevaPeticion
         ' Users who are not authorised see only centres from their own employee rows, filtered by
         ' @idempleado. Any other user sees every centre linked to the chosen companies.
         If varAutorizado = "N" Then
-            consultaempresas = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+            consultalistacentros = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = CENTRO
         where EMPRESA in (" & listaParametrosEmpresas & ") and IDEMPLEADO = @idempleado 
         group by empresa,CENTRO,ctrcentro order by ctrcentro desc"
         Else
-            consultaempresas = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+            consultalistacentros = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
         inner join DETALLECENTROS ON DETCCENTRO = ctrid
         where DETCEMPRESA in (" & listaParametrosEmpresas & ") 
         group by ctrid,ctrcentro order by ctrcentro desc"
@@ -101,7 +101,7 @@ Partial Public Class RecepcionNuevaPeticion
             Exit Sub
         End If
         Dim command2 As SqlCommand
-        command2 = New SqlCommand(consultaempresas, cn1)
+        command2 = New SqlCommand(consultalistacentros, cn1)
         command2.Parameters.AddWithValue("@idempleado", IDEmpleado)
         For p As Integer = 0 To valoresEmpresas.Length - 1
             command2.Parameters.AddWithValue(parametrosEmpresas(p), valoresEmpresas(p).Trim())
