@@ -106,25 +106,25 @@ Partial Public Class NuevaPeticion
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        Dim mempgcst As String
+        Dim sqlEmpresas As String
 
-        Dim emGC As String = ""
+        Dim EmpresasCadena As String = ""
         ' "N" limits the list to companies where the employee has DETALLEEMPLEADOS rows; any other
         ' value lists all companies. Codes 2, 7, 8 and 0 are always excluded, and both queries
         ' sort by code descending.
         If varAutorizado = "N" Then
 
-            mempgcst = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+            sqlEmpresas = "SELECT EMPRESA,epnombre FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join no3001.dbo.empres on EMPRESA = epempresa
         where EMPRESA not in (2,7,8,0) and IDEMPLEADO = @idempleado 
          group by EMPRESA,epnombre order by EMPRESA desc"
         Else
-            mempgcst = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
+            sqlEmpresas = "SELECT epempresa as EMPRESA,epnombre FROM no3001.dbo.empres 
         where epempresa not in (2,7,8,0) 
         group by epempresa,epnombre order by epempresa desc"
         End If
 
-        Dim cmd As SqlCommand = New SqlCommand(mempgcst, ConexionCarga)
+        Dim cmd As SqlCommand = New SqlCommand(sqlEmpresas, ConexionCarga)
         cmd.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dt As DataTable = New DataTable()
         Dim da As SqlDataAdapter = New SqlDataAdapter(cmd)
@@ -140,10 +140,10 @@ Partial Public Class NuevaPeticion
         If varAutorizado = "N" Then
             If dt.Rows.Count > 1 Then
                 For i = 0 To dt.Rows.Count - 1
-                    If emGC = "" Then
-                        emGC = Convert.ToString(dt.Rows(i)("EMPRESA"))
+                    If EmpresasCadena = "" Then
+                        EmpresasCadena = Convert.ToString(dt.Rows(i)("EMPRESA"))
                     Else
-                        emGC = emGC & "," & Convert.ToString(dt.Rows(i)("EMPRESA"))
+                        EmpresasCadena = EmpresasCadena & "," & Convert.ToString(dt.Rows(i)("EMPRESA"))
                     End If
 
                 Next
@@ -158,10 +158,10 @@ Partial Public Class NuevaPeticion
         ' colour. If no rows come back, the loop does not run and ValorEmpresaNP keeps whatever
         ' value it had before.
         For a = 0 To dt.Rows.Count - 1
-            Dim cat As New listavvr
-            cat.CampoVisible = Convert.ToString(dt.Rows(a)("epnombre"))
-            cat.CampoOculto = Convert.ToString(dt.Rows(a)("EMPRESA"))
-            ListBoxempguvGC.Items.Add(cat)
+            Dim lv1 As New listavvr
+            lv1.CampoVisible = Convert.ToString(dt.Rows(a)("epnombre"))
+            lv1.CampoOculto = Convert.ToString(dt.Rows(a)("EMPRESA"))
+            ListBoxempguvGC.Items.Add(lv1)
 
             ValorEmpresaNP = Convert.ToString(dt.Rows(0)("EMPRESA"))
             Select Case ValorEmpresaNP
@@ -201,11 +201,11 @@ Partial Public Class NuevaPeticion
         ' is set.
         ListBoxempguvGC.DrawMode = DrawMode.OwnerDrawFixed
         AddHandler ListBoxempguvGC.DrawItem, AddressOf ListBoxempguvGC_DrawItem
-        Dim nombreempGC = ValorEmpresaNP
+        Dim varempresax = ValorEmpresaNP
 
         ''para que se muestren los centros primero revisamos los estado de las cajas 
 
-        Dim mempac As String = ""
+        Dim SqlDatosCentro As String = ""
         '** OPCION PARA CARGAR EN EMPRESAS DEL USUARIO
         If varAutorizado = "N" Then 'si NO ESTA VALIDO PULSANDO LO DEL PPT (USUARIO 200)
             ' When the box is checked, this lists centres of every employee in the user's
@@ -214,14 +214,14 @@ Partial Public Class NuevaPeticion
             If CheckBoxGuardiaNP.Checked Then 'FIJO
                 ' ValorEmpresaNP is spliced into the IN list as text, not passed as a parameter.
                 ' It must hold a numeric company code or a comma list such as "9,5".
-                mempac = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                SqlDatosCentro = "Select DETALLEEMPLEADOS.empresa,DETALLEEMPLEADOS.CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = DETALLEEMPLEADOS.CENTRO
         inner join PRIVAVIA.dbo.EMPLEADO On EMPLEADO.Id = DETALLEEMPLEADOS.IDEMPLEADO
         where DETALLEEMPLEADOS.EMPRESA in (" & ValorEmpresaNP & ") and DPTO = @dpto AND (NivelAcceso <> 700 AND NivelAcceso <> 7)
         group by DETALLEEMPLEADOS.empresa, DETALLEEMPLEADOS.CENTRO, ctrcentro order by ctrcentro desc"
 
             Else 'GUARDIA CSS DESDE TABLA DETAALLE EMPLEADO
-                mempac = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
+                SqlDatosCentro = "SELECT empresa,CENTRO,ctrcentro FROM [PRIVAVIA].[dbo].[DETALLEEMPLEADOS] 
         inner join centro on ctrid = CENTRO
         where EMPRESA in (" & ValorEmpresaNP & ") and IDEMPLEADO = @idempleado 
         group by empresa,CENTRO,ctrcentro order by ctrcentro desc"
@@ -229,13 +229,13 @@ Partial Public Class NuevaPeticion
         Else
             ' Authorised users get every centre linked to the company through DETALLECENTROS,
             ' whatever their own employee rows are.
-            mempac = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
+            SqlDatosCentro = "SELECT ctrid as CENTRO,ctrcentro FROM  centro 
         inner join DETALLECENTROS ON DETCCENTRO = ctrid
-        where DETCEMPRESA in (" & nombreempGC & ") 
+        where DETCEMPRESA in (" & varempresax & ") 
         group by ctrid,ctrcentro order by ctrcentro desc"
         End If
 
-        Dim cmdmcenac As SqlCommand = New SqlCommand(mempac, ConexionCarga)
+        Dim cmdmcenac As SqlCommand = New SqlCommand(SqlDatosCentro, ConexionCarga)
         cmdmcenac.Parameters.AddWithValue("@dpto", Trim(VarIDDPTOUsuario))
         cmdmcenac.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dtmcenac As DataTable = New DataTable()

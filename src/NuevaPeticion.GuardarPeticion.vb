@@ -203,9 +203,9 @@ Partial Public Class NuevaPeticion
         SqlCommandDatos.Parameters.AddWithValue("@DPTO", Trim(AsignacionVariables.VarIDDPTOUsuario))
         SqlCommandDatos.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
         Dim DTDatos As New DataTable
-        Dim DADatosDias As New SqlClient.SqlDataAdapter(SqlCommandDatos)
+        Dim DADatos As New SqlClient.SqlDataAdapter(SqlCommandDatos)
         Try
-            DADatosDias.Fill(DTDatos)
+            DADatos.Fill(DTDatos)
         Catch ex As Exception
             MsgBox("No se ha podido ver a que centros tienes acceso", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
