@@ -105,10 +105,10 @@ Partial Public Class RecepcionNuevaPeticion
         ListBoxempguvGC.Items.Clear()
         ListBoxempguvGC.ForeColor = Color.White
         For i = 0 To Dt.Rows.Count - 1
-            Dim listavvr As New listavvr
-            listavvr.CampoVisible = Convert.ToString(Dt.Rows(i)("epnombre"))
-            listavvr.CampoOculto = Convert.ToString(Dt.Rows(i)("EMPRESA"))
-            ListBoxempguvGC.Items.Add(listavvr)
+            Dim lv1 As New listavvr
+            lv1.CampoVisible = Convert.ToString(Dt.Rows(i)("epnombre"))
+            lv1.CampoOculto = Convert.ToString(Dt.Rows(i)("EMPRESA"))
+            ListBoxempguvGC.Items.Add(lv1)
 
 
             ' The colour always follows Dt.Rows(0), whatever row the loop is on. Because the query
