@@ -287,21 +287,21 @@ Public Class NuevaPeticionUsuario
             ' Mid on a Date works on its current-culture text, so positions 1, 4 and 7 hold day,
             ' month and year only under a dd/MM/yyyy format. The parts are joined as yyyyMMdd text
             ' so a plain string comparison orders the dates: 05/03/2024 becomes 20240305.
-            Dim pipo As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
-            Dim pipo2 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
-            Dim pipo3 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
+            Dim Dia As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
+            Dim Mes As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
+            Dim Año As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
             AsignacionVariables.USUARIOTXT = ""
-            Dim paco As Integer = (pipo3 + pipo2 + pipo)
-            AsignacionVariables.USUARIOTXT = pipo & "/" & pipo2 & "/" & pipo3
-            Dim a3 = pipo3 + pipo2 + pipo
+            Dim FechaEntero As Integer = (Año + Mes + Dia)
+            AsignacionVariables.USUARIOTXT = Dia & "/" & Mes & "/" & Año
+            Dim a3 = Año + Mes + Dia
 
-            Dim pipoY As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
-            Dim pipoY2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
-            Dim pipoY3 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
-            Dim paco2 As Integer = (pipoY3 + pipoY2 + pipoY)
+            Dim Dia2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
+            Dim Mes2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
+            Dim Año2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
+            Dim FechaEntero2 As Integer = (Año2 + Mes2 + Dia2)
             AsignacionVariables.USUARIOTXT2 = ""
-            AsignacionVariables.USUARIOTXT2 = pipoY & "/" & pipoY2 & "/" & pipoY3
-            Dim a4 = pipoY3 + pipoY2 + pipoY
+            AsignacionVariables.USUARIOTXT2 = Dia2 & "/" & Mes2 & "/" & Año2
+            Dim a4 = Año2 + Mes2 + Dia2
 
             If a4 < a3 Then
                 MsgBox("NO PUEDE SER LA FECHA FINAL MENOR QUE LA INICIAL")
@@ -356,21 +356,21 @@ Public Class NuevaPeticionUsuario
     ''' ListBox5's overlap check sees the chosen range. An inverted range only warns.
     ''' </summary>
     Private Sub DateTimePicker2_LostFocus(sender As Object, e As EventArgs) Handles DateTimePicker2.LostFocus
-        Dim pipo As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
-        Dim pipo2 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
-        Dim pipo3 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
+        Dim Dia As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
+        Dim Mes As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
+        Dim Año As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
         AsignacionVariables.USUARIOTXT = ""
-        Dim paco As Integer = (pipo3 + pipo2 + pipo)
-        AsignacionVariables.USUARIOTXT = pipo & "/" & pipo2 & "/" & pipo3
-        Dim a3 = pipo3 + pipo2 + pipo
+        Dim FechaEntero As Integer = (Año + Mes + Dia)
+        AsignacionVariables.USUARIOTXT = Dia & "/" & Mes & "/" & Año
+        Dim a3 = Año + Mes + Dia
 
-        Dim pipoY As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
-        Dim pipoY2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
-        Dim pipoY3 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
-        Dim paco2 As Integer = (pipoY3 + pipoY2 + pipoY)
+        Dim Dia2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
+        Dim Mes2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
+        Dim Año2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
+        Dim FechaEntero2 As Integer = (Año2 + Mes2 + Dia2)
         AsignacionVariables.USUARIOTXT2 = ""
-        AsignacionVariables.USUARIOTXT2 = pipoY & "/" & pipoY2 & "/" & pipoY3
-        Dim a4 = pipoY3 + pipoY2 + pipoY
+        AsignacionVariables.USUARIOTXT2 = Dia2 & "/" & Mes2 & "/" & Año2
+        Dim a4 = Año2 + Mes2 + Dia2
 
 
         If a4 < a3 Then
@@ -426,24 +426,24 @@ Public Class NuevaPeticionUsuario
     ''' </summary>
     Private Sub DateTimePicker1_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker1.ValueChanged
 
-        Dim pipo As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
-        Dim pipo2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
-        Dim pipo3 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
-        Dim pipo4 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
-        Dim pipo5 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
-        Dim pipo6 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
+        Dim Dia As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
+        Dim Dia2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
+        Dim Mes As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
+        Dim Mes2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
+        Dim Año As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
+        Dim Año2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
 
-        Dim paco As Integer = (pipo5 + pipo3 + pipo)
+        Dim FechaEntero As Integer = (Año + Mes + Dia)
         AsignacionVariables.USUARIOTXT = ""
-        AsignacionVariables.USUARIOTXT = pipo & "/" & pipo3 & "/" & pipo5
+        AsignacionVariables.USUARIOTXT = Dia & "/" & Mes & "/" & Año
 
         'DATA INICIOS P
-        FechaSalida2 = (pipo5 + pipo3 + pipo)
-        FechaSalida3 = (pipo6 + pipo4 + pipo2)
+        FechaSalida2 = (Año + Mes + Dia)
+        FechaSalida3 = (Año2 + Mes2 + Dia2)
 
         If FechaSalida2 > FechaSalida3 Then
 
-            FechaSalida2 = pipo & "/" & pipo3 & "/" & pipo5
+            FechaSalida2 = Dia & "/" & Mes & "/" & Año
 
             DateTimePicker2.Value = FechaSalida2
 
@@ -452,12 +452,12 @@ Public Class NuevaPeticionUsuario
 
         ' Mid on FECHASERVER also goes through its current-culture text, with the same dd/MM/yyyy
         ' positions.
-        pipo = Microsoft.VisualBasic.Mid(FECHASERVER, 1, 2)
-        pipo3 = Microsoft.VisualBasic.Mid(FECHASERVER, 4, 2)
-        pipo5 = Microsoft.VisualBasic.Mid(FECHASERVER, 7, 4)
-        Dim paco2 As Integer = (pipo5 + pipo3 + pipo)
+        Dia = Microsoft.VisualBasic.Mid(FECHASERVER, 1, 2)
+        Mes = Microsoft.VisualBasic.Mid(FECHASERVER, 4, 2)
+        Año = Microsoft.VisualBasic.Mid(FECHASERVER, 7, 4)
+        Dim FechaEntero2 As Integer = (Año + Mes + Dia)
 
-        If paco < paco2 Then
+        If FechaEntero < FechaEntero2 Then
             MsgBox("La fecha no puede ser inferior a la de hoy")
         End If
         'DATA FIN
@@ -588,28 +588,28 @@ Public Class NuevaPeticionUsuario
     ''' </summary>
     Private Sub DateTimePicker2_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker2.ValueChanged
 
-        Dim pipo As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
-        Dim pipo2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
-        Dim pipo3 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
-        Dim pipo4 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
-        Dim pipo5 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
-        Dim pipo6 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
+        Dim Dia As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
+        Dim Dia2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
+        Dim Mes As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
+        Dim Mes2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
+        Dim Año As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
+        Dim Año2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
 
-        Dim paco As Integer = (pipo + pipo3 + pipo5)
-        FechaSalida2B = (pipo5 + pipo3 + pipo)
+        Dim FechaEntero As Integer = (Dia + Mes + Año)
+        FechaSalida2B = (Año + Mes + Dia)
 
-        pipo = Microsoft.VisualBasic.Mid(FECHASERVER, 1, 2)
-        pipo3 = Microsoft.VisualBasic.Mid(FECHASERVER, 4, 2)
-        pipo5 = Microsoft.VisualBasic.Mid(FECHASERVER, 7, 4)
-        Dim paco2 As Integer = (pipo + pipo3 + pipo5)
+        Dia = Microsoft.VisualBasic.Mid(FECHASERVER, 1, 2)
+        Mes = Microsoft.VisualBasic.Mid(FECHASERVER, 4, 2)
+        Año = Microsoft.VisualBasic.Mid(FECHASERVER, 7, 4)
+        Dim FechaEntero2 As Integer = (Dia + Mes + Año)
         AsignacionVariables.USUARIOTXT2 = ""
-        AsignacionVariables.USUARIOTXT2 = pipo2 & "/" & pipo4 & "/" & pipo6
+        AsignacionVariables.USUARIOTXT2 = Dia2 & "/" & Mes2 & "/" & Año2
         'DATA INICIOS P
-        FechaSalida3B = (pipo6 + pipo4 + pipo2)
+        FechaSalida3B = (Año2 + Mes2 + Dia2)
 
         If FechaSalida3B < FechaSalida2B Then
 
-            FechaSalida3B = pipo2 & "/" & pipo4 & "/" & pipo6
+            FechaSalida3B = Dia2 & "/" & Mes2 & "/" & Año2
 
             DateTimePicker1.Value = FechaSalida3B
 
