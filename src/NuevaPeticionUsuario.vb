@@ -209,46 +209,46 @@ Public Class NuevaPeticionUsuario
                 Dim SUMA As Double
 
                 If MaskedTextBox2.MaskFull = True And MaskedTextBox1.MaskFull = True Then
-                    Dim pippo As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
-                    Dim pippo2 As String = Microsoft.VisualBasic.Mid(MaskedTextBox2.Text, 1, 2)
-                    Dim pippo3 As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 4, 2)
-                    Dim luis As Date = Format(MaskedTextBox1.Text, "Short Time")
-                    Dim pedro As Date = Format(MaskedTextBox2.Text, "Short Time")
+                    Dim SHORAENTRADA As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
+                    Dim SHORASALIDA As String = Microsoft.VisualBasic.Mid(MaskedTextBox2.Text, 1, 2)
+                    Dim minutose As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 4, 2)
+                    Dim Entrada As Date = Format(MaskedTextBox1.Text, "Short Time")
+                    Dim Salida As Date = Format(MaskedTextBox2.Text, "Short Time")
 
                     ' Same-day shift: 09:00 to 17:30 is 510 minutes, shown as 8.5 hours.
-                    If pedro > luis Then
-                        TextBox2.Text = DateDiff(DateInterval.Minute, luis, pedro) / 60
+                    If Salida > Entrada Then
+                        TextBox2.Text = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
                         ' SUMA is a local Double that hides the form field, so the hours keep
                         ' their fraction: 8.5 fails the 8-hour limit.
-                        SUMA = DateDiff(DateInterval.Minute, luis, pedro) / 60
+                        SUMA = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
 
                     Else
                         ' Overnight shift starting after 12, compared as two-digit text. The hours
                         ' up to midnight are 24 minus the start hour, and the start is moved to
                         ' the same minutes after midnight. Example: 22:30 to 06:00 gives 2 plus
                         ' 5.5, so 7.5 hours.
-                        If pippo > "12" Then
+                        If SHORAENTRADA > "12" Then
 
-                            Dim sumpan As Double = 24 - pippo
-                            If pippo3 = "00" Then
-                                luis = "00:00"
-                            ElseIf pippo3 = "15" Then
-                                luis = "00:15"
-                            ElseIf pippo3 = "30" Then
-                                luis = "00:30"
-                            ElseIf pippo3 = "45" Then
-                                luis = "00:45"
+                            Dim H24 As Double = 24 - SHORAENTRADA
+                            If minutose = "00" Then
+                                Entrada = "00:00"
+                            ElseIf minutose = "15" Then
+                                Entrada = "00:15"
+                            ElseIf minutose = "30" Then
+                                Entrada = "00:30"
+                            ElseIf minutose = "45" Then
+                                Entrada = "00:45"
                             Else
-                                luis = "00:" & pippo3
+                                Entrada = "00:" & minutose
                             End If
 
-                            TextBox2.Text = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
-                            SUMA = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
+                            TextBox2.Text = DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + H24
+                            SUMA = DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + H24
                         Else
                             ' End not after start, with a start hour up to 12: the end falls on
                             ' the next day, so the span runs past midnight.
-                            TextBox2.Text = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
-                            SUMA = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
+                            TextBox2.Text = (1440 - DateDiff(DateInterval.Minute, Salida, Entrada)) / 60
+                            SUMA = (1440 - DateDiff(DateInterval.Minute, Salida, Entrada)) / 60
                         End If
 
                     End If
@@ -758,34 +758,34 @@ Public Class NuevaPeticionUsuario
             Me.ActiveControl = MaskedTextBox2
             Exit Sub
         End If
-        Dim pipo1 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
-        Dim pipo12 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
-        Dim pipo13 As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
+        Dim Dia As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
+        Dim Mes As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
+        Dim Año As String = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
 
-        Dim paco As Integer = (pipo13 + pipo12 + pipo1)
+        Dim FechaEntero As Integer = (Año + Mes + Dia)
 
-        Dim pippo1 As Integer = 0
-        Dim pippo2 As Integer = 0
-        Dim pippo3 As Integer = 0
-        Dim pippo4 As Integer = 0
+        Dim ht2 As Integer = 0
+        Dim ht3 As Integer = 0
+        Dim ht4 As Integer = 0
+        Dim ht5 As Integer = 0
 
-        pipo1 = Microsoft.VisualBasic.Mid(FECHASERVER, 1, 2)
-        pipo12 = Microsoft.VisualBasic.Mid(FECHASERVER, 4, 2)
-        pipo13 = Microsoft.VisualBasic.Mid(FECHASERVER, 7, 4)
+        Dia = Microsoft.VisualBasic.Mid(FECHASERVER, 1, 2)
+        Mes = Microsoft.VisualBasic.Mid(FECHASERVER, 4, 2)
+        Año = Microsoft.VisualBasic.Mid(FECHASERVER, 7, 4)
 
-        pippo3 = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
-        pippo4 = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 4, 2)
+        ht4 = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
+        ht5 = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 4, 2)
 
-        Dim pipo33 As String = FECHASERVER.ToString("HH:mm")
+        Dim horali1 As String = FECHASERVER.ToString("HH:mm")
 
-        pippo2 = Microsoft.VisualBasic.Mid(pipo33, 4, 2)
-        pippo1 = Microsoft.VisualBasic.Mid(pipo33, 1, 2)
-        'Validacion paco para el dia dd/mes/iiii y dia dd /mes/iii
-        Dim paco2 As Integer = (pipo13 + pipo12 + pipo1)
+        ht3 = Microsoft.VisualBasic.Mid(horali1, 4, 2)
+        ht2 = Microsoft.VisualBasic.Mid(horali1, 1, 2)
+        'Validacion FechaEntero para el dia dd/mes/iiii y dia dd /mes/iii
+        Dim FechaEntero2 As Integer = (Año + Mes + Dia)
 
         ' Levels 10 and 5 may file requests with a past start date.
         If AsignacionVariables.VarAcceso <> "10" And AsignacionVariables.VarAcceso <> "5" Then
-            If paco < paco2 Then
+            If FechaEntero < FechaEntero2 Then
                 MsgBox("La fecha no puede ser inferior a la de hoy")
                 Me.Cursor = Cursors.Default
                 Exit Sub
@@ -795,10 +795,10 @@ Public Class NuevaPeticionUsuario
         ' The hour checks apply only when the start date equals the server date. Levels 10 and 5
         ' skip them, as they skip the past-date check.
         If AsignacionVariables.VarAcceso <> "10" And AsignacionVariables.VarAcceso <> "5" Then
-            If paco = paco2 Then
+            If FechaEntero = FechaEntero2 Then
                 ' Compares whole hours only. A start in the current hour passes this test and is
                 ' left to the margin test below.
-                If pippo1 > pippo3 Then
+                If ht2 > ht4 Then
                     MsgBox("La hora no puede ser inferior a la de entrada")
                     Me.Cursor = Cursors.Default
                     Exit Sub
@@ -809,7 +809,7 @@ Public Class NuevaPeticionUsuario
                 ' Refuses a start less than 30 minutes after the server time, counted in minutes
                 ' of the day. Server 10:40 with start 11:00 gives 660 - 640 = 20, so the request
                 ' is refused; start 11:15 gives 35 and passes.
-                If (pippo3 * 60 + pippo4) - (pippo1 * 60 + pippo2) < 30 Then
+                If (ht4 * 60 + ht5) - (ht2 * 60 + ht3) < 30 Then
                     MsgBox("LA HORA NO ES VALIDA, DEMASIDO POCO TIEMPO, MINIMO 30 MINUTOS DE MARGEN")
                     Me.Cursor = Cursors.Default
                     Exit Sub
@@ -817,7 +817,7 @@ Public Class NuevaPeticionUsuario
                 Else
                     ' A start in the current or next hour that passed the margin test is accepted
                     ' with an urgency warning. Later hours get no message.
-                    If pippo3 = pippo1 + 1 Or pippo3 = pippo1 Then
+                    If ht4 = ht2 + 1 Or ht4 = ht2 Then
                         MsgBox("PETICION ACEPTADA PERO AVISA URGENTE A ADMINISTRACION PARA QUE HAGA EL CONTRATO RAPIDAMENTE", MsgBoxStyle.Exclamation)
                     Else
 
@@ -862,38 +862,38 @@ Public Class NuevaPeticionUsuario
         ' Same calculation as MaskedTextBox2_KeyPress, repeated so the hours are filled even when
         ' Enter was never pressed in the exit time. Horas5 keeps the fraction the same way.
         If MaskedTextBox2.MaskFull = True And MaskedTextBox1.MaskFull = True Then
-            Dim pippo As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
-            Dim pippo5 As String = Microsoft.VisualBasic.Mid(MaskedTextBox2.Text, 1, 2)
-            Dim pippo6 As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 4, 2)
-            Dim luis As Date = Format(MaskedTextBox1.Text, "Short Time")
-            Dim pedro As Date = Format(MaskedTextBox2.Text, "Short Time")
+            Dim SHORAENTRADA As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 1, 2)
+            Dim SHORASALIDA As String = Microsoft.VisualBasic.Mid(MaskedTextBox2.Text, 1, 2)
+            Dim minutose As String = Microsoft.VisualBasic.Mid(MaskedTextBox1.Text, 4, 2)
+            Dim Entrada As Date = Format(MaskedTextBox1.Text, "Short Time")
+            Dim Salida As Date = Format(MaskedTextBox2.Text, "Short Time")
 
-            If pedro > luis Then
-                TextBox2.Text = DateDiff(DateInterval.Minute, luis, pedro) / 60
+            If Salida > Entrada Then
+                TextBox2.Text = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
 
-                Horas5 = DateDiff(DateInterval.Minute, luis, pedro) / 60
+                Horas5 = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
             Else
-                If pippo > "12" Then
+                If SHORAENTRADA > "12" Then
 
-                    Dim sumpan As Double = 24 - pippo
-                    If pippo6 = "00" Then
-                        luis = "00:00"
-                    ElseIf pippo6 = "15" Then
-                        luis = "00:15"
-                    ElseIf pippo6 = "30" Then
-                        luis = "00:30"
-                    ElseIf pippo6 = "45" Then
-                        luis = "00:45"
+                    Dim H24 As Double = 24 - SHORAENTRADA
+                    If minutose = "00" Then
+                        Entrada = "00:00"
+                    ElseIf minutose = "15" Then
+                        Entrada = "00:15"
+                    ElseIf minutose = "30" Then
+                        Entrada = "00:30"
+                    ElseIf minutose = "45" Then
+                        Entrada = "00:45"
                     Else
-                        luis = "00:" & pippo6
+                        Entrada = "00:" & minutose
                     End If
 
-                    TextBox2.Text = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
+                    TextBox2.Text = DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + H24
 
-                    Horas5 = DateDiff(DateInterval.Minute, luis, pedro) / 60 + sumpan
+                    Horas5 = DateDiff(DateInterval.Minute, Entrada, Salida) / 60 + H24
                 Else
-                    TextBox2.Text = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
-                    Horas5 = (1440 - DateDiff(DateInterval.Minute, pedro, luis)) / 60
+                    TextBox2.Text = (1440 - DateDiff(DateInterval.Minute, Salida, Entrada)) / 60
+                    Horas5 = (1440 - DateDiff(DateInterval.Minute, Salida, Entrada)) / 60
 
                 End If
 
@@ -915,23 +915,23 @@ Public Class NuevaPeticionUsuario
 
         ' USUARIOTXT and USUARIOTXT2 are rebuilt from the pickers here, so whatever the date
         ' events left behind never reaches the queries or the insert.
-        pipo1 = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
-        pipo12 = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
-        pipo13 = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
+        Dia = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 1, 2)
+        Mes = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 4, 2)
+        Año = Microsoft.VisualBasic.Mid(DateTimePicker1.Value, 7, 4)
         AsignacionVariables.USUARIOTXT = ""
-        Dim paco3 As Integer = (pipo13 + pipo12 + pipo1)
+        Dim Fechaentrada As Integer = (Año + Mes + Dia)
 
-        AsignacionVariables.USUARIOTXT = pipo1 & "/" & pipo12 & "/" & pipo13
+        AsignacionVariables.USUARIOTXT = Dia & "/" & Mes & "/" & Año
 
-        Dim FechaIni As String = (pipo13 + pipo12 + pipo1)
+        Dim FechaIni As String = (Año + Mes + Dia)
 
-        Dim pipoY As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
-        Dim pipoY2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
-        Dim pipoY3 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
-        Dim paco4 As Integer = (pipoY3 + pipoY2 + pipoY)
+        Dim Dia2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 1, 2)
+        Dim Mes2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 4, 2)
+        Dim Año2 As String = Microsoft.VisualBasic.Mid(DateTimePicker2.Value, 7, 4)
+        Dim Fechasalida As Integer = (Año2 + Mes2 + Dia2)
         AsignacionVariables.USUARIOTXT2 = ""
-        AsignacionVariables.USUARIOTXT2 = pipoY & "/" & pipoY2 & "/" & pipoY3
-        Dim FechaFin As String = (pipoY3 + pipoY2 + pipoY)
+        AsignacionVariables.USUARIOTXT2 = Dia2 & "/" & Mes2 & "/" & Año2
+        Dim FechaFin As String = (Año2 + Mes2 + Dia2)
 
         If FechaFin < FechaIni Then
             MsgBox("NO PUEDE SER LA FECHA FINAL MENOR QUE LA INICIAL")
@@ -939,7 +939,7 @@ Public Class NuevaPeticionUsuario
 
         End If
 
-        AsignacionVariables.DiasSemanal = paco4 - paco3
+        AsignacionVariables.DiasSemanal = Fechasalida - Fechaentrada
         ' DiasSemanal is the inclusive day count: 05/03 to 07/03 gives 3.
         AsignacionVariables.DiasSemanal = DateDiff("d", AsignacionVariables.USUARIOTXT, AsignacionVariables.USUARIOTXT2) + 1
         ' Starts from five days of the daily hours and adds one day's hours until it reaches the
