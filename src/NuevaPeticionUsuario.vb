@@ -946,15 +946,15 @@ Public Class NuevaPeticionUsuario
         ' days-over-seven share. Example: 8 hours over 10 days starts at 40 with a target of 40 *
         ' 10 / 7 = 57.14, so it goes to 48, 56 and finally 64. A single day stays at 40, and 0
         ' hours never loops. TextBox2 must hold a number by this point.
-        Dim HOUR22 As Double = TextBox2.Text * 5
-        Dim DILO22 As Double = (HOUR22 * AsignacionVariables.DiasSemanal / 7)
+        Dim conSem As Double = TextBox2.Text * 5
+        Dim ContratoSemanaCalculo As Double = (conSem * AsignacionVariables.DiasSemanal / 7)
         HorasDiaCalculo = "5"
 
-        Do While DILO22 > HOUR22
-            HOUR22 = HOUR22 + TextBox2.Text
+        Do While ContratoSemanaCalculo > conSem
+            conSem = conSem + TextBox2.Text
         Loop
 
-        AsignacionVariables.COntratoReal = HOUR22
+        AsignacionVariables.COntratoReal = conSem
         'CALCULO INICIO FINAL
         Dim FIN1 As Date = DateTimePicker1.Value
 
