@@ -103,11 +103,11 @@ Public Class ModificarPeticion
     Private Sub MaskedTextBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MaskedTextBox1.KeyPress
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Return) Then
             e.Handled = True
-        Dim String1 As String = Trim(Me.MaskedTextBox1.Text)
-        Dim parte4 As Integer = String1.Length
+        Dim vhora As String = Trim(Me.MaskedTextBox1.Text)
+        Dim longi As Integer = vhora.Length
         ' A complete entry such as 08:30 is 5 characters including the colon; anything shorter
         ' keeps the focus here.
-        If parte4 < "5" Or parte4 = "1" Then
+        If longi < "5" Or longi = "1" Then
             MsgBox("LA HORA DEBE TENER 4 CIFRAS")
             Me.ActiveControl = MaskedTextBox1
             Exit Sub
@@ -122,10 +122,10 @@ Public Class ModificarPeticion
             e.Handled = True
 
 
-        Dim String1 As String = Trim(Me.MaskedTextBox2.Text)
-        Dim parte4 As Integer = String1.Length
+        Dim vhora As String = Trim(Me.MaskedTextBox2.Text)
+        Dim longi As Integer = vhora.Length
         ' This applies the same 5-character rule as the entry time.
-        If parte4 < "5" Or parte4 = "1" Then
+        If longi < "5" Or longi = "1" Then
             MsgBox("LA HORA DEBE TENER 4 CIFRAS")
             Me.ActiveControl = MaskedTextBox2
             Exit Sub
@@ -134,60 +134,60 @@ Public Class ModificarPeticion
         Dim HORAS As Double
             If MaskedTextBox2.MaskFull = True And MaskedTextBox1.MaskFull = True Then
 
-                Dim dia4 As String
-                dia4 = Mid((MaskedTextBox1.Text), 1, 2)
-                Dim mes4 As String
-                mes4 = Mid((MaskedTextBox2.Text), 1, 2)
+                Dim SHORAENTRADA As String
+                SHORAENTRADA = Mid((MaskedTextBox1.Text), 1, 2)
+                Dim SHORASALIDA As String
+                SHORASALIDA = Mid((MaskedTextBox2.Text), 1, 2)
 
-                Dim mes1 As String
-                mes1 = Mid((MaskedTextBox1.Text), 4, 2)
+                Dim minutose As String
+                minutose = Mid((MaskedTextBox1.Text), 4, 2)
 
-                Dim Fechaentrad1 As Date = Format(MaskedTextBox1.Text, "Short Time")
-                Dim FechaSalida1 As Date = Format(MaskedTextBox2.Text, "Short Time")
+                Dim Entrada As Date = Format(MaskedTextBox1.Text, "Short Time")
+                Dim Salida As Date = Format(MaskedTextBox2.Text, "Short Time")
 
 
-                If FechaSalida1 > Fechaentrad1 Then
-                    TextBox2.Text = DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60
+                If Salida > Entrada Then
+                    TextBox2.Text = DateDiff(DateInterval.Minute, Entrada, Salida) / 60
                     ' HORAS keeps the fraction for the limit check; CONTAA gets it rounded.
                     ' Example: 08:00 to 14:30 shows 6.5 in TextBox2 but stores 6.
-                    HORAS = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60)
+                    HORAS = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60)
                 Else
                     ' An entry hour after 12 is moved to just after midnight, keeping its
                     ' minutes. An earlier entry hour adds a full day.
-                    If dia4 > "12" Then
-                        Dim horasnueva2 As Double
-                        horasnueva2 = 24 - dia4
-                        If mes1 = "00" Then
-                            Fechaentrad1 = "00:00"
+                    If SHORAENTRADA > "12" Then
+                        Dim H24 As Double
+                        H24 = 24 - SHORAENTRADA
+                        If minutose = "00" Then
+                            Entrada = "00:00"
                             GoTo siguiente19c
                         End If
 
-                        If mes1 = "15" Then
-                            Fechaentrad1 = "00:15"
+                        If minutose = "15" Then
+                            Entrada = "00:15"
                             GoTo siguiente19c
                         End If
 
-                        If mes1 = "30" Then
-                            Fechaentrad1 = "00:30"
+                        If minutose = "30" Then
+                            Entrada = "00:30"
                             GoTo siguiente19c
                         End If
 
-                        If mes1 = "45" Then
-                            Fechaentrad1 = "00:45"
+                        If minutose = "45" Then
+                            Entrada = "00:45"
                             GoTo siguiente19c
                         End If
-                        Fechaentrad1 = "00:" & mes1
+                        Entrada = "00:" & minutose
 
 siguiente19c:
                         ' Overnight shift: the entry hour is replaced by midnight plus its
                         ' minutes, and the hours left until 24 are added back. Example: 22:00 to
                         ' 06:00 gives 24 - 22 = 2, plus 6, so 8.
-                        TextBox2.Text = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60) + horasnueva2
-                        HORAS = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) / 60) + horasnueva2
+                        TextBox2.Text = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60) + H24
+                        HORAS = (DateDiff(DateInterval.Minute, Entrada, Salida) / 60) + H24
                     Else
                         ' The exit is on the next day, so a full day is added to the difference.
-                        TextBox2.Text = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) + 1440) / 60
-                        HORAS = (DateDiff(DateInterval.Minute, Fechaentrad1, FechaSalida1) + 1440) / 60
+                        TextBox2.Text = (DateDiff(DateInterval.Minute, Entrada, Salida) + 1440) / 60
+                        HORAS = (DateDiff(DateInterval.Minute, Entrada, Salida) + 1440) / 60
                     End If
                 End If
 
