@@ -20,8 +20,8 @@ Partial Public Class NuevaPeticion
 
             'empezar
             ''COMPROBACION DE LA CANTIDAD DE CARACTERES
-            Dim CuentasA As String = Trim(MaskedTextBox6.Text)
-            Dim NumCaracteresA As Integer = CuentasA.Length
+            Dim vhora As String = Trim(MaskedTextBox6.Text)
+            Dim NumCaracteresA As Integer = vhora.Length
 
             ' The length is compared as a number, so only trimmed text of five or more characters,
             ' such as "08:30", goes on.
@@ -122,8 +122,8 @@ Partial Public Class NuevaPeticion
 
             'empezar
             ''COMPROBACION DE LA CANTIDAD DE CARACTERES
-            Dim CuentasA As String = Trim(MaskedTextBox8.Text)
-            Dim NumCaracteresA As Integer = CuentasA.Length
+            Dim vhora As String = Trim(MaskedTextBox8.Text)
+            Dim NumCaracteresA As Integer = vhora.Length
 
             If NumCaracteresA < "5" Or NumCaracteresA = "1" Then
                 MsgBox("LA HORA DEBE TENER 4 CIFRAS")
@@ -207,8 +207,8 @@ Partial Public Class NuevaPeticion
 
             'empezar
             ''COMPROBACION DE LA CANTIDAD DE CARACTERES
-            Dim CuentasA As String = Trim(MaskedTextBox10.Text)
-            Dim NumCaracteresA As Integer = CuentasA.Length
+            Dim vhora As String = Trim(MaskedTextBox10.Text)
+            Dim NumCaracteresA As Integer = vhora.Length
 
             If NumCaracteresA < "5" Or NumCaracteresA = "1" Then
                 MsgBox("LA HORA DEBE TENER 4 CIFRAS")
