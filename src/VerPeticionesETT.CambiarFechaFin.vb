@@ -269,12 +269,6 @@ Partial Public Class VerPeticionesETT
         'recuperar datos de la petición
         If Comparador = 0 Then
             ' Extension branch: the new end date is the same as or later than the current one.
-            Dim BorrarPregunta As MsgBoxResult = PreguntaFechaFin
-            If BorrarPregunta = MsgBoxResult.No Then
-                MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
-                Me.Cursor = Cursors.Default
-                Exit Sub
-            Else
                 Me.Cursor = Cursors.WaitCursor
                 Dim sql3 As New SqlCommand("select ID, FECHAINICIO, FECHAFIN, FECHARECEPCION, HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, RECIBIDOPOR, 
              IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CLIENTE, SUBCLIENTE, CATEGORIA, SALON, GRUPO, pedidopor, observaciones,CONFIRMADO,RESUELTA,
@@ -697,15 +691,8 @@ Partial Public Class VerPeticionesETT
                 End If
                 Me.Cursor = Cursors.Default
                 MsgBox("Contrato modificado y presencias creadas")
-            End If
         Else
             ' Reduction branch: the new end date is earlier than the current one.
-            Dim BorrarPregunta As MsgBoxResult = PreguntaFechaFin
-            If BorrarPregunta = MsgBoxResult.No Then
-                MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
-                Me.Cursor = Cursors.Default
-                Exit Sub
-            Else
                 Me.Cursor = Cursors.WaitCursor
                 Dim sql3 As New SqlCommand("select ID, FECHAINICIO, FECHAFIN, FECHARECEPCION, HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, RECIBIDOPOR, 
              IDCLIENTE, IDSUBCLIENTE, IDCATEGORIA, CLIENTE, SUBCLIENTE, CATEGORIA, SALON, GRUPO, pedidopor, observaciones,CONFIRMADO,RESUELTA,
@@ -874,7 +861,6 @@ Partial Public Class VerPeticionesETT
                 Next
                 Me.Cursor = Cursors.Default
                 MsgBox("Contrato modificado y presencias eliminadas")
-            End If
         End If
     End Sub
 End Class

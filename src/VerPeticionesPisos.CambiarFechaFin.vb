@@ -310,13 +310,6 @@ Partial Public Class VerPeticionesPisos
 
         If varsemana = 0 Then
 
-            Dim ResBox = PreguntaFechaFin
-            If ResBox = vbNo Then
-                MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
-                Me.Cursor = Cursors.Default
-                Exit Sub
-            End If
-
             Me.Cursor = Cursors.WaitCursor
 
             Dim SelRED3 As New SqlCommand("select ID, FECHAINICIO, FECHAFIN, FECHARECEPCION, HORAENTRADA, HORASALIDA, HORAENTRADA2, HORASALIDA2, RECIBIDOPOR, 
@@ -723,13 +716,6 @@ A2:
         End If
 
         If varsemana = 1 Then
-            Dim ResBox = PreguntaFechaFin
-            If ResBox = vbNo Then
-                MsgBox("Operacion cancelada", MsgBoxStyle.Critical)
-                Me.Cursor = Cursors.Default
-                Exit Sub
-            End If
-
             Me.Cursor = Cursors.WaitCursor
             ' Same request read as in the extension branch. It throws the same way at Rows(0) if
             ' the request is closed.
