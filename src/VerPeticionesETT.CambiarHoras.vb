@@ -134,23 +134,7 @@ Partial Public Class VerPeticionesETT
             If primeraact > "12" Then
                 Dim totalficto = 24 - primeraact
                 ' The start minutes are moved to just after midnight.
-                If tercera = "00" Then
-                    HORA0act = "00:00"
-                Else
-                    If tercera = "15" Then
-                        HORA0act = "00:15"
-                    Else
-                        If tercera = "30" Then
-                            HORA0act = "00:30"
-                        Else
-                            If tercera = "45" Then
-                                HORA0act = "00:45"
-                            Else
-                                HORA0act = "00:" & tercera
-                            End If
-                        End If
-                    End If
-                End If
+                HORA0act = "00:" & tercera
                 diferenciahoras2 = (DateDiff(DateInterval.Minute, HORA0act, HORA02)) / 60 + totalficto
             Else
                 diferenciahoras2 = (DateDiff(DateInterval.Minute, HORA0act, HORA02.AddDays(1))) / 60
@@ -173,23 +157,7 @@ Partial Public Class VerPeticionesETT
         Else
             If primeraentrada > "12" Then
                 Dim total = 24 - primeraentrada
-                If terceraentrada = "00" Then
-                    HORA0 = "00:00"
-                Else
-                    If terceraentrada = "15" Then
-                        HORA0 = "00:15"
-                    Else
-                        If terceraentrada = "30" Then
-                            HORA0 = "00:30"
-                        Else
-                            If terceraentrada = "45" Then
-                                HORA0 = "00:45"
-                            Else
-                                HORA0 = "00:" & terceraentrada
-                            End If
-                        End If
-                    End If
-                End If
+                HORA0 = "00:" & terceraentrada
                 REVISA = (DateDiff(DateInterval.Minute, HORA0, HORAFIN)) / 60 + total
             Else
                 REVISA = (DateDiff(DateInterval.Minute, HORA0, HORAFIN.AddDays(1))) / 60
