@@ -578,9 +578,9 @@ Partial Public Class VerPeticionesPisos
             If Trim(Convert.ToString(fila.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
 
                 fila.Cells("TIPO").Value = "PPNS Sin uso"
-                fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(3).Value = imgLlamadox
                 fila.Cells(3).Tag = "disabled"
-                fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(2).Value = imgLlamadox
                 fila.Cells(2).Tag = "disabled"
 
             End If
@@ -589,9 +589,9 @@ Partial Public Class VerPeticionesPisos
 
 
                 fila.Cells("TIPO").Value = "DASJ Sin uso"
-                fila.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(3).Value = imgLlamadox
                 fila.Cells(3).Tag = "disabled"
-                fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(2).Value = imgLlamadox
                 fila.Cells(2).Tag = "disabled"
 
             End If
@@ -787,13 +787,13 @@ Partial Public Class VerPeticionesPisos
             ' image on both.
             If VarAcceso = "7" Then
 
-                fila.Cells(1).Value = New Bitmap(My.Resources.llamadox)
-                fila.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                fila.Cells(1).Value = imgLlamadox
+                fila.Cells(2).Value = imgLlamadox
 
             Else
 
-                fila.Cells(1).Value = New Bitmap(My.Resources.editar)
-                fila.Cells(2).Value = New Bitmap(My.Resources.cancelar)
+                fila.Cells(1).Value = imgEditar
+                fila.Cells(2).Value = imgCancelar
 
 
             End If

@@ -61,17 +61,17 @@ Partial Public Class VerPeticionesPisos
             ' Columns 2 and 3 get the llamadox image and a "disabled" tag.
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "PPNS" Then
                 row.Cells("TIPO").Value = "PPNS Sin uso"
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
 
             End If
             If Trim(Convert.ToString(row.Cells("TIPOCONTRATO").Value)) = "DASJ" Then
                 row.Cells("TIPO").Value = "DASJ Sin uso"
-                row.Cells(3).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(3).Value = imgLlamadox
                 row.Cells(3).Tag = "disabled"
-                row.Cells(2).Value = New Bitmap(My.Resources.llamadox)
+                row.Cells(2).Value = imgLlamadox
                 row.Cells(2).Tag = "disabled"
             End If
             If row.Cells("tipocontrato").Value Is DBNull.Value Then

@@ -1,10 +1,17 @@
 Partial Public Class VerPeticionesPisos
     Inherits System.Windows.Forms.Form
 
-    ' One copy of each button image, shared by every row the filter boxes restyle.
+    ' One copy of each button image, shared by every row the search, the filter boxes and the
+    ' column-header click restyle, made once per form and released with it.
     Private ReadOnly imgLlamadox As Image = My.Resources.llamadox
     Private ReadOnly imgEditar As Image = My.Resources.editar
     Private ReadOnly imgCancelar As Image = My.Resources.cancelar
+
+    Private Sub LiberarImagenesFiltro(sender As Object, e As EventArgs) Handles Me.Disposed
+        imgLlamadox.Dispose()
+        imgEditar.Dispose()
+        imgCancelar.Dispose()
+    End Sub
 
     ''' <summary>
     ''' Rebuilds the row filter from the five text boxes and then restyles the rows the filter left
