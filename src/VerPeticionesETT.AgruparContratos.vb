@@ -220,7 +220,6 @@ Partial Public Class VerPeticionesETT
                 Dim adpr As New SqlDataAdapter(cmPrivaVia)
                 Dim tbl As New DataTable
                 adpr.Fill(tbl)
-                ConexionPrivavia.Close()
                 End Using
             Catch ex As Exception
                 MsgBox("Algo falla al intentar alctualizar el registro")
