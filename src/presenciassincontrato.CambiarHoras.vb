@@ -133,23 +133,7 @@ Partial Public Class presenciassincontrato
             If h1 > "12" Then
                 Dim HORAMASCERO As Double
                 HORAMASCERO = 24 - h1
-                If ENTRADAREAL = "00" Then
-                    E1 = "00:00"
-                Else
-                    If ENTRADAREAL = "15" Then
-                        E1 = "00:15"
-                    Else
-                        If ENTRADAREAL = "30" Then
-                            E1 = "00:30"
-                        Else
-                            If ENTRADAREAL = "45" Then
-                                E1 = "00:45"
-                            Else
-                                E1 = "00:" & ENTRADAREAL
-                            End If
-                        End If
-                    End If
-                End If
+                E1 = "00:" & ENTRADAREAL
                 MINUTOS = (DateDiff(DateInterval.Minute, E1, S) / 60) + HORAMASCERO
             Else
                 MINUTOS = DateDiff(DateInterval.Minute, E1, S.AddDays(1)) / 60
@@ -171,23 +155,7 @@ Partial Public Class presenciassincontrato
             If hs1 > "12" Then ' MAS HORAS DE LAS QUE ABARCA EL DIA
                 Dim HORASMASCERO2 As Double
                 HORASMASCERO2 = 24 - hs1
-                If salidarealentrada = "00" Then
-                    E2 = "00:00"
-                Else
-                    If salidarealentrada = "15" Then
-                        E2 = "00:15"
-                    Else
-                        If salidarealentrada = "30" Then
-                            E2 = "00:30"
-                        Else
-                            If salidarealentrada = "45" Then
-                                E2 = "00:45"
-                            Else
-                                E2 = "00:" & salidarealentrada
-                            End If
-                        End If
-                    End If
-                End If
+                E2 = "00:" & salidarealentrada
                 REVISA = (DateDiff(DateInterval.Minute, E2, S2) / 60) + HORASMASCERO2
             Else
                 REVISA = DateDiff(DateInterval.Minute, E2, S2.AddDays(1)) / 60
