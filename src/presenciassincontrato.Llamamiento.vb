@@ -111,12 +111,13 @@ Partial Public Class presenciassincontrato
                                 VarDeVuelta = 0
                                 Exit Sub
                             End If
+                        Else
+                            ' The total restarts at this row's hours when the day changes, so rows of
+                            ' the same day keep adding up. Three 3-hour shifts on one day give 6 and
+                            ' then 9, and the third is rejected.
+                            totalhoras = Trim(row.Cells("horas").Value)
                         End If
                     End If
-                    ' The total restarts at this row's hours when the day changes, so rows of
-                    ' the same day keep adding up. Three 3-hour shifts on one day give 6 and
-                    ' then 9, and the third is rejected.
-                    If fechainicioP <> fechainicioN Then totalhoras = Trim(row.Cells("horas").Value)
                     horainicioP = horaInicioN
                     fechainicioP = fechainicioN
                 End If
