@@ -216,7 +216,6 @@ Partial Public Class presenciassincontrato
                     ' so the two connections below are still closed.
                     MsgBox("Error a la hora de liberar la presencia", vbCritical)
                     Me.Cursor = Cursors.Default
-                    Continue For
                 End Try
 
             End If
