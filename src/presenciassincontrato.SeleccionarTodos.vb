@@ -103,7 +103,6 @@ Partial Public Class presenciassincontrato
         Next
 
         For Each row As DataGridViewRow In DataGridView1VPETTSC.Rows
-            Dim fila As Integer = row.Index
             Dim idpresenciaconfig As String = ""
             Dim valorCelda As Boolean = row.Cells("selpc").EditedFormattedValue
             If valorCelda = False Then
