@@ -66,21 +66,7 @@ Partial Public Class PresenciasSinCubrirPisos
                 Dim horasHastaMedianoche As Double
                 horasHastaMedianoche = 24 - h1
                 ' minutosEntrada holds the minute digits of the start time.
-                If minutosEntrada = "00" Then
-                    horaEntrada = "00:00"
-                End If
-                If minutosEntrada = "15" Then
-                    horaEntrada = "00:15"
-                End If
-                If minutosEntrada = "30" Then
-                    horaEntrada = "00:30"
-                End If
-                If minutosEntrada = "45" Then
-                    horaEntrada = "00:45"
-                End If
-                If minutosEntrada <> "00" And minutosEntrada <> "15" And minutosEntrada <> "30" And minutosEntrada <> "45" Then
-                    horaEntrada = "00:" & minutosEntrada
-                End If
+                horaEntrada = "00:" & minutosEntrada
                 REVISA = DateDiff(DateInterval.Minute, horaEntrada, horaSalida) / 60 + horasHastaMedianoche
             Else
                 REVISA = DateDiff(DateInterval.Minute, horaEntrada, horaSalida.AddDays(1)) / 60
