@@ -350,18 +350,7 @@ Partial Public Class RecepcionNuevaPeticion
                             Dim ParteDia As Double = 24 - Horae
 
                             ' The start minutes are remapped onto 00:mm.
-                            Select Case minutose
-                                Case "00"
-                                    startTime = "00:00"
-                                Case "15"
-                                    startTime = "00:15"
-                                Case "30"
-                                    startTime = "00:30"
-                                Case "45"
-                                    startTime = "00:45"
-                                Case Else
-                                    startTime = "00:" & minutose
-                            End Select
+                            startTime = "00:" & minutose
 
 
                             ' Example: 22:30 to 06:00 gives ParteDia 2 plus 00:30 to 06:00 (330
