@@ -101,11 +101,11 @@ Partial Public Class PresenciasSinCubrirPisos
 
                     End If
 
+                Else
+                    ' The total restarts from this row's hours when the date changes, so the 8-hour
+                    ' limit applies to all the selected rows of one date.
+                    sumahoras = Trim(Fila.Cells("horas").Value)
                 End If
-
-                ' The total restarts from this row's hours when the date changes, so the 8-hour
-                ' limit applies to all the selected rows of one date.
-                If fechainicio <> fechainicioseg Then sumahoras = Trim(Fila.Cells("horas").Value)
 
                 horaentrada = horaentradaseg
 
