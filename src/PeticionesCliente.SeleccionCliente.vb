@@ -131,9 +131,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where pcvalidado = 'S' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & "  ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-        solicitados.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
-        solicitados.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
-        solicitados.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
+        ParametrosFiltro(solicitados)
         Dim solicitadosAdaptador = New SqlDataAdapter(solicitados)
         Dim solicitadosTabla = New DataTable
         Try
@@ -241,9 +239,7 @@ Partial Public Class PeticionesCliente
       ,[PCCANTIDAD]
       ,[PCIDCATEGORIA],[PCEMPRESA]
       ,[PCCENTRO],PCTIPOCAT FROM [PETICIONESCLIENTES] where  pcvalidado = 'N' and PCCOMPLETADA = 'N' " & cadenacliysub & " " & cadenacliysub2 & " ORDER BY PCFECHAINICIO desc", ConexionPrivavia)
-        pendientes.Parameters.AddWithValue("@pcidcliente", AsignacionVariables.Cli & "")
-        pendientes.Parameters.AddWithValue("@pcempresa", AsignacionVariables.valorEmpresa & "")
-        pendientes.Parameters.AddWithValue("@pccentro", AsignacionVariables.valorCentro & "")
+        ParametrosFiltro(pendientes)
         Dim pendientesAdaptador = New SqlDataAdapter(pendientes)
         Dim pendientesTabla = New DataTable
         Try
