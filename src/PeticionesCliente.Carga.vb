@@ -97,10 +97,9 @@ Partial Public Class PeticionesCliente
         valoresCentros.Clear()
         Dim dt5 As Integer = dSA.Rows.Count - 1
         Dim Rowcenit As Integer
-        Dim sql1, sql2, sql3, sql4 As String
+        Dim sql1, sql3, sql4 As String
         For Rowcenit = 0 To dt5
             sql1 = Convert.ToString(dSA.Rows(Rowcenit)("cclcentrocliente"))
-            sql2 = Cli
             sql3 = Convert.ToString(dSA.Rows(Rowcenit)("clempresa"))
             sql4 = Convert.ToString(dSA.Rows(Rowcenit)("clcentro"))
             ' Each centre row adds its own subclient, company and centre alternative: the first row's
