@@ -189,17 +189,7 @@ Partial Public Class PeticionesCliente
                     Dim HV As Double
                     Dim HD As Double
                     HV = 24 - H1
-                    If H3 = "00" Then
-                        Entrada = "00:00"
-                    ElseIf H3 = "15" Then
-                        Entrada = "00:15"
-                    ElseIf H3 = "30" Then
-                        Entrada = "00:30"
-                    ElseIf H3 = "45" Then
-                        Entrada = "00:45"
-                    Else
-                        Entrada = "00:" & H3
-                    End If
+                    Entrada = "00:" & H3
 
                     ' Entry after noon: HV is the hours left until midnight, and Entrada is moved
                     ' to 00:MM with its minutes kept. For example, 22:30–06:00 gives HV = 2 plus
