@@ -124,20 +124,7 @@ Partial Public Class PeticionesCliente
 
                             ' The start minutes are moved to just after midnight. A 22:30 to 06:30
                             ' span gives 2 plus 6, so 8.
-                            Select Case mes
-
-                                Case "00"
-                                    fechaxx = "00:00"
-                                Case "15"
-                                    fechaxx = "00:15"
-                                Case "30"
-                                    fechaxx = "00:30"
-                                Case "45"
-                                    fechaxx = "00:45"
-                                Case Else
-                                    fechaxx = "00:" & mes
-
-                            End Select
+                            fechaxx = "00:" & mes
 
                             diferencia = DateDiff(DateInterval.Minute, fechaxx, FECHFINAL) / 60
                             TextBox2NPC.Text = diferencia + ACI
