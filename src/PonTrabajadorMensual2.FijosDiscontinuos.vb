@@ -257,9 +257,6 @@ Partial Public Class PonTrabajadorMensual2
         DataGridViewRPNPTM.Columns(11).Width = 80
         DataGridViewRPNPTM.Columns(12).HeaderText = "Turnos"
         DataGridViewRPNPTM.Columns(12).Width = 40
-        If DataGridViewRPNPTM.Columns.Count > 13 Then
-            DataGridViewRPNPTM.Columns(13).Visible = False
-        End If
 
 
         For cpd = 0 To 12

@@ -539,9 +539,6 @@ Partial Public Class PonTrabajadorMensual2
         DataGridViewRPNPTM.Columns(12).HeaderText = "Turnos"
         DataGridViewRPNPTM.Columns(12).Width = 40
 
-        If DataGridViewRPNPTM.Columns.Count > 13 Then
-            DataGridViewRPNPTM.Columns(13).Visible = False
-        End If
 
         For cpd = 0 To 12
             DataGridViewRPNPTM.Columns(cpd).HeaderCell.Style.BackColor = Color.Orange
