@@ -723,7 +723,7 @@ Public Class P4Tests
             Assert.Equal("DEPTO SIETE G6|365|366|365", r.Cells("Departamento").Value & "|" & r.Cells("Dias_Trabajados_2023").Value & "|" & r.Cells("Dias_Trabajados_2024").Value & "|" & r.Cells("Dias_Trabajados_2025").Value)
             ' Another client typed by code with Enter is searched without the first client's department.
             f.TextBox11PPz.Text = "6152"
-            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11PPz, {New KeyPressEventArgs(ChrW(13))})
+            Tecla(f.TextBox11PPz, ChrW(13))
             f.Buttonbusdias.PerformClick()
             Assert.Empty(m.Textos)
             r = Assert.Single(f.DataGridViewdiastra.Rows.Cast(Of DataGridViewRow))
