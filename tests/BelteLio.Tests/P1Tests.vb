@@ -47,6 +47,14 @@ Public Class P1Tests
         GetType(DataGridView).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New KeyEventArgs(Keys.Enter)})
     End Sub
 
+    ''' <summary>Types a shift's times and presses Enter in its exit box. Mono's MaskedTextBox raises KeyPress only without a mask (.NET raises it first), so its handlers are run here.</summary>
+    Private Shared Sub IntroEnLaSalida(entrada As MaskedTextBox, salida As MaskedTextBox, desde As String, hasta As String)
+        entrada.Text = desde : salida.Text = hasta
+        Dim clave = GetType(Control).GetField("KeyPressEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim eventos = CType(GetType(System.ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(salida), System.ComponentModel.EventHandlerList)
+        CType(eventos(clave), KeyPressEventHandler)(salida, New KeyPressEventArgs(ChrW(13)))
+    End Sub
+
     ''' <summary>The texts of a grid's rows in a column, its new row left out.</summary>
     Private Shared Function Textos(g As DataGridView, columna As String) As String()
         Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells(columna).Value)).ToArray()
@@ -1540,22 +1548,15 @@ Public Class P1Tests
         Using m As New Mensajes
             Dim f = Abrir(Of NuevaPeticion)("NuevaPeticionToolStripMenuItem")
             Try
-                ' Enter in the exit time. Mono's MaskedTextBox raises KeyPress only without a mask (.NET raises it first), so its handlers are run here.
-                Dim clave = GetType(Control).GetField("KeyPressEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-                Dim turno = Sub(entrada As MaskedTextBox, salida As MaskedTextBox, desde As String, hasta As String)
-                                entrada.Text = desde : salida.Text = hasta
-                                Dim eventos = CType(GetType(System.ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(salida), System.ComponentModel.EventHandlerList)
-                                CType(eventos(clave), KeyPressEventHandler)(salida, New KeyPressEventArgs(ChrW(13)))
-                            End Sub
                 ' 22:10 to 06:00 is 1 h 50 min before midnight and 6 h after it, in the request and in a split shift's part.
-                turno(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "2210", "0600")
-                turno(f.MaskedTextBox5, f.MaskedTextBox6, "2210", "0600")
+                IntroEnLaSalida(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "2210", "0600")
+                IntroEnLaSalida(f.MaskedTextBox5, f.MaskedTextBox6, "2210", "0600")
                 Assert.Equal({7.83, 7.83}, {Math.Round(CDbl(f.TextBox2NPI.Text), 2), Math.Round(CDbl(f.TextBox19.Text), 2)})
                 Assert.DoesNotContain("NO SE PUEDEN PONER MAS DE 8 HORAS", m.Textos)
                 ' 8.5 hours, and exits before a morning or noon entry (the next day), are more than 8.
-                turno(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "0900", "1730")
-                turno(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "1200", "0400")
-                turno(f.MaskedTextBox5, f.MaskedTextBox6, "1000", "0800")
+                IntroEnLaSalida(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "0900", "1730")
+                IntroEnLaSalida(f.MaskedTextBox1NPI, f.MaskedTextBox2NPI, "1200", "0400")
+                IntroEnLaSalida(f.MaskedTextBox5, f.MaskedTextBox6, "1000", "0800")
                 Assert.Equal(3, m.Textos.Where(Function(t) t = "NO SE PUEDEN PONER MAS DE 8 HORAS").Count())
                 Assert.Equal("22", f.TextBox19.Text)
             Finally
@@ -1569,19 +1570,12 @@ Public Class P1Tests
         Using m As New Mensajes
             Dim f = Abrir(Of RecepcionNuevaPeticion)("PeticionesDeLosClientesToolStripMenuItem")
             Try
-                ' Enter in the exit time, run as in NuevaPeticionCuentaLosTurnosDeNocheYNoAdmiteMasDeOchoHoras.
-                Dim clave = GetType(Control).GetField("KeyPressEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-                Dim eventos = CType(GetType(System.ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f.MaskedTextBox2RNPE), System.ComponentModel.EventHandlerList)
-                Dim turno = Sub(desde As String, hasta As String)
-                                f.MaskedTextBox1RNPE.Text = desde : f.MaskedTextBox2RNPE.Text = hasta
-                                CType(eventos(clave), KeyPressEventHandler)(f.MaskedTextBox2RNPE, New KeyPressEventArgs(ChrW(13)))
-                            End Sub
-                turno("2210", "0600")
+                IntroEnLaSalida(f.MaskedTextBox1RNPE, f.MaskedTextBox2RNPE, "2210", "0600")
                 Assert.Equal(7.83, Math.Round(CDbl(f.TextBox2RNPE.Text), 2))
                 Assert.Equal(7.83, Math.Round(AsignacionVariables.CONTAA, 2))
                 Assert.DoesNotContain("NO SE PUEDEN PONER MAS DE 8 HORAS", m.Textos)
                 ' 8.5 hours, and an exit before a noon entry (the next day), are more than 8.
-                turno("0900", "1730") : turno("1200", "0400")
+                IntroEnLaSalida(f.MaskedTextBox1RNPE, f.MaskedTextBox2RNPE, "0900", "1730") : IntroEnLaSalida(f.MaskedTextBox1RNPE, f.MaskedTextBox2RNPE, "1200", "0400")
                 Assert.Equal(2, m.Textos.Where(Function(t) t = "NO SE PUEDEN PONER MAS DE 8 HORAS").Count())
                 ' An end before the start brings the start back to it.
                 f.DateTimePicker1RNPE.Value = New Date(2031, 6, 20)
