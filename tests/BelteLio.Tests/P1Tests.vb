@@ -1001,10 +1001,6 @@ Public Class P1Tests
         Return f
     End Function
 
-    Private Shared Function IdsPisos(f As VerPeticionesPisos) As Integer()
-        Return f.DataGridViewVerPetPis.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).OrderBy(Function(i) i).ToArray()
-    End Function
-
     <Fact>
     Public Sub VerPeticionesPisosSinAutorizacionListaSoloSusClientesYLeDejaElegirElCliente()
         Dim dia = New Date(2031, 10, 1)
@@ -1020,7 +1016,7 @@ Public Class P1Tests
                 ' Without "Añadir ETT" the search still keeps to the user's clients.
                 f.CheckBox7conett.Checked = False
                 f.Button1.PerformClick()
-                Assert.Equal({4121}, IdsPisos(f))
+                Assert.Equal({"4121"}, Textos(f.DataGridViewVerPetPis, "id"))
                 f.TextBox11PP.Text = "4121"
                 GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.TextBox11PP, {New KeyPressEventArgs(ChrW(Keys.Enter))})
                 Assert.True(f.ListBox3.Visible)
@@ -1045,11 +1041,11 @@ Public Class P1Tests
             Try
                 f.TextBox11PP.Text = "41"
                 f.Button1.PerformClick()
-                Assert.Equal({4111}, IdsPisos(f))
+                Assert.Equal({"4111"}, Textos(f.DataGridViewVerPetPis, "id"))
                 ' With the client box emptied no client's daily rows are added, as on a first search.
                 f.TextBox11PP.Text = ""
                 f.Button1.PerformClick()
-                Assert.Empty(IdsPisos(f))
+                Assert.Empty(Textos(f.DataGridViewVerPetPis, "id"))
                 Assert.Empty(m.Textos)
             Finally
                 f.Close()
