@@ -98,8 +98,9 @@ Public Class P2Tests
             f.ComboBox7PETT.Text = "MARZO"
             Clic(f.PictureBox1PETT)
             Assert.Equal({"7101"}, f.DataGridPETT1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("IDCLIENTE").Value)).ToArray())
-            f.DataGridPETT1.Rows(0).Cells("Sel").Value = True
+            Marcar(f.DataGridPETT1, f.DataGridPETT1.Rows(0))
             Clic(f.PictureBox3PREP)
+            Assert.Equal({"¡¡Completado!!"}, m.Textos.ToArray())
             Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '7101' AND ccmes = '3' AND ccyear = 2030")))
             Assert.Equal(0, f.DataGridPETT1.Rows.Count)
             Assert.Equal(1, f.DataGridViewpisfac1.Rows.Count)
@@ -1304,22 +1305,6 @@ Public Class P2Tests
         Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '40600'")))
         Dim p = Entorno.Ejecutar("no3001", "SELECT sprtrabajador, sprconcepto, sprcantidad FROM servpresencias WHERE sprservcontra = 'SV406' ORDER BY sprconcepto")
         Assert.Equal({"40601 12 8", "40601 1932 0,0341", "40601 65 6"}, p.Rows.Cast(Of DataRow).Select(Function(x) $"{x(0)} {x(1)} {x(2):0.####}").ToArray())
-    End Sub
-
-    <Fact>
-    Public Sub PunteoETTCierraElClienteQueSeAcabaDeMarcar()
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE) VALUES (40900, '1', '1', 'CLIENTE P2 MARCA')")
-        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('40900', '1', 1, 1, 'SUB MARCA')")
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (empresa, centro, idcliente, idsubcliente, CONTRATO, fechainicio, TIPOCONTRATO, OKENTRADA, OKSALIDA, cliente) VALUES ('1', '1', 40900, '1', 40901, @f, 'DIARIO DE CONTRATO', 'S', 'S', 'CLIENTE P2 MARCA')", "@f", New Date(2034, 2, 6))
-        Dim f = Abrir(Of PuntearETT)("PunteoToolStripMenuItem")
-        Using m As New Mensajes With {.Respuesta = DialogResult.OK}
-            f.ComboBox2PETT.Text = "Madrid" : f.ComboBox5PETT.Text = "2034" : f.ComboBox7PETT.Text = "FEBRERO"
-            Clic(f.PictureBox1PETT)
-            Marcar(f.DataGridPETT1, f.DataGridPETT1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("IDCLIENTE").Value) = 40900))
-            Clic(f.PictureBox3PREP)
-            Assert.Equal({"¡¡Completado!!"}, m.Textos.ToArray())
-        End Using
-        Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '40900' AND ccmes = '2' AND ccyear = 2034")))
     End Sub
 
     Private Shared Function AbrirPasarPunteo(mes As String) As PasarPunteoTTIETT
