@@ -76,15 +76,12 @@ Public Class VerTodosUniformes
 
 
             ' The filled DataTable keeps its rows after the connection closes.
-            conexion.Close()
             End Using
         Catch ex As Exception
             Throw ex
         Finally
             Me.Cursor = Cursors.Default
         End Try
-
-        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

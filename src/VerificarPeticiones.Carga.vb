@@ -84,15 +84,12 @@ Partial Public Class VerificarPeticiones
                 .Text = "Selecciona Cliente"
             End With
 
-            SQLconexion.Close()
             End Using
         Catch ex As Exception
             Throw ex
         Finally
             Me.Cursor = Cursors.Default
         End Try
-
-        Me.Cursor = Cursors.Default
     End Sub
     ''' <summary>
     ''' A branch change reloads every unblocked customer of that branch with no date filter, unlike
@@ -152,7 +149,6 @@ Partial Public Class VerificarPeticiones
                 .ValueMember = "CLCODIGO"
             End With
 
-            SQLconexion.Close()
             End Using
         Catch ex As Exception
             Throw ex

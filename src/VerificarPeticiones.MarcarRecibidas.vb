@@ -271,7 +271,6 @@ Partial Public Class VerificarPeticiones
                 ' Set after binding so the prompt shows instead of the first client.
                 .Text = "Selecciona Cliente"
             End With
-            conn.Close()
 
         Catch x As Exception
             Throw x
@@ -384,15 +383,12 @@ Partial Public Class VerificarPeticiones
                     .SelectedIndex = -1
                     .Text = "Selecciona Subcliente"
                 End With
-                Me.Cursor = Cursors.Default
-                conn.Close()
             Catch x As Exception
                 Throw x
             Finally
                 If conn IsNot Nothing Then conn.Close()
                 Me.Cursor = Cursors.Default
             End Try
-            Me.Cursor = Cursors.Default
         End If
     End Sub
 End Class
