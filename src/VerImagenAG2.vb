@@ -1,7 +1,6 @@
 Public Class VerImagenAG2
     Private Sub VerImagenAG2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim conai As SqlClient.SqlConnection
-        conai = New SqlClient.SqlConnection(CadenaConexionPrivavia)
+        Using conai As New SqlClient.SqlConnection(CadenaConexionPrivavia)
         conai.Open()
 
 
@@ -21,11 +20,7 @@ Public Class VerImagenAG2
         comando.Parameters.AddWithValue("@id", IDParaImagenAg2)
         Dim dtabla As New DataTable
         Dim adaptador As New SqlClient.SqlDataAdapter(comando)
-        Try
-            adaptador.Fill(dtabla)
-        Finally
-            conai.Dispose()
-        End Try
+        adaptador.Fill(dtabla)
 
         Dim bytes() As Byte
         ' Only the first row is read; DAG2ID must match an entry that holds image bytes.
@@ -35,6 +30,7 @@ Public Class VerImagenAG2
         ' shown.
         Dim stream As New System.IO.MemoryStream(bytes)
         Me.PictureBoxverimgag2.BackgroundImage = System.Drawing.Image.FromStream(stream)
+        End Using
 
     End Sub
 End Class
