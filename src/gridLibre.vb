@@ -586,8 +586,6 @@ siguientecelda:
         For i = FlowLayoutPanelcu.Controls.Count - 1 To 0 Step -1
             FlowLayoutPanelcu.Controls(i).Dispose()
         Next
-        FlowLayoutPanelcabcu.Controls.Clear()
-        FlowLayoutPanelcu.Controls.Clear()
 
 
         IDCUADRANTE = ComboBoxCuDisp.SelectedValue
