@@ -166,8 +166,6 @@ Partial Public Class PresenciasPisos
         operando1 = operando * 100
         operando2 = operando1 / 60
 
-        conn.Close()
-        Me.Cursor = Cursors.Default
         Finally
             conn.Dispose()
             Me.Cursor = Cursors.Default

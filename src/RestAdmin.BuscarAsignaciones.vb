@@ -1309,7 +1309,6 @@ from Restauracion
 
                     Next
 
-                    Cursor = Cursors.Default
                     Exit Sub
                 End If
 
@@ -2570,10 +2569,6 @@ where (fechainicio >= '" & FechaSalida2 & "' AND FECHAINICIO <= '" & FechaSalida
 
             End If
 
-            ' This closes the shared connection for the course mode and the general listing. The
-            ' id and CPD modes have already returned after closing it themselves.
-            conn.Close()
-            Cursor = Cursors.Default
             ' CADENAPEDAL is a field, so it is cleared to keep this run's clause out of the next
             ' click.
             CADENAPEDAL = ""
