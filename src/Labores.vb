@@ -245,10 +245,6 @@ Public Class Labores
             CLI2 = Convert.ToString(dt1.Rows(0).Item("CCLCENTROCLIENTE"))
 
         Catch ex As Exception
-            Me.Cursor = Cursors.Default
-            connection.Close()
-            Exit Sub
-
         End Try
 
         Finally
