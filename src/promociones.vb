@@ -90,7 +90,7 @@ Public Class promociones
 
         End If
 
-        ' The refresh reuses the connection opened above, so it must run before Close.
+        ' The refresh reuses the connection opened above, so it must run before End Using.
         Dim ComandoplonUPD As New SqlCommand(" SELECT PRONOMBRE FROM PROMOCIONES order by PRONOMBRE", conexion)
 
         Dim Dataplon As New SqlDataAdapter(ComandoplonUPD)
@@ -103,8 +103,6 @@ Public Class promociones
         DataGridView2nculp.Columns(0).HeaderText = "Nombre"
         DataGridView2nculp.Columns(0).Width = 200
         DataGridView2nculp.Columns(0).HeaderCell.Style.BackColor = Color.Orange
-
-        conexion.Close()
 
         End Using
 

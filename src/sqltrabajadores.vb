@@ -529,7 +529,6 @@ Public Class sqltrabajadores
 
             Next
 
-            ConexionSYDANIA.Close()
             End Using
         Catch ex As Exception
             Throw ex
@@ -689,7 +688,6 @@ or cclcodigo = '87')", ConexionSYDANIA)
 
             Next
 
-            ConexionSYDANIA.Close()
             End Using
         Catch ex As Exception
             Throw ex

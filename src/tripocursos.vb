@@ -74,7 +74,6 @@ Public Class tripocursos
             DataGridView2nculp.Columns(0).HeaderText = "Nombre"
             DataGridView2nculp.Columns(0).Width = 200
             DataGridView2nculp.Columns(0).HeaderCell.Style.BackColor = Color.Orange
-            CS.Close()
             End Using
         End If
     End Sub

@@ -416,7 +416,6 @@ Public Class verchecklist
         ' again.
         ListBox3.Visible = False
         Cursor = Cursors.Default
-        consl.Close()
         End Using
 
     End Sub
@@ -449,7 +448,6 @@ Public Class verchecklist
             If dt.Rows.Count = 0 Then
                 MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                 Cursor = Cursors.Default
-                consl.Close()
                 Exit Sub
             End If
             ' Setting this text raises TextBox8_TextChanged at once. That handler empties
@@ -493,7 +491,6 @@ Public Class verchecklist
             If dt6.Rows.Count = 0 Then
                 MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
                 Cursor = Cursors.Default
-                consl.Close()
                 Exit Sub
             End If
             TextBox8PP.Text = Convert.ToString(dt6.Rows(0)("CLNOMBRE"))
@@ -547,7 +544,6 @@ Public Class verchecklist
         ' Reset both together so the next lookup numbers its placeholders from @CCL0 again.
         cadenitaA = ""
         valoresCadenitaA.Clear()
-        consl.Close()
         End Using
     End Sub
 
@@ -674,7 +670,6 @@ Public Class verchecklist
             Cursor = Cursors.Default
         End If
 
-        consl.Close()
         End Using
     End Sub
 
