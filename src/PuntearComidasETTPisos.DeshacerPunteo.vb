@@ -422,7 +422,6 @@ Partial Public Class PuntearComidasETTPisos
                                 ' already processed in earlier iterations keep their deletions and
                                 ' removed closure marks.
                                 MsgBox("OPERACION CANCELADA", MsgBoxStyle.Information)
-                                CONEXIO2.Close()
                                 Me.Cursor = Cursors.Default
                                 ConexionPrivavia.Close()
                                 ConexionSYDANIA.Close()
@@ -438,36 +437,29 @@ Partial Public Class PuntearComidasETTPisos
                         ' This runs only after the user confirmed the deletion, or when the count
                         ' was zero. This client loses its closure mark for this month and year,
                         ' so that month can be ticked again.
-                        For Each rw2avGH As DataGridViewRow In DataGridView1fac.Rows
-                            Dim EstaSeleccionado2avGH As Boolean = rw2avGH.Cells("Self").Value
-                            If EstaSeleccionado2avGH = True AndAlso rw2avGH.Index = rw2av.Index Then
-                                Cli = rw2avGH.Cells("idcliente").Value
-                                CLI2 = rw2avGH.Cells("idsubcliente").Value
-                                ' The mark is matched on company, centre, client, subclient, month
-                                ' and year. @mes is the two-digit MES, for example "03", not the
-                                ' unpadded month used in the record filters.
-                                Dim sqlEraseCerrados As New SqlCommand("delete from CLIENTESCERRADOSCOMIDAS where [CCEMPRESA] = @empresa and [CCCENTRO] = @centro and
+                        ' The mark is matched on company, centre, client, subclient, month
+                        ' and year. @mes is the two-digit MES, for example "03", not the
+                        ' unpadded month used in the record filters.
+                        Dim sqlEraseCerrados As New SqlCommand("delete from CLIENTESCERRADOSCOMIDAS where [CCEMPRESA] = @empresa and [CCCENTRO] = @centro and
                                 [CCIDCLIENTE] = @cli and [CCIDSUBCLIENTE] = @cli2 and [CCMES] = @mes and [CCYEAR] = @anio", ConexionPrivavia)
-                                sqlEraseCerrados.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
-                                sqlEraseCerrados.Parameters.AddWithValue("@centro", valorCentrptt & "")
-                                sqlEraseCerrados.Parameters.AddWithValue("@cli", Cli & "")
-                                sqlEraseCerrados.Parameters.AddWithValue("@cli2", CLI2 & "")
-                                sqlEraseCerrados.Parameters.AddWithValue("@mes", MES & "")
-                                sqlEraseCerrados.Parameters.AddWithValue("@anio", ComboBox1.Text)
-                                Dim sdasEraseCerrados As New SqlDataAdapter(sqlEraseCerrados)
-                                Dim dtEraseCerrados As New DataTable
-                                sqlEraseCerrados.CommandTimeout = 1000
-                                Try
-                                    sdasEraseCerrados.Fill(dtEraseCerrados)
-                                Catch ex As Exception
-                                    ' On failure the cursor is reset and the run stops. Closure
-                                    ' marks already removed for earlier rows stay removed.
-                                    MsgBox("ERROR AL BLOQUEAR LOS CLIENTES PUNTEADOS" & vbCrLf & ex.Message)
-                                    Me.Cursor = Cursors.Default
-                                    Exit Sub
-                                End Try
-                            End If
-                        Next
+                        sqlEraseCerrados.Parameters.AddWithValue("@empresa", valorEmpresptti & "")
+                        sqlEraseCerrados.Parameters.AddWithValue("@centro", valorCentrptt & "")
+                        sqlEraseCerrados.Parameters.AddWithValue("@cli", Cli & "")
+                        sqlEraseCerrados.Parameters.AddWithValue("@cli2", CLI2 & "")
+                        sqlEraseCerrados.Parameters.AddWithValue("@mes", MES & "")
+                        sqlEraseCerrados.Parameters.AddWithValue("@anio", ComboBox1.Text)
+                        Dim sdasEraseCerrados As New SqlDataAdapter(sqlEraseCerrados)
+                        Dim dtEraseCerrados As New DataTable
+                        sqlEraseCerrados.CommandTimeout = 1000
+                        Try
+                            sdasEraseCerrados.Fill(dtEraseCerrados)
+                        Catch ex As Exception
+                            ' On failure the cursor is reset and the run stops. Closure
+                            ' marks already removed for earlier rows stay removed.
+                            MsgBox("ERROR AL BLOQUEAR LOS CLIENTES PUNTEADOS" & vbCrLf & ex.Message)
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
+                        End Try
                     End If
                 Next
                 Exit For

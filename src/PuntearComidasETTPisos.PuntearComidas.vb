@@ -456,7 +456,6 @@ Partial Public Class PuntearComidasETTPisos
                                 ' transaction, so sites handled before this one keep their
                                 ' deletions, lock rows and inserted entries.
                                 MsgBox("OPERACION CANCELADA", MsgBoxStyle.Information)
-                                ConexcionBucle.Close()
                                 Me.Cursor = Cursors.Default
                                 ConexionPrivavia.Close()
                                 ConexionSYDANIA.Close()
@@ -474,36 +473,28 @@ Partial Public Class PuntearComidasETTPisos
                         ' This writes the lock row of this site for the chosen month and year.
                         ' A site with a lock row drops out of the open list built at the end and
                         ' shows up in the closed list.
-                        For Each rowcier As DataGridViewRow In DataGridView199.Rows
-                            Dim SelCIER As Boolean = rowcier.Cells("Sel").Value
-                            If SelCIER = True AndAlso rowcier.Index = rowins.Index Then
-                                Cli = rowcier.Cells("idcliente").Value
-                                CLI2 = rowcier.Cells("idsubcliente").Value
-
-                                Dim CadenaInsert As String = "insert into CLIENTESCERRADOSCOMIDAS ([CCEMPRESA],[CCCENTRO],[CCIDCLIENTE],[CCIDSUBCLIENTE],[CCMES],[CCYEAR])  
+                        Dim CadenaInsert As String = "insert into CLIENTESCERRADOSCOMIDAS ([CCEMPRESA],[CCCENTRO],[CCIDCLIENTE],[CCIDSUBCLIENTE],[CCMES],[CCYEAR])  
                                 values (@empresa,@centro,@cli,@cli2,@mes,@anio)"
-                                Dim sqlInsertCerrados As SqlCommand = New SqlCommand(CadenaInsert, ConexionPrivavia)
-                                sqlInsertCerrados.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresptti), ""))
-                                sqlInsertCerrados.Parameters.AddWithValue("@centro", If(CStr(valorCentrptt), ""))
-                                sqlInsertCerrados.Parameters.AddWithValue("@cli", If(Cli, ""))
-                                sqlInsertCerrados.Parameters.AddWithValue("@cli2", If(CLI2, ""))
-                                sqlInsertCerrados.Parameters.AddWithValue("@mes", If(CStr(MES), ""))
-                                sqlInsertCerrados.Parameters.AddWithValue("@anio", ComboBox1.Text)
-                                Dim sdasInsertCerrados As SqlDataAdapter = New SqlDataAdapter(sqlInsertCerrados)
-                                Dim dtInsertCerrados As DataTable = New DataTable
-                                sqlInsertCerrados.CommandTimeout = 1000
-                                Try
-                                    sdasInsertCerrados.Fill(dtInsertCerrados)
-                                Catch ex As Exception
-                                    ' The run stops here, but any deletion already done for this
-                                    ' site is not undone.
-                                    MsgBox("ERROR AL BLOQUEAR LOS CLIENTES PUNTEADOS" + vbCrLf + ex.Message)
-                                    Me.Cursor = Cursors.Default
-                                    Exit Sub
+                        Dim sqlInsertCerrados As SqlCommand = New SqlCommand(CadenaInsert, ConexionPrivavia)
+                        sqlInsertCerrados.Parameters.AddWithValue("@empresa", If(CStr(valorEmpresptti), ""))
+                        sqlInsertCerrados.Parameters.AddWithValue("@centro", If(CStr(valorCentrptt), ""))
+                        sqlInsertCerrados.Parameters.AddWithValue("@cli", If(Cli, ""))
+                        sqlInsertCerrados.Parameters.AddWithValue("@cli2", If(CLI2, ""))
+                        sqlInsertCerrados.Parameters.AddWithValue("@mes", If(CStr(MES), ""))
+                        sqlInsertCerrados.Parameters.AddWithValue("@anio", ComboBox1.Text)
+                        Dim sdasInsertCerrados As SqlDataAdapter = New SqlDataAdapter(sqlInsertCerrados)
+                        Dim dtInsertCerrados As DataTable = New DataTable
+                        sqlInsertCerrados.CommandTimeout = 1000
+                        Try
+                            sdasInsertCerrados.Fill(dtInsertCerrados)
+                        Catch ex As Exception
+                            ' The run stops here, but any deletion already done for this
+                            ' site is not undone.
+                            MsgBox("ERROR AL BLOQUEAR LOS CLIENTES PUNTEADOS" + vbCrLf + ex.Message)
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
 
-                                End Try
-                            End If
-                        Next rowcier
+                        End Try
 
                         ''''''''''''''''''''''''''''''''''''''''PTTI PUNTEO COMIDAS PISOS 814 Y 816
                         ''limpiar dtg
