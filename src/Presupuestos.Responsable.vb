@@ -158,17 +158,13 @@ Partial Public Class Presupuestos
             ' that depends on it.
             If CheckBoxVacaciones.Checked = True Then
                 calculovacaciones()
-                salariovacaciones()
-                totalesresponsable()
-                costotalresponsable()
             Else
                 vacaciones = 0
-                salariovacaciones()
                 LblVacaciones.Text = ""
-                LblSalarioVacaciones.Text = FormatearMoneda(sumasalario)
-                totalesresponsable()
-                costotalresponsable()
             End If
+            salariovacaciones()
+            totalesresponsable()
+            costotalresponsable()
         Catch ex As Exception
 
         Finally
