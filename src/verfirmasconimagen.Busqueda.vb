@@ -89,25 +89,21 @@ Partial Public Class verfirmasconimagen
                     Dim dt As New DataTable
                     Dim da As New SqlDataAdapter(consulta)
                     da.Fill(dt)
-                    Try
-                        ' No row means the code is blocked or unknown. The cursor is reset here
-                        ' because the reset further down is skipped by Return.
-                        If dt.Rows.Count > 0 Then
-                            ' Setting this text fires TextBox8_TextChanged. For names longer than
-                            ' two characters, that re-runs the name search and shows ListBox3,
-                            ' which is where focus goes next.
-                            TextBox8VFCI.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
-                            Cli = Convert.ToString(dt.Rows(0)("CLCODIGO"))
-                        Else
-                            MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
-                            Me.Cursor = Cursors.Default
-                            ConexionPrivavia.Close()
-                            Return
-                        End If
+                    ' No row means the code is blocked or unknown. The cursor is reset here
+                    ' because the reset further down is skipped by Return.
+                    If dt.Rows.Count > 0 Then
+                        ' Setting this text fires TextBox8_TextChanged. For names longer than
+                        ' two characters, that re-runs the name search and shows ListBox3,
+                        ' which is where focus goes next.
+                        TextBox8VFCI.Text = Convert.ToString(dt.Rows(0)("CLNOMBRE"))
+                        Cli = Convert.ToString(dt.Rows(0)("CLCODIGO"))
+                    Else
+                        MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                        Me.Cursor = Cursors.Default
+                        ConexionPrivavia.Close()
+                        Return
+                    End If
 
-                    Catch ex As Exception
-                        Throw
-                    End Try
                 Catch ex As Exception
                     ' A query failure gets the same message as a missing client.
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)

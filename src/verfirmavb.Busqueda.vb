@@ -173,23 +173,19 @@ Partial Public Class verfirmavb
 
                 valorcmd.Fill(tabla)
 
-                Try
-                    If tabla.Rows.Count > 0 Then
-                        ' Filling TextBox8VERF also runs its name search, which shows
-                        ' ListBox3VERF; focus is sent there at the end.
-                        TextBox8VERF.Text = Convert.ToString(tabla.Rows(0)("CLNOMBRE"))
-                        Cli = Convert.ToString(tabla.Rows(0)("CLCODIGO"))
-                    Else
-                        ' A blocked client and an unknown code give the same result, since the
-                        ' query only returns CLBLOQUEADO = 'N'.
-                        MsgBox("Cliente bloqueado o no existe", vbInformation)
-                        Cursor = Cursors.Default
-                        conn.Close()
-                        Exit Sub
-                    End If
-                Catch ex As Exception
-                    Throw
-                End Try
+                If tabla.Rows.Count > 0 Then
+                    ' Filling TextBox8VERF also runs its name search, which shows
+                    ' ListBox3VERF; focus is sent there at the end.
+                    TextBox8VERF.Text = Convert.ToString(tabla.Rows(0)("CLNOMBRE"))
+                    Cli = Convert.ToString(tabla.Rows(0)("CLCODIGO"))
+                Else
+                    ' A blocked client and an unknown code give the same result, since the
+                    ' query only returns CLBLOQUEADO = 'N'.
+                    MsgBox("Cliente bloqueado o no existe", vbInformation)
+                    Cursor = Cursors.Default
+                    conn.Close()
+                    Exit Sub
+                End If
 
 
             Catch ex As Exception
