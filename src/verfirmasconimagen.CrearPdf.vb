@@ -542,6 +542,7 @@ WhileInicioPDF:
             sv = ""
             Dim ident As Integer = 0
             Dim fechasuav4
+            Dim diaFichero As Date = CDate(fechaDia)
 
             For indicefila As Integer = 0 To dt4b2q2.Rows.Count - 1
 
@@ -549,7 +550,7 @@ WhileInicioPDF:
 
                 ' The ten-character texts are compared as dates. Rows whose day
                 ' comes before fechaDia are skipped.
-                If CDate(fechasuav4) < CDate(fechaDia) Then
+                If CDate(fechasuav4) < diaFichero Then
                     Continue For
                 End If
 
