@@ -401,7 +401,7 @@ Public Class ControlEmbargos
         ' first and overwritten on every export.
         strTemporaryFolder = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(strTemporaryFolder)
-        strDataAddress = Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
+        strDataAddress = strTemporaryFolder
         xlSheet.Shapes.AddPicture(strDataAddress, MsoTriState.msoCTrue, MsoTriState.msoCTrue, 5, 5, 100, 50)
 
         ' The workbook is shown unsaved; the user decides whether to keep it.
