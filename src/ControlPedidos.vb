@@ -964,7 +964,7 @@ Public Class ControlPedidos
         End With
 
         hojaTrabajo.Cells(3, 4).value = Label6.Text
-        ' AddPicture takes a file path, so the logo is first saved to a file in the application
+        ' AddPicture takes a file path, so the logo is first saved to a file in the temporary
         ' folder, overwriting any earlier copy.
         Dim RutaFichero As String = System.IO.Path.Combine(IO.Path.GetTempPath(), "logopegatina2.PNG")
         My.Resources.logopegatina2.Save(RutaFichero)
