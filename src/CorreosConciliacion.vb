@@ -1010,7 +1010,7 @@ Public Class CorreosConciliacion
         End If
         Dim consult As New SqlCommand(command5, conc)
         consult.Parameters.AddWithValue("@empresa", empresaText)
-        consult.Parameters.AddWithValue("@empresap", Convert.ToString(empresaTextP))
+        consult.Parameters.AddWithValue("@empresap", empresaTextP)
         consult.Parameters.AddWithValue("@idempleado", IDEmpleado)
         Dim dtCentros As New DataTable
         Dim da As New SqlDataAdapter(consult)
