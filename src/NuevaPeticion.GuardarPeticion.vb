@@ -83,7 +83,7 @@ Partial Public Class NuevaPeticion
         Dim SqlCommandEmpresas As New SqlCommand(sqlEmpresas, DCConexionPrivavia)
         ' The parameter is added whichever query was chosen, even though the authorised query does
         ' not use it.
-        SqlCommandEmpresas.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        SqlCommandEmpresas.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
 
         Dim DT As New DataTable
         Dim DA As New SqlClient.SqlDataAdapter(SqlCommandEmpresas)
@@ -201,7 +201,7 @@ Partial Public Class NuevaPeticion
         ' Both parameters are added to every variant. The on-duty query uses @DPTO, the own-centre
         ' query uses @IDEMPLEADO, and the authorised query uses neither.
         SqlCommandDatos.Parameters.AddWithValue("@DPTO", Trim(AsignacionVariables.VarIDDPTOUsuario))
-        SqlCommandDatos.Parameters.AddWithValue("@IDEMPLEADO", Convert.ToString(AsignacionVariables.IDEmpleado))
+        SqlCommandDatos.Parameters.AddWithValue("@IDEMPLEADO", AsignacionVariables.IDEmpleado)
         Dim DTDatos As New DataTable
         Dim DADatos As New SqlClient.SqlDataAdapter(SqlCommandDatos)
         Try

@@ -10,8 +10,8 @@ Partial Public Class NuevaPeticion
         Dim QueryNombre As New SqlCommand("SELECT RESPONSABLE FROM RESPONSABLES WHERE IDCLIENTE = @IDCLIENTE AND IDEMPRESA = @IDEMPRESA AND IDCENTRO = @IDCENTRO AND 
         RESPONSABLE = @RESPONSABLE", ConexionPrivavia)
         QueryNombre.Parameters.AddWithValue("@IDCLIENTE", CStr(AsignacionVariables.CliNP))
-        QueryNombre.Parameters.AddWithValue("@IDEMPRESA", CStr(AsignacionVariables.ValorEmpresaNP))
-        QueryNombre.Parameters.AddWithValue("@IDCENTRO", CStr(AsignacionVariables.valorCentroNP))
+        QueryNombre.Parameters.AddWithValue("@IDEMPRESA", AsignacionVariables.ValorEmpresaNP)
+        QueryNombre.Parameters.AddWithValue("@IDCENTRO", AsignacionVariables.valorCentroNP)
         QueryNombre.Parameters.AddWithValue("@RESPONSABLE", CStr(ListBox6NPI.SelectedValue))
         Dim dar As New SqlDataAdapter(QueryNombre)
         Dim dt As New DataTable
