@@ -140,10 +140,13 @@ Partial Public Class AsignarCursos
                                 ConexionPrivavia2.Close()
                                 Exit Sub
                             End Try
+                            If datarios3.Rows.Count = 0 Then
+                                MsgBox("No se ha encontrado el trabajador " & CAND, vbCritical)
+                                Me.Cursor = Cursors.Default
+                                ConexionPrivavia2.Close()
+                                Exit Sub
+                            End If
                             Dim DNIemp, APEemp, fechacaduemp As String
-                            ' Rows(0) requires the lookup to find the worker for this company,
-                            ' code and centre; with no row it throws, and the outer Try has only a
-                            ' Finally, so the handler stops there.
                             Dim fechanacemp As String = Convert.ToString(datarios3.Rows(0).Item("trfechanac"))
                             ' Takes characters 1-2, 4-5 and 7-10 of the date text, which assumes a
                             ' dd/MM/yyyy culture format; "31/05/1982 0:00:00" becomes "31051982",

@@ -201,6 +201,12 @@ Public Class P5Tests
             Assert.Equal({"Falta poner el profesor, pincha en el nombre del profesor", "Falta poner la ubicación"}, m.Textos.ToArray())
             Assert.Null(Valor("PRIVAVIA", "SELECT CFCANDIDATO FROM CURSOSPRL WHERE CFCANDIDATO = '75102'"))
             f.TextBoxubipre.Text = "Aula 1"
+            ' The listed worker is not of the centre now chosen: the lookup finds no row.
+            f.ComboBoxcentcu.Text = "Malaga"
+            Pulsar(f.PictureBox3PREP)
+            Assert.Equal("No se ha encontrado el trabajador 75102", m.Textos.Last())
+            Assert.Null(Valor("PRIVAVIA", "SELECT CFCANDIDATO FROM CURSOSPRL WHERE CFCANDIDATO = '75102'"))
+            f.ComboBoxcentcu.Text = "Madrid"
             Pulsar(f.PictureBox3PREP)
         End Using
         Assert.Equal(0, f.DataGridViewtracur.Rows.Count)
