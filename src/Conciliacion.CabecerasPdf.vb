@@ -192,7 +192,7 @@ Partial Public Class Conciliacion
                     PDFCIF = "B00000022"
                 Case "5"
                     PDFEmpresa = "PRIVAVIA AL DETALLE"
-                    PDFCIF = "B00000044"
+                    PDFCIF = "B00000033"
                 Case "6"
                     PDFEmpresa = "GALVONOR DREAMS"
                     PDFCIF = "B00000055"
