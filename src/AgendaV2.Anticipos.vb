@@ -334,7 +334,7 @@ Partial Public Class AgendaV2
                                 With SmtpServer
                                     .Port = My.Settings.SmtpPort
                                     .Host = My.Settings.MailEmpresa
-                                    .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "SMTP_PASSWORD")
+                                    .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", My.Settings.ClaveCorreoComunicaciones)
                                     .EnableSsl = False
                                 End With
                                 With mail

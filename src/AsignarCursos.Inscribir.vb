@@ -349,7 +349,7 @@ Partial Public Class AsignarCursos
                         With smtpCl
                             .Port = My.Settings.SmtpPort
                             .Host = My.Settings.MailFormacion
-                            .Credentials = New Net.NetworkCredential("comunicaciones@formacion.example", "<SMTP_PASSWORD>")
+                            .Credentials = New Net.NetworkCredential("comunicaciones@formacion.example", My.Settings.ClaveCorreoFormacion)
                             .EnableSsl = False
                         End With
                         With correo

@@ -21,7 +21,7 @@ Partial Public Class AsignarCursos
         Dim method As New HttpRequestMessage(HttpMethod.Post, Ruta)
         Dim jsonObject As New Dictionary(Of String, Object)()
         Dim encoding As New UTF8Encoding()
-        Dim Token As String = "YOUR_API_TOKEN"
+        Dim Token As String = My.Settings.TokenCursos
         Dim r As String = My.Settings.ApiTrainingPortal & "/Moodle/enrol.php"
         Try
 

@@ -793,7 +793,7 @@ Public Class ConfirmarAlta
                 With client
                     .Port = My.Settings.SmtpPort
                     .Host = My.Settings.MailEmpresa
-                    .Credentials = New System.Net.NetworkCredential("peticion@empresa.example", "<SMTP_PASSWORD>")
+                    .Credentials = New System.Net.NetworkCredential("peticion@empresa.example", My.Settings.ClaveCorreoPeticion)
                     .EnableSsl = True
                 End With
                 With emails

@@ -863,7 +863,7 @@ Public Class ControlAnticipos
                         With correo
                             .Port = My.Settings.SmtpPort
                             .Host = My.Settings.MailEmpresa
-                            .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "<SMTP_PASSWORD>")
+                            .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", My.Settings.ClaveCorreoComunicaciones)
                             .EnableSsl = True
                         End With
                         '' Asignar valores al mensaje

@@ -19,7 +19,7 @@ Partial Public Class ControlCursosPRL
         Dim dic As New Dictionary(Of String, Object)
         Dim joptions As JsonSerializerSettings
         Dim utf8 As New UTF8Encoding()
-        Dim token As String = "YOUR_API_TOKEN"
+        Dim token As String = My.Settings.TokenCursos
 
         Dim urichar As String = My.Settings.ApiCompany & "/Moodle/load.php"
         Try
@@ -89,7 +89,7 @@ Partial Public Class ControlCursosPRL
         Dim dic As New Dictionary(Of String, Object)
         Dim joptions As JsonSerializerSettings
         Dim utf8 As New UTF8Encoding()
-        Dim token As String = "YOUR_API_TOKEN"
+        Dim token As String = My.Settings.TokenCursos
 
         Dim urichar As String = My.Settings.ApiCompany & "/Moodle/consulta.php"
         Try
@@ -148,7 +148,7 @@ Partial Public Class ControlCursosPRL
         Dim dic As New Dictionary(Of String, Object)
         Dim joptions As JsonSerializerSettings
         Dim utf8 As New UTF8Encoding()
-        Dim token As String = "YOUR_API_TOKEN"
+        Dim token As String = My.Settings.TokenCursos
 
         Dim urichar As String = My.Settings.ApiCompany & "/Moodle/load.php"
         Try

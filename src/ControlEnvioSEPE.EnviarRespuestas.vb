@@ -287,7 +287,7 @@ Partial Public Class ControlEnvioSEPE
                             ' STARTTLS.
                             .Port = My.Settings.SmtpPort
                             .Host = My.Settings.MailEmpresa
-                            .Credentials = New Net.NetworkCredential("comunicaciones@empresa.example", "SMTP_PASSWORD")
+                            .Credentials = New Net.NetworkCredential("comunicaciones@empresa.example", My.Settings.ClaveCorreoComunicaciones)
                             .EnableSsl = True
                         End With
                         With ELCorreo

@@ -959,7 +959,7 @@ Public Class ControlMovilidad
                     With smtp
                         .Port = My.Settings.SmtpPort
                         .Host = My.Settings.MailEmpresa
-                        .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "<SMTP_PASSWORD>")
+                        .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", My.Settings.ClaveCorreoComunicaciones)
                         .EnableSsl = True
                     End With
 

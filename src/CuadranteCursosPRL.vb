@@ -756,7 +756,7 @@ Public Class CuadranteCursosPRL
             Dim request = New HttpRequestMessage(HttpMethod.Post, "")
             Dim Body1 As New Dictionary(Of String, Object)
             Dim utf81 = New System.Text.UTF8Encoding
-            Dim ValorToken = "YOUR_API_TOKEN"
+            Dim ValorToken = My.Settings.TokenCursos
             Dim urlweb1VPETT = My.Settings.ServidorWeb & "/Moodle/consulta.php"
 
             Dim miDatosJson As Object

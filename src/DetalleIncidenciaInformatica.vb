@@ -123,7 +123,7 @@ Public Class DetalleIncidenciaInformatica
             ' Port 587 with EnableSsl makes SmtpClient upgrade the session with STARTTLS.
             .Port = My.Settings.SmtpPort
             .Host = My.Settings.MailGrupo
-            .Credentials = New System.Net.NetworkCredential("cuenta.envio@gruposherco.example", "<SMTP_PASSWORD>")
+            .Credentials = New System.Net.NetworkCredential("cuenta.envio@gruposherco.example", My.Settings.ClaveCorreoGrupo)
             .EnableSsl = True
         End With
         With correo

@@ -709,7 +709,7 @@ Public Class Entrevista
                 With Smtp_Server
                     .Port = My.Settings.SmtpPort
                     .Host = My.Settings.MailEmpresa 'servidor de correo del que sale el envio
-                    .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "YOUR_SMTP_PASSWORD")
+                    .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", My.Settings.ClaveCorreoComunicaciones)
                     'usuario y password de la cuenta administrador que envia los mails
                     .EnableSsl = True
                 End With
@@ -823,7 +823,7 @@ Public Class Entrevista
         Dim TOKEN2 As String
 
         'necesitamos añadir un TOKEN de seguridad
-        TOKEN2 = "YOUR_API_TOKEN"
+        TOKEN2 = My.Settings.TokenCursos
 
         Dim vardir2 As String = My.Settings.ApiEmpresa & "/Moodle/enrol.php"
         Try

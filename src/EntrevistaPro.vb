@@ -365,7 +365,7 @@ Public Class EntrevistaPro
                 With SmtpMail
                     .Port = My.Settings.SmtpPort
                     .Host = My.Settings.MailEmpresa
-                    .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", "CONTRASENA_SMTP")
+                    .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", My.Settings.ClaveCorreoComunicaciones)
                     .EnableSsl = True
                 End With
                 With MmeMail
@@ -480,7 +480,7 @@ Public Class EntrevistaPro
         Dim request = New System.Net.Http.HttpRequestMessage(System.Net.Http.HttpMethod.Post, "")
         Dim jsonRequest As Dictionary(Of String, Object) = New Dictionary(Of String, Object)
         Dim encoding As New System.Text.UTF8Encoding()
-        Dim UnHashcode As String = "TOKEN_API"
+        Dim UnHashcode As String = My.Settings.TokenCursos
         Dim postUrl As String = My.Settings.ApiEmpresa & "/Moodle/enrol.php"
         Try
 

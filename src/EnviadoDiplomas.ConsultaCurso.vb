@@ -25,7 +25,7 @@ Partial Public Class EnviadoDiplomas
         Dim datosBuscaB As New Dictionary(Of String, Object)
         Dim utf8 As UTF8Encoding = New UTF8Encoding()
 
-        Dim Botoken As String = "API_TOKEN_PLACEHOLDER"
+        Dim Botoken As String = My.Settings.TokenCursos
 
 
         Dim baseUrl As String = My.Settings.ApiEmpresa & "/Moodle/consulta.php"

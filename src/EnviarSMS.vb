@@ -25,8 +25,8 @@ Public Class EnviarSMS
         Dim client As New HttpClient()
         ' Configurar la URL de destino y los datos del mensaje
         Dim requestUrl As String = "http://" & DatosSMS & "/sendSMS"
-        Dim username As String = "USUARIO_SMS"
-        Dim password As String = "CLAVE_SMS"
+        Dim username As String = My.Settings.UsuarioSMS
+        Dim password As String = My.Settings.ClaveSMS
         Dim auth As String = Convert.ToBase64String(System.Text.Encoding.ASCII.GetBytes(username & ":" & password))
         client.DefaultRequestHeaders.Authorization = New AuthenticationHeaderValue("Basic", auth)
         Dim phone As String = "+34" & TextBoxsmstel.Text.Trim()

@@ -25,7 +25,7 @@ Public Class EnvioCursos
     End Sub
 
     Function Mandacurso1(usuarioDNI As String, passFECHANAC As String, nombrecu As String, apellidocu As String, emailcu As String, Localidadcu As String, Cursocu As String)
-        Dim BoToken As String = "API_TOKEN_PLACEHOLDER"
+        Dim BoToken As String = My.Settings.TokenCursos
         Dim url As String = My.Settings.ServidorWeb & "/Moodle/enrol.php?" + BoToken + "&Usuario= " + usuarioDNI + "&Pass= " + passFECHANAC + "&Nombre= " + nombrecu + "&Apellido= " + apellidocu + "&Email= " + emailcu + "&Localidad= " + Localidadcu + "&Curso= " + Cursocu
 
         Dim request As HttpWebRequest = WebRequest.Create(url)

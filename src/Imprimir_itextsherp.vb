@@ -220,7 +220,7 @@ Public Class Imprimir_itextsherp
       ' On port 587 with EnableSsl, SmtpClient upgrades the connection with STARTTLS.
       .Port = My.Settings.SmtpPort
       .Host = My.Settings.MailEmpresa
-      .Credentials = New System.Net.NetworkCredential("peticion@empresa.example", "SMTP_PASSWORD")
+      .Credentials = New System.Net.NetworkCredential("peticion@empresa.example", My.Settings.ClaveCorreoPeticion)
       .EnableSsl = True
     End With
     With correo

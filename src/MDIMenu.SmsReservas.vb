@@ -64,8 +64,8 @@ Partial Public Class MDIMenu
                 Dim apiUrl As String = "http://" & DatosSMS & "/sendSMS"
 
                 ' Define las credenciales de autenticación
-                Dim username As String = "usuario"
-                Dim password As String = "CONTRASEÑA_SMS"
+                Dim username As String = My.Settings.UsuarioSMS
+                Dim password As String = My.Settings.ClaveSMS
 
                 ' Convierte las credenciales a formato Base64
                 Dim authHeader As String = Convert.ToBase64String(System.Text.Encoding.ASCII.GetBytes(username & ":" & password))

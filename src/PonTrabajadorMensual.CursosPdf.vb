@@ -155,7 +155,7 @@ Partial Public Class PonTrabajadorMensual
         Dim TraBuscar2 As New Dictionary(Of String, Object)
 
         Dim utf8 As UTF8Encoding = New System.Text.UTF8Encoding
-        Dim TokenMoodle As String = "<MOODLE_TOKEN>"
+        Dim TokenMoodle As String = My.Settings.TokenCursos
         Dim suUrl As String = New String(My.Settings.ServidorWeb & "/Moodle/consulta.php")
 
         Try

@@ -96,7 +96,7 @@ Public Class TrazasDocumento
         Dim peticionCurso As New HttpRequestMessage(HttpMethod.Post, $"")
         Dim datosConsulta As New Dictionary(Of String, Object)
         Dim codificacion As UTF8Encoding = New UTF8Encoding()
-        Dim Tokenemail As String = "YOUR_API_TOKEN"
+        Dim Tokenemail As String = My.Settings.TokenCursos
         Dim url As String = My.Settings.ServidorWeb & "/Moodle/consulta.php"
         Try
             Using cliente As HttpClient = New HttpClient()

@@ -97,7 +97,7 @@ Public Class condicioneslegales
             With Mailer
                 .Port = My.Settings.SmtpPort
                 .Host = My.Settings.MailEmpresa
-                .Credentials = New System.Net.NetworkCredential("gestion.usuarios@empresa.example", "<SMTP_PASSWORD>")
+                .Credentials = New System.Net.NetworkCredential("gestion.usuarios@empresa.example", My.Settings.ClaveCorreoGestionUsuarios)
                 .EnableSsl = True
             End With
 

@@ -18,7 +18,7 @@ Partial Public Class presenciassincontrato
         Dim xdatos As New Dictionary(Of String, Object)
         Dim xurlbase As String
         Dim codificacionUtf8 = New System.Text.UTF8Encoding()
-        Dim Token As String = "<API_TOKEN>"
+        Dim Token As String = My.Settings.TokenCursos
 
         xurlbase = New String(My.Settings.ApiTraining & "/Moodle/consulta.php")
 
