@@ -335,7 +335,7 @@ Partial Public Class AgendaV2
                                     .Port = My.Settings.SmtpPort
                                     .Host = My.Settings.MailEmpresa
                                     .Credentials = New System.Net.NetworkCredential("comunicaciones@empresa.example", My.Settings.ClaveCorreoComunicaciones)
-                                    .EnableSsl = False
+                                    .EnableSsl = True
                                 End With
                                 With mail
                                     .From = New MailAddress("comunicaciones@empresa.example")

@@ -350,7 +350,7 @@ Partial Public Class AsignarCursos
                             .Port = My.Settings.SmtpPort
                             .Host = My.Settings.MailFormacion
                             .Credentials = New Net.NetworkCredential("comunicaciones@formacion.example", My.Settings.ClaveCorreoFormacion)
-                            .EnableSsl = False
+                            .EnableSsl = True
                         End With
                         With correo
                             .From = New MailAddress("comunicaciones@formacion.example")

@@ -148,6 +148,7 @@ Public Class SmtpReceiver
                     Dim mensaje As New StringBuilder
                     mensaje.Append("X-Envelope-From: ").Append(desde).Append(vbCrLf)
                     mensaje.Append("X-Envelope-To: ").Append(String.Join(", ", para)).Append(vbCrLf)
+                    If TypeOf flujo Is SslStream Then mensaje.Append("X-Tls: STARTTLS").Append(vbCrLf)
                     Do
                         Dim l = lector.ReadLine()
                         If l Is Nothing OrElse l = "." Then Exit Do

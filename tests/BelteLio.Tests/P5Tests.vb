@@ -310,7 +310,7 @@ Public Class P5Tests
         Assert.Contains("""Pass"": ""31051990""", alta)
         Assert.Contains("""Tipo"": ""I""", alta)
         Assert.Contains("""Curso"": ""7513""", alta)
-        Assert.Single(servicios.Recibidos("mail"), Function(t) t.Contains("To: eva.p5@example.com"))
+        Assert.Contains("X-Tls: STARTTLS", servicios.Recibidos("mail").Single(Function(t) t.Contains("To: eva.p5@example.com")))
     End Sub
 
     <Fact>

@@ -184,6 +184,7 @@ Public Class P7Tests
             Lanzar(f.PictureBoxaanticipo, "OnClick", EventArgs.Empty)
             Assert.Equal(1, CInt(Ejecutar("PRIVAVIA", "SELECT AGNET4 FROM AGENDA2 WHERE AG2ID = @id", "@id", ids(0)).Rows(0)(0)))
             Assert.Contains("To: ana.p7@example.com", servicios.Recibidos("mail").Single())
+            Assert.Contains("X-Tls: STARTTLS", servicios.Recibidos("mail").Single())
         End Using
     End Sub
 
