@@ -183,8 +183,9 @@ Public Class P7Tests
             Next
             Lanzar(f.PictureBoxaanticipo, "OnClick", EventArgs.Empty)
             Assert.Equal(1, CInt(Ejecutar("PRIVAVIA", "SELECT AGNET4 FROM AGENDA2 WHERE AG2ID = @id", "@id", ids(0)).Rows(0)(0)))
-            Assert.Contains("To: ana.p7@example.com", servicios.Recibidos("mail").Single())
-            Assert.Contains("X-Tls: STARTTLS", servicios.Recibidos("mail").Single())
+            Dim correo = servicios.Recibidos("mail").Single()
+            Assert.Contains("To: ana.p7@example.com", correo)
+            Assert.Contains("X-Tls: STARTTLS", correo)
         End Using
     End Sub
 
