@@ -445,7 +445,7 @@ Partial Public Class MDIMenu
         ToolStripStatusLabel10.Text = Convert.ToString(dt21.Rows(0)("cantidad"))
 
         Dim cd32 = New SqlCommand("select  COUNT(id) as cantidad from Restauracion
-            where (FECHAINICIO < @fecha and FECHAINICIO > '1/1/2020') and (ESTADO = 'P' ) AND (ESTADO NOT IN ('C', 'F','P') OR ESTADO IS NULL) AND CONFIRMADO = 'S'  
+            where (FECHAINICIO < @fecha and FECHAINICIO > '1/1/2020') and (ESTADO = 'P' ) AND CONFIRMADO = 'S'  
             and ((TIPOCONTRATO <> 'DIARIO DE CONTRATO' and TIPOCONTRATO <> 'PRESENCIA SIN' and TIPOCONTRATO <> 'PPNS'))", cn1)
         cd32.Parameters.AddWithValue("@fecha", fecha1)
         Dim da12 = New SqlDataAdapter(cd32)

@@ -59,12 +59,14 @@ Public Class MenuPrincipalTests
     <Fact>
     Public Sub MenuMuestraLosMenusDelNivelYLosContadores()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, FECHAINICIO, CONFIRMADO, empresa, TIPOCONTRATO) VALUES (900001, @f, 'S', '1', 'CAMARERO'), (900002, @f, 'S', '3', 'CAMARERO'), (900003, @f, 'S', '1', 'PRESENCIA SIN')", "@f", Date.Today)
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, FECHAINICIO, CONFIRMADO, ESTADO, empresa, TIPOCONTRATO) VALUES (900004, @f, 'S', 'P', '1', 'CAMARERO')", "@f", Date.Today.AddDays(-1))
         Using mensajes As New Mensajes With {.Respuesta = DialogResult.Yes}
             Dim m = Abrir()
             Assert.True(m.AdministraciónToolStripMenuItem.Available)
             Assert.True(m.EDUCAToolStripMenuItem.Available)
             Assert.Equal("1", m.ToolStripStatusLabel5.Text)
             Assert.Equal("1", m.nhTool1.Text)
+            Assert.Equal("1", m.ToolStripStatusLabel12.Text)
             Assert.Equal("admin", m.ToolStripUsuario.Text)
             m.Dispose()
         End Using
