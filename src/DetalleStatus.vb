@@ -241,9 +241,8 @@ Public Class DetalleStatus
         Dim acD As DateTime = Date.Now, i As Integer = 1
 
         For Each Row As DataGridViewRow In DataGridView2.Rows
-            ' A line is deleted when its "Eliminar" cell is selected, not when its checkbox is
-            ' ticked.
-            If Row.Cells("des").Selected = True Then
+            ' A line is deleted when its "Eliminar" checkbox is ticked.
+            If Convert.ToBoolean(Row.Cells("des").EditedFormattedValue) = True Then
                 Dim Variantes = Trim(Row.Cells("IDDETSTATUS").Value)
                 Dim des = Trim(Row.Cells("VALORSTATUS").Value)
 

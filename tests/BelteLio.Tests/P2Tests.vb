@@ -444,10 +444,13 @@ Public Class P2Tests
             BelteLio.My.MyProject.Forms.Averias.Close()
             Clic(s.PictureBox3)
             Assert.Equal("101,210", CStr(Valor("PRIVAVIA", "SELECT OBSERVACION FROM DETALLESTATUS WHERE IDSTATUS = @i AND IDVALSTATUS = '5'", "@i", id)))
-            ' The saved line is removed by selecting its Eliminar cell.
+            ' Selecting the Eliminar cell alone removes nothing; ticking it removes the saved line.
             Dim guardada = Assert.Single(s.DataGridView2.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
             s.DataGridView2.ClearSelection()
             guardada.Cells("des").Selected = True
+            Clic(s.PictureBox4)
+            Assert.Equal(1, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM DETALLESTATUS WHERE IDSTATUS = @i", "@i", id)))
+            s.DataGridView2.Rows(0).Cells("des").Value = True
             Clic(s.PictureBox4)
             Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM DETALLESTATUS WHERE IDSTATUS = @i", "@i", id)))
             Assert.Empty(s.DataGridView2.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
