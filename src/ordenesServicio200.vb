@@ -7,10 +7,11 @@ Public Class ordenesServicio200
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' The loop below depends on this ORDER BY: rows of one contract must arrive next to each
         ' other, sorted by start date, or one contract would be split into several grouped lines.
-        ' Hotel, CIF and CCC come back as fixed literals. Dates come back as dd/MM/yyyy text.
+        ' Hotel, CIF and CCC come back as fixed literals. Dates come back as dd/MM/yyyy text, so
+        ' the order takes the start date itself from the hidden last column FECHAORDEN.
         Dim OrdenSQL As New SqlCommand("SELECT distinct [CONTRATO],IDTRABAJADOR,TRABAJADOR,IDCATEGORIA,CATEGORIA, FORMAT( FECHAINICIO, 'dd/MM/yyyy','es-ES') AS  FECHAINICIO,
 FORMAT( FECHAFIN, 'dd/MM/yyyy','es-ES') AS FECHAFIN, SALON,GRUPO,PROYECTO
-,'C.PROPIETARIOS EDIFICIO SOLMAR' as Hotel, 'E12345678' as CIF, '28-12345678-90' as CCC,HORAENTRADA2,HORASALIDA2
+,'C.PROPIETARIOS EDIFICIO SOLMAR' as Hotel, 'E12345678' as CIF, '28-12345678-90' as CCC,HORAENTRADA2,HORASALIDA2, CONVERT(date, FECHAINICIO) AS FECHAORDEN
 
   FROM [PRIVAVIA].[dbo].[RESTAURACION]
   where IDCLIENTE = 200 and EMPRESA = 1
@@ -18,7 +19,7 @@ FORMAT( FECHAFIN, 'dd/MM/yyyy','es-ES') AS FECHAFIN, SALON,GRUPO,PROYECTO
   AND ((ESTADO <> 'F' and ESTADO <> 'C')  OR ESTADO IS NULL)
   and FECHAINICIO >= '31/3/2022'
   and CONTRATO is not null
-  order by CONTRATO,fechainicio", ConexionPrivavia)
+  order by CONTRATO,FECHAORDEN", ConexionPrivavia)
         Dim mitablaSQL As New SqlDataAdapter(OrdenSQL)
         Dim mitabla As New DataTable
         ' Fill opens the connection if it is closed and closes it again afterwards, so the
@@ -74,6 +75,7 @@ FORMAT( FECHAFIN, 'dd/MM/yyyy','es-ES') AS FECHAFIN, SALON,GRUPO,PROYECTO
 
         Me.DataGridView1.Columns(14).HeaderText = "sal"
         Me.DataGridView1.Columns(14).Width = 70
+        Me.DataGridView1.Columns(15).Visible = False
 
 
 

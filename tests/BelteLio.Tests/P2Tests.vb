@@ -637,6 +637,8 @@ Public Class P2Tests
         Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74031, "@f", New Date(2030, 10, 1), "@s", "SALA A")
         Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74031, "@f", New Date(2030, 10, 2), "@s", "SALA B")
         Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74032, "@f", New Date(2030, 10, 5), "@s", "SALA C")
+        Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74033, "@f", New Date(2030, 11, 2), "@s", "SALA E")
+        Entorno.Ejecutar("PRIVAVIA", sql, "@c", 74033, "@f", New Date(2030, 10, 30), "@s", "SALA D")
         Dim carpeta = Path.Combine(Path.GetTempPath(), "beltelio-p2-os200-" & Entorno.Puerto)
         If Directory.Exists(carpeta) Then Directory.Delete(carpeta, True)
         Environment.SetEnvironmentVariable("BELTELIO_OFFICE_DIR", carpeta)
@@ -646,6 +648,8 @@ Public Class P2Tests
             Select(Function(r) $"{r.Cells(0).Value}|{r.Cells(5).Value}|{r.Cells(6).Value}|{r.Cells(7).Value}").ToArray()
         Assert.Equal("74031|01/10/2030 al 01/10/2030 de 08:00 a 16:00-02/10/2030 al 02/10/2030 de 08:00 a 16:00|01/10/2030|SALA A//SALA B" & vbLf &
                      "74032|05/10/2030 al 05/10/2030 de 08:00 a 16:00|05/10/2030|SALA C", String.Join(vbLf, filas))
+        ' A contract that runs into the next month lists its days in date order.
+        Assert.Contains(f.DataGridView2.Rows.Cast(Of DataGridViewRow), Function(r) $"{r.Cells(5).Value}|{r.Cells(6).Value}" = "30/10/2030 al 30/10/2030 de 08:00 a 16:00-02/11/2030 al 02/11/2030 de 08:00 a 16:00|30/10/2030")
         Try
             Clic(f.PictureBox2CUPIS)
         Finally
