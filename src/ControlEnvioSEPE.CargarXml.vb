@@ -317,13 +317,9 @@ Partial Public Class ControlEnvioSEPE
 
                     intResultado6P = intResultado2 - 1
 
-                    ' Runs the inner loop once per worker, using the pass number as a child
-                    ' offset. With two workers, pass 0 reads children 0, 1 and 2 and pass 1 reads
-                    ' children 1, 2 and 3 of every worker. Each worker is therefore written N
-                    ' times for N workers, and cuentabuenos grows by N×N. A missing child makes
-                    ' ChildNodes return Nothing, so InnerText throws and the outer Try ends the
-                    ' run.
-                    For indiceP As Integer = 0 To intResultado6P
+                    ' This runs once, so each sent worker's first three children are read and
+                    ' the worker is written exactly once.
+                    For indiceP As Integer = 0 To 0
                         For Each nodoP In nodelistaP
                             cuentabuenos = cuentabuenos + 1
                             nodoary = nodoP.ChildNodes(indiceP).InnerText
