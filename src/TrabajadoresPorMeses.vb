@@ -124,15 +124,14 @@ Public Class TrabajadoresPorMeses
                     Exit Sub
             End Select
             Dim AnyoB As String = ComboBox5CUPISl.Text
-            ' A row matches when @mes lies between the start and end months and @anyo between the
-            ' start and end years, each compared on its own. For example, a contract from March to
-            ' June 2022 is listed for April 2022 (4 is between 3 and 6, 2022 between 2022 and
-            ' 2022). ESTADO NULL is tested separately because NULL <> 'C' is unknown in SQL and
-            ' would drop those rows.
+            ' A row matches when the month @mes of @anyo lies between the start and end months,
+            ' each counted as year * 12 + month. For example, a contract from November 2021 to
+            ' February 2022 is listed for January 2022. ESTADO NULL is tested separately because
+            ' NULL <> 'C' is unknown in SQL and would drop those rows.
             Dim Comando As New SqlClient.SqlCommand("SELECT DISTINCT [CPD],[CLIENTE],[SUBCLIENTE],[IDTRABAJADOR],[TRABAJADOR],[CATEGORIA],[FECHAINICIO],[FECHAFIN]
         FROM [PRIVAVIA].[dbo].[RESTAURACION]
         where IDCLIENTE = @cliente and empresa = @empresa and centro = @centro 
-        and ((@mes between month(FECHAINICIO) and month(FECHAFIN)) and (@anyo between year(FECHAINICIO) and  year(FECHAFIN)))
+        and (@anyo * 12 + @mes between year(FECHAINICIO) * 12 + month(FECHAINICIO) and year(FECHAFIN) * 12 + month(FECHAFIN))
         and TIPOCONTRATO <> 'DIARIO DE CONTRATO' and (ESTADO is null or  (ESTADO <> 'C' and ESTADO <> 'F'))
         ORDER BY TRABAJADOR,FECHAINICIO", ConexionPrivavia)
             ' The client filter is Clil, set when an entry is clicked in ListBox3CUPISl or a code
