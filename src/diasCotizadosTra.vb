@@ -614,7 +614,8 @@ ORDER BY
         DataGridViewdiastra.Columns(19).Width = 40 ' TopeDias
         DataGridViewdiastra.Columns(20).Visible = False ' TotalDiasHastaHoy
         DataGridViewdiastra.Columns(21).Visible = False ' TotalDiasHastaFinContrato
-        DataGridViewdiastra.Columns(22).Visible = False ' DiasSobreTope
+        DataGridViewdiastra.Columns(22).HeaderText = "Sobre tope"
+        DataGridViewdiastra.Columns(22).Width = 40 ' DiasSobreTope
         DataGridViewdiastra.Columns(23).Visible = False ' _ord_FechaInicioContrato
         DataGridViewdiastra.Columns(24).Visible = False ' _ord_PeriodoN
         DataGridViewdiastra.Columns(25).Visible = False ' _ord_EMP
