@@ -81,8 +81,9 @@ Public Class SubirPreciosN
         End If
 
         ' Con_subida multiplies the rate by the factor and rounds to 2 decimals; for example,
-        ' 12.35 × 1.1 = 13.585, shown as 13.59. The left joins keep rates that have no
-        ' RESTAURACION or CONTROLSUBIDAS match, and their Año_subida is then NULL.
+        ' 12.35 × 1.1 = 13.585, shown as 13.59. The FECHAINICIO test keeps only rates whose client
+        ' centre has a RESTAURACION row from the "Contratos desde" date on. The left join keeps
+        ' rates that have no CONTROLSUBIDAS match, and their Año_subida is then NULL.
         sqlspn = "SELECT distinct utempresa,utcentro,utcliente,clnombre,utcencli,cclnombre,utcategoria,canombre,utconcfact,cfnombre
         ,utvalor,ROUND(utvalor * @incremento, 2) as Con_subida,cclconvenio,cclconveniolaboral,utfinicio,utffinal,APANOSUBIDA AS Año_subida
 	    FROM no3001.dbo.ucentr
