@@ -753,6 +753,11 @@ Public Class P4Tests
             f.Buttonbusdias.PerformClick()
             r = f.DataGridViewdiastra.Rows(0)
             Assert.Equal("28999|12|1|SUB COTIZA P4", String.Join("|", r.Cells("CCC").Value, r.Cells("DiasCotizados").Value, r.Cells("IDSUB").Value, r.Cells("NombreSubcliente").Value))
+            ' With the client's cap at 10 days, the 12 days go 2 over it, marked in a column the user sees.
+            Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONFIGCLIENTEV2 (CFCEMPRESA, CFCCENTRO, CFCIDCLIENTE, CFCIDSUBCLIENTE, CFCTOPEDIAS) VALUES ('1', '1', '94310', '1', 10)")
+            f.Buttonbusdias.PerformClick()
+            Dim c = f.DataGridViewdiastra.Rows(0).Cells("DiasSobreTope")
+            Assert.Equal("2|True|True", String.Join("|", c.Value, c.Visible, c.Style.BackColor = Drawing.Color.MediumVioletRed))
         End Using
     End Sub
 
@@ -831,7 +836,7 @@ Public Class P4Tests
     <Fact>
     Public Sub TrabajadoresPorMesesListaLosContratosDelClienteEscritoEnElMes()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94350, 'CLI MESES P4', 'N')")
-        For Each r In {({"940350", "2031-03-01", "2031-06-30", ""}), ({"940351", "2031-03-01", "2031-06-30", "C"}), ({"940352", "2031-05-01", "2031-06-30", ""})}
+        For Each r In {({"940350", "2031-03-01", "2031-06-30", ""}), ({"940351", "2031-03-01", "2031-06-30", "C"}), ({"940352", "2031-05-01", "2031-06-30", ""}), ({"940353", "2030-11-01", "2031-05-31", ""})}
             Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, IDCLIENTE, CLIENTE, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, ESTADO) VALUES (@id, 'MESES P4 ' + @id, 94350, 'CLI MESES P4', '1', '1', @i, @f, 'MENSUAL', NULLIF(@e, ''))",
                              "@id", r(0), "@i", r(1), "@f", r(2), "@e", r(3))
         Next
@@ -845,7 +850,7 @@ Public Class P4Tests
             Assert.Equal("CLI MESES P4", f.TextBox8CUPISl.Text)
             Pulsar(f.PictureBox1CUPISl)
             Assert.Equal({"Falta el cliente"}, m.Textos.ToArray())
-            Assert.Equal({"940350"}, f.DataGridView1CUPISl.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToArray())
+            Assert.Equal({"940350", "940353"}, f.DataGridView1CUPISl.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)).ToArray())
             Pulsar(f.PictureBox2CUPISl)
             Dim libro = LibroMostrado()
             Assert.Equal({";;;Trabajadores", "CPD;Cliente;Subcliente;SYDANIA;Trabajador;Categoría;Inicio;Fin"}, {libro(3), libro(7)})
@@ -1478,6 +1483,20 @@ Public Class P4Tests
         End Using
         Dim filas = Entorno.Ejecutar("PRIVAVIA", "SELECT DNI, TRABAJADOR, MESENVIO, ANOENVIO FROM ENVIOSEPE WHERE DNI LIKE '9406%'")
         Assert.Equal({"94060000A|ARANA P4 SEPE|03|2031"}, filas.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+        ' A partial reply of two sent workers writes the incidence, then each sent worker once.
+        Trabajador(940601, "BERRIO P4 SEPE", nif:="94060001B")
+        Dim conCodigo = Function(dni As String) datos(dni).Replace("</Periodo>", "</Periodo><Codigo>E12</Codigo>")
+        IO.File.WriteAllText(xml, "<Respuesta_Comunicacion_Unica><Comunicacion_Unica><Datos_Representante><a/><b/><c/><d/></Datos_Representante>" &
+                          "<Datos_Empresa><CIF>B82940339</CIF><CCC/><ERE/></Datos_Empresa>" & conCodigo("94060000A") & conCodigo("94060001B") &
+                          "</Comunicacion_Unica><Resultado><Descripcion_Resultado>RECIBIDO PARCIALMENTE</Descripcion_Resultado><Num_Trabajadores_Total>2</Num_Trabajadores_Total>" &
+                          "<Num_Trabajadores_Procesados>1</Num_Trabajadores_Procesados>" & conCodigo("94060001B") & "</Resultado><Huella_Digital><H>P4</H></Huella_Digital></Respuesta_Comunicacion_Unica>")
+        Using f As New ControlEnvioSEPE, m As New Mensajes, d = AbrirArchivo(xml)
+            f.Show()
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"Archivo procesado"}, m.Textos.ToArray())
+        End Using
+        filas = Entorno.Ejecutar("PRIVAVIA", "SELECT DNI, RESULTADO FROM ENVIOSEPE WHERE DNI LIKE '9406%' ORDER BY IDSEPE")
+        Assert.Equal({"94060000A|PROCESADO", "94060001B|CON INCIDENCIA", "94060000A|PROCESADO", "94060001B|PROCESADO"}, filas.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
     End Sub
 
     <Fact>
