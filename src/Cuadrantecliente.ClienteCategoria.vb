@@ -136,6 +136,8 @@ Partial Public Class Cuadrantecliente
         AsignacionVariables.CLI2 = ComboBox2CCLI.SelectedValue
         AsignacionVariables.CLIE2 = ComboBox2CCLI.Text
 
+        cadenacliysub = ""
+        cadenacliysub2 = ""
         For o = 0 To Tabla0.Rows.Count - 1
             Dim sub1 As String = Convert.ToString(Tabla0.Rows(o)("cclcentrocliente"))
             Dim sub2 As String = AsignacionVariables.Cli
