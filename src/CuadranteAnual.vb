@@ -115,8 +115,8 @@ Public Class CuadranteAnual
         End If
     End Sub
     ''' <summary>
-    ''' Set only while painting the company list, and read by ListBoxempguvCP_Click to know which
-    ''' company was chosen.
+    ''' Set while painting the company list; ListBoxempguvCP_Click sets it from the selected item
+    ''' before reading it.
     ''' </summary>
     Dim elidca As listavvr
     Dim empseleccionadaguvCA
