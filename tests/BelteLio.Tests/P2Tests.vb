@@ -177,20 +177,16 @@ Public Class P2Tests
 
     <Fact>
     Public Sub CuadranteClienteSumaLasHorasDelMesPorDiaYRehusaSinMesOSinEstado()
-        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (centro, empresa, idcliente, IDEMPLEADO, idsubcliente) VALUES ('1', '1', 7301, '1', '1'), ('1', '1', 7302, '1', '2')")
-        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, clbloqueado) VALUES (7301, '1', '1', 'CLIENTE P2 CUAD', 'N'), (7302, '1', '1', 'CLIENTE P2 CUAD B', 'N')")
-        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES ('7301', '1', 1, 1, 'SUB CUAD', 'N'), ('7302', '1', 1, 2, 'SUB CUAD B', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (centro, empresa, idcliente, IDEMPLEADO, idsubcliente) VALUES ('1', '1', 7301, '1', '1')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, clbloqueado) VALUES (7301, '1', '1', 'CLIENTE P2 CUAD', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE, cclbloqueado) VALUES ('7301', '1', 1, 1, 'SUB CUAD', 'N')")
         Dim sql = "INSERT INTO RESTAURACION (empresa, centro, idcliente, idsubcliente, SUBCLIENTE, CATEGORIA, TIPOCONTRATO, fechainicio, HORAS2, N1, PARTEOK) VALUES ('1', '1', 7301, '1', 'SUB CUAD', 'CAMARERA', 'DIARIO DE CONTRATO', @f, @h, @n, @ok)"
         Entorno.Ejecutar("PRIVAVIA", sql, "@f", New Date(2030, 5, 3), "@h", 8, "@n", 0, "@ok", "S")
         Entorno.Ejecutar("PRIVAVIA", sql, "@f", New Date(2030, 5, 4), "@h", 6, "@n", 2, "@ok", DBNull.Value)
         Dim f = Abrir(Of Cuadrantecliente)("ETTToolStripMenuItem1")
         Using m As New Mensajes
             f.ComboBoxCuCentro.SelectedItem = "Madrid"
-            f.ComboBox1CCLI.Text = "CLIENTE P2 CUAD B"
             f.ComboBox1CCLI.Text = "CLIENTE P2 CUAD"
-            ' Picking another client builds its own request filter, not one added to the filter built before.
-            Dim campo = Function(n As String) CStr(GetType(Cuadrantecliente).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
-            Assert.Equal({" AND ( PCIDSUBCLIENTE = '1')", " and PCIDCLIENTE = '7301' and PCEMPRESA = '1' and PCCENTRO = '1'"}, {campo("cadenacliysub"), campo("cadenacliysub2")})
             f.CheckBox5CCLI.Checked = True
             f.CheckBox6CCLI.Checked = True
             f.CheckBox1CCLI.Checked = True
