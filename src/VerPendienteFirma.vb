@@ -459,7 +459,8 @@ no3" & AsignacionVariables.ModoSG & ".dbo.produc,no3" & AsignacionVariables.Modo
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         ' Reads the hidden mobile column at index 8 of the Button6_Click layout. It is stored in
-        ' the shared TELEFONO before Telefono opens.
+        ' the shared TELEFONO before Telefono opens. The name search's layout has no phone column.
+        If Not DataGridView1.Columns.Contains("prtelefmovil") Then Exit Sub
         AsignacionVariables.TELEFONO = Convert.ToString(DataGridView1.CurrentRow.Cells(8).Value)
 
         Telefono.Show()

@@ -607,6 +607,8 @@ Public Class P3Tests
             f.TextBox1.Text = "MARTA FIRMA"
             Assert.Equal("93817", CStr(f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single().Cells("ctcontrato").Value))
             Assert.Equal("SALA FIRMA P3", f.DataGridView1.Rows(0).Cells("cclnombre").Value)
+            ' Its rows hold no phone: a click on one opens nothing.
+            ClicCelda(f.DataGridView1, 0, 0)
             Assert.Empty(m.Textos)
         End Using
     End Sub
