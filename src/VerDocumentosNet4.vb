@@ -54,21 +54,21 @@ Public Class VerDocumentosNet4
         Dim tres As String = TextBox1lla4.Text
         Dim filtroTrabajador As Object
         If TextBox1lla4.Text <> "" Then
-            ' Removes every '0', not only the leading ones, so the typed number must match that
-            ' form. For example, "00000120" becomes "12".
-            filtroTrabajador = " and REPLACE(SUBSTRING(doentidad, 1, 8), '0', '') = @trabajador"
+            ' The first 8 characters are read as a number, so only the leading zeros go. For
+            ' example, "00000120" becomes 120.
+            filtroTrabajador = " and CAST(SUBSTRING(doentidad, 1, 8) AS INT) = @trabajador"
         Else
             filtroTrabajador = ""
         End If
 
         Dim consulta = "SELECT doempresa,dofecha
-        ,REPLACE(SUBSTRING(doentidad, 1, 8), '0', '') as SYDANIA
+        ,CAST(SUBSTRING(doentidad, 1, 8) AS INT) as SYDANIA
 	    ,trnombrecompleto,dodescripcion,dotipodoc,donombrefichero,doimagen
         FROM ttidoc001.dbo.documentos
-        inner join no3001.dbo.trabajador on trtrabajador = REPLACE(SUBSTRING(doentidad, 1, 8), '0', '') and doempresa = trempresa
+        inner join no3001.dbo.trabajador on trtrabajador = CAST(SUBSTRING(doentidad, 1, 8) AS INT) and doempresa = trempresa
         where doempresa = '" & valorEmpresa & "' " & filtroTrabajador & "
         and (cast(dofecha as date) >= '" & FechaSalida2 & "' and cast(dofecha as date) <= '" & fechasalida3 & "')
-        order by REPLACE(SUBSTRING(doentidad, 1, 8), '0', ''),cast(dofecha as date)"
+        order by CAST(SUBSTRING(doentidad, 1, 8) AS INT),cast(dofecha as date)"
 
         Dim cmd As New SqlCommand(consulta, ConexionPrivavia)
         ' The parameter is always added; when the clause above is empty, the query does not

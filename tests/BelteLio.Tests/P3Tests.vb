@@ -515,6 +515,8 @@ Public Class P3Tests
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9371', '1', '1', 'ROSA DOCUMENTOS P3')")
         Dim pdf = Text.Encoding.ASCII.GetBytes("%PDF-1.4 P3")
         Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, doentidad, dofecha, dodescripcion, dotipodoc, donombrefichero, doimagen) VALUES ('1', '00009371', @f, 'NOMINA', 'NOM', 'DOC9371.PDF', @i)", "@f", Date.Today, "@i", pdf)
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9307', '1', '1', 'ROSA CERO P3')")
+        Entorno.Ejecutar("ttidoc001", "INSERT INTO documentos (doempresa, doentidad, dofecha, dodescripcion, dotipodoc, donombrefichero) VALUES ('1', '00009307', @f, 'NOMINA', 'NOM', 'DOC9307.PDF')", "@f", Date.Today)
         ' The viewer names its copy after the signed-in user.
         Dim salida = Path.Combine(Entorno.Compartida, "datos", "fotos", "TUFICHERO" & AsignacionVariables.NOMBREACCESO & ".PDF")
         If File.Exists(salida) Then File.Delete(salida)
@@ -535,6 +537,10 @@ Public Class P3Tests
             ' The view button writes the document to the share, then Process.Start finds nothing to open it.
             ClicCelda(f.DataGridView1vll4, 0, 0)
             Assert.Equal(1, m.Textos.Count)
+            ' A worker number with an inner zero finds its own documents.
+            f.TextBox1lla4.Text = "9307"
+            Clic(f.PictureBox2NPI4)
+            Assert.Equal("ROSA CERO P3", f.DataGridView1vll4.Rows.Cast(Of DataGridViewRow).Single().Cells("trnombrecompleto").Value)
         End Using
         Assert.Equal(pdf, File.ReadAllBytes(salida))
     End Sub
