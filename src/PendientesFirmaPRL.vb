@@ -27,14 +27,6 @@ Public Class PendientesFirmaPRL
         End If
         Dim apprl
         Dim filtroappl
-        ' The company and centre filter is built from valorEmpresap and valorCentrop as they stand
-        ' before the mappings below run. Those values come from the combo handlers, the client
-        ' lookups or Load. The mappings below only affect later reads.
-        If CheckBox1VPFEMP.Checked = True Then
-            filtroappl = ""
-        Else
-            filtroappl = " and ctempresa  = '" & valorEmpresap & "' and ctcentro  = '" & valorCentrop & "'"
-        End If
 
         Select Case ComboBox2vp.Text
             Case "Madrid"
@@ -66,6 +58,13 @@ Public Class PendientesFirmaPRL
                 valorEmpresap = "9"
                 valorCentrop = "8"
         End Select
+        ' The company and centre filter is built from valorEmpresap and valorCentrop after the
+        ' mappings above, so GALVONOR's and HORECA's forced centre is the one searched.
+        If CheckBox1VPFEMP.Checked = True Then
+            filtroappl = ""
+        Else
+            filtroappl = " and ctempresa  = '" & valorEmpresap & "' and ctcentro  = '" & valorCentrop & "'"
+        End If
         ' apprl starts as Nothing, which VB compares equal to "", so the first filter added takes
         ' the first branch.
         If TextBox1VPETTtr.Text <> "" Then

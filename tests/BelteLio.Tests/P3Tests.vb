@@ -751,6 +751,10 @@ Public Class P3Tests
             Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini) VALUES (@c, '1', '1', 9385, '1', '9385', @t, @ini)", "@c", t.Item1 & "7", "@t", t.Item1, "@ini", Date.Today.AddDays(-10))
             Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdtipodoc, rdcontrato, rdempresa, rdcentro, rdfechaestado) VALUES ('N4FR', @c, '1', '1', @f)", "@c", CInt(t.Item1 & "7"), "@f", t.Item3)
         Next
+        ' A HORECA worker, in its centre 8.
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9378', '9', '8', 'ANA HORECA P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, ctcencli, ctcatepuesto, cttrabajador, ctfechaini) VALUES ('93787', '9', '8', 9385, '1', '9385', '9378', @ini)", "@ini", Date.Today.AddDays(-10))
+        Entorno.Ejecutar("no3001", "INSERT INTO reldocfol (rdtipodoc, rdcontrato, rdempresa, rdcentro) VALUES ('N4FR', 93787, '9', '8')")
         Dim desde = Date.Now.AddSeconds(-1)
         Using f As New PendientesFirmaPRL, m As New Mensajes
             f.Show()
@@ -766,6 +770,11 @@ Public Class P3Tests
             Clic(f.PictureBox1vp)
             Assert.Equal({"Selecciona que quieres ver"}, m.Textos.ToArray())
             Clic(f.PictureBox1vfc)
+            ' HORECA searches its own centre, not the branch chosen before it.
+            f.CheckBox1vf.Checked = True
+            f.ComboBox4vp.SelectedItem = "HORECA"
+            Clic(f.PictureBox1vp)
+            Assert.Equal("9378", CStr(f.DataGridVerfirprl.Rows.Cast(Of DataGridViewRow).Single().Cells("trtrabajador").Value))
         End Using
         Dim libro = LibroMostrado(desde).Split({vbCrLf}, StringSplitOptions.None)
         Assert.Contains("PRLs pendientes de firma", libro(5))
