@@ -47,8 +47,27 @@ Public Class IngInventario
         End If
 
 
-        ' This line is reached only when all four required boxes are non-empty. The notes box is
-        ' never required.
+        Dim SQLinsert As New SqlClient.SqlConnection(AsignacionVariables.CadenaConexionPrivavia)
+        Try
+            SQLinsert.Open()
+            Dim sqlins As New SqlClient.SqlCommand("INSERT INTO INVDETALLES (INVDETIMEI1, INVDETIMEI2, INVDETANYDESK, INVDETCORREO, INVDETOBSERVACION, INVDETFECHA)
+                                VALUES (@imei1, @imei2, @anydesk, @correo, @observacion, @fecha)", SQLinsert)
+            sqlins.Parameters.AddWithValue("@imei1", TBEMAI1.Text)
+            sqlins.Parameters.AddWithValue("@imei2", TBEMAI2.Text)
+            sqlins.Parameters.AddWithValue("@anydesk", TBAnydesk.Text)
+            sqlins.Parameters.AddWithValue("@correo", TBCorreo.Text)
+            sqlins.Parameters.AddWithValue("@observacion", TxBObservacion.Text)
+            sqlins.Parameters.AddWithValue("@fecha", DateTime.Now)
+            sqlins.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message)
+            Return
+        Finally
+            SQLinsert.Close()
+        End Try
+
+        ' This line is reached only when all four required boxes are non-empty and the row was
+        ' inserted. The notes box is never required.
         MsgBox("Ingresado con exitos", vbInformation)
 
 
