@@ -71,9 +71,13 @@ Public Class ControlExcepPRL
     End Sub
     ''' <summary>
     ''' empex holds the company code for the last action. exCANDITRA holds TRCODIGO from the last
-    ''' worker lookup, and the insert stores whatever value that lookup left.
+    ''' worker lookup, and is emptied whenever the number box changes, so the insert stores only
+    ''' the worker found for the number shown.
     ''' </summary>
     Dim empex, exCANDITRA
+    Private Sub TextBoxexttitra_TextChanged(sender As Object, e As EventArgs) Handles TextBoxexttitra.TextChanged
+        exCANDITRA = ""
+    End Sub
     Private Sub ListBox1VPETT_Click(sender As Object, e As EventArgs) Handles ListBoxexnomtra.Click
         Dim conn As SqlConnection
         Dim command As SqlCommand
@@ -260,9 +264,8 @@ Public Class ControlExcepPRL
         Dim command As SqlCommand
         Dim adapter As SqlDataAdapter
         Dim table As DataTable
-        ' An exemption needs a worker number and a cause. Only the number box is checked, so the
-        ' worker ID stored is the one from the last lookup.
-        If TextBoxexttitra.Text = "" Then
+        ' An exemption needs a worker found for the number shown and a cause.
+        If TextBoxexttitra.Text = "" Or exCANDITRA & "" = "" Then
             MsgBox("Tienes que seleccionar un trabajador")
             Exit Sub
         End If

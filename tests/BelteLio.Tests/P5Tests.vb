@@ -248,6 +248,10 @@ Public Class P5Tests
             f.TextBoxCausaEX.Text = "Curso hecho en otra empresa"
             f.Button1u.PerformClick()
             Assert.Equal({"Tienes que seleccionar un trabajador", "Tienes que poner la causa"}, m.Textos.Take(2).ToArray())
+            ' Another number typed without Enter must not be saved under the last worker found.
+            f.TextBoxexttitra.Text = "7702" : f.TextBoxCausaEX.Text = "Otra causa"
+            f.Button1u.PerformClick()
+            Assert.Equal("Tienes que seleccionar un trabajador", m.Textos.Last())
         End Using
         Dim fila = Entorno.Ejecutar("PRIVAVIA", "SELECT EXPEMPRESA, EXCAUSA, EXEMPLEADO FROM EXCEPCIONESPRL WHERE EXIDCANDIDATO = '77010'").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"1", "Curso hecho en otra empresa", "1"}, fila.ItemArray.Select(Function(v) CStr(v)).ToArray())
