@@ -21,8 +21,9 @@ Public Class IncidenciasInformatica
 
         daP.Fill(dtP)
         Dim pos As String = Convert.ToString(dtP.Rows(0)("id"))
-        ' pos is a String, but VB's + converts it to a number here, so "41" + 1 gives 42.
-        pos = pos + 1
+        ' Val reads pos as a number, so "41" gives 42, and the empty text that MAX gives for an
+        ' empty table counts as 0, so the first note gets 1.
+        pos = Val(pos) + 1
 
         Dim cmd As SqlCommand = New SqlCommand("INSERT INTO NOTASDPTO ( [FECHANOTA] ,[NOTA] ,[IDUSUARIO],[asunto],[FECHAI],id,usuario,departamento,GUARDIA )
                                      VALUES('" & Date.Now & "',@nota,@idusuario,@asunto,

@@ -105,10 +105,10 @@ Public Class TareasInformaticas
             Exit Sub
         End Try
         If dttct1.Rows.Count > 0 Then
-            ' prioridad is an Object holding the text of MAX. The + 1 below makes VB convert it to
-            ' a number, e.g. "7" becomes 8.
+            ' prioridad is an Object holding the text of MAX. Val reads it as a number, e.g. "7"
+            ' becomes 8, and the empty text of an empty table counts as 0, so the first task gets 1.
             prioridad = Convert.ToString(dttct1.Rows(0).Item("TPPRIORIDAD"))
-            prioridad = prioridad + 1
+            prioridad = Val(prioridad) + 1
         Else
             prioridad = 1
         End If
