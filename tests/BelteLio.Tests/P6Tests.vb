@@ -309,6 +309,7 @@ Public Class P6Tests
             Assert.Equal("", f.TBEMAI1.Text & f.TBCorreo.Text)
             Assert.True(f.DGVerIngresarInventario.Visible)
             Assert.True(Fila(f.DGVerIngresarInventario, "INVDETNUMSERIE", "SN-P6-1") >= 0)
+            Assert.True(Fila(f.DGVerIngresarInventario, "INVDETANYDESK", "123 456") >= 0)
         End Using
     End Sub
 
@@ -434,6 +435,9 @@ Public Class P6Tests
             Assert.Equal({CStr(maximo + 1), "1", "N", "B"}, r.ItemArray.Select(Function(v) CStr(v)).ToArray())
             Assert.True(Fila(f.DataGridView1DCtp, "TPTAREA", "P6 cambiar raton") >= 0)
             Assert.Equal("", f.TextBox1DCtp.Text)
+            Entorno.Ejecutar("PRIVAVIA", "DELETE FROM TAREASINFORMATICAS")
+            f.TextBox1DCtp.Text = "P6 primera" : Pulsar(f.PictureBox3DC)
+            Assert.Equal("1", Entorno.Ejecutar("PRIVAVIA", "SELECT TPPRIORIDAD FROM TAREASINFORMATICAS WHERE TPTAREA = 'P6 primera'").Rows(0)(0))
         End Using
     End Sub
 
@@ -790,6 +794,9 @@ Public Class P6Tests
                 Assert.Equal(9, g.Columns("pantallazo").Index)
                 Assert.IsType(Of Drawing.Bitmap)(g.Rows(Fila(g, "NOTA", "P6 pantalla en negro")).Cells(9).FormattedValue)
                 Assert.Equal("", f.TextBox1IF.Text & f.TextBox3IF.Text)
+                Entorno.Ejecutar("PRIVAVIA", "DELETE FROM NOTASDPTO")
+                f.TextBox1IF.Text = "P6 primera nota" : Pulsar(f.PictureBox7IF)
+                Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT Id FROM NOTASDPTO WHERE NOTA = 'P6 primera nota'").Rows(0)(0))
             End Using
         Finally
             BelteLio.My.MySettings.Default.TelegramApi = api
