@@ -611,6 +611,10 @@ Public Class P7Tests
             Dim c = Ejecutar("PRIVAVIA", "SELECT CFCIDSUBCLIENTE, CFCEMPRESA, CFCCENTRO, CFCMAXHORSEMANA FROM CONFIGCLIENTEV2 WHERE CFCIDCLIENTE = '7080'")
             Assert.Equal(1, c.Rows.Count)
             Assert.Equal({"1", "3", "1", "40"}, c.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+            f.ButBuscCF.PerformClick()
+            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("CFCMAXHORSEMANA")
+            f.DataGridView1.BeginEdit(True) : f.DataGridView1.EndEdit()
+            Assert.Equal("40", Ejecutar("PRIVAVIA", "SELECT CFCMAXHORSEMANA FROM CONFIGCLIENTEV2 WHERE CFCIDCLIENTE = '7080'").Rows(0)(0))
         End Using
     End Sub
 
