@@ -652,10 +652,17 @@ Partial Public Class DatosContrato2
         ' adapter is created is enough.
         cmC3PP.Parameters.AddWithValue("@param1", HorasDia)
         cmC3PP.Parameters.AddWithValue("@param2", porcentaje1)
+        ' The day row and its assignment are written in one transaction, so a failed step below
+        ' leaves neither. Closing the connection rolls back what is not committed.
+        Dim trDia As SqlTransaction = Nothing
         Try
+            ConexionPrivavia.Open()
+            trDia = ConexionPrivavia.BeginTransaction()
+            cmC3PP.Transaction = trDia
             adC3PP.Fill(dtC3PP)
 
         Catch ex As Exception
+            ConexionPrivavia.Close()
 
             MsgBox("No se ha podido crear la presencia de otro centro", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
@@ -670,8 +677,8 @@ Partial Public Class DatosContrato2
         where cxtipoxcontra = 'cse' and cxempresa = @empresa and [cxcentrocontrato] = @centro
           and cxcontrato = @contrato and [cxtrabajador] = @trabajador and 
           ([cxfechafinreal] is null or cxfechafinreal >= @fecha)", ConexionPrivavia)
-        ' The day row is already saved when this runs. Any exit from here on leaves that row in
-        ' Restauracion without the assignment and without refreshing the list. The lookup needs an
+        ' The day row is written but not committed when this runs. Any exit from here on closes the
+        ' connection, which takes that row back, and the list stays as it was. The lookup needs an
         ' open 'cse' contract for this worker whose real end is empty or not before the day. With
         ' no such row, Rows(0) throws inside the Try and the message is shown.
         cmCR.Parameters.AddWithValue("@empresa", valorEmpresa)
@@ -684,12 +691,14 @@ Partial Public Class DatosContrato2
         Dim cxtipsal
         Dim cxcatesalario
         Dim cxhorasdia
+        cmCR.Transaction = trDia
         Try
             adCR.Fill(dtCR)
             cxtipsal = Convert.ToString(dtCR.Rows(0)("cxtipsal"))
             cxcatesalario = Convert.ToString(dtCR.Rows(0)("cxcatesalario"))
             cxhorasdia = Convert.ToString(dtCR.Rows(0)("cxhorasdia"))
         Catch ex As Exception
+            ConexionPrivavia.Close()
             MsgBox("No se ha podido encontrar el contrato inicial", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -712,6 +721,7 @@ Partial Public Class DatosContrato2
         Try
             adC1F.Fill(dtC1F)
         Catch ex As Exception
+            ConexionPrivavia.Close()
             MsgBox("No se ha podido ver las aginaciones actuales", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub
@@ -741,14 +751,18 @@ Partial Public Class DatosContrato2
             Dim adCRP As New SqlDataAdapter(cmCRP)
             Dim dtCRP As New DataTable()
             cmCRP.Parameters.AddWithValue("@param1", HorasDia)
+            cmCRP.Transaction = trDia
             Try
                 adCRP.Fill(dtCRP)
             Catch ex As Exception
+                ConexionPrivavia.Close()
                 MsgBox("No se ha podido hacer la asignacion", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End Try
         End If
+        trDia.Commit()
+        ConexionPrivavia.Close()
 
         '''''''''''''''''''''''''''''''''''''''''''''''''''
         'EMPEZAMOS A METER DIAS

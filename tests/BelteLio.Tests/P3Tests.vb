@@ -1152,6 +1152,11 @@ Public Class P3Tests
             f.TextBox2DC.Text = "4"
             Clic(f.PictureBox1DC)
             Assert.Empty(m.Textos)
+            ' A day after the initial contract's real end: its day row is not kept either.
+            Entorno.Ejecutar("no3001", "UPDATE contraxref SET cxfechafinreal = '2025-03-12' WHERE cxcontrato = '93957' AND cxtipoxcontra = 'cse'")
+            f.DateTimePicker1DC.Value = New Date(2025, 3, 13)
+            Clic(f.PictureBox1DC)
+            Assert.Equal({"No se ha podido encontrar el contrato inicial"}, m.Textos.ToArray())
         End Using
         Dim d = Entorno.Ejecutar("PRIVAVIA", "SELECT IDCLIENTE, IDSUBCLIENTE, CLIENTE, contraserv, contrato, estado FROM RESTAURACION WHERE NEXO = 9395 AND TIPOCONTRATO = 'DIARIO DE CONTRATO'")
         Assert.Equal({"9396", "3", "HOTEL OTRO P3", "SRV9396", "93957", "L"}, d.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
