@@ -313,10 +313,6 @@ Partial Public Class ControlEnvioSEPE
 
                     'PROCESO BUENOS
 
-                    Dim intResultado6P As Integer = 0
-
-                    intResultado6P = intResultado2 - 1
-
                     ' This runs once, so each sent worker's first three children are read and
                     ' the worker is written exactly once.
                     For indiceP As Integer = 0 To 0
