@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports System.Security.Principal
 Imports Newtonsoft.Json.Linq
@@ -351,11 +351,10 @@ Partial Public Class MDIMenu
     ''' Requests of the status bar: ET, OU, AL, RI, HO, Mod, Can and Ant.
     ''' </summary>
     Private Sub ContarPeticiones(cn1 As SqlConnection)
-        Dim fecha1 As String
-        ' Implicit Date-to-String conversion uses the current culture. With dd/MM/yyyy, 14:20 on 5
-        ' March 2024 gives "05/03/2024 14:20:00", cut to "05/03/2024". The value is sent as text,
-        ' so SQL Server parses it with its own date settings when comparing with FECHAINICIO.
-        fecha1 = Mid(Date.Now, 1, 10)
+        Dim fecha1 As Date
+        ' Today's date without the time, sent as a date, so neither the machine's culture nor the
+        ' server's date order changes what FECHAINICIO is compared with.
+        fecha1 = Date.Today
 
         ' Today only, empresa '1'. The explicit "OR ESTADO IS NULL" is needed because "<>" against
         ' NULL is not true in SQL. Rows with a NULL TIPOCONTRATO are excluded for the same reason.

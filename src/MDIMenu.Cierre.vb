@@ -1,4 +1,4 @@
-Imports System.Data
+﻿Imports System.Data
 Imports System.Data.SqlClient
 Imports iTextSharp.text
 Imports iTextSharp.text.pdf
@@ -19,12 +19,11 @@ Partial Public Class MDIMenu
         ' connection open.
         conexionBD.Open()
         Me.Cursor = Cursors.WaitCursor
-        ' Date.Now is turned into text with the machine's culture and cut to 10 characters. With a
-        ' dd/MM/yyyy HH:mm:ss format this keeps just the dd/MM/yyyy part. It reaches SQL Server as
-        ' a string parameter, so the server's date settings decide how it is read.
-        Dim fechahoy = Mid(Date.Now, 1, 10)
-        ' Same 10-character cut, one day ahead.
-        Dim fechamas1 = Mid(DateAdd("d", 1, Date.Now), 1, 10)
+        ' Today's date without the time, sent as a date, so neither the machine's culture nor the
+        ' server's date order changes how it is read.
+        Dim fechahoy = Date.Today
+        ' The same, one day ahead.
+        Dim fechamas1 = Date.Today.AddDays(1)
         Dim mes As Integer
         Dim ano As Integer
         mes = Month(DateTime.Now)
@@ -43,7 +42,7 @@ Partial Public Class MDIMenu
 
 
         Dim SQLComando As New SqlCommand(SQLClix2, conexionBD)
-        SQLComando.Parameters.AddWithValue("@fecha", Mid(Date.Now, 1, 10))
+        SQLComando.Parameters.AddWithValue("@fecha", fechahoy)
         SQLComando.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
 
         Dim SDASql As New SqlDataAdapter(SQLComando)

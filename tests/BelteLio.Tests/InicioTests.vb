@@ -1,4 +1,4 @@
-Imports BelteLio
+﻿Imports BelteLio
 
 ''' <summary>P0: the start, sign-in against EMPLEADO and the main window.</summary>
 Public Class InicioTests
@@ -69,6 +69,16 @@ Public Class MenuPrincipalTests
             Assert.Equal("1", m.ToolStripStatusLabel12.Text)
             Assert.Equal("admin", m.ToolStripUsuario.Text)
             m.Dispose()
+            ' A machine that writes dates month first counts the same rows.
+            Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Try
+                m = Abrir()
+                Assert.Equal({"1", "1", "1"}, {m.ToolStripStatusLabel5.Text, m.nhTool1.Text, m.ToolStripStatusLabel12.Text})
+                m.Dispose()
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = cultura
+            End Try
         End Using
     End Sub
 
