@@ -438,6 +438,7 @@ Partial Public Class VerificarPeticiones
                     Case Else
                         MsgBox("NO SE PUEDE MODIFICAR, YA ESTA PUNTEADO")
                         Cursor = Cursors.Default
+                        connection2.Close()
                         Exit Sub
                 End Select
 
