@@ -77,6 +77,7 @@ Partial Public Class VerificarPeticiones
             Dim da4 As New SqlDataAdapter(Comando2)
             Dim tabla4 As New DataTable()
             da4.Fill(tabla4)
+            servidor3.Close()
 
             Dim Precio As Decimal
             Dim TOTALTTI As Decimal
