@@ -152,6 +152,7 @@ Public Class Nocturnidades
             da1.Fill(dt1)
         Catch ex As Exception
             MsgBox("Ya esta metido, elimina el que hay si quieres metero otra nocturnidad", MsgBoxStyle.Critical)
+            conne.Close()
             Exit Sub
         End Try
 
@@ -335,6 +336,8 @@ FROM         NOCTURNIDADES LEFT OUTER JOIN no3" & ModoSG & ".dbo.clientes
                     Cli = Convert.ToString(dt.Rows(0)("CLCODIGO"))
                 Catch ex As Exception
                     MsgBox("Cliente bloqueado o no existe", MsgBoxStyle.Information)
+                    conn.Close()
+                    Me.Cursor = Cursors.Default
                     Exit Sub
                 End Try
 

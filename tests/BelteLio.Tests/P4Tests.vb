@@ -415,6 +415,18 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub NocturnidadCodigoDesconocidoAvisaYDevuelveElCursor()
+        Using f As New Nocturnidades, m As New Mensajes
+            f.Show()
+            f.ComboBox5.Text = "Madrid"
+            f.TextBox11.Text = "94169"
+            Tecla(f.TextBox11, ChrW(13))
+            Assert.Equal({"Cliente bloqueado o no existe"}, m.Textos.ToArray())
+            Assert.Equal(Cursors.Default, f.Cursor)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HorasDoblesCalculaLasHorasFestivasYGuardaSoloLasVerificadas()
         For Each r In {({"94180", "24/12/2032", "17:30", "23:00", "8", "2"}), ({"94181", "25/12/2032", "10:30", "20:00", "9.5", "1"}), ({"94182", "26/12/2032", "10:00", "20:00", "10", "2"})}
             Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, IDTRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, HORAENTRADA2, HORASALIDA2, HORAS2, CONTROLPARTE, TIPOCONTRATO, IDDPTO, IDCLIENTE) VALUES (@id, @id, '1', '1', CONVERT(datetime, @f, 103), @e, @s, @h, @c, 'DIARIO DE CONTRATO', 1, 94180)",
