@@ -251,6 +251,7 @@ Partial Public Class AgendaV2
 				Catch ex As Exception
 					MsgBox("No se ha podido encontrar al trabajador por nombre", MsgBoxStyle.Critical)
 					Cursor = Cursors.Default
+					conn.Close()
 					Exit Sub
 				End Try
 				With ListBoxcandi
@@ -261,6 +262,7 @@ Partial Public Class AgendaV2
 			Else
 				MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
 			End If
+			conn.Close()
 
 			' Runs on every keystroke past three characters, so fields filled for an earlier
 			' worker are cleared as soon as the name changes.
@@ -295,6 +297,7 @@ Partial Public Class AgendaV2
 					If count2 = 0 Then
 						MsgBox("No hay un candidato con ese número")
 						Cursor = Cursors.Default
+						conn.Close()
 						Exit Sub
 					Else
 						' Same as in ListBoxcandi_Click: this assignment re-runs the name search,
@@ -349,8 +352,10 @@ Partial Public Class AgendaV2
 		Catch ex As Exception
 			MsgBox("No se ha podido conectar al servidor", MsgBoxStyle.Critical)
 			Cursor = Cursors.Default
+			conn.Close()
 			Exit Sub
 		End Try
+		conn.Close()
 		ComboBoxagnptp.SelectedText = ""
 
 		' With no match the typed name and the hidden fields are left as they are.
