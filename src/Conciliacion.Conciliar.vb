@@ -45,9 +45,16 @@ Partial Public Class Conciliacion
                     comando1.Parameters.AddWithValue("@idconciliacion", If(varidconciliacion, ""))
                     Dim TablaDetalle As New DataTable
                     Dim AdaptadorDetalle As New SqlDataAdapter(comando1)
+                    ' Both deletes and the floors' reset are one transaction: an exit before the commit
+                    ' closes the connection, which takes the deletes back.
+                    Dim trRehacer As SqlTransaction = Nothing
                     Try
+                        ConexionPrivavia.Open()
+                        trRehacer = ConexionPrivavia.BeginTransaction()
+                        comando1.Transaction = trRehacer
                         AdaptadorDetalle.Fill(TablaDetalle)
                     Catch ex As Exception
+                        ConexionPrivavia.Close()
                         MsgBox("Error al eliminar los detalles de conciliación", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
@@ -57,10 +64,12 @@ Partial Public Class Conciliacion
                     comando2.Parameters.AddWithValue("@idconciliacion", If(varidconciliacion, ""))
                     Dim Tabla2 As New DataTable
                     Dim Adaptador2 As New SqlDataAdapter(comando2)
+                    comando2.Transaction = trRehacer
 
                     Try
                         Adaptador2.Fill(Tabla2)
                     Catch ex As Exception
+                        ConexionPrivavia.Close()
                         MsgBox("Error al eliminar la conciliacion", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
@@ -120,6 +129,7 @@ Partial Public Class Conciliacion
                     End If
 
                     If Cadena1 = "" Then
+                        ConexionPrivavia.Close()
                         MsgBox("No hay cliente seleccionado", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
@@ -138,13 +148,17 @@ Partial Public Class Conciliacion
                     comando3.Parameters.AddWithValue("@idsubcliente", CLI2)
                     Dim Adaptador3 As New SqlDataAdapter(comando3)
                     Dim Tabla3 As New DataTable
+                    comando3.Transaction = trRehacer
                     Try
                         Adaptador3.Fill(Tabla3)
                     Catch ex As Exception
+                        ConexionPrivavia.Close()
                         MsgBox("No se ha podido actualizar la conciliación", MsgBoxStyle.Critical)
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End Try
+                    trRehacer.Commit()
+                    ConexionPrivavia.Close()
 
                     Dim comandox As New SqlCommand(" SELECT ISNULL(MAX(IDMODIFICACION), 0) IDMODIFICACION FROM MODIFPETICIONES", ConexionPrivavia)
                     Dim Adaptadorx As New SqlDataAdapter(comandox)

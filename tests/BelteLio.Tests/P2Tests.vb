@@ -176,6 +176,29 @@ Public Class P2Tests
     End Sub
 
     <Fact>
+    Public Sub ConciliacionDeOtraEmpresaNoSeRehaceNiPierdeLaConciliacion()
+        ' Company 94, which the redo turns away, as the conciliation does: the day's conciliation found by the search stays.
+        Entorno.Ejecutar("no3001", "INSERT INTO empres (epempresa, epnombre) VALUES ('94', 'EMPRESA P2 REHACE'); INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, CLBLOQUEADO) VALUES (7206, '71', '94', 'CLIENTE P2 REHACE', 'N'); INSERT INTO cencli (cclcodigo, cclcentro, cclempresa, cclcentrocliente, CCLNOMBRE) VALUES ('7206', '71', 94, 1, 'HOTEL P2 REHACE')")
+        Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM centro WHERE ctrid = '71') INSERT INTO centro (ctrid, ctrcentro) VALUES ('71', 'CENTRO P2'); INSERT INTO DETALLECENTROS (DETCCENTRO, DETCEMPRESA) VALUES ('71', '94')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO CONCILIACIONES (IDCONCILIACION, IDCLIENTE, FECHA, EMPRESA, CENTRO, ENVIADOC) VALUES ('7206', 7206, @f, '94', '71', 'S'); INSERT INTO DETALLECONCILIACION (IDDETCONCILIACION, IDCONCILIACION) VALUES ('7206', '7206')", "@f", New Date(2030, 4, 16))
+        Dim f = Abrir(Of Conciliacion)("ConciliaciónToolStripMenuItem")
+        Using m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            ElegirEmpresa(f.ListBoxempVCON, "94")
+            f.ComboBox2.SelectedValue = "71"
+            f.DateTimePickerconcilia.Value = New Date(2030, 4, 16)
+            f.TextBox8con.Text = "CLIENTE P2 REHACE"
+            f.ListBox3con.SelectedValue = 7206
+            Clic(f.ListBox3con)
+            f.CheckBox4.Checked = True
+            Clic(f.PictureBox1)
+            Assert.Equal("Realizado y enviado", f.Label12.Text)
+            f.Button1conci.PerformClick()
+            Assert.Equal("No hay cliente seleccionado", m.Textos.Last())
+        End Using
+        Assert.Equal(2, CInt(Valor("PRIVAVIA", "SELECT (SELECT COUNT(*) FROM CONCILIACIONES WHERE IDCONCILIACION = '7206') + (SELECT COUNT(*) FROM DETALLECONCILIACION WHERE IDCONCILIACION = '7206')")))
+    End Sub
+
+    <Fact>
     Public Sub CuadranteClienteSumaLasHorasDelMesPorDiaYRehusaSinMesOSinEstado()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DETALLEEMPLEADOS (centro, empresa, idcliente, IDEMPLEADO, idsubcliente) VALUES ('1', '1', 7301, '1', '1')")
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clcodigo, clcentro, clempresa, CLNOMBRE, clbloqueado) VALUES (7301, '1', '1', 'CLIENTE P2 CUAD', 'N')")
