@@ -98,7 +98,7 @@ Public Class ControlAnticipos
         If CheckBoxcatVPETTp.Checked = True Then
             catVPETTp = ""
         Else
-            catVPETTp = " AND AG2EMPRESA = " & vetp & ""
+            catVPETTp = " AND AG2EMPRESA = @empresa"
         End If
 
         dtLimpia = DataGridViewanticipos.DataSource
@@ -120,11 +120,13 @@ Public Class ControlAnticipos
         INNER JOIN no3001.dbo.trabajador ON AG2EMPRESA = trempresa AND trtrabajador = AG2IDTRABAJADOR
         where AG2IDTIPO = 1 " & antpend & " " & catVPETTp & " " & anticancel & " AND (Convert(DATE, AG2FECHA) >= '" & iniFILTRO & "' AND Convert(DATE, AG2FECHA) <= '" & finFILTRO & "') 
         ORDER BY trnombrecompleto", CONsherco4)
+        sshercoct4.Parameters.AddWithValue("@empresa", If(vetp, ""))
         Dim da4 As New SqlDataAdapter(sshercoct4)
         da4.Fill(dt5a)
 
         Dim sshercoct4a As New SqlCommand("SELECT  sum(AG2CANTIDAD) as Total FROM PRIVAVIA.dbo.AGENDA2
         where AG2IDTIPO = 1 " & antpend & " " & catVPETTp & " " & anticancel & " AND (Convert(DATE, AG2FECHA) >= '" & iniFILTRO & "' AND Convert(DATE, AG2FECHA) <= '" & finFILTRO & "') ", CONsherco4)
+        sshercoct4a.Parameters.AddWithValue("@empresa", If(vetp, ""))
         Dim da4a As New SqlDataAdapter(sshercoct4a)
         Dim dt4a As New DataTable
         da4a.Fill(dt4a)

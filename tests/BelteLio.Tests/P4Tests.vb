@@ -260,6 +260,13 @@ Public Class P4Tests
             f.CheckBoxantipend.Checked = True
             f.Button1.PerformClick()
             Assert.Equal("2:250", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
+            ' With the company not ignored, an emptied company box lists no advance.
+            f.CheckBoxcatVPETTp.Checked = False
+            f.Button1.PerformClick()
+            Assert.Equal("2:250", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
+            f.ComboBoxant.Text = ""
+            f.Button1.PerformClick()
+            Assert.Equal("0:", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
         End Using
     End Sub
     Private Shared Sub Turno(id As Integer, inicio As Date, Optional cliente As Integer = 94100, Optional horas As Decimal = 0, Optional horas2 As Decimal = 0)
