@@ -340,6 +340,7 @@ Public Class ControlAnticipos
                     asigsherco1a.Fill(asigsherco1b)
                 Catch ex As Exception
                     MsgBox("No se ha podido cancelar el anticipo" & vbLf & ex.Message, vbCritical)
+                    asigsherco.Close()
                     Exit Sub
                 End Try
                 Dim sql1 As String
@@ -369,6 +370,7 @@ Public Class ControlAnticipos
                     asigsherco1a.Fill(asigsherco1b)
                 Catch ex As Exception
                     MsgBox("No se ha podido descancelar al anticipo" & vbLf & ex.Message, vbCritical)
+                    asigsherco.Close()
                     Exit Sub
                 End Try
                 Dim sql1 As String
@@ -425,6 +427,7 @@ Public Class ControlAnticipos
                     asigsherco1a.Fill(asigsherco1b)
                 Catch ex As Exception
                     MsgBox("No se ha podido descancelar al recalcular" & vbLf & ex.Message, vbCritical)
+                    CONpc.Close()
                     Exit Sub
                 End Try
 
@@ -454,6 +457,7 @@ Public Class ControlAnticipos
                     asigsherco1a.Fill(asigsherco1b)
                 Catch ex As Exception
                     MsgBox("No se ha podido descancelar al recalcular" & vbLf & ex.Message, vbCritical)
+                    CONpc.Close()
                     Exit Sub
                 End Try
 
@@ -902,6 +906,8 @@ Public Class ControlAnticipos
                 Next
             End If
             MsgBox("Anticipos añadidos con exito", vbOKOnly)
+            conct.Close()
+        Else
             conct.Close()
         End If
 
