@@ -35,8 +35,6 @@ Public Class FicherosTC2
 
         Cursor = Cursors.WaitCursor
 
-        ' Bilbao and Valencia map to no centre here or in ComboBox5_SelectedIndexChanged, so for
-        ' them valorCentro keeps its previous value.
         If ComboBox5.Text = "Madrid" Then
             valorCentro = "1"
         ElseIf ComboBox5.Text = "Guadalajara" Then
@@ -47,6 +45,10 @@ Public Class FicherosTC2
             valorCentro = "3"
         ElseIf ComboBox5.Text = "Barcelona" Then
             valorCentro = "8"
+        ElseIf ComboBox5.Text = "Bilbao" Then
+            valorCentro = "48"
+        ElseIf ComboBox5.Text = "Valencia" Then
+            valorCentro = "46"
         End If
 
         If ComboBox5.Visible = False Then
@@ -338,6 +340,10 @@ Public Class FicherosTC2
                 valorCentro = "3"
             Case "Barcelona"
                 valorCentro = "8"
+            Case "Bilbao"
+                valorCentro = "48"
+            Case "Valencia"
+                valorCentro = "46"
         End Select
     End Sub
 
@@ -377,6 +383,10 @@ Public Class FicherosTC2
                 valorCentro = "3"
             Case "Barcelona"
                 valorCentro = "8"
+            Case "Bilbao"
+                valorCentro = "48"
+            Case "Valencia"
+                valorCentro = "46"
         End Select
         If ComboBox5.Visible = False Then
             valorCentro = "1"

@@ -694,6 +694,24 @@ Public Class P4Tests
         Assert.Equal("28 3333333303", IO.File.ReadAllText(fichero.Replace("94280_", "94281_")))
     End Sub
 
+    <Fact>
+    Public Sub FicherosTC2EnBilbaoEscribeLosContratosDeBilbao()
+        Dim fichero = IO.Path.Combine(Entorno.Compartida, "datos", "shercocap", "administracion", "Ficheros_TC2", "no3001", "ETT", "203304", "94248_01_04_2033_AL_30_04_2033.txt")
+        If IO.File.Exists(fichero) Then IO.File.Delete(fichero)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 48, 94248, 'CLI TC2 BILBAO G')")
+        Trabajador(940248, "TC2 BILBAO G", centro:="48", numss:="484444444401")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, EMPRESA, CENTRO, IDCLIENTE, idsubcliente, TIPOCONTRATO, FECHAINICIO, FECHAFIN) VALUES (940248, '1', '48', 94248, '1', 'DIARIO DE CONTRATO', '2033-04-05', '2033-04-05')")
+        Using f As New FicherosTC2, m As New Mensajes
+            f.Show()
+            f.ComboBox1.SelectedItem = "1 ETT"
+            f.ComboBox5.SelectedItem = "Bilbao"
+            f.DateTimePicker2.Value = New Date(2033, 4, 30)
+            f.DateTimePicker1.Value = New Date(2033, 4, 1)
+            f.Button1.PerformClick()
+        End Using
+        Assert.Equal("48 4444444401" & Environment.NewLine, IO.File.ReadAllText(fichero))
+    End Sub
+
     ''' <summary>The lines of the workbook the Office stand-in wrote when the program last showed Excel.</summary>
     Private Shared Function LibroMostrado() As String()
         Dim carpeta = Environment.GetEnvironmentVariable("BELTELIO_OFFICE_DIR")
