@@ -385,11 +385,12 @@ Public Class DatosTrabajadorConFiltros
     End Sub
 
     ''' <summary>
-    ''' ALD, OUT and ETT are meant to be exclusive, with tipo recording the choice. Each handler
-    ''' runs on unchecking as well as checking, and setting another box's Checked raises that box's
-    ''' handler in turn.
+    ''' ALD, OUT and ETT are exclusive, with tipo recording the choice. Setting another box's
+    ''' Checked raises that box's handler in turn, so each handler acts only when its own box is
+    ''' checked.
     ''' </summary>
     Private Sub CheckBox10_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox10.CheckedChanged
+        If CheckBox10.Checked = False Then Exit Sub
         tipo = "2"
         CheckBox9.Checked = False
         CheckBox11.Checked = False
@@ -397,6 +398,7 @@ Public Class DatosTrabajadorConFiltros
     End Sub
 
     Private Sub CheckBox11_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox11.CheckedChanged
+        If CheckBox11.Checked = False Then Exit Sub
         tipo = "1"
         CheckBox10.Checked = False
         CheckBox9.Checked = False
@@ -405,6 +407,7 @@ Public Class DatosTrabajadorConFiltros
 
     Private Sub CheckBox9_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox9.CheckedChanged
 
+        If CheckBox9.Checked = False Then Exit Sub
         tipo = "6"
         CheckBox10.Checked = False
         CheckBox11.Checked = False

@@ -1359,6 +1359,9 @@ Public Class P4Tests
             f.Button1.PerformClick()
             Assert.Equal({"94490"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
             Assert.Equal("1", f.Cantidad.Text)
+            ' Checking OUT while ETT is checked leaves OUT alone checked.
+            f.CheckBox10.Checked = True
+            Assert.Equal({False, True, False}, {f.CheckBox9.Checked, f.CheckBox10.Checked, f.CheckBox11.Checked})
             f.DateTimePicker1.Value = New Date(2031, 10, 11)
             f.Button1.PerformClick()
             f.CheckBox1.Checked = False
