@@ -344,6 +344,9 @@ Public Class DetalleStatus
                 pruchek2.Width = 100
                 colHoras2.Width = 40
 
+                ' The event fires again for the same note, so the columns (and their rows) are
+                ' cleared before the same column objects are added once more.
+                Averias.DataGridView1.Columns.Clear()
                 Averias.DataGridView1.Columns.Add(pruchek2)
                 Averias.DataGridView1.Columns.Add(colHoras2)
                 Averias.DataGridView1.Columns.Add(colObserva2)

@@ -464,6 +464,9 @@ Public Class P2Tests
             s.DataGridView1.CurrentCell = fila.Cells("Observacion")
             GetType(DataGridView).GetMethod("OnCurrentCellDirtyStateChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.DataGridView1, {EventArgs.Empty})
             Assert.Equal({"101", "210"}, BelteLio.My.MyProject.Forms.Averias.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Habit").Value)).Where(Function(x) x <> "").ToArray())
+            ' Editing the committed note again raises the event again: the breakdown keeps its three columns.
+            GetType(DataGridView).GetMethod("OnCurrentCellDirtyStateChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(s.DataGridView1, {EventArgs.Empty})
+            Assert.Equal(3, BelteLio.My.MyProject.Forms.Averias.DataGridView1.Columns.Count)
             BelteLio.My.MyProject.Forms.Averias.Close()
             Clic(s.PictureBox3)
             Assert.Equal("101,210", CStr(Valor("PRIVAVIA", "SELECT OBSERVACION FROM DETALLESTATUS WHERE IDSTATUS = @i AND IDVALSTATUS = '5'", "@i", id)))
