@@ -196,8 +196,9 @@ Partial Public Class CreaMail
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1CREM.SelectedIndexChanged
 
         ' Binding a non-empty list in CheckBox4 selects the first row and can raise this event, so
-        ' NEXO and sELECpEDIDO may be set without a user choice.
-        NEXO = ComboBox1CREM.SelectedValue.ToString
+        ' NEXO and sELECpEDIDO may be set without a user choice. Rebinding to an empty list leaves
+        ' no row selected, and NEXO is then empty.
+        NEXO = If(ComboBox1CREM.SelectedValue, "").ToString
         sELECpEDIDO = 1
     End Sub
     Private Sub CheckBox5_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox5CREM.CheckedChanged

@@ -870,6 +870,29 @@ Public Class P1Tests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub CreaMailSinPedidoElegidoNoFalla()
+        Dim dia = New Date(2031, 11, 11)
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcodigo, clcentro, CLNOMBRE, CLBLOQUEADO) VALUES ('1', 36330, '1', 'MAIL PEDIDO G', 'N')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO Restauracion (ID, IDPADRE, NEXO, EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO, TIPOCONTRATO, TRABAJADOR) VALUES (36330, 36330, 36330, '1', '1', 36330, @d, 'PEDIDO', 'ANA G')", "@d", dia)
+        AsignacionVariables.CadenaSublientes = ""
+        Using m As New Mensajes
+            Dim f = Abrir(Of CreaMail)("NormalToolStripMenuItem")
+            Try
+                f.ComboBox5CREM.SelectedItem = "Madrid"
+                f.ComboBox4CREM.SelectedIndex = -1
+                f.ComboBox4CREM.SelectedValue = 36330
+                f.DateTimePicker1CREM.Value = dia
+                f.CheckBox4CREM.Checked = True
+                Assert.Equal(1, f.ComboBox1CREM.Items.Count)
+                ' The list loses its row, as when it is rebound to a day without orders (Mono drops it without the event).
+                f.ComboBox1CREM.SelectedIndex = -1
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
     ''' <summary>Picks a company in a screen's owner-drawn company list as a click does: the item is selected, drawn, then clicked.</summary>
     Private Shared Sub ElegirEmpresa(lista As ListBox, empresa As String)
         Dim i = Enumerable.Range(0, lista.Items.Count).First(Function(n) CStr(CallByName(lista.Items(n), "CampoOculto", CallType.Get)) = empresa)
