@@ -295,6 +295,7 @@ Public Class DatosTrabajadorConFiltros
         adapter = New SqlDataAdapter(cmd)
         ds = New DataTable
         adapter.Fill(ds)
+        cn.Close()
         DataGridView1.DataSource = ds
         criterio = ""
         criterio2 = ""
