@@ -306,7 +306,9 @@ Public Class DatosTrabajadorConFiltros
             ' The birth year is taken from characters 7 to 10 of the date string, so this relies
             ' on a dd/MM/yyyy layout. Resulta is the current year minus the birth year, ignoring
             ' month and day.
-            Dim fecha1 As Date = Convert.ToString(ds.Rows(0)("trfechanac"))
+            ' A candidate without a birth date leaves fecha1 at its default instead of failing.
+            Dim fecha1 As Date
+            Date.TryParse(Convert.ToString(ds.Rows(0)("trfechanac")), fecha1)
             Dim fecha2b As Integer = Mid(fecha1, 7, 4)
             Dim fecha As String = Date.Now.ToString("dd/MM/yyyy")
             Dim fecha22 As Integer = Mid(fecha, 7, 4)

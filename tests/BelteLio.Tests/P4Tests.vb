@@ -1371,6 +1371,19 @@ Public Class P4Tests
     End Sub
 
     <Fact>
+    Public Sub DatosTrabajadorConFiltrosListaUnCandidatoSinFechaDeNacimiento()
+        Entorno.Ejecutar("no3001", "INSERT INTO wsectores (seid, sedescri) VALUES ('94495', 'SECTOR G'); INSERT INTO wpuestos (puid, pudescri) VALUES ('94495', 'PUESTO G'); INSERT INTO wnivelexpe (nexid, nexdescri) VALUES ('94495', 'NIVEL G')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trcodigo, trnombrecompleto, trsector, trpuestopri, trnivelexpe, trfecha) VALUES ('94495', 'CANDIDATO SIN NACIMIENTO G', '94495', '94495', '94495', '2031-08-10')")
+        Using f As New DatosTrabajadorConFiltros, m As New Mensajes
+            f.Show()
+            f.DateTimePicker2.Value = New Date(2031, 8, 31)
+            f.DateTimePicker1.Value = New Date(2031, 8, 1)
+            f.Button1.PerformClick()
+            Assert.Equal("1", f.Cantidad.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SqlTrabajadoresCopiaTrabajadoresYCentrosALaEmpresa6()
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trcodigo, trempresa, trcentro, trnif, trnombrecompleto) VALUES (940500, 940500, '5', '1', '94050000Q', 'COPIA P4 EMPRESA5')")
         Entorno.Ejecutar("no3006", "INSERT INTO cencli (cclempresa, cclcentro, cclcodigo, cclcentrocliente, CCLNOMBRE) VALUES (1, 5, 3, 1, 'SUB COPIA P4')")
