@@ -45,9 +45,9 @@ Public Class AtrasosPDF
         ' the period dates as literal text. Button2_Click compares "Fecha hasta" with the literal
         ' "31/03/2023" to label the year, so both strings must change together. [Fecha hasta] is
         ' text, so the descending sort puts "31/12/2022" before "31/03/2023": the fourth character
-        ' 1 beats 0. Within a client the 2022 row therefore comes first. The aliases do not follow
-        ' the codes: 90900 is read as Concepto90950 and 90951 as Concepto90943. The rest of the
-        ' form reads only the aliases.
+        ' 1 beats 0. Within a client and category the 2022 row therefore comes first. The aliases
+        ' do not follow the codes: 90900 is read as Concepto90950 and 90951 as Concepto90943. The
+        ' rest of the form reads only the aliases.
         Dim buscaratrasosyafirmados = "SELECT  trnombrecompleto AS [Nombre Trabajador],trnif,trnumss,clnombre, canombre AS Nombre,
 '1/1/2023' AS [Fecha desde], '31/03/2023' AS [Fecha hasta],
 cttrabajador AS Trabajador, [90952] as Concepto90952, [90900] as Concepto90950, [90951] as Concepto90943,clcodigo
@@ -89,7 +89,7 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
  PIVOT (sum (hnimporte) for concepto in ( [90952], [90900], [90951])) pb
 
 
- order by [Nombre Trabajador],clnombre,[Fecha hasta] desc"
+ order by [Nombre Trabajador],clnombre,Nombre,[Fecha hasta] desc"
 
         Dim buscaratrasosyfirmadoSQL As New SqlClient.SqlCommand(buscaratrasosyafirmados, ConexionSYDANIA)
         buscaratrasosyfirmadoSQL.Parameters.AddWithValue("@nif", TextBoxNIFabuscar.Text.Trim)
@@ -291,6 +291,10 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
             If nifcli = Trim(DataGridViewAtras.Rows(x).Cells("trnif").Value) And codigocliente = elproclienteant And categoria = Trim(DataGridViewAtras.Rows(x).Cells("Nombre").Value) Then
                 Continue For
             End If
+            ' Another category at the same client is a document of its own: the row number keeps its
+            ' name apart from the first category's.
+            Dim otracategoria = ""
+            If nifcli = Trim(DataGridViewAtras.Rows(x).Cells("trnif").Value) And codigocliente = elproclienteant Then otracategoria = "_" & x
 
 
             nombrecli = Trim(DataGridViewAtras.Rows(x).Cells("Nombre Trabajador").Value)
@@ -321,14 +325,15 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
             Dim ver As String = My.Application.Info.DirectoryPath
 
-            ' One PDF per worker, client code and year of the first period. Example: trabajador
-            ' 1234, client 56 and 2022 give Atrasos_1234_56_2022.pdf. FileMode.Create replaces an
+            ' One PDF per worker, client code, category and year of the first period. Example:
+            ' trabajador 1234, client 56 and 2022 give Atrasos_1234_56_2022.pdf, and a second
+            ' category there from grid row 2 Atrasos_1234_56_2022_2.pdf. FileMode.Create replaces an
             ' existing file of that name.
-            Dim elnombredocumento = "\\" & AsignacionVariables.rutacapIP & "\datos\fotos\Atrasos\Atrasos_" & idclienteins & "_" & elproclienteant & "_" & ano20222023 & ".pdf"
+            Dim elnombredocumento = "\\" & AsignacionVariables.rutacapIP & "\datos\fotos\Atrasos\Atrasos_" & idclienteins & "_" & elproclienteant & "_" & ano20222023 & otracategoria & ".pdf"
 
             ' The same name without the folder; it is stored as DSNOMBREDOC and shown in the
             ' listing.
-            Dim ELMailfinal = "Atrasos_" & idclienteins & "_" & elproclienteant & "_" & ano20222023 & ".pdf"
+            Dim ELMailfinal = "Atrasos_" & idclienteins & "_" & elproclienteant & "_" & ano20222023 & otracategoria & ".pdf"
 
 
             Dim naranja As New BaseColor(218, 141, 27)
@@ -341,7 +346,8 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
             Dim iPosY As Integer = 0
 
-            Dim pdfwrite As PdfWriter = PdfWriter.GetInstance(doc, New FileStream((elnombredocumento), FileMode.Create, FileAccess.Write, FileShare.None))
+            Dim elficheropdf As New FileStream((elnombredocumento), FileMode.Create, FileAccess.Write, FileShare.None)
+            Dim pdfwrite As PdfWriter = PdfWriter.GetInstance(doc, elficheropdf)
 
             ' Metadata has to be added before doc.Open.
             doc.AddTitle("Atrasos")
@@ -565,10 +571,11 @@ hnimporte,cttrabajador ,hnconcepto as concepto,clcodigo
 
             doc.Add(table)
 
-            ' Closing flushes the PDF and releases the FileStream, which was opened with
-            ' FileShare.None. The upload below reads the file from disk and cannot open it while
-            ' that stream holds it.
+            ' Closing flushes the PDF; the FileStream, opened with FileShare.None, is closed after
+            ' it, since the document leaves it open. The upload below reads the file from disk and
+            ' cannot open it while that stream holds it.
             doc.Close()
+            elficheropdf.Close()
 
             ' The date comes from the server clock, so DSFECHAINI, DSFECHAACC and both detail rows
             ' carry one timestamp. The query needs at least one row in RESTAURACION, because

@@ -353,6 +353,32 @@ Public Class P3Tests
     End Sub
 
     <Fact>
+    Public Sub AtrasosPDFDaSuDocumentoACadaCategoriaEnElCliente()
+        EmpresaConTrabajador()
+        HayModificaciones()
+        Directory.CreateDirectory(Path.Combine(Entorno.Compartida, "datos", "fotos", "Atrasos"))
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TIPOSDOCUMENTOS (TIID, TINOMBRE, TIACTIVO, TIINTERNO) SELECT '7', 'ATRASOS', 0, 1 WHERE NOT EXISTS (SELECT * FROM TIPOSDOCUMENTOS WHERE TIID = '7')")
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnif, trnumss, trnombre, trnombrecompleto) VALUES ('9323', '1', '1', '00009323D', '280000009323', 'ROSA', 'ROSA DOS CATEGORIAS P3')")
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('1', '1', 9323, 'HOTEL DOS CATEGORIAS P3', 'N')")
+        Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9323, 'CAMARERA P3'), (9324, 'GOBERNANTA P3')")
+        ' Two contracts at the same client in 2022, one per category.
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini, ctfechafinreal, ctcatepuesto) VALUES ('93237', '1', '1', 9323, '9323', '2022-06-01', '2022-08-31', '9323'), ('93247', '1', '1', 9323, '9323', '2022-09-01', '2022-11-30', '9324')")
+        Entorno.Ejecutar("no3001", "INSERT INTO hiscon (hncontrato, hnempresa, hncentro, hntiponom, hnconcepto, hnimporte) VALUES ('93237', 1, '1', 'R', 90952, 10), ('93247', 1, '1', 'R', 90952, 20)")
+        Using f As New AtrasosPDF, m As New Mensajes
+            f.Show()
+            f.TextBoxNIFabuscar.Text = "00009323D"
+            f.Button1.PerformClick()
+            f.Button2.PerformClick()
+            ' Sent again in the same session.
+            f.Button2.PerformClick()
+            Assert.Equal({"Documento enviado a Shercontrol", "Documento enviado a Shercontrol"}, m.Textos.ToArray())
+        End Using
+        Dim nombres = Entorno.Ejecutar("PRIVAVIA", "SELECT DSNOMBREDOC FROM DOCUMENTOS WHERE dsIDTRABAJADOR = 9323 ORDER BY DSID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        Assert.Equal({"Atrasos_9323_9323_2022.pdf", "Atrasos_9323_9323_2022_1.pdf", "Atrasos_9323_9323_2022.pdf", "Atrasos_9323_9323_2022_1.pdf"}, nombres)
+        Assert.True(File.Exists(Path.Combine(Entorno.Compartida, "datos", "fotos", "Atrasos", "Atrasos_9323_9323_2022_1.pdf")))
+    End Sub
+
+    <Fact>
     Public Sub CraepdfPartidoGuardaLasNominasElegidas()
         Dim completo = Path.Combine(Entorno.Compartida, "datos", "Documentos para enviar", "Documentos Privavia PDF", "Documentos completo")
         If Directory.Exists(completo) Then Directory.Delete(completo, True)
