@@ -274,11 +274,12 @@ Public Class CfgDescansos
             dtLimpia.Rows.Clear()
         End If
 
-        ' A client counts as available when it has no DESCANSOSCLIENTE row for the same company
-        ' and branch and a RESTAURACION start date in the current or previous calendar year.
+        ' A client counts as available when it is not blocked (CLBLOQUEADO 'N' or never set), has
+        ' no DESCANSOSCLIENTE row for the same company and branch and has a RESTAURACION start
+        ' date in the current or previous calendar year.
         Dim zSTRSQL2 As Object = "select distinct clempresa,clcentro,clcodigo,clnombre from no3001.dbo.clientes 
         left join RESTAURACION on clempresa = empresa and clcentro = CENTRO and clcodigo = IDCLIENTE
-        where clbloqueado = null or clbloqueado = 'N'
+        where (clbloqueado is null or clbloqueado = 'N')
         and clempresa = @empresa and clcentro = @centro
         AND YEAR(FECHAINICIO) IN ( YEAR(GETDATE()), YEAR(GETDATE()) - 1 )
         and clcodigo not in (select DCIDCLIENTE from DESCANSOSCLIENTE where DCEMPRESA = clempresa and clcentro = DCCENTRO)

@@ -526,11 +526,15 @@ Public Class P4Tests
     Public Sub CfgDescansosAsignaYQuitaDescansosAlCliente()
         Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES (1, 1, 94230, 'CLI DESCANSO P4', 'N')")
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('1', '1', 94230, @d)", "@d", Date.Today)
+        ' A client whose blocked flag was never set.
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE) VALUES (1, 1, 94231, 'CLI SIN MARCA P4')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (EMPRESA, CENTRO, IDCLIENTE, FECHAINICIO) VALUES ('1', '1', 94231, @d)", "@d", Date.Today)
         Dim fila = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).SingleOrDefault(Function(r) CStr(r.Cells("clcodigo").Value) = "94230")
         Using f As New CfgDescansos, m As New Mensajes With {.Respuesta = DialogResult.Yes}
             f.Show()
             f.ComboBoxPEmpD.SelectedItem = "ETT"
             Pulsar(f.PictureBox2CCF)
+            Assert.Contains(f.DataGridViewCliDisp.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("clcodigo").Value) = "94231")
             f.DataGridViewCliDisp.ClearSelection()
             Pulsar(f.PictureBox4)
             fila(f.DataGridViewCliDisp).Selected = True
