@@ -208,7 +208,8 @@ Public Class PendientesFirmaPRL
     End Sub
     ''' <summary>
     ''' Switching company refills the branch list but leaves valorCentrop unchanged until a branch
-    ''' is picked. GALVONOR hides the branch combo, and the search forces its centre to 1.
+    ''' is picked. GALVONOR and HORECA take the centre that the search forces, 1 and 8; GALVONOR
+    ''' hides and empties the branch combo, so the client lookups keep centre 1.
     ''' </summary>
     Private Sub ComboBox4vp_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4vp.SelectedIndexChanged
         Select Case ComboBox4vp.Text
@@ -239,10 +240,13 @@ Public Class PendientesFirmaPRL
                 ComboBox2vp.Items.Add("Sevilla")
             Case "GALVONOR"
                 valorEmpresap = "6"
+                valorCentrop = "1"
                 Label10.Visible = False
                 ComboBox2vp.Visible = False
+                ComboBox2vp.Items.Clear()
             Case "HORECA"
                 valorEmpresap = "9"
+                valorCentrop = "8"
                 Label10.Visible = True
                 ComboBox2vp.Visible = True
                 ComboBox2vp.Items.Clear()

@@ -809,6 +809,21 @@ Public Class P3Tests
     End Sub
 
     <Fact>
+    Public Sub PendientesFirmaPRLBuscaLosClientesDeGalvonorEnSuCentro()
+        Entorno.Ejecutar("no3001", "INSERT INTO clientes (clempresa, clcentro, clcodigo, CLNOMBRE, CLBLOQUEADO) VALUES ('6', '1', 93851, 'HOTEL GALVONOR P3', 'N')")
+        Using f As New PendientesFirmaPRL, m As New Mensajes
+            f.Show()
+            f.ComboBox4vp.SelectedItem = "ETT"
+            f.ComboBox2vp.SelectedItem = "Malaga"
+            f.ComboBox4vp.SelectedItem = "GALVONOR"
+            f.TextBox11VPETT.Text = "93851"
+            Tecla(f.TextBox11VPETT, ChrW(13))
+            Assert.Equal("HOTEL GALVONOR P3", f.TextBox8VPETT.Text)
+            Assert.Empty(m.Textos)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ControlCambioContratoPasaLosDatosDelContratoALasPresencias()
         Entorno.Ejecutar("no3001", "INSERT INTO catego (cacodigo, canombre) VALUES (9387, 'COCINERO NUEVO P3')")
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trempresa, trcentro, trnombrecompleto) VALUES ('9387', '5', '1', 'ANTONIO CAMBIO P3')")
