@@ -151,6 +151,8 @@ Partial Public Class ControlCursosPRL
         Try
             adapter.Fill(resultado)
         Catch ex As Exception
+            MsgBox("No se ha podido encontrar los datos de los trabajadores", MsgBoxStyle.Critical)
+            Exit Sub
         End Try
         Timer1.Enabled = True
         TextBoxpAGaCTUAL.Text = "1"

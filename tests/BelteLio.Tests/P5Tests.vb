@@ -422,6 +422,23 @@ Public Class P5Tests
     End Sub
 
     <Fact>
+    Public Sub ControlCursosPRLAvisaSiNoPuedeBuscarLosTrabajadores()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO DPTOACCESO (iddpto, DPTOACCESO) VALUES (7904, 'P5 Sala'); INSERT INTO TIPOSCURSOSSHERCO (TCPIDCURSO, TCPNOMBRE, TCPENUSO, TCPCADUCIDAD) VALUES ('7904', 'PRL sala P5', 0, 365)")
+        Dim f = Abrir(Of ControlCursosPRL)("ControlCursoPrlToolStripMenuItem")
+        f.ComboBox4empcu.Text = "ETT" : f.ComboBoxcentcu.Text = "Madrid"
+        f.CheckBoxigcatcu.Checked = False
+        f.ComboBoxcatcu.SelectedIndex = -1 : f.ComboBoxcatcu.SelectedValue = 7904
+        f.DataGridViewcntcurc.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TCPIDCURSO").Value) = "7904").Cells("Selcucc").Value = True
+        ' A department with no client: the search names IDDPTO, which none of its tables holds, and the server refuses it.
+        Using m As New Mensajes
+            f.Button1VPETT.PerformClick()
+            Esperar(Function() m.Textos.Count > 0)
+            Assert.Equal({"No se ha podido encontrar los datos de los trabajadores"}, m.Textos.ToArray())
+        End Using
+        Assert.False(f.ProgressBar1.Visible)
+    End Sub
+
+    <Fact>
     Public Sub CursosApuntaAlTrabajadorElCursoConDescuentoYSuPago()
         Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trempresa, trcentro, trtrabajador, trcodigo, trnombrecompleto) VALUES ('1', '1', 7801, '78010', 'Mora P5, Irene')")
         Entorno.Ejecutar("PRIVAVIA", "IF NOT EXISTS (SELECT 1 FROM PROFESORES WHERE profid = 3) INSERT INTO PROFESORES (profid, PROFNOMBRE, PROAPELLIDOS) VALUES (3, 'Tres', 'P5')")
