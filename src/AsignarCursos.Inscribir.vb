@@ -408,7 +408,7 @@ Partial Public Class AsignarCursos
                 End If
             Next
 
-            If Not BuscaCursos() Then Exit Sub
+            If Not BuscaCursos() Then ConexionPrivavia2.Close() : Exit Sub
             ConexionPrivavia2.Close()
 
             DataGridViewaccursos.ClearSelection()
@@ -627,7 +627,7 @@ Partial Public Class AsignarCursos
     ,max(ctfechaini) as FECHAINICIO,max(ctfechafinreal) as fechafin,0 AS CAD,trcentro
     from no3001.dbo.trabajador inner join no3001.dbo.contra on trtrabajador = cttrabajador and ctempresa = trempresa and ctcentro = trcentro
     where ctcentro = 99 and ctfechafinreal is null
-    group by trempresa ,trtrabajador,trcodigo,trnombrecompleto ,ctcatepuesto
+    group by trempresa ,trtrabajador,trcodigo,trnombrecompleto ,ctcatepuesto,trcentro
     order by trnombrecompleto"
         End If
 
