@@ -36,14 +36,14 @@ Public Class DetalleIncidenciaInformatica
 
 
         Try
-            ' Fill is what runs the UPDATE here. A failure only shows a message, and execution
-            ' continues to the read-back.
+            ' Fill is what runs the UPDATE here. A failure shows a message and stops before the
+            ' read-back and the mail.
             sqlAdapter.Fill(sqlData)
 
 
         Catch ex As Exception
             MsgBox("Error al guardar la resolución")
-
+            Exit Sub
         End Try
 
 
@@ -64,7 +64,7 @@ Public Class DetalleIncidenciaInformatica
 
         Catch ex As Exception
             MsgBox("Error al buscar datos de la nota")
-
+            Exit Sub
         End Try
         Dim correoDestino
         Dim RESOLUCION As String = Convert.ToString(dtNota.Rows(0)("RESOLUCION"))
@@ -92,13 +92,14 @@ Public Class DetalleIncidenciaInformatica
         End Try
 
         Try
-            ' If no employee row matched, Rows(0) throws and the handler exits without mailing.
-            ' The resolution is already saved by then.
+            ' If no employee row matched, Rows(0) throws and the handler exits without mailing;
+            ' so does an employee with no address. The resolution is already saved by then.
             correoDestino = Convert.ToString(dtCorreo.Rows(0)("correo"))
         Catch ex As Exception
             MsgBox("Error al buscar el correo del usuario. avisale de otra manera y añade el correo en empleados")
             Exit Sub
         End Try
+        If correoDestino = "" Then MsgBox("Error al buscar el correo del usuario. avisale de otra manera y añade el correo en empleados") : Exit Sub
 
         '#######CONFIGURACION##########
         Dim privaviaFaldon As String = "http://www.gruposherco.example/wp-content/uploads/2022/01/faldon2022.jpg"

@@ -421,6 +421,36 @@ Public Class P6Tests
     End Sub
 
     <Fact>
+    Public Sub DetalleIncidenciaInformaticaNoAvisaSiNoGuardaLaResolucion()
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO EMPLEADO (Id, Nombre, Correo) VALUES (6141, 'luisa', 'luisa.p6@example.com'), (6142, 'sincorreo', NULL)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, IDUSUARIO, NOTA, asunto, departamento) VALUES (6141, '6141', 'sin red', 'Red P6', 'Informatica'), (6142, '6142', 'sin raton', 'Raton P6', 'Informatica')")
+        tEXcOP = "6141" : tEXcOPTexto = ""
+        Dim cadena = CadenaConexionPrivavia
+        ' The database cannot be reached when the screen opens.
+        CadenaConexionPrivavia = "Data Source=127.0.0.1,1;User ID=sa;password=x;initial catalog=PRIVAVIA;Connection Timeout=2"
+        Try
+            Using f As New DetalleIncidenciaInformatica, m As New Mensajes
+                f.Show()
+                f.TextBox1.Text = "cambiado el cable"
+                Pulsar(f.PictureBox4NUGSH)
+                Assert.Equal({"Error al guardar la resolución"}, m.Textos.ToArray())
+            End Using
+        Finally
+            CadenaConexionPrivavia = cadena
+        End Try
+        ' An employee with no address: the resolution is kept and the user is told, without a mail.
+        tEXcOP = "6142"
+        Using f As New DetalleIncidenciaInformatica, m As New Mensajes
+            f.Show()
+            f.TextBox1.Text = "cambiado el raton"
+            Pulsar(f.PictureBox4NUGSH)
+            Assert.Equal({"Error al buscar el correo del usuario. avisale de otra manera y añade el correo en empleados"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal("cambiado el raton", Entorno.Ejecutar("PRIVAVIA", "SELECT resolucion FROM NOTASDPTO WHERE Id = 6142").Rows(0)(0))
+        Assert.DoesNotContain(servicios.Recibidos("mail"), Function(t) t.Contains("Red P6") OrElse t.Contains("Raton P6"))
+    End Sub
+
+    <Fact>
     Public Sub TareasInformaticasAñadeLaTareaAlFinalDeLaCola()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO TAREASINFORMATICAS (TPPRIORIDAD, TPTAREA, tpusuario) VALUES ('6', 'P6 previa', '1')")
         Using f As New TareasInformaticas, m As New Mensajes
