@@ -26,8 +26,9 @@ Public Class IncidenciasInformatica
         pos = Val(pos) + 1
 
         Dim cmd As SqlCommand = New SqlCommand("INSERT INTO NOTASDPTO ( [FECHANOTA] ,[NOTA] ,[IDUSUARIO],[asunto],[FECHAI],id,usuario,departamento,GUARDIA )
-                                     VALUES('" & Date.Now & "',@nota,@idusuario,@asunto,
-                                    '" & Date.Now & "','" & pos & "',@usuario,'Informatica','N')", cn)
+                                     VALUES(@fecha,@nota,@idusuario,@asunto,
+                                    @fecha,'" & pos & "',@usuario,'Informatica','N')", cn)
+        cmd.Parameters.AddWithValue("@fecha", Date.Now)
         cmd.Parameters.AddWithValue("@nota", TextBox1IF.Text)
         cmd.Parameters.AddWithValue("@idusuario", If(IDEmpleado, ""))
         cmd.Parameters.AddWithValue("@asunto", TextBox3IF.Text)
@@ -42,6 +43,7 @@ Public Class IncidenciasInformatica
         Catch ex As Exception
             MsgBox("No se ha podido añadir la incidencia", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
+            cn.Close()
             Exit Sub
         End Try
 
@@ -85,6 +87,7 @@ Public Class IncidenciasInformatica
             Else
                 MsgBox("No se ha podido añadir la imagen", MsgBoxStyle.Critical)
                 Me.Cursor = Cursors.Default
+                cn.Close()
                 Exit Sub
             End If
             cck.Close()

@@ -835,6 +835,25 @@ Public Class P6Tests
     End Sub
 
     <Fact>
+    Public Sub IncidenciasInformaticaGuardaElDiaDeHoyEnOtraCultura()
+        NOMBREACCESO = "admin"
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        ' A client in month-first order against the server's day-first one.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using f As New IncidenciasInformatica, m As New Mensajes
+                f.Show()
+                f.TextBox1IF.Text = "P6 nota en ingles"
+                Pulsar(f.PictureBox7IF)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Dim r = Entorno.Ejecutar("PRIVAVIA", "SELECT FECHANOTA, FECHAi FROM NOTASDPTO WHERE NOTA = 'P6 nota en ingles'").Rows(0)
+        Assert.Equal({Today, Today}, {CDate(r(0)).Date, CDate(r(1)).Date})
+    End Sub
+
+    <Fact>
     Public Sub IncidenciasInformaticaListaLasPendientesDelUsuario()
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, usuario, departamento, descartada, FECHANOTA, pantallazo) VALUES (6230, 'P6 mia', 'admin', 'Informatica', 'N', GETDATE(), @img)", "@img", Pantallazo())
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO NOTASDPTO (Id, NOTA, usuario, departamento, descartada, FECHANOTA) VALUES (6231, 'P6 ajena', 'pedro', 'Informatica', 'N', GETDATE()), (6232, 'P6 cerrada', 'admin', 'Informatica', 'S', GETDATE()), (6233, 'P6 otro dpto', 'admin', 'Cocina', 'N', GETDATE())")
