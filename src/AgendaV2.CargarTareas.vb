@@ -20,12 +20,11 @@ Partial Public Class AgendaV2
 
             Labelagid.Text = "0"
             fechainicioag = ""
-            ' Keeps the first 10 characters of the picker's date text, the date part when the
-            ' culture writes dates as dd/mm/yyyy. The value is later spliced into SQL as a
-            ' literal, so it must parse on the server too.
-            fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+            ' The picker's date as yyyyMMdd, which the server reads the same in any date order. The
+            ' value is later spliced into SQL as a literal.
+            fechainicioag = Format(DateTimePicker1AG2.Value, "yyyyMMdd")
             fechafinag = ""
-            fechafinag = Mid(DateTimePicker2AG2.Value, 1, 10)
+            fechafinag = Format(DateTimePicker2AG2.Value, "yyyyMMdd")
 
             If CheckBoxtodos.Checked = True Then
                 If IDEmpleado = "292" Then
@@ -67,7 +66,7 @@ Partial Public Class AgendaV2
             ' the bare end date would match only up to midnight and drop that day's tasks. With
             ' the <= comparison, tasks stamped exactly at midnight of the following day also
             ' match.
-            fechahasta = Mid(DateAdd("d", 1, fechafinag), 1, 10)
+            fechahasta = Format(DateAdd("d", 1, DateTimePicker2AG2.Value), "yyyyMMdd")
 
 
             Dim fechasag As Object
@@ -344,9 +343,9 @@ Partial Public Class AgendaV2
             ' its leading "and".
             Labelagid.Text = "0"
             fechainicioag = ""
-            fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+            fechainicioag = Format(DateTimePicker1AG2.Value, "yyyyMMdd")
             fechafinag = ""
-            fechafinag = Mid(DateTimePicker2AG2.Value, 1, 10)
+            fechafinag = Format(DateTimePicker2AG2.Value, "yyyyMMdd")
 
             If CheckBoxescaladas.Checked = True Then
                 vertodosag = " ((AG2PNOMBRE = '" & Trim(VarIDDPTOUsuario) & "') or ((SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID) = '" & Trim(VarIDDPTOUsuario) & "')
@@ -367,7 +366,7 @@ Partial Public Class AgendaV2
 
             Dim fechahasta As String
             ' As above: one day is added so the whole end day is included.
-            fechahasta = Mid(DateAdd("d", 1, fechafinag), 1, 10)
+            fechahasta = Format(DateAdd("d", 1, DateTimePicker2AG2.Value), "yyyyMMdd")
 
 
             Dim fechasag As Object

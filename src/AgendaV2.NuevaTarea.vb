@@ -181,12 +181,12 @@ Partial Public Class AgendaV2
             Dim fechahasta As String
 
             fechainicioag = ""
-            fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+            fechainicioag = Format(DateTimePicker1AG2.Value, "yyyyMMdd")
             fechafinag = ""
-            fechafinag = Mid(DateTimePicker2AG2.Value, 1, 10)
+            fechafinag = Format(DateTimePicker2AG2.Value, "yyyyMMdd")
             ' The day after the end date, as in the list's refresh: AG2FECHA carries a time, so the
             ' task just saved today stays in the list.
-            fechahasta = Mid(DateAdd("d", 1, fechafinag), 1, 10)
+            fechahasta = Format(DateAdd("d", 1, DateTimePicker2AG2.Value), "yyyyMMdd")
             If CheckBoxtodos.Checked = True Then
 
                 ' Only this employee ID gets the "all" view restricted to the first 5 characters

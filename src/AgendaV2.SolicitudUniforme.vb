@@ -287,13 +287,13 @@ Partial Public Class AgendaV2
         Catch ex As Exception : MsgBox("Error al insertar la nueva tarea" & vbLf & ex.Message) : Exit Sub : End Try
 
         fechainicioag = ""
-        ' Mid keeps the first ten characters, which is the date part when the culture writes dates
-        ' as dd/MM/yyyy. The result is spliced into the date filter.
-        fechainicioag = Mid(DateTimePicker1AG2.Value, 1, 10)
+        ' The date as yyyyMMdd, which the server reads the same in any date order. The result is
+        ' spliced into the date filter.
+        fechainicioag = Format(DateTimePicker1AG2.Value, "yyyyMMdd")
         fechafinag = ""
         ' The day after the end date, as in the list's refresh: AG2FECHA carries a time, so the
         ' request just saved today stays in the list.
-        fechafinag = Mid(DateAdd("d", 1, DateTimePicker2AG2.Value), 1, 10)
+        fechafinag = Format(DateAdd("d", 1, DateTimePicker2AG2.Value), "yyyyMMdd")
 
 
         ' The filter is built from fragments: department (vertodosag), dates (fechasag), states

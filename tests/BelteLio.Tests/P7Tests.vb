@@ -47,6 +47,17 @@ Public Class P7Tests
             Assert.Equal("Llamada P7", r.Cells("AG2TNOMBRE").Value)
             Assert.Empty(m.Textos)
         End Using
+        ' A machine that writes dates month first lists the same task.
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using f As New AgendaV2, m As New Mensajes
+                f.Show()
+                Assert.Equal("Tarea lista P7", Fila(f, id).Cells("AG2OBSERVACION").Value)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
     End Sub
 
     <Fact>
