@@ -24,7 +24,7 @@ Partial Public Class AgendaV2
             ' value is later spliced into SQL as a literal.
             fechainicioag = Format(DateTimePicker1AG2.Value, "yyyyMMdd")
             fechafinag = ""
-            fechafinag = Format(DateTimePicker2AG2.Value, "yyyyMMdd")
+            fechafinag = DateTimePicker2AG2.Value
 
             If CheckBoxtodos.Checked = True Then
                 If IDEmpleado = "292" Then
@@ -66,7 +66,7 @@ Partial Public Class AgendaV2
             ' the bare end date would match only up to midnight and drop that day's tasks. With
             ' the <= comparison, tasks stamped exactly at midnight of the following day also
             ' match.
-            fechahasta = Format(DateAdd("d", 1, DateTimePicker2AG2.Value), "yyyyMMdd")
+            fechahasta = Format(DateAdd("d", 1, fechafinag), "yyyyMMdd")
 
 
             Dim fechasag As Object
@@ -345,7 +345,7 @@ Partial Public Class AgendaV2
             fechainicioag = ""
             fechainicioag = Format(DateTimePicker1AG2.Value, "yyyyMMdd")
             fechafinag = ""
-            fechafinag = Format(DateTimePicker2AG2.Value, "yyyyMMdd")
+            fechafinag = DateTimePicker2AG2.Value
 
             If CheckBoxescaladas.Checked = True Then
                 vertodosag = " ((AG2PNOMBRE = '" & Trim(VarIDDPTOUsuario) & "') or ((SELECT AG2PNOMBRE FROM AG2PARAQUIEN WHERE AG2IDORIGEN = AG2PID) = '" & Trim(VarIDDPTOUsuario) & "')
@@ -366,7 +366,7 @@ Partial Public Class AgendaV2
 
             Dim fechahasta As String
             ' As above: one day is added so the whole end day is included.
-            fechahasta = Format(DateAdd("d", 1, DateTimePicker2AG2.Value), "yyyyMMdd")
+            fechahasta = Format(DateAdd("d", 1, fechafinag), "yyyyMMdd")
 
 
             Dim fechasag As Object

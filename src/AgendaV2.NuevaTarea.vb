@@ -183,10 +183,10 @@ Partial Public Class AgendaV2
             fechainicioag = ""
             fechainicioag = Format(DateTimePicker1AG2.Value, "yyyyMMdd")
             fechafinag = ""
-            fechafinag = Format(DateTimePicker2AG2.Value, "yyyyMMdd")
+            fechafinag = DateTimePicker2AG2.Value
             ' The day after the end date, as in the list's refresh: AG2FECHA carries a time, so the
             ' task just saved today stays in the list.
-            fechahasta = Format(DateAdd("d", 1, DateTimePicker2AG2.Value), "yyyyMMdd")
+            fechahasta = Format(DateAdd("d", 1, fechafinag), "yyyyMMdd")
             If CheckBoxtodos.Checked = True Then
 
                 ' Only this employee ID gets the "all" view restricted to the first 5 characters

@@ -1,4 +1,4 @@
-﻿Imports System.Data.SqlClient
+Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports System.Security.Principal
 Imports Newtonsoft.Json.Linq

@@ -1,4 +1,4 @@
-﻿Imports System.Data
+Imports System.Data
 Imports System.Data.SqlClient
 Imports iTextSharp.text
 Imports iTextSharp.text.pdf

@@ -1,4 +1,4 @@
-﻿Imports BelteLio
+Imports BelteLio
 
 ''' <summary>P0: the start, sign-in against EMPLEADO and the main window.</summary>
 Public Class InicioTests
