@@ -118,13 +118,9 @@ Partial Public Class RestAdmin
 
 
         If CheckBox4RESADM.Checked = True Then
-            ' CADENAMODI is spliced between AND terms in the two general queries. SQL evaluates
-            ' AND before OR, so the terms written before it and the terms written after it become
-            ' two separate alternatives. A MODI = 'P' row then needs to meet only the terms that
-            ' follow it. The general query places the branch clause before CADENAMODI and the
-            ' shorter query places it after, so the two queries group different terms with this
-            ' OR.
-            CADENAMODI = " OR (MODI = 'P')"
+            ' CADENAMODI is spliced between AND terms in the two general queries, so it joins with
+            ' AND: only MODI = 'P' rows are listed, and every other filter still applies to them.
+            CADENAMODI = " AND (MODI = 'P')"
         Else
             CADENAMODI = ""
         End If

@@ -1542,6 +1542,15 @@ Public Class P2Tests
         f.CheckBox20RESADM.Checked = True
         f.CheckBox19RESADM.Checked = True
         Assert.Equal({True, False}, {f.CheckBox19RESADM.Checked, f.CheckBox20RESADM.Checked})
+        ' "Pend. Modificar" keeps the other filters: a pending row of another month or of a daily contract is not listed, in the short listing nor in the one by worker.
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (Id, NEXO, IDCLIENTE, IDTRABAJADOR, EMPRESA, DEPARTAMENTO, CONFIRMADO, TIPOCONTRATO, MODI, FECHAINICIO, FECHAFIN) VALUES (40702, 40702, 40700, 40702, '1', 'Cocina', 'S', 'EVENTUAL', 'P', @f, @f), (40703, 40703, 40700, 40702, '1', 'Cocina', 'S', 'EVENTUAL', 'P', @g, @g), (40704, 40704, 40700, 40702, '1', 'Cocina', 'S', 'DIARIO DE CONTRATO', 'P', @f, @f)", "@f", New Date(2035, 7, 12), "@g", New Date(2035, 9, 12))
+        f.CheckBox3RESADM.Checked = False
+        f.CheckBox4RESADM.Checked = True
+        For Each trabajador In {"", "40702"}
+            f.TextBox3RESADM.Text = trabajador
+            Clic(f.PictureBox3RESADM)
+            Assert.Equal({40702}, f.DataGridView1RESADM.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("id").Value)).ToArray())
+        Next
     End Sub
 
     <Fact>
