@@ -17,6 +17,13 @@ Partial Public Class PunteoPisosSYDANIA
     ''' </summary>
     Private Sub wrk_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles wrk.DoWork
 
+        ' DoWork runs on a pool thread, and the work below reads and rebinds the form's controls, so
+        ' it is run on the form's own thread.
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(Sub() wrk_DoWork(sender, e)))
+            Exit Sub
+        End If
+
         Me.Cursor = Cursors.WaitCursor
 
         ' Only these four names set a company code. Any other text leaves valorEmpresptti at

@@ -1415,6 +1415,21 @@ Public Class P2Tests
         Assert.Equal(0, CInt(Valor("PRIVAVIA", "SELECT COUNT(*) FROM CLIENTESCERRADOS WHERE CCIDCLIENTE = '799'")))
         Assert.Equal("2", Valor("PRIVAVIA", "SELECT CONTROLPARTE FROM RESTAURACION WHERE Id = 79901"))
         Assert.Equal({796, 799}, ids(f.DataGridView1sinbl).OrderBy(Function(c) c).ToArray())
+        ' The form's background worker fills the unconciliated and unassigned lists again.
+        Dim fin As ComponentModel.RunWorkerCompletedEventArgs = Nothing
+        AddHandler f.wrk.RunWorkerCompleted, Sub(s, e) fin = e
+        f.DataGridView2sinc.DataSource = Nothing : f.DataGridView3sina.DataSource = Nothing
+        Using m As New Mensajes
+            f.wrk.RunWorkerAsync()
+            Dim hasta = Now.AddSeconds(60)
+            While fin Is Nothing AndAlso Now < hasta
+                Application.DoEvents()
+            End While
+            Assert.Null(fin.Error)
+            Assert.Empty(m.Textos)
+        End Using
+        Assert.Equal({797}, ids(f.DataGridView2sinc))
+        Assert.Equal({798}, ids(f.DataGridView3sina))
     End Sub
 
     <Fact>
