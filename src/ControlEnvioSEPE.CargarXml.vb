@@ -24,14 +24,16 @@ Partial Public Class ControlEnvioSEPE
 
         If fd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             strFileName = fd.FileName
+        Else
+            Cursor = Cursors.Default
+            Exit Sub
         End If
 
         Dim nodoRT As Object
         Dim noTRAP As Object
 
-        ' The empty Catch covers the whole file. A cancelled dialog leaves strFileName as Nothing,
-        ' so Load throws, and missing nodes or failed conversions land here too. In every such
-        ' case the run ends with rows written so far kept.
+        ' The Catch covers the whole file: missing nodes or failed conversions land there, and
+        ' the run ends with rows written so far kept and the error shown.
         Try
 
             docuxml = New XmlDocument()
@@ -105,11 +107,10 @@ Partial Public Class ControlEnvioSEPE
                             nodoary2 = nodo.ChildNodes(contador1 + 2).InnerText
 
 
-                            ' This XPath selects every Periodo_Actividad in the file, not only the
-                            ' current worker's. When the loop ends, nodoanno and nodomes hold the
-                            ' last period in the document, and that period goes into every row
-                            ' written for this worker.
-                            nodelista2 = docuxml.SelectNodes("/Respuesta_Comunicacion_Unica/Resultado/Datos_Trabajador/Datos_Actividad/Periodo_Actividad")
+                            ' Only the current worker's periods are read. When the loop ends,
+                            ' nodoanno and nodomes hold the worker's last period, and that period
+                            ' goes into the row written for this worker.
+                            nodelista2 = nodo.SelectNodes("Datos_Actividad/Periodo_Actividad")
                             Dim contador2 As Integer = nodelista2.Count()
                             'se mete en el periodo
                             For Each nodot In nodelista2
@@ -262,11 +263,11 @@ Partial Public Class ControlEnvioSEPE
 
                             Dim idsepe As String
                             ' The new IDSEPE is the current maximum plus one. idsepe is a String, and
-                            ' the late-bound "+ 1" parses it as a number, so "41" becomes "42". On
-                            ' an empty table, MAX returns NULL, which converts to "", and adding 1
-                            ' to "" throws; the outer Try then ends the run.
+                            ' Val parses it as a number, so "41" becomes "42". On an empty table,
+                            ' MAX returns NULL, which converts to "", and Val gives 0, so the first
+                            ' row is 1.
                             idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
-                            idsepe = idsepe + 1
+                            idsepe = Val(idsepe) + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -322,7 +323,7 @@ Partial Public Class ControlEnvioSEPE
                             nodoary1 = nodoP.ChildNodes(indiceP + 1).InnerText
                             nodoary2 = nodoP.ChildNodes(indiceP + 2).InnerText
 
-                            nodelista2P = docuxml.SelectNodes("/Respuesta_Comunicacion_Unica/Comunicacion_Unica/Datos_Trabajador/Datos_Actividad/Periodo_Actividad")
+                            nodelista2P = nodoP.SelectNodes("Datos_Actividad/Periodo_Actividad")
                             Dim contadorP As Integer = nodelista2P.Count()
 
                             For Each nodo2P In nodelista2P
@@ -456,7 +457,7 @@ Partial Public Class ControlEnvioSEPE
 
                             Dim idsepe As String
                             idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
-                            idsepe = idsepe + 1
+                            idsepe = Val(idsepe) + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -509,9 +510,10 @@ Partial Public Class ControlEnvioSEPE
                             nodelista2P = docuxml.SelectNodes("/Respuesta_Comunicacion_Unica/Comunicacion_Unica/Datos_Trabajador/Datos_Actividad/Periodo_Actividad")
                             Dim contadorP As Integer = nodelista2P.Count()
 
-                            For Each nodo2P In nodelista2P
+                            For Each nodo2P In nodoP.SelectNodes("Datos_Actividad/Periodo_Actividad")
 
-                                ' The offset is the number of periods minus the processed count,
+                                ' Only the current worker's periods are read. The offset is the
+                                ' number of periods in the document minus the processed count,
                                 ' and only the last loop pass counts. With 3 periods and 3
                                 ' processed, the offset is 0, so year and month come from children
                                 ' 0 and 1. With 3 periods and 2 processed, the last pass reads
@@ -648,7 +650,7 @@ Partial Public Class ControlEnvioSEPE
 
                             Dim idsepe As String
                             idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
-                            idsepe = idsepe + 1
+                            idsepe = Val(idsepe) + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -691,7 +693,7 @@ Partial Public Class ControlEnvioSEPE
                             nodoary2 = nodo.ChildNodes(contador1 + 2).InnerText
 
 
-                            nodelista2 = docuxml.SelectNodes("/Respuesta_Comunicacion_Unica/Resultado/Datos_Trabajador/Datos_Actividad/Periodo_Actividad")
+                            nodelista2 = nodo.SelectNodes("Datos_Actividad/Periodo_Actividad")
                             Dim contador2 As Integer = nodelista2.Count()
                             'se mete en el periodo
                             For Each nodot In nodelista2
@@ -826,7 +828,7 @@ Partial Public Class ControlEnvioSEPE
 
                             Dim idsepe As String
                             idsepe = Convert.ToString(dtmaxidsepe.Rows(0)("IDSEPE"))
-                            idsepe = idsepe + 1
+                            idsepe = Val(idsepe) + 1
 
 
                             Dim cmd8 As New SqlClient.SqlCommand("insert into ENVIOSEPE ([IDSEPE],[FECHAENVIO],[DNI],[TRABAJADOR],[USUARIO],[MESENVIO],[ANOENVIO],[EMPRESA],[CIF],[CIFNOMBRE],[CIFAPE1],[CIFAPE2],[EMPCIF]
@@ -855,11 +857,13 @@ Partial Public Class ControlEnvioSEPE
 
             End Select
         Catch ex As Exception
-
+            MsgBox("No se ha podido procesar el archivo" & vbNewLine & ex.Message, MsgBoxStyle.Critical)
+            Cursor = Cursors.Default
+            Exit Sub
         End Try
 
-        ' This is reached after a normal finish and after any error caught above, so "Archivo
-        ' procesado" appears in both cases. cuentabuenos restarts at 0 for the next file.
+        ' This is reached only after a normal finish, so "Archivo procesado" means the file was
+        ' read to its end. cuentabuenos restarts at 0 for the next file.
         Cursor = Cursors.Default
         cuentabuenos = 0
         MsgBox("Archivo procesado")

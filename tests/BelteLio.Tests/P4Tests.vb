@@ -1505,7 +1505,7 @@ Public Class P4Tests
         End Using
     End Sub
 
-    ''' <summary>Types a path into the next file dialog and presses Open, as a user would.</summary>
+    ''' <summary>Types a path into the next file dialog and presses Open, as a user would; with no path, presses Cancel.</summary>
     Private Shared Function AbrirArchivo(ruta As String) As Timer
         Dim controles As Func(Of Control, IEnumerable(Of Control)) = Nothing
         controles = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(controles(x)))
@@ -1513,8 +1513,8 @@ Public Class P4Tests
         AddHandler reloj.Tick, Sub()
                                    For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.GetType().Name = "DialogForm").ToList()
                                        reloj.Stop()
-                                       controles(d).OfType(Of ComboBox).First(Function(c) c.Visible AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = ruta
-                                       controles(d).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                       If ruta IsNot Nothing Then controles(d).OfType(Of ComboBox).First(Function(c) c.Visible AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = ruta
+                                       controles(d).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = If(ruta Is Nothing, "Cancel", "Open")).PerformClick()
                                    Next
                                End Sub
         reloj.Start()
@@ -1554,6 +1554,35 @@ Public Class P4Tests
         End Using
         filas = Entorno.Ejecutar("PRIVAVIA", "SELECT DNI, RESULTADO FROM ENVIOSEPE WHERE DNI LIKE '9406%' ORDER BY IDSEPE")
         Assert.Equal({"94060000A|PROCESADO", "94060001B|CON INCIDENCIA", "94060000A|PROCESADO", "94060001B|PROCESADO"}, filas.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+        ' Into an empty table, two workers of March and April: each row takes its own worker's month, and the first is number 1.
+        Entorno.Ejecutar("PRIVAVIA", "DELETE FROM ENVIOSEPE")
+        Dim recibido = Function(trabajadores As String, procesados As String) "<Respuesta_Comunicacion_Unica><Comunicacion_Unica><Datos_Representante><a/><b/><c/><d/></Datos_Representante>" &
+                          "<Datos_Empresa><CIF>B82940339</CIF><CCC/><ERE/></Datos_Empresa>" & trabajadores &
+                          "</Comunicacion_Unica><Resultado><Descripcion_Resultado>RECIBIDO</Descripcion_Resultado><Num_Trabajadores_Total>2</Num_Trabajadores_Total>" &
+                          $"<Num_Trabajadores_Procesados>{procesados}</Num_Trabajadores_Procesados></Resultado><Huella_Digital><H>P4</H></Huella_Digital></Respuesta_Comunicacion_Unica>"
+        IO.File.WriteAllText(xml, recibido(datos("94060000A") & datos("94060001B").Replace("203103", "203104"), "2"))
+        Using f As New ControlEnvioSEPE, m As New Mensajes, d = AbrirArchivo(xml)
+            f.Show()
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"Archivo procesado"}, m.Textos.ToArray())
+        End Using
+        Dim todas = Function() Entorno.Ejecutar("PRIVAVIA", "SELECT IDSEPE, DNI, MESENVIO, ANOENVIO FROM ENVIOSEPE ORDER BY IDSEPE").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
+        Assert.Equal({"1|94060000A|03|2031", "2|94060001B|04|2031"}, todas())
+        ' A cancelled dialog ends quietly, and a reply that cannot be read says so: neither is reported as processed.
+        Using f As New ControlEnvioSEPE, m As New Mensajes, d = AbrirArchivo(Nothing)
+            f.Show()
+            Pulsar(f.PictureBox1)
+            Assert.Empty(m.Textos)
+            Assert.Same(Cursors.Default, f.Cursor)
+        End Using
+        IO.File.WriteAllText(xml, recibido(datos("94060000A"), "dos"))
+        Using f As New ControlEnvioSEPE, m As New Mensajes, d = AbrirArchivo(xml)
+            f.Show()
+            Pulsar(f.PictureBox1)
+            Assert.StartsWith("No se ha podido procesar el archivo", m.Textos.Single())
+            Assert.Same(Cursors.Default, f.Cursor)
+        End Using
+        Assert.Equal({"1|94060000A|03|2031", "2|94060001B|04|2031"}, todas())
     End Sub
 
     <Fact>
