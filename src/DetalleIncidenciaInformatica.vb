@@ -66,6 +66,7 @@ Public Class DetalleIncidenciaInformatica
             MsgBox("Error al buscar datos de la nota")
             Exit Sub
         End Try
+        If dtNota.Rows.Count = 0 Then MsgBox("Error al buscar datos de la nota") : Exit Sub
         Dim correoDestino
         Dim RESOLUCION As String = Convert.ToString(dtNota.Rows(0)("RESOLUCION"))
         Dim NOTA As String = Convert.ToString(dtNota.Rows(0)("NOTA"))

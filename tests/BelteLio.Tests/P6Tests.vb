@@ -447,6 +447,14 @@ Public Class P6Tests
             Assert.Equal({"Error al buscar el correo del usuario. avisale de otra manera y añade el correo en empleados"}, m.Textos.ToArray())
         End Using
         Assert.Equal("cambiado el raton", Entorno.Ejecutar("PRIVAVIA", "SELECT resolucion FROM NOTASDPTO WHERE Id = 6142").Rows(0)(0))
+        ' A note that is no longer there: nothing is read back and the user is told.
+        tEXcOP = "6149"
+        Using f As New DetalleIncidenciaInformatica, m As New Mensajes
+            f.Show()
+            f.TextBox1.Text = "cambiado el disco"
+            Pulsar(f.PictureBox4NUGSH)
+            Assert.Equal({"Error al buscar datos de la nota"}, m.Textos.ToArray())
+        End Using
         Assert.DoesNotContain(servicios.Recibidos("mail"), Function(t) t.Contains("Red P6") OrElse t.Contains("Raton P6"))
     End Sub
 
