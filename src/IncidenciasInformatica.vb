@@ -277,11 +277,11 @@ Public Class IncidenciasInformatica
 
     Private Sub DataGridView1IF_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1IF.CellContentClick
 
-        If e.ColumnIndex = 8 Then
+        If e.ColumnIndex = 9 Then
 
             ' Passes the row id through visor before the viewer opens as a modal dialog.
             visor = Trim(Convert.ToString(DataGridView1IF.CurrentRow.Cells("id").Value))
-            VerImagenPago.ShowDialog()
+            VerImagenInci.ShowDialog()
 
         End If
     End Sub

@@ -875,6 +875,14 @@ Public Class P6Tests
             Assert.Equal({"Imagen", "pantallazo"}, {g.Columns(9).HeaderText, g.Columns(9).Name})
             Assert.IsType(Of Drawing.Bitmap)(g.Rows(Fila(g, "NOTA", "P6 mia")).Cells(9).FormattedValue)
             Assert.Equal(Today.ToString("dd-MM-yyyy"), g.Rows(Fila(g, "NOTA", "P6 mia")).Cells("FECHANOTA").Value)
+            Dim ancho = 0
+            Using AlAbrir(Of VerImagenInci)(Sub(v)
+                                                ancho = v.PictureBox1pago.Image.Width
+                                                v.Close()
+                                            End Sub)
+                PulsarCelda(g, "OnCellContentClick", 9, Fila(g, "NOTA", "P6 mia"))
+            End Using
+            Assert.Equal(3, ancho)
         End Using
     End Sub
 
