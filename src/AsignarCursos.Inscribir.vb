@@ -717,7 +717,7 @@ Partial Public Class AsignarCursos
         If CheckBoxsincontra.Checked = True Then
 
             cadenasql7 = "SELECT distinct CFEMPRESA as EMPRESA,trtrabajador,trcodigo,trnombrecompleto,cfcurso,CFFECHAENVIO,
-    cfcurso,CFFECHAENVIO,CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
+    CFCADUCIDAD - DATEDIFF(day, CFFECHAENVIO,'" & Mid(Date.Now, 1, 10) & "') AS CAD,CFIDCURSO
     FROM PRIVAVIA.dbo.CURSOSPRL cr 
 		inner join no3001.dbo.trabajador on CFEMPRESA = trempresa and trcodigo = CFCANDIDATO and cFcentro = trcentro
 		where CFIDCURSO IN (SELECT CFIDCURSO from CURSOSPRL where CFIDCURSO = cr.CFIDCURSO and CFCANDIDATO = trcodigo and CFEMPRESA = trempresa and cFcentro = trcentro)

@@ -187,6 +187,10 @@ Public Class P5Tests
         Assert.Equal({"S", "3", "Aula 2", "PRL 75101", "1", "1"}, c.ItemArray.Select(Function(v) Convert.ToString(v)).ToArray())
         Assert.Equal("PRL 75101", Valor("PRIVAVIA", "SELECT TRZOBSERVACION FROM TRAZAS WHERE TRZIDCANDIDATO = '75101' AND TRZTIPO = 1"))
         Assert.Equal(1, f.DataGridViewcurasig.Rows.Count)
+        ' The list of workers without contract has the columns of the other list: course, send date, days left, course id.
+        Dim asignado = f.DataGridViewcurasig.Rows(0)
+        Assert.Equal({"PRL 75101", "CAD", "75101"}, {CStr(asignado.Cells(5).Value), f.DataGridViewcurasig.Columns(7).Name, CStr(asignado.Cells(8).Value)})
+        Assert.Equal(9, f.DataGridViewcurasig.Columns.Count)
     End Sub
 
     <Fact>
