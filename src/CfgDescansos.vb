@@ -162,6 +162,9 @@ Public Class CfgDescansos
         If NumFilas = 0 Then
             MsgBox("No se ha seleccionado ningún cliente para asignar", vbCritical)
         Else
+            ' The image takes no focus, so the count box is validated here before anything is
+            ' asked or inserted.
+            If Not ValidateChildren() Then Exit Sub
 
             Dim SiNo As String
             Dim ResSiNo As MsgBoxResult
@@ -178,9 +181,8 @@ Public Class CfgDescansos
                 Dim ventaeditEMP As Object = fila.Cells("clempresa").Value
                 Dim ventaeditceN As Object = fila.Cells("clcentro").Value
                 Dim ventaeditCODIg As Object = fila.Cells("clcodigo").Value
-                ' The count is sent as text. The TextBoxNumDes Validating handler is the only code
-                ' here that checks the 1 to 5 range, and MaxLength 1 limits the box to one
-                ' character.
+                ' The count is sent as text. The TextBoxNumDes Validating handler, run above, checks
+                ' the 1 to 5 range, and MaxLength 1 limits the box to one character.
                 Dim numdescansos As String = TextBoxNumDes.Text
 
                 Dim STRSQLinsert1 As Object = "insert into DESCANSOSCLIENTE" &

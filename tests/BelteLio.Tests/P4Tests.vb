@@ -538,6 +538,10 @@ Public Class P4Tests
             f.DataGridViewCliDisp.ClearSelection()
             Pulsar(f.PictureBox4)
             fila(f.DataGridViewCliDisp).Selected = True
+            ' A count out of range, typed with the focus left in the box, is refused before the question.
+            f.TextBoxNumDes.Text = "0"
+            Pulsar(f.PictureBox4)
+            Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT DCID FROM DESCANSOSCLIENTE WHERE DCIDCLIENTE = '94230'").Rows.Count)
             f.TextBoxNumDes.Text = "3"
             Pulsar(f.PictureBox4)
             Assert.Null(fila(f.DataGridViewCliDisp))
@@ -546,7 +550,7 @@ Public Class P4Tests
             fila(f.DataGridDesAsig).Selected = True
             Pulsar(f.PictureBox5)
             Assert.NotNull(fila(f.DataGridViewCliDisp))
-            Assert.Equal({"No se ha seleccionado ningún cliente para asignar", "¿Seguro que quieres añadir los registros seleccionados con 3 descansos?", "Registros añadidos con exito",
+            Assert.Equal({"No se ha seleccionado ningún cliente para asignar", "Por favor, ingresa un número entre 1 y 5.", "¿Seguro que quieres añadir los registros seleccionados con 3 descansos?", "Registros añadidos con exito",
                           "¿Seguro que quieres eliminar los registros seleccionados?", "Registros eliminados con exito"}, m.Textos.ToArray())
         End Using
         Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT DCID FROM DESCANSOSCLIENTE WHERE DCIDCLIENTE = '94230'").Rows.Count)
