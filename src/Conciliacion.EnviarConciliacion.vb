@@ -52,6 +52,15 @@ Partial Public Class Conciliacion
 
         ' Every exit from here on must restore the default cursor.
         Me.Cursor = Cursors.WaitCursor
+        ' A status has to be made before it is sent. Checked before anything is recorded, so
+        ' leaving here writes no conciliation.
+        If CheckBox1.Checked Or CheckBox2.Checked = True Then
+            If varidstatus = "" Then
+                MsgBox("Falta hacer el ststus", MsgBoxStyle.Information)
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
+        End If
         Dim habofe As Integer = 0
         Dim habotro As Integer = 0
         Dim dtHora As DateTime
@@ -489,15 +498,6 @@ Partial Public Class Conciliacion
 
         End If
 
-        ' This check runs after the conciliation has been recorded, so leaving here keeps the
-        ' inserted rows.
-        If CheckBox1.Checked Or CheckBox2.Checked = True Then
-            If varidstatus = "" Then
-                MsgBox("Falta hacer el ststus", MsgBoxStyle.Information)
-                Me.Cursor = Cursors.Default
-                Exit Sub
-            End If
-        End If
         ' Cleared first, so a code longer than three characters yields an empty @ZONACLIENTE
         ' instead of a value from an earlier call.
         VarIdcli = ""

@@ -890,6 +890,13 @@ Public Class P2Tests
             Dim fila = f.DataGridView2cnf.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("IDVALORCONCILIACION").Value) = "7291")
             fila.Cells("Observacion").Value = "14"
             f.DataGridView2cnf.CurrentCell = fila.Cells(0)
+            ' Sending the status with none made for the day records no conciliation.
+            f.CheckBox2.Checked = True
+            Clic(f.PictureBox5)
+            Assert.Equal({"Falta hacer el ststus"}, m.Textos.ToArray())
+            Assert.Null(Valor("PRIVAVIA", "SELECT IDCONCILIACION FROM CONCILIACIONES WHERE IDCLIENTE = 7205"))
+            m.Textos.Clear()
+            f.CheckBox2.Checked = False
             f.CheckBox3.Checked = True
             ' The job ends opening the PDF: under Mono, Process.Start finds no program for a document.
             Dim ex = Assert.Throws(Of TargetInvocationException)(Sub() Clic(f.PictureBox5))
