@@ -614,6 +614,7 @@ Public Class ControlAnticipos
                         NUMCONTRATO1 = System.Convert.ToString(adacmd9.Rows(0).Item("ctcontrato"))
                         CENTRO1 = System.Convert.ToString(adacmd9.Rows(0).Item("ctcentro"))
                         Fechainicio = Mid(System.Convert.ToString(adacmd9.Rows(0).Item("ctfechaini")), 1, 10)
+                        ultimodia = fecha1mes
 
                     Else
                         Dim calcemos1 = Month(DateTimePicker1VPETTSCa.Value)

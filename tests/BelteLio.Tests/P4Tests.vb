@@ -269,6 +269,24 @@ Public Class P4Tests
             Assert.Equal("0:", f.Labelantcant.Text & ":" & f.Labeltotanti.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AnticipoANet4DeOtraEmpresaTomaElInicioDelContratoEnElMes()
+        Entorno.Ejecutar("no3001", "INSERT INTO trabajador (trtrabajador, trnombrecompleto, trempresa, trcentro, tremail) VALUES ('940760', 'NET4 P4 ANTICIPO', '3', '1', 'net4.p4@example.com')")
+        Entorno.Ejecutar("no3001", "INSERT INTO contra (ctcontrato, ctempresa, ctcentro, ctcliente, cttrabajador, ctfechaini) VALUES ('940760', '3', '1', 5, '940760', '2031-03-15')")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO AGENDA2 (AG2IDTIPO, AG2EMPRESA, AG2IDTRABAJADOR, AG2CANTIDAD, AG2ESTADO, AGANTICIPO, AGRECALCULAR, AG2FECHA) VALUES (1, 3, '940760', 120, 0, 1, 0, '2031-03-20')")
+        Using f As New ControlAnticipos, m As New Mensajes With {.Respuesta = DialogResult.Yes}
+            f.Show()
+            f.DateTimePicker2VPETTSCa.Value = New Date(2031, 3, 31)
+            f.DateTimePicker1VPETTSCa.Value = New Date(2031, 3, 1)
+            f.Button1.PerformClick()
+            f.DataGridViewanticipos.ClearSelection()
+            f.DataGridViewanticipos.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("AG2IDTRABAJADOR").Value) = "940760").Selected = True
+            Pulsar(f.PictureBoxaanticipo)
+            ' A contract that starts within the advance's month keeps its own start date.
+            Assert.Equal({New Date(2031, 3, 15), New Date(2031, 3, 15)}, Entorno.Ejecutar("no3001", "SELECT vvfecha FROM varvar WHERE vvtrabajador = '940760'").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray())
+        End Using
+    End Sub
     Private Shared Sub Turno(id As Integer, inicio As Date, Optional cliente As Integer = 94100, Optional horas As Decimal = 0, Optional horas2 As Decimal = 0)
         Entorno.Ejecutar("PRIVAVIA", "INSERT INTO RESTAURACION (IDTRABAJADOR, TRABAJADOR, EMPRESA, CENTRO, FECHAINICIO, FECHAFIN, TIPOCONTRATO, IDCLIENTE, CLIENTE, SUBCLIENTE, IDCATEGORIA, CATEGORIA, IDDPTO, BBDD, PARTEOK, HORAS, HORAS2) VALUES (@id, 'T' + CONVERT(varchar, @id), '1', '1', @d, @d, 'DIARIO DE CONTRATO', @cli, 'CLI P4', 'SUB P4', 9410, 'CAMARERO', 1, 'no3001', 'S', @h, @h2)",
                          "@id", id, "@d", inicio, "@cli", cliente, "@h", horas, "@h2", horas2)
