@@ -282,6 +282,7 @@ Public Class Entrevista
                                         veschabla = '" & CHABLA & "', 
                                         vescambla = '" & CAMBLA & "', 
                                         veschaneg = '" & CHANEGRO & "', 
+                                        vescamneg = @camneg, 
                                         vesguante = '" & GUA & "', 
                                         vespantcoci = '" & PANCOCI & "', 
                                         vesgorcoci = '" & GORCOCI & "', 
@@ -323,6 +324,7 @@ Public Class Entrevista
                 comando19.Parameters.AddWithValue("@por", If(NOMBREACCESO, ""))
                 comando19.Parameters.AddWithValue("@fecha", FECHAMOD)
                 comando19.Parameters.AddWithValue("@informe", TextBox2.Text)
+                comando19.Parameters.AddWithValue("@camneg", If(CAMNEGRO, ""))
                 comando19.Parameters.AddWithValue("@codigo", If(CodigoCandidato, ""))
 
                 Dim sdar19 As New SqlDataAdapter(comando19)

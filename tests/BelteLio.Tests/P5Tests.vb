@@ -536,6 +536,7 @@ Public Class P5Tests
                                        en.TextBox2.Text = "Buena presencia P5"
                                        Pulsar(en.CheckBox47)
                                        en.CheckBox51.Checked = True
+                                       en.CheckBox5.Checked = True
                                        en.Button1.PerformClick()
                                    End Sub
             reloj.Start()
@@ -543,8 +544,8 @@ Public Class P5Tests
             reloj.Dispose()
             Assert.Equal({"FALTA LA VALORACION PERSONAL POR RELLENAR"}, m.Textos.ToArray())
         End Using
-        Dim fila = Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, TRENTREVISTAPOR, TRENTREVISTAINFORME, PASADOTTI, ValoracionEstrellas FROM trabajador WHERE trcodigo = '79710'").Rows(0)
-        Assert.Equal({"S", "admin", "Buena presencia P5", "ETT", "3"}, fila.ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
+        Dim fila = Entorno.Ejecutar("no3001", "SELECT TRENTREVISTA, TRENTREVISTAPOR, TRENTREVISTAINFORME, PASADOTTI, ValoracionEstrellas, vescamneg FROM trabajador WHERE trcodigo = '79710'").Rows(0)
+        Assert.Equal({"S", "admin", "Buena presencia P5", "ETT", "3", "S"}, fila.ItemArray.Select(Function(v) Convert.ToString(v).Trim()).ToArray())
         ' The interview seen again: saving another change without a star click keeps the rating.
         Dim otra As New Timer With {.Interval = 50}
         AddHandler otra.Tick, Sub()
