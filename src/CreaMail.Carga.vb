@@ -181,10 +181,11 @@ Partial Public Class CreaMail
             Dim exx As Integer
             exx = dataTabledel.Rows.Count
             With ComboBox1CREM
-                .DataSource = dataTabledel
+                ' The members are set before DataSource, so the selection that binding raises
+                ' already reads the nexo column, not id and not the row itself, into NEXO.
                 .DisplayMember = "pedido"
-                ' The nexo column, not id, is what ends up in NEXO.
                 .ValueMember = "nexo"
+                .DataSource = dataTabledel
 
             End With
             Me.Cursor = Cursors.Default
@@ -196,8 +197,8 @@ Partial Public Class CreaMail
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1CREM.SelectedIndexChanged
 
         ' Binding a non-empty list in CheckBox4 selects the first row and can raise this event, so
-        ' NEXO and sELECpEDIDO may be set without a user choice. Rebinding to an empty list leaves
-        ' no row selected, and NEXO is then empty.
+        ' NEXO and sELECpEDIDO take the order shown first without a further user choice. Rebinding
+        ' to an empty list leaves no row selected, and NEXO is then empty.
         NEXO = If(ComboBox1CREM.SelectedValue, "").ToString
         sELECpEDIDO = 1
     End Sub

@@ -886,6 +886,8 @@ Public Class P1Tests
                 f.DateTimePicker1CREM.Value = dia
                 f.CheckBox4CREM.Checked = True
                 Assert.Equal(1, f.ComboBox1CREM.Items.Count)
+                ' The one order listed is the one shown, and its nexo is what printing reads.
+                Assert.Equal("36330", AsignacionVariables.NEXO)
                 ' The list loses its row, as when it is rebound to a day without orders (Mono drops it without the event).
                 f.ComboBox1CREM.SelectedIndex = -1
             Finally
