@@ -377,7 +377,8 @@ Public Class Inactividad
         Dim dt1 As New DataTable
 
         ' Each following step exits on its own failure with no transaction around them. Rows and
-        ' files written by earlier steps stay in place.
+        ' files written by earlier steps stay in place, except when the period itself cannot be
+        ' stored: then this save's document, detail and log rows are removed again.
         Try
             sdp3.Fill(dt1)
         Catch ex As Exception
@@ -487,6 +488,18 @@ Public Class Inactividad
             sda10.Fill(dta10)
 
         Catch ex As Exception
+            Dim quitaDoc As New SqlCommand("DELETE FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @iddoc
+            DELETE FROM DOCUMENTOS WHERE DSID = @iddoc
+            DELETE FROM MODIFPETICIONES WHERE IDMODIFICACION = (SELECT MAX(IDMODIFICACION) FROM MODIFPETICIONES WHERE USUARIO = @usuario AND MODIFICACION = @modificacion)", ConexionPrivavia)
+            quitaDoc.Parameters.AddWithValue("@iddoc", IDDOC)
+            quitaDoc.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
+            quitaDoc.Parameters.AddWithValue("@modificacion", CStr("Añadida inactividad fechas de " & veltti))
+            Dim sdaQuita As New SqlDataAdapter(quitaDoc)
+            ' With the server gone they stay, and the message below still shows.
+            Try
+                sdaQuita.Fill(New DataTable)
+            Catch ex2 As Exception
+            End Try
             MsgBox("No se ha podido añadir la fecha de inactivadad o esta ya metida", MsgBoxStyle.Critical)
             Me.Cursor = Cursors.Default
             Exit Sub

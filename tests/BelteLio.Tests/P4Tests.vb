@@ -633,6 +633,26 @@ Public Class P4Tests
         Assert.Equal(New IO.FileInfo(IO.Path.Combine(Entorno.Compartida, "datos", "fotos", nombre & ".pdf")).Length, CLng(d(1)))
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT DDPTIPOESTADO FROM DETALLEDOCUMENTOS WHERE DDPIDDOCUMENTO = @id AND DDPIDTRABAJADOR = '940250'", "@id", d(0)).Rows.Count)
         Assert.Equal(1, Entorno.Ejecutar("PRIVAVIA", "SELECT USUARIO FROM MODIFPETICIONES WHERE MODIFICACION = 'Añadida inactividad fechas de 940250'").Rows.Count)
+        ' A period entered already (the server takes each once) is refused, and nothing of that save stays.
+        FijoDiscontinuo(940251, "REPITE P4 TRABAJADORA")
+        Entorno.Ejecutar("PRIVAVIA", "CREATE UNIQUE INDEX P4PeriodoUnico ON FECHASASOCIADASTRA (FIIDTRABAJADOR, FIDESDE, FIHASTA)")
+        Entorno.Ejecutar("PRIVAVIA", "INSERT INTO FECHASASOCIADASTRA (FIIDTRABAJADOR, FIEMPRESA, FIDESDE, FIHASTA, FICAUSA) VALUES ('940251', '1', '03/11/2031', '10/11/2031', 'ESTUDIOS')")
+        Using f As New Inactividad, m As New Mensajes
+            f.Show()
+            f.ComboBox2NPIpt.Text = "Madrid"
+            f.TextBox2ptm.Text = "REPITE P4"
+            Pulsar(f.PictureBox1vp)
+            f.DataGridViewRPNPTM.CurrentCell = f.DataGridViewRPNPTM.Rows(0).Cells(0)
+            f.DataGridViewRPNPTM.Rows(0).Selected = True
+            f.TextBox1in.Text = "ESTUDIOS"
+            f.DateTimePicker2in.Value = New Date(2031, 11, 10)
+            f.DateTimePicker1in.Value = New Date(2031, 11, 3)
+            Pulsar(f.PictureBox1)
+            Assert.Equal({"No se ha podido añadir la fecha de inactivadad o esta ya metida"}, m.Textos.ToArray())
+        End Using
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT DSID FROM DOCUMENTOS WHERE DSIDTRABAJADOR = '940251'").Rows.Count)
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT DDPIDDOCUMENTO FROM DETALLEDOCUMENTOS WHERE DDPIDTRABAJADOR = '940251'").Rows.Count)
+        Assert.Equal(0, Entorno.Ejecutar("PRIVAVIA", "SELECT USUARIO FROM MODIFPETICIONES WHERE MODIFICACION = 'Añadida inactividad fechas de 940251'").Rows.Count)
     End Sub
 
     <Fact>
