@@ -492,8 +492,9 @@ Public Class Inactividad
             DELETE FROM DOCUMENTOS WHERE DSID = @iddoc
             DELETE FROM MODIFPETICIONES WHERE IDMODIFICACION = (SELECT MAX(IDMODIFICACION) FROM MODIFPETICIONES WHERE USUARIO = @usuario AND MODIFICACION = @modificacion)", ConexionPrivavia)
             quitaDoc.Parameters.AddWithValue("@iddoc", IDDOC)
-            quitaDoc.Parameters.AddWithValue("@usuario", Trim(NOMBREACCESO))
-            quitaDoc.Parameters.AddWithValue("@modificacion", CStr("Añadida inactividad fechas de " & veltti))
+            ' The log row is the one this save inserted, found by the same user and text.
+            quitaDoc.Parameters.AddWithValue("@usuario", sqlmodiffecha.Parameters("@usuario").Value)
+            quitaDoc.Parameters.AddWithValue("@modificacion", sqlmodiffecha.Parameters("@modificacion").Value)
             Dim sdaQuita As New SqlDataAdapter(quitaDoc)
             ' With the server gone they stay, and the message below still shows.
             Try
